@@ -1,0 +1,53 @@
+Partial Class ucProducto
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents tbProducto As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents btnProducto As System.Windows.Forms.Button
+    Friend WithEvents tbDescripcion As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents tbCantidad As System.Windows.Forms.TextBox
+    Friend WithEvents btnBuscarClaveProdSAT As System.Windows.Forms.Button
+    Friend WithEvents tbClaveSAT As System.Windows.Forms.TextBox
+    Friend WithEvents tbDescripcionSAT As System.Windows.Forms.TextBox
+    Friend WithEvents lblProductoPP As System.Windows.Forms.Label
+    Friend WithEvents tabProductos As System.Windows.Forms.TabControl
+    Friend WithEvents tpProducto As System.Windows.Forms.TabPage
+    Friend WithEvents tpPrecios As System.Windows.Forms.TabPage
+    Friend WithEvents tpCaracteristicasAdicionales As System.Windows.Forms.TabPage
+    Friend WithEvents tpNumerosDeSerie As System.Windows.Forms.TabPage
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents tbUsuario As System.Windows.Forms.TextBox
+    Friend WithEvents tbFechaDeActualizacion As System.Windows.Forms.TextBox
+    Friend WithEvents btnFamilia As System.Windows.Forms.Button
+    Friend WithEvents btnMedida As System.Windows.Forms.Button
+    Friend WithEvents btnDepartamento As System.Windows.Forms.Button
+    Friend WithEvents btnMarca As System.Windows.Forms.Button
+    Friend WithEvents btnPresentacion As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cmbPresentacion As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbFamilia As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbDepartamento As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbMarca As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbUnidadDeMedida As System.Windows.Forms.ComboBox
+    Friend WithEvents tbContenido As System.Windows.Forms.TextBox
+    Friend WithEvents pnlAlmacenaje As System.Windows.Forms.Panel
+    Friend WithEvents cmbAnaquel As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbZona As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbNave As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbAlmacen As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents tbExistencia As System.Windows.Forms.TextBox
+    Friend WithEvents tbStockMaximo As System.Windows.Forms.TextBox
+    Friend WithEvents tbStockMinimo As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,19 @@
+Public Class frmSeleccionDeImpresion
+
+    ''' <summary>
+    ''' Hiding the form instead of closing it keeps the form and its selection control alive, and a
+    ''' modal ShowDialog call returns once the form is hidden.
+    ''' </summary>
+    Private Sub UcSeleccionDeImpresion1_SalirDeSeleccionDeImpresion() Handles UcSeleccionDeImpresion1.SalirDeSeleccionDeImpresion
+        Me.Hide()
+    End Sub
+
+    ''' <summary>
+    ''' Height includes the title bar and borders, so 40 pixels are added to the control's height;
+    ''' for example, a TamañoVertical of 133 gives a form height of 173.
+    ''' </summary>
+    Private Sub UcSeleccionDeImpresion1_CambioDeTamaño() Handles UcSeleccionDeImpresion1.CambioDeTamaño
+        Me.Height = (UcSeleccionDeImpresion1.TamañoVertical + 40)
+    End Sub
+
+End Class

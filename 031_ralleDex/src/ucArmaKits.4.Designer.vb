@@ -1,0 +1,4 @@
+Partial Class ucArmaKits
+    Inherits System.Windows.Forms.UserControl
+
+End Class

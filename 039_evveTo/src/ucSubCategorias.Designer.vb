@@ -1,0 +1,418 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ucSubCategorias
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ucSubCategorias))
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Me.cmbCategorias = New System.Windows.Forms.ComboBox()
+        Me.lblNivel1 = New System.Windows.Forms.Label()
+        Me.btnBuscar = New System.Windows.Forms.Button()
+        Me.tbActualizar = New System.Windows.Forms.TextBox()
+        Me.btnBorrar = New System.Windows.Forms.Button()
+        Me.btnModificar = New System.Windows.Forms.Button()
+        Me.btnNuevo = New System.Windows.Forms.Button()
+        Me.tbBuscar = New System.Windows.Forms.TextBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.dgvSubCategorias = New System.Windows.Forms.DataGridView()
+        Me.dgvCategoria = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.dgvSubCategoria = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.dgvDescripcion = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.dgvUsuario = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.dgvFechaActualizacion = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.tbPaginas = New System.Windows.Forms.TextBox()
+        Me.tbPagina = New System.Windows.Forms.TextBox()
+        Me.btnFinal = New System.Windows.Forms.Button()
+        Me.btnAdelante = New System.Windows.Forms.Button()
+        Me.btnAtras = New System.Windows.Forms.Button()
+        Me.btnInicio = New System.Windows.Forms.Button()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.btnConsultar = New System.Windows.Forms.Button()
+        Me.pbVideoTutorial = New System.Windows.Forms.PictureBox()
+        CType(Me.dgvSubCategorias, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.pbVideoTutorial, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'cmbCategorias
+        '
+        Me.cmbCategorias.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmbCategorias.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
+        Me.cmbCategorias.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.cmbCategorias.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbCategorias.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmbCategorias.FormattingEnabled = True
+        Me.cmbCategorias.Location = New System.Drawing.Point(132, 4)
+        Me.cmbCategorias.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.cmbCategorias.Name = "cmbCategorias"
+        Me.cmbCategorias.Size = New System.Drawing.Size(805, 33)
+        Me.cmbCategorias.TabIndex = 1
+        '
+        'lblNivel1
+        '
+        Me.lblNivel1.AutoSize = True
+        Me.lblNivel1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblNivel1.Location = New System.Drawing.Point(8, 9)
+        Me.lblNivel1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.lblNivel1.Name = "lblNivel1"
+        Me.lblNivel1.Size = New System.Drawing.Size(106, 25)
+        Me.lblNivel1.TabIndex = 0
+        Me.lblNivel1.Text = "Categoria"
+        '
+        'btnBuscar
+        '
+        Me.btnBuscar.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnBuscar.BackgroundImage = CType(resources.GetObject("btnBuscar.BackgroundImage"), System.Drawing.Image)
+        Me.btnBuscar.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnBuscar.Location = New System.Drawing.Point(535, 39)
+        Me.btnBuscar.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnBuscar.Name = "btnBuscar"
+        Me.btnBuscar.Size = New System.Drawing.Size(63, 52)
+        Me.btnBuscar.TabIndex = 4
+        Me.btnBuscar.UseVisualStyleBackColor = True
+        '
+        'tbActualizar
+        '
+        Me.tbActualizar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.tbActualizar.BackColor = System.Drawing.Color.Yellow
+        Me.tbActualizar.Enabled = False
+        Me.tbActualizar.Location = New System.Drawing.Point(373, 548)
+        Me.tbActualizar.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.tbActualizar.Name = "tbActualizar"
+        Me.tbActualizar.Size = New System.Drawing.Size(21, 22)
+        Me.tbActualizar.TabIndex = 11
+        Me.tbActualizar.Visible = False
+        '
+        'btnBorrar
+        '
+        Me.btnBorrar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnBorrar.BackgroundImage = CType(resources.GetObject("btnBorrar.BackgroundImage"), System.Drawing.Image)
+        Me.btnBorrar.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnBorrar.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBorrar.Location = New System.Drawing.Point(271, 524)
+        Me.btnBorrar.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnBorrar.Name = "btnBorrar"
+        Me.btnBorrar.Size = New System.Drawing.Size(92, 68)
+        Me.btnBorrar.TabIndex = 10
+        Me.btnBorrar.Text = "&Borrar"
+        Me.btnBorrar.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnBorrar.UseVisualStyleBackColor = True
+        '
+        'btnModificar
+        '
+        Me.btnModificar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnModificar.BackgroundImage = CType(resources.GetObject("btnModificar.BackgroundImage"), System.Drawing.Image)
+        Me.btnModificar.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnModificar.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnModificar.Location = New System.Drawing.Point(87, 524)
+        Me.btnModificar.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnModificar.Name = "btnModificar"
+        Me.btnModificar.Size = New System.Drawing.Size(92, 68)
+        Me.btnModificar.TabIndex = 8
+        Me.btnModificar.Text = "&Modifica"
+        Me.btnModificar.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnModificar.UseVisualStyleBackColor = True
+        '
+        'btnNuevo
+        '
+        Me.btnNuevo.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnNuevo.BackgroundImage = CType(resources.GetObject("btnNuevo.BackgroundImage"), System.Drawing.Image)
+        Me.btnNuevo.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnNuevo.Location = New System.Drawing.Point(4, 524)
+        Me.btnNuevo.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnNuevo.Name = "btnNuevo"
+        Me.btnNuevo.Size = New System.Drawing.Size(83, 68)
+        Me.btnNuevo.TabIndex = 7
+        Me.btnNuevo.Text = "Nuevo"
+        Me.btnNuevo.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnNuevo.UseVisualStyleBackColor = True
+        '
+        'tbBuscar
+        '
+        Me.tbBuscar.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.tbBuscar.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.tbBuscar.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tbBuscar.Location = New System.Drawing.Point(132, 47)
+        Me.tbBuscar.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.tbBuscar.Name = "tbBuscar"
+        Me.tbBuscar.Size = New System.Drawing.Size(393, 30)
+        Me.tbBuscar.TabIndex = 3
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(8, 49)
+        Me.Label1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(73, 25)
+        Me.Label1.TabIndex = 2
+        Me.Label1.Text = "Buscar"
+        '
+        'dgvSubCategorias
+        '
+        Me.dgvSubCategorias.AllowUserToAddRows = False
+        Me.dgvSubCategorias.AllowUserToDeleteRows = False
+        Me.dgvSubCategorias.AllowUserToOrderColumns = True
+        Me.dgvSubCategorias.AllowUserToResizeRows = False
+        DataGridViewCellStyle1.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.dgvSubCategorias.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
+        Me.dgvSubCategorias.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.dgvSubCategorias.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvSubCategorias.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgvCategoria, Me.dgvSubCategoria, Me.dgvDescripcion, Me.dgvUsuario, Me.dgvFechaActualizacion})
+        Me.dgvSubCategorias.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
+        Me.dgvSubCategorias.Location = New System.Drawing.Point(4, 98)
+        Me.dgvSubCategorias.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.dgvSubCategorias.Name = "dgvSubCategorias"
+        Me.dgvSubCategorias.RowHeadersWidth = 51
+        Me.dgvSubCategorias.Size = New System.Drawing.Size(973, 418)
+        Me.dgvSubCategorias.TabIndex = 6
+        '
+        'dgvCategoria
+        '
+        Me.dgvCategoria.HeaderText = "Categoria"
+        Me.dgvCategoria.MinimumWidth = 6
+        Me.dgvCategoria.Name = "dgvCategoria"
+        Me.dgvCategoria.ReadOnly = True
+        Me.dgvCategoria.Visible = False
+        Me.dgvCategoria.Width = 125
+        '
+        'dgvSubCategoria
+        '
+        Me.dgvSubCategoria.HeaderText = "SubCategoria"
+        Me.dgvSubCategoria.MinimumWidth = 6
+        Me.dgvSubCategoria.Name = "dgvSubCategoria"
+        Me.dgvSubCategoria.ReadOnly = True
+        Me.dgvSubCategoria.Width = 125
+        '
+        'dgvDescripcion
+        '
+        Me.dgvDescripcion.HeaderText = "Descripcion"
+        Me.dgvDescripcion.MinimumWidth = 6
+        Me.dgvDescripcion.Name = "dgvDescripcion"
+        Me.dgvDescripcion.ReadOnly = True
+        Me.dgvDescripcion.Width = 125
+        '
+        'dgvUsuario
+        '
+        Me.dgvUsuario.HeaderText = "Usuario"
+        Me.dgvUsuario.MinimumWidth = 6
+        Me.dgvUsuario.Name = "dgvUsuario"
+        Me.dgvUsuario.ReadOnly = True
+        Me.dgvUsuario.Width = 125
+        '
+        'dgvFechaActualizacion
+        '
+        Me.dgvFechaActualizacion.HeaderText = "FechaActualizacion"
+        Me.dgvFechaActualizacion.MinimumWidth = 6
+        Me.dgvFechaActualizacion.Name = "dgvFechaActualizacion"
+        Me.dgvFechaActualizacion.ReadOnly = True
+        Me.dgvFechaActualizacion.Width = 125
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.Controls.Add(Me.tbPaginas)
+        Me.GroupBox1.Controls.Add(Me.tbPagina)
+        Me.GroupBox1.Controls.Add(Me.btnFinal)
+        Me.GroupBox1.Controls.Add(Me.btnAdelante)
+        Me.GroupBox1.Controls.Add(Me.btnAtras)
+        Me.GroupBox1.Controls.Add(Me.btnInicio)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Location = New System.Drawing.Point(603, 33)
+        Me.GroupBox1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Padding = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.GroupBox1.Size = New System.Drawing.Size(375, 62)
+        Me.GroupBox1.TabIndex = 5
+        Me.GroupBox1.TabStop = False
+        '
+        'tbPaginas
+        '
+        Me.tbPaginas.Enabled = False
+        Me.tbPaginas.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tbPaginas.Location = New System.Drawing.Point(208, 15)
+        Me.tbPaginas.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.tbPaginas.Name = "tbPaginas"
+        Me.tbPaginas.ReadOnly = True
+        Me.tbPaginas.Size = New System.Drawing.Size(61, 34)
+        Me.tbPaginas.TabIndex = 4
+        Me.tbPaginas.TabStop = False
+        '
+        'tbPagina
+        '
+        Me.tbPagina.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tbPagina.Location = New System.Drawing.Point(97, 15)
+        Me.tbPagina.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.tbPagina.MaxLength = 7
+        Me.tbPagina.Name = "tbPagina"
+        Me.tbPagina.Size = New System.Drawing.Size(61, 34)
+        Me.tbPagina.TabIndex = 2
+        '
+        'btnFinal
+        '
+        Me.btnFinal.BackgroundImage = CType(resources.GetObject("btnFinal.BackgroundImage"), System.Drawing.Image)
+        Me.btnFinal.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnFinal.ForeColor = System.Drawing.Color.Transparent
+        Me.btnFinal.Location = New System.Drawing.Point(324, 11)
+        Me.btnFinal.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnFinal.Name = "btnFinal"
+        Me.btnFinal.Size = New System.Drawing.Size(44, 43)
+        Me.btnFinal.TabIndex = 6
+        Me.btnFinal.UseVisualStyleBackColor = True
+        '
+        'btnAdelante
+        '
+        Me.btnAdelante.BackgroundImage = CType(resources.GetObject("btnAdelante.BackgroundImage"), System.Drawing.Image)
+        Me.btnAdelante.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnAdelante.ForeColor = System.Drawing.Color.Transparent
+        Me.btnAdelante.Location = New System.Drawing.Point(276, 11)
+        Me.btnAdelante.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnAdelante.Name = "btnAdelante"
+        Me.btnAdelante.Size = New System.Drawing.Size(44, 43)
+        Me.btnAdelante.TabIndex = 5
+        Me.btnAdelante.UseVisualStyleBackColor = True
+        '
+        'btnAtras
+        '
+        Me.btnAtras.BackgroundImage = CType(resources.GetObject("btnAtras.BackgroundImage"), System.Drawing.Image)
+        Me.btnAtras.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnAtras.ForeColor = System.Drawing.Color.Transparent
+        Me.btnAtras.Location = New System.Drawing.Point(51, 11)
+        Me.btnAtras.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnAtras.Name = "btnAtras"
+        Me.btnAtras.Size = New System.Drawing.Size(44, 43)
+        Me.btnAtras.TabIndex = 1
+        Me.btnAtras.UseVisualStyleBackColor = True
+        '
+        'btnInicio
+        '
+        Me.btnInicio.BackgroundImage = CType(resources.GetObject("btnInicio.BackgroundImage"), System.Drawing.Image)
+        Me.btnInicio.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnInicio.ForeColor = System.Drawing.Color.Transparent
+        Me.btnInicio.Location = New System.Drawing.Point(7, 11)
+        Me.btnInicio.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnInicio.Name = "btnInicio"
+        Me.btnInicio.Size = New System.Drawing.Size(44, 43)
+        Me.btnInicio.TabIndex = 0
+        Me.btnInicio.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.btnInicio.UseVisualStyleBackColor = True
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Location = New System.Drawing.Point(163, 17)
+        Me.Label2.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(41, 29)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "de"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'btnConsultar
+        '
+        Me.btnConsultar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnConsultar.BackgroundImage = CType(resources.GetObject("btnConsultar.BackgroundImage"), System.Drawing.Image)
+        Me.btnConsultar.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnConsultar.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnConsultar.Location = New System.Drawing.Point(179, 524)
+        Me.btnConsultar.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnConsultar.Name = "btnConsultar"
+        Me.btnConsultar.Size = New System.Drawing.Size(92, 68)
+        Me.btnConsultar.TabIndex = 9
+        Me.btnConsultar.Text = "&Consultar"
+        Me.btnConsultar.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnConsultar.UseVisualStyleBackColor = True
+        '
+        'pbVideoTutorial
+        '
+        Me.pbVideoTutorial.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.pbVideoTutorial.BackgroundImage = CType(resources.GetObject("pbVideoTutorial.BackgroundImage"), System.Drawing.Image)
+        Me.pbVideoTutorial.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.pbVideoTutorial.Location = New System.Drawing.Point(944, 4)
+        Me.pbVideoTutorial.Margin = New System.Windows.Forms.Padding(4)
+        Me.pbVideoTutorial.Name = "pbVideoTutorial"
+        Me.pbVideoTutorial.Size = New System.Drawing.Size(33, 31)
+        Me.pbVideoTutorial.TabIndex = 87
+        Me.pbVideoTutorial.TabStop = False
+        '
+        'ucSubCategorias
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.pbVideoTutorial)
+        Me.Controls.Add(Me.btnConsultar)
+        Me.Controls.Add(Me.cmbCategorias)
+        Me.Controls.Add(Me.lblNivel1)
+        Me.Controls.Add(Me.btnBuscar)
+        Me.Controls.Add(Me.tbActualizar)
+        Me.Controls.Add(Me.btnBorrar)
+        Me.Controls.Add(Me.btnModificar)
+        Me.Controls.Add(Me.btnNuevo)
+        Me.Controls.Add(Me.tbBuscar)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.dgvSubCategorias)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.Name = "ucSubCategorias"
+        Me.Size = New System.Drawing.Size(984, 596)
+        CType(Me.dgvSubCategorias, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.pbVideoTutorial, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents cmbCategorias As ComboBox
+    Friend WithEvents lblNivel1 As Label
+    Friend WithEvents btnBuscar As Button
+    Friend WithEvents tbActualizar As TextBox
+    Friend WithEvents btnBorrar As Button
+    Friend WithEvents btnModificar As Button
+    Friend WithEvents btnNuevo As Button
+    Friend WithEvents tbBuscar As TextBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents dgvSubCategorias As DataGridView
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents tbPaginas As TextBox
+    Friend WithEvents tbPagina As TextBox
+    Friend WithEvents btnFinal As Button
+    Friend WithEvents btnAdelante As Button
+    Friend WithEvents btnAtras As Button
+    Friend WithEvents btnInicio As Button
+    Friend WithEvents Label2 As Label
+    Friend WithEvents btnConsultar As Button
+    Friend WithEvents dgvCategoria As DataGridViewTextBoxColumn
+    Friend WithEvents dgvSubCategoria As DataGridViewTextBoxColumn
+    Friend WithEvents dgvDescripcion As DataGridViewTextBoxColumn
+    Friend WithEvents dgvUsuario As DataGridViewTextBoxColumn
+    Friend WithEvents dgvFechaActualizacion As DataGridViewTextBoxColumn
+    Friend WithEvents pbVideoTutorial As PictureBox
+End Class

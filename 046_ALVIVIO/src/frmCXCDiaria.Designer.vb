@@ -1,0 +1,54 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmCXCDiaria
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCXCDiaria))
+        Me.UcCXCDiaria1 = New syroLia.ucCXCDiaria()
+        Me.SuspendLayout()
+        '
+        'UcCXCDiaria1
+        '
+        Me.UcCXCDiaria1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.UcCXCDiaria1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.UcCXCDiaria1.Location = New System.Drawing.Point(0, 0)
+        Me.UcCXCDiaria1.Name = "UcCXCDiaria1"
+        Me.UcCXCDiaria1.Size = New System.Drawing.Size(810, 514)
+        Me.UcCXCDiaria1.TabIndex = 0
+        '
+        'frmCXCDiaria
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(811, 516)
+        Me.Controls.Add(Me.UcCXCDiaria1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmCXCDiaria"
+        Me.Text = "Cobranza Diaria"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents UcCXCDiaria1 As syroLia.ucCXCDiaria
+End Class

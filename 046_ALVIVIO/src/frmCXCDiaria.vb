@@ -1,0 +1,6 @@
+''' <summary>
+''' Window hosting the daily collections control, anchored to all edges.
+''' </summary>
+Public Class frmCXCDiaria
+
+End Class

@@ -1,0 +1,6 @@
+''' <summary>
+''' Window hosting the daily sales-by-product statistics control, docked to fill.
+''' </summary>
+Public Class frmEstadisticaVDXProducto
+
+End Class

@@ -1,0 +1,52 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmReimprimirVentas
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmReimprimirVentas))
+        Me.UcReimprimirVenta1 = New zalbeRia.ucReimprimirVenta()
+        Me.SuspendLayout()
+        '
+        'UcReimprimirVenta1
+        '
+        Me.UcReimprimirVenta1.DGyCP = Nothing
+        Me.UcReimprimirVenta1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.UcReimprimirVenta1.Location = New System.Drawing.Point(0, 0)
+        Me.UcReimprimirVenta1.Name = "UcReimprimirVenta1"
+        Me.UcReimprimirVenta1.Size = New System.Drawing.Size(816, 543)
+        Me.UcReimprimirVenta1.TabIndex = 0
+        '
+        'frmReimprimirVentas
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(816, 543)
+        Me.Controls.Add(Me.UcReimprimirVenta1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmReimprimirVentas"
+        Me.Text = "RenbeLor"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents UcReimprimirVenta1 As zalbeRia.ucReimprimirVenta
+End Class

@@ -1,0 +1,55 @@
+Partial Class mdiMenuPrincipal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuTerceros As ToolStripMenuItem
+    Friend WithEvents mnuFacturas As ToolStripMenuItem
+    Friend WithEvents VenCotizar As ToolStripMenuItem
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents mnuAlmacenes As ToolStripMenuItem
+    Friend WithEvents mnuMenuPrincipal As MenuStrip
+    Friend WithEvents mnuCompras As ToolStripMenuItem
+    Friend WithEvents ComCompras As ToolStripMenuItem
+    Friend WithEvents ComTransferenciaDeProducto As ToolStripMenuItem
+    Friend WithEvents ComMermas As ToolStripMenuItem
+    Friend WithEvents ComConversionUDM As ToolStripMenuItem
+    Friend WithEvents ComReportes As ToolStripMenuItem
+    Friend WithEvents ComEstadisticas As ToolStripMenuItem
+    Friend WithEvents mnuProductos As ToolStripMenuItem
+    Friend WithEvents mnuVentas As ToolStripMenuItem
+    Friend WithEvents AlmConfigurar As ToolStripMenuItem
+    Friend WithEvents AlmCajas As ToolStripMenuItem
+    Friend WithEvents AlmOfertas As ToolStripMenuItem
+    Friend WithEvents AlmReportes As ToolStripMenuItem
+    Friend WithEvents AlmSeparador2 As ToolStripSeparator
+    Friend WithEvents AlmCerrarSesion As ToolStripMenuItem
+    Friend WithEvents AlmSalir As ToolStripMenuItem
+    Friend WithEvents mnuPersonal As ToolStripMenuItem
+    Friend WithEvents mnuHerramientas As ToolStripMenuItem
+    Friend WithEvents mnuAyuda As ToolStripMenuItem
+    Friend WithEvents AlmConAlmacenes As ToolStripMenuItem
+    Friend WithEvents AlmConNaves As ToolStripMenuItem
+    Friend WithEvents AlmConZonas As ToolStripMenuItem
+    Friend WithEvents AlmConAnaqueles As ToolStripMenuItem
+    Friend WithEvents AlmConTiposDeDocumento As ToolStripMenuItem
+    Friend WithEvents AlmCajMembretes As ToolStripMenuItem
+    Friend WithEvents AlmCajLeyendas As ToolStripMenuItem
+    Friend WithEvents AlmCajCajas As ToolStripMenuItem
+    Friend WithEvents AlmOfeConfiguracion As ToolStripMenuItem
+    Friend WithEvents ProPorcentajesGenerales As ToolStripMenuItem
+    Friend WithEvents ProProductos As ToolStripMenuItem
+    Friend WithEvents ProMermas As ToolStripMenuItem
+    Friend WithEvents ProReportes As ToolStripMenuItem
+    Friend WithEvents ProInventarios As ToolStripMenuItem
+    Friend WithEvents ProEstadisticas As ToolStripMenuItem
+    Friend WithEvents ProPGPorcentajesGenerales As ToolStripMenuItem
+    Friend WithEvents ProPGImpuestosAplicablesSAT As ToolStripMenuItem
+    Friend WithEvents ProProCatalogo As ToolStripMenuItem
+    Friend WithEvents SeparadorDeProductos As ToolStripSeparator
+    Friend WithEvents ProProMarcas As ToolStripMenuItem
+    Friend WithEvents ProProPresentaciones As ToolStripMenuItem
+    Friend WithEvents ProProUnidadesDeMedidaSAT As ToolStripMenuItem
+    Friend WithEvents ProProColores As ToolStripMenuItem
+    Friend WithEvents ProProTallas As ToolStripMenuItem
+    Friend WithEvents SeparadorPaginaWeb As ToolStripSeparator
+    Friend WithEvents ProProPaginaWeb As ToolStripMenuItem
+End Class

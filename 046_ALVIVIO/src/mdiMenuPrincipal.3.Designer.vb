@@ -1,0 +1,50 @@
+Partial Class mdiMenuPrincipal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ProRepProductos As ToolStripMenuItem
+    Friend WithEvents ProRepListasDePrecios As ToolStripMenuItem
+    Friend WithEvents ProRepDesplazamiento As ToolStripMenuItem
+    Friend WithEvents ProRepKardex As ToolStripMenuItem
+    Friend WithEvents ProRepExistencias As ToolStripMenuItem
+    Friend WithEvents ProInvInventarios As ToolStripMenuItem
+    Friend WithEvents ProInvMovimientos As ToolStripMenuItem
+    Friend WithEvents ProInvResultado As ToolStripMenuItem
+    Friend WithEvents VenOperarCaja As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents VenCorteDeCaja As ToolStripMenuItem
+    Friend WithEvents VenCancelarVentas As ToolStripMenuItem
+    Friend WithEvents VenCerrarCaja As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents VenDevoluciones As ToolStripMenuItem
+    Friend WithEvents VenPagarServicios As ToolStripMenuItem
+    Friend WithEvents VenReportes As ToolStripMenuItem
+    Friend WithEvents FacFacturarTicket As ToolStripMenuItem
+    Friend WithEvents FacFacturaGlobal As ToolStripMenuItem
+    Friend WithEvents FacCancelarFactura As ToolStripMenuItem
+    Friend WithEvents FacFacturasCanceladas As ToolStripMenuItem
+    Friend WithEvents FacReportesDeFacturacion As ToolStripMenuItem
+    Friend WithEvents FacCargarDescargar As ToolStripMenuItem
+    Friend WithEvents FacRDFFacturasEmitidas As ToolStripMenuItem
+    Friend WithEvents FacRDFFacturasCanceladas As ToolStripMenuItem
+    Friend WithEvents FacCDFacturasPUE As ToolStripMenuItem
+    Friend WithEvents FacCDFacturasPPD As ToolStripMenuItem
+    Friend WithEvents FacCDCancelaciones As ToolStripMenuItem
+    Friend WithEvents FacCDFacturasGlobales As ToolStripMenuItem
+    Friend WithEvents TerProveedores As ToolStripMenuItem
+    Friend WithEvents TerProCatalogo As ToolStripMenuItem
+    Friend WithEvents SeparadorCatalogoProveedores As ToolStripSeparator
+    Friend WithEvents TerProCuentasPorPagar As ToolStripMenuItem
+    Friend WithEvents TerProPagosDiarios As ToolStripMenuItem
+    Friend WithEvents TerProPedidos As ToolStripMenuItem
+    Friend WithEvents TerProDevolucionesAProveedor As ToolStripMenuItem
+    Friend WithEvents TerProReportesDeCompras As ToolStripMenuItem
+    Friend WithEvents TerClientes As ToolStripMenuItem
+    Friend WithEvents TerTransportistas As ToolStripMenuItem
+    Friend WithEvents TerBancos As ToolStripMenuItem
+    Friend WithEvents TerCliCatalogo As ToolStripMenuItem
+    Friend WithEvents TerCliGruposOEmpresas As ToolStripMenuItem
+    Friend WithEvents TerCliSubClientes As ToolStripMenuItem
+    Friend WithEvents TerCliCuentasPorCobrar As ToolStripMenuItem
+    Friend WithEvents TerCliCobranzaDiaria As ToolStripMenuItem
+    Friend WithEvents TerCliEstadoDeCuenta As ToolStripMenuItem
+End Class

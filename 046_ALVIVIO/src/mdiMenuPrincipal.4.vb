@@ -1,0 +1,700 @@
+Partial Public Class mdiMenuPrincipal
+    Inherits System.Windows.Forms.Form
+
+
+#Region "Almacén"
+
+    ''' <summary>
+    ''' Opens the offers screen as a maximized child inside this window. The session values
+    ''' (gServer, gBaseDeDatos, gAlmacen, gUsuario and dsDGyCP) are copied onto the hosted
+    ''' UcOfertas1 control before it is initialized.
+    ''' </summary>
+    Private Sub AlmOfeConfiguracion_Click(sender As Object, e As EventArgs) Handles AlmOfeConfiguracion.Click
+        Dim frmN As New frmOfertas
+        With frmN.UcOfertas1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            ' Four-character button string, kept as the control expects it. Other screens here
+            ' pass different strings such as "0110", "0111" or "0000".
+            .MostrarBotones = "1111"
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .NombreDeUsuario = gUsuario
+        End With
+        ' InicializarControl runs only after the With block has set every property, so the control
+        ' starts with the server, database and warehouse already assigned. Moving this call above
+        ' the With block would initialize it with those properties unset.
+        frmN.UcOfertas1.InicializarControl()
+        frmN.WindowState = FormWindowState.Maximized
+        ' Setting MdiParent before Show makes the form open inside this window's client area as an
+        ' MDI child. Together with the Maximized state, the screen fills that area instead of
+        ' floating as its own window.
+        frmN.MdiParent = Me
+        frmN.Show()
+    End Sub 'AlmOfeConfiguracion_click
+
+    ''' <summary>
+    ''' Opens the offers calendar as a maximized child. Only the server, database and warehouse are
+    ''' set, and no InicializarControl call is made, so the form is shown with just these three
+    ''' properties assigned.
+    ''' </summary>
+    Private Sub AlmOfeCalendarioDeOfertas_Click(sender As Object, e As EventArgs) Handles AlmOfeCalendarioDeOfertas.Click
+        Dim frmC As New frmCalendarioDeOfertas
+        With frmC.UcCalendarioDeOfertas1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+        End With
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.MdiParent = Me
+        frmC.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the general purchases report in its own top-level window, centered on screen, because
+    ''' no MdiParent is set. This control names its server property SVR rather than SRV, so property
+    ''' names must be checked per control.
+    ''' </summary>
+    Private Sub AlmRepComGeneralDeCompras_Click(sender As Object, e As EventArgs) Handles AlmRepComGeneralDeCompras.Click
+        ' Wait cursor covers building and initializing the report control. There is no
+        ' Try/Finally, so if any step throws, the cursor stays as the wait cursor.
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmRptGeneralDeCompras
+        With frmC.UcGeneralDeCompras1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .NombreDeUsuario = gUsuario
+            .Prefijo = Prefijo
+        End With
+        frmC.UcGeneralDeCompras1.InicializarControl()
+        frmC.StartPosition = FormStartPosition.CenterScreen
+        frmC.WindowState = FormWindowState.Normal
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Opens the purchases report as a maximized child. The paired DoEvents calls let the cursor
+    ''' changes paint before and after the form is built.
+    ''' </summary>
+    Private Sub AlmRepComCompras_Click(sender As Object, e As EventArgs) Handles AlmRepComCompras.Click
+        Me.Cursor = Cursors.WaitCursor
+        ' Processes pending window messages so the wait cursor set just above is drawn before the
+        ' slower form construction starts.
+        Application.DoEvents()
+        Dim frmR As New frmReporteCompras
+        With frmR.UcRepAlamacenCompras1
+            .BDD = gBaseDeDatos
+            .SRV = gServer
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            ' NombreDeUsuario receives gNombre here, whereas the offers, general purchases and
+            ' cash-flow screens receive gUsuario in a property of the same name.
+            .NombreDeUsuario = gNombre
+        End With
+        frmR.UcRepAlamacenCompras1.InicializarControl()
+        frmR.MdiParent = Me
+        frmR.WindowState = FormWindowState.Maximized
+        frmR.Show()
+        Me.Cursor = Cursors.Default
+        Application.DoEvents()
+    End Sub 'AlmRepComCompras_Click
+
+    Private Sub AlmRepVentas_Click(sender As Object, e As EventArgs) Handles AlmRepVentas.Click
+    End Sub 'AlmRepVentas_Click
+
+    ''' <summary>
+    ''' Opens the cash-flow report the same way as the general purchases report: a top-level window
+    ''' centered on screen, not an MDI child, with its control initialized after every property is
+    ''' set.
+    ''' </summary>
+    Private Sub AlmRepGenFlujoDeEfectivo_Click(sender As Object, e As EventArgs) Handles AlmRepGenFlujoDeEfectivo.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmRptFlujoEfectivo
+        With frmC.UcFlujoDeEfectivo1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .NombreDeUsuario = gUsuario
+            .Prefijo = Prefijo
+        End With
+        frmC.UcFlujoDeEfectivo1.InicializarControl()
+        frmC.StartPosition = FormStartPosition.CenterScreen
+        frmC.WindowState = FormWindowState.Normal
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub AlmEstCompras_Click(sender As Object, e As EventArgs) Handles AlmEstCompras.Click
+    End Sub 'AlmEstCompras_Click
+
+    Private Sub AlmEstVentas_Click(sender As Object, e As EventArgs) Handles AlmEstVentas.Click
+    End Sub 'AlmEstVentas_Click
+
+    ''' <summary>
+    ''' Logs out by calling CerrarVentanas and then IniciarPrograma, in that order, under a wait
+    ''' cursor. If either call throws, the default cursor is not restored.
+    ''' </summary>
+    Private Sub AlmCerrarSesion_Click(sender As Object, e As EventArgs) Handles AlmCerrarSesion.Click
+        Me.Cursor = Cursors.WaitCursor
+        CerrarVentanas()
+        IniciarPrograma()
+        Me.Cursor = Cursors.Default
+    End Sub 'AlmCerrarSesion_Click
+
+    Private Sub AlmSalir_Click(sender As Object, e As EventArgs) Handles AlmSalir.Click
+        ' Closing the MDI parent also closes every open child screen first. In Windows Forms, each
+        ' child gets its FormClosing event before the parent closes.
+        Me.Close()
+    End Sub 'AlmSalir_Click
+
+
+#End Region
+
+#Region "Compras"
+
+    ''' <summary>
+    ''' Opens the purchases screen as a maximized child. Besides the usual session values, it passes
+    ''' the user group gGrupo, which no other screen in this file receives.
+    ''' </summary>
+    Private Sub ComCompras_Click(sender As Object, e As EventArgs) Handles ComCompras.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmN As New frmCompras
+        With frmN.UcCompras1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            ' Trim strips leading and trailing spaces from the user name. Calling Trim on a
+            ' Nothing gUsuario would raise a NullReferenceException before the form is shown.
+            .Usuario = gUsuario.Trim
+            .Grupo = gGrupo
+        End With
+        frmN.UcCompras1.InicializarControl()
+        frmN.MdiParent = Me
+        frmN.WindowState = FormWindowState.Maximized
+        frmN.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComCompras_Click
+
+    ''' <summary>
+    ''' Opens purchase orders as a maximized child. This control takes the prefix through a property
+    ''' spelled PFIJO and also receives the national currency, unlike the plain purchases screen.
+    ''' </summary>
+    Private Sub ComOrdenesDeCompra_Click(sender As Object, e As EventArgs) Handles ComOrdenesDeCompra.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmN As New frmOrdenesDeCompra
+        With frmN.UcOrdenesDeCompra1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario.Trim
+            .PFIJO = Prefijo
+            .MonedaNacional = gMonedaNacional
+        End With
+        frmN.UcOrdenesDeCompra1.InicializarControl()
+        frmN.MdiParent = Me
+        frmN.WindowState = FormWindowState.Maximized
+        frmN.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComOrdenesDeCompra_Click
+
+    ''' <summary>
+    ''' Opens the product subdivision screen as a maximized child. It is the only screen here that
+    ''' gets both the national currency code and its name.
+    ''' </summary>
+    Private Sub ComSubDivisionDeProducto_Click(sender As Object, e As EventArgs) Handles ComSubDivisionDeProducto.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmSDProductos
+        With frmC.UcSDProductos1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .MonedaNacional = gMonedaNacional
+            .MonedaNacionalNombre = gMonedaNacionalNombre
+            .Usuario = gUsuario.Trim
+        End With
+        frmC.UcSDProductos1.InicializarControl()
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComSubDivisionDeProducto_Click
+
+    ''' <summary>
+    ''' Opens product transfers as a maximized child. Unlike most screens here, no
+    ''' InicializarControl call follows the property block; the form is shown with only SRV, BDD,
+    ''' DGyCP, warehouse and trimmed user set.
+    ''' </summary>
+    Private Sub ComTransferenciaDeProducto_Click(sender As Object, e As EventArgs) Handles ComTransferenciaDeProducto.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmTransferencias
+        With frmC.UcTransferencias1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario.Trim
+        End With
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComTransferenciaDeProducto_Click
+
+    ''' <summary>
+    ''' Shares AbrirOpcionMermas with ProMermas_Click, so the purchases menu and the products menu
+    ''' open the same waste option through one routine.
+    ''' </summary>
+    Private Sub ComMermas_Click(sender As Object, e As EventArgs) Handles ComMermas.Click
+        AbrirOpcionMermas()
+    End Sub 'ComMermas_Click
+
+    ''' <summary>
+    ''' Opens unit-of-measure conversions as a maximized child. As with transfers, the form is shown
+    ''' without an InicializarControl call.
+    ''' </summary>
+    Private Sub ComConversionUDM_Click(sender As Object, e As EventArgs) Handles ComConversionUDM.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmConversiones
+        With frmC.UcConversiones1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario.Trim
+        End With
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComConversionUDM_Click
+
+    ''' <summary>
+    ''' Opens supplier credit notes as a maximized child. The user name is passed untrimmed here,
+    ''' unlike the purchases, purchase orders, subdivision, transfers and conversions screens, which
+    ''' pass gUsuario.Trim.
+    ''' </summary>
+    Private Sub ComNotasDeCredito_Click(sender As Object, e As EventArgs) Handles ComNotasDeCredito.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmNotasDeCreditoProveedor
+        With frmC.UcNDCProveedor1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .MonedaNacional = gMonedaNacional
+            .Usuario = gUsuario
+        End With
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComNotasDeCredito_Click
+
+    ''' <summary>
+    ''' Opens product kits as a maximized child. Its control gets the national currency and is
+    ''' initialized only after all properties are assigned.
+    ''' </summary>
+    Private Sub ComKitDeProductos_Click(sender As Object, e As EventArgs) Handles ComKitDeProductos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmN As New frmKitDeProductos
+        With frmN.UcKits1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .MonedaNacional = gMonedaNacional
+            .Usuario = gUsuario
+        End With
+        frmN.UcKits1.InicializarControl()
+        frmN.MdiParent = Me
+        frmN.WindowState = FormWindowState.Maximized
+        frmN.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComKitDeProductos_Click
+
+    Private Sub ComReportes_Click(sender As Object, e As EventArgs) Handles ComReportes.Click
+    End Sub 'ComReportes_Click
+
+    Private Sub ComRepProductosComprados_Click(sender As Object, e As EventArgs) Handles ComRepProductosComprados.Click
+        ' Builds the purchases-by-supplier report object, a class nested inside
+        ' clsReporteComprasXPRV. No form is opened in this handler; ReporteComprasXPRV receives
+        ' everything it needs as arguments.
+        Dim frmRepCXPRV As New clsReporteComprasXPRV.clsReporteCXPRV
+        ' The arguments are positional: server, database, dsDGyCP, warehouse code and name,
+        ' national currency, the literal 1, the operation date and the user. Reordering them
+        ' changes what the report receives.
+        frmRepCXPRV.ReporteComprasXPRV(gServer,
+                                            gBaseDeDatos,
+                                            dsDGyCP,
+                                            gAlmacen,
+                                            gAlmacenNombre,
+                                            gMonedaNacional,
+                                            1,
+                                            FechaDeOperacion,
+                                            gUsuario)
+    End Sub 'ComRepProductosComprados_Click
+
+    Private Sub ComEstadisticas_Click(sender As Object, e As EventArgs) Handles ComEstadisticas.Click
+    End Sub 'ComEstadisticas_Click
+
+
+#End Region
+
+#Region "Productos"
+
+    ''' <summary>
+    ''' The method name starts with ProDG, but the Handles clause wires it to
+    ''' ProPGPorcentajesGenerales. The Handles clause, not the method name, decides which menu item
+    ''' runs it.
+    ''' </summary>
+    Private Sub ProDGPorcentajesGenerales_Click(sender As Object, e As EventArgs) Handles ProPGPorcentajesGenerales.Click
+        Me.Cursor = Cursors.WaitCursor
+        ' The object initializer sets SRV, BDD, Tabla and MostrarBotones while the form is being
+        ' constructed, so they are already in place before MdiParent is set and Show runs.
+        Dim frmCG As New frmCatalogoGenerico With {
+            .SRV = gServer,
+            .BDD = gBaseDeDatos,
+            .Tabla = "AVI014PLP",
+            .MostrarBotones = "0110"
+        }
+        frmCG.MdiParent = Me
+        frmCG.WindowState = FormWindowState.Maximized
+        frmCG.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProDGPorcentajesGenerales_Click
+
+    ''' <summary>
+    ''' Opens the applicable-taxes view in the generic catalogue. It connects to the fixed database
+    ''' name "SAT" on the session server instead of gBaseDeDatos.
+    ''' </summary>
+    Private Sub ProPGImpuestosAplicablesSAT_Click(sender As Object, e As EventArgs) Handles ProPGImpuestosAplicablesSAT.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmCatalogoGenerico With {
+            .SRV = gServer,
+            .BDD = "SAT",
+            .Tabla = "vwImpuestosTasaOCuota",
+            .MostrarBotones = "0000"
+        }
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Opens the product catalogue as a maximized child. Its control reads from the view
+    ''' vw_ComprasCompleto and receives the full set of web store, folder and FTP settings held in
+    ''' the session globals.
+    ''' </summary>
+    Private Sub ProProCatalogo_Click(sender As Object, e As EventArgs) Handles ProProCatalogo.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmP As New frmCatalogoProductos
+        With frmP.UcProductos1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .DGyCP = dsDGyCP
+            .Tabla = "vw_ComprasCompleto"
+            .UtilizarMargenDeUtilidad = gUtilizarMargenDeUtilidad
+            .PermitirSeleccionarAlmacen = gPermitirSeleccionarAlmacen
+            .MostrarBotones = "0111"
+            ' MostrarBotonCYM is turned off here and in every marcas, presentaciones, SAT units,
+            ' colores and tallas catalogue. The generic catalogues for percentages and taxes leave
+            ' it unset.
+            .MostrarBotonCYM = False
+            .ServicioPaginaWeb = gServicioPaginaWeb
+            .FechaDeInicioWeb = gFechaDeInicioWeb
+            .PuertoTiendaWeb = gPuertoTiendaWeb
+            .ServicioWebSuspendido = gServicioWebSuspendido
+            .MotivoSuspencionWeb = gMotivoSuspencionWeb
+            .FechaSuspencionWeb = gFechaSuspencionWeb
+            .CarpetaImagenesWeb = gCarpetaImagenesWeb
+            .CarpetaInstructivosPDFWeb = gCarpetaInstructivosPDFWeb
+            .CarpetaInformacionTecnicaPDFWeb = gCarpetaInformacionTecnicaPDFWeb
+            .CarpetaDeVideoWeb = gCarpetaDeVideoWeb
+            .PuertoFTPWeb = gPuertoFTPWeb
+            .UsuarioFTPWeb = gUsuarioFTPWeb
+            .PasswordFTPWeb = gPasswordFTPWeb
+            .NombreDeUsuario = gNombre
+            ' GrabarDatos is False and no InicializarControl call is made before Show, so the
+            ' control is shown with only the properties from this block.
+            .GrabarDatos = False
+        End With
+        frmP.MdiParent = Me
+        frmP.WindowState = FormWindowState.Maximized
+        frmP.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProCatalogo_Click
+
+    ''' <summary>
+    ''' Opens the brands catalogue. Like presentaciones, colores and tallas below, it reuses
+    ''' frmCatalogoGenerico with a window title, a table name, the button string "1111" and
+    ''' MostrarBotonCYM off; only Text and Tabla differ between them.
+    ''' </summary>
+    Private Sub ProProMarcas_Click(sender As Object, e As EventArgs) Handles ProProMarcas.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmCatalogoGenerico With {
+            .Text = "Catálogo de Marcas",
+            .SRV = gServer,
+            .BDD = gBaseDeDatos,
+            .Tabla = "AVI013MAR",
+            .MostrarBotones = "1111",
+            .MostrarBotonCYM = False
+        }
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProMarcas_Click
+
+    Private Sub ProProPresentaciones_Click(sender As Object, e As EventArgs) Handles ProProPresentaciones.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmCatalogoGenerico With {
+            .Text = "Catálogo de Presentaciones",
+            .SRV = gServer,
+            .BDD = gBaseDeDatos,
+            .Tabla = "AVI009PRE",
+            .MostrarBotones = "1111",
+            .MostrarBotonCYM = False
+        }
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProPresentaciones_Click
+
+    ''' <summary>
+    ''' Opens SAT units of measure from the fixed "SAT" database. It uses the button string "0000",
+    ''' the same one passed for the SAT taxes catalogue.
+    ''' </summary>
+    Private Sub ProProUnidadesDeMedidaSAT_Click(sender As Object, e As EventArgs) Handles ProProUnidadesDeMedidaSAT.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmCatalogoGenerico With {
+            .Text = "Catálogo de Unidades de Medida SAT",
+            .SRV = gServer,
+            .BDD = "SAT",
+            .Tabla = "SATClaveUnidad",
+            .MostrarBotones = "0000",
+            .MostrarBotonCYM = False
+        }
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProUnidadesDeMedidaSAT_Click
+
+    Private Sub ProProColores_Click(sender As Object, e As EventArgs) Handles ProProColores.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmCatalogoGenerico With {
+            .Text = "Catálogo de Colores",
+            .SRV = gServer,
+            .BDD = gBaseDeDatos,
+            .Tabla = "AVI039COL",
+            .MostrarBotones = "1111",
+            .MostrarBotonCYM = False
+        }
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProColores_Click
+
+    Private Sub ProProTallas_Click(sender As Object, e As EventArgs) Handles ProProTallas.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmCatalogoGenerico With {
+            .Text = "Catálogo de Tallas",
+            .SRV = gServer,
+            .BDD = gBaseDeDatos,
+            .Tabla = "AVI046TAL",
+            .MostrarBotones = "1111",
+            .MostrarBotonCYM = False
+        }
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProTallas_Click
+
+    Private Sub ProProPaginaWeb_Click(sender As Object, e As EventArgs) Handles ProProPaginaWeb.Click
+        ' And evaluates both flags. The else message appears whenever the web service flag is
+        ' False or the suspended flag is True; for example, both True still shows the message.
+        If gServicioPaginaWeb = True And gServicioWebSuspendido = False Then
+            Me.Cursor = Cursors.WaitCursor
+            Me.Cursor = Cursors.Default
+        Else
+            ' Warning dialog with an exclamation icon, stating that the web page service is not
+            ' contracted.
+            MsgBox("No cuenta con el servicio de Página Web contratado. Si lo requiere comuniquese con SyraLor.", MsgBoxStyle.Exclamation, "SERVICIO NO CONTRATADO")
+        End If
+    End Sub 'ProProPaginaWeb_Click
+
+
+    Private Sub ProMermas_Click(sender As Object, e As EventArgs) Handles ProMermas.Click
+        AbrirOpcionMermas()
+    End Sub 'ProMermas_Click
+
+    ''' <summary>
+    ''' Opens the products report as a maximized child. Its control takes SVR, the warehouse,
+    ''' dsDGyCP, the prefix and the user, and it is shown without an InicializarControl call.
+    ''' </summary>
+    Private Sub ProRepProductos_Click(sender As Object, e As EventArgs) Handles ProRepProductos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmReporteDeProductos
+        With frm.UcRptProductos1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .DGyCP = dsDGyCP
+            .Prefijo = Prefijo
+            .Usuario = gUsuario
+        End With
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProRepProductos_Click
+
+    ''' <summary>
+    ''' Opens the price lists report as a maximized child. It receives only the server, database,
+    ''' warehouse and prefix, with no DGyCP or user.
+    ''' </summary>
+    Private Sub ProRepListasDePrecios_Click(sender As Object, e As EventArgs) Handles ProRepListasDePrecios.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmRptListasDePrecios
+        With frm.UcRptListasDePrecios1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .Prefijo = Prefijo
+        End With
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProRepListasDePrecios_Click
+
+    Private Sub ProRepDesplazamiento_Click(sender As Object, e As EventArgs) Handles ProRepDesplazamiento.Click
+    End Sub 'ProRepDesplazamiento_Click
+
+    Private Sub ProRepKardex_Click(sender As Object, e As EventArgs) Handles ProRepKardex.Click
+    End Sub 'ProRepKardex_Click
+
+    Private Sub ProRepExistencias_Click(sender As Object, e As EventArgs) Handles ProRepExistencias.Click
+        ' Opens stock by warehouse as a top-level window, centered and in normal size. This
+        ' handler sets no MdiParent and does not change the cursor, unlike most handlers in this
+        ' file.
+        Dim frm As New frmConsultaExistenciasPorAlmacen
+        With frm.UcExistenciasPorAlmacen1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+            .Prefijo = Prefijo
+        End With
+        frm.StartPosition = FormStartPosition.CenterScreen
+        frm.WindowState = FormWindowState.Normal
+        frm.Show()
+    End Sub 'ProRepExistencias_Click
+
+    ''' <summary>
+    ''' Opens inventories as a maximized child, with its control initialized after the connection,
+    ''' warehouse and user are assigned.
+    ''' </summary>
+    Private Sub ProInvInventarios_Click(sender As Object, e As EventArgs) Handles ProInvInventarios.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmInventarios
+        With frmC.UcInventarios1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+        End With
+        frmC.UcInventarios1.InicializarControl()
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProInvInventarios_Click
+
+    ''' <summary>
+    ''' Opens the apply-inventory screen as a maximized child, following the same order: properties
+    ''' first, then InicializarControl, then MdiParent and Show.
+    ''' </summary>
+    Private Sub ProInvAplicarInventario_Click(sender As Object, e As EventArgs) Handles ProInvAplicarInventario.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmAplicarInventarios
+        With frmC.UcAplicarInventarios1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+        End With
+        frmC.UcAplicarInventarios1.InicializarControl()
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProInvAplicarInventario_Click
+
+    ''' <summary>
+    ''' Opens inventory movements as a maximized child, using the same sequence of property setup,
+    ''' InicializarControl, MdiParent and Show.
+    ''' </summary>
+    Private Sub ProInvMovimientos_Click(sender As Object, e As EventArgs) Handles ProInvMovimientos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmMovimientosInventario
+        With frmC.UcMovimientos1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+        End With
+        frmC.UcMovimientos1.InicializarControl()
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProInvMovimientos_Click
+
+    Private Sub ProInvResultado_Click(sender As Object, e As EventArgs) Handles ProInvResultado.Click
+    End Sub 'ProInvResultado_Click
+
+    ''' <summary>
+    ''' Has no Handles clause, so no menu click reaches it through this file.
+    ''' </summary>
+    Private Sub ProInvExistencias_Click(sender As Object, e As EventArgs)
+    End Sub 'ProInvExistencias_Click
+
+    Private Sub ProEstadisticas_Click(sender As Object, e As EventArgs) Handles ProEstadisticas.Click
+    End Sub 'ProEstadisticas_Click
+
+#End Region
+
+End Class 'mdiMenuPrincipal

@@ -1,0 +1,49 @@
+Partial Class mdiMenuPrincipal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PerCatGrupos As ToolStripMenuItem
+    Friend WithEvents PerCatNivelDeEscalafon As ToolStripMenuItem
+    Friend WithEvents PerCatHorarios As ToolStripMenuItem
+    Friend WithEvents VenEstCompraVentaUtilidadDiaria As ToolStripMenuItem
+    Friend WithEvents VenReimprimirCotizaciones As ToolStripMenuItem
+    Friend WithEvents ComRepExistenciasPorCompra As ToolStripMenuItem
+    Friend WithEvents VenRepExistenciasPorVenta As ToolStripMenuItem
+    Friend WithEvents ComRepExistenciasPorVenta As ToolStripMenuItem
+    Friend WithEvents ComRepExistenciasPorProducto As ToolStripMenuItem
+    Friend WithEvents ComKitDeProductos As ToolStripMenuItem
+    Friend WithEvents AlmCajCotizadores As ToolStripMenuItem
+    Friend WithEvents TerCliRepPreciosPorCliente As ToolStripMenuItem
+    Friend WithEvents TerCliRepProductosPorCliente As ToolStripMenuItem
+    Friend WithEvents lblSqLite As Label
+    Friend WithEvents ComRepDetalleDeMovimientos As ToolStripMenuItem
+    Friend WithEvents ComSubDivisionDeProducto As ToolStripMenuItem
+    Friend WithEvents AlmRepGenerales As ToolStripMenuItem
+    Friend WithEvents AlmRepGenFlujoDeEfectivo As ToolStripMenuItem
+    Friend WithEvents AlmRepComGeneralDeCompras As ToolStripMenuItem
+    Friend WithEvents AlmRepVenGeneralDeVentas As ToolStripMenuItem
+    Friend WithEvents AlmRepGenFacturacion As ToolStripMenuItem
+    Friend WithEvents AlmEstCrecimiento As ToolStripMenuItem
+    Friend WithEvents TendenciasToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EficienciaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SatisfacciónDelClienteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents UtilidadToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ProductosMasVendidosToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PredicciónDeDemandaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TiempoPromedioDeRecuperacionToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CostoOperativoVsIngresosToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PromedioDeCalificacionDeServicioToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents QuejasODevolucionesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AlmRepComCompras As ToolStripMenuItem
+    Friend WithEvents AlmCajPoliticas As ToolStripMenuItem
+    Friend WithEvents ImpresoraUSB As ToolStripMenuItem
+    Friend WithEvents AlmOfeCalendarioDeOfertas As ToolStripMenuItem
+    Friend WithEvents TerCliDevoluciones As ToolStripMenuItem
+    Friend WithEvents TerCliDevDevolucion As ToolStripMenuItem
+    Friend WithEvents TerCliDevReporteDeNotasDeCredito As ToolStripMenuItem
+    Friend WithEvents VenNDCMembreteYLeyenda As ToolStripMenuItem
+    Friend WithEvents TerCliMembreteYLeyenda As ToolStripMenuItem
+    Friend WithEvents HerrDescargarArchivoLlave As ToolStripMenuItem
+    Friend WithEvents ComRepProductosComprados As ToolStripMenuItem
+    Friend WithEvents VenRepProductosVendidos As ToolStripMenuItem
+    Friend WithEvents FacFacturasGlobalesCanceladas As ToolStripMenuItem
+End Class

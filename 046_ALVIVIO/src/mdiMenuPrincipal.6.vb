@@ -1,0 +1,964 @@
+Imports aviCajas.clsProcFoCAja
+Imports clsAVI7N.clsDatos
+Imports syroLia
+
+Partial Public Class mdiMenuPrincipal
+    Inherits System.Windows.Forms.Form
+
+#Region "Menu Venta Pago de Servicios"
+
+    ''' <summary>
+    ''' Opens a cash-register window for service payments. If the check finds no open register, the
+    ''' user first picks a register and its printers in a modal dialog, then records the opening
+    ''' cash fund in a second modal dialog. Only after that does a maximized, non-modal register
+    ''' window open, titled with a principal/virtual instance label.
+    ''' </summary>
+    Private Sub VenPDCPagoDeServicios_Click(sender As Object, e As EventArgs) Handles VenPSPagoDeServicios.Click
+
+        ' Passed to VerificaSiHayCajasAbiertas together with cXCaja and the operating date; this
+        ' method never reads it afterwards.
+        Dim fCaja As Object = Nothing
+        ' Register number; zero means no register was chosen. The fund dialog and the register
+        ' window each open only when it is greater than zero.
+        Dim cXCaja As Integer = 0
+        ' The printer objects and the 48/58/80 flags keep these defaults (Nothing/False) unless
+        ' the opening dialog closes with "A". They are then passed unchanged to the register
+        ' window.
+        Dim ImpresoraT1 As Object = Nothing
+        Dim ITT48 As Boolean = False
+        Dim ITT58 As Boolean = False
+        Dim ITT80 As Boolean = False
+        Dim ImpresoraT2 As Object = Nothing
+        Dim IMT48 As Boolean = False
+        Dim IMT58 As Boolean = False
+        Dim IMT80 As Boolean = False
+        Dim ImpresoraD As Object = Nothing
+        Dim InstanciaDeCaja As Object = 0
+
+        If IsNothing(FechaDeOperacion) Then : FechaDeOperacion = Now : End If
+
+        Dim Abierto As Integer = VerificaSiHayCajasAbiertas(cXCaja, FechaDeOperacion, fCaja)
+
+        ' When no register is open, the instance counter restarts at -1. The increment before the
+        ' title is built then yields 0, which labels the first window PRINCIPAL.
+        If Abierto = 0 Then : gInstanciaDeCaja = -1 : End If
+
+        If Abierto = 0 Then
+            Dim FrmFCaja1 As New frmAbrirCaja
+            With FrmFCaja1
+                .UcPuntoDeVentaConfiguracion1.SVR = gServer
+                .UcPuntoDeVentaConfiguracion1.BDD = gBaseDeDatos
+                .UcPuntoDeVentaConfiguracion1.DGyCP = dsDGyCP
+                .UcPuntoDeVentaConfiguracion1.FechaDeOperacion = Now
+                .UcPuntoDeVentaConfiguracion1.Almacen = gAlmacen
+                .UcPuntoDeVentaConfiguracion1.Programa = "PS"
+
+                ' IniciarControl is called only after server, database, DGyCP, date, warehouse and
+                ' program code are set, so the control starts with all of them available.
+                .UcPuntoDeVentaConfiguracion1.IniciarControl()
+
+                .StartPosition = FormStartPosition.CenterScreen
+
+                ' Modal: execution waits here until the user closes the dialog, so the values read
+                ' below reflect the user's final choices.
+                .ShowDialog(Me)
+
+                ' Only the "A" exit result copies the selected register, date, status and printer
+                ' settings. Any other exit leaves cXCaja as it was, and with the initial 0 no fund
+                ' dialog or register window follows.
+                If .UcPuntoDeVentaConfiguracion1.Salir = "A" Then
+                    FechaDeOperacion = .UcPuntoDeVentaConfiguracion1.FechaDeOperacion
+                    cXCaja = .UcPuntoDeVentaConfiguracion1.CajaSeleccionada
+                    Dim Estatus As Integer = .UcPuntoDeVentaConfiguracion1.Estatus
+                    Dim Imprimir As Boolean = .UcPuntoDeVentaConfiguracion1.MostrarImpresion
+                    ImpresoraT1 = .UcPuntoDeVentaConfiguracion1.ImpresoraT1
+                    ITT48 = .UcPuntoDeVentaConfiguracion1.ITT48
+                    ITT58 = .UcPuntoDeVentaConfiguracion1.ITT58
+                    ITT80 = .UcPuntoDeVentaConfiguracion1.ITT80
+                    ImpresoraT2 = .UcPuntoDeVentaConfiguracion1.ImpresoraT2
+                    IMT48 = .UcPuntoDeVentaConfiguracion1.IMT48
+                    IMT58 = .UcPuntoDeVentaConfiguracion1.IMT58
+                    IMT80 = .UcPuntoDeVentaConfiguracion1.IMT80
+                    ImpresoraD = .UcPuntoDeVentaConfiguracion1.ImpresoraD
+                End If
+            End With
+
+            ' Disposed only after all needed values have been copied out. A form shown with
+            ' ShowDialog is not disposed automatically when it closes.
+            FrmFCaja1.Dispose()
+
+            ' The opening cash fund is captured modally for the chosen register and date before
+            ' the register window is created. A fresh session therefore always passes through this
+            ' dialog first.
+            If cXCaja > 0 Then
+                Dim frmf As New frmFondoDeCaja
+                With frmf
+                    .UcFondoDeCaja1.Almacen = gAlmacen
+                    .UcFondoDeCaja1.Caja = cXCaja
+                    .UcFondoDeCaja1.FechaDeOperacion = FechaDeOperacion
+                    .UcFondoDeCaja1.Servidor = gServer
+                    .UcFondoDeCaja1.BaseDeDatos = gBaseDeDatos
+                    .UcFondoDeCaja1.IniciarControl()
+
+                    .StartPosition = FormStartPosition.CenterScreen
+                    .ShowDialog(Me)
+                    ' Disposed inside the With block right after the modal dialog returns; nothing
+                    ' is read back from the fund control.
+                    .Dispose()
+
+                End With
+            End If
+        End If
+
+        If cXCaja > 0 Then
+            Dim frmCE As New frmCajaEgresos
+
+            ' Every property, including all printer settings, is assigned before
+            ' LecturasYAsignacionesIniciales runs. That call comes last so the initial reads see
+            ' the full configuration.
+            With frmCE.UcCajaEgresos1
+                .FechaDeOperacion = FechaDeOperacion
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Caja = cXCaja
+                .MonedaNacional = gMonedaNacional
+                .Usuario = gNombre
+                .ImpresoraT1 = ImpresoraT1
+                .ITT48 = ITT48
+                .ITT58 = ITT58
+                .ITT80 = ITT80
+                .ImpresoraT2 = ImpresoraT2
+                .IMT48 = IMT48
+                .IMT58 = IMT58
+                .IMT80 = IMT80
+                .ImpresoraD = ImpresoraD
+                .LecturasYAsignacionesIniciales()
+            End With
+
+
+            frmCE.WindowState = FormWindowState.Maximized
+
+            ' Each new register window increments the global counter. Example: the first session
+            ' after a reset goes from -1 to 0 (PRINCIPAL). A later click while a register is
+            ' already open goes from 0 to 1 and gives "VIRTUAL 01".
+            gInstanciaDeCaja = gInstanciaDeCaja + 1
+
+            ' Only counter values above zero get the VIRTUAL label, padded to two digits by the
+            ' "00" format (3 becomes "03").
+            If gInstanciaDeCaja > 0 Then
+                InstanciaDeCaja = "VIRTUAL " & Format(gInstanciaDeCaja, "00")
+            Else : InstanciaDeCaja = "PRINCIPAL"
+            End If
+
+            ' Builds the title from the register number padded to three digits (7 becomes "007"),
+            ' the instance label, the upper-cased trimmed user name and the operating date as
+            ' yyyy-MM-dd.
+            frmCE.Text = "CAJA " & Format(cXCaja, "000") & " " & InstanciaDeCaja & " USUARIO:[" & gNombre.ToUpper.Trim & "] FECHA DE OPERACION:[" & Format(FechaDeOperacion, "yyyy-MM-dd") & "]"
+            ' The window keeps its instance number in Tag, so each open register window can be
+            ' told apart by it.
+            frmCE.Tag = gInstanciaDeCaja
+
+            frmCE.WindowState = FormWindowState.Maximized
+            ' Shown non-modally and without MdiParent, so the register runs as its own top-level
+            ' window and the menu stays usable for further sessions.
+            frmCE.Show()
+        End If
+    End Sub
+
+    Private Sub VenPSReporteDePagoDeServicios_Click(sender As Object, e As EventArgs) Handles VenPSReporteDePagoDeServicios.Click
+        ' Prints the service-payment report for the current server, database and warehouse,
+        ' passing the form's Prefijo as well.
+        Dim PS As New clsRptPagoServicios.clsPagoServicios
+        PS.ImprimirPagoDeServicios(gServer, gBaseDeDatos, gAlmacen, Prefijo)
+    End Sub
+
+#End Region
+
+#Region "Ventas / Reportes"
+
+    Private Sub VenRepProductosVendidos_Click(sender As Object, e As EventArgs) Handles VenRepProductosVendidos.Click
+
+        Dim rp As New clsReporteVentasXCLI.clsReporteVXCLI
+        ' The report receives the shared FechaDeOperacion. If no register session was opened in
+        ' this form, that value is still the default Date value.
+        rp.ReporteVentasXCLI(gServer, gBaseDeDatos, dsDGyCP, gAlmacen,
+        gAlmacenNombre, gMonedaNacional, 1D, FechaDeOperacion, gUsuario)
+    End Sub
+
+#Region "Movimientos de Caja"
+
+    Private Sub VenRepDetalleDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepDetalleDeMovimientos.Click
+        ' The wait cursor only covers building and showing the form. Show returns immediately, so
+        ' the cursor is restored right after.
+        Cursor = Cursors.WaitCursor
+
+        Dim fLC As New frmListaDeCajas
+        With fLC
+            .Text = "Movimientos de Caja"
+            ' Kept hidden while its list control is configured; Show below makes it visible.
+            .Visible = False
+            With .UcListaDeCajas1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .Usuario = gUsuario
+                .Prefijo = Prefijo
+                ' "MDC" is the function code this list receives for the cash-movement detail
+                ' option.
+                .Funcion = "MDC"
+            End With
+            ' Unlike the sales and stock reports below, this list is hosted inside the main MDI
+            ' window.
+            .MdiParent = Me
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub VenRepResumenDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepResumenDeMovimientos.Click
+
+    End Sub
+
+#End Region
+
+#Region "Ventas de Famacia"
+
+    ''' <summary>
+    ''' Subproceso que ejecuta el formulario [frmRptGeneralDeVentas]
+    ''' 
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub VenRepReporteGeneralDeVentas_Click(sender As Object, e As EventArgs) Handles VenRepGeneralDeVentas.Click
+
+        ' Shown as a normal-sized, centered window that is not an MDI child.
+        Dim fGDV As New frmRptGeneralDeVentas
+        With fGDV
+            With .UcGeneralDeVentas1
+                .SVR = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .NombreDeUsuario = gUsuario
+                ' Initialization runs after connection, data set, warehouse and user are assigned.
+                .InicializarControl()
+            End With
+
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+
+    End Sub
+
+    Private Sub VenRepReportePorFormaDePago_Click(sender As Object, e As EventArgs) Handles VenRepMetodoYFormaDePago.Click
+
+    End Sub
+
+    Private Sub VenRepReporteDeUtilidadPorVentas_Click(sender As Object, e As EventArgs) Handles VenRepUtilidadPorVentas.Click
+
+    End Sub
+
+    Private Sub VenRepReporteDeComisionPorVentas_Click(sender As Object, e As EventArgs) Handles VenRepComisionPorVentas.Click
+
+    End Sub
+
+    Private Sub VenRepExistenciasPorVenta_Click(sender As Object, e As EventArgs) Handles VenRepExistenciasPorVenta.Click
+
+
+        ' The control receives its settings but no initialization call is made from here; the
+        ' window opens centered at normal size, outside the MDI container.
+        Dim fEAV As New frmConsultaExistenciasPorVenta
+        With fEAV
+            With .UcExistenciasPorVenta1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .Usuario = gUsuario
+                .Prefijo = Prefijo
+            End With
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+#End Region
+
+
+#End Region
+
+
+#Region "Facturacion"
+    Private Sub FacFacturarTicket_Click(sender As Object, e As EventArgs) Handles FacFacturarTicket.Click
+
+        ' Ticket invoicing is initialized with connection, data set, warehouse and user before it
+        ' becomes an MDI child, then opens maximized.
+        Dim fFV As New frmFacturarTicket
+        With fFV
+            With .UcFacturarVenta1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Usuario = gUsuario
+
+                .InicializarControl()
+            End With
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+
+    End Sub
+
+    Private Sub FacFacturaGlobal_Click(sender As Object, e As EventArgs) Handles FacFacturaGlobal.Click
+
+    End Sub
+
+    Private Sub FacCancelarFactura_Click(sender As Object, e As EventArgs) Handles FacCancelarFactura.Click
+
+        ' Invoice cancellation follows the same order as ticket invoicing: configure the control,
+        ' initialize it, then attach it to the MDI parent and show it.
+        Dim fCF As New frmCancelarFacturas
+        With fCF
+            With .UcCancelarFacturas1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Usuario = gUsuario
+
+                .InicializarControl()
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+    Private Sub FacCancelarFacturaGlobal_Click(sender As Object, e As EventArgs) Handles FacCancelarFacturaGlobal.Click
+
+    End Sub
+
+    Private Sub FacReimprimirFactura_Click(sender As Object, e As EventArgs) Handles FacFacturasCanceladas.Click
+
+    End Sub
+
+    Private Sub FacRDFFacturasEmitidas_Click(sender As Object, e As EventArgs) Handles FacRDFFacturasEmitidas.Click
+
+    End Sub
+
+    Private Sub FacRDFFacturasCanceladas_Click(sender As Object, e As EventArgs) Handles FacRDFFacturasCanceladas.Click
+
+    End Sub
+
+    Private Sub FacCDFacturasPUE_Click(sender As Object, e As EventArgs) Handles FacCDFacturasPUE.Click
+
+    End Sub
+
+    Private Sub FacCDFacturasPPD_Click(sender As Object, e As EventArgs) Handles FacCDFacturasPPD.Click
+
+    End Sub
+
+    Private Sub FacCDCancelaciones_Click(sender As Object, e As EventArgs) Handles FacCDCancelaciones.Click
+
+    End Sub
+
+    Private Sub FacCDFacturasGlobales_Click(sender As Object, e As EventArgs) Handles FacCDFacturasGlobales.Click
+
+    End Sub
+
+
+#End Region
+
+#Region "Banca"
+
+    Private Sub TerBanCatalogoSAT_Click(sender As Object, e As EventArgs) Handles TerBanCatalogoSAT.Click
+        Cursor = Cursors.WaitCursor
+
+        ' Opens a generic catalog over the "SATBancos" table in the separate "SAT" database, not
+        ' gBaseDeDatos. No DGyCP is passed here.
+        Dim CST As New frmCatalogoGenerico
+        With CST
+            .SRV = gServer
+            .BDD = "SAT"
+            .Tabla = "SATBancos"
+            ' The four-character button setting is all zeros here, while the provider, client and
+            ' payroll catalogs pass "1111".
+            .MostrarBotones = "0000"
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub TerBanTDMCatalogo_Click(sender As Object, e As EventArgs) Handles TerBanTDMCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The currency-type control receives server, database and DGyCP directly; no
+        ' initialization call is made here.
+        Dim fTDM As New frmSATTiposDeMoneda
+        With fTDM
+            .UcSATTiposDeMoneda1.SRV = gServer
+            .UcSATTiposDeMoneda1.BDD = gBaseDeDatos
+            .UcSATTiposDeMoneda1.DGyCP = dsDGyCP
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub TerBanTDMHistorialDeTiposDeCambio_Click(sender As Object, e As EventArgs) Handles TerBanTDMHistorialDeTiposDeCambio.Click
+
+    End Sub
+
+    Private Sub TerBanSPEI_Click(sender As Object, e As EventArgs) Handles TerBanSPEI.Click
+        ' Process.Start with an address uses the shell, so the page opens in the system's default
+        ' browser rather than inside the application.
+        System.Diagnostics.Process.Start("http://www.banxico.org.mx/cep/")
+    End Sub
+
+#End Region
+
+#Region "Proveedores"
+
+    Private Sub TerProCatalogo_Click(sender As Object, e As EventArgs) Handles TerProCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The same generic catalog form used for banks, here bound to the AVI010PRV table in the
+        ' main database with the "1111" button setting.
+        Dim TerPC As New frmCatalogoGenerico
+        With TerPC
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Tabla = "AVI010PRV"
+            .MostrarBotones = "1111"
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub TerProCuentasPorPagar_Click(sender As Object, e As EventArgs) Handles TerProCuentasPorPagar.Click
+        Cursor = Cursors.WaitCursor
+
+        ' Accounts payable receives warehouse name, national currency and user besides the
+        ' connection settings.
+        Dim fCXP As New frmCXPagar
+        With fCXP
+            With .UcCXPagar1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .MonedaNacional = gMonedaNacional
+                .Usuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' This handler is Public, unlike most handlers here, so other code can open the daily payments
+    ''' screen by calling it directly.
+    ''' </summary>
+    Public Sub TerProPagosDiarios_Click(sender As Object, e As EventArgs) Handles TerProPagosDiarios.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fCXP As New frmCXPDiarios
+        With fCXP
+            ' The MDI parent is assigned before the daily-payments control is configured; the
+            ' control gets no initialization call here.
+            .MdiParent = Me
+            With .UcCXPDiaria1
+
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .MonedaNacional = gMonedaNacional
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub TerProPedidos_Click(sender As Object, e As EventArgs) Handles TerProPedidos.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The orders screen is the only supplier screen that receives the shared FechaDeOperacion.
+        Dim Pedidos As New frmPedidos
+        With Pedidos
+
+            .MdiParent = Me
+            With .UcPedidos1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .FechaDeOperacion = FechaDeOperacion
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                ' The user name is trimmed before it is handed over.
+                .Usuario = gUsuario.Trim
+            End With
+
+            ' InicializarControl is called only after every property above has been set.
+            .UcPedidos1.InicializarControl()
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub TerProDevolucionesAProveedor_Click(sender As Object, e As EventArgs) Handles TerProDevolucionesAProveedor.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim FDP As New frmDevolucionesAProveedor
+        With FDP
+            With .UcDevolucionesProveedor1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .Usuario = gUsuario
+            End With
+
+            ' The returns control is initialized only after connection, warehouse and user are
+            ' assigned.
+            .UcDevolucionesProveedor1.InicializarControl()
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub TerProNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerProNotasDeCredito.Click
+        Cursor = Cursors.WaitCursor
+
+        ' Supplier credit notes get national currency and user; no initialization call is made
+        ' before showing.
+        Dim fNDC As New frmNotasDeCreditoProveedor
+        With fNDC
+            With .UcNDCProveedor1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .MonedaNacional = gMonedaNacional
+                .Usuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+
+#End Region
+
+#Region "Clientes"
+
+    Private Sub TerCliCatalogo_Click(sender As Object, e As EventArgs) Handles TerCliCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The client catalog reads from the vwClientesDatosCompletos view, with the "1111" button
+        ' setting and the user name.
+        Dim fCTE As New frmClientes
+        With fCTE
+            With .UcClientes1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Tabla = "vwClientesDatosCompletos"
+                .MostrarBotones = "1111"
+                .NombreDeUsuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub TerCliGruposOEmpresas_Click(sender As Object, e As EventArgs) Handles TerCliGruposOEmpresas.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fG As New frmGruposOEmpresas
+        With fG
+            .MdiParent = Me
+            With .UcGruposOEmpresas1
+
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Usuario = gUsuario.Trim
+            End With
+
+            ' Initialization follows the property assignments, so the groups control starts with
+            ' server, database, DGyCP and the trimmed user.
+            .UcGruposOEmpresas1.InicializarControl()
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub TerCliSubClientes_Click(sender As Object, e As EventArgs) Handles TerCliSubClientes.Click
+
+    End Sub
+
+    Private Sub TerCliCuentasPorCobrar_Click(sender As Object, e As EventArgs) Handles TerCliCuentasPorCobrar.Click
+        ' Delegates the work to CuentasPorCobrar.
+        CuentasPorCobrar()
+    End Sub
+
+    ''' <summary>
+    ''' Public like the daily supplier payments handler, so the daily collection screen can also be
+    ''' opened by calling it directly.
+    ''' </summary>
+    Public Sub TerCliCobranzaDiaria_Click(sender As Object, e As EventArgs) Handles TerCliCobranzaDiaria.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fCXCD As New frmCXCDiaria
+        With fCXCD
+
+            With .UcCXCDiaria1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .NombreDeUsuario = gUsuario
+                .Prefijo = Prefijo
+                ' The gFacturacionDePrueba flag is forwarded so the collection screen can run in
+                ' test-invoicing mode. InicializarControl comes after it and the other settings.
+                .FacturacionDePrueba = gFacturacionDePrueba
+                .MonedaNacional = gMonedaNacional
+                .InicializarControl()
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub TerCliMembreteYLeyenda_Click(sender As Object, e As EventArgs) Handles TerCliMembreteYLeyenda.Click
+        ' Delegates to NotasDeCreditoMembreteYLeyenda.
+        NotasDeCreditoMembreteYLeyenda()
+    End Sub
+
+    Private Sub TerCliDevDevolucion_Click(sender As Object, e As EventArgs) Handles TerCliDevDevolucion.Click
+        ' Delegates to NotasDeCreditoCliente.
+        NotasDeCreditoCliente()
+    End Sub
+
+    Private Sub TerCliCambiarProductosDeUnaVenta_Click(sender As Object, e As EventArgs) Handles TerCliCambiarProductosDeUnaVenta.Click
+
+        ' Delegates to CambiarProductosDeUnaVenta.
+        CambiarProductosDeUnaVenta()
+    End Sub
+
+    Private Sub TerCliDevReporteDeNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerCliDevReporteDeNotasDeCredito.Click
+
+    End Sub
+
+    Private Sub TerCliEstadoDeCuenta_Click(sender As Object, e As EventArgs) Handles TerCliEstadoDeCuenta.Click
+
+        Cursor = Cursors.WaitCursor
+
+        ' The account-statement control receives only server and database, with no data set,
+        ' warehouse or user.
+        Dim fEC As New frmEstadoDeCuenta
+        With fEC
+            .MdiParent = Me
+            With .UcEstadoDeCuenta1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub TerCliRepPreciosPorCliente_Click(sender As Object, e As EventArgs) Handles TerCliRepPreciosPorCliente.Click
+
+
+        Dim CPA As New clsRptClientesConPA.clsClientesConPA
+        ' Passes fixed arguments, including "MXN" and the current time from Now(), instead of
+        ' gMonedaNacional or the shared FechaDeOperacion.
+        CPA.ImprimirClientesConPA(gServer, gBaseDeDatos, gAlmacen, 0, "", "MXN", Now(), 1, Prefijo)
+    End Sub
+
+    Private Sub TerCliRepProductosPorCliente_Click(sender As Object, e As EventArgs) Handles TerCliRepProductosPorCliente.Click
+
+        Dim PXC As New clsRptProductosXC.clsProductosXC
+        ' Prints the products-per-client report with the same server, database, warehouse and
+        ' Prefijo values used by the other printed reports.
+        PXC.ImprimirProductosXC(gServer, gBaseDeDatos, gAlmacen, Prefijo)
+    End Sub
+
+#End Region
+
+#Region "Transportistas"
+    Private Sub TerTraCartaPorte_Click(sender As Object, e As EventArgs) Handles TerTraCartaPorte.Click
+
+    End Sub
+
+    Private Sub TerTraReportes_Click(sender As Object, e As EventArgs) Handles TerTraReportes.Click
+
+    End Sub
+
+#End Region
+#Region "Nomina"
+
+    Private Sub PerCatGrupos_Click(sender As Object, e As EventArgs) Handles PerCatGrupos.Click
+        ' The payroll catalogs share one pattern: server, database, the "1111" button setting and
+        ' the user are set on the inner control, then the form opens maximized as an MDI child.
+        Dim Grp As New frmGrupos
+        With Grp
+            With .UcGrupos1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerCatTipoDeEmpleado_Click(sender As Object, e As EventArgs) Handles PerCatTipoDeEmpleado.Click
+        Dim Tps As New frmTiposDeEmpleado
+        With Tps
+            With .UcTiposDeEmpleado1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerCatNivelDeEscalafon_Click(sender As Object, e As EventArgs) Handles PerCatNivelDeEscalafon.Click
+        Dim Grp As New frmNiveles
+        With Grp
+            With .UcNiveles1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerCatPlazas_Click(sender As Object, e As EventArgs) Handles PerCatPlazas.Click
+        ' Positions additionally receive the warehouse and DGyCP, which the groups, employee-type,
+        ' level and schedule catalogs do not get.
+        Dim Pza As New frmPlazas
+        With Pza
+            With .UcPlazas1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .Almacen = gAlmacen
+                .DGyCP = dsDGyCP
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerCatHorarios_Click(sender As Object, e As EventArgs) Handles PerCatHorarios.Click
+        Dim Hrs As New frmHorarios
+        With Hrs
+            With .UcHorarios1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+
+    Private Sub PerCatPercepciones_Click(sender As Object, e As EventArgs) Handles PerCatPercepciones.Click
+
+    End Sub
+
+    Private Sub PerCatDeducciones_Click(sender As Object, e As EventArgs) Handles PerCatDeducciones.Click
+
+    End Sub
+
+    Private Sub PerCatEmpleados_Click(sender As Object, e As EventArgs) Handles PerCatEmpleados.Click
+        ' Employees receive DGyCP and warehouse, and the CYM button is turned off through
+        ' MostrarBotonCYM = False.
+        Dim Emp As New frmEmpleados
+        With Emp
+            With .UcEmpleados1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .MostrarBotones = "1111"
+                .MostrarBotonCYM = False
+                .NombreDeUsuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerControlDeIngreso_Click(sender As Object, e As EventArgs) Handles PerControlDeIngreso.Click
+
+        ' The access-control control is initialized with only server and database; no user is
+        ' passed.
+        Dim fAGEU As New frmAutorizaGruposYUsuarios
+        With fAGEU
+            With .UcAutorizaGruposYUsuarios1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+
+
+                .InicializarControl()
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerBitacoraES_Click(sender As Object, e As EventArgs) Handles PerBitacoraES.Click
+
+    End Sub
+
+
+#End Region
+
+#Region "Herramientas/Generador de Codigo"
+
+    Private Sub HerCGCConfiguraGenerador_Click(sender As Object, e As EventArgs) Handles HerCGCConfiguraGenerador.Click
+
+        ' The structure window receives the trimmed user. It is shown as an MDI child without
+        ' changing its window state.
+        Dim fGenEst As New frmEstructurasGDC
+        With fGenEst
+            With .UcEstructuras1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Usuario = gUsuario.Trim
+            End With
+
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+    Private Sub HerCGCCapturaNivel1_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel1.Click
+
+        ' Capture needs a selected code-generation structure; while gEstructuraGDC is 0, a message
+        ' points the user to the configuration option and the handler leaves before any form is
+        ' created.
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine &
+                   "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura." _
+                   , MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+
+        Dim fGenCapNvl As New frmCGCCapturaNivel
+
+        ' The designer title is trimmed and ". Nivel 1" is appended.
+        fGenCapNvl.Text = fGenCapNvl.Text.Trim & ". Nivel 1"
+
+        With fGenCapNvl.UcCapturaNiveles1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+
+            ' gTablaN1 is converted with ToString and trimmed before being used as the level-1
+            ' table. Together with gEstructuraGDC and Nivel = 1, it fixes which structure and
+            ' level are captured.
+            .Tabla = gTablaN1.ToString.Trim
+            .Estructura = gEstructuraGDC
+
+            .Nivel = 1
+            .Usuario = gUsuario.Trim
+        End With
+        fGenCapNvl.MdiParent = Me
+        fGenCapNvl.Show()
+    End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,529 @@
+Imports System.IO
+
+Partial Public Class mdiMenuPrincipal
+    Inherits Form
+
+    ''' <summary>
+    ''' Opens a level-2 code capture screen as an MDI child. The handlers for levels 3 to 6 repeat
+    ''' this body and differ only in the title suffix, the gTablaN table and the Nivel value, so a
+    ''' change here usually belongs in all five.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel2_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel2.Click
+        ' Zero in gEstructuraGDC means no code-generator structure has been chosen yet. In that
+        ' case the capture screen is never opened, and the user is sent to the generator
+        ' configuration instead.
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        ' Each click makes a new instance, so several capture windows for the same level can be
+        ' open at once.
+        Dim vtNCN As New frmCGCCapturaNivel
+        ' Appends the level to the designer title. For example, a title "Captura de niveles "
+        ' becomes "Captura de niveles. Nivel 2" because the trailing spaces are trimmed first.
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 2"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        ' All connection and context values are set before Show, so they are already in place when
+        ' the form's Load event runs.
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        ' gTablaN2 goes through ToString before Trim, so it need not be a String itself.
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN2.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 2
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN3 and Nivel 3.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel3_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel3.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 3"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN3.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 3
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN4 and Nivel 4.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel4_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel4.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 4"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN4.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 4
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN5 and Nivel 5.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel5_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel5.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 5"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN5.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 5
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN6 and Nivel 6.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel6_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel6.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 6"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN6.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 6
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the code generator as a top-level window centered on screen, not as an MDI child.
+    ''' Because of that, VenCerrarTodo and CerrarVentanas do not close it.
+    ''' </summary>
+    Private Sub HerrGeneradorDeCodigos_Click(sender As Object, e As EventArgs) Handles HerrGeneradorDeCodigos.Click
+
+        Dim vtGDC As New frmGeneradorDeCodigos
+
+        'Pasamos las propiedades al control de captura
+        vtGDC.UcGeneradorDeCodigos1.Servidor = gServer
+        vtGDC.UcGeneradorDeCodigos1.BaseDeDatos = gBaseDeDatos
+        vtGDC.UcGeneradorDeCodigos1.DGyCP = dsDGyCP
+        vtGDC.UcGeneradorDeCodigos1.NombreDeUsuario = gUsuario.Trim
+
+        ' InicializarControl must come after the four properties above, since it runs with
+        ' whatever server, database, dataset and user the control holds at that moment.
+        vtGDC.UcGeneradorDeCodigos1.InicializarControl()
+
+        vtGDC.StartPosition = FormStartPosition.CenterScreen
+
+        vtGDC.Show()
+
+    End Sub
+
+    Private Sub HerrActualizarXMLs_Click(sender As Object, e As EventArgs) Handles HerrActualizarXMLs.Click
+        ' The wait cursor plus DoEvents lets the cursor repaint before CrearTablasYArchivosXML
+        ' blocks the UI thread; the second DoEvents does the same when the cursor is restored.
+        Me.Cursor = Cursors.WaitCursor
+        Application.DoEvents()
+
+        CrearTablasYArchivosXML(dsDGyCP)
+
+        Me.Cursor = Cursors.Default
+        Application.DoEvents()
+    End Sub
+
+    Private Sub HerrGenerarToken_Click(sender As Object, e As EventArgs) Handles HerrGenerarToken.Click
+        Dim vtCrearTKN As New clsCrearUsaTKN.clsCreaTKN
+        Dim vUSAtmpB As Integer = 0
+        Dim vXMLUTilizado As Object = Nothing
+        ' Builds a token for the current server and database, stamped with the current local time;
+        ' vUSAtmpB goes in as 0 and vXMLUTilizado as Nothing.
+        vtCrearTKN.CrearToken(gServer, gBaseDeDatos, vUSAtmpB, Now, vXMLUTilizado)
+    End Sub
+
+
+    ''' <summary>
+    ''' If avicnfg.cfg exists in the startup folder, the return code of PPPVDOP picks the action.
+    ''' Otherwise an empty access configuration form is shown modally.
+    ''' </summary>
+    Private Sub HerrConfigurarAccesoAlSistema_Click(sender As Object, e As EventArgs) Handles HerrConfigurarAccesoAlSistema.Click
+        Dim vResultadoCnfg As Integer = 0
+
+        Me.Cursor = Cursors.WaitCursor
+        If File.Exists(Application.StartupPath + "\avicnfg.cfg") = True Then
+            ' Handled codes: 0 shows the current values in a non-modal MDI child; 1 and 2 delete
+            ' the configuration file and show nothing; 3 shows the values modally and then ends
+            ' the program. Any other code does nothing.
+            vResultadoCnfg = PPPVDOP()
+            If vResultadoCnfg = 0 Then
+                ' frmConfAcceso is the VB default instance, so repeated clicks reuse one form
+                ' object rather than creating new ones.
+                With frmConfAcceso
+                    .UcConfiguraAcceso1.NDP = NDP
+                    .UcConfiguraAcceso1.SRV = SRV
+                    .UcConfiguraAcceso1.INS = INS
+                    .UcConfiguraAcceso1.PTO = PTO
+                    .UcConfiguraAcceso1.BDD = BDD
+                    .UcConfiguraAcceso1.TDA = TDA
+                    .UcConfiguraAcceso1.FL = FL
+                    ' NDP through FL are copied from the globals so that
+                    ' MuestraLaInformacionRecopilada, called next, has them to display.
+                    .UcConfiguraAcceso1.LICDEF = True
+                    .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                    .MdiParent = Me
+                    .WindowState = FormWindowState.Normal
+                    .TopMost = True
+                    .Show()
+                End With
+            ElseIf vResultadoCnfg = 1 Then
+                File.Delete(Application.StartupPath + "\avicnfg.cfg")
+            ElseIf vResultadoCnfg = 2 Then
+                File.Delete(Application.StartupPath + "\avicnfg.cfg")
+            ElseIf vResultadoCnfg = 3 Then
+                With frmConfAcceso
+                    .UcConfiguraAcceso1.NDP = NDP
+                    .UcConfiguraAcceso1.SRV = SRV
+                    .UcConfiguraAcceso1.INS = INS
+                    .UcConfiguraAcceso1.PTO = PTO
+                    .UcConfiguraAcceso1.BDD = BDD
+                    .UcConfiguraAcceso1.TDA = TDA
+                    .UcConfiguraAcceso1.FL = FL
+                    .UcConfiguraAcceso1.LICDEF = True
+                    .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                    ' End right after the dialog closes stops the whole process at once, without
+                    ' raising the Closing events of any form. The cursor reset at the end of this
+                    ' method is never reached on this path.
+                    .ShowDialog()
+                    End
+                End With
+            End If
+        Else
+            With frmConfAcceso
+                .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                .MdiParent = Me
+                .WindowState = FormWindowState.Normal
+                .ShowDialog()
+                ' A String compared with > "" is true for any non-empty value. So the program ends
+                ' only when server and database were filled in and the license check reported
+                ' exactly "OK"; otherwise control returns and the cursor is restored.
+                If .UcConfiguraAcceso1.pServidor > "" And
+                    .UcConfiguraAcceso1.pBaseDeDatos > "" And
+                    .UcConfiguraAcceso1.pLicenciaOK = "OK" Then
+                    End
+                End If
+            End With
+        End If
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Delegates entirely to clsDscArcPoP.DescargarArcPrueba; nothing is passed in and nothing is
+    ''' read back.
+    ''' </summary>
+    Private Sub HerrDescargarArchivoLlave_Click(sender As Object, e As EventArgs) Handles HerrDescargarArchivoLlave.Click
+        Dim vtclsInicio As New aviDscArcPoP.clsDscArcPoP
+        vtclsInicio.DescargarArcPrueba()
+    End Sub
+
+    Private Sub HerrVerBarraDeHerramientas_Click(sender As Object, e As EventArgs) Handles HerrVerBarraDeHerramientas.Click
+    End Sub
+
+    Private Sub HerrVerBarraDeEstado_Click(sender As Object, e As EventArgs) Handles HerrVerBarraDeEstado.Click
+        ' The check mark is flipped in code on every click, so the menu item must not also toggle
+        ' itself on click, or the two flips would cancel out.
+        If HerrVerBarraDeEstado.Checked = True Then HerrVerBarraDeEstado.Checked = False Else HerrVerBarraDeEstado.Checked = True
+        ToolStrip1.Visible = HerrVerBarraDeEstado.Checked
+        ' SaveSetting writes under the current user's VB and VBA Program Settings registry key, as
+        ' "True" or "False", so the choice survives restarts.
+        SaveSetting("AVI7", "CNFG", "VBE", CStr(HerrVerBarraDeEstado.Checked))
+    End Sub
+
+    ''' <summary>
+    ''' LayoutMdi arranges only this window's MDI children; the code generator window is not one of
+    ''' them.
+    ''' </summary>
+    Private Sub VenCascada_Click(sender As Object, e As EventArgs) Handles HerrVenCascada.Click
+        'Mosaico cascada
+        Me.LayoutMdi(MdiLayout.Cascade)
+    End Sub
+
+    Private Sub VenVertical_Click(sender As Object, e As EventArgs) Handles HerrVenVertical.Click
+        'Mosaico vertical
+        Me.LayoutMdi(MdiLayout.TileVertical)
+    End Sub
+
+    Private Sub VenHorizontal_Click(sender As Object, e As EventArgs) Handles HerrVenHorizontal.Click
+        'Mosaico horizontal
+        Me.LayoutMdi(MdiLayout.TileHorizontal)
+    End Sub
+
+    ''' <summary>
+    ''' MdiChildren returns a fresh array, so closing forms inside the loop does not disturb the
+    ''' iteration. A child whose FormClosing handler cancels stays open.
+    ''' </summary>
+    Private Sub VenCerrarTodo_Click(sender As Object, e As EventArgs) Handles HerrVenCerrarTodo.Click
+        'Cerrar todas las hijas
+        For Each ChildForm As Form In Me.MdiChildren
+            ChildForm.Close()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user pick a JPG or PNG as the main window background, keeping the path in
+    ''' PapelTapiz and in the registry.
+    ''' </summary>
+    Private Sub HerrCESeleccionarTapiz_Click(sender As Object, e As EventArgs) Handles HerrCESeleccionarTapiz.Click
+        Dim fd As OpenFileDialog = New OpenFileDialog()
+
+        ' Configurar el directorio inicial y los filtros de archivo
+        fd.InitialDirectory = Application.StartupPath
+        fd.Filter = "Imagenes JPG y PNG|*.jpg;*.png"
+        fd.FilterIndex = 1
+        fd.FileName = ""
+
+        If fd.ShowDialog() = DialogResult.OK Then
+            ' Trim guards against a blank name, even after the dialog returns OK.
+            If fd.FileName.ToString().Trim() <> "" Then
+
+                'Grabar en las global y en el registry, para que quede seteado para siguiente vez
+                PapelTapiz = fd.FileName
+                ' The path is saved before the load test, so a file that fails to load is still
+                ' what gets stored.
+                SaveSetting("AVI7", "CNFG", "PapelTapiz", PapelTapiz)
+
+                Try
+                    'Probar si carga la imagen
+                    Me.BackgroundImage = Image.FromFile(PapelTapiz)
+                    Me.BackgroundImageLayout = ImageLayout.Zoom
+                Catch ex As Exception
+                    ' On any load error, TapizSyraLor.jpg from the startup folder is shown
+                    ' instead. This line sits outside the Try, so if that file also fails to load,
+                    ' the exception reaches the caller.
+                    Me.BackgroundImage = Image.FromFile(System.IO.Path.Combine(Application.StartupPath, "TapizSyraLor.jpg"))
+                    Me.BackgroundImageLayout = ImageLayout.Zoom
+                End Try
+
+            End If
+        End If
+        fd = Nothing
+    End Sub
+
+    Private Sub HerrCEConfigurarEsteEquipo_Click(sender As Object, e As EventArgs) Handles HerrCEConfigurarEsteEquipo.Click
+
+    End Sub
+
+
+    ''' <summary>
+    ''' Hands off to clsVideotecaIndice.VideotecaIndice with no arguments.
+    ''' </summary>
+    Private Sub AulaVirtual_Click(sender As Object, e As EventArgs) Handles AyuAulaVirtual.Click
+        Dim vtVTIndice As New clsVTIndice.clsVideotecaIndice
+        vtVTIndice.VideotecaIndice()
+    End Sub
+
+    Private Sub AyuSyraLor_Click(sender As Object, e As EventArgs) Handles AyuSyraLor.Click
+        ' With .NET Framework defaults, Process.Start on a web address opens it in the user's
+        ' default browser.
+        Process.Start("https://www.soporte-sistemas.example/")
+    End Sub
+
+    ''' <summary>
+    ''' Every text change is checked, but the queries below run only when the trimmed text equals
+    ''' "MCXC".
+    ''' </summary>
+    Private Sub tbDisparaMSG_TextChanged(sender As Object, e As EventArgs) Handles tbDisparaMSG.TextChanged
+        If tbDisparaMSG.Text.Trim() = "MCXC" Then
+            Dim oDatSet As DataSet = Nothing
+            ' Payables totals (overdue, today, future) and, below, the matching receivables
+            ' totals, all starting at zero.
+            Dim vResRetraso As Decimal = 0.0
+            Dim vResHoy As Decimal = 0.0
+            Dim vResFuturo As Decimal = 0.0
+
+            Dim vResRetrasoC As Decimal = 0.0
+            Dim vResHoyC As Decimal = 0.0
+            Dim vResFuturoC As Decimal = 0.0
+
+            ' Both queries receive today's date as a yyyy-MM-dd string, along with the current
+            ' database and server.
+            oDatSet = oMantCXP.ConsultaAdeudosRHF(gBaseDeDatos, gServer, Format(Now(), "yyyy-MM-dd"))
+            ' Only the first row is read. A value that IsNumeric rejects, such as DBNull, leaves
+            ' its total at zero instead of failing the CDec conversion.
+            If oDatSet.Tables("ResumenCXP").Rows.Count > 0 Then
+                If IsNumeric(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarRetrasado")) Then vResRetraso = CDec(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarRetrasado"))
+                If IsNumeric(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalAPagarHoy")) Then vResHoy = CDec(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalAPagarHoy"))
+                If IsNumeric(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarFuturo")) Then vResFuturo = CDec(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarFuturo"))
+            End If
+            oDatSet = Nothing
+
+            ' Receivables come from the "Resumen" table, using the same three column names as the
+            ' payables table.
+            oDatSet = oMantCXC.ConsultaCobranzaRHF(gBaseDeDatos, gServer, Format(Now(), "yyyy-MM-dd"))
+            If oDatSet.Tables("Resumen").Rows.Count > 0 Then
+                If IsNumeric(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarRetrasado")) Then vResRetrasoC = CDec(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarRetrasado"))
+                If IsNumeric(oDatSet.Tables("Resumen").Rows(0).Item("TotalAPagarHoy")) Then vResHoyC = CDec(oDatSet.Tables("Resumen").Rows(0).Item("TotalAPagarHoy"))
+                If IsNumeric(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarFuturo")) Then vResFuturoC = CDec(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarFuturo"))
+            End If
+
+            ' The dialog appears only if at least one of the six totals is positive. For example,
+            ' payables of 0, 0, 0 with receivables of 0, 150.50, 0 still show it, while all zeros
+            ' or only negative values show nothing.
+            If vResRetraso > 0 Or vResHoy > 0 Or vResFuturo > 0 Or vResRetrasoC > 0 Or vResHoyC > 0 Or vResFuturoC > 0 Then
+                Dim vtMSG As New frmMensaje
+                vtMSG.SaldoPorPagarR = vResRetraso
+                vtMSG.SaldoPorPagarH = vResHoy
+                vtMSG.SaldoPorPagarF = vResFuturo
+                vtMSG.SaldoPorCobrarR = vResRetrasoC
+                vtMSG.SaldoPorCobrarH = vResHoyC
+                vtMSG.SaldoPorCobrarF = vResFuturoC
+                ' Shown modally with this form as owner, so the user must close it before
+                ' returning to the main window.
+                vtMSG.ShowDialog(Me)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Counts open cash-register forms, meaning forms of type frmCaja whose Name is "frmCaja", and
+    ''' returns that count. NumeroDeCaja and FechaDeOperacion get the values of the last match in
+    ''' Application.OpenForms order, and Caja0 gets the last match whose Tag is "0".
+    ''' </summary>
+    Private Function VerificaSiHayCajasAbiertas(ByRef NumeroDeCaja As Integer,
+    ByRef FechaDeOperacion As Date,
+    ByRef Caja0 As frmCaja) As Integer
+        Dim pResultado As Integer = 0
+
+        ' Caja0 is reset first, so a caller never keeps a stale reference. NumeroDeCaja and
+        ' FechaDeOperacion are left unchanged when no form matches, so callers must check the
+        ' returned count.
+        Caja0 = Nothing
+        For Each vtCaja As frmCaja In Windows.Forms.Application.OpenForms().OfType(Of frmCaja)
+            If vtCaja.Name.Trim() = "frmCaja" Then
+                NumeroDeCaja = vtCaja.NumeroDeCaja
+                FechaDeOperacion = vtCaja.FechaDeOperacion
+                ' Example: two open registers, the first tagged "0" and the second "1", return 2.
+                ' Caja0 then points at the first, while NumeroDeCaja and FechaDeOperacion come
+                ' from the second.
+                If vtCaja.Tag = "0" Then
+                    Caja0 = vtCaja
+                End If
+                pResultado = pResultado + 1
+            End If
+        Next
+
+        Return pResultado
+
+    End Function
+
+    ''' <summary>
+    ''' Same counting rule as VerificaSiHayCajasAbiertas, applied to frmCotizador forms: the number
+    ''' comes from the last match, and Cotizador0 is the last match tagged "0".
+    ''' </summary>
+    Private Function VerificaSiHayCotizadoresAbiertos(ByRef NumeroDeCotizador As Integer,
+    ByRef Cotizador0 As frmCotizador) As Integer
+        Dim pResultado As Integer = 0
+
+        Cotizador0 = Nothing
+        For Each vtCotizador As frmCotizador In Windows.Forms.Application.OpenForms().OfType(Of frmCotizador)
+            If vtCotizador.Name.Trim() = "frmCotizador" Then
+                NumeroDeCotizador = vtCotizador.NumeroDeCotizador
+                If vtCotizador.Tag = "0" Then
+                    Cotizador0 = vtCotizador
+                End If
+                pResultado = pResultado + 1
+            End If
+        Next
+
+        Return pResultado
+
+    End Function
+
+
+    ''' <summary>
+    ''' Opens the shrinkage screen maximized inside this window for the current warehouse, with its
+    ''' code and name taken from gAlmacen and gAlmacenNombre.
+    ''' </summary>
+    Private Sub AbrirOpcionMermas()
+        Dim vtMermas As New frmMermas
+
+        'Pasamos las propiedades al control de captura
+        vtMermas.UcMermas1.Servidor = gServer
+        vtMermas.UcMermas1.BaseDeDatos = gBaseDeDatos
+        vtMermas.UcMermas1.DGyCP = dsDGyCP
+        vtMermas.UcMermas1.Almacen = gAlmacen
+        vtMermas.UcMermas1.AlmacenNombre = gAlmacenNombre
+        vtMermas.UcMermas1.Usuario = gUsuario.Trim
+        vtMermas.MdiParent = Me
+        vtMermas.WindowState = FormWindowState.Maximized
+        vtMermas.Show()
+
+    End Sub
+    ''' <summary>
+    ''' Public counterpart of VenCerrarTodo that shows the wait cursor while all MDI children close;
+    ''' the same cancellation rule applies.
+    ''' </summary>
+    Public Sub CerrarVentanas()
+        Dim vtForm As Form
+        Me.Cursor = Cursors.WaitCursor
+        For Each vtForm In Me.MdiChildren
+            vtForm.Close()
+        Next vtForm
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' InicializarControl runs after the properties are set and before Show, so the control starts
+    ''' with the current server, database, warehouse and user.
+    ''' </summary>
+    Private Sub CambiarProductosDeUnaVenta()
+        Dim vtCambiarVenta As New frmCambiarProductosVenta
+
+        'Pasamos las propiedades al control
+        vtCambiarVenta.UcCambiarProductosVenta1.Servidor = gServer
+        vtCambiarVenta.UcCambiarProductosVenta1.BaseDeDatos = gBaseDeDatos
+        vtCambiarVenta.UcCambiarProductosVenta1.DGyCP = dsDGyCP
+        vtCambiarVenta.UcCambiarProductosVenta1.Almacen = gAlmacen
+        vtCambiarVenta.UcCambiarProductosVenta1.Usuario = gUsuario
+
+
+        'Con estas instrucciones se inicializa:
+        vtCambiarVenta.UcCambiarProductosVenta1.InicializarControl()
+
+        'Vamos a proceder a mostrar
+        vtCambiarVenta.WindowState = FormWindowState.Maximized
+        ' WindowState is set before MdiParent, so the form opens maximized in the MDI client area.
+        vtCambiarVenta.MdiParent = Me
+        vtCambiarVenta.Show()
+    End Sub
+
+
+End Class

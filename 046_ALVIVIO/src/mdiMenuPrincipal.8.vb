@@ -1,0 +1,330 @@
+Imports CrystalDecisions.CrystalReports.Engine
+
+Partial Public Class mdiMenuPrincipal
+    Inherits System.Windows.Forms.Form
+
+#Region "CUENTAS POR COBRAR"
+
+    Private Sub CuentasPorCobrar()
+        Dim Caja As Object = Nothing
+        Dim NumeroDeCaja As Integer = 0
+        Dim ImpresoraT1 As Object = Nothing
+        Dim ITT48 As Boolean = False
+        Dim ITT58 As Boolean = False
+        Dim ITT80 As Boolean = False
+        Dim ImpresoraT2 As Object = Nothing
+        Dim IMT48 As Boolean = False
+        Dim IMT58 As Boolean = False
+        Dim IMT80 As Boolean = False
+        Dim ImpresoraD As Object = Nothing
+        Dim InstanciaDeCaja As Object = 0
+        If IsNothing(FechaDeOperacion) = True Then FechaDeOperacion = Now
+        Dim CajasAbiertas As Integer = VerificaSiHayCajasAbiertas(NumeroDeCaja, FechaDeOperacion, Caja)
+        If CajasAbiertas = 0 Then gInstanciaDeCaja = -1
+        If CajasAbiertas = 0 Then
+            Dim AbrirCaja As New frmAbrirCaja
+            With AbrirCaja
+                .UcPuntoDeVentaConfiguracion1.SVR = gServer
+                .UcPuntoDeVentaConfiguracion1.BDD = gBaseDeDatos
+                .UcPuntoDeVentaConfiguracion1.DGyCP = dsDGyCP
+                .UcPuntoDeVentaConfiguracion1.FechaDeOperacion = Now
+                .UcPuntoDeVentaConfiguracion1.Almacen = gAlmacen
+                .UcPuntoDeVentaConfiguracion1.Programa = "CXC"
+                .UcPuntoDeVentaConfiguracion1.IniciarControl()
+                .StartPosition = FormStartPosition.CenterScreen
+                .ShowDialog(Me)
+                If .UcPuntoDeVentaConfiguracion1.Salir = "A" Then
+                    FechaDeOperacion = .UcPuntoDeVentaConfiguracion1.FechaDeOperacion
+                    NumeroDeCaja = .UcPuntoDeVentaConfiguracion1.CajaSeleccionada
+                    Dim Est As Object = .UcPuntoDeVentaConfiguracion1.Estatus
+                    Dim Imp As Object = .UcPuntoDeVentaConfiguracion1.MostrarImpresion
+                    ImpresoraT1 = .UcPuntoDeVentaConfiguracion1.ImpresoraT1
+                    ITT48 = .UcPuntoDeVentaConfiguracion1.ITT48
+                    ITT58 = .UcPuntoDeVentaConfiguracion1.ITT58
+                    ITT80 = .UcPuntoDeVentaConfiguracion1.ITT80
+                    ImpresoraT2 = .UcPuntoDeVentaConfiguracion1.ImpresoraT2
+                    IMT48 = .UcPuntoDeVentaConfiguracion1.IMT48
+                    IMT58 = .UcPuntoDeVentaConfiguracion1.IMT58
+                    IMT80 = .UcPuntoDeVentaConfiguracion1.IMT80
+                    ImpresoraD = .UcPuntoDeVentaConfiguracion1.ImpresoraD
+                End If
+            End With
+            AbrirCaja.Dispose()
+            If NumeroDeCaja > 0 Then
+                Dim NFC As New frmFondoDeCaja
+                With NFC
+                    .UcFondoDeCaja1.Almacen = gAlmacen
+                    .UcFondoDeCaja1.Caja = NumeroDeCaja
+                    .UcFondoDeCaja1.FechaDeOperacion = FechaDeOperacion
+                    .UcFondoDeCaja1.Servidor = gServer
+                    .UcFondoDeCaja1.BaseDeDatos = gBaseDeDatos
+                    .UcFondoDeCaja1.IniciarControl()
+                    .StartPosition = FormStartPosition.CenterScreen
+                    .ShowDialog(Me)
+                    If .UcFondoDeCaja1.TotalEfectivo <= 0 Then NumeroDeCaja = 0
+                End With
+                NFC.Dispose()
+            End If
+        End If
+        If NumeroDeCaja > 0 Then
+            Dim NCCxC As New frmAbonarCreditos
+            With NCCxC
+                .UcCajaAbonos1.FechaDeOperacion = FechaDeOperacion
+                .UcCajaAbonos1.Servidor = gServer
+                .UcCajaAbonos1.BaseDeDatos = gBaseDeDatos
+                .UcCajaAbonos1.DGyCP = dsDGyCP
+                .UcCajaAbonos1.Almacen = gAlmacen
+                .UcCajaAbonos1.Caja = NumeroDeCaja
+                .UcCajaAbonos1.MonedaNacional = gMonedaNacional
+                .UcCajaAbonos1.Usuario = gNombre
+                .UcCajaAbonos1.ImpresoraT1 = ImpresoraT1
+                .UcCajaAbonos1.ITT48 = ITT48
+                .UcCajaAbonos1.ITT58 = ITT58
+                .UcCajaAbonos1.ITT80 = ITT80
+                .UcCajaAbonos1.ImpresoraT2 = ImpresoraT2
+                .UcCajaAbonos1.IMT48 = IMT48
+                .UcCajaAbonos1.IMT58 = IMT58
+                .UcCajaAbonos1.IMT80 = IMT80
+                .UcCajaAbonos1.ImpresoraD = ImpresoraD
+                .UcCajaAbonos1.LecturasYAsignacionesIniciales()
+                .WindowState = FormWindowState.Maximized
+                gInstanciaDeCaja = gInstanciaDeCaja + 1
+                If gInstanciaDeCaja > 0 Then
+                    InstanciaDeCaja = "VIRTUAL " & Format(gInstanciaDeCaja, "00")
+                Else
+                    InstanciaDeCaja = "PRINCIPAL"
+                End If
+                .Text = "CAJA " & Format(NumeroDeCaja, "000") & " " & InstanciaDeCaja & " USUARIO:[" & gNombre.ToUpper.Trim & "] FECHA DE OPERACION:[" & Format(FechaDeOperacion, "yyyy-MM-dd") & "]"
+                .Tag = gInstanciaDeCaja
+                .WindowState = FormWindowState.Maximized
+                .Show()
+            End With
+        End If
+    End Sub
+#End Region
+
+#Region "MUESTRA O OCULTA OPCIONES AUTORIZADAS DE MENU"
+    Private Sub MuestraOcultaOpcionesAutorizadas(ByVal DS As DataSet, ByVal Total As Integer)
+        Dim Espere As New frmProgressBar
+        Espere.lblTitulo.Text = "CARGANDO OPCIONES AUTORIZADAS"
+        Espere.pbrAvance.Minimum = 0
+        Espere.pbrAvance.Maximum = Total
+        Espere.BringToFront()
+        Espere.StartPosition = FormStartPosition.CenterScreen
+        Espere.Show(Me)
+        For Each ToolP As ToolStripMenuItem In mnuMenuPrincipal.Items
+            For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP.Name.ToString.Trim & "'")
+                If DRX("Nombre en el menu").ToString.Trim = ToolP.Name.ToString.Trim Then
+                    ToolP.Visible = DRX("Autorizado")
+                End If
+            Next
+
+            If ToolP.HasDropDownItems Then
+                For Each ToolP2 As ToolStripMenuItem In ToolP.DropDownItems.OfType(Of ToolStripMenuItem)
+                    For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP2.Name.ToString.Trim & "'")
+                        If DRX("Nombre en el menu").ToString.Trim = ToolP2.Name.ToString.Trim Then
+                            ToolP2.Visible = DRX("Autorizado")
+                        End If
+                    Next
+
+                    If ToolP2.HasDropDownItems Then
+                        For Each ToolP3 As ToolStripMenuItem In ToolP2.DropDownItems.OfType(Of ToolStripMenuItem)
+                            For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP3.Name.ToString.Trim & "'")
+                                If DRX("Nombre en el menu").ToString.Trim = ToolP3.Name.ToString.Trim Then
+                                    ToolP3.Visible = DRX("Autorizado")
+                                End If
+                            Next
+
+                            If ToolP3.HasDropDownItems Then
+                                For Each ToolP4 As ToolStripMenuItem In ToolP3.DropDownItems.OfType(Of ToolStripMenuItem)
+                                    For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP4.Name.ToString.Trim & "'")
+                                        If DRX("Nombre en el menu").ToString.Trim = ToolP4.Name.ToString.Trim Then
+                                            ToolP4.Visible = DRX("Autorizado")
+                                        End If
+                                    Next
+
+                                    If ToolP4.HasDropDownItems Then
+                                        For Each ToolP5 As ToolStripMenuItem In ToolP4.DropDownItems.OfType(Of ToolStripMenuItem)
+                                            For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP5.Name.ToString.Trim & "'")
+                                                If DRX("Nombre en el menu").ToString.Trim = ToolP5.Name.ToString.Trim Then
+                                                    ToolP5.Visible = DRX("Autorizado")
+                                                End If
+                                            Next
+                                        Next
+                                    End If
+                                Next
+                            End If
+                        Next
+                    End If
+                Next
+            End If
+        Next
+        Espere.Dispose()
+    End Sub
+#End Region
+
+#Region "NOTAS DE CREDITO AL CLIENTE"
+    Private Sub NotasDeCreditoMembreteYLeyenda()
+        Dim NMYL As New frmMembreteYLeyendaNDC
+        With NMYL
+            .UcMembreteYLeyenda1.Servidor = gServer
+            .UcMembreteYLeyenda1.BaseDeDatos = gBaseDeDatos
+            .UcMembreteYLeyenda1.Almacen = gAlmacen
+            .UcMembreteYLeyenda1.AlmacenNombre = gAlmacenNombre
+            .UcMembreteYLeyenda1.NombreDeUsuario = gUsuario
+            .UcMembreteYLeyenda1.ProcesoDeOperacion = 3
+            .UcMembreteYLeyenda1.InicializarControl()
+            .WindowState = FormWindowState.Normal
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+    Private Sub NotasDeCreditoCliente()
+        Dim USP As New frmNotasDeCredito
+        With USP
+            .UcNotasDeCredito1.SRV = gServer
+            .UcNotasDeCredito1.BDD = gBaseDeDatos
+            .UcNotasDeCredito1.MostrarBotones = "1111"
+            .UcNotasDeCredito1.DGyCP = dsDGyCP
+            .UcNotasDeCredito1.Almacen = gAlmacen
+            .UcNotasDeCredito1.NombreDeUsuario = gUsuario
+            .UcNotasDeCredito1.VersionFactura = VersionFactura
+            .UcNotasDeCredito1.MonedaNacional = gMonedaNacional
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+#End Region
+
+#Region "VISTAS PARA ESTADISTICAS"
+
+    Private Sub VenEstVentasDiariasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasDiariasPorProducto.Click
+        Dim EstDXP As New frmEstadisticaVDXProducto
+        With EstDXP
+            .UcVentasDiarias1.SRV = gServer
+            .UcVentasDiarias1.BDD = gBaseDeDatos
+            .UcVentasDiarias1.Almacen = gAlmacen
+            .UcVentasDiarias1.DGyCP = dsDGyCP
+            .UcVentasDiarias1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub VentasMensualesPorProductoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasMensualesPorProducto.Click
+        Dim ENP As New frmEstadisticaVMXProducto
+        With ENP
+            .UcVentasMes1.SRV = gServer
+            .UcVentasMes1.BDD = gBaseDeDatos
+            .UcVentasMes1.Almacen = gAlmacen
+            .UcVentasMes1.DGyCP = dsDGyCP
+            .UcVentasMes1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub VenEstCompraVentaUtilidadDiaria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstCompraVentaUtilidadDiaria.Click
+        Dim CVUD As New frmCompraVentaUtilidadXDD
+        With CVUD
+            .UcCompraVentaUtilidadDiaria1.SVR = gServer
+            .UcCompraVentaUtilidadDiaria1.BDD = gBaseDeDatos
+            .UcCompraVentaUtilidadDiaria1.Almacen = gAlmacen
+            .UcCompraVentaUtilidadDiaria1.DGyCP = dsDGyCP
+            .UcCompraVentaUtilidadDiaria1.Prefijo = Prefijo
+            .UcCompraVentaUtilidadDiaria1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+#End Region
+
+#Region "VISTAS PARA REPORTES DE COMPRAS"
+    Private Sub ComRepConsultaExistenciasPorCompra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorCompra.Click
+        Dim ECMP As New frmConsultaExistenciasPorCompra
+        With ECMP
+            .UcExistenciasPorCompra1.Servidor = gServer
+            .UcExistenciasPorCompra1.BaseDeDatos = gBaseDeDatos
+            .UcExistenciasPorCompra1.DGyCP = dsDGyCP
+            .UcExistenciasPorCompra1.Almacen = gAlmacen
+            .UcExistenciasPorCompra1.AlmacenNombre = gAlmacenNombre
+            .UcExistenciasPorCompra1.Usuario = gUsuario
+            .UcExistenciasPorCompra1.Prefijo = Prefijo
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub ComRepExistenciasPorVenta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorVenta.Click
+        Dim ECMP As New frmConsultaExistenciasPorVenta
+        With ECMP
+            .UcExistenciasPorVenta1.Servidor = gServer
+            .UcExistenciasPorVenta1.BaseDeDatos = gBaseDeDatos
+            .UcExistenciasPorVenta1.DGyCP = dsDGyCP
+            .UcExistenciasPorVenta1.Almacen = gAlmacen
+            .UcExistenciasPorVenta1.AlmacenNombre = gAlmacenNombre
+            .UcExistenciasPorVenta1.Usuario = gUsuario
+            .UcExistenciasPorVenta1.Prefijo = Prefijo
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub ComRepExistenciasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorProducto.Click
+        Dim ECMP As New frmConsultaExistenciasPorAlmacen
+        With ECMP
+            .UcExistenciasPorAlmacen1.Servidor = gServer
+            .UcExistenciasPorAlmacen1.BaseDeDatos = gBaseDeDatos
+            .UcExistenciasPorAlmacen1.DGyCP = dsDGyCP
+            .UcExistenciasPorAlmacen1.Almacen = gAlmacen
+            .UcExistenciasPorAlmacen1.AlmacenNombre = gAlmacenNombre
+            .UcExistenciasPorAlmacen1.Usuario = gUsuario
+            .UcExistenciasPorAlmacen1.Prefijo = Prefijo
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub ComRepDetalleDeMovimientos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepDetalleDeMovimientos.Click
+        Dim IDMC As New clsImprimirDetalleMovimientosCompras.clsImprimirDetalleMovimientosCompras
+        IDMC.ImprimirDetalleDeMovimientos(gServer, gBaseDeDatos, gAlmacen, gAlmacenNombre, True, 1, Prefijo)
+    End Sub
+#End Region
+
+#Region "SI CAMBIA EL FORMULARIO"
+    Private Sub mdiMenuPrincipal_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+        AcomodaMensaje()
+    End Sub
+#End Region
+
+#Region "Acomodar Mensaje"
+    Private Sub AcomodaMensaje()
+        lblMensaje.Top = 9
+        If Me.Width - (lblMensaje.Width + 90) > 650 Then
+            lblMensaje.Visible = True
+            lblMensaje.Left = Me.Width - (lblMensaje.Width + 90)
+        Else
+            lblMensaje.Visible = False
+        End If
+        lblMensaje.Refresh()
+    End Sub
+#End Region
+
+    Private Sub ImpresoraUSBToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImpresoraUSB.Click
+        frmImpresoraUSB.Show()
+    End Sub
+
+    Private Sub AyuHistorialDeActualizaciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AyuHistorialDeActualizaciones.Click
+        Dim SFP As New frmHistorialDeModificaciones
+        SFP.Show()
+    End Sub
+
+End Class

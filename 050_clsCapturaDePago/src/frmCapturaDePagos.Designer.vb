@@ -1,0 +1,55 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmCapturaDePagos
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCapturaDePagos))
+        Me.UcCapturaDePagos1 = New clsCapturaDePago.ucCapturaDePagos()
+        Me.SuspendLayout()
+        '
+        'UcCapturaDePagos1
+        '
+        Me.UcCapturaDePagos1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.UcCapturaDePagos1.IdPagoE = 0
+        Me.UcCapturaDePagos1.Location = New System.Drawing.Point(0, 0)
+        Me.UcCapturaDePagos1.Name = "UcCapturaDePagos1"
+        Me.UcCapturaDePagos1.SaldoACredito = New Decimal(New Integer() {0, 0, 0, 0})
+        Me.UcCapturaDePagos1.Size = New System.Drawing.Size(810, 498)
+        Me.UcCapturaDePagos1.TabIndex = 0
+        '
+        'frmCapturaDePagos
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(810, 496)
+        Me.Controls.Add(Me.UcCapturaDePagos1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmCapturaDePagos"
+        Me.Text = "Captura de Pagos"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents UcCapturaDePagos1 As clsCapturaDePago.ucCapturaDePagos
+End Class

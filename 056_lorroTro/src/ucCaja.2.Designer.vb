@@ -1,0 +1,51 @@
+Partial Class ucCaja
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents pnlFunciones As System.Windows.Forms.Panel
+    Friend WithEvents chbProcesarManual As System.Windows.Forms.CheckBox
+    Friend WithEvents btnMenos As System.Windows.Forms.Button
+    Friend WithEvents btnMas As System.Windows.Forms.Button
+    Friend WithEvents btnF8 As System.Windows.Forms.Button
+    Friend WithEvents btnF7 As System.Windows.Forms.Button
+    Friend WithEvents btnF6 As System.Windows.Forms.Button
+    Friend WithEvents pbG3S As PictureBox
+    Friend WithEvents btnF5 As System.Windows.Forms.Button
+    Friend WithEvents btnF4 As System.Windows.Forms.Button
+    Friend WithEvents btnF3 As System.Windows.Forms.Button
+    Friend WithEvents btnF2 As System.Windows.Forms.Button
+    Friend WithEvents btnF1 As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblFechaOperacion As System.Windows.Forms.Label
+    Friend WithEvents tbFechaOperacion As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents tbOperacion As System.Windows.Forms.TextBox
+    Friend WithEvents tbIdVentaE As TextBox
+    Friend WithEvents pnlCotizacion As Panel
+    Friend WithEvents tbCotizacionFecha As TextBox
+    Friend WithEvents btnCotizacion As Button
+    Friend WithEvents tbCotizacionRegistrada As TextBox
+    Friend WithEvents pnlVendedor As Panel
+    Friend WithEvents tbVendedor As TextBox
+    Friend WithEvents tbVendedorNombre As TextBox
+    Friend WithEvents btnVendedor As Button
+    Friend WithEvents pnlCliente As Panel
+    Friend WithEvents btnReprocesar As Button
+    Friend WithEvents tbListaDePrecios As TextBox
+    Friend WithEvents lblListaDePrecios As Label
+    Friend WithEvents tbCliente As TextBox
+    Friend WithEvents tbClienteNombre As TextBox
+    Friend WithEvents btnCliente As Button
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents lblODC As Label
+    Friend WithEvents tbODC As TextBox
+    Friend WithEvents pbFotografiaProducto As PictureBox
+    Friend WithEvents lblAlarmaR As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents dgvCaja As DataGridView
+    Friend WithEvents pnlCaptura As Panel
+    Friend WithEvents tbArticulos As TextBox
+    Friend WithEvents tbCaptura As TextBox
+    Friend WithEvents tbPorcentajeComision As TextBox
+    Friend WithEvents tbProcesoDeCaptura As TextBox
+End Class

@@ -1,0 +1,54 @@
+Partial Class ucCompra
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents btnBuscarProveedor As Button
+    Friend WithEvents tbNombreProveedor As TextBox
+    Friend WithEvents tbProveedor As TextBox
+    Friend WithEvents cmbTipoDeDocumento As ComboBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents tbAlmacenNombre As TextBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents tbIdCompraE As TextBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents dtpFecha As DateTimePicker
+    Friend WithEvents Label5 As Label
+    Friend WithEvents tbRemision As TextBox
+    Friend WithEvents btnLeerXL As Button
+    Friend WithEvents btnLeerXML As Button
+    Friend WithEvents Label7 As Label
+    Friend WithEvents tbNFactura As TextBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents tbSFactura As TextBox
+    Friend WithEvents btnValidaDocumento As Button
+    Friend WithEvents Label8 As Label
+    Friend WithEvents tbOrdenDeCompra As TextBox
+    Friend WithEvents lblFechaFactura As Label
+    Friend WithEvents dtpFechaFactura As DateTimePicker
+    Friend WithEvents Label10 As Label
+    Friend WithEvents tbTipoCambio As TextBox
+    Friend WithEvents lblUUID As Label
+    Friend WithEvents UuidTextBox As MaskedTextBox
+    Friend WithEvents Label12 As Label
+    Friend WithEvents dtpFechaPedido As DateTimePicker
+    Friend WithEvents Label13 As Label
+    Friend WithEvents tbTotalSurtido As TextBox
+    Friend WithEvents Label14 As Label
+    Friend WithEvents Label15 As Label
+    Friend WithEvents dtpFechaSurtido As DateTimePicker
+    Friend WithEvents tbTotalPedido As TextBox
+    Friend WithEvents tcInformacion As TabControl
+    Friend WithEvents tpDetalleDeProductos As TabPage
+    Friend WithEvents tpCalendarioDePagos As TabPage
+    Friend WithEvents dgvProductos As DataGridView
+    Friend WithEvents tcImpuestos As TabControl
+    Friend WithEvents tpTraslados As TabPage
+    Friend WithEvents dgvImpuestosT As DataGridView
+    Friend WithEvents tpRetenciones As TabPage
+    Friend WithEvents dgtIncluir As DataGridViewCheckBoxColumn
+    Friend WithEvents dgtImpuesto As DataGridViewTextBoxColumn
+    Friend WithEvents dgtPorcentaje As DataGridViewTextBoxColumn
+    Friend WithEvents dgtDescripcion As DataGridViewTextBoxColumn
+    Friend WithEvents dgtRangoOFijo As DataGridViewTextBoxColumn
+    Friend WithEvents dgtValorMinimo As DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,4 @@
+Partial Class ucIngresarCompra
+    Inherits System.Windows.Forms.UserControl
+
+End Class

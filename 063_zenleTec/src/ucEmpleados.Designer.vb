@@ -1,0 +1,328 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ucEmpleados
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ucEmpleados))
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Me.tbActualizar = New System.Windows.Forms.TextBox()
+        Me.btnBaja = New System.Windows.Forms.Button()
+        Me.btnModificar = New System.Windows.Forms.Button()
+        Me.btnNuevo = New System.Windows.Forms.Button()
+        Me.dgvEmpleados = New System.Windows.Forms.DataGridView()
+        Me.btnBuscar = New System.Windows.Forms.Button()
+        Me.tbBuscar = New System.Windows.Forms.TextBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.tbPaginas = New System.Windows.Forms.TextBox()
+        Me.tbPagina = New System.Windows.Forms.TextBox()
+        Me.btnFinal = New System.Windows.Forms.Button()
+        Me.btnAdelante = New System.Windows.Forms.Button()
+        Me.btnAtras = New System.Windows.Forms.Button()
+        Me.btnInicio = New System.Windows.Forms.Button()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.cmbAlmacenes = New System.Windows.Forms.ComboBox()
+        Me.lblAlmacen = New System.Windows.Forms.Label()
+        Me.btnConsultar = New System.Windows.Forms.Button()
+        CType(Me.dgvEmpleados, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'tbActualizar
+        '
+        Me.tbActualizar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.tbActualizar.BackColor = System.Drawing.Color.Yellow
+        Me.tbActualizar.Enabled = False
+        Me.tbActualizar.Location = New System.Drawing.Point(277, 376)
+        Me.tbActualizar.Name = "tbActualizar"
+        Me.tbActualizar.Size = New System.Drawing.Size(17, 20)
+        Me.tbActualizar.TabIndex = 11
+        Me.tbActualizar.Visible = False
+        '
+        'btnBaja
+        '
+        Me.btnBaja.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnBaja.BackgroundImage = CType(resources.GetObject("btnBaja.BackgroundImage"), System.Drawing.Image)
+        Me.btnBaja.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnBaja.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBaja.Location = New System.Drawing.Point(202, 376)
+        Me.btnBaja.Name = "btnBaja"
+        Me.btnBaja.Size = New System.Drawing.Size(69, 55)
+        Me.btnBaja.TabIndex = 10
+        Me.btnBaja.Text = "&Baja"
+        Me.btnBaja.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnBaja.UseVisualStyleBackColor = True
+        '
+        'btnModificar
+        '
+        Me.btnModificar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnModificar.BackgroundImage = CType(resources.GetObject("btnModificar.BackgroundImage"), System.Drawing.Image)
+        Me.btnModificar.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnModificar.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnModificar.Location = New System.Drawing.Point(64, 376)
+        Me.btnModificar.Name = "btnModificar"
+        Me.btnModificar.Size = New System.Drawing.Size(69, 55)
+        Me.btnModificar.TabIndex = 8
+        Me.btnModificar.Text = "&Modifica"
+        Me.btnModificar.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnModificar.UseVisualStyleBackColor = True
+        '
+        'btnNuevo
+        '
+        Me.btnNuevo.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnNuevo.BackgroundImage = CType(resources.GetObject("btnNuevo.BackgroundImage"), System.Drawing.Image)
+        Me.btnNuevo.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnNuevo.Location = New System.Drawing.Point(2, 376)
+        Me.btnNuevo.Name = "btnNuevo"
+        Me.btnNuevo.Size = New System.Drawing.Size(62, 55)
+        Me.btnNuevo.TabIndex = 7
+        Me.btnNuevo.Text = "Nuevo"
+        Me.btnNuevo.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnNuevo.UseVisualStyleBackColor = True
+        '
+        'dgvEmpleados
+        '
+        Me.dgvEmpleados.AllowUserToAddRows = False
+        Me.dgvEmpleados.AllowUserToDeleteRows = False
+        Me.dgvEmpleados.AllowUserToOrderColumns = True
+        Me.dgvEmpleados.AllowUserToResizeRows = False
+        DataGridViewCellStyle2.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.dgvEmpleados.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle2
+        Me.dgvEmpleados.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.dgvEmpleados.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
+        Me.dgvEmpleados.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+        Me.dgvEmpleados.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
+        Me.dgvEmpleados.Location = New System.Drawing.Point(7, 85)
+        Me.dgvEmpleados.Name = "dgvEmpleados"
+        Me.dgvEmpleados.Size = New System.Drawing.Size(713, 285)
+        Me.dgvEmpleados.TabIndex = 6
+        '
+        'btnBuscar
+        '
+        Me.btnBuscar.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnBuscar.BackgroundImage = CType(resources.GetObject("btnBuscar.BackgroundImage"), System.Drawing.Image)
+        Me.btnBuscar.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnBuscar.Location = New System.Drawing.Point(388, 34)
+        Me.btnBuscar.Name = "btnBuscar"
+        Me.btnBuscar.Size = New System.Drawing.Size(47, 42)
+        Me.btnBuscar.TabIndex = 4
+        Me.btnBuscar.UseVisualStyleBackColor = True
+        '
+        'tbBuscar
+        '
+        Me.tbBuscar.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.tbBuscar.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.tbBuscar.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tbBuscar.Location = New System.Drawing.Point(83, 40)
+        Me.tbBuscar.Name = "tbBuscar"
+        Me.tbBuscar.Size = New System.Drawing.Size(299, 29)
+        Me.tbBuscar.TabIndex = 3
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(3, 42)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(74, 24)
+        Me.Label1.TabIndex = 2
+        Me.Label1.Text = "Buscar"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.Controls.Add(Me.tbPaginas)
+        Me.GroupBox1.Controls.Add(Me.tbPagina)
+        Me.GroupBox1.Controls.Add(Me.btnFinal)
+        Me.GroupBox1.Controls.Add(Me.btnAdelante)
+        Me.GroupBox1.Controls.Add(Me.btnAtras)
+        Me.GroupBox1.Controls.Add(Me.btnInicio)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Location = New System.Drawing.Point(438, 29)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(281, 50)
+        Me.GroupBox1.TabIndex = 5
+        Me.GroupBox1.TabStop = False
+        '
+        'tbPaginas
+        '
+        Me.tbPaginas.Enabled = False
+        Me.tbPaginas.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tbPaginas.Location = New System.Drawing.Point(156, 12)
+        Me.tbPaginas.Name = "tbPaginas"
+        Me.tbPaginas.ReadOnly = True
+        Me.tbPaginas.Size = New System.Drawing.Size(47, 29)
+        Me.tbPaginas.TabIndex = 4
+        Me.tbPaginas.TabStop = False
+        '
+        'tbPagina
+        '
+        Me.tbPagina.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tbPagina.Location = New System.Drawing.Point(73, 12)
+        Me.tbPagina.MaxLength = 7
+        Me.tbPagina.Name = "tbPagina"
+        Me.tbPagina.Size = New System.Drawing.Size(47, 29)
+        Me.tbPagina.TabIndex = 2
+        '
+        'btnFinal
+        '
+        Me.btnFinal.BackgroundImage = CType(resources.GetObject("btnFinal.BackgroundImage"), System.Drawing.Image)
+        Me.btnFinal.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnFinal.ForeColor = System.Drawing.Color.Transparent
+        Me.btnFinal.Location = New System.Drawing.Point(243, 9)
+        Me.btnFinal.Name = "btnFinal"
+        Me.btnFinal.Size = New System.Drawing.Size(33, 35)
+        Me.btnFinal.TabIndex = 6
+        Me.btnFinal.UseVisualStyleBackColor = True
+        '
+        'btnAdelante
+        '
+        Me.btnAdelante.BackgroundImage = CType(resources.GetObject("btnAdelante.BackgroundImage"), System.Drawing.Image)
+        Me.btnAdelante.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnAdelante.ForeColor = System.Drawing.Color.Transparent
+        Me.btnAdelante.Location = New System.Drawing.Point(207, 9)
+        Me.btnAdelante.Name = "btnAdelante"
+        Me.btnAdelante.Size = New System.Drawing.Size(33, 35)
+        Me.btnAdelante.TabIndex = 5
+        Me.btnAdelante.UseVisualStyleBackColor = True
+        '
+        'btnAtras
+        '
+        Me.btnAtras.BackgroundImage = CType(resources.GetObject("btnAtras.BackgroundImage"), System.Drawing.Image)
+        Me.btnAtras.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnAtras.ForeColor = System.Drawing.Color.Transparent
+        Me.btnAtras.Location = New System.Drawing.Point(38, 9)
+        Me.btnAtras.Name = "btnAtras"
+        Me.btnAtras.Size = New System.Drawing.Size(33, 35)
+        Me.btnAtras.TabIndex = 1
+        Me.btnAtras.UseVisualStyleBackColor = True
+        '
+        'btnInicio
+        '
+        Me.btnInicio.BackgroundImage = CType(resources.GetObject("btnInicio.BackgroundImage"), System.Drawing.Image)
+        Me.btnInicio.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnInicio.ForeColor = System.Drawing.Color.Transparent
+        Me.btnInicio.Location = New System.Drawing.Point(5, 9)
+        Me.btnInicio.Name = "btnInicio"
+        Me.btnInicio.Size = New System.Drawing.Size(33, 35)
+        Me.btnInicio.TabIndex = 0
+        Me.btnInicio.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.btnInicio.UseVisualStyleBackColor = True
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Location = New System.Drawing.Point(122, 14)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(32, 24)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "de"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'cmbAlmacenes
+        '
+        Me.cmbAlmacenes.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmbAlmacenes.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
+        Me.cmbAlmacenes.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.cmbAlmacenes.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbAlmacenes.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmbAlmacenes.FormattingEnabled = True
+        Me.cmbAlmacenes.Location = New System.Drawing.Point(83, 4)
+        Me.cmbAlmacenes.Name = "cmbAlmacenes"
+        Me.cmbAlmacenes.Size = New System.Drawing.Size(637, 28)
+        Me.cmbAlmacenes.TabIndex = 1
+        '
+        'lblAlmacen
+        '
+        Me.lblAlmacen.AutoSize = True
+        Me.lblAlmacen.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAlmacen.Location = New System.Drawing.Point(3, 7)
+        Me.lblAlmacen.Name = "lblAlmacen"
+        Me.lblAlmacen.Size = New System.Drawing.Size(78, 20)
+        Me.lblAlmacen.TabIndex = 0
+        Me.lblAlmacen.Text = "Almacen"
+        '
+        'btnConsultar
+        '
+        Me.btnConsultar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnConsultar.BackgroundImage = CType(resources.GetObject("btnConsultar.BackgroundImage"), System.Drawing.Image)
+        Me.btnConsultar.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnConsultar.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnConsultar.Location = New System.Drawing.Point(133, 376)
+        Me.btnConsultar.Name = "btnConsultar"
+        Me.btnConsultar.Size = New System.Drawing.Size(69, 55)
+        Me.btnConsultar.TabIndex = 9
+        Me.btnConsultar.Text = "&Consultar"
+        Me.btnConsultar.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnConsultar.UseVisualStyleBackColor = True
+        '
+        'ucEmpleados
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.btnConsultar)
+        Me.Controls.Add(Me.cmbAlmacenes)
+        Me.Controls.Add(Me.lblAlmacen)
+        Me.Controls.Add(Me.tbActualizar)
+        Me.Controls.Add(Me.btnBaja)
+        Me.Controls.Add(Me.btnModificar)
+        Me.Controls.Add(Me.btnNuevo)
+        Me.Controls.Add(Me.dgvEmpleados)
+        Me.Controls.Add(Me.btnBuscar)
+        Me.Controls.Add(Me.tbBuscar)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Name = "ucEmpleados"
+        Me.Size = New System.Drawing.Size(723, 434)
+        CType(Me.dgvEmpleados, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents tbActualizar As System.Windows.Forms.TextBox
+    Friend WithEvents btnBaja As System.Windows.Forms.Button
+    Friend WithEvents btnModificar As System.Windows.Forms.Button
+    Friend WithEvents btnNuevo As System.Windows.Forms.Button
+    Friend WithEvents dgvEmpleados As System.Windows.Forms.DataGridView
+    Friend WithEvents btnBuscar As System.Windows.Forms.Button
+    Friend WithEvents tbBuscar As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents tbPaginas As System.Windows.Forms.TextBox
+    Friend WithEvents tbPagina As System.Windows.Forms.TextBox
+    Friend WithEvents btnFinal As System.Windows.Forms.Button
+    Friend WithEvents btnAdelante As System.Windows.Forms.Button
+    Friend WithEvents btnAtras As System.Windows.Forms.Button
+    Friend WithEvents btnInicio As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cmbAlmacenes As System.Windows.Forms.ComboBox
+    Friend WithEvents lblAlmacen As System.Windows.Forms.Label
+    Friend WithEvents btnConsultar As System.Windows.Forms.Button
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class ucCancelarVentas
+    Inherits System.Windows.Forms.UserControl
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class ucAlmacen
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents tbRFC As TextBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents TabConsecutivos As TabPage
+    Friend WithEvents Label108 As Label
+    Friend WithEvents Label104 As Label
+    Friend WithEvents Label103 As Label
+    Friend WithEvents GroupBox12 As GroupBox
+    Friend WithEvents tbSerieRetenciones As TextBox
+    Friend WithEvents Label94 As Label
+    Friend WithEvents Label95 As Label
+    Friend WithEvents tbConsecutivoRetenciones As TextBox
+    Friend WithEvents tbSerieTraslados As TextBox
+    Friend WithEvents Label90 As Label
+    Friend WithEvents Label93 As Label
+    Friend WithEvents tbConsecutivoTraslados As TextBox
+    Friend WithEvents tbSerieCDP As TextBox
+    Friend WithEvents Label84 As Label
+    Friend WithEvents Label85 As Label
+    Friend WithEvents tbConsecutivoCDP As TextBox
+    Friend WithEvents tbSerieNDC As TextBox
+    Friend WithEvents Label82 As Label
+    Friend WithEvents Label83 As Label
+    Friend WithEvents tbConsecutivoNDC As TextBox
+    Friend WithEvents tbSerieFacturas As TextBox
+    Friend WithEvents Label106 As Label
+    Friend WithEvents Label105 As Label
+    Friend WithEvents tbConsecutivoFacturas As TextBox
+    Friend WithEvents Label33 As Label
+    Friend WithEvents tbDevolucionesProveedor As TextBox
+    Friend WithEvents Label35 As Label
+    Friend WithEvents tbConsecutivoVentas As TextBox
+    Friend WithEvents Label34 As Label
+    Friend WithEvents tbConsecutivoTraspasos As TextBox
+    Friend WithEvents tbConsecutivoPedidos As TextBox
+    Friend WithEvents Label32 As Label
+    Friend WithEvents tbConsecutivoCotizaciones As TextBox
+    Friend WithEvents Label31 As Label
+    Friend WithEvents TabConfiguracion As TabPage
+    Friend WithEvents dgvCuentasBancarias As DataGridView
+    Friend WithEvents dgvRegistro As DataGridViewTextBoxColumn
+    Friend WithEvents dgvClaveDeBanco As DataGridViewTextBoxColumn
+    Friend WithEvents dgvBanco As DataGridViewTextBoxColumn
+    Friend WithEvents dgvRFC As DataGridViewTextBoxColumn
+    Friend WithEvents dgvDocumento As DataGridViewTextBoxColumn
+    Friend WithEvents dgvBorrar As DataGridViewButtonColumn
+    Friend WithEvents btnAgregarCuentas As Button
+    Friend WithEvents tbGrupoQueAutorizaModificacionDePrecio As TextBox
+    Friend WithEvents Label54 As Label
+    Friend WithEvents chkRequiereAutorizacionParaModificacionDePrecio As CheckBox
+End Class

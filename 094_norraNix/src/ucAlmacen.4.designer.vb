@@ -1,0 +1,54 @@
+Partial Class ucAlmacen
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents tbPuntosNivelSecundario As System.Windows.Forms.TextBox
+    Friend WithEvents tbPuntosNivelPrimario As System.Windows.Forms.TextBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents tbPesosNivelSecundario As System.Windows.Forms.TextBox
+    Friend WithEvents tbPesosNivelPrimario As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents chkManejarSistemaDePuntos As System.Windows.Forms.CheckBox
+    Friend WithEvents tbUsuariosCajas As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents tbUsuariosAdministracion As System.Windows.Forms.TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents chkDctoModEnLaVenta As System.Windows.Forms.CheckBox
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents chkAplTeniendoAdeudo As System.Windows.Forms.CheckBox
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents chkDctoPorCliente As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAplSobreOtrasPromociones As System.Windows.Forms.CheckBox
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents tbContraseña As System.Windows.Forms.TextBox
+    Friend WithEvents tbVerificaContraseña As System.Windows.Forms.TextBox
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents TabVarios As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtnUltimoPrecioDeCompra As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnUEPS As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnPEPS As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnPromedioPonderado As System.Windows.Forms.RadioButton
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents tbVigenciaCotizaciones As System.Windows.Forms.TextBox
+    Friend WithEvents Label88 As System.Windows.Forms.Label
+    Friend WithEvents TabSAT As System.Windows.Forms.TabPage
+    Friend WithEvents tbRegimenFiscal As System.Windows.Forms.TextBox
+    Friend WithEvents btnBuscarRegimen As System.Windows.Forms.Button
+    Friend WithEvents tbRFCCteGenerico As System.Windows.Forms.TextBox
+    Friend WithEvents tbClienteGenericoNombre As System.Windows.Forms.TextBox
+    Friend WithEvents btnBuscarCteGenerico As System.Windows.Forms.Button
+    Friend WithEvents tbClienteGenerico As System.Windows.Forms.TextBox
+    Friend WithEvents tbRegimenFiscalDescripcion As System.Windows.Forms.TextBox
+    Friend WithEvents btnBuscarRutaLOGS As System.Windows.Forms.Button
+    Friend WithEvents tbRutaLOGS As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+End Class

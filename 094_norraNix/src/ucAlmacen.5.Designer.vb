@@ -1,0 +1,61 @@
+Partial Class ucAlmacen
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents btnBuscarRutaXML As System.Windows.Forms.Button
+    Friend WithEvents tbRutaXML As System.Windows.Forms.TextBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents btnBuscarRutaPDF As System.Windows.Forms.Button
+    Friend WithEvents tbRutaPDF As System.Windows.Forms.TextBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents btnValidaEmitirFacturas As System.Windows.Forms.Button
+    Friend WithEvents btnQuitarNumeroCer As System.Windows.Forms.Button
+    Friend WithEvents tbNombreArchivoCer As System.Windows.Forms.TextBox
+    Friend WithEvents tbNombreArchivoKey As System.Windows.Forms.TextBox
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents btnBuscarRutaUtilerias As System.Windows.Forms.Button
+    Friend WithEvents tbRutaUtilerias As System.Windows.Forms.TextBox
+    Friend WithEvents Label107 As System.Windows.Forms.Label
+    Friend WithEvents btnQuitarArchivoCer As System.Windows.Forms.Button
+    Friend WithEvents btnCargarArchivoCer As System.Windows.Forms.Button
+    Friend WithEvents tbArchivoCer As System.Windows.Forms.TextBox
+    Friend WithEvents Label102 As System.Windows.Forms.Label
+    Friend WithEvents btnBuscarNumeroDeCertificado As System.Windows.Forms.Button
+    Friend WithEvents tbNumeroDeCertificado As System.Windows.Forms.TextBox
+    Friend WithEvents Label101 As System.Windows.Forms.Label
+    Friend WithEvents btnQuitarArchivoKey As System.Windows.Forms.Button
+    Friend WithEvents btnCargarArchivoKey As System.Windows.Forms.Button
+    Friend WithEvents tbArchivoKey As System.Windows.Forms.TextBox
+    Friend WithEvents Label100 As System.Windows.Forms.Label
+    Friend WithEvents gbControlTimbres As System.Windows.Forms.GroupBox
+    Friend WithEvents tbCliente As System.Windows.Forms.TextBox
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents btnComprarTimbres As System.Windows.Forms.Button
+    Friend WithEvents tbNombre As System.Windows.Forms.TextBox
+    Friend WithEvents btnBuscar As System.Windows.Forms.Button
+    Friend WithEvents tbAlmacen As System.Windows.Forms.TextBox
+    Friend WithEvents tbRegimenDeCapital As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents tbAlmacenExpedidor As System.Windows.Forms.TextBox
+    Friend WithEvents Label111 As System.Windows.Forms.Label
+    Friend WithEvents Label110 As System.Windows.Forms.Label
+    Friend WithEvents rbtnExpedidor As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnEmisor As System.Windows.Forms.RadioButton
+    Friend WithEvents Label109 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents btnParametrosGenerales As System.Windows.Forms.Button
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents dgvTimbres As System.Windows.Forms.DataGridView
+    Friend WithEvents dgvPaquete As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgvFechaSolicitud As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgvCantidad As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgvUtilizados As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgvDisponibles As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgvFechaUltimoTimbre As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgvPaqueteVigente As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents dgvNotificar As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents pbMsgFacturacion As System.Windows.Forms.PictureBox
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class ucReimprimirVenta
+    Inherits System.Windows.Forms.UserControl
+
+End Class
