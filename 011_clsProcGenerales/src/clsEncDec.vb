@@ -584,6 +584,12 @@ Public Class clsEncDec
             Mid(Arg1, i, 1) = Chr(Asc(Mid(Arg1, i, 1)) Xor c)
         Next i
     End Sub
+    Public Sub DFZ(ByRef Arg1 As Object, ByRef Arg2 As Object)
+        XorStrings(Arg1, Arg2)
+    End Sub
+    Public Function DCMP(ByVal Dato As Object) As String
+        Return New clsProcGenerales().Descomprime(Dato)
+    End Function
     Public Sub BuildPacketValues() 'aplica desplazamiento fragmento z
         Dim CadenaDeTrabajo As String
         Dim CadenaDeTrabajo2 As String

@@ -237,7 +237,7 @@ Public Class clsProcGenerales
                 LetrasYNumerosRFC = Keyascii
         End Select
     End Function
-    Public Sub PintaFondoDelObjeto(ByRef Objeto As Object, ByVal ColorDeFondo As Object)
+    Public Sub PintaFondoDelObjeto(ByRef Objeto As Object, ByVal ColorDeFondo As Object, Optional ByVal TecladoEnPantalla As Boolean = False)
         Try
             ' BackColor is set before SelectAll, so the colour still applies when the object has
             ' no SelectAll and the error is swallowed.

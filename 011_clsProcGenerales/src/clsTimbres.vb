@@ -36,7 +36,7 @@ Public Class clsTimbres
             If Len(TmpSerie_Param1.Trim) = 23 Then
 
                 Dim ClsLocal_7 As New clsEncDec
-                Dim ClsTimbraCte As New clsGrupo3S
+                Dim ClsTimbraCte As New clsSyraLor
                 ' The connection string is whatever ConStr_ holds after DCMP is applied to
                 ' GetCCG3S's result and DFZ is called with it and the string "G" & GetG3S & "S".
                 ' Both queries below reuse that string.
@@ -156,7 +156,7 @@ Public Class clsTimbres
         If CadenaImportacion_Param0.Trim > "" Then
             If Len(CadenaImportacion_Param0.Trim) = 23 Then
                 Dim ClsLocal_7 As New clsEncDec
-                Dim ClsTimbraCte As New clsGrupo3S
+                Dim ClsTimbraCte As New clsSyraLor
                 Dim Ccg_Local_7 As String = ClsTimbraCte.GetCCG3S()
                 Dim Gg_Local_7 As Object = "G" & ClsTimbraCte.GetG3S() & "S"
                 Dim ConStr_ As String = ""
@@ -284,7 +284,7 @@ Public Class clsTimbres
             Try
                 'Vamos a la bases para actualizar la información
                 Dim ClsLocal_7 As New clsEncDec
-                Dim ClsTimbraCte As New clsGrupo3S
+                Dim ClsTimbraCte As New clsSyraLor
                 Dim Ccg_Local_7 As String = ClsTimbraCte.GetCCG3S()
                 Dim Gg_Local_7 As Object = "G" & ClsTimbraCte.GetG3S() & "S"
                 Dim ConStr_ As String = ""

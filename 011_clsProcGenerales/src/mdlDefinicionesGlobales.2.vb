@@ -3,7 +3,7 @@ Imports OADB = System.Data.OleDb
 ''' <summary>
 ''' Module members are shared by every caller in the process.
 ''' </summary>
-Module mdlDefinicionesGlobales
+Public Module mdlDefinicionesGlobales
     '••••••••••••••••••••••••••••••••••••••••••••••••••••••••••••••
     ' Constantes globales. 
     '••••••••••••••••••••••••••••••••••••••••••••••••••••••••••••••

@@ -12,7 +12,7 @@ Public Class clsMantNivelesCDP
     ''' Deletes one code from the level table named by Tabla within structure Estructura. It returns
     ''' the open reader of sp_BorrarCodigoDeNivelSegunTabla, and the caller must read and close it.
     ''' </summary>
-    Public Function BorrarNivel(ByVal BDD As String, ByVal SVR As String, ByVal Tabla, ByVal Estructura As Integer, ByVal Codigo As String) As OleDbDataReader
+    Public Function BorrarNivel(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As Object, ByVal Estructura As Integer, ByVal Codigo As String) As OleDbDataReader
         gBDD = BDD
         gSVR = SVR
         Dim cnxBD As New OleDbConnection
@@ -37,7 +37,7 @@ Public Class clsMantNivelesCDP
     ''' open reader of sp_GrabarNivel1. GrabarNivel2 to GrabarNivel6 have the same shape and differ
     ''' only in the procedure they call.
     ''' </summary>
-    Public Function GrabarNivel1(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader  'Agrega un Codigo a un Nivel1
+    Public Function GrabarNivel1(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader  'Agrega un Codigo a un Nivel1
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -59,7 +59,7 @@ Public Class clsMantNivelesCDP
     ''' <summary>
     ''' Same as GrabarNivel1, but for level 2 through sp_GrabarNivel2.
     ''' </summary>
-    Public Function GrabarNivel2(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader  'Agrega un Codigo a un Nivel2
+    Public Function GrabarNivel2(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader  'Agrega un Codigo a un Nivel2
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -78,7 +78,7 @@ Public Class clsMantNivelesCDP
     ''' <summary>
     ''' Same as GrabarNivel1, but for level 3 through sp_GrabarNivel3.
     ''' </summary>
-    Public Function GrabarNivel3(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader  'Agrega Codigo a un Nivel3
+    Public Function GrabarNivel3(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader  'Agrega Codigo a un Nivel3
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -97,7 +97,7 @@ Public Class clsMantNivelesCDP
     ''' <summary>
     ''' Same as GrabarNivel1, but for level 4 through sp_GrabarNivel4.
     ''' </summary>
-    Public Function GrabarNivel4(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader  'Agrega Codigo a un Nivel4
+    Public Function GrabarNivel4(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader  'Agrega Codigo a un Nivel4
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -115,7 +115,7 @@ Public Class clsMantNivelesCDP
     ''' <summary>
     ''' Same as GrabarNivel1, but for level 5 through sp_GrabarNivel5.
     ''' </summary>
-    Public Function GrabarNivel5(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader  'Agrega Codigo a un Nivel5
+    Public Function GrabarNivel5(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader  'Agrega Codigo a un Nivel5
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -133,7 +133,7 @@ Public Class clsMantNivelesCDP
     ''' <summary>
     ''' Same as GrabarNivel1, but for level 6 through sp_GrabarNivel6.
     ''' </summary>
-    Public Function GrabarNivel6(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader  'Agrega Codigo a un Nivel6
+    Public Function GrabarNivel6(ByVal BDD As String, ByVal SVR As String, ByVal IdEstructura As Integer, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader  'Agrega Codigo a un Nivel6
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -153,7 +153,7 @@ Public Class clsMantNivelesCDP
     ''' in Tabla, and no structure id is sent, unlike GrabarNivel1. RegrabarNivel2 to RegrabarNivel6
     ''' repeat this shape with their own procedure.
     ''' </summary>
-    Public Function RegrabarNivel1(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader   'Actualiza la Descripcion de Codigo de Nivel1
+    Public Function RegrabarNivel1(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader   'Actualiza la Descripcion de Codigo de Nivel1
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -172,7 +172,7 @@ Public Class clsMantNivelesCDP
     ''' <summary>
     ''' Same as RegrabarNivel1, but for level 2 through sp_RegrabarNivel2.
     ''' </summary>
-    Public Function RegrabarNivel2(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader    'Actualiza la Descripcion de Codigo de Nivel2
+    Public Function RegrabarNivel2(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader    'Actualiza la Descripcion de Codigo de Nivel2
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -191,7 +191,7 @@ Public Class clsMantNivelesCDP
     ''' <summary>
     ''' Same as RegrabarNivel1, but for level 3 through sp_RegrabarNivel3.
     ''' </summary>
-    Public Function RegrabarNivel3(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader    'Actualiza la Descripcion de Codigo de Nivel3
+    Public Function RegrabarNivel3(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader    'Actualiza la Descripcion de Codigo de Nivel3
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -210,7 +210,7 @@ Public Class clsMantNivelesCDP
     ''' <summary>
     ''' Same as RegrabarNivel1, but for level 4 through sp_RegrabarNivel4.
     ''' </summary>
-    Public Function RegrabarNivel4(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader    'Actualiza la Descripcion de Codigo de Nivel4
+    Public Function RegrabarNivel4(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader    'Actualiza la Descripcion de Codigo de Nivel4
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -229,7 +229,7 @@ Public Class clsMantNivelesCDP
     ''' <summary>
     ''' Same as RegrabarNivel1, but for level 5 through sp_RegrabarNivel5.
     ''' </summary>
-    Public Function RegrabarNivel5(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader    'Actualiza la Descripcion de Codigo de Nivel5
+    Public Function RegrabarNivel5(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader    'Actualiza la Descripcion de Codigo de Nivel5
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -248,7 +248,7 @@ Public Class clsMantNivelesCDP
     ''' <summary>
     ''' Same as RegrabarNivel1, but for level 6 through sp_RegrabarNivel6.
     ''' </summary>
-    Public Function RegrabarNivel6(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion) As OleDbDataReader    'Actualiza la Descripcion de Codigo de Nivel6
+    Public Function RegrabarNivel6(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Codigo As String, ByVal Descripcion As Object) As OleDbDataReader    'Actualiza la Descripcion de Codigo de Nivel6
         Dim cnxBD As New OleDbConnection
         Dim cmdBD As New OleDbCommand
         cnxBD = Nothing
@@ -271,7 +271,7 @@ Public Class clsMantNivelesCDP
     ''' Reads one level record into a DataSet table named "Registro". cnxBD is used only for its
     ''' connection string, and Fill opens and closes the Using connection by itself.
     ''' </summary>
-    Public Function DSInformacionNivel(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Estructura As Integer, ByVal Codigo) As DataSet
+    Public Function DSInformacionNivel(ByVal BDD As String, ByVal SVR As String, ByVal Tabla As String, ByVal Estructura As Integer, ByVal Codigo As Object) As DataSet
         Dim ds As New DataSet
         Dim cnxBD As New OleDbConnection
         gBDD = BDD
@@ -305,7 +305,7 @@ Public Class clsMantNivelesCDP
     ''' count through PageCount. The server comes first here (SRV, BDD), which is the reverse of the
     ''' other methods, so callers must pass them in this order.
     ''' </summary>
-    Public Function PaginarNiveles(ByVal SRV As String, ByVal BDD As String, ByVal PageNumber, ByVal PageSize, ByRef PageCount As Integer, ByVal Tabla As String, ByVal NivelN, ByVal NivelX) As DataSet
+    Public Function PaginarNiveles(ByVal SRV As String, ByVal BDD As String, ByVal PageNumber As Object, ByVal PageSize As Object, ByRef PageCount As Integer, ByVal Tabla As String, ByVal NivelN As Object, ByVal NivelX As Object) As DataSet
         Dim ds As New DataSet
         Dim cnxBD As New OleDbConnection
         ' Defaults for when PageNumber or PageSize is not numeric: page 1 with 50 rows. For

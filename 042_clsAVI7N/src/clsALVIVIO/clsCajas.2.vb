@@ -235,21 +235,21 @@ Public Class clsCajas
                                     ByVal Almacen As Integer,
                                     ByVal Caja As Integer,
                                     ByVal ImprimirTicket As Boolean,
-                                    ByVal TipoDeImpresora,
-                                    ByVal Membrete,
-                                    ByVal Leyenda,
-                                    ByVal Politica,
+                                    ByVal TipoDeImpresora As Object,
+                                    ByVal Membrete As Object,
+                                    ByVal Leyenda As Object,
+                                    ByVal Politica As Object,
                                     ByVal MostrarCodigoDeProducto As Boolean,
                                     ByVal UtilizarConsecutivoGeneral As Boolean,
-                                    ByVal LetraDeFacturas,
+                                    ByVal LetraDeFacturas As Object,
                                     ByVal ConsecutivoDeFacturas As Integer,
-                                    ByVal LetraDeComplementosDePago,
+                                    ByVal LetraDeComplementosDePago As Object,
                                     ByVal ConsecutivoDeComplementosDePago As Integer,
-                                    ByVal LetraDeNotasDeCredito,
+                                    ByVal LetraDeNotasDeCredito As Object,
                                     ByVal ConsecutivoDeNotasDeCredito As Integer,
-                                    ByVal LetraDeTraslados,
+                                    ByVal LetraDeTraslados As Object,
                                     ByVal ConsecutivoDeTraslados As Integer,
-                                    ByVal LetraDeRetenciones,
+                                    ByVal LetraDeRetenciones As Object,
                                     ByVal ConsecutivoDeRetenciones As Integer,
                                     ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As Date) As OleDb.OleDbDataReader
 
@@ -310,21 +310,21 @@ Public Class clsCajas
                                     ByVal Almacen As Integer,
                                     ByVal Caja As Integer,
                                     ByVal ImprimirTicket As Boolean,
-                                    ByVal TipoDeImpresora,
-                                    ByVal Membrete,
-                                    ByVal Leyenda,
-                                    ByVal Politica,
+                                    ByVal TipoDeImpresora As Object,
+                                    ByVal Membrete As Object,
+                                    ByVal Leyenda As Object,
+                                    ByVal Politica As Object,
                                     ByVal MostrarCodigoDeProducto As Boolean,
                                     ByVal UtilizarConsecutivoGeneral As Boolean,
-                                    ByVal LetraDeFacturas,
+                                    ByVal LetraDeFacturas As Object,
                                     ByVal ConsecutivoDeFacturas As Integer,
-                                    ByVal LetraDeComplementosDePago,
+                                    ByVal LetraDeComplementosDePago As Object,
                                     ByVal ConsecutivoDeComplementosDePago As Integer,
-                                    ByVal LetraDeNotasDeCredito,
+                                    ByVal LetraDeNotasDeCredito As Object,
                                     ByVal ConsecutivoDeNotasDeCredito As Integer,
-                                    ByVal LetraDeTraslados,
+                                    ByVal LetraDeTraslados As Object,
                                     ByVal ConsecutivoDeTraslados As Integer,
-                                    ByVal LetraDeRetenciones,
+                                    ByVal LetraDeRetenciones As Object,
                                     ByVal ConsecutivoDeRetenciones As Integer,
                                     ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As Date) As OleDb.OleDbDataReader
 
@@ -416,15 +416,15 @@ Public Class clsCajas
     Public Function AbrirCaja(ByVal BDD As String, ByVal SVR As String,
                               ByVal Almacen As Integer,
                               ByVal Caja As Integer,
-                              ByVal FechaDeOperacion, ByVal HoraDeOperacion,
+                              ByVal FechaDeOperacion As Object, ByVal HoraDeOperacion As Object,
                               ByVal EfectivoAlIniciarElDia As Decimal,
-                              ByVal HoraDeIncremento1, ByVal ImporteDeIncremento1 As Decimal,
-                              ByVal HoraDeIncremento2, ByVal ImporteDeIncremento2 As Decimal,
-                              ByVal HoraDeIncremento3, ByVal ImporteDeIncremento3 As Decimal,
-                              ByVal HoraDeIncremento4, ByVal ImporteDeIncremento4 As Decimal,
-                              ByVal HoraDeIncremento5, ByVal ImporteDeIncremento5 As Decimal,
-                              ByVal HoraDeIncremento6, ByVal ImporteDeIncremento6 As Decimal,
-                              ByVal CajaCerrada As Boolean, ByVal FechaDeCierre, ByVal HoraDeCierre) As OleDb.OleDbDataReader
+                              ByVal HoraDeIncremento1 As Object, ByVal ImporteDeIncremento1 As Decimal,
+                              ByVal HoraDeIncremento2 As Object, ByVal ImporteDeIncremento2 As Decimal,
+                              ByVal HoraDeIncremento3 As Object, ByVal ImporteDeIncremento3 As Decimal,
+                              ByVal HoraDeIncremento4 As Object, ByVal ImporteDeIncremento4 As Decimal,
+                              ByVal HoraDeIncremento5 As Object, ByVal ImporteDeIncremento5 As Decimal,
+                              ByVal HoraDeIncremento6 As Object, ByVal ImporteDeIncremento6 As Decimal,
+                              ByVal CajaCerrada As Boolean, ByVal FechaDeCierre As Object, ByVal HoraDeCierre As Object) As OleDb.OleDbDataReader
 
         Dim cnn As New OleDb.OleDbConnection
         Dim cmm As New OleDb.OleDbCommand
@@ -478,8 +478,8 @@ Public Class clsCajas
     Public Function CerrarCaja(ByVal BDD As String, ByVal SVR As String,
                               ByVal Almacen As Integer,
                               ByVal Caja As Integer,
-                              ByVal FechaDeOperacion,
-                              ByVal FechaDeCierre, ByVal HoraDeCierre) As OleDb.OleDbDataReader
+                              ByVal FechaDeOperacion As Object,
+                              ByVal FechaDeCierre As Object, ByVal HoraDeCierre As Object) As OleDb.OleDbDataReader
 
         Dim cnn As New OleDb.OleDbConnection
         Dim cmm As New OleDb.OleDbCommand
@@ -514,7 +514,7 @@ Public Class clsCajas
     Public Function ReabrirCaja(ByVal BDD As String, ByVal SVR As String,
                               ByVal Almacen As Integer,
                               ByVal Caja As Integer,
-                              ByVal FechaDeOperacion) As OleDb.OleDbDataReader
+                              ByVal FechaDeOperacion As Object) As OleDb.OleDbDataReader
 
         Dim cnn As New OleDb.OleDbConnection
         Dim cmm As New OleDb.OleDbCommand
@@ -549,14 +549,14 @@ Public Class clsCajas
     Public Function ModificarFondoDeCaja(ByVal BDD As String, ByVal SVR As String,
                               ByVal Almacen As Integer,
                               ByVal Caja As Integer,
-                              ByVal FechaDeOperacion, ByVal HoraDeOperacion,
+                              ByVal FechaDeOperacion As Object, ByVal HoraDeOperacion As Object,
                               ByVal EfectivoAlIniciarElDia As Decimal,
-                              ByVal HoraDeIncremento1, ByVal ImporteDeIncremento1 As Decimal,
-                              ByVal HoraDeIncremento2, ByVal ImporteDeIncremento2 As Decimal,
-                              ByVal HoraDeIncremento3, ByVal ImporteDeIncremento3 As Decimal,
-                              ByVal HoraDeIncremento4, ByVal ImporteDeIncremento4 As Decimal,
-                              ByVal HoraDeIncremento5, ByVal ImporteDeIncremento5 As Decimal,
-                              ByVal HoraDeIncremento6, ByVal ImporteDeIncremento6 As Decimal) As OleDb.OleDbDataReader
+                              ByVal HoraDeIncremento1 As Object, ByVal ImporteDeIncremento1 As Decimal,
+                              ByVal HoraDeIncremento2 As Object, ByVal ImporteDeIncremento2 As Decimal,
+                              ByVal HoraDeIncremento3 As Object, ByVal ImporteDeIncremento3 As Decimal,
+                              ByVal HoraDeIncremento4 As Object, ByVal ImporteDeIncremento4 As Decimal,
+                              ByVal HoraDeIncremento5 As Object, ByVal ImporteDeIncremento5 As Decimal,
+                              ByVal HoraDeIncremento6 As Object, ByVal ImporteDeIncremento6 As Decimal) As OleDb.OleDbDataReader
 
         Dim cnn As New OleDb.OleDbConnection
         Dim cmm As New OleDb.OleDbCommand

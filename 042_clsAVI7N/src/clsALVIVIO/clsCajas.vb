@@ -1044,5 +1044,75 @@ Namespace clsALVIVIO
          Return drDatosDeLaConsulta
 
       End Function
+    ''' <summary>
+    ''' Returns the registers of one store from sp_CajasPorAlmacenYCaja. The store number is the
+    ''' only parameter sent.
+    ''' </summary>
+    Public Function ConsultaCajasPorAlmacenYCaja(ByVal BDD As String, ByVal SVR As String,
+                                                 ByVal Almacen As Integer) As OleDb.OleDbDataReader
+
+        Dim cnn As New OleDb.OleDbConnection
+        Dim cmm As New OleDb.OleDbCommand
+
+        ' PrepararConexion and PrepararComandoPA must assign these references. If cmm were still
+        ' Nothing when its Parameters are reached, the call would throw a NullReferenceException.
+        cnn = Nothing
+        cmm = Nothing
+
+        ' gBDD and gSVR are set before PrepararConexion runs and are never reset here. After any
+        ' call they hold the database and server passed to that call.
+        gBDD = BDD
+        gSVR = SVR
+
+        PrepararConexion(cnn)
+        PrepararComandoPA(cnn, cmm, "sp_CajasPorAlmacenYCaja")
+
+        With cmm.Parameters
+            .AddWithValue("@Almacen", SqlDbType.Int).Value = Almacen
+        End With
+
+        ' ExecuteReader needs an open connection, so the connection is opened after binding and
+        ' just before execution.
+        AbrirConexion(cnn)
+
+        Return cmm.ExecuteReader
+
+    End Function
+    ''' <summary>
+    ''' Replaces the three printer settings of one register. All three are declared Object and each
+    ''' passes through ValidaNulosCampoN before binding.
+    ''' </summary>
+    Public Function RegrabarDispositivoDeImpresion(ByVal BDD As String, ByVal SVR As String,
+                                                   ByVal Almacen As Integer,
+                                                   ByVal Caja As Integer,
+                                                   ByVal ImpresoraTermicaTickets As Object,
+                                                   ByVal ImpresoraMatrizTickets As Object,
+                                                   ByVal ImpresoraDocumentos As Object) As OleDb.OleDbDataReader
+
+        Dim cnn As New OleDb.OleDbConnection
+        Dim cmm As New OleDb.OleDbCommand
+
+        cnn = Nothing
+        cmm = Nothing
+
+        gBDD = BDD
+        gSVR = SVR
+
+        PrepararConexion(cnn)
+        PrepararComandoPA(cnn, cmm, "sp_RegrabarDispositivoDeImpresion")
+
+        With cmm.Parameters
+            .AddWithValue("@Almacen", Almacen)
+            .AddWithValue("@Caja", Caja)
+            .AddWithValue("@ImpresoraTermicaTickets", oProcGenerales.ValidaNulosCampoN(ImpresoraTermicaTickets, True))
+            .AddWithValue("@ImpresoraMatrizTickets", oProcGenerales.ValidaNulosCampoN(ImpresoraMatrizTickets, True))
+            .AddWithValue("@ImpresoraDocumentos", oProcGenerales.ValidaNulosCampoN(ImpresoraDocumentos, True))
+        End With
+
+        AbrirConexion(cnn)
+
+        Return cmm.ExecuteReader
+
+    End Function
    End Class
 End Namespace

@@ -67,7 +67,7 @@ Public Class clsMantCFDI40
     ''' so its OLE DB type comes from the run-time value: a String goes as VarWChar, and Nothing
     ''' leaves the parameter without a value rather than sending NULL.
     ''' </summary>
-    Public Function ConsultaDatosComprobante40FS(ByVal BDD As String, ByVal SVR As String, ByVal Folio As Long, ByVal Serie) As OleDbDataReader
+    Public Function ConsultaDatosComprobante40FS(ByVal BDD As String, ByVal SVR As String, ByVal Folio As Long, ByVal Serie As Object) As OleDbDataReader
 
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
@@ -640,8 +640,8 @@ Public Class clsMantCFDI40
     ''' Secuencia. Decimal parameters cannot hold Nothing. A Nothing from the caller arrives here as
     ''' 0, before ValidaNulosCampoN sees it.
     ''' </summary>
-    Public Function GrabarDatosConcepto40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal ClaveProdServ, ByVal NoIdentificacion, ByVal Cantidad As Decimal,
-                                          ByVal ClaveUnidad, ByVal Unidad, ByVal Descripcion, ByVal ValorUnitario As Decimal, ByVal Importe As Decimal, ByVal Descuento As Decimal, ByVal CuentaPredial) As OleDbDataReader
+    Public Function GrabarDatosConcepto40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal ClaveProdServ As Object, ByVal NoIdentificacion As Object, ByVal Cantidad As Decimal,
+                                          ByVal ClaveUnidad As Object, ByVal Unidad As Object, ByVal Descripcion As Object, ByVal ValorUnitario As Decimal, ByVal Importe As Decimal, ByVal Descuento As Decimal, ByVal CuentaPredial As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -750,7 +750,7 @@ Public Class clsMantCFDI40
     ''' Saves the stamp (TFD) data keyed by Almacen, Caja, Operacion and Consecutivo. CodigoQR is
     ''' added unwrapped, so no null substitution applies to it.
     ''' </summary>
-    Public Function GrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD, ByVal NoCertificadoSAT, ByVal SelloSAT, ByVal CodigoQR As Byte, ByVal CadenaOriginal) As OleDbDataReader
+    Public Function GrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD As Object, ByVal NoCertificadoSAT As Object, ByVal SelloSAT As Object, ByVal CodigoQR As Byte, ByVal CadenaOriginal As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -793,7 +793,7 @@ Public Class clsMantCFDI40
     ''' Saves the third-party data for one line item through sp_GrabarDatosACTXConcepto40. The
     ''' procedure name differs from the method name.
     ''' </summary>
-    Public Function GrabarDatosACuentaTerceros40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal RfcACuentaTerceros, ByVal NombreACuentaTerceros, ByVal RegimenFiscalACuentaTerceros, ByVal DomicilioFiscalACuentaTerceros) As OleDbDataReader
+    Public Function GrabarDatosACuentaTerceros40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal RfcACuentaTerceros As Object, ByVal NombreACuentaTerceros As Object, ByVal RegimenFiscalACuentaTerceros As Object, ByVal DomicilioFiscalACuentaTerceros As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -825,7 +825,7 @@ Public Class clsMantCFDI40
 
     End Function
 
-    Public Function GrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal IANumeroDePedimento) As OleDbDataReader
+    Public Function GrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal IANumeroDePedimento As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -857,7 +857,7 @@ Public Class clsMantCFDI40
     ''' <summary>
     ''' Saves one property-account entry for a line item.
     ''' </summary>
-    Public Function GrabarDatosCuentaPredial40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal CuentaPredial) As OleDbDataReader
+    Public Function GrabarDatosCuentaPredial40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal CuentaPredial As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -891,7 +891,7 @@ Public Class clsMantCFDI40
     ''' signature lists PCantidad first. Positional binding follows the Add calls, not the
     ''' signature.
     ''' </summary>
-    Public Function GrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal PCantidad As Decimal, ByVal PClaveProdServ, ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
+    Public Function GrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal PCantidad As Decimal, ByVal PClaveProdServ As Object, ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -929,7 +929,7 @@ Public Class clsMantCFDI40
     ''' <summary>
     ''' Saves one customs number for a part.
     ''' </summary>
-    Public Function GrabarDatosIAPorParte40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal PIANumeroDePedimento) As OleDbDataReader
+    Public Function GrabarDatosIAPorParte40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal PIANumeroDePedimento As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -964,7 +964,7 @@ Public Class clsMantCFDI40
     ''' rounded on the way in under Option Strict Off: 0.16 becomes 0 and 16.5 becomes 16 (banker's
     ''' rounding).
     ''' </summary>
-    Public Function GrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String, ByVal impuesto, ByVal TipoFactor, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto, ByVal Porcentaje As Integer) As OleDbDataReader
+    Public Function GrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String, ByVal impuesto As Object, ByVal TipoFactor As Object, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto As Object, ByVal Porcentaje As Integer) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1004,7 +1004,7 @@ Public Class clsMantCFDI40
     ''' <summary>
     ''' Saves the addenda text for one invoice.
     ''' </summary>
-    Public Function GrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda) As OleDbDataReader
+    Public Function GrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1039,7 +1039,7 @@ Public Class clsMantCFDI40
     ''' XML is untyped and added unwrapped. A String goes as VarWChar, and Nothing leaves the
     ''' parameter without a value.
     ''' </summary>
-    Public Function GrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML) As OleDbDataReader
+    Public Function GrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1267,13 +1267,13 @@ Public Class clsMantCFDI40
     ''' next one is built.
     ''' </summary>
     Public Function TSGrabarFactura40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal TipoDeFactura As String,
-                                              ByVal cSecuencia As Integer, ByVal cCantidad As Decimal, ByVal cUnidad, ByVal cNoIdentificacion, ByVal cDescripcion, ByVal cValorUnitario As Decimal, ByVal cImporte As Decimal,
-                                              ByVal cCuentaPredial, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal IAValorUnitario As Decimal, ByVal IAImporte As Decimal,
-                                              ByVal IACuentaPredial, ByVal IAIR_Importe As Decimal, ByVal IAIT_Importe As Decimal, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal,
-                                              ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal, ByVal SecuenciaPIA As Integer, ByVal PIASecuenciaIA As Integer,
-                                              ByVal PIANumero, ByVal PIAFecha, ByVal PIAAduana, ByVal PIAValorUnitario As Decimal, ByVal PIAImporte As Decimal, ByVal PIACuentaPredial, ByVal PIAIR_Importe As Decimal,
-                                              ByVal PIAIT_Importe As Decimal, ByVal SecuenciaI As Integer, ByVal iSecuenciaRT As Integer, ByVal iTipoDeImpuesto As String, ByVal iImpuesto, ByVal iTasa As Decimal, ByVal iImporte As Decimal,
-                                              ByVal Adenda, ByVal XML) As DataSet
+                                              ByVal cSecuencia As Integer, ByVal cCantidad As Decimal, ByVal cUnidad As Object, ByVal cNoIdentificacion As Object, ByVal cDescripcion As Object, ByVal cValorUnitario As Decimal, ByVal cImporte As Decimal,
+                                              ByVal cCuentaPredial As Object, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal IAValorUnitario As Decimal, ByVal IAImporte As Decimal,
+                                              ByVal IACuentaPredial As Object, ByVal IAIR_Importe As Decimal, ByVal IAIT_Importe As Decimal, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal,
+                                              ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal, ByVal SecuenciaPIA As Integer, ByVal PIASecuenciaIA As Integer,
+                                              ByVal PIANumero As Object, ByVal PIAFecha As Object, ByVal PIAAduana As Object, ByVal PIAValorUnitario As Decimal, ByVal PIAImporte As Decimal, ByVal PIACuentaPredial As Object, ByVal PIAIR_Importe As Decimal,
+                                              ByVal PIAIT_Importe As Decimal, ByVal SecuenciaI As Integer, ByVal iSecuenciaRT As Integer, ByVal iTipoDeImpuesto As String, ByVal iImpuesto As Object, ByVal iTasa As Decimal, ByVal iImporte As Decimal,
+                                              ByVal Adenda As Object, ByVal XML As Object) As DataSet
 
         Dim Tabla As DataSet
         Dim sConn As OleDb.OleDbConnection
@@ -1429,7 +1429,7 @@ Public Class clsMantCFDI40
     ''' tax totals are Decimal, so a Nothing argument arrives as 0. folio is untyped and goes
     ''' through ValidaNulosCampoN, not ValidaNulosCampoA.
     ''' </summary>
-    Public Function RegrabarDatosComprobante40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal version, ByVal serie, ByVal folio, ByVal fecha, ByVal sello, ByVal formaDePago, ByVal noCertificado, ByVal Certificado, ByVal condicionesDePago, ByVal subtotal As Decimal, ByVal descuento As Decimal, ByVal TipoCambio, ByVal Moneda, ByVal total As Decimal, ByVal ImporteEnLetra, ByVal tipoDeComprobante, ByVal Exportacion, ByVal metodoDePago, ByVal lugarExpedicion, ByVal Confirmacion, ByVal TotalDeImpuestosRetenidos As Decimal, ByVal TotalDeImpuestosTrasladados As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosComprobante40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal version As Object, ByVal serie As Object, ByVal folio As Object, ByVal fecha As Object, ByVal sello As Object, ByVal formaDePago As Object, ByVal noCertificado As Object, ByVal Certificado As Object, ByVal condicionesDePago As Object, ByVal subtotal As Decimal, ByVal descuento As Decimal, ByVal TipoCambio As Object, ByVal Moneda As Object, ByVal total As Decimal, ByVal ImporteEnLetra As Object, ByVal tipoDeComprobante As Object, ByVal Exportacion As Object, ByVal metodoDePago As Object, ByVal lugarExpedicion As Object, ByVal Confirmacion As Object, ByVal TotalDeImpuestosRetenidos As Decimal, ByVal TotalDeImpuestosTrasladados As Decimal) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1483,7 +1483,7 @@ Public Class clsMantCFDI40
     ''' therefore be checked for DBNull before it is passed as RegimenFiscal or FacAtrAdquiriente. A
     ''' numeric 601 becomes "601".
     ''' </summary>
-    Public Function RegrabarDatosEmisor40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Numero As Integer, ByVal rfc, ByVal nombre, ByVal RegimenFiscal, ByVal FacAtrAdquiriente) As OleDbDataReader
+    Public Function RegrabarDatosEmisor40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Numero As Integer, ByVal rfc As Object, ByVal nombre As Object, ByVal RegimenFiscal As Object, ByVal FacAtrAdquiriente As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1514,7 +1514,7 @@ Public Class clsMantCFDI40
 
     End Function
 
-    Public Function RegrabarDatosReceptor40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Numero As Integer, ByVal rfc, ByVal nombre, ByVal DomicilioFiscal, ByVal ResidenciaFiscal, ByVal NumRegIdTrib, ByVal RegimenFiscal, ByVal UsoCFDI) As OleDbDataReader
+    Public Function RegrabarDatosReceptor40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Numero As Integer, ByVal rfc As Object, ByVal nombre As Object, ByVal DomicilioFiscal As Object, ByVal ResidenciaFiscal As Object, ByVal NumRegIdTrib As Object, ByVal RegimenFiscal As Object, ByVal UsoCFDI As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1585,7 +1585,7 @@ Public Class clsMantCFDI40
     ''' Rewrites the stamp (TFD) data addressed by IdFactura and Consecutivo. CodigoQR is untyped
     ''' here: a Byte() goes as VarBinary and Nothing leaves the parameter without a value.
     ''' </summary>
-    Public Function RegrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD, ByVal NoCertificadoSAT, ByVal SelloSAT, ByVal CodigoQR, ByVal CadenaOriginal) As OleDbDataReader
+    Public Function RegrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal Consecutivo As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD As Object, ByVal NoCertificadoSAT As Object, ByVal SelloSAT As Object, ByVal CodigoQR As Object, ByVal CadenaOriginal As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1627,7 +1627,7 @@ Public Class clsMantCFDI40
     ''' Rewrites one line item, including the withheld and transferred amounts IR_Importe and
     ''' IT_Importe.
     ''' </summary>
-    Public Function RegrabarDatosConceptos40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal cantidad As Decimal, ByVal unidad, ByVal noIdentificacion, ByVal descripcion, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosConceptos40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal cantidad As Decimal, ByVal unidad As Object, ByVal noIdentificacion As Object, ByVal descripcion As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1669,7 +1669,7 @@ Public Class clsMantCFDI40
     ''' Rewrites one customs row of a line item. Only the key and IANumero, IAFecha and IAAduana are
     ''' added as parameters.
     ''' </summary>
-    Public Function RegrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1705,7 +1705,7 @@ Public Class clsMantCFDI40
     ''' <summary>
     ''' Rewrites one part, selected by SecuenciaP.
     ''' </summary>
-    Public Function RegrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1744,7 +1744,7 @@ Public Class clsMantCFDI40
     ''' Rewrites one customs row of a part. Only the key and IANumero, IAFecha and IAAduana are
     ''' added as parameters.
     ''' </summary>
-    Public Function RegrabarDatosPInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosPInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
 
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
@@ -1778,7 +1778,7 @@ Public Class clsMantCFDI40
 
     End Function
 
-    Public Function RegrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal SecuenciaRT As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto, ByVal tasa As Decimal, ByVal importe As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal SecuenciaRT As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto As Object, ByVal tasa As Decimal, ByVal importe As Decimal) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1817,7 +1817,7 @@ Public Class clsMantCFDI40
     ''' <summary>
     ''' Rewrites the addenda text for one invoice.
     ''' </summary>
-    Public Function RegrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda) As OleDbDataReader
+    Public Function RegrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection
@@ -1851,7 +1851,7 @@ Public Class clsMantCFDI40
     ''' Rewrites the stored XML for one invoice. XML is added unwrapped, so its type comes from the
     ''' run-time value.
     ''' </summary>
-    Public Function RegrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML) As OleDbDataReader
+    Public Function RegrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML As Object) As OleDbDataReader
         Dim Tabla As OleDbDataReader
         Dim oComm As New OleDbCommand
         Dim oConn As New OleDb.OleDbConnection

@@ -71,7 +71,7 @@ Public Class clsMantCFDI40G
     ''' sent as a number, not as text.
     ''' </summary>
     Function ConsultaDatosComprobante40FS(ByVal BDD As String, ByVal SVR As String,
-    ByVal Folio As Long, ByVal Serie) As OleDb.OleDbDataReader
+    ByVal Folio As Long, ByVal Serie As Object) As OleDb.OleDbDataReader
 
         Dim rsConsulta As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
@@ -587,11 +587,11 @@ Public Class clsMantCFDI40G
     ''' the runtime value.
     ''' </summary>
     Function GrabarDatosConcepto40G(ByVal BDD As String, ByVal SVR As String,
-                                        ByVal Serie, ByVal Folio, ByVal Secuencia As Integer, ByVal ClaveProdServ,
-                                        ByVal NoIdentificacion, ByVal Cantidad As Decimal, ByVal ClaveUnidad, ByVal Unidad,
-                                        ByVal Descripcion, ByVal ValorUnitario As Decimal, ByVal Importe As Decimal, ByVal Descuento As Decimal,
-                                        ByVal CuentaPredial, ByVal ObjetoImp, ByVal RfcACuentaTerceros, ByVal NombreACuentaTerceros, ByVal RegimenFiscalACuentaTerceros,
-                                        ByVal DomicilioFiscalACuentaTerceros) As OleDb.OleDbDataReader
+                                        ByVal Serie As Object, ByVal Folio As Object, ByVal Secuencia As Integer, ByVal ClaveProdServ As Object,
+                                        ByVal NoIdentificacion As Object, ByVal Cantidad As Decimal, ByVal ClaveUnidad As Object, ByVal Unidad As Object,
+                                        ByVal Descripcion As Object, ByVal ValorUnitario As Decimal, ByVal Importe As Decimal, ByVal Descuento As Decimal,
+                                        ByVal CuentaPredial As Object, ByVal ObjetoImp As Object, ByVal RfcACuentaTerceros As Object, ByVal NombreACuentaTerceros As Object, ByVal RegimenFiscalACuentaTerceros As Object,
+                                        ByVal DomicilioFiscalACuentaTerceros As Object) As OleDb.OleDbDataReader
 
         Dim rsTrans As OleDb.OleDbDataReader
 
@@ -642,7 +642,7 @@ Public Class clsMantCFDI40G
     ''' the links. The reader is returned typed As Object, so callers reach its members through late
     ''' binding or a cast.
     ''' </summary>
-    Function GrabarUUIDRelacionados40G(ByVal BDD As String, ByVal SVR As String, ByVal Serie, ByVal Folio, ByVal Secuencia As Integer, ByVal TipoDeRelacion As String, ByVal UUID As String) As Object
+    Function GrabarUUIDRelacionados40G(ByVal BDD As String, ByVal SVR As String, ByVal Serie As Object, ByVal Folio As Object, ByVal Secuencia As Integer, ByVal TipoDeRelacion As String, ByVal UUID As String) As Object
 
         Dim rsTrans As OleDb.OleDbDataReader
 
@@ -675,7 +675,7 @@ Public Class clsMantCFDI40G
 
     Function GrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
                                         ByVal Consecutivo As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String,
-                                        ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD, ByVal NoCertificadoSAT, ByVal SelloSAT, ByVal CodigoQR As Byte, ByVal CadenaOriginal) As OleDb.OleDbDataReader
+                                        ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD As Object, ByVal NoCertificadoSAT As Object, ByVal SelloSAT As Object, ByVal CodigoQR As Byte, ByVal CadenaOriginal As Object) As OleDb.OleDbDataReader
         ' Stores the stamp data for one operation, keyed by Almacen, Caja, Operacion and
         ' Consecutivo. Version, UUID, FechaTimbrado, RfcProvCertif and Leyenda are typed String.
         ' SelloCFD, NoCertificadoSAT, SelloSAT and CadenaOriginal are Object, so their OleDb types
@@ -718,8 +718,8 @@ Public Class clsMantCFDI40G
     End Function
 
     Function GrabarDatosDoctoRelacionado40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal NumeroDePago As Integer,
-                                                ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal IdDocumento, ByVal Serie, ByVal Folio,
-                                                ByVal MonedaDR, ByVal TipoCambioDR As Decimal, ByVal MetodoDePagoDR, ByVal ImpSaldAnt As Decimal, ByVal ImpPagado As Decimal,
+                                                ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal IdDocumento As Object, ByVal Serie As Object, ByVal Folio As Object,
+                                                ByVal MonedaDR As Object, ByVal TipoCambioDR As Decimal, ByVal MetodoDePagoDR As Object, ByVal ImpSaldAnt As Decimal, ByVal ImpPagado As Decimal,
                                                 ByVal ImpSaldoInsoluto As Decimal) As OleDb.OleDbDataReader
         Dim rsTrans As OleDb.OleDbDataReader
 
@@ -762,7 +762,7 @@ Public Class clsMantCFDI40G
     ''' Secuencia.
     ''' </summary>
     Function GrabarDatosInformacionAduanera40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer,
-                                        ByVal IANumeroDePedimento) As OleDb.OleDbDataReader
+                                        ByVal IANumeroDePedimento As Object) As OleDb.OleDbDataReader
 
         Dim rsTrans As OleDb.OleDbDataReader
 
@@ -792,7 +792,7 @@ Public Class clsMantCFDI40G
     End Function
 
     Function GrabarDatosParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal PCantidad As Decimal,
-                                          ByVal PClaveProdServ, ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDb.OleDbDataReader
+                                          ByVal PClaveProdServ As Object, ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDb.OleDbDataReader
 
         Dim rsTrans As OleDb.OleDbDataReader
 
@@ -834,10 +834,10 @@ Public Class clsMantCFDI40G
     ''' parameters. The account, certificate and chain fields pass through ValidaNulosCampoA;
     ''' SelloPago does so without a second argument.
     ''' </summary>
-    Function GrabarDatosComplementoPago40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal FechaPago, ByVal FormaDePagoP, ByVal Moneda,
-                                        ByVal TipoCambioP As Decimal, ByVal Monto As Decimal, ByVal NumOperacion,
-                                        ByVal RfcEmisorCtaOrd, ByVal Institucion, ByVal CtaOrdenante, ByVal RfcEmisorCtaBen, ByVal CtaBeneficiario,
-                                        ByVal TipoCadPago, ByVal CertPago, ByVal CadPago, ByVal SelloPago) As OleDb.OleDbDataReader
+    Function GrabarDatosComplementoPago40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal FechaPago As Object, ByVal FormaDePagoP As Object, ByVal Moneda As Object,
+                                        ByVal TipoCambioP As Decimal, ByVal Monto As Decimal, ByVal NumOperacion As Object,
+                                        ByVal RfcEmisorCtaOrd As Object, ByVal Institucion As Object, ByVal CtaOrdenante As Object, ByVal RfcEmisorCtaBen As Object, ByVal CtaBeneficiario As Object,
+                                        ByVal TipoCadPago As Object, ByVal CertPago As Object, ByVal CadPago As Object, ByVal SelloPago As Object) As OleDb.OleDbDataReader
 
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
@@ -895,7 +895,7 @@ Public Class clsMantCFDI40G
     ''' Writes one customs number for a part of a payment record, keyed by Credito, NumeroDeAbono
     ''' and Secuencia.
     ''' </summary>
-    Function GrabarDatosIAPorParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, PIANumeroDePedimento) As OleDb.OleDbDataReader
+    Function GrabarDatosIAPorParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, PIANumeroDePedimento As Object) As OleDb.OleDbDataReader
 
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
@@ -928,9 +928,9 @@ Public Class clsMantCFDI40G
     ''' Porcentaje is Integer, so a fractional value passed by a caller is rounded at the call with
     ''' banker's rounding: 2.5 becomes 2 and 3.5 becomes 4.
     ''' </summary>
-    Function GrabarDatosImpuestosRT40G(ByVal BDD As String, ByVal SVR As String, ByVal Serie, ByVal Folio, ByVal Secuencia As Integer, ByVal Base As Decimal,
-                                        ByVal TipoDeImpuesto As String, ByVal impuesto,
-                                        ByVal TipoFactor, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto, ByVal Porcentaje As Integer) As OleDb.OleDbDataReader
+    Function GrabarDatosImpuestosRT40G(ByVal BDD As String, ByVal SVR As String, ByVal Serie As Object, ByVal Folio As Object, ByVal Secuencia As Integer, ByVal Base As Decimal,
+                                        ByVal TipoDeImpuesto As String, ByVal impuesto As Object,
+                                        ByVal TipoFactor As Object, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto As Object, ByVal Porcentaje As Integer) As OleDb.OleDbDataReader
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
         Dim cmdTrans As OleDb.OleDbCommand = New OleDb.OleDbCommand()
@@ -971,7 +971,7 @@ Public Class clsMantCFDI40G
     ''' ValidaNulosCampoA.
     ''' </summary>
     Function GrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
-                                        ByVal Consecutivo As Integer, ByVal Adenda) As OleDb.OleDbDataReader
+                                        ByVal Consecutivo As Integer, ByVal Adenda As Object) As OleDb.OleDbDataReader
         Dim rsTrans As OleDb.OleDbDataReader,
         myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection(),
         cmdTrans As OleDb.OleDbCommand = New OleDb.OleDbCommand()
@@ -1005,7 +1005,7 @@ Public Class clsMantCFDI40G
     ''' it from its runtime value: a String becomes VarWChar and a Byte() becomes VarBinary.
     ''' </summary>
     Function GrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
-                                        ByVal Consecutivo As Integer, ByVal XML) As OleDb.OleDbDataReader
+                                        ByVal Consecutivo As Integer, ByVal XML As Object) As OleDb.OleDbDataReader
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
         Dim cmdTrans As OleDb.OleDbCommand = New OleDb.OleDbCommand()
@@ -1035,7 +1035,7 @@ Public Class clsMantCFDI40G
     End Function
 
 
-    Function GrabarPDFyXML40G(ByVal BDD As String, ByVal SVR As String, ByVal Serie, ByVal Folio, ByVal NombrePDF As String, ByVal FacturaPDF As Byte(),
+    Function GrabarPDFyXML40G(ByVal BDD As String, ByVal SVR As String, ByVal Serie As Object, ByVal Folio As Object, ByVal NombrePDF As String, ByVal FacturaPDF As Byte(),
                             ByVal NombreXML As String, ByVal FacturaXML As Byte(), ByVal NombreXMLC As String, ByVal XMLCancelacion As Byte()) As Boolean
 
         ' Stores the PDF, the XML and the cancellation XML for the receipt identified by Serie and
@@ -1074,14 +1074,14 @@ Public Class clsMantCFDI40G
 
     Function TSGrabarFactura40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
                                         ByVal Consecutivo As Integer, ByVal TipoDeFactura As String, ByVal cSecuencia As Integer, ByVal cCantidad As Decimal,
-                                        ByVal cUnidad, ByVal cNoIdentificacion, ByVal cDescripcion, ByVal cValorUnitario As Decimal, ByVal cImporte As Decimal,
-                                        ByVal cCuentaPredial, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana,
-                                         ByVal IAValorUnitario As Decimal, ByVal IAImporte As Decimal, ByVal IACuentaPredial, ByVal IAIR_Importe As Decimal, ByVal IAIT_Importe As Decimal,
+                                        ByVal cUnidad As Object, ByVal cNoIdentificacion As Object, ByVal cDescripcion As Object, ByVal cValorUnitario As Decimal, ByVal cImporte As Decimal,
+                                        ByVal cCuentaPredial As Object, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object,
+                                         ByVal IAValorUnitario As Decimal, ByVal IAImporte As Decimal, ByVal IACuentaPredial As Object, ByVal IAIR_Importe As Decimal, ByVal IAIT_Importe As Decimal,
                                          ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal,
-                                          ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal, ByVal SecuenciaPIA As Integer, ByVal PIASecuenciaIA As Integer, ByVal PIANumero, ByVal PIAFecha, ByVal PIAAduana,
-                                         ByVal PIAValorUnitario As Decimal, ByVal PIAImporte As Decimal, ByVal PIACuentaPredial, ByVal PIAIR_Importe As Decimal, ByVal PIAIT_Importe As Decimal, ByVal SecuenciaI As Integer,
-                                         ByVal iSecuenciaRT As Integer, ByVal iTipoDeImpuesto As String, ByVal iImpuesto, ByVal iTasa As Decimal, ByVal iImporte As Decimal,
-                                            ByVal Adenda, ByVal XML) As DataSet
+                                          ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal, ByVal SecuenciaPIA As Integer, ByVal PIASecuenciaIA As Integer, ByVal PIANumero As Object, ByVal PIAFecha As Object, ByVal PIAAduana As Object,
+                                         ByVal PIAValorUnitario As Decimal, ByVal PIAImporte As Decimal, ByVal PIACuentaPredial As Object, ByVal PIAIR_Importe As Decimal, ByVal PIAIT_Importe As Decimal, ByVal SecuenciaI As Integer,
+                                         ByVal iSecuenciaRT As Integer, ByVal iTipoDeImpuesto As String, ByVal iImpuesto As Object, ByVal iTasa As Decimal, ByVal iImporte As Decimal,
+                                            ByVal Adenda As Object, ByVal XML As Object) As DataSet
 
         ' Writes a whole invoice for one operation over a single connection, with one procedure
         ' per step. The steps are the header, one concept, its customs row, one part, the part's
@@ -1236,10 +1236,10 @@ Public Class clsMantCFDI40G
     End Function
 
     Function RegrabarDatosComprobante40G(ByVal BDD As String, ByVal SVR As String,
-    ByVal Serie, ByVal Folio, ByVal Version, ByVal Fecha, ByVal Sello, ByVal FormaDePago, ByVal NoCertificado, ByVal Certificado, ByVal CondicionesDePago,
-    ByVal Subtotal As Decimal, ByVal Descuento As Decimal, ByVal TipoCambio,
-    ByVal Moneda, ByVal Total As Decimal, ByVal ImporteEnLetra, ByVal TipoDeComprobante, ByVal Exportacion, ByVal MetodoDePago,
-    ByVal LugarExpedicion, ByVal Confirmacion, ByVal Periodicidad, ByVal Meses, ByVal Año, ByVal TotalDeImpuestosRetenidos As Decimal, ByVal TotalDeImpuestosTrasladados As Decimal) As OleDb.OleDbDataReader
+    ByVal Serie As Object, ByVal Folio As Object, ByVal Version As Object, ByVal Fecha As Object, ByVal Sello As Object, ByVal FormaDePago As Object, ByVal NoCertificado As Object, ByVal Certificado As Object, ByVal CondicionesDePago As Object,
+    ByVal Subtotal As Decimal, ByVal Descuento As Decimal, ByVal TipoCambio As Object,
+    ByVal Moneda As Object, ByVal Total As Decimal, ByVal ImporteEnLetra As Object, ByVal TipoDeComprobante As Object, ByVal Exportacion As Object, ByVal MetodoDePago As Object,
+    ByVal LugarExpedicion As Object, ByVal Confirmacion As Object, ByVal Periodicidad As Object, ByVal Meses As Object, ByVal Año As Object, ByVal TotalDeImpuestosRetenidos As Decimal, ByVal TotalDeImpuestosTrasladados As Decimal) As OleDb.OleDbDataReader
 
         ' Rewrites the receipt header identified by Serie and Folio. In a CFDI, Total equals
         ' Subtotal − Descuento + TotalDeImpuestosTrasladados − TotalDeImpuestosRetenidos. For
@@ -1298,7 +1298,7 @@ Public Class clsMantCFDI40G
     ''' <summary>
     ''' Rewrites the issuer data for the receipt identified by Serie and Folio.
     ''' </summary>
-    Function RegrabarDatosEmisor40G(ByVal BDD As String, ByVal SVR As String, ByVal Serie, ByVal Folio, ByVal Numero As Integer, ByVal rfc, ByVal nombre, ByVal RegimenFiscal, ByVal FacAtrAdquiriente) As OleDb.OleDbDataReader
+    Function RegrabarDatosEmisor40G(ByVal BDD As String, ByVal SVR As String, ByVal Serie As Object, ByVal Folio As Object, ByVal Numero As Integer, ByVal rfc As Object, ByVal nombre As Object, ByVal RegimenFiscal As Object, ByVal FacAtrAdquiriente As Object) As OleDb.OleDbDataReader
 
         RegrabarDatosEmisor40G = Nothing
         Dim rsTrans As OleDb.OleDbDataReader
@@ -1336,7 +1336,7 @@ Public Class clsMantCFDI40G
     ''' <summary>
     ''' Rewrites the receiver data for the receipt identified by Serie and Folio.
     ''' </summary>
-    Function RegrabarDatosReceptor40G(ByVal BDD As String, ByVal SVR As String, ByVal Serie, ByVal Folio, ByVal Numero As Integer, ByVal Rfc, ByVal Nombre, ByVal CodigoPostal, ByVal RegimenFiscal, ByVal UsoCFDI) As OleDb.OleDbDataReader
+    Function RegrabarDatosReceptor40G(ByVal BDD As String, ByVal SVR As String, ByVal Serie As Object, ByVal Folio As Object, ByVal Numero As Integer, ByVal Rfc As Object, ByVal Nombre As Object, ByVal CodigoPostal As Object, ByVal RegimenFiscal As Object, ByVal UsoCFDI As Object) As OleDb.OleDbDataReader
 
         RegrabarDatosReceptor40G = Nothing
         Dim rsTrans As OleDb.OleDbDataReader,
@@ -1408,10 +1408,10 @@ Public Class clsMantCFDI40G
     ''' there is no 0 to 255 limit at the call.
     ''' </summary>
     Function RegrabarDatosComplementoTFD40G(ByVal BDD As String, ByVal SVR As String,
-                                        ByVal Serie, ByVal Folio, ByVal Version As String, ByVal UUID As String,
+                                        ByVal Serie As Object, ByVal Folio As Object, ByVal Version As String, ByVal UUID As String,
                                         ByVal FechaTimbrado As String,
-                                        ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD, ByVal NoCertificadoSAT,
-                                        ByVal SelloSAT, ByVal CodigoQR, ByVal CadenaOriginal) As OleDb.OleDbDataReader
+                                        ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD As Object, ByVal NoCertificadoSAT As Object,
+                                        ByVal SelloSAT As Object, ByVal CodigoQR As Object, ByVal CadenaOriginal As Object) As OleDb.OleDbDataReader
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
         Dim cmdTrans As OleDb.OleDbCommand = New OleDb.OleDbCommand()
@@ -1451,8 +1451,8 @@ Public Class clsMantCFDI40G
     ''' </summary>
     Function RegrabarDatosConceptos40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
                                         ByVal Consecutivo As Integer, ByVal cantidad As Decimal,
-                                        ByVal unidad, ByVal noIdentificacion, ByVal descripcion, ByVal valorUnitario As Decimal, ByVal Importe As Decimal,
-                                        ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
+                                        ByVal unidad As Object, ByVal noIdentificacion As Object, ByVal descripcion As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal,
+                                        ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
 
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
@@ -1493,9 +1493,9 @@ Public Class clsMantCFDI40G
     ''' Consecutivo and SecuenciaIA.
     ''' </summary>
     Function RegrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
-                                        ByVal Consecutivo As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana,
+                                        ByVal Consecutivo As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object,
                                         ByVal valorUnitario As Decimal, ByVal Importe As Decimal,
-                                        ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
+                                        ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
         Dim cmdTrans As OleDb.OleDbCommand = New OleDb.OleDbCommand()
@@ -1531,7 +1531,7 @@ Public Class clsMantCFDI40G
     ''' </summary>
     Function RegrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
                                         ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal,
-                                          ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDb.OleDbDataReader
+                                          ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDb.OleDbDataReader
 
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
@@ -1568,8 +1568,8 @@ Public Class clsMantCFDI40G
     ''' </summary>
     Function RegrabarDatosPInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
                                         ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal SecuenciaIA As Integer,
-                                        ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal valorUnitario As Decimal, ByVal Importe As Decimal,
-                                        ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
+                                        ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal,
+                                        ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
 
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
@@ -1604,7 +1604,7 @@ Public Class clsMantCFDI40G
     ''' </summary>
     Function RegrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
                                         ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal SecuenciaRT As Integer, ByVal TipoDeImpuesto As String,
-                                        ByVal impuesto, ByVal tasa As Decimal, ByVal importe As Decimal) As OleDb.OleDbDataReader
+                                        ByVal impuesto As Object, ByVal tasa As Decimal, ByVal importe As Decimal) As OleDb.OleDbDataReader
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
         Dim cmdTrans As OleDb.OleDbCommand = New OleDb.OleDbCommand()
@@ -1638,7 +1638,7 @@ Public Class clsMantCFDI40G
     ''' Rewrites the addenda for one operation.
     ''' </summary>
     Function RegrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
-                                        ByVal Consecutivo As Integer, ByVal Adenda) As OleDb.OleDbDataReader
+                                        ByVal Consecutivo As Integer, ByVal Adenda As Object) As OleDb.OleDbDataReader
         Dim rsTrans As OleDb.OleDbDataReader
         Dim myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection()
         Dim cmdTrans As OleDb.OleDbCommand = New OleDb.OleDbCommand()
@@ -1670,7 +1670,7 @@ Public Class clsMantCFDI40G
     ''' runtime value.
     ''' </summary>
     Function RegrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long,
-                                        ByVal Consecutivo As Integer, ByVal XML) As OleDb.OleDbDataReader
+                                        ByVal Consecutivo As Integer, ByVal XML As Object) As OleDb.OleDbDataReader
         Dim rsTrans As OleDb.OleDbDataReader,
         myConexion As OleDb.OleDbConnection = New OleDb.OleDbConnection(),
         cmdTrans As OleDb.OleDbCommand = New OleDb.OleDbCommand()

@@ -94,7 +94,7 @@ Public Class clsMantEmpleados
     End Function
 
 
-    Public Function EmpleadosSeleccionPorNombre(ByVal BDD As String, ByVal SVR As String, ByVal Nombre) As OleDbDataReader
+    Public Function EmpleadosSeleccionPorNombre(ByVal BDD As String, ByVal SVR As String, ByVal Nombre As Object) As OleDbDataReader
         Dim Connection As New OleDbConnection()
         Dim Command As New OleDbCommand()
         Connection = Nothing
@@ -116,7 +116,7 @@ Public Class clsMantEmpleados
     ''' must stay in the same order as the parameters of sp_GrabarEmpleado; the names are only
     ''' labels.
     ''' </summary>
-    Public Function GrabarEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal Nombre As String, ByVal ApellidoPaterno, ByVal ApellidoMaterno, ByVal Calle As String, ByVal NoExterior, ByVal NoInterior, ByVal Pais As String, ByVal Estado As String, ByVal Municipio As String, ByVal Colonia As String, ByVal CodigoPostal, ByVal Telefono, ByVal Celular, ByVal email1, ByVal RFC, ByVal CURP, ByVal NSS, ByVal Licencia, ByVal VigenciaLicencia, ByVal FactorRH, ByVal NotificarA, ByVal TelefonoNotificar, ByVal CelularNotificar, ByVal Almacen As Integer, ByVal Plaza As Integer, ByVal TipoEmpleado As Integer, ByVal PorcComision As Decimal, ByVal FechaIngreso, ByVal Horario As Integer, ByVal Activo As Boolean, ByVal FechaBaja, ByVal MotivoBaja, ByVal Perfil) As OleDbDataReader
+    Public Function GrabarEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal Nombre As String, ByVal ApellidoPaterno As Object, ByVal ApellidoMaterno As Object, ByVal Calle As String, ByVal NoExterior As Object, ByVal NoInterior As Object, ByVal Pais As String, ByVal Estado As String, ByVal Municipio As String, ByVal Colonia As String, ByVal CodigoPostal As Object, ByVal Telefono As Object, ByVal Celular As Object, ByVal email1 As Object, ByVal RFC As Object, ByVal CURP As Object, ByVal NSS As Object, ByVal Licencia As Object, ByVal VigenciaLicencia As Object, ByVal FactorRH As Object, ByVal NotificarA As Object, ByVal TelefonoNotificar As Object, ByVal CelularNotificar As Object, ByVal Almacen As Integer, ByVal Plaza As Integer, ByVal TipoEmpleado As Integer, ByVal PorcComision As Decimal, ByVal FechaIngreso As Object, ByVal Horario As Integer, ByVal Activo As Boolean, ByVal FechaBaja As Object, ByVal MotivoBaja As Object, ByVal Perfil As Object) As OleDbDataReader
         Dim Connection As New OleDbConnection()
         Dim Command As New OleDbCommand()
         Connection = Nothing
@@ -166,7 +166,7 @@ Public Class clsMantEmpleados
         Return Command.ExecuteReader()
     End Function
 
-    Public Function RegrabarDatosEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Nombre As String, ByVal ApellidoPaterno, ByVal ApellidoMaterno, ByVal Calle As String, ByVal NoExterior, ByVal NoInterior, ByVal Pais As String, ByVal Estado As String, ByVal Municipio As String, ByVal Colonia As String, ByVal CodigoPostal, ByVal Telefono, ByVal Celular, ByVal email1, ByVal RFC, ByVal CURP, ByVal NSS, ByVal Licencia, ByVal VigenciaLicencia, ByVal FactorRH, ByVal NotificarA, ByVal TelefonoNotificar, ByVal CelularNotificar, ByVal Almacen As Integer, ByVal Plaza As Integer, ByVal TipoEmpleado As Integer, ByVal PorcComision As Decimal, ByVal FechaIngreso, ByVal Horario As Integer, ByVal Activo As Boolean, ByVal FechaBaja, ByVal MotivoBaja, ByVal Perfil) As OleDbDataReader
+    Public Function RegrabarDatosEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Nombre As String, ByVal ApellidoPaterno As Object, ByVal ApellidoMaterno As Object, ByVal Calle As String, ByVal NoExterior As Object, ByVal NoInterior As Object, ByVal Pais As String, ByVal Estado As String, ByVal Municipio As String, ByVal Colonia As String, ByVal CodigoPostal As Object, ByVal Telefono As Object, ByVal Celular As Object, ByVal email1 As Object, ByVal RFC As Object, ByVal CURP As Object, ByVal NSS As Object, ByVal Licencia As Object, ByVal VigenciaLicencia As Object, ByVal FactorRH As Object, ByVal NotificarA As Object, ByVal TelefonoNotificar As Object, ByVal CelularNotificar As Object, ByVal Almacen As Integer, ByVal Plaza As Integer, ByVal TipoEmpleado As Integer, ByVal PorcComision As Decimal, ByVal FechaIngreso As Object, ByVal Horario As Integer, ByVal Activo As Boolean, ByVal FechaBaja As Object, ByVal MotivoBaja As Object, ByVal Perfil As Object) As OleDbDataReader
         Dim Connection As New OleDbConnection()
         Dim Command As New OleDbCommand()
         Connection = Nothing
@@ -217,7 +217,7 @@ Public Class clsMantEmpleados
         Return Command.ExecuteReader()
     End Function
 
-    Public Function RegrabarFotografia(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Fotografia, ByVal ExtensionDeLaFoto) As OleDbDataReader
+    Public Function RegrabarFotografia(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Fotografia As Object, ByVal ExtensionDeLaFoto As Object) As OleDbDataReader
         gBDD = BDD
         gSVR = SVR
 
@@ -238,7 +238,7 @@ Public Class clsMantEmpleados
     End Function
 
 
-    Public Function RegrabarBitacora(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Bitacora) As OleDbDataReader
+    Public Function RegrabarBitacora(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Bitacora As Object) As OleDbDataReader
         gBDD = BDD
         gSVR = SVR
 
@@ -324,7 +324,7 @@ Public Class clsMantEmpleados
         Return Command.ExecuteReader()
     End Function
 
-    Public Function GrabarCuentaFinanciera(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Banco As String, ByVal RFC, ByVal Cuenta As String) As OleDbDataReader
+    Public Function GrabarCuentaFinanciera(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Banco As String, ByVal RFC As Object, ByVal Cuenta As String) As OleDbDataReader
         Dim Connection As New OleDbConnection()
         Dim Command As New OleDbCommand()
         Connection = Nothing

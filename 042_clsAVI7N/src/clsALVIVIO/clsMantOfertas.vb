@@ -123,13 +123,13 @@ Public Class clsMantOfertas
     ''' have no declared type, so under Option Strict Off they arrive as Object and AddWithValue
     ''' takes the OLE DB type from whatever runtime value is passed.
     ''' </summary>
-    Public Function GrabarDatosOferta(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As String, ByVal Almacen,
-                                      ByVal Departamento, ByVal Familia, ByVal Marca,
+    Public Function GrabarDatosOferta(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As String, ByVal Almacen As Object,
+                                      ByVal Departamento As Object, ByVal Familia As Object, ByVal Marca As Object,
                                       ByVal TipoDeOferta As Integer,
                                       ByVal PorcDescuento As Decimal, ByVal CantMaximaPiezas As Decimal,
                                       ByVal PiezasBase1 As Decimal, ByVal PiezasPromocion1 As Decimal, ByVal CantMaximaJuegos1 As Decimal, ByVal MenorPrecio1 As Boolean,
                                       ByVal PiezasBase2 As Decimal, ByVal PiezasPromocion2 As Decimal, ByVal CantMaximaJuegos2 As Decimal, ByVal MenorPrecio2 As Boolean,
-                                      ByVal FechaIniciar As Date, ByVal FechaTerminar As Date, ByVal SoloEfectivo As Boolean, ByVal Usuario) As OleDb.OleDbDataReader
+                                      ByVal FechaIniciar As Date, ByVal FechaTerminar As Date, ByVal SoloEfectivo As Boolean, ByVal Usuario As Object) As OleDb.OleDbDataReader
 
         Dim CN As OleDbConnection = New OleDbConnection
         Dim CMD As OleDbCommand = New OleDbCommand
@@ -176,13 +176,13 @@ Public Class clsMantOfertas
     ''' Rewrites an existing offer through sp_RegrabarOferta, taking the same values as
     ''' GrabarDatosOferta with the offer id added in front.
     ''' </summary>
-    Public Function RegrabarDatosOferta(ByVal BDD As String, ByVal SVR As String, ByVal IdOferta As Integer, ByVal Descripcion As String, ByVal Almacen,
-                                      ByVal Departamento, ByVal Familia, ByVal Marca,
+    Public Function RegrabarDatosOferta(ByVal BDD As String, ByVal SVR As String, ByVal IdOferta As Integer, ByVal Descripcion As String, ByVal Almacen As Object,
+                                      ByVal Departamento As Object, ByVal Familia As Object, ByVal Marca As Object,
                                       ByVal TipoDeOferta As Integer,
                                       ByVal PorcDescuento As Decimal, ByVal CantMaximaPiezas As Decimal,
                                       ByVal PiezasBase1 As Decimal, ByVal PiezasPromocion1 As Decimal, ByVal CantMaximaJuegos1 As Decimal, ByVal MenorPrecio1 As Boolean,
                                       ByVal PiezasBase2 As Decimal, ByVal PiezasPromocion2 As Decimal, ByVal CantMaximaJuegos2 As Decimal, ByVal MenorPrecio2 As Boolean,
-                                      ByVal FechaIniciar As Date, ByVal FechaTerminar As Date, ByVal SoloEfectivo As Boolean, ByVal Usuario) As OleDb.OleDbDataReader
+                                      ByVal FechaIniciar As Date, ByVal FechaTerminar As Date, ByVal SoloEfectivo As Boolean, ByVal Usuario As Object) As OleDb.OleDbDataReader
 
         Dim CN As OleDbConnection = New OleDbConnection
         Dim CMD As OleDbCommand = New OleDbCommand
@@ -228,7 +228,7 @@ Public Class clsMantOfertas
     ''' through sp_RegrabarOfertaEnLDP.
     ''' </summary>
     Public Function RegrabarOfertaEnLDP(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer,
-                                        ByVal Producto, ByVal PorcDescuento As Decimal, ByVal FechaIniciar As Date,
+                                        ByVal Producto As Object, ByVal PorcDescuento As Decimal, ByVal FechaIniciar As Date,
                                         ByVal FechaTerminar As Date) As OleDb.OleDbDataReader
 
         Dim CN As OleDbConnection = New OleDbConnection
@@ -259,12 +259,12 @@ Public Class clsMantOfertas
     ''' functions, Descripcion is untyped here and Almacen is an Integer.
     ''' </summary>
     Public Function ActualizarRegistroDeArticulo(ByVal BDD As String, ByVal SVR As String, ByVal IdOferta As Integer,
-                                                 ByVal Descripcion, ByVal Almacen As Integer, ByVal Departamento, ByVal Familia, ByVal Marca,
+                                                 ByVal Descripcion As Object, ByVal Almacen As Integer, ByVal Departamento As Object, ByVal Familia As Object, ByVal Marca As Object,
                                                  ByVal TipoDeOferta As Integer,
                                                  ByVal PorcDescuento As Decimal, ByVal CantMaximaPiezas As Decimal,
                                                  ByVal PiezasBase1 As Decimal, ByVal PiezasPromocion1 As Decimal, ByVal CantMaximaJuegos1 As Decimal, ByVal MenorPrecio1 As Boolean,
                                                  ByVal PiezasBase2 As Decimal, ByVal PiezasPromocion2 As Decimal, ByVal CantMaximaJuegos2 As Decimal, ByVal MenorPrecio2 As Boolean, _
-                                                 ByVal FechaIniciar As Date, ByVal FechaTerminar As Date, ByVal SoloEfectivo As Boolean, ByVal Usuario) As OleDb.OleDbDataReader
+                                                 ByVal FechaIniciar As Date, ByVal FechaTerminar As Date, ByVal SoloEfectivo As Boolean, ByVal Usuario As Object) As OleDb.OleDbDataReader
 
         Dim CN As OleDbConnection = New OleDbConnection
         Dim CMD As OleDbCommand = New OleDbCommand
@@ -312,7 +312,7 @@ Public Class clsMantOfertas
     ''' returns its reader.
     ''' </summary>
     Public Function ActualizarParametrosDeOfertaEnProductos(ByVal BDD As String, ByVal SVR As String, ByVal IdOferta As Integer, _
-                                                            ByVal Productos) As OleDb.OleDbDataReader
+                                                            ByVal Productos As Object) As OleDb.OleDbDataReader
 
         Dim CN As OleDbConnection = New OleDbConnection
         Dim CMD As OleDbCommand = New OleDbCommand
@@ -340,7 +340,7 @@ Public Class clsMantOfertas
     ''' back into PC; for example, PS = 20 and PN = 3 request the third page of 20 rows.
     ''' </summary>
     Public Function PaginarOfertas(ByVal BDD As String, ByVal SVR As String, ByVal PS As Integer, ByVal PN As Integer,
-                                    ByRef PC As Integer, ByVal Condiciones, ByVal OrdenadoPor) As DataSet
+                                    ByRef PC As Integer, ByVal Condiciones As Object, ByVal OrdenadoPor As Object) As DataSet
 
         Dim DS As DataSet = New DataSet
         Dim CN As OleDbConnection = New OleDbConnection

@@ -17,7 +17,7 @@ Public Class clsMantOpCaja
     ''' Returns the rows of sp_AsignaNumeroDeFactura33G for one Serie and Folio. These arguments are
     ''' untyped, so AddWithValue takes their OLE DB type from the runtime value the caller passes.
     ''' </summary>
-    Public Function AsignaNumeroDeFactura33G(ByVal BDD As String, ByVal SVR As String, Serie, Folio) As OleDb.OleDbDataReader
+    Public Function AsignaNumeroDeFactura33G(ByVal BDD As String, ByVal SVR As String, Serie As Object, Folio As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -77,7 +77,7 @@ Public Class clsMantOpCaja
     ''' FechaDesde and FechaHasta are untyped and go as given, without the dd-MM-yyyy formatting
     ''' used by the paging methods.
     ''' </summary>
-    Public Function DatosRevisionMovimientosGlobal(ByVal BDD As String, ByVal SVR As String, ByVal SeleccionarPor As String, ByVal ProcesarPor As String, FechaDesde, FechaHasta, ByVal AñoMes As String, ByVal Almacen As Integer, ByVal Caja As Integer) As OleDb.OleDbDataReader
+    Public Function DatosRevisionMovimientosGlobal(ByVal BDD As String, ByVal SVR As String, ByVal SeleccionarPor As String, ByVal ProcesarPor As String, FechaDesde As Object, FechaHasta As Object, ByVal AñoMes As String, ByVal Almacen As Integer, ByVal Caja As Integer) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -150,7 +150,7 @@ Public Class clsMantOpCaja
     ''' Tax totals for the range or year-month selected by SeleccionarPor, from
     ''' sp_DatosVentaImpuestosGlobal.
     ''' </summary>
-    Public Function DatosVentaImpuestosGlobal(ByVal BDD As String, ByVal SVR As String, ByVal SeleccionarPor As String, ByVal ProcesarPor As String, FechaDesde, FechaHasta, ByVal AñoMes As String, ByVal Almacen As Integer, ByVal Caja As Integer) As OleDb.OleDbDataReader
+    Public Function DatosVentaImpuestosGlobal(ByVal BDD As String, ByVal SVR As String, ByVal SeleccionarPor As String, ByVal ProcesarPor As String, FechaDesde As Object, FechaHasta As Object, ByVal AñoMes As String, ByVal Almacen As Integer, ByVal Caja As Integer) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -175,7 +175,7 @@ Public Class clsMantOpCaja
     ''' <summary>
     ''' Same selection arguments as DatosVentaImpuestosGlobal, returning per-line tax detail.
     ''' </summary>
-    Public Function DatosVentaImpuestosDetalleGlobal(ByVal BDD As String, ByVal SVR As String, ByVal SeleccionarPor As String, ByVal ProcesarPor As String, FechaDesde, FechaHasta, ByVal AñoMes As String, ByVal Almacen As Integer, ByVal Caja As Integer) As OleDb.OleDbDataReader
+    Public Function DatosVentaImpuestosDetalleGlobal(ByVal BDD As String, ByVal SVR As String, ByVal SeleccionarPor As String, ByVal ProcesarPor As String, FechaDesde As Object, FechaHasta As Object, ByVal AñoMes As String, ByVal Almacen As Integer, ByVal Caja As Integer) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -201,7 +201,7 @@ Public Class clsMantOpCaja
     ''' Sales that can back a credit note, filtered by store, register, dates, payment method,
     ''' invoiced flag and Cliente. The untyped arguments keep their runtime types.
     ''' </summary>
-    Public Function VentasParaNotaDeCredito(ByVal BDD As String, ByVal SVR As String, Almacen As Integer, Caja As Integer, ByVal SeleccionarPor As String, FechaDesde, FechaHasta, ByVal MetodoDePago As String, ByVal Facturado As String, Cliente) As OleDb.OleDbDataReader
+    Public Function VentasParaNotaDeCredito(ByVal BDD As String, ByVal SVR As String, Almacen As Integer, Caja As Integer, ByVal SeleccionarPor As String, FechaDesde As Object, FechaHasta As Object, ByVal MetodoDePago As String, ByVal Facturado As String, Cliente As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -228,7 +228,7 @@ Public Class clsMantOpCaja
     ''' <summary>
     ''' Removes Producto from sale Operacion. Operacion is Long, so it is sent as a 64-bit integer.
     ''' </summary>
-    Public Function EliminarElProductoDeLaVenta(ByVal BDD As String, ByVal SVR As String, Almacen As Integer, Caja As Integer, Operacion As Long, Producto) As OleDb.OleDbDataReader
+    Public Function EliminarElProductoDeLaVenta(ByVal BDD As String, ByVal SVR As String, Almacen As Integer, Caja As Integer, Operacion As Long, Producto As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -274,7 +274,7 @@ Public Class clsMantOpCaja
     ''' Stores the totals of sale Operacion under invoice Serie and Folio. The amounts are Decimal
     ''' and are not rounded here.
     ''' </summary>
-    Public Function GrabarMovimientosDeVentaFactura33G(ByVal BDD As String, ByVal SVR As String, Serie, Folio, ByVal Almacen As Integer, ByVal Caja As Integer, Operacion As Long, SubTotal As Decimal, ImpTra As Decimal, Descuento As Decimal, Total As Decimal) As OleDb.OleDbDataReader
+    Public Function GrabarMovimientosDeVentaFactura33G(ByVal BDD As String, ByVal SVR As String, Serie As Object, Folio As Object, ByVal Almacen As Integer, ByVal Caja As Integer, Operacion As Long, SubTotal As Decimal, ImpTra As Decimal, Descuento As Decimal, Total As Decimal) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -303,7 +303,7 @@ Public Class clsMantOpCaja
     ''' Stores one tax line of sale Operacion under Serie and Folio. ClaveImpuesto and TipoFactor
     ''' are untyped and keep their runtime types.
     ''' </summary>
-    Public Function GrabarMovimientosDeImpuestosFactura33G(ByVal BDD As String, ByVal SVR As String, Serie, Folio, ByVal Almacen As Integer, ByVal Caja As Integer, Operacion As Long, ClaveImpuesto, TipoFactor, TasaOCuota As Decimal, Importe As Decimal, Base As Decimal) As OleDb.OleDbDataReader
+    Public Function GrabarMovimientosDeImpuestosFactura33G(ByVal BDD As String, ByVal SVR As String, Serie As Object, Folio As Object, ByVal Almacen As Integer, ByVal Caja As Integer, Operacion As Long, ClaveImpuesto As Object, TipoFactor As Object, TasaOCuota As Decimal, Importe As Decimal, Base As Decimal) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -332,7 +332,7 @@ Public Class clsMantOpCaja
     ''' <summary>
     ''' Stores tax line Secuencia for invoice Serie and Folio.
     ''' </summary>
-    Public Function GrabarImpuestosDeVentaFactura33G(ByVal BDD As String, ByVal SVR As String, Serie, Folio, ByVal Secuencia As Integer, ByVal Concepto, ByVal Porcentaje As Decimal, Importe As Decimal) As OleDb.OleDbDataReader
+    Public Function GrabarImpuestosDeVentaFactura33G(ByVal BDD As String, ByVal SVR As String, Serie As Object, Folio As Object, ByVal Secuencia As Integer, ByVal Concepto As Object, ByVal Porcentaje As Decimal, Importe As Decimal) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -360,7 +360,7 @@ Public Class clsMantOpCaja
     ''' Marks the global sale of Fecha as invoiced. NumeroDeFactura and LetraDeFactura pass through
     ''' ValidaNulosCampoN and ValidaNulosCampoA with True first.
     ''' </summary>
-    Public Function RegrabarVentaFacturadaGlobal(ByVal BDD As String, ByVal SVR As String, Almacen As Integer, Caja As Integer, Fecha, NumeroDeFactura, LetraDeFactura) As OleDb.OleDbDataReader
+    Public Function RegrabarVentaFacturadaGlobal(ByVal BDD As String, ByVal SVR As String, Almacen As Integer, Caja As Integer, Fecha As Object, NumeroDeFactura As Object, LetraDeFactura As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -741,7 +741,7 @@ Public Class clsMantOpCaja
     ''' <summary>
     ''' Finds a sale by invoice letter and number. Factura is Long and Letra is untyped.
     ''' </summary>
-    Public Function DatosVentaPorFactura(ByVal BDD As String, ByVal SVR As String, ByVal Letra, Factura As Long) As OleDb.OleDbDataReader
+    Public Function DatosVentaPorFactura(ByVal BDD As String, ByVal SVR As String, ByVal Letra As Object, Factura As Long) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -829,7 +829,7 @@ Public Class clsMantOpCaja
     ''' Same as DatosVentasDiariasXClienteFacturadas, also filtered by store, register and an
     ''' untyped date range.
     ''' </summary>
-    Public Function DatosVentasDiariasXFechaClienteFacturadas(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, FechaDesde, FechaHasta, ByVal Cliente As Integer, ByVal Facturadas As Integer) As OleDb.OleDbDataReader
+    Public Function DatosVentasDiariasXFechaClienteFacturadas(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, FechaDesde As Object, FechaHasta As Object, ByVal Cliente As Integer, ByVal Facturadas As Integer) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -854,7 +854,7 @@ Public Class clsMantOpCaja
     ''' <summary>
     ''' Creates a sale header and returns the rows of sp_GrabarVenta.
     ''' </summary>
-    Public Function GrabarVenta(ByVal BDD As String, ByVal SVR As String, ByVal FechaDeVenta As Date, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Moneda, ByVal TipoCambio As Decimal, ByVal Usuario As String) As OleDb.OleDbDataReader
+    Public Function GrabarVenta(ByVal BDD As String, ByVal SVR As String, ByVal FechaDeVenta As Date, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Moneda As Object, ByVal TipoCambio As Decimal, ByVal Usuario As String) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -883,7 +883,7 @@ Public Class clsMantOpCaja
     ''' Stores a sub-product of sale line IdVentaD with cost in both Costo and CostoMN. BDD is set
     ''' before SVR here; both still precede PrepararConexion.
     ''' </summary>
-    Public Function GrabarSubProductosVenta(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal IdVentaD As Integer, ByVal Producto, ByVal Descripcion, ByVal Cantidad As Decimal, ByVal Costo As Decimal, CostoMN As Decimal) As OleDb.OleDbDataReader
+    Public Function GrabarSubProductosVenta(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal IdVentaD As Integer, ByVal Producto As Object, ByVal Descripcion As Object, ByVal Cantidad As Decimal, ByVal Costo As Decimal, CostoMN As Decimal) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -910,7 +910,7 @@ Public Class clsMantOpCaja
     ''' <summary>
     ''' Creates a POS payment header through sp_ConsecutivoPagoEncabezadoPOS.
     ''' </summary>
-    Public Function GrabarConsecutivoPOS(ByVal BDD As String, ByVal SVR As String, ByVal FechaDePago As Date, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Moneda, ByVal TipoCambio As Decimal, ByVal Usuario As String) As OleDb.OleDbDataReader
+    Public Function GrabarConsecutivoPOS(ByVal BDD As String, ByVal SVR As String, ByVal FechaDePago As Date, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Moneda As Object, ByVal TipoCambio As Decimal, ByVal Usuario As String) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -1031,7 +1031,7 @@ Public Class clsMantOpCaja
     ''' Runs sp_MoverCotizacionAVenta for quotation IdCotizacionE with the given store, register,
     ''' date and Usuario.
     ''' </summary>
-    Public Function MoverCotizacionAVenta(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal FechaDeOperacion As Date, Usuario) As OleDb.OleDbDataReader
+    Public Function MoverCotizacionAVenta(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal FechaDeOperacion As Date, Usuario As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -1056,7 +1056,7 @@ Public Class clsMantOpCaja
     ''' Runs sp_MoverCotizacionDetalleAVenta for quotation line IdCotizacionD and sale line
     ''' IdVentaD.
     ''' </summary>
-    Public Function MoverCotizacionDetalleAVenta(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal IdCotizacionD As Integer, ByVal IdVentaE As Integer, ByVal IdVentaD As Integer, Usuario) As OleDb.OleDbDataReader
+    Public Function MoverCotizacionDetalleAVenta(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal IdCotizacionD As Integer, ByVal IdVentaE As Integer, ByVal IdVentaD As Integer, Usuario As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -1100,7 +1100,7 @@ Public Class clsMantOpCaja
     ''' <summary>
     ''' Returns one page of quotations as table Registros, with the total page count in PageCount.
     ''' </summary>
-    Public Function PaginarCotizacionesParaReimpresion(ByVal BDD As String, ByVal SVR As String, PageNumber, PageSize, ByRef PageCount As Integer, ByVal Almacen As Integer, FechaDesde, FechaHasta, ByVal Cliente As Integer, Moneda) As DataSet
+    Public Function PaginarCotizacionesParaReimpresion(ByVal BDD As String, ByVal SVR As String, PageNumber As Object, PageSize As Object, ByRef PageCount As Integer, ByVal Almacen As Integer, FechaDesde As Object, FechaHasta As Object, ByVal Cliente As Integer, Moneda As Object) As DataSet
         Dim dtsConsulta As New DataSet
         Dim cnnConexionBD As New OleDbConnection
         Dim Pages As Integer = 1
@@ -1169,7 +1169,7 @@ Public Class clsMantOpCaja
     ''' Same paging as PaginarCotizacionesParaReimpresion for sales, adding Caja and Facturadas
     ''' filters.
     ''' </summary>
-    Public Function PaginarVentasParaReimpresion(ByVal BDD As String, ByVal SVR As String, PageNumber, PageSize, ByRef PageCount As Integer, ByVal Almacen As Integer, ByVal Caja As Integer, FechaDesde, FechaHasta, ByVal Cliente As Integer, ByVal Facturadas As Integer, Moneda) As DataSet
+    Public Function PaginarVentasParaReimpresion(ByVal BDD As String, ByVal SVR As String, PageNumber As Object, PageSize As Object, ByRef PageCount As Integer, ByVal Almacen As Integer, ByVal Caja As Integer, FechaDesde As Object, FechaHasta As Object, ByVal Cliente As Integer, ByVal Facturadas As Integer, Moneda As Object) As DataSet
         Dim dtsConsulta As New DataSet
         Dim cnnConexionBD As New OleDbConnection
         Dim Pages As Integer = 1
@@ -1232,7 +1232,7 @@ Public Class clsMantOpCaja
     ''' Rewrites customer, seller, commission and notes of sale IdVenta. Cliente and Vendedor go
     ''' through ValidaNulosCampoN with True, Observaciones through ValidaNulosCampoA with False.
     ''' </summary>
-    Public Function RegrabarGeneralesVenta(ByVal BDD As String, ByVal SVR As String, ByVal IdVenta As Integer, ByVal Cliente, ByVal Vendedor, ByVal PorcentajeDeComision As Decimal, ByVal VentaACredito As Boolean, ByVal ImporteDeAnticipo As Decimal, ByVal NumeroDePagos As Integer, Observaciones) As OleDb.OleDbDataReader
+    Public Function RegrabarGeneralesVenta(ByVal BDD As String, ByVal SVR As String, ByVal IdVenta As Integer, ByVal Cliente As Object, ByVal Vendedor As Object, ByVal PorcentajeDeComision As Decimal, ByVal VentaACredito As Boolean, ByVal ImporteDeAnticipo As Decimal, ByVal NumeroDePagos As Integer, Observaciones As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -1323,7 +1323,7 @@ Public Class clsMantOpCaja
     ''' Stores Exportacion, Periodicidad, Meses and Año for sale IdVenta, each through
     ''' ValidaNulosCampoA with False.
     ''' </summary>
-    Public Function RegrabarEPMA(ByVal BDD As String, ByVal SVR As String, ByVal IdVenta As Integer, Exportacion As String, Periodicidad, Meses, Año) As OleDb.OleDbDataReader
+    Public Function RegrabarEPMA(ByVal BDD As String, ByVal SVR As String, ByVal IdVenta As Integer, Exportacion As String, Periodicidad As Object, Meses As Object, Año As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -1348,7 +1348,7 @@ Public Class clsMantOpCaja
     ''' Rewrites one sale line. NumeroDeSerie goes through ValidaNulosCampoA; IdCompraE and
     ''' IdCompraD are untyped and sent as given.
     ''' </summary>
-    Public Function RegrabarVentaDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal IdVentaD As Integer, ByVal Descripcion, ByVal Cantidad As Decimal, ByVal Moneda As String, ByVal TipoCambio As Decimal, ByVal PrecioUnitario As Decimal, ByVal PrecioUnitarioMN As Decimal, ByVal PorcentajeDeDescuento As Decimal, ByVal ListaDePrecios As Integer, NumeroDeSerie, IdCompraE, IdCompraD) As OleDb.OleDbDataReader
+    Public Function RegrabarVentaDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal IdVentaD As Integer, ByVal Descripcion As Object, ByVal Cantidad As Decimal, ByVal Moneda As String, ByVal TipoCambio As Decimal, ByVal PrecioUnitario As Decimal, ByVal PrecioUnitarioMN As Decimal, ByVal PorcentajeDeDescuento As Decimal, ByVal ListaDePrecios As Integer, NumeroDeSerie As Object, IdCompraE As Object, IdCompraD As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -1381,7 +1381,7 @@ Public Class clsMantOpCaja
     ''' Stores invoice number, letter and Version for sale IdVenta, each through ValidaNulosCampo*
     ''' with True.
     ''' </summary>
-    Public Function RegrabarVentaFacturada(ByVal BDD As String, ByVal SVR As String, ByVal IdVenta As Integer, ByVal NumeroDeFactura, LetraDeFactura, Version) As OleDb.OleDbDataReader
+    Public Function RegrabarVentaFacturada(ByVal BDD As String, ByVal SVR As String, ByVal IdVenta As Integer, ByVal NumeroDeFactura As Object, LetraDeFactura As Object, Version As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -1404,7 +1404,7 @@ Public Class clsMantOpCaja
     ''' <summary>
     ''' Runs sp_RegrabarVentasFacturadas33G for Serie and Folio.
     ''' </summary>
-    Public Function RegrabarVentasFacturadas33G(ByVal BDD As String, ByVal SVR As String, Serie, Folio, Version) As OleDb.OleDbDataReader
+    Public Function RegrabarVentasFacturadas33G(ByVal BDD As String, ByVal SVR As String, Serie As Object, Folio As Object, Version As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 
@@ -1548,7 +1548,7 @@ Public Class clsMantOpCaja
     ''' Writes the delivery address of sale IdVentaE. The address fields are untyped and sent as
     ''' given.
     ''' </summary>
-    Public Function RegrabarDomicilioDeEntrega(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal DDEntrega As Integer, ByVal Calle, ByVal NoExterior, ByVal NoInterior, ByVal CodigoPostal, ByVal Telefono, ByVal EntreCalles, ByVal Colonia, ByVal Municipio, ByVal Estado, ByVal Referencia, ByVal Recibe, ByVal Observaciones) As OleDb.OleDbDataReader
+    Public Function RegrabarDomicilioDeEntrega(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal DDEntrega As Integer, ByVal Calle As Object, ByVal NoExterior As Object, ByVal NoInterior As Object, ByVal CodigoPostal As Object, ByVal Telefono As Object, ByVal EntreCalles As Object, ByVal Colonia As Object, ByVal Municipio As Object, ByVal Estado As Object, ByVal Referencia As Object, ByVal Recibe As Object, ByVal Observaciones As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
         Dim cmdConsulta As New OleDbCommand
 

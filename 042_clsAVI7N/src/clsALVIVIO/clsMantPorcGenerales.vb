@@ -71,7 +71,7 @@ Public Class clsMantPorcGenerales
     ''' String reaches the procedure as text, not as a date. Descripcion is sent untrimmed, unlike
     ''' the descriptions in clsMantPoliticas.
     ''' </summary>
-    Public Function GrabarPorcGenerales(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion, ByVal Porcentaje As Decimal, ByVal Signo, ByVal OpcionDePrecio As Boolean, ByVal CantidadDeProducto As Decimal, ByVal UsuarioAGrabar, ByVal FechaDeActualizacion) As OleDb.OleDbDataReader
+    Public Function GrabarPorcGenerales(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As Object, ByVal Porcentaje As Decimal, ByVal Signo As Object, ByVal OpcionDePrecio As Boolean, ByVal CantidadDeProducto As Decimal, ByVal UsuarioAGrabar As Object, ByVal FechaDeActualizacion As Object) As OleDb.OleDbDataReader
         Dim cnnConsulta As New OleDb.OleDbConnection
         Dim cmmAuxiliar As New OleDb.OleDbCommand
 
@@ -99,7 +99,7 @@ Public Class clsMantPorcGenerales
     End Function
 
 
-    Public Function RegrabarPorcGenerales(ByVal BDD As String, ByVal SVR As String, ByVal Lista As Integer, ByVal Descripcion, ByVal Porcentaje As Decimal, ByVal Signo, ByVal OpcionDePrecio As Boolean, ByVal CantidadDeProducto As Decimal, ByVal UsuarioAGrabar, ByVal FechaDeActualizacion) As OleDb.OleDbDataReader
+    Public Function RegrabarPorcGenerales(ByVal BDD As String, ByVal SVR As String, ByVal Lista As Integer, ByVal Descripcion As Object, ByVal Porcentaje As Decimal, ByVal Signo As Object, ByVal OpcionDePrecio As Boolean, ByVal CantidadDeProducto As Decimal, ByVal UsuarioAGrabar As Object, ByVal FechaDeActualizacion As Object) As OleDb.OleDbDataReader
         Dim cnnConsulta As New OleDb.OleDbConnection
         Dim cmmAuxiliar As New OleDb.OleDbCommand
 

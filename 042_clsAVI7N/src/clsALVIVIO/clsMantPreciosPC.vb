@@ -29,7 +29,7 @@ Public Class clsMantPreciosPC
     ''' Producto has no declared type here, but it is a String in AgregarPrecioAsignadoPorCliente.
     ''' The OLE DB type follows whatever value is passed.
     ''' </summary>
-    Public Function EliminarPrecioPorCliente(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal Producto) As OleDb.OleDbDataReader
+    Public Function EliminarPrecioPorCliente(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal Producto As Object) As OleDb.OleDbDataReader
         'Funcion para borrar los precios asignados para un cliente y producto especifico
         Dim cnnConsulta As New OleDb.OleDbConnection
         Dim cmmAuxiliar As New OleDb.OleDbCommand
@@ -51,7 +51,7 @@ Public Class clsMantPreciosPC
     End Function
 
 
-    Public Function AgregarPrecioAsignadoPorCliente(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal Producto As String, ByVal CodigoAlterno, ByVal Lista As Integer, ByVal Usuario) As OleDb.OleDbDataReader
+    Public Function AgregarPrecioAsignadoPorCliente(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal Producto As String, ByVal CodigoAlterno As Object, ByVal Lista As Integer, ByVal Usuario As Object) As OleDb.OleDbDataReader
         'Funcion para asignar un precio a un cliente y producto especifico
         Dim cnnConsulta As New OleDb.OleDbConnection
         Dim cmmAuxiliar As New OleDb.OleDbCommand
@@ -76,7 +76,7 @@ Public Class clsMantPreciosPC
     End Function
 
     'Funcion con Dataset
-    Public Function RSClientesConPrecioAsignadoPorProductoDS(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Cliente As Integer, ByVal Producto, ByVal Moneda, ByVal Fecha) As DataSet
+    Public Function RSClientesConPrecioAsignadoPorProductoDS(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Cliente As Integer, ByVal Producto As Object, ByVal Moneda As Object, ByVal Fecha As Object) As DataSet
         'Pasa el resultado a Dataset
         Dim Reporte As New DataSet
         Dim cnnReportes As New OleDb.OleDbConnection

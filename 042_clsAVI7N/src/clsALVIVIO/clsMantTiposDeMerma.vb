@@ -79,7 +79,7 @@ Public Class clsMantTiposDeMerma
         gSVR = SVR
 
         Dim dsDatos As New DataSet
-        Dim conexion As New clsALVIVIO.clsConexion
+        Dim conexion As New clsGARLERA7N.clsConexion
 
         Using CnGeneral As New OleDbConnection(conexion.ConexionAVI)
             Dim da As New OleDbDataAdapter()

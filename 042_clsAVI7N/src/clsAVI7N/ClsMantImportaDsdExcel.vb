@@ -70,20 +70,20 @@ Public Class clsMantImportaDsdExcel
                                                 ByVal SVR As String, _
                                                 ByVal Marca As Integer, _
                                                 ByVal Proveedor As Integer, _
-                                                ByVal Producto, ByVal Nombre, _
-                                                ByVal PrecioDeLista, _
-                                                ByVal Descuento1, _
-                                                ByVal Descuento2, _
-                                                ByVal Descuento3, _
-                                                ByVal Descuento4, _
-                                                ByVal Descuento5, _
-                                                ByVal PrecioDeCosto, _
+                                                ByVal Producto As Object, ByVal Nombre As Object, _
+                                                ByVal PrecioDeLista As Object, _
+                                                ByVal Descuento1 As Object, _
+                                                ByVal Descuento2 As Object, _
+                                                ByVal Descuento3 As Object, _
+                                                ByVal Descuento4 As Object, _
+                                                ByVal Descuento5 As Object, _
+                                                ByVal PrecioDeCosto As Object, _
                                                 ByVal Incrementar As Boolean, _
                                                 ByVal Disminuir As Boolean, _
-                                                ByVal RangoLD, _
-                                                ByVal RangoND, _
-                                                ByVal RangoLH, _
-                                                ByVal RangoNH)
+                                                ByVal RangoLD As Object, _
+                                                ByVal RangoND As Object, _
+                                                ByVal RangoLH As Object, _
+                                                ByVal RangoNH As Object)
         ' The untyped arguments arrive as Object, so AddWithValue infers each parameter's OLE DB
         ' type from the runtime value. A String and a Decimal for the same argument bind
         ' differently.

@@ -89,10 +89,10 @@ Public Class clsMantImpresoras
                                  ByVal Almacen As Integer, _
                                  ByVal Caja As Integer, _
                                  ByVal Secuencia As Integer, _
-                                 ByVal TipoDeImpresion, _
+                                 ByVal TipoDeImpresion As Object, _
                                  ByVal SeleccionarImpresora As Boolean, _
-                                 ByVal NombreImpresora, _
-                                 ByVal RutaImpresora) As OleDb.OleDbDataReader
+                                 ByVal NombreImpresora As Object, _
+                                 ByVal RutaImpresora As Object) As OleDb.OleDbDataReader
         ' Secuencia identifies which assigned row is rewritten for the store and register.
         Dim cnAVI As OleDbConnection = New OleDbConnection
         Dim cmAVI As OleDbCommand = New OleDbCommand

@@ -608,5 +608,31 @@ Public Class clsCotizadores
         AbrirConexion(gConexion)
         Return Comando.ExecuteReader()
     End Function
+    ''' <summary>
+    ''' Saves the three printer assignments of one cotizador in an Almacen. Each printer value
+    ''' passes through ValidaNulosCampoN before it is bound.
+    ''' </summary>
+    Public Function RegrabarDispositivoDeImpresion(BDD As String, SVR As String, Almacen As Integer, Cotizador As Integer, _
+                                                   ImpresoraTermicaTickets As Object, ImpresoraMatrizTickets As Object, ImpresoraDocumentos As Object) As OleDb.OleDbDataReader
+        Dim Conexion As New OleDb.OleDbConnection
+        Dim Comando As New OleDb.OleDbCommand
+        Conexion = Nothing : Comando = Nothing
+
+        gBDD = BDD : gSVR = SVR
+        PrepararConexion(Conexion)
+        PrepararComandoPA(Conexion, Comando, "sp_RegrabarDispositivoDeImpresionC")
+
+        Comando.Parameters.AddWithValue("@Almacen", Almacen)
+        Comando.Parameters.AddWithValue("@Cotizador", Cotizador)
+        ' All three printers are sent on every call, so a caller changing one must still pass the
+        ' other two.
+        Comando.Parameters.AddWithValue("@ImpresoraTermicaTickets", oProcGenerales.ValidaNulosCampoN(ImpresoraTermicaTickets, True))
+        Comando.Parameters.AddWithValue("@ImpresoraMatrizTickets", oProcGenerales.ValidaNulosCampoN(ImpresoraMatrizTickets, True))
+        Comando.Parameters.AddWithValue("@ImpresoraDocumentos", oProcGenerales.ValidaNulosCampoN(ImpresoraDocumentos, True))
+
+        AbrirConexion(Conexion)
+        RegrabarDispositivoDeImpresion = Comando.ExecuteReader
+
+    End Function
 End Class
 End Namespace

@@ -47,7 +47,7 @@ Namespace clsAVI7N
 		''' Almacen is untyped here, unlike the other lookups. AddWithValue infers the parameter
 		''' type from whatever value arrives.
 		''' </summary>
-		Public Function ConsultaDatosAlmacenNombre(ByVal BDD As String, ByVal SVR As String, ByVal Almacen) As OleDbDataReader
+		Public Function ConsultaDatosAlmacenNombre(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Object) As OleDbDataReader
 			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
 			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
 
@@ -366,7 +366,7 @@ Namespace clsAVI7N
 			Return ocmmMantAlmacenes.ExecuteReader
 		End Function
 
-		Public Function GrabarAlmacen(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Usuario As String, ByVal FechaDeActualizacion) As OleDbDataReader
+		Public Function GrabarAlmacen(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Usuario As String, ByVal FechaDeActualizacion As Object) As OleDbDataReader
 			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
 			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
 
@@ -391,10 +391,10 @@ Namespace clsAVI7N
 		''' Nothing here ties them into one transaction, so parts saved before a failing call stay
 		''' saved.
 		''' </summary>
-		Public Function RegrabarAlmacenParte1(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Logotipo, ByVal RFC, ByVal RegimenDeCapital,
-											  ByVal Nombre, ByVal Calle, ByVal noExterior, ByVal noInterior, ByVal Colonia, ByVal Localidad, ByVal Referencia, ByVal Municipio,
-											  ByVal Estado, ByVal Pais, ByVal CodigoPostal, ByVal Telefono, ByVal Movil, ByVal Fax As String, ByVal Prefijo, ByVal Observaciones,
-											  ByVal Contacto As String, ByVal PaginaWeb, ByVal eMail1, ByVal eMail2, ByVal Activo As Boolean, ByVal Emisor As Boolean, ByVal Expedidor As Boolean, ByVal AlmacenExpedidor,
+		Public Function RegrabarAlmacenParte1(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Logotipo As Object, ByVal RFC As Object, ByVal RegimenDeCapital As Object,
+											  ByVal Nombre As Object, ByVal Calle As Object, ByVal noExterior As Object, ByVal noInterior As Object, ByVal Colonia As Object, ByVal Localidad As Object, ByVal Referencia As Object, ByVal Municipio As Object,
+											  ByVal Estado As Object, ByVal Pais As Object, ByVal CodigoPostal As Object, ByVal Telefono As Object, ByVal Movil As Object, ByVal Fax As String, ByVal Prefijo As Object, ByVal Observaciones As Object,
+											  ByVal Contacto As String, ByVal PaginaWeb As Object, ByVal eMail1 As Object, ByVal eMail2 As Object, ByVal Activo As Boolean, ByVal Emisor As Boolean, ByVal Expedidor As Boolean, ByVal AlmacenExpedidor As Object,
 											  ByVal FechaDeInicio As Date, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As Date) As OleDbDataReader
 			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
 			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
@@ -457,9 +457,9 @@ Namespace clsAVI7N
 
 		Public Function RegrabarAlmacenParte2(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal ConsecutivoDeCotizaciones As Long,
 											   ByVal ConsecutivoDeVentas As Long, ByVal ConsecutivoDePedidos As Long, ByVal ConsecutivoDeDevolucionesAProveedor As Long,
-											   ByVal ConsecutivoDeTraspasos As Long, ByVal ConsecutivoDeFacturas As Long, ByVal LetraDeFacturas,
-											   ByVal ConsecutivoDeNdC As Long, ByVal LetraDeNdC, ByVal ConsecutivoDeCDP As Long, ByVal LetraDeCDP,
-											   ByVal ConsecutivoDeTraslados As Long, ByVal LetraDeTraslados, ByVal ConsecutivoDeRetenciones As Long, ByVal LetraDeRetenciones) As OleDbDataReader
+											   ByVal ConsecutivoDeTraspasos As Long, ByVal ConsecutivoDeFacturas As Long, ByVal LetraDeFacturas As Object,
+											   ByVal ConsecutivoDeNdC As Long, ByVal LetraDeNdC As Object, ByVal ConsecutivoDeCDP As Long, ByVal LetraDeCDP As Object,
+											   ByVal ConsecutivoDeTraslados As Long, ByVal LetraDeTraslados As Object, ByVal ConsecutivoDeRetenciones As Long, ByVal LetraDeRetenciones As Object) As OleDbDataReader
 			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
 			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
 
@@ -500,8 +500,8 @@ Namespace clsAVI7N
 											  ByVal PesosNivelPrimario As Decimal, ByVal PuntosNivelPrimario As Decimal,
 											  ByVal PesosNivelSecundario As Decimal, ByVal PuntosNivelSecundario As Decimal,
 											  ByVal AutorizacionParaModificacionDePrecio As Boolean,
-											  ByVal GrupoQueAutorizaModificacionDePrecio As Integer, ByVal MonedaNacional, ByVal MonedaNacionalNombre,
-											  ByVal IVADeLaZona, ByVal ListaDePreciosAsignada) As OleDbDataReader
+											  ByVal GrupoQueAutorizaModificacionDePrecio As Integer, ByVal MonedaNacional As Object, ByVal MonedaNacionalNombre As Object,
+											  ByVal IVADeLaZona As Object, ByVal ListaDePreciosAsignada As Object) As OleDbDataReader
 			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
 			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
 
@@ -563,8 +563,8 @@ Namespace clsAVI7N
 		End Function
 
 		Public Function RegrabarAlmacenParte5(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer,
-											  ByVal ContraseñaParaBorradoEnCaja, ByVal Facebook, ByVal Instagram, ByVal Twitter, ByVal TikTok,
-											  ByVal Snapchat, ByVal Threads, ByVal YouTube) As OleDbDataReader
+											  ByVal ContraseñaParaBorradoEnCaja As Object, ByVal Facebook As Object, ByVal Instagram As Object, ByVal Twitter As Object, ByVal TikTok As Object,
+											  ByVal Snapchat As Object, ByVal Threads As Object, ByVal YouTube As Object) As OleDbDataReader
 			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
 			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
 
@@ -596,7 +596,7 @@ Namespace clsAVI7N
 		End Function
 
 		Public Function RegrabarAlmacenParte8(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal VigenciaDeCotizacionesEnDias As Integer,
-											  ByVal MetodoDeInventario, ByVal ImpresoraDeReportes, ByVal ImpresoraDeTextoPlano,
+											  ByVal MetodoDeInventario As Object, ByVal ImpresoraDeReportes As Object, ByVal ImpresoraDeTextoPlano As Object,
 											  ByVal DecimalesEnPU As Integer, ByVal DecimalesEnCapturaDeFacturas As Integer) As OleDbDataReader
 			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
 			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
@@ -623,9 +623,9 @@ Namespace clsAVI7N
 		End Function
 
 		Public Function RegrabarAlmacenParte9(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer,
-											  ByVal RutaDeUtilerias, ByVal RutaDePDF, ByVal RutaDeXML, ByVal RutaDeLOGS,
-											  ByVal NombreKey, ByVal ArchivoKey As Byte(), ByVal noCertificado, ByVal NombreCer, ByVal ArchivoCer As Byte(),
-											  ByVal RegimenFiscal, ByVal Regimen, ByVal ClienteGenerico) As OleDbDataReader
+											  ByVal RutaDeUtilerias As Object, ByVal RutaDePDF As Object, ByVal RutaDeXML As Object, ByVal RutaDeLOGS As Object,
+											  ByVal NombreKey As Object, ByVal ArchivoKey As Byte(), ByVal noCertificado As Object, ByVal NombreCer As Object, ByVal ArchivoCer As Byte(),
+											  ByVal RegimenFiscal As Object, ByVal Regimen As Object, ByVal ClienteGenerico As Object) As OleDbDataReader
 			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
 			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
 
@@ -817,7 +817,7 @@ Namespace clsAVI7N
 			Return ocmmMantAlmacenes.ExecuteReader
 		End Function
 
-		Public Function GrabarCuentaFinanciera(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Banco As String, ByVal RFC, ByVal Cuenta As String) As OleDbDataReader
+		Public Function GrabarCuentaFinanciera(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Banco As String, ByVal RFC As Object, ByVal Cuenta As String) As OleDbDataReader
 			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
 			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
 

@@ -39,7 +39,7 @@ Public Class clsMantCFDI40PPD
     ''' Finds a voucher by folio and series instead of by the four-part key. Serie has no declared
     ''' type, so AddWithValue infers the OLE DB type from the runtime value the caller passes.
     ''' </summary>
-    Public Function ConsultaDatosComprobante40FS(ByVal BDD As String, ByVal SVR As String, ByVal Folio As Long, ByVal Serie) As OleDbDataReader
+    Public Function ConsultaDatosComprobante40FS(ByVal BDD As String, ByVal SVR As String, ByVal Folio As Long, ByVal Serie As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -495,8 +495,8 @@ Public Class clsMantCFDI40PPD
     ''' ValidaNulosCampoA. The Decimal arguments cannot hold Nothing, so a caller with no amount
     ''' passes 0.
     ''' </summary>
-    Public Function GrabarDatosConcepto40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal ClaveProdServ, ByVal Cantidad As Decimal,
-                                       ByVal ClaveUnidad, ByVal Descripcion, ByVal ValorUnitario As Decimal, ByVal Importe As Decimal, ByVal ObjetoImp) As OleDbDataReader
+    Public Function GrabarDatosConcepto40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal ClaveProdServ As Object, ByVal Cantidad As Decimal,
+                                       ByVal ClaveUnidad As Object, ByVal Descripcion As Object, ByVal ValorUnitario As Decimal, ByVal Importe As Decimal, ByVal ObjetoImp As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -543,8 +543,8 @@ Public Class clsMantCFDI40PPD
     ''' instead.
     ''' </summary>
     Public Function GrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Version As String,
-                                       ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD,
-                                       ByVal NoCertificadoSAT, ByVal SelloSAT, ByVal CodigoQR As Byte, ByVal CadenaOriginal) As OleDbDataReader
+                                       ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD As Object,
+                                       ByVal NoCertificadoSAT As Object, ByVal SelloSAT As Object, ByVal CodigoQR As Byte, ByVal CadenaOriginal As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -568,9 +568,9 @@ Public Class clsMantCFDI40PPD
         AbrirConexion(oConexion)
         Return oCommand.ExecuteReader
     End Function
-    Public Function GrabarDatosDoctoRelacionado40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal NumeroDePago As Integer, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal IdDocumento,
-                                                     ByVal Serie, ByVal Folio, ByVal MonedaDR, ByVal EquivalenciaDR As Decimal, ByVal NumParcialidad As Integer, ByVal ImpSaldAnt As Decimal,
-                                                     ByVal ImpPagado As Decimal, ByVal ImpSaldoInsoluto As Decimal, ByVal ObjetoImp) As OleDbDataReader
+    Public Function GrabarDatosDoctoRelacionado40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal NumeroDePago As Integer, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal IdDocumento As Object,
+                                                     ByVal Serie As Object, ByVal Folio As Object, ByVal MonedaDR As Object, ByVal EquivalenciaDR As Decimal, ByVal NumParcialidad As Integer, ByVal ImpSaldAnt As Decimal,
+                                                     ByVal ImpPagado As Decimal, ByVal ImpSaldoInsoluto As Decimal, ByVal ObjetoImp As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -598,8 +598,8 @@ Public Class clsMantCFDI40PPD
     ''' eleven positional arguments. TipoDeImpuesto, TipoFactor and ClaveImpuesto skip
     ''' oProcGenerales, so their runtime value and type reach the procedure unchanged.
     ''' </summary>
-    Public Function GrabarDatosImpuestosDRRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal NumeroDePago As Integer, ByVal Secuencia As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String, ByVal impuesto,
-                                             ByVal TipoFactor, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto, ByVal Porcentaje As Integer) As OleDbDataReader
+    Public Function GrabarDatosImpuestosDRRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal NumeroDePago As Integer, ByVal Secuencia As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String, ByVal impuesto As Object,
+                                             ByVal TipoFactor As Object, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto As Object, ByVal Porcentaje As Integer) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -624,8 +624,8 @@ Public Class clsMantCFDI40PPD
     ''' Writes a payment-level withheld tax. There is no Base, TipoFactor or tasa, so the procedure
     ''' receives eight arguments, against eleven in the two sibling methods.
     ''' </summary>
-    Public Function GrabarDatosImpuestosRPRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal NumeroDePago As Integer, ByVal Secuencia As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto,
-                                         ByVal importe As Decimal, ByVal ClaveImpuesto, ByVal Porcentaje As Integer) As OleDbDataReader
+    Public Function GrabarDatosImpuestosRPRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal NumeroDePago As Integer, ByVal Secuencia As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto As Object,
+                                         ByVal importe As Decimal, ByVal ClaveImpuesto As Object, ByVal Porcentaje As Integer) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -648,7 +648,7 @@ Public Class clsMantCFDI40PPD
     ''' order, as GrabarDatosImpuestosDRRT40PPD; only the procedure name differs.
     ''' </summary>
     Public Function GrabarDatosImpuestosTPRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal NumeroDePago As Integer, ByVal Secuencia As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String,
-                                         ByVal impuesto, ByVal TipoFactor, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto, ByVal Porcentaje As Integer) As OleDbDataReader
+                                         ByVal impuesto As Object, ByVal TipoFactor As Object, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto As Object, ByVal Porcentaje As Integer) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -670,7 +670,7 @@ Public Class clsMantCFDI40PPD
         Return oCommand.ExecuteReader
     End Function
 
-    Public Function GrabarDatosInformacionAduanera40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal IANumeroDePedimento) As OleDbDataReader
+    Public Function GrabarDatosInformacionAduanera40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal IANumeroDePedimento As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -684,8 +684,8 @@ Public Class clsMantCFDI40PPD
         AbrirConexion(oConexion)
         Return oCommand.ExecuteReader
     End Function
-    Public Function GrabarDatosParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal PCantidad As Decimal, ByVal PClaveProdServ,
-                                       ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
+    Public Function GrabarDatosParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal PCantidad As Decimal, ByVal PClaveProdServ As Object,
+                                       ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -709,7 +709,7 @@ Public Class clsMantCFDI40PPD
     ''' Writes the payment totals as thirteen positional values, all passed as given. Decimal
     ''' arguments are never Nothing, so a caller with no tax of a kind passes 0 for it.
     ''' </summary>
-    Public Function GrabarDatosComplementoPagoTotales40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Version,
+    Public Function GrabarDatosComplementoPagoTotales40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Version As Object,
                                           ByVal TotalRetencionesIVA As Decimal, ByVal TotalRetencionesISR As Decimal, ByVal TotalRetencionesIEPS As Decimal,
                                           ByVal TotalTrasladosBaseIVA16 As Decimal, ByVal TotalTrasladosImpuestoIVA16 As Decimal,
                                           ByVal TotalTrasladosBaseIVA8 As Decimal, ByVal TotalTrasladosImpuestoIVA8 As Decimal, ByVal TotalTrasladosBaseIVA0 As Decimal,
@@ -741,8 +741,8 @@ Public Class clsMantCFDI40PPD
     ''' Writes the payment data of a receipt, keyed by Cliente. FormaDePagoP, TipoCambioP and Monto
     ''' are added without going through oProcGenerales.
     ''' </summary>
-    Public Function GrabarDatosComplementoPago40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal FechaPago, ByVal FormaDePagoP, ByVal Moneda, ByVal TipoCambioP As Decimal, ByVal Monto As Decimal, ByVal NumOperacion, ByVal RfcEmisorCtaOrd,
-                                                    ByVal Institucion, ByVal CtaOrdenante, ByVal RfcEmisorCtaBen, ByVal CtaBeneficiario, ByVal TipoCadPago, ByVal CertPago, ByVal CadPago, ByVal SelloPago) As OleDbDataReader
+    Public Function GrabarDatosComplementoPago40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer, ByVal FechaPago As Object, ByVal FormaDePagoP As Object, ByVal Moneda As Object, ByVal TipoCambioP As Decimal, ByVal Monto As Decimal, ByVal NumOperacion As Object, ByVal RfcEmisorCtaOrd As Object,
+                                                    ByVal Institucion As Object, ByVal CtaOrdenante As Object, ByVal RfcEmisorCtaBen As Object, ByVal CtaBeneficiario As Object, ByVal TipoCadPago As Object, ByVal CertPago As Object, ByVal CadPago As Object, ByVal SelloPago As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -778,7 +778,7 @@ Public Class clsMantCFDI40PPD
         Return oCommand.ExecuteReader
     End Function
 
-    Public Function GrabarDatosIAPorParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal PIANumeroDePedimento) As OleDbDataReader
+    Public Function GrabarDatosIAPorParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal PIANumeroDePedimento As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -796,7 +796,7 @@ Public Class clsMantCFDI40PPD
     ''' <summary>
     ''' Writes the addendum text of one voucher.
     ''' </summary>
-    Public Function GrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda) As OleDbDataReader
+    Public Function GrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -816,7 +816,7 @@ Public Class clsMantCFDI40PPD
     ''' XML goes straight to AddWithValue, so its OLE DB type follows its runtime type. A Nothing
     ''' value is not turned into DBNull.Value here.
     ''' </summary>
-    Public Function GrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML) As OleDbDataReader
+    Public Function GrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -863,13 +863,13 @@ Public Class clsMantCFDI40PPD
     ''' Operacion and Consecutivo, so all rows written here belong to one voucher.
     ''' </summary>
     Public Function TSGrabarFactura40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal TipoDeFactura As String,
-                                      ByVal cSecuencia As Integer, ByVal cCantidad As Decimal, ByVal cUnidad, ByVal cNoIdentificacion, ByVal cDescripcion, ByVal cValorUnitario As Decimal,
-                                      ByVal cImporte As Decimal, ByVal cCuentaPredial, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal IAValorUnitario As Decimal,
-                                      ByVal IAImporte As Decimal, ByVal IACuentaPredial, ByVal IAIR_Importe As Decimal, ByVal IAIT_Importe As Decimal,
-                                      ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal,
-                                      ByVal PImporte As Decimal, ByVal SecuenciaPIA As Integer, ByVal PIASecuenciaIA As Integer, ByVal PIANumero, ByVal PIAFecha, ByVal PIAAduana,
-                                      ByVal PIAValorUnitario As Decimal, ByVal PIAImporte As Decimal, ByVal PIACuentaPredial, ByVal PIAIR_Importe As Decimal, ByVal PIAIT_Importe As Decimal,
-                                      ByVal SecuenciaI As Integer, ByVal iSecuenciaRT As Integer, ByVal iTipoDeImpuesto As String, ByVal iImpuesto, ByVal iTasa As Decimal, ByVal iImporte As Decimal, ByVal Adenda, ByVal XML) As DataSet
+                                      ByVal cSecuencia As Integer, ByVal cCantidad As Decimal, ByVal cUnidad As Object, ByVal cNoIdentificacion As Object, ByVal cDescripcion As Object, ByVal cValorUnitario As Decimal,
+                                      ByVal cImporte As Decimal, ByVal cCuentaPredial As Object, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal IAValorUnitario As Decimal,
+                                      ByVal IAImporte As Decimal, ByVal IACuentaPredial As Object, ByVal IAIR_Importe As Decimal, ByVal IAIT_Importe As Decimal,
+                                      ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal,
+                                      ByVal PImporte As Decimal, ByVal SecuenciaPIA As Integer, ByVal PIASecuenciaIA As Integer, ByVal PIANumero As Object, ByVal PIAFecha As Object, ByVal PIAAduana As Object,
+                                      ByVal PIAValorUnitario As Decimal, ByVal PIAImporte As Decimal, ByVal PIACuentaPredial As Object, ByVal PIAIR_Importe As Decimal, ByVal PIAIT_Importe As Decimal,
+                                      ByVal SecuenciaI As Integer, ByVal iSecuenciaRT As Integer, ByVal iTipoDeImpuesto As String, ByVal iImpuesto As Object, ByVal iTasa As Decimal, ByVal iImporte As Decimal, ByVal Adenda As Object, ByVal XML As Object) As DataSet
         Dim oConexion As New OleDbConnection
         Dim oDataSet As DataSet = Nothing
         gBDD = BDD
@@ -997,10 +997,10 @@ Public Class clsMantCFDI40PPD
     ''' Rewrites the receipt header for Credito and NumeroDeAbono with eighteen positional values.
     ''' Folio goes through ValidaNulosCampoN, while Serie goes through the text variant.
     ''' </summary>
-    Public Function RegrabarDatosComprobante40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Version,
-                                               ByVal Serie, ByVal Folio, ByVal Fecha, ByVal Sello, ByVal FormaDePago,
-                                               ByVal NoCertificado, ByVal Certificado, ByVal Subtotal As Decimal, ByVal Moneda, ByVal Total As Decimal,
-                                               ByVal ImporteEnLetra, ByVal TipoDeComprobante, ByVal Exportacion, ByVal LugarExpedicion, ByVal Confirmacion) As OleDbDataReader
+    Public Function RegrabarDatosComprobante40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Version As Object,
+                                               ByVal Serie As Object, ByVal Folio As Object, ByVal Fecha As Object, ByVal Sello As Object, ByVal FormaDePago As Object,
+                                               ByVal NoCertificado As Object, ByVal Certificado As Object, ByVal Subtotal As Decimal, ByVal Moneda As Object, ByVal Total As Decimal,
+                                               ByVal ImporteEnLetra As Object, ByVal TipoDeComprobante As Object, ByVal Exportacion As Object, ByVal LugarExpedicion As Object, ByVal Confirmacion As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -1032,7 +1032,7 @@ Public Class clsMantCFDI40PPD
     ''' Rewrites the issuer data of a receipt. Numero goes through ValidaNulosCampoN and the untyped
     ''' fields through ValidaNulosCampoA.
     ''' </summary>
-    Public Function RegrabarDatosEmisor40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Numero As Integer, ByVal rfc, ByVal nombre, ByVal FacAtrAdquiriente, ByVal RegimenFiscal) As OleDbDataReader
+    Public Function RegrabarDatosEmisor40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Numero As Integer, ByVal rfc As Object, ByVal nombre As Object, ByVal FacAtrAdquiriente As Object, ByVal RegimenFiscal As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -1051,8 +1051,8 @@ Public Class clsMantCFDI40PPD
         AbrirConexion(oConexion)
         Return oCommand.ExecuteReader
     End Function
-    Public Function RegrabarDatosReceptor40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Numero As Integer, ByVal Rfc, ByVal Nombre,
-                                            ByVal ResidenciaFiscal, ByVal NumRegIdTrib, ByVal UsoCFDI) As OleDbDataReader
+    Public Function RegrabarDatosReceptor40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Numero As Integer, ByVal Rfc As Object, ByVal Nombre As Object,
+                                            ByVal ResidenciaFiscal As Object, ByVal NumRegIdTrib As Object, ByVal UsoCFDI As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -1096,8 +1096,8 @@ Public Class clsMantCFDI40PPD
     ''' NumeroDeAbono. CodigoQR has no declared type and is passed as given.
     ''' </summary>
     Public Function RegrabarDatosComplementoTFD40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Version As String, ByVal UUID As String,
-                                                     ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD,
-                                                     ByVal NoCertificadoSAT, ByVal SelloSAT, ByVal CodigoQR, ByVal CadenaOriginal) As OleDbDataReader
+                                                     ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD As Object,
+                                                     ByVal NoCertificadoSAT As Object, ByVal SelloSAT As Object, ByVal CodigoQR As Object, ByVal CadenaOriginal As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -1123,8 +1123,8 @@ Public Class clsMantCFDI40PPD
     ''' Rewrites one concept of a voucher, selected by the four-part key.
     ''' </summary>
     Public Function RegrabarDatosConceptos40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer,
-                                             ByVal cantidad As Decimal, ByVal unidad, ByVal noIdentificacion, ByVal descripcion, ByVal valorUnitario As Decimal,
-                                             ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
+                                             ByVal cantidad As Decimal, ByVal unidad As Object, ByVal noIdentificacion As Object, ByVal descripcion As Object, ByVal valorUnitario As Decimal,
+                                             ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -1152,8 +1152,8 @@ Public Class clsMantCFDI40PPD
     ''' Rewrites one customs entry of a concept, selected by SecuenciaIA.
     ''' </summary>
     Public Function RegrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaIA As Integer,
-                                             ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal valorUnitario As Decimal,
-                                             ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
+                                             ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal valorUnitario As Decimal,
+                                             ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -1176,7 +1176,7 @@ Public Class clsMantCFDI40PPD
     ''' Rewrites one part of a concept, selected by SecuenciaP.
     ''' </summary>
     Public Function RegrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal,
-                                             ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
+                                             ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -1201,8 +1201,8 @@ Public Class clsMantCFDI40PPD
     ''' Rewrites one customs entry of a part, selected by SecuenciaP and then SecuenciaIA.
     ''' </summary>
     Public Function RegrabarDatosPInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal SecuenciaIA As Integer,
-                                              ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal valorUnitario As Decimal,
-                                              ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
+                                              ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal valorUnitario As Decimal,
+                                              ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -1221,7 +1221,7 @@ Public Class clsMantCFDI40PPD
         AbrirConexion(oConexion)
         Return oCommand.ExecuteReader
     End Function
-    Public Function RegrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal SecuenciaRT As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto, ByVal tasa As Decimal, ByVal importe As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal SecuenciaRT As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto As Object, ByVal tasa As Decimal, ByVal importe As Decimal) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -1245,7 +1245,7 @@ Public Class clsMantCFDI40PPD
     ''' <summary>
     ''' Rewrites the addendum text of one voucher.
     ''' </summary>
-    Public Function RegrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda) As OleDbDataReader
+    Public Function RegrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD
@@ -1264,7 +1264,7 @@ Public Class clsMantCFDI40PPD
     ''' Rewrites the stored XML of one voucher. As in GrabarDatosXML40, the value goes straight to
     ''' AddWithValue with its runtime type.
     ''' </summary>
-    Public Function RegrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML) As OleDbDataReader
+    Public Function RegrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML As Object) As OleDbDataReader
         Dim oConexion As New OleDbConnection
         Dim oCommand As New OleDbCommand
         gBDD = BDD

@@ -60,7 +60,7 @@ Public Class clsMantCFDI40PPD
     ''' ConsultaDatosComprobante40ACOC. Serie has no declared type, so AddWithValue picks the
     ''' parameter type from the runtime value: a String goes as text and a number as a number.
     ''' </summary>
-    Public Function ConsultaDatosComprobante40FS(ByVal BDD As String, ByVal SVR As String, ByVal Folio As Long, ByVal Serie) As OleDbDataReader
+    Public Function ConsultaDatosComprobante40FS(ByVal BDD As String, ByVal SVR As String, ByVal Folio As Long, ByVal Serie As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -875,7 +875,7 @@ Public Class clsMantCFDI40PPD
     ''' arguments are Object, so their bound type depends on what the helpers return. All nineteen
     ''' values, ids included, are positional; the four ACuentaTerceros values go last.
     ''' </summary>
-    Public Function GrabarDatosConcepto40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdFacturaD As Integer, ByVal ClaveProdServ, ByVal NoIdentificacion, ByVal Cantidad As Decimal, ByVal ClaveUnidad, ByVal Unidad, ByVal Descripcion, ByVal ValorUnitario As Decimal, ByVal Importe As Decimal, ByVal Descuento As Decimal, ByVal CuentaPredial, ByVal ImpuestosRetenidos As Decimal, ByVal ImpuestosTrasladados As Decimal, ByVal ObjetoImp, ByVal RFCACuentaTerceros, ByVal NombreACuentaTerceros, ByVal RegimenFiscalACuentaTerceros, ByVal DomicilioFiscalACuentaTerceros) As OleDbDataReader
+    Public Function GrabarDatosConcepto40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdFacturaD As Integer, ByVal ClaveProdServ As Object, ByVal NoIdentificacion As Object, ByVal Cantidad As Decimal, ByVal ClaveUnidad As Object, ByVal Unidad As Object, ByVal Descripcion As Object, ByVal ValorUnitario As Decimal, ByVal Importe As Decimal, ByVal Descuento As Decimal, ByVal CuentaPredial As Object, ByVal ImpuestosRetenidos As Decimal, ByVal ImpuestosTrasladados As Decimal, ByVal ObjetoImp As Object, ByVal RFCACuentaTerceros As Object, ByVal NombreACuentaTerceros As Object, ByVal RegimenFiscalACuentaTerceros As Object, ByVal DomicilioFiscalACuentaTerceros As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -952,7 +952,7 @@ Public Class clsMantCFDI40PPD
     ''' RegrabarDatosComplementoTFD40PPD takes the same values keyed by IdFacturaE and IdAbonoE
     ''' instead.
     ''' </summary>
-    Public Function GrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD, ByVal NoCertificadoSAT, ByVal SelloSAT, ByVal CodigoQR As Byte, ByVal CadenaOriginal) As OleDbDataReader
+    Public Function GrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD As Object, ByVal NoCertificadoSAT As Object, ByVal SelloSAT As Object, ByVal CodigoQR As Byte, ByVal CadenaOriginal As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -984,7 +984,7 @@ Public Class clsMantCFDI40PPD
         Return drAVI7N
     End Function
 
-    Public Function GrabarDatosDoctoRelacionado40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal IdPagoE As Integer, ByVal IdDocumento, ByVal Serie, ByVal Folio, ByVal MonedaDR, ByVal EquivalenciaDR As Decimal, ByVal NumParcialidad As Integer, ByVal ImpSaldAnt As Decimal, ByVal ImpPagado As Decimal, ByVal ImpSaldoInsoluto As Decimal, ByVal ObjetoImp) As OleDbDataReader
+    Public Function GrabarDatosDoctoRelacionado40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal IdPagoE As Integer, ByVal IdDocumento As Object, ByVal Serie As Object, ByVal Folio As Object, ByVal MonedaDR As Object, ByVal EquivalenciaDR As Decimal, ByVal NumParcialidad As Integer, ByVal ImpSaldAnt As Decimal, ByVal ImpPagado As Decimal, ByVal ImpSaldoInsoluto As Decimal, ByVal ObjetoImp As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1021,7 +1021,7 @@ Public Class clsMantCFDI40PPD
     ''' line, importe equals Base times tasa, for example 1000.00 times 0.16 gives 160.00. The
     ''' values are stored as given, not recomputed.
     ''' </summary>
-    Public Function GrabarDatosImpuestosDRRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal IdPagoE As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String, ByVal impuesto, ByVal TipoFactor, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto, ByVal Porcentaje As Integer) As OleDbDataReader
+    Public Function GrabarDatosImpuestosDRRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal IdPagoE As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String, ByVal impuesto As Object, ByVal TipoFactor As Object, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto As Object, ByVal Porcentaje As Integer) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1055,7 +1055,7 @@ Public Class clsMantCFDI40PPD
     ''' GrabarDatosImpuestosDRRT40PPD. No Base or tasa is sent, only TipoDeImpuesto, the tax, its
     ''' amount, ClaveImpuesto and Porcentaje, in that order.
     ''' </summary>
-    Public Function GrabarDatosImpuestosRPRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal IdPagoE As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto, ByVal importe As Decimal, ByVal ClaveImpuesto, ByVal Porcentaje As Integer) As OleDbDataReader
+    Public Function GrabarDatosImpuestosRPRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal IdPagoE As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto As Object, ByVal importe As Decimal, ByVal ClaveImpuesto As Object, ByVal Porcentaje As Integer) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1087,7 +1087,7 @@ Public Class clsMantCFDI40PPD
     ''' name, so a parameter added to one procedure needs the matching line added here at the same
     ''' position.
     ''' </summary>
-    Public Function GrabarDatosImpuestosTPRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal IdPagoE As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String, ByVal impuesto, ByVal TipoFactor, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto, ByVal Porcentaje As Integer) As OleDbDataReader
+    Public Function GrabarDatosImpuestosTPRT40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal IdPagoE As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String, ByVal impuesto As Object, ByVal TipoFactor As Object, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto As Object, ByVal Porcentaje As Integer) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1116,7 +1116,7 @@ Public Class clsMantCFDI40PPD
         Return drAVI7N
     End Function
 
-    Public Function GrabarDatosInformacionAduanera40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal IANumeroDePedimento) As OleDbDataReader
+    Public Function GrabarDatosInformacionAduanera40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal IANumeroDePedimento As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1145,7 +1145,7 @@ Public Class clsMantCFDI40PPD
     ''' that order. The AddWithValue sequence, not the argument list, is what must match the
     ''' procedure.
     ''' </summary>
-    Public Function GrabarDatosParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal PCantidad As Decimal, ByVal PClaveProdServ, ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
+    Public Function GrabarDatosParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal PCantidad As Decimal, ByVal PClaveProdServ As Object, ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1180,7 +1180,7 @@ Public Class clsMantCFDI40PPD
     ''' consistent pair, the tax is the base times the rate, e.g. 2500.00 at 16 percent gives
     ''' 400.00. Version is untyped, so its parameter type follows its runtime value.
     ''' </summary>
-    Public Function GrabarDatosComplementoPagoTotales40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal Version, ByVal TotalRetencionesIVA As Decimal, ByVal TotalRetencionesISR As Decimal, ByVal TotalRetencionesIEPS As Decimal, ByVal TotalTrasladosBaseIVA16 As Decimal, ByVal TotalTrasladosImpuestoIVA16 As Decimal, ByVal TotalTrasladosBaseIVA8 As Decimal, ByVal TotalTrasladosImpuestoIVA8 As Decimal, ByVal TotalTrasladosBaseIVA0 As Decimal, ByVal TotalTrasladosImpuestoIVA0 As Decimal, ByVal TotalTrasladosBaseIVAExento As Decimal, ByVal MontoTotalPagos As Decimal) As OleDbDataReader
+    Public Function GrabarDatosComplementoPagoTotales40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal Version As Object, ByVal TotalRetencionesIVA As Decimal, ByVal TotalRetencionesISR As Decimal, ByVal TotalRetencionesIEPS As Decimal, ByVal TotalTrasladosBaseIVA16 As Decimal, ByVal TotalTrasladosImpuestoIVA16 As Decimal, ByVal TotalTrasladosBaseIVA8 As Decimal, ByVal TotalTrasladosImpuestoIVA8 As Decimal, ByVal TotalTrasladosBaseIVA0 As Decimal, ByVal TotalTrasladosImpuestoIVA0 As Decimal, ByVal TotalTrasladosBaseIVAExento As Decimal, ByVal MontoTotalPagos As Decimal) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1212,7 +1212,7 @@ Public Class clsMantCFDI40PPD
         Return drAVI7N
     End Function
 
-    Public Function GrabarDatosComplementoPago40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal FechaPago, ByVal FormaDePagoP, ByVal Moneda, ByVal TipoCambioP As Decimal, ByVal Monto As Decimal, ByVal NumOperacion, ByVal RfcEmisorCtaOrd, ByVal Institucion, ByVal CtaOrdenante, ByVal RfcEmisorCtaBen, ByVal CtaBeneficiario, ByVal TipoCadPago, ByVal CertPago, ByVal CadPago, ByVal SelloPago) As OleDbDataReader
+    Public Function GrabarDatosComplementoPago40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal FechaPago As Object, ByVal FormaDePagoP As Object, ByVal Moneda As Object, ByVal TipoCambioP As Decimal, ByVal Monto As Decimal, ByVal NumOperacion As Object, ByVal RfcEmisorCtaOrd As Object, ByVal Institucion As Object, ByVal CtaOrdenante As Object, ByVal RfcEmisorCtaBen As Object, ByVal CtaBeneficiario As Object, ByVal TipoCadPago As Object, ByVal CertPago As Object, ByVal CadPago As Object, ByVal SelloPago As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1259,7 +1259,7 @@ Public Class clsMantCFDI40PPD
     ''' the same Credito, NumeroDeAbono and Secuencia key as GrabarDatosInformacionAduanera40PPD,
     ''' which stores the concept-level number.
     ''' </summary>
-    Public Function GrabarDatosIAPorParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal PIANumeroDePedimento) As OleDbDataReader
+    Public Function GrabarDatosIAPorParte40PPD(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal Secuencia As Integer, ByVal PIANumeroDePedimento As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1285,7 +1285,7 @@ Public Class clsMantCFDI40PPD
     ''' Stores the addenda text under the same four-value invoice key as GrabarDatosXML40, with the
     ''' text passed through ValidaNulosCampoA.
     ''' </summary>
-    Public Function GrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda) As OleDbDataReader
+    Public Function GrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1312,7 +1312,7 @@ Public Class clsMantCFDI40PPD
     ''' Stores the XML under the invoice key. XML is untyped and bound raw, so a String goes as text
     ''' and a Byte array as binary, depending on what the caller passes.
     ''' </summary>
-    Public Function GrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML) As OleDbDataReader
+    Public Function GrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1373,7 +1373,7 @@ Public Class clsMantCFDI40PPD
     ''' customs entry for a part, a tax line, the addenda and the XML. Each step takes only the
     ''' arguments it needs, so one invocation supplies one set of values per level.
     ''' </summary>
-    Public Function TSGrabarFactura40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal TipoDeFactura As String, ByVal cSecuencia As Integer, ByVal cCantidad As Decimal, ByVal cUnidad, ByVal cNoIdentificacion, ByVal cDescripcion, ByVal cValorUnitario As Decimal, ByVal cImporte As Decimal, ByVal cCuentaPredial, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal IAValorUnitario As Decimal, ByVal IAImporte As Decimal, ByVal IACuentaPredial, ByVal IAIR_Importe As Decimal, ByVal IAIT_Importe As Decimal, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal, ByVal SecuenciaPIA As Integer, ByVal PIASecuenciaIA As Integer, ByVal PIANumero, ByVal PIAFecha, ByVal PIAAduana, ByVal PIAValorUnitario As Decimal, ByVal PIAImporte As Decimal, ByVal PIACuentaPredial, ByVal PIAIR_Importe As Decimal, ByVal PIAIT_Importe As Decimal, ByVal SecuenciaI As Integer, ByVal iSecuenciaRT As Integer, ByVal iTipoDeImpuesto As String, ByVal iImpuesto, ByVal iTasa As Decimal, ByVal iImporte As Decimal, ByVal Adenda, ByVal XML) As DataSet
+    Public Function TSGrabarFactura40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal TipoDeFactura As String, ByVal cSecuencia As Integer, ByVal cCantidad As Decimal, ByVal cUnidad As Object, ByVal cNoIdentificacion As Object, ByVal cDescripcion As Object, ByVal cValorUnitario As Decimal, ByVal cImporte As Decimal, ByVal cCuentaPredial As Object, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal IAValorUnitario As Decimal, ByVal IAImporte As Decimal, ByVal IACuentaPredial As Object, ByVal IAIR_Importe As Decimal, ByVal IAIT_Importe As Decimal, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal, ByVal SecuenciaPIA As Integer, ByVal PIASecuenciaIA As Integer, ByVal PIANumero As Object, ByVal PIAFecha As Object, ByVal PIAAduana As Object, ByVal PIAValorUnitario As Decimal, ByVal PIAImporte As Decimal, ByVal PIACuentaPredial As Object, ByVal PIAIR_Importe As Decimal, ByVal PIAIT_Importe As Decimal, ByVal SecuenciaI As Integer, ByVal iSecuenciaRT As Integer, ByVal iTipoDeImpuesto As String, ByVal iImpuesto As Object, ByVal iTasa As Decimal, ByVal iImporte As Decimal, ByVal Adenda As Object, ByVal XML As Object) As DataSet
         Dim dsFac40 As DataSet = Nothing
         Dim cnxAVI7N As New OleDbConnection
 
@@ -1525,7 +1525,7 @@ Public Class clsMantCFDI40PPD
     ''' voucher type, export code, issue place and confirmation. The text fields pass
     ''' ValidaNulosCampoA with True; Subtotal and Total go through ValidaNulosCampoN.
     ''' </summary>
-    Public Function RegrabarDatosComprobante40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal Version, ByVal Serie, ByVal Folio, ByVal Fecha, ByVal Sello, ByVal NoCertificado, ByVal Certificado, ByVal Subtotal As Decimal, ByVal Moneda, ByVal Total As Decimal, ByVal ImporteEnLetra, ByVal TipoDeComprobante, ByVal Exportacion, ByVal LugarExpedicion, ByVal Confirmacion) As OleDbDataReader
+    Public Function RegrabarDatosComprobante40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal Version As Object, ByVal Serie As Object, ByVal Folio As Object, ByVal Fecha As Object, ByVal Sello As Object, ByVal NoCertificado As Object, ByVal Certificado As Object, ByVal Subtotal As Decimal, ByVal Moneda As Object, ByVal Total As Decimal, ByVal ImporteEnLetra As Object, ByVal TipoDeComprobante As Object, ByVal Exportacion As Object, ByVal LugarExpedicion As Object, ByVal Confirmacion As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1649,7 +1649,7 @@ Public Class clsMantCFDI40PPD
     ''' untyped here, so it binds with the type of whatever the caller passes, whereas
     ''' GrabarDatosComplementoTFD40 declares it as Byte.
     ''' </summary>
-    Public Function RegrabarDatosComplementoTFD40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD, ByVal NoCertificadoSAT, ByVal SelloSAT, ByVal CodigoQR, ByVal CadenaOriginal) As OleDbDataReader
+    Public Function RegrabarDatosComplementoTFD40PPD(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdAbonoE As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD As Object, ByVal NoCertificadoSAT As Object, ByVal SelloSAT As Object, ByVal CodigoQR As Object, ByVal CadenaOriginal As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1678,7 +1678,7 @@ Public Class clsMantCFDI40PPD
         Return drAVI7N
     End Function
 
-    Public Function RegrabarDatosConceptos40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal cantidad As Decimal, ByVal unidad, ByVal noIdentificacion, ByVal descripcion, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosConceptos40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal cantidad As Decimal, ByVal unidad As Object, ByVal noIdentificacion As Object, ByVal descripcion As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1713,7 +1713,7 @@ Public Class clsMantCFDI40PPD
     ''' Rewrites one customs entry of a concept, selected by SecuenciaIA under the invoice key; only
     ''' its number, date and customs office are sent.
     ''' </summary>
-    Public Function RegrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1743,7 +1743,7 @@ Public Class clsMantCFDI40PPD
     ''' Rewrites one part selected by SecuenciaP; the values bind in the same order as the part step
     ''' of TSGrabarFactura40.
     ''' </summary>
-    Public Function RegrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1776,7 +1776,7 @@ Public Class clsMantCFDI40PPD
     ''' Rewrites a customs entry attached to a part, selected first by SecuenciaP and then by
     ''' SecuenciaIA, with the same three values as RegrabarDatosInformacionAduanera40.
     ''' </summary>
-    Public Function RegrabarDatosPInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosPInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1808,7 +1808,7 @@ Public Class clsMantCFDI40PPD
     ''' TipoDeImpuesto goes raw, impuesto through ValidaNulosCampoA, and tasa and importe through
     ''' ValidaNulosCampoN.
     ''' </summary>
-    Public Function RegrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal SecuenciaRT As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto, ByVal tasa As Decimal, ByVal importe As Decimal) As OleDbDataReader
+    Public Function RegrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal SecuenciaRT As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto As Object, ByVal tasa As Decimal, ByVal importe As Decimal) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1841,7 +1841,7 @@ Public Class clsMantCFDI40PPD
     ''' Takes the same arguments as GrabarDatosAdenda40 but sends them to sp_RegrabarDatosAdenda40;
     ''' the two methods differ only in procedure name.
     ''' </summary>
-    Public Function RegrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda) As OleDbDataReader
+    Public Function RegrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 
@@ -1868,7 +1868,7 @@ Public Class clsMantCFDI40PPD
     ''' Takes the same arguments as GrabarDatosXML40, sent to sp_RegrabarDatosXML40, with XML again
     ''' bound raw so its runtime type decides the parameter type.
     ''' </summary>
-    Public Function RegrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML) As OleDbDataReader
+    Public Function RegrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML As Object) As OleDbDataReader
         Dim cnxAVI7N As New OleDbConnection
         Dim cmdAVI7N As New OleDbCommand
 

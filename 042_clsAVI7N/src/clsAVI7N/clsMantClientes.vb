@@ -207,7 +207,7 @@ Public Class clsMantClientes
         Return ResultaLecturaDTR
     End Function
 
-    Public Function ClientesSeleccionPorNombre(BDD As String, SVR As String, Nombre) As OleDbDataReader
+    Public Function ClientesSeleccionPorNombre(BDD As String, SVR As String, Nombre As Object) As OleDbDataReader
         Dim CnnDtb As New OleDbConnection
         Dim CmdDtb As New OleDbCommand
         Dim ResultaLecturaDTR As OleDbDataReader
@@ -230,7 +230,7 @@ Public Class clsMantClientes
     ''' Parameters with no As clause are Object. For those, AddWithValue takes the OLE DB type from
     ''' whatever runtime value the helper returns.
     ''' </summary>
-    Public Function GrabarCliente(BDD As String, SVR As String, RFC, Nombre As String, RegimenDeCapital, Calle As String, NoExterior, NoInterior, Colonia As String, Localidad, Referencia, Municipio As String, Estado As String, Pais As String, CodigoPostal, Telefono As Object, Celular As Object, email1, email2, LimiteDeCredito As Decimal, ListaDePreciosAsignada, Activo As Boolean, EnviarPDF As Boolean, EnviarXML As Boolean, NumRegIdTrib, RfcEmisorCtaOrd, NomBancoOrdExt, RegimenFiscal, UsuarioARegrabar As String, FechaDeActualizacion As Date) As OleDbDataReader
+    Public Function GrabarCliente(BDD As String, SVR As String, RFC As Object, Nombre As String, RegimenDeCapital As Object, Calle As String, NoExterior As Object, NoInterior As Object, Colonia As String, Localidad As Object, Referencia As Object, Municipio As String, Estado As String, Pais As String, CodigoPostal As Object, Telefono As Object, Celular As Object, email1 As Object, email2 As Object, LimiteDeCredito As Decimal, ListaDePreciosAsignada As Object, Activo As Boolean, EnviarPDF As Boolean, EnviarXML As Boolean, NumRegIdTrib As Object, RfcEmisorCtaOrd As Object, NomBancoOrdExt As Object, RegimenFiscal As Object, UsuarioARegrabar As String, FechaDeActualizacion As Date) As OleDbDataReader
         Dim CnnDtb As New OleDbConnection
         Dim CmdDtb As New OleDbCommand
         Dim ResultaLecturaDTR As OleDbDataReader
@@ -285,7 +285,7 @@ Public Class clsMantClientes
         Return ResultaLecturaDTR
     End Function
 
-    Public Function RegrabarDatosCliente(BDD As String, SVR As String, Cliente As Integer, RFC, Nombre As String, RegimenDeCapital, Calle As String, NoExterior, NoInterior, Colonia As String, Localidad, Referencia, Municipio As String, Estado As String, Pais As String, CodigoPostal, Telefono, Celular, email1, email2, LimiteDeCredito As Decimal, ListaDePreciosAsignada, Activo As Boolean, EnviarPDF As Boolean, EnviarXML As Boolean, NumRegIdTrib, RfcEmisorCtaOrd, NomBancoOrdExt, RegimenFiscal, UsuarioARegrabar As String, FechaDeActualizacion As Date) As OleDbDataReader
+    Public Function RegrabarDatosCliente(BDD As String, SVR As String, Cliente As Integer, RFC As Object, Nombre As String, RegimenDeCapital As Object, Calle As String, NoExterior As Object, NoInterior As Object, Colonia As String, Localidad As Object, Referencia As Object, Municipio As String, Estado As String, Pais As String, CodigoPostal As Object, Telefono As Object, Celular As Object, email1 As Object, email2 As Object, LimiteDeCredito As Decimal, ListaDePreciosAsignada As Object, Activo As Boolean, EnviarPDF As Boolean, EnviarXML As Boolean, NumRegIdTrib As Object, RfcEmisorCtaOrd As Object, NomBancoOrdExt As Object, RegimenFiscal As Object, UsuarioARegrabar As String, FechaDeActualizacion As Date) As OleDbDataReader
         Dim CnnDtb As New OleDbConnection
         Dim CmdDtb As New OleDbCommand
         Dim ResultaLecturaDTR As OleDbDataReader
@@ -337,7 +337,7 @@ Public Class clsMantClientes
     ''' <summary>
     ''' ExtensionDeLaFoto goes through ValidaNulosCampoA, while the photo itself does not.
     ''' </summary>
-    Public Function RegrabarFotografia(BDD As String, SVR As String, Cliente As Integer, Fotografia, ExtensionDeLaFoto) As OleDbDataReader
+    Public Function RegrabarFotografia(BDD As String, SVR As String, Cliente As Integer, Fotografia As Object, ExtensionDeLaFoto As Object) As OleDbDataReader
         gBDD = BDD
         gSVR = SVR
         Dim CnnDtb As New OleDbConnection
@@ -363,7 +363,7 @@ Public Class clsMantClientes
     ''' <summary>
     ''' Writes the log for one client through sp_RegrabarClienteBitacora.
     ''' </summary>
-    Public Function RegrabarBitacora(BDD As String, SVR As String, Cliente As Integer, Bitacora) As OleDbDataReader
+    Public Function RegrabarBitacora(BDD As String, SVR As String, Cliente As Integer, Bitacora As Object) As OleDbDataReader
         gBDD = BDD
         gSVR = SVR
         Dim CnnDtb As New OleDbConnection
@@ -573,7 +573,7 @@ Public Class clsMantClientes
     ''' Cliente, Banco, RFC and Cuenta are bound in this order, which must match
     ''' sp_GrabarCuentaFinanciera.
     ''' </summary>
-    Public Function GrabarCuentaFinanciera(BDD As String, SVR As String, Cliente As Integer, Banco As String, RFC, Cuenta As String) As OleDbDataReader
+    Public Function GrabarCuentaFinanciera(BDD As String, SVR As String, Cliente As Integer, Banco As String, RFC As Object, Cuenta As String) As OleDbDataReader
         Dim CnnDtb As New OleDbConnection
         Dim CmdDtb As New OleDbCommand
         Dim ResultaLecturaDTR As OleDbDataReader
@@ -599,7 +599,7 @@ Public Class clsMantClientes
     ''' Registers a trial sign-up without a client number. Every field goes through
     ''' ValidaNulosCampoA, including the untyped email1.
     ''' </summary>
-    Public Function RegistrarPeriodoDePrueba(BDD As String, SVR As String, Nombre As String, Telefono As String, Movil As String, email1) As OleDbDataReader
+    Public Function RegistrarPeriodoDePrueba(BDD As String, SVR As String, Nombre As String, Telefono As String, Movil As String, email1 As Object) As OleDbDataReader
         Dim CnnDtb As New OleDbConnection
         Dim CmdDtb As New OleDbCommand
         Dim ResultaLecturaDTR As OleDbDataReader

@@ -7,7 +7,7 @@ Namespace clsAVI7N
 ''' the caller, while the DataSet methods finish every query before returning.
 ''' </summary>
 Public Class clsMantCotizaciones
-    Public Function BuscarCotizaciones(ByVal BDD As String, ByVal SVR As String, ByVal ClienteNombre, ByVal VendedorNombre, ByVal FechaDesde, ByVal FechaHasta) As OleDbDataReader
+    Public Function BuscarCotizaciones(ByVal BDD As String, ByVal SVR As String, ByVal ClienteNombre As Object, ByVal VendedorNombre As Object, ByVal FechaDesde As Object, ByVal FechaHasta As Object) As OleDbDataReader
         Dim oDrDatosCotizacion As OleDbDataReader
         Dim vFechaDesde, vFechaHasta
 
@@ -400,7 +400,7 @@ Public Class clsMantCotizaciones
         DatosCotizacionDetalle = oComm.ExecuteReader
     End Function
 
-    Public Function GrabarCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal FechaDeCotizacion As Date, ByVal Almacen As Integer, ByVal Cotizador As Integer, ByVal Moneda, ByVal TipoCambio As Decimal, ByVal Usuario As String) As OleDbDataReader
+    Public Function GrabarCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal FechaDeCotizacion As Date, ByVal Almacen As Integer, ByVal Cotizador As Integer, ByVal Moneda As Object, ByVal TipoCambio As Decimal, ByVal Usuario As String) As OleDbDataReader
         Dim oConn As New OleDbConnection
         Dim oComm As New OleDbCommand
         oConn = Nothing
@@ -424,7 +424,7 @@ Public Class clsMantCotizaciones
         GrabarCotizacion = oComm.ExecuteReader
     End Function
 
-    Public Function GrabarSubProductosCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal IdCotizacionD As Integer, ByVal Producto, ByVal Descripcion, ByVal Cantidad As Decimal, ByVal Costo As Decimal, ByVal CostoMN As Decimal) As OleDbDataReader
+    Public Function GrabarSubProductosCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal IdCotizacionD As Integer, ByVal Producto As Object, ByVal Descripcion As Object, ByVal Cantidad As Decimal, ByVal Costo As Decimal, ByVal CostoMN As Decimal) As OleDbDataReader
         Dim oConn As New OleDbConnection
         Dim oComm As New OleDbCommand
         oConn = Nothing
@@ -540,7 +540,7 @@ Public Class clsMantCotizaciones
         GrabarCotizacionDetalleDeImpuestosPorProducto = oComm.ExecuteReader
     End Function
 
-    Public Function RegrabarGeneralesCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Cliente, ByVal Vendedor, ByVal PorcentajeDeComision As Decimal, ByVal Observaciones) As OleDbDataReader
+    Public Function RegrabarGeneralesCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Cliente As Object, ByVal Vendedor As Object, ByVal PorcentajeDeComision As Decimal, ByVal Observaciones As Object) As OleDbDataReader
         Dim oConn As New OleDbConnection
         Dim oComm As New OleDbCommand
         oConn = Nothing
@@ -589,7 +589,7 @@ Public Class clsMantCotizaciones
         RegrabarCotizacionDetalle = oComm.ExecuteReader
     End Function
 
-    Public Function RegrabarClienteDeCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Cliente) As OleDbDataReader
+    Public Function RegrabarClienteDeCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Cliente As Object) As OleDbDataReader
         Dim oConn As New OleDbConnection
         Dim oComm As New OleDbCommand
         oConn = Nothing
@@ -623,7 +623,7 @@ Public Class clsMantCotizaciones
         RegrabarVendedorDeCotizacion = oComm.ExecuteReader
     End Function
 
-    Public Function RegrabarObservacionesCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Observaciones) As OleDbDataReader
+    Public Function RegrabarObservacionesCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Observaciones As Object) As OleDbDataReader
         Dim oConn As New OleDbConnection
         Dim oComm As New OleDbCommand
         oConn = Nothing

@@ -104,7 +104,7 @@ Public Class clsMantDepartamentos
     ''' parameter type is inferred from that runtime value.
     ''' </summary>
     Function GrabarDatosDepartamento(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As String,
-                                     ByVal Observaciones, ByVal UsuarioAGrabar As String, ByVal FechaDeAcualizacion As Date) As OleDbDataReader
+                                     ByVal Observaciones As Object, ByVal UsuarioAGrabar As String, ByVal FechaDeAcualizacion As Date) As OleDbDataReader
 
         Dim cnn As New OleDb.OleDbConnection
         Dim cmm As New OleDb.OleDbCommand
@@ -127,7 +127,7 @@ Public Class clsMantDepartamentos
 
     End Function
     Function RegrabarDatosDepartamento(ByVal BDD As String, ByVal SVR As String, ByVal Departamento As Integer, ByVal Descripcion As String,
-                                     ByVal Observaciones, ByVal UsuarioAGrabar As String, ByVal FechaDeAcualizacion As Date) As OleDbDataReader
+                                     ByVal Observaciones As Object, ByVal UsuarioAGrabar As String, ByVal FechaDeAcualizacion As Date) As OleDbDataReader
 
         Dim cnn As New OleDb.OleDbConnection
         Dim cmm As New OleDb.OleDbCommand

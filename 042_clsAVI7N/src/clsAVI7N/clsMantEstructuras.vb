@@ -7,11 +7,11 @@ Public Class clsMantEstructuras
     ''' Saves code structure Estructura with up to six levels. Level 1 has no UltimoNivel flag.
     ''' Levels 2 to 6 each send a flag, character type, character count, description and table.
     ''' </summary>
-    Function RegistraConfiguracionEstructuraDeCodigo(ByVal BDD As String, ByVal SVR As String, ByVal Estructura As Integer, ByVal Uso,
-                                                     ByVal TipoDeCaracteresN1, ByVal CantidadDeCaracteresN1 As Integer, ByVal DescripcionN1, ByVal TablaN1, ByVal UltimoNivelN2 As Boolean, ByVal TipoDeCaracteresN2, ByVal CantidadDeCaracteresN2 As Integer, ByVal DescripcionN2, ByVal TablaN2,
-                                                     ByVal UltimoNivelN3 As Boolean, ByVal TipoDeCaracteresN3, ByVal CantidadDeCaracteresN3 As Integer, ByVal DescripcionN3, ByVal TablaN3, ByVal UltimoNivelN4 As Boolean, ByVal TipoDeCaracteresN4, ByVal CantidadDeCaracteresN4 As Integer, ByVal DescripcionN4, ByVal TablaN4,
-                                                     ByVal UltimoNivelN5 As Boolean, ByVal TipoDeCaracteresN5, ByVal CantidadDeCaracteresN5 As Integer, ByVal DescripcionN5, ByVal TablaN5, ByVal UltimoNivelN6 As Boolean, ByVal TipoDeCaracteresN6, ByVal CantidadDeCaracteresN6 As Integer, ByVal DescripcionN6, ByVal TablaN6,
-                                                     ByVal Usuario, ByVal FechaDeActualizacion As Date) As OleDbDataReader
+    Function RegistraConfiguracionEstructuraDeCodigo(ByVal BDD As String, ByVal SVR As String, ByVal Estructura As Integer, ByVal Uso As Object,
+                                                     ByVal TipoDeCaracteresN1 As Object, ByVal CantidadDeCaracteresN1 As Integer, ByVal DescripcionN1 As Object, ByVal TablaN1 As Object, ByVal UltimoNivelN2 As Boolean, ByVal TipoDeCaracteresN2 As Object, ByVal CantidadDeCaracteresN2 As Integer, ByVal DescripcionN2 As Object, ByVal TablaN2 As Object,
+                                                     ByVal UltimoNivelN3 As Boolean, ByVal TipoDeCaracteresN3 As Object, ByVal CantidadDeCaracteresN3 As Integer, ByVal DescripcionN3 As Object, ByVal TablaN3 As Object, ByVal UltimoNivelN4 As Boolean, ByVal TipoDeCaracteresN4 As Object, ByVal CantidadDeCaracteresN4 As Integer, ByVal DescripcionN4 As Object, ByVal TablaN4 As Object,
+                                                     ByVal UltimoNivelN5 As Boolean, ByVal TipoDeCaracteresN5 As Object, ByVal CantidadDeCaracteresN5 As Integer, ByVal DescripcionN5 As Object, ByVal TablaN5 As Object, ByVal UltimoNivelN6 As Boolean, ByVal TipoDeCaracteresN6 As Object, ByVal CantidadDeCaracteresN6 As Integer, ByVal DescripcionN6 As Object, ByVal TablaN6 As Object,
+                                                     ByVal Usuario As Object, ByVal FechaDeActualizacion As Date) As OleDbDataReader
 
         Dim cnn As New OleDb.OleDbConnection
         Dim cmm As New OleDb.OleDbCommand

@@ -17,8 +17,8 @@ Public Class clsMantPedidos
     ''' go to the procedure as given. Each date goes as day-month-year text only when IsDate accepts
     ''' it; otherwise its parameter value stays Nothing.
     ''' </summary>
-    Public Function BuscarPedidos(ByVal BDD As String, ByVal SVR As String, ByVal ClienteNombre, _
-                                  ByVal VendedorNombre, ByVal FechaDesde, ByVal FechaHasta) As OleDb.OleDbDataReader
+    Public Function BuscarPedidos(ByVal BDD As String, ByVal SVR As String, ByVal ClienteNombre As Object, _
+                                  ByVal VendedorNombre As Object, ByVal FechaDesde As Object, ByVal FechaHasta As Object) As OleDb.OleDbDataReader
 
         ' Declared without a type, so these are Object and hold either Nothing or the formatted
         ' text.
@@ -107,7 +107,7 @@ Public Class clsMantPedidos
     ''' filters to sp_PaginarPedidos.
     ''' </summary>
     Public Function ConsultaPedidos(ByVal BDD As String, ByVal SVR As String, ByVal ALM As Integer,
-        ByVal PRV As Integer, ByVal EST As String, ByVal FD, ByVal FH) As OleDb.OleDbDataReader
+        ByVal PRV As Integer, ByVal EST As String, ByVal FD As Object, ByVal FH As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -548,7 +548,7 @@ Public Class clsMantPedidos
     ''' Rewrites the delivery address of an order from ten untyped fields. Each value is bound as
     ''' passed, so a Nothing argument gives a parameter whose Value is Nothing, not DBNull.Value.
     ''' </summary>
-    Public Function RegrabarDomicilioDeEntregaPED(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, Domicilio, EntreCalles, Colonia, Municipio, Estado, Referencia, Recibe, Telefono, Celular, Observaciones) As OleDb.OleDbDataReader
+    Public Function RegrabarDomicilioDeEntregaPED(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, Domicilio As Object, EntreCalles As Object, Colonia As Object, Municipio As Object, Estado As Object, Referencia As Object, Recibe As Object, Telefono As Object, Celular As Object, Observaciones As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -592,7 +592,7 @@ Public Class clsMantPedidos
     ''' every other method here, so positional callers must swap them.
     ''' </summary>
     Public Function PaginarPedidos(ByVal SRV As String, ByVal BDD As String, ByVal ALM As Integer,
-        ByVal PRV As Integer, ByVal EST As String, ByVal FD, ByVal FH, ByVal PageNumber, ByVal PageSize, ByRef PageCount As Integer) As DataSet
+        ByVal PRV As Integer, ByVal EST As String, ByVal FD As Object, ByVal FH As Object, ByVal PageNumber As Object, ByVal PageSize As Object, ByRef PageCount As Integer) As DataSet
 
         ' valores por omisión 
         Dim iPageNumber As Integer = 1
@@ -714,7 +714,7 @@ Public Class clsMantPedidos
     ''' through the returned reader.
     ''' </summary>
     Public Function ObtenerNumeroIdPedidoE(ByVal BDD As String, ByVal SVR As String, ByVal ALM As Integer,
-                                           ByVal TDD As String, ByVal DOC As Integer, ByVal USR As String, ByVal IdPedidoEO) As OleDb.OleDbDataReader
+                                           ByVal TDD As String, ByVal DOC As Integer, ByVal USR As String, ByVal IdPedidoEO As Object) As OleDb.OleDbDataReader
 
 
         Dim Cmd As New OleDb.OleDbCommand
@@ -783,7 +783,7 @@ Public Class clsMantPedidos
     ''' Creates an order header from a warehouse, a supplier and an order date. FechaPedido is
     ''' untyped and bound as passed. The returned reader carries whatever the procedure selects.
     ''' </summary>
-    Public Function RegistrarPedidoEncabezado(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Proveedor As Integer, ByVal FechaPedido) As OleDb.OleDbDataReader
+    Public Function RegistrarPedidoEncabezado(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Proveedor As Integer, ByVal FechaPedido As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -819,8 +819,8 @@ Public Class clsMantPedidos
     ''' </summary>
     Public Function ActualizarRegistroPedidoEncabezado(
         ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Proveedor As Integer,
-        ByVal Cliente As Integer, ByVal Moneda, ByVal TipoCambio As Decimal, ByVal Vendedor As Integer, ByVal Usuario As String,
-        ByVal Observaciones, ByVal Estatus As String) As OleDb.OleDbDataReader
+        ByVal Cliente As Integer, ByVal Moneda As Object, ByVal TipoCambio As Decimal, ByVal Vendedor As Integer, ByVal Usuario As String,
+        ByVal Observaciones As Object, ByVal Estatus As String) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -859,7 +859,7 @@ Public Class clsMantPedidos
     ''' Adds a line to an order from only the header id and an untyped product. The
     ''' ActualizarRegistroPedidoDetalle overloads send the full field set for a line.
     ''' </summary>
-    Public Function RegistrarPedidoDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Producto) As OleDb.OleDbDataReader
+    Public Function RegistrarPedidoDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Producto As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -894,10 +894,10 @@ Public Class clsMantPedidos
     ''' </summary>
     Public Function ActualizarRegistroPedidoDetalle(
         ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal IdPedidoD As Integer,
-        ByVal ClaveProdServ, ByVal Producto, ByVal Descripcion As String,
-        ByVal Cantidad As Decimal, ByVal ClaveUnidad, ByVal Moneda As String, ByVal TipoCambio As Decimal,
+        ByVal ClaveProdServ As Object, ByVal Producto As Object, ByVal Descripcion As String,
+        ByVal Cantidad As Decimal, ByVal ClaveUnidad As Object, ByVal Moneda As String, ByVal TipoCambio As Decimal,
         ByVal PrecioUnitario As Decimal, ByVal PrecioUnitarioMN As Decimal, ByVal ProductoSobrePedido As Boolean,
-        ByVal IdVentaE, ByVal IdVentaD) As OleDb.OleDbDataReader
+        ByVal IdVentaE As Object, ByVal IdVentaD As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -943,7 +943,7 @@ Public Class clsMantPedidos
     ''' Reassigns the customer of an order. Cliente is untyped and goes through
     ''' oProcGenerales.ValidaNulosCampoN with True before binding, unlike the header id.
     ''' </summary>
-    Public Function RegrabarClienteDePedido(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Cliente) As OleDb.OleDbDataReader
+    Public Function RegrabarClienteDePedido(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Cliente As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -975,7 +975,7 @@ Public Class clsMantPedidos
     ''' Reassigns the supplier of an order; Proveedor passes through ValidaNulosCampoN with True,
     ''' just as Cliente does above.
     ''' </summary>
-    Public Function RegrabarProveedorDePedido(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Proveedor) As OleDb.OleDbDataReader
+    Public Function RegrabarProveedorDePedido(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Proveedor As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -1003,7 +1003,7 @@ Public Class clsMantPedidos
 
     End Function
 
-    Public Function RegrabarVendedorDePedido(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Proveedor) As OleDb.OleDbDataReader
+    Public Function RegrabarVendedorDePedido(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Proveedor As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -1035,7 +1035,7 @@ Public Class clsMantPedidos
     ''' Rewrites the customer, the seller and the notes in one call. The two ids go through
     ''' ValidaNulosCampoN with True, and the notes go through ValidaNulosCampoA with False.
     ''' </summary>
-    Public Function RegrabarGeneralesPedido(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Cliente, ByVal Vendedor, ByVal Observaciones) As OleDb.OleDbDataReader
+    Public Function RegrabarGeneralesPedido(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Cliente As Object, ByVal Vendedor As Object, ByVal Observaciones As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -1071,10 +1071,10 @@ Public Class clsMantPedidos
     ''' </summary>
     Public Function ActualizarRegistroPedidoDetalle(
      ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal IdPedidoD As Integer,
-     ByVal NoIdentificacion, ByVal Producto As String, ByVal Descripcion As String, ByVal ClaveProdServ,
-     ByVal CodigoAlterno, ByVal ClaveUnidad, ByVal Moneda As String, ByVal TipoCambio As Decimal,
+     ByVal NoIdentificacion As Object, ByVal Producto As String, ByVal Descripcion As String, ByVal ClaveProdServ As Object,
+     ByVal CodigoAlterno As Object, ByVal ClaveUnidad As Object, ByVal Moneda As String, ByVal TipoCambio As Decimal,
      ByVal Cantidad As Decimal, ByVal CostoMN As Decimal, ByVal Usuario As String, ByVal FechaDeActualizacion As DateTime,
-     ByVal IdPedidoEO, ByVal IdPedidoDO) As OleDb.OleDbDataReader
+     ByVal IdPedidoEO As Object, ByVal IdPedidoDO As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection
@@ -1263,7 +1263,7 @@ Public Class clsMantPedidos
     ''' </summary>
     Public Function ModificarPedido(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Almacen As Integer,
                                     ByVal Proveedor As Integer, ByVal Fecha As DateTime,
-                                    ByVal OrdenDeCompra, ByVal FechaPedido, ByVal TotalPedido As Decimal,
+                                    ByVal OrdenDeCompra As Object, ByVal FechaPedido As Object, ByVal TotalPedido As Decimal,
                                     ByVal Moneda As String, ByVal TipoCambio As Decimal,
                                     ByVal Situacion As String, ByVal Usuario As String, ByVal FechaDeActualizacion As DateTime
                                     ) As OleDb.OleDbDataReader
@@ -1311,10 +1311,10 @@ Public Class clsMantPedidos
     ''' </summary>
     Public Function ModificarPedidoDetalle(
         ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal IdPedidoD As Integer,
-        ByVal NoIdentificacion, ByVal Producto As String, ByVal Descripcion As String, ByVal ClaveProdServ,
-        ByVal CodigoAlterno, ByVal ClaveUnidad, ByVal Moneda As String, ByVal TipoCambio As Decimal,
+        ByVal NoIdentificacion As Object, ByVal Producto As String, ByVal Descripcion As String, ByVal ClaveProdServ As Object,
+        ByVal CodigoAlterno As Object, ByVal ClaveUnidad As Object, ByVal Moneda As String, ByVal TipoCambio As Decimal,
         ByVal Cantidad As Decimal, ByVal CostoMN As Decimal, ByVal Usuario As String, ByVal FechaDeActualizacion As DateTime,
-        ByVal IdPedidoEO, ByVal IdPedidoDO) As OleDb.OleDbDataReader
+        ByVal IdPedidoEO As Object, ByVal IdPedidoDO As Object) As OleDb.OleDbDataReader
 
         Dim Cmd As New OleDb.OleDbCommand
         Dim Cnn As New OleDb.OleDbConnection

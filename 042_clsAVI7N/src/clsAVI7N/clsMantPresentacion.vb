@@ -51,7 +51,7 @@ Public Class clsMantPresentacion
 
         ' BDD and SVR are not passed to clsConexion. The connection string comes from its
         ' ConexionAVI property.
-        Dim mclsODBCVisual As New clsAVI7N.clsConexion
+        Dim mclsODBCVisual As New clsGARLERA7N.clsConexion
         Dim sSQL As String
         sSQL = "sp_PresentacionesPorNombre"
 

@@ -65,7 +65,7 @@ Public Class clsMantProveedores
         End Using
         Return DsListaDeProveedores
     End Function
-    Public Function ProveedoresQueSurtenUnProducto(ByVal BDD As String, ByVal SVR As String, ByVal Producto) As OleDbDataReader
+    Public Function ProveedoresQueSurtenUnProducto(ByVal BDD As String, ByVal SVR As String, ByVal Producto As Object) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
         ConexionComercial = Nothing
@@ -146,7 +146,7 @@ Public Class clsMantProveedores
         AbrirConexion(ConexionComercial)
         Return ComandoComercial.ExecuteReader()
     End Function
-    Public Function ProveedoresSeleccionPorNombre(ByVal BDD As String, ByVal SVR As String, ByVal Nombre) As OleDbDataReader
+    Public Function ProveedoresSeleccionPorNombre(ByVal BDD As String, ByVal SVR As String, ByVal Nombre As Object) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
         ConexionComercial = Nothing
@@ -164,30 +164,30 @@ Public Class clsMantProveedores
     Public Function GrabarProveedor(ByVal BDD As String, ByVal SVR As String,
                          ByVal Proveedor As Integer,
                          ByVal ProveedorActivo As Boolean,
-                         ByVal Nombre,
-                         ByVal RFC,
-                         ByVal RF,
+                         ByVal Nombre As Object,
+                         ByVal RFC As Object,
+                         ByVal RF As Object,
                          ByVal PermiteCredito As Boolean,
-                         ByVal Plazo,
-                         ByVal PeriodoDeTiempo,
+                         ByVal Plazo As Object,
+                         ByVal PeriodoDeTiempo As Object,
                          ByVal Calle As String,
-                         ByVal NoExterior,
-                         ByVal NoInterior,
-                         ByVal Pais,
-                         ByVal Estado,
-                         ByVal Municipio,
-                         ByVal Colonia,
-                         ByVal Localidad,
-                         ByVal Referencia,
-                         ByVal CodigoPostal,
-                         ByVal Celular,
-                         ByVal Telefono1,
-                         ByVal Telefono2,
-                         ByVal PaginaWeb,
-                         ByVal EMail1,
-                         ByVal EMail2,
+                         ByVal NoExterior As Object,
+                         ByVal NoInterior As Object,
+                         ByVal Pais As Object,
+                         ByVal Estado As Object,
+                         ByVal Municipio As Object,
+                         ByVal Colonia As Object,
+                         ByVal Localidad As Object,
+                         ByVal Referencia As Object,
+                         ByVal CodigoPostal As Object,
+                         ByVal Celular As Object,
+                         ByVal Telefono1 As Object,
+                         ByVal Telefono2 As Object,
+                         ByVal PaginaWeb As Object,
+                         ByVal EMail1 As Object,
+                         ByVal EMail2 As Object,
                          ByVal Usuario As String,
-                         ByVal FechaDeActualizacion) As OleDbDataReader
+                         ByVal FechaDeActualizacion As Object) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
         ConexionComercial = Nothing
@@ -234,30 +234,30 @@ Public Class clsMantProveedores
     Public Function RegrabarProveedor(ByVal BDD As String, ByVal SVR As String,
                          ByVal Proveedor As Integer,
                          ByVal ProveedorActivo As Boolean,
-                         ByVal Nombre,
-                         ByVal RFC,
-                         ByVal RF,
+                         ByVal Nombre As Object,
+                         ByVal RFC As Object,
+                         ByVal RF As Object,
                          ByVal PermiteCredito As Boolean,
-                         ByVal Plazo,
-                         ByVal PeriodoDeTiempo,
+                         ByVal Plazo As Object,
+                         ByVal PeriodoDeTiempo As Object,
                          ByVal Calle As String,
-                         ByVal NoExterior,
-                         ByVal NoInterior,
-                         ByVal Pais,
-                         ByVal Estado,
-                         ByVal Municipio,
-                         ByVal Colonia,
-                         ByVal Localidad,
-                         ByVal Referencia,
-                         ByVal CodigoPostal,
-                         ByVal Celular,
-                         ByVal Telefono1,
-                         ByVal Telefono2,
-                         ByVal PaginaWeb,
-                         ByVal EMail1,
-                         ByVal EMail2,
+                         ByVal NoExterior As Object,
+                         ByVal NoInterior As Object,
+                         ByVal Pais As Object,
+                         ByVal Estado As Object,
+                         ByVal Municipio As Object,
+                         ByVal Colonia As Object,
+                         ByVal Localidad As Object,
+                         ByVal Referencia As Object,
+                         ByVal CodigoPostal As Object,
+                         ByVal Celular As Object,
+                         ByVal Telefono1 As Object,
+                         ByVal Telefono2 As Object,
+                         ByVal PaginaWeb As Object,
+                         ByVal EMail1 As Object,
+                         ByVal EMail2 As Object,
                          ByVal Usuario As String,
-                         ByVal FechaDeActualizacion) As OleDbDataReader
+                         ByVal FechaDeActualizacion As Object) As OleDbDataReader
 
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
@@ -302,7 +302,7 @@ Public Class clsMantProveedores
     End Function
     Public Function RegrabarBitacora(ByVal BDD As String, ByVal SVR As String,
                          ByVal Proveedor As Integer,
-                         ByVal Bitacora) As OleDbDataReader
+                         ByVal Bitacora As Object) As OleDbDataReader
         gBDD = BDD
         gSVR = SVR
         Dim ConexionComercial As New OleDbConnection
@@ -334,12 +334,12 @@ Public Class clsMantProveedores
     End Function
     Public Function GrabarCuentaParaDoT(ByVal BDD As String, ByVal SVR As String,
         ByVal Proveedor As Integer,
-        ByVal Banco,
-        ByVal Cuenta,
-        ByVal Clabe,
-        ByVal Moneda,
+        ByVal Banco As Object,
+        ByVal Cuenta As Object,
+        ByVal Clabe As Object,
+        ByVal Moneda As Object,
         ByVal Usuario As String,
-        ByVal FechaDeActualizacion) As OleDbDataReader
+        ByVal FechaDeActualizacion As Object) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
         ConexionComercial = Nothing
@@ -362,12 +362,12 @@ Public Class clsMantProveedores
     End Function
     Public Function RegrabarCuentaParaDoT(ByVal BDD As String, ByVal SVR As String,
                 ByVal Proveedor As Integer,
-                ByVal Banco,
-                ByVal Cuenta,
-                ByVal Clabe,
-                ByVal Moneda,
+                ByVal Banco As Object,
+                ByVal Cuenta As Object,
+                ByVal Clabe As Object,
+                ByVal Moneda As Object,
                 ByVal Usuario As String,
-                ByVal FechaDeActualizacion) As OleDbDataReader
+                ByVal FechaDeActualizacion As Object) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
 
@@ -396,8 +396,8 @@ Public Class clsMantProveedores
     ''' </summary>
     Public Function BorrarCuentaParaDoT(ByVal BDD As String, ByVal SVR As String,
                                         ByVal Proveedor As Integer,
-                                        ByVal Banco,
-                                        ByVal Cuenta) As OleDbDataReader
+                                        ByVal Banco As Object,
+                                        ByVal Cuenta As Object) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
         ConexionComercial = Nothing
@@ -492,9 +492,9 @@ Public Class clsMantProveedores
         Return ComandoComercial.ExecuteReader()
     End Function
     Public Function BuscarNotasDeCreditoDeProveedor(ByVal BDD As String, ByVal SVR As String,
-    ByVal ProveedorNombre,
-    ByVal FechaDesde,
-    ByVal FechaHasta
+    ByVal ProveedorNombre As Object,
+    ByVal FechaDesde As Object,
+    ByVal FechaHasta As Object
                                       ) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
@@ -626,10 +626,10 @@ Public Class clsMantProveedores
     ''' </summary>
     Public Function GrabarDatosNotaDeCreditoProveedor(ByVal BDD As String, ByVal SVR As String,
       ByVal Descripcion As String,
-      ByVal Fecha,
-      ByVal Hora,
-      ByVal Proveedor,
-      ByVal Usuario) As OleDbDataReader
+      ByVal Fecha As Object,
+      ByVal Hora As Object,
+      ByVal Proveedor As Object,
+      ByVal Usuario As Object) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
         ConexionComercial = Nothing
@@ -654,7 +654,7 @@ Public Class clsMantProveedores
       ByVal IdCompraE As Integer,
       ByVal IdCompraD As Integer,
       ByVal CantidadDevuelta As Decimal,
-      ByVal Usuario,
+      ByVal Usuario As Object,
       ByVal FechaDeActualizacion As Date) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
@@ -697,10 +697,10 @@ Public Class clsMantProveedores
     Public Function RegrabarDatosNotaDeCreditoProveedor(ByVal BDD As String, ByVal SVR As String,
       ByVal IdNDCE As Integer,
       ByVal Descripcion As String,
-      ByVal Fecha,
-      ByVal Hora,
-      ByVal Proveedor,
-      ByVal Usuario) As OleDbDataReader
+      ByVal Fecha As Object,
+      ByVal Hora As Object,
+      ByVal Proveedor As Object,
+      ByVal Usuario As Object) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
         Dim ComandoComercial As New OleDbCommand
         ConexionComercial = Nothing

@@ -247,7 +247,7 @@ Public Class clsMantUsuarios
 
     End Function
 
-    Public Function AutorizacionPorUsuario(ByVal BDD As String, ByVal SVR As String, ByVal USR, ByVal PWD) As OleDb.OleDbDataReader
+    Public Function AutorizacionPorUsuario(ByVal BDD As String, ByVal SVR As String, ByVal USR As Object, ByVal PWD As Object) As OleDb.OleDbDataReader
         Dim cnx As New OleDb.OleDbConnection
         Dim cmd As New OleDb.OleDbCommand
 

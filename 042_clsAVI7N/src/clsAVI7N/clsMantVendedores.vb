@@ -40,13 +40,13 @@ Public Class clsMantVendedores
     End Function
 
     Public Function GrabarDatosVendedor(ByVal BDD As String, ByVal SVR As String,
-                                        ByVal Clave, ByVal Codigo,
-                                        ByVal Nombre As String, ByVal Empresa, ByVal Calle, ByVal NoExterior,
-                                        ByVal NoInterior, ByVal Pais, ByVal Estado, ByVal Municipio,
-                                        ByVal Colonia, ByVal Localidad, ByVal CodigoPostal,
-                                        ByVal Telefono, ByVal Movil, ByVal eMail,
+                                        ByVal Clave As Object, ByVal Codigo As Object,
+                                        ByVal Nombre As String, ByVal Empresa As Object, ByVal Calle As Object, ByVal NoExterior As Object,
+                                        ByVal NoInterior As Object, ByVal Pais As Object, ByVal Estado As Object, ByVal Municipio As Object,
+                                        ByVal Colonia As Object, ByVal Localidad As Object, ByVal CodigoPostal As Object,
+                                        ByVal Telefono As Object, ByVal Movil As Object, ByVal eMail As Object,
                                         ByVal PorcentajeDeComision As Decimal, ByVal Activo As Boolean,
-                                        ByVal FechaDeBaja, ByVal MotivoDeBaja) As OleDb.OleDbDataReader
+                                        ByVal FechaDeBaja As Object, ByVal MotivoDeBaja As Object) As OleDb.OleDbDataReader
         Dim cnx As New OleDb.OleDbConnection
         Dim cmd As New OleDb.OleDbCommand
 
@@ -88,13 +88,13 @@ Public Class clsMantVendedores
     End Function
 
     Public Function RegrabarDatosVendedor(ByVal BDD As String, ByVal SVR As String,
-                                        ByVal Vendedor As Integer, ByVal Clave, ByVal Codigo,
-                                        ByVal Nombre As String, ByVal Empresa, ByVal Calle, ByVal NoExterior,
-                                        ByVal NoInterior, ByVal Pais, ByVal Estado, ByVal Municipio,
-                                        ByVal Colonia, ByVal Localidad, ByVal CodigoPostal,
-                                        ByVal Telefono, ByVal Movil, ByVal eMail,
+                                        ByVal Vendedor As Integer, ByVal Clave As Object, ByVal Codigo As Object,
+                                        ByVal Nombre As String, ByVal Empresa As Object, ByVal Calle As Object, ByVal NoExterior As Object,
+                                        ByVal NoInterior As Object, ByVal Pais As Object, ByVal Estado As Object, ByVal Municipio As Object,
+                                        ByVal Colonia As Object, ByVal Localidad As Object, ByVal CodigoPostal As Object,
+                                        ByVal Telefono As Object, ByVal Movil As Object, ByVal eMail As Object,
                                         ByVal PorcentajeDeComision As Decimal, ByVal Activo As Boolean,
-                                        ByVal FechaDeBaja, ByVal MotivoDeBaja) As OleDb.OleDbDataReader
+                                        ByVal FechaDeBaja As Object, ByVal MotivoDeBaja As Object) As OleDb.OleDbDataReader
 
         Dim cnx As New OleDb.OleDbConnection
         Dim cmd As New OleDb.OleDbCommand
@@ -135,8 +135,8 @@ Public Class clsMantVendedores
     ''' Replaces only the photo and its extension for one vendor.
     ''' </summary>
     Public Function RegrabarFotografia(ByVal BDD As String, ByVal SVR As String,
-                                        ByVal Vendedor As Integer, ByVal Fotografia,
-                                       ByVal ExtensionDeLaFoto) As OleDb.OleDbDataReader
+                                        ByVal Vendedor As Integer, ByVal Fotografia As Object,
+                                       ByVal ExtensionDeLaFoto As Object) As OleDb.OleDbDataReader
 
         Dim cnx As New OleDb.OleDbConnection
         Dim cmd As New OleDb.OleDbCommand

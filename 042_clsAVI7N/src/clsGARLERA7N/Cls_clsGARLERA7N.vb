@@ -12,6 +12,7 @@ Namespace clsGARLERA7N
         Public ConexionGARLERA As String
         Public ConexionSAT As String
         Public ConexionSATCP As String
+        Public ConexionAVI As String
 
         ''' <summary>
         ''' The strings read gSVR and gBDD once, when the instance is created. Changing either
@@ -23,6 +24,7 @@ Namespace clsGARLERA7N
             ConexionGARLERA = "Provider=SqlOleDB;" & "Data Source=" & gSVR & ";" & "Initial Catalog=" & gBDD & ";" & "User Id=sa;Password=YOUR_PASSWORD;Connection Timeout=120"
             ConexionSAT = "Provider=SqlOleDB;" & "Data Source=" & gSVR & ";" & "Initial Catalog=SAT;" & "User Id=sa;Password=YOUR_PASSWORD;Connection Timeout=120"
             ConexionSATCP = "Provider=SqlOleDB;" & "Data Source=" & gSVR & ";" & "Initial Catalog=SATCP;" & "User Id=sa;Password=YOUR_PASSWORD;Connection Timeout=120"
+            ConexionAVI = ConexionGARLERA
         End Sub
     End Class
 

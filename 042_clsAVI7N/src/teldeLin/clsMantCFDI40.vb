@@ -59,7 +59,7 @@ Public Class clsMantCFDI40
     ''' declared type, so any value, including Nothing, is passed to AddWithValue as given. Folio is
     ''' bound as a 64-bit integer.
     ''' </summary>
-    Function ConsultaDatosComprobante40FS(ByVal BDD As String, ByVal SVR As String, ByVal Folio As Long, ByVal Serie) As OleDb.OleDbDataReader
+    Function ConsultaDatosComprobante40FS(ByVal BDD As String, ByVal SVR As String, ByVal Folio As Long, ByVal Serie As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -427,7 +427,7 @@ Public Class clsMantCFDI40
     ''' ClaveProdServ and Descripcion accept any value and go through ValidaNulosCampoA. The Decimal
     ''' amounts go through ValidaNulosCampoN.
     ''' </summary>
-    Function GrabarDatosConcepto40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal ClaveProdServ, ByVal NoIdentificacion, ByVal Cantidad As Decimal, ByVal ClaveUnidad, ByVal Unidad, ByVal Descripcion, ByVal ValorUnitario As Decimal, ByVal Importe As Decimal, ByVal Descuento As Decimal, ByVal ObjetoImp) As OleDb.OleDbDataReader
+    Function GrabarDatosConcepto40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal ClaveProdServ As Object, ByVal NoIdentificacion As Object, ByVal Cantidad As Decimal, ByVal ClaveUnidad As Object, ByVal Unidad As Object, ByVal Descripcion As Object, ByVal ValorUnitario As Decimal, ByVal Importe As Decimal, ByVal Descuento As Decimal, ByVal ObjetoImp As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -504,7 +504,7 @@ Public Class clsMantCFDI40
     ''' False flag of ValidaNulosCampoA. The procedure therefore receives each text field through
     ''' the same conversion.
     ''' </summary>
-    Function GrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD, ByVal NoCertificadoSAT, ByVal SelloSAT, ByVal CodigoQR As Byte, ByVal CadenaOriginal) As OleDb.OleDbDataReader
+    Function GrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD As Object, ByVal NoCertificadoSAT As Object, ByVal SelloSAT As Object, ByVal CodigoQR As Byte, ByVal CadenaOriginal As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -538,7 +538,7 @@ Public Class clsMantCFDI40
     ''' Saves third-party billing data for one concept, matched by IdFacturaE and Secuencia. All
     ''' four text values go through ValidaNulosCampoA with True.
     ''' </summary>
-    Function GrabarDatosACuentaTerceros40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal RfcACuentaTerceros, ByVal NombreACuentaTerceros, ByVal RegimenFiscalACuentaTerceros, ByVal DomicilioFiscalACuentaTerceros) As OleDb.OleDbDataReader
+    Function GrabarDatosACuentaTerceros40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal RfcACuentaTerceros As Object, ByVal NombreACuentaTerceros As Object, ByVal RegimenFiscalACuentaTerceros As Object, ByVal DomicilioFiscalACuentaTerceros As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -561,7 +561,7 @@ Public Class clsMantCFDI40
     ''' Adds one customs document number to a concept identified by IdFacturaE and Secuencia.
     ''' Several numbers on the same concept take repeated calls.
     ''' </summary>
-    Function GrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal IANumeroDePedimento) As OleDb.OleDbDataReader
+    Function GrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal IANumeroDePedimento As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -581,7 +581,7 @@ Public Class clsMantCFDI40
     ''' Stores one property account number for a concept, keyed the same way as the customs and
     ''' third-party writers.
     ''' </summary>
-    Function GrabarDatosCuentaPredial40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal CuentaPredial) As OleDb.OleDbDataReader
+    Function GrabarDatosCuentaPredial40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal CuentaPredial As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -603,7 +603,7 @@ Public Class clsMantCFDI40
     ''' argument order: ClaveProdServ, NoIdentificacion, Cantidad, Unidad, Descripcion,
     ''' ValorUnitario, Importe.
     ''' </summary>
-    Function GrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal PCantidad As Decimal, ByVal PClaveProdServ, ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDb.OleDbDataReader
+    Function GrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal PCantidad As Decimal, ByVal PClaveProdServ As Object, ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -629,7 +629,7 @@ Public Class clsMantCFDI40
     ''' Adds a customs document number to a part, using the same two-value key as
     ''' GrabarDatosParte40.
     ''' </summary>
-    Function GrabarDatosIAPorParte40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal PIANumeroDePedimento) As OleDb.OleDbDataReader
+    Function GrabarDatosIAPorParte40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Secuencia As Integer, ByVal PIANumeroDePedimento As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -650,7 +650,7 @@ Public Class clsMantCFDI40
     ''' TipoDeImpuesto, TipoFactor and ClaveImpuesto are bound exactly as given, without the null
     ''' helper. Base, tasa, importe and Porcentaje all pass through ValidaNulosCampoN with False.
     ''' </summary>
-    Function GrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdFacturaD As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String, ByVal impuesto, ByVal TipoFactor, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto, ByVal Porcentaje As Integer) As OleDb.OleDbDataReader
+    Function GrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal IdFacturaD As Integer, ByVal Base As Decimal, ByVal TipoDeImpuesto As String, ByVal impuesto As Object, ByVal TipoFactor As Object, ByVal tasa As Decimal, ByVal importe As Decimal, ByVal ClaveImpuesto As Object, ByVal Porcentaje As Integer) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -680,7 +680,7 @@ Public Class clsMantCFDI40
     ''' Writes the addenda text for one consecutive of an operation. Adenda has no declared type and
     ''' goes through ValidaNulosCampoA with True.
     ''' </summary>
-    Function GrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda) As OleDb.OleDbDataReader
+    Function GrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -701,7 +701,7 @@ Public Class clsMantCFDI40
     ''' <summary>
     ''' Stores the XML for one consecutive of an operation.
     ''' </summary>
-    Function GrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML) As OleDb.OleDbDataReader
+    Function GrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -897,7 +897,7 @@ Public Class clsMantCFDI40
     ''' procedures, all keyed by the same Almacen, Caja, Operacion and Consecutivo. Each step builds
     ''' a fresh command on the single cnnPrincipal connection and disposes it before the next.
     ''' </summary>
-    Function TSGrabarFactura40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal TipoDeFactura As String, ByVal cSecuencia As Integer, ByVal cCantidad As Decimal, ByVal cUnidad, ByVal cNoIdentificacion, ByVal cDescripcion, ByVal cValorUnitario As Decimal, ByVal cImporte As Decimal, ByVal cCuentaPredial, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal IAValorUnitario As Decimal, ByVal IAImporte As Decimal, ByVal IACuentaPredial, ByVal IAIR_Importe As Decimal, ByVal IAIT_Importe As Decimal, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal, ByVal SecuenciaPIA As Integer, ByVal PIASecuenciaIA As Integer, ByVal PIANumero, ByVal PIAFecha, ByVal PIAAduana, ByVal PIAValorUnitario As Decimal, ByVal PIAImporte As Decimal, ByVal PIACuentaPredial, ByVal PIAIR_Importe As Decimal, ByVal PIAIT_Importe As Decimal, ByVal SecuenciaI As Integer, ByVal iSecuenciaRT As Integer, ByVal iTipoDeImpuesto As String, ByVal iImpuesto, ByVal iTasa As Decimal, ByVal iImporte As Decimal, ByVal Adenda, ByVal XML) As DataSet
+    Function TSGrabarFactura40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal TipoDeFactura As String, ByVal cSecuencia As Integer, ByVal cCantidad As Decimal, ByVal cUnidad As Object, ByVal cNoIdentificacion As Object, ByVal cDescripcion As Object, ByVal cValorUnitario As Decimal, ByVal cImporte As Decimal, ByVal cCuentaPredial As Object, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal IAValorUnitario As Decimal, ByVal IAImporte As Decimal, ByVal IACuentaPredial As Object, ByVal IAIR_Importe As Decimal, ByVal IAIT_Importe As Decimal, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal, ByVal SecuenciaPIA As Integer, ByVal PIASecuenciaIA As Integer, ByVal PIANumero As Object, ByVal PIAFecha As Object, ByVal PIAAduana As Object, ByVal PIAValorUnitario As Decimal, ByVal PIAImporte As Decimal, ByVal PIACuentaPredial As Object, ByVal PIAIR_Importe As Decimal, ByVal PIAIT_Importe As Decimal, ByVal SecuenciaI As Integer, ByVal iSecuenciaRT As Integer, ByVal iTipoDeImpuesto As String, ByVal iImpuesto As Object, ByVal iTasa As Decimal, ByVal iImporte As Decimal, ByVal Adenda As Object, ByVal XML As Object) As DataSet
         Dim dtsRetorno As DataSet = Nothing
         Dim cnnAux As New OleDb.OleDbConnection
         gSVR = SVR
@@ -1032,7 +1032,7 @@ Public Class clsMantCFDI40
     ''' through ValidaNulosCampoA with True, and the Decimal totals go through ValidaNulosCampoN
     ''' with False.
     ''' </summary>
-    Function RegrabarDatosComprobante40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal version, ByVal serie, ByVal folio, ByVal fecha, ByVal sello, ByVal formaDePago, ByVal noCertificado, ByVal Certificado, ByVal condicionesDePago, ByVal subtotal As Decimal, ByVal descuento As Decimal, ByVal TipoCambio, ByVal Moneda, ByVal total As Decimal, ByVal ImporteEnLetra, ByVal tipoDeComprobante, ByVal Exportacion, ByVal metodoDePago, ByVal lugarExpedicion, ByVal Confirmacion, ByVal TotalDeImpuestosRetenidos As Decimal, ByVal TotalDeImpuestosTrasladados As Decimal) As OleDb.OleDbDataReader
+    Function RegrabarDatosComprobante40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal version As Object, ByVal serie As Object, ByVal folio As Object, ByVal fecha As Object, ByVal sello As Object, ByVal formaDePago As Object, ByVal noCertificado As Object, ByVal Certificado As Object, ByVal condicionesDePago As Object, ByVal subtotal As Decimal, ByVal descuento As Decimal, ByVal TipoCambio As Object, ByVal Moneda As Object, ByVal total As Decimal, ByVal ImporteEnLetra As Object, ByVal tipoDeComprobante As Object, ByVal Exportacion As Object, ByVal metodoDePago As Object, ByVal lugarExpedicion As Object, ByVal Confirmacion As Object, ByVal TotalDeImpuestosRetenidos As Decimal, ByVal TotalDeImpuestosTrasladados As Decimal) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -1076,7 +1076,7 @@ Public Class clsMantCFDI40
     ''' Rewrites the issuer block of an invoice. Numero is an Integer sent through ValidaNulosCampoN
     ''' with True, unlike the amounts elsewhere, which use False.
     ''' </summary>
-    Function RegrabarDatosEmisor40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Numero As Integer, ByVal rfc, ByVal nombre, ByVal RegimenFiscal, ByVal FacAtrAdquiriente) As OleDb.OleDbDataReader
+    Function RegrabarDatosEmisor40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Numero As Integer, ByVal rfc As Object, ByVal nombre As Object, ByVal RegimenFiscal As Object, ByVal FacAtrAdquiriente As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -1101,7 +1101,7 @@ Public Class clsMantCFDI40
     ''' Rewrites the receiver block of an invoice. Every text field uses the True flag of
     ''' ValidaNulosCampoA.
     ''' </summary>
-    Function RegrabarDatosReceptor40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Numero As Integer, ByVal rfc, ByVal nombre, ByVal DomicilioFiscal, ByVal ResidenciaFiscal, ByVal NumRegIdTrib, ByVal RegimenFiscal, ByVal UsoCFDI) As OleDb.OleDbDataReader
+    Function RegrabarDatosReceptor40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Numero As Integer, ByVal rfc As Object, ByVal nombre As Object, ByVal DomicilioFiscal As Object, ByVal ResidenciaFiscal As Object, ByVal NumRegIdTrib As Object, ByVal RegimenFiscal As Object, ByVal UsoCFDI As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -1154,7 +1154,7 @@ Public Class clsMantCFDI40
     ''' operation key used by GrabarDatosComplementoTFD40. CodigoQR is untyped here, so it is bound
     ''' with whatever type it carries, byte array or otherwise.
     ''' </summary>
-    Function RegrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD, ByVal NoCertificadoSAT, ByVal SelloSAT, ByVal CodigoQR, ByVal CadenaOriginal) As OleDb.OleDbDataReader
+    Function RegrabarDatosComplementoTFD40(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer, ByVal Version As String, ByVal UUID As String, ByVal FechaTimbrado As String, ByVal RfcProvCertif As String, ByVal Leyenda As String, ByVal SelloCFD As Object, ByVal NoCertificadoSAT As Object, ByVal SelloSAT As Object, ByVal CodigoQR As Object, ByVal CadenaOriginal As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -1184,7 +1184,7 @@ Public Class clsMantCFDI40
     ''' with True, and the retained and transferred amounts IR_Importe and IT_Importe are bound
     ''' last.
     ''' </summary>
-    Function RegrabarDatosConceptos40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal cantidad As Decimal, ByVal unidad, ByVal noIdentificacion, ByVal descripcion, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
+    Function RegrabarDatosConceptos40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal cantidad As Decimal, ByVal unidad As Object, ByVal noIdentificacion As Object, ByVal descripcion As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -1214,7 +1214,7 @@ Public Class clsMantCFDI40
     ''' Rewrites one customs entry of a concept, selected by SecuenciaIA after the four-part key.
     ''' Only number, date and customs office are sent to the procedure.
     ''' </summary>
-    Function RegrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
+    Function RegrabarDatosInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -1239,7 +1239,7 @@ Public Class clsMantCFDI40
     ''' Rewrites one part, addressed by the four-part key plus SecuenciaP. Decimal values go through
     ''' ValidaNulosCampoN with False and text through ValidaNulosCampoA with True.
     ''' </summary>
-    Function RegrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad, ByVal PNoIdentificacion, ByVal PDescripcion, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDb.OleDbDataReader
+    Function RegrabarDatosParte40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal PCantidad As Decimal, ByVal PUnidad As Object, ByVal PNoIdentificacion As Object, ByVal PDescripcion As Object, ByVal PValorUnitario As Decimal, ByVal PImporte As Decimal) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -1267,7 +1267,7 @@ Public Class clsMantCFDI40
     ''' Rewrites a customs entry attached to a part, addressed by SecuenciaP and then SecuenciaIA
     ''' after the operation key. It sends only IANumero, IAFecha and IAAduana.
     ''' </summary>
-    Function RegrabarDatosPInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero, ByVal IAFecha, ByVal IAAduana, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
+    Function RegrabarDatosPInformacionAduanera40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaP As Integer, ByVal SecuenciaIA As Integer, ByVal IANumero As Object, ByVal IAFecha As Object, ByVal IAAduana As Object, ByVal valorUnitario As Decimal, ByVal Importe As Decimal, ByVal cuentaPredial As Object, ByVal IR_Importe As Decimal, ByVal IT_Importe As Decimal) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -1293,7 +1293,7 @@ Public Class clsMantCFDI40
     ''' Rewrites one tax line selected by Secuencia and SecuenciaRT within a consecutive.
     ''' TipoDeImpuesto is bound without the null helper.
     ''' </summary>
-    Function RegrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal SecuenciaRT As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto, ByVal tasa As Decimal, ByVal importe As Decimal) As OleDb.OleDbDataReader
+    Function RegrabarDatosImpuestosRT40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Secuencia As Integer, ByVal SecuenciaRT As Integer, ByVal TipoDeImpuesto As String, ByVal impuesto As Object, ByVal tasa As Decimal, ByVal importe As Decimal) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -1323,7 +1323,7 @@ Public Class clsMantCFDI40
     ''' Replaces the addenda of one consecutive, using the same key and conversion as
     ''' GrabarDatosAdenda40 but a separate procedure.
     ''' </summary>
-    Function RegrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda) As OleDb.OleDbDataReader
+    Function RegrabarDatosAdenda40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Adenda As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
@@ -1345,7 +1345,7 @@ Public Class clsMantCFDI40
     ''' Replaces the stored XML of one consecutive. The untyped XML argument is bound as given, so
     ''' its runtime type decides the parameter type.
     ''' </summary>
-    Function RegrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML) As OleDb.OleDbDataReader
+    Function RegrabarDatosXML40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal XML As Object) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
         Dim cmmAux As New OleDb.OleDbCommand
         cnnAux = Nothing
