@@ -13,7 +13,7 @@ Public Class ucBuscarCodProdSAT
     ''' Raised only from ClicEnBotonAceptar. The args carry SeleccionRealizada and a message; the
     ''' chosen code itself is read through NumeroDeRegistro.
     ''' </summary>
-    Event SeleccionTerminada(ByVal Sender As Object, ByVal e As clsSeleccionTerminadaEventArgs)
+    Event SeleccionTerminada(ByVal Sender As Object, ByVal e As SeleccionTerminadaEventArgs)
 #End Region
 #Region "VARIABLES"
     ''' <summary>
@@ -58,7 +58,7 @@ Public Class ucBuscarCodProdSAT
     ''' Returns the DataSets for each catalog level and for the text search; the table names read
     ''' below ("Divisiones", "SubClasesXTexto", and so on) must match what it produces.
     ''' </summary>
-    Private oConsCatSAT As New clsAVI7N.clsConsCatSAT()
+    Private oConsCatSAT As New clsGARLERA7N.clsConsCatSAT()
     ''' <summary>
     ''' Column positions in the order DefinirGridSeriesRegistradas adds them. RowEnter reads cells
     ''' only when the grid has exactly dgv_Columnas columns.
@@ -397,7 +397,7 @@ Public Class ucBuscarCodProdSAT
             tbSalir.Text = "A"
             ' Keeps pRegistro from being blanked by the next Leave.
             ClicEnAceptar = True
-            Dim Eventos As New clsSeleccionTerminadaEventArgs With {
+            Dim Eventos As New SeleccionTerminadaEventArgs With {
                     .ErrorNumber = SeleccionTerminadaEstatus.SeleccionRealizada,
                     .Message = "Registro seleccionado."
                 }
