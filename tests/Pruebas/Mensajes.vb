@@ -1,0 +1,32 @@
+Imports System.Threading
+
+''' <summary>
+''' Answers the message boxes the program's code raises while a test drives it: a timer on the
+''' test's UI thread ticks inside the modal loop of the box, records its text and closes it, so no
+''' test waits on a dialog. Mensajes holds what each box said, in order.
+''' </summary>
+Public NotInheritable Class ContestadorDeMensajes
+    Implements IDisposable
+
+    Public ReadOnly Mensajes As New List(Of String)
+    Private WithEvents Reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+
+    Public Sub New()
+        Reloj.Start()
+    End Sub
+
+    Private Sub Reloj_Tick(sender As Object, e As EventArgs) Handles Reloj.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
+                Mensajes.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text).Where(Function(t) t <> "")) & " " & f.Text)
+                f.DialogResult = DialogResult.OK
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Reloj.Stop()
+        Reloj.Dispose()
+    End Sub
+End Class
