@@ -1,0 +1,53 @@
+#!/usr/bin/env bash
+# Starts the MariaDB that stands in for the program's SQL Server (see README, "Base de datos") and
+# loads the schema of this folder. Run it again at any time: a running server is kept and the
+# tables and procedures are loaded anew (a table already there keeps its rows).
+#   AVI_MARIADB      host:port the server listens on and the OleDb stand-in dials (127.0.0.1:3316)
+#   AVI_BASEDEDATOS  name of the store database, AVI7<perfil> (AVI7PRUEBAS); BaseDeDatos/AVI7 loads there
+# The data folder is .db/ at the root of the repository (git ignores it).
+set -euo pipefail
+
+RAIZ="$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)"
+DIRECCION="${AVI_MARIADB:-127.0.0.1:3316}"
+HOST="${DIRECCION%:*}"
+PUERTO="${DIRECCION##*:}"
+TIENDA="${AVI_BASEDEDATOS:-AVI7PRUEBAS}"
+DATOS="$RAIZ/.db"
+SOCKET="$DATOS/mariadb.sock"
+
+cliente() { mariadb --protocol=socket --socket="$SOCKET" -uroot "$@"; }
+
+mkdir -p "$DATOS"
+if ! cliente -e "SELECT 1" >/dev/null 2>&1; then
+    if [ ! -d "$DATOS/datos/mysql" ]; then
+        mariadb-install-db --user=root --datadir="$DATOS/datos" --lower-case-table-names=1 \
+            --auth-root-authentication-method=socket --skip-test-db >"$DATOS/instalacion.log" 2>&1
+    fi
+    setsid mariadbd --no-defaults --user=root --datadir="$DATOS/datos" --socket="$SOCKET" \
+        --bind-address="$HOST" --port="$PUERTO" --pid-file="$DATOS/mariadb.pid" \
+        --log-error="$DATOS/mariadb.err" --lower-case-table-names=1 \
+        --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci \
+        --skip-name-resolve --max-connections=2000 </dev/null >/dev/null 2>&1 &
+    for _ in $(seq 1 60); do
+        cliente -e "SELECT 1" >/dev/null 2>&1 && break
+        sleep 1
+    done
+    cliente -e "SELECT 1" >/dev/null || { cat "$DATOS/mariadb.err" >&2; exit 1; }
+fi
+
+# The user the stand-in connects with; it reaches the server only through the loopback.
+cliente -e "CREATE USER IF NOT EXISTS 'avi'@'127.0.0.1'; GRANT ALL ON *.* TO 'avi'@'127.0.0.1';"
+
+# BaseDeDatos/<base>/tablas/*.sql, then procedimientos/*.sql; the folder AVI7 is the store database.
+for carpeta in "$RAIZ"/BaseDeDatos/*/; do
+    base="$(basename "$carpeta")"
+    [ "$base" = "AVI7" ] && base="$TIENDA"
+    cliente -e "CREATE DATABASE IF NOT EXISTS \`$base\`"
+    for parte in tablas procedimientos; do
+        for archivo in "$carpeta$parte"/*.sql; do
+            [ -e "$archivo" ] || continue
+            cliente --database="$base" <"$archivo" || { echo "iniciar.sh: falló $archivo" >&2; exit 1; }
+        done
+    done
+done
+echo "MariaDB en $HOST:$PUERTO, base de la tienda $TIENDA"
