@@ -9,6 +9,8 @@ Public NotInheritable Class ContestadorDeMensajes
     Implements IDisposable
 
     Public ReadOnly Mensajes As New List(Of String)
+    ''' <summary>The button each box is answered with (Yes for a question the test accepts).</summary>
+    Public Respuesta As DialogResult = DialogResult.OK
     Private WithEvents Reloj As New System.Windows.Forms.Timer With {.Interval = 100}
 
     Public Sub New()
@@ -18,8 +20,11 @@ Public NotInheritable Class ContestadorDeMensajes
     Private Sub Reloj_Tick(sender As Object, e As EventArgs) Handles Reloj.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
-                Mensajes.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text).Where(Function(t) t <> "")) & " " & f.Text)
-                f.DialogResult = DialogResult.OK
+                ' Mono's box draws its text itself and keeps it in the field msgbox_text.
+                Dim Texto = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Mensajes.Add(If(Texto Is Nothing, "", Texto.GetValue(f) & " ") &
+                             String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text).Where(Function(t) t <> "")) & " " & f.Text)
+                f.DialogResult = Respuesta
                 f.Close()
             End If
         Next
