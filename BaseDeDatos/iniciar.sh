@@ -38,6 +38,11 @@ fi
 # The user the stand-in connects with; it reaches the server only through the loopback.
 cliente -e "CREATE USER IF NOT EXISTS 'avi'@'127.0.0.1'; GRANT ALL ON *.* TO 'avi'@'127.0.0.1';"
 
+# The other databases the code opens by name (the licence servers' are refused by the stand-in).
+for base in SAT SATCP Addendas master; do
+    cliente -e "CREATE DATABASE IF NOT EXISTS \`$base\`"
+done
+
 # BaseDeDatos/<base>/tablas/*.sql, then procedimientos/*.sql; the folder AVI7 is the store database.
 for carpeta in "$RAIZ"/BaseDeDatos/*/; do
     base="$(basename "$carpeta")"

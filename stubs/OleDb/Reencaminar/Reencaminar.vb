@@ -26,7 +26,7 @@ Module Reencaminar
             Dim ensamblado As AssemblyDefinition
             Try
                 ensamblado = AssemblyDefinition.ReadAssembly(archivo, New ReaderParameters With {
-                    .ReadWrite = True, .AssemblyResolver = resolvedor, .ReadSymbols = File.Exists(pdb),
+                    .InMemory = True, .AssemblyResolver = resolvedor, .ReadSymbols = File.Exists(pdb),
                     .ThrowIfSymbolsAreNotMatching = False})
             Catch ex As BadImageFormatException
                 Continue For
@@ -59,7 +59,10 @@ Module Reencaminar
                 Next
 
                 Dim conSimbolos As Boolean = File.Exists(pdb) AndAlso modulo.HasSymbols
-                ensamblado.Write(New WriterParameters With {.WriteSymbols = conSimbolos})
+                ' Written as new files, so that a copy hard-linked to a part's own output stays as it was.
+                File.Delete(archivo)
+                If conSimbolos Then File.Delete(pdb)
+                ensamblado.Write(archivo, New WriterParameters With {.WriteSymbols = conSimbolos})
                 Console.WriteLine("Reencaminar: {0} ({1} tipos) -> {2}", Path.GetFileName(archivo), tipos.Count, nombreSustituto)
             End Using
         Next
