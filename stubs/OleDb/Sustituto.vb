@@ -14,7 +14,8 @@
 '  - Results are read whole when the command runs: HasRows answers before Read, several readers may
 '    be pending on one connection, and the physical connection goes back to the pool at once, so a
 '    connection that is never closed holds nothing.
-'  - A text command (CommandType.Text) runs with MariaDB's sql_mode MSSQL ([bracketed] names).
+'  - A text command (CommandType.Text) runs with MariaDB's sql_mode MSSQL ([bracketed] names), without
+'    the default schema dbo. before names.
 '  - The licence servers are refused (ServidoresDeLicencia.vb).
 Imports System.Data.Common
 Imports System.Text.RegularExpressions
@@ -82,7 +83,7 @@ Namespace SustitutoDeDatos
                     Else
                         orden.CommandText = "SET SESSION sql_mode='MSSQL'"
                         orden.ExecuteNonQuery()
-                        orden.CommandText = texto
+                        orden.CommandText = EsquemaDbo.Replace(texto, "")
                         For Each p In parametros
                             orden.Parameters.Add(New MySqlParameter With {.Value = ValorSimple(p.Value)})
                         Next
@@ -174,6 +175,9 @@ Namespace SustitutoDeDatos
             If TypeOf valor Is [Enum] Then Return Convert.ToInt64(valor)
             Return valor
         End Function
+
+        ''' <summary>SQL Server's default schema before a name (dbo.Tabla, [dbo].[Tabla]): MariaDB has none.</summary>
+        Private ReadOnly EsquemaDbo As New Regex("(?<![\w\].])(?:\[dbo\]|dbo)\.(?=[\[\w])", RegexOptions.IgnoreCase)
 
         Private ReadOnly FormaDMA As New Regex(
             "^(\d{1,2})[-/.](\d{1,2})[-/.](\d{4})(?:[ T]+(\d{1,2}):(\d{2})(?::(\d{2})(?:[.,](\d{1,7}))?)?\s*(?:([ap])\.?\s*m\.?)?)?$",
