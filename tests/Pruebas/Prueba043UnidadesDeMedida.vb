@@ -8,29 +8,28 @@ Imports MySqlConnector
 ''' </summary>
 Public Class Prueba043UnidadesDeMedida
     Private Const EnEspera As Integer = 0, Agregando As Integer = 2, Modificando As Integer = 3, Borrando As Integer = 4
-    Private ReadOnly Base As String = If(Environ("AVI_BASEDEDATOS"), "") & ""
+    Private ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
 
-    Public Sub New()
-        If Base = "" Then Base = "AVI7PRUEBAS"
-    End Sub
-
-    ''' <summary>One row of UnidadesDeMedida read straight from MariaDB, or Nothing.</summary>
-    Private Function Renglon(numero As Integer) As Object()
-        Dim direccion As String = If(Environ("AVI_MARIADB"), "")
-        If direccion = "" Then direccion = "127.0.0.1:3316"
+    ''' <summary>The first row of a query on the store database, read straight from MariaDB, or Nothing.</summary>
+    Private Function Consulta(sql As String, Optional numero As Integer = 0) As Object()
+        Dim direccion As String = If(String.IsNullOrEmpty(Environ("AVI_MARIADB")), "127.0.0.1:3316", Environ("AVI_MARIADB"))
         Dim corte As Integer = direccion.LastIndexOf(":"c)
         Using cn As New MySqlConnection($"Server={direccion.Substring(0, corte)};Port={direccion.Substring(corte + 1)};User ID=avi;Database={Base};SslMode=None")
             cn.Open()
-            Using cmd As New MySqlCommand("SELECT Descripcion, Usuario, `Fecha de actualizacion` FROM UnidadesDeMedida WHERE UnidadDeMedida = @n", cn)
+            Using cmd As New MySqlCommand(sql, cn)
                 cmd.Parameters.AddWithValue("@n", numero)
                 Using lector = cmd.ExecuteReader()
                     If Not lector.Read() Then Return Nothing
-                    Dim valores(2) As Object
+                    Dim valores(lector.FieldCount - 1) As Object
                     lector.GetValues(valores)
                     Return valores
                 End Using
             End Using
         End Using
+    End Function
+
+    Private Function Renglon(numero As Integer) As Object()
+        Return Consulta("SELECT Descripcion, Usuario, `Fecha de actualizacion` FROM UnidadesDeMedida WHERE UnidadDeMedida = @n", numero)
     End Function
 
     ''' <summary>
@@ -111,10 +110,12 @@ Public Class Prueba043UnidadesDeMedida
     Public Sub SinDescripcionONumeroInexistenteLoDiceElControl()
         Using contestador As New ContestadorDeMensajes
 
+            Dim antes = Consulta("SELECT COUNT(*) FROM UnidadesDeMedida")(0)
             Dim uc = Abrir(Agregando, 0)
             Caja(uc, "tbDescripcion").Text = ""
             Assert.False(Aceptar(uc))
             Assert.Contains("Debe especificar una Unidad de Medida", contestador.Mensajes.Last())
+            Assert.Equal(antes, Consulta("SELECT COUNT(*) FROM UnidadesDeMedida")(0))
 
             uc = Abrir(EnEspera, 0)
             Caja(uc, "tbNumero").Text = "987654"
