@@ -75,7 +75,7 @@ Public Class ucCotizadores
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales
     Private oMantAlmacenes As New clsMantAlmacenes
     Private oCotizadores As New clsCotizadores
-    Private oCajas As New clsCajas
+    Private oCajas As New clsALVIVIO.clsCajas
     Private oMantMembretes As New clsMantMembretes
     Private oMantLeyendas As New clsMantLeyendas
     Private oMantImpresoras As New clsMantImpresoras

@@ -19,7 +19,7 @@ Public Class ucPorcentajeLDPBase
 
     Private Const MascaraFechaAMD As String = "yyyy-MM-dd"
 
-    Private oMantPorcentajesBase As New clsAVI7N.clsMantPorcentajesBase
+    Private oMantPorcentajesBase As New clsALVIVIO.clsMantPorcentajesBase
     Private oProcGrales As New clsProcGenerales.clsProcGenerales
 
 #Region "Propiedades"
