@@ -1,5 +1,6 @@
 ''' <summary>
-''' Hosts the letterhead editor for the catalogue grid and the quoting-station setup; closes when the control is done.
+''' Hosts the letterhead editor for the catalogue grid and the quoting-station setup; closes when
+''' the control is done.
 ''' </summary>
 Public Class frmMembretes
 

@@ -1,0 +1,52 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmDepartamentos
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.UcDepartamentos1 = New ucDepartamentos()
+        Me.SuspendLayout()
+        '
+        'UcDepartamentos1
+        '
+        Me.UcDepartamentos1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.UcDepartamentos1.Location = New System.Drawing.Point(0, 0)
+        Me.UcDepartamentos1.Name = "UcDepartamentos1"
+        Me.UcDepartamentos1.Size = New System.Drawing.Size(385, 226)
+        Me.UcDepartamentos1.TabIndex = 0
+        '
+        'frmDepartamentos
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(385, 226)
+        Me.Controls.Add(Me.UcDepartamentos1)
+        Me.MaximizeBox = False
+        Me.Name = "frmDepartamentos"
+        Me.Text = "Departamentos"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents UcDepartamentos1 As ucDepartamentos
+End Class
