@@ -48,5 +48,5 @@ Partial Class frmFamilias
 
     End Sub
 
-    Friend WithEvents UcFamilias1 As ucFamilias
+    Public WithEvents UcFamilias1 As ucFamilias
 End Class

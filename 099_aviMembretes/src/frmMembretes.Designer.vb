@@ -48,5 +48,5 @@ Partial Class frmMembretes
 
     End Sub
 
-    Friend WithEvents UcMembretes1 As ucMembretes
+    Public WithEvents UcMembretes1 As ucMembretes
 End Class

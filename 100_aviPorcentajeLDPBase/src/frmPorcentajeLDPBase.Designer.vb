@@ -48,5 +48,5 @@ Partial Class frmPorcentajeLDPBase
 
     End Sub
 
-    Friend WithEvents UcPorcentajeLDPBase1 As ucPorcentajeLDPBase
+    Public WithEvents UcPorcentajeLDPBase1 As ucPorcentajeLDPBase
 End Class

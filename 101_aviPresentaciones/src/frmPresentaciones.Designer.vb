@@ -48,5 +48,5 @@ Partial Class frmPresentaciones
 
     End Sub
 
-    Friend WithEvents UcPresentaciones1 As ucPresentaciones
+    Public WithEvents UcPresentaciones1 As ucPresentaciones
 End Class

@@ -48,5 +48,5 @@ Partial Class frmMarcas
 
     End Sub
 
-    Friend WithEvents UcMarcas1 As ucMarcas
+    Public WithEvents UcMarcas1 As ucMarcas
 End Class

@@ -48,5 +48,5 @@ Partial Class frmDepartamentos
 
     End Sub
 
-    Friend WithEvents UcDepartamentos1 As ucDepartamentos
+    Public WithEvents UcDepartamentos1 As ucDepartamentos
 End Class
