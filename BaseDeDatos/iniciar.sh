@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Starts the MariaDB that stands in for the program's SQL Server (see README, "Base de datos") and
-# loads the schema of this folder. Run it again at any time: a running server is kept and the
-# tables and procedures are loaded anew (a table already there keeps its rows).
+# loads the schema of this folder. Run it again at any time: a server already answering on that
+# address is kept and the tables and procedures are loaded anew (a table already there keeps its rows).
 #   AVI_MARIADB      host:port the server listens on and the OleDb stand-in dials (127.0.0.1:3316)
 #   AVI_BASEDEDATOS  name of the store database, AVI7<perfil> (AVI7PRUEBAS); BaseDeDatos/AVI7 loads there
 # The data folder is .db/ at the root of the repository (git ignores it).
@@ -15,28 +15,31 @@ TIENDA="${AVI_BASEDEDATOS:-AVI7PRUEBAS}"
 DATOS="$RAIZ/.db"
 SOCKET="$DATOS/mariadb.sock"
 
-cliente() { mariadb --protocol=socket --socket="$SOCKET" -uroot "$@"; }
+# Everything goes through the loopback as the stand-in's user "avi"; root (socket) only creates it.
+cliente() { mariadb --protocol=tcp --host="$HOST" --port="$PUERTO" --user=avi "$@"; }
+raiz() { mariadb --protocol=socket --socket="$SOCKET" --user=root "$@"; }
 
 mkdir -p "$DATOS"
 if ! cliente -e "SELECT 1" >/dev/null 2>&1; then
-    if [ ! -d "$DATOS/datos/mysql" ]; then
-        mariadb-install-db --user=root --datadir="$DATOS/datos" --lower-case-table-names=1 \
-            --auth-root-authentication-method=socket --skip-test-db >"$DATOS/instalacion.log" 2>&1
+    if ! raiz -e "SELECT 1" >/dev/null 2>&1; then
+        if [ ! -d "$DATOS/datos/mysql" ]; then
+            mariadb-install-db --user=root --datadir="$DATOS/datos" --lower-case-table-names=1 \
+                --auth-root-authentication-method=socket --skip-test-db >"$DATOS/instalacion.log" 2>&1
+        fi
+        setsid mariadbd --no-defaults --user=root --datadir="$DATOS/datos" --socket="$SOCKET" \
+            --bind-address="$HOST" --port="$PUERTO" --pid-file="$DATOS/mariadb.pid" \
+            --log-error="$DATOS/mariadb.err" --lower-case-table-names=1 \
+            --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci \
+            --skip-name-resolve --max-connections=2000 </dev/null >/dev/null 2>&1 &
+        for _ in $(seq 1 60); do
+            raiz -e "SELECT 1" >/dev/null 2>&1 && break
+            sleep 1
+        done
+        raiz -e "SELECT 1" >/dev/null || { cat "$DATOS/mariadb.err" >&2; exit 1; }
     fi
-    setsid mariadbd --no-defaults --user=root --datadir="$DATOS/datos" --socket="$SOCKET" \
-        --bind-address="$HOST" --port="$PUERTO" --pid-file="$DATOS/mariadb.pid" \
-        --log-error="$DATOS/mariadb.err" --lower-case-table-names=1 \
-        --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci \
-        --skip-name-resolve --max-connections=2000 </dev/null >/dev/null 2>&1 &
-    for _ in $(seq 1 60); do
-        cliente -e "SELECT 1" >/dev/null 2>&1 && break
-        sleep 1
-    done
-    cliente -e "SELECT 1" >/dev/null || { cat "$DATOS/mariadb.err" >&2; exit 1; }
+    # The user the stand-in connects with; it reaches the server only through the loopback.
+    raiz -e "CREATE USER IF NOT EXISTS 'avi'@'127.0.0.1'; GRANT ALL ON *.* TO 'avi'@'127.0.0.1';"
 fi
-
-# The user the stand-in connects with; it reaches the server only through the loopback.
-cliente -e "CREATE USER IF NOT EXISTS 'avi'@'127.0.0.1'; GRANT ALL ON *.* TO 'avi'@'127.0.0.1';"
 
 # The other databases the code opens by name (the licence servers' are refused by the stand-in).
 for base in SAT SATCP Addendas master; do
