@@ -221,7 +221,7 @@ Public Class ucSeleccionDeImpresion
             .SeleccionarUUIDs()
             If .Resultado = True Then
                 ArrIFE = .ArrIFE
-                ArrIAE = .ArrIFE
+                ArrIAE = .ArrIAE
                 ArrUUID = .ArrUUID
 
                 ' Replaces the whole list instead of appending. Picking again drops rows added or
