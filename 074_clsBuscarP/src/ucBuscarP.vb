@@ -117,6 +117,18 @@ Public Class ucBuscarP
         End Get
     End Property
 
+    Public ReadOnly Property IdCompraE() As Integer
+        Get
+            Return CInt(Val(Me.tbIdCompraE.Text))
+        End Get
+    End Property
+
+    Public ReadOnly Property IdCompraD() As Integer
+        Get
+            Return CInt(Val(Me.tbIdCompraD.Text))
+        End Get
+    End Property
+
     Private Sub ucBuscarP_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         If Not ClicEnAceptar Then
             Me.tbCadena.Text = ""
@@ -182,7 +194,7 @@ Public Class ucBuscarP
         SaveSetting("AVI7", "OLEDB", "BPMFotografias", Me.chbVerFotografia.CheckState)
     End Sub
 
-    Private Sub chbBuscarEnProducto_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chbBuscarEnProducto_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbBuscarEnProducto.CheckedChanged
         SaveSetting("AVI7", "CNFG", "BuscarEnProducto", Me.chbBuscarEnProducto.Checked)
         If chbBuscarEnProducto.CheckState = CheckState.Checked Then
             Me.chbBuscarEnProducto.BackColor = Color.LightGreen
@@ -191,7 +203,7 @@ Public Class ucBuscarP
         End If
     End Sub
 
-    Private Sub chbBuscarEnCodigoAlterno_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chbBuscarEnCodigoAlterno_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbBuscarEnCodigoAlterno.CheckedChanged
         SaveSetting("AVI7", "CNFG", "BuscarCodigoAlterno", Me.chbBuscarEnCodigoAlterno.Checked)
         If chbBuscarEnCodigoAlterno.CheckState = CheckState.Checked Then
             Me.chbBuscarEnCodigoAlterno.BackColor = Color.LightGreen
@@ -287,6 +299,8 @@ Public Class ucBuscarP
         Me.tbProducto.Text = Me.dgvProductos.Item(1, e.RowIndex).Value
         Me.tbProductoNombre.Text = Me.dgvProductos.Item(2, e.RowIndex).Value
         Me.tbExistencia.Text = Me.dgvProductos.Item(4, e.RowIndex).Value
+        Me.tbIdCompraE.Text = Me.dgvProductos.Item(gp_IdCompraE, e.RowIndex).Value
+        Me.tbIdCompraD.Text = Me.dgvProductos.Item(gp_IdCompraD, e.RowIndex).Value
     End Sub
 
     Private Sub dgvProductos_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvProductos.KeyDown
