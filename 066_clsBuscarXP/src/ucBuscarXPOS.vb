@@ -18,7 +18,7 @@ Public Class ucBuscarXPOS
     ''' </summary>
     Private pCadenaDeBusqueda = Nothing
     Private pCodigo = Nothing
-    Private oConsPOS As New clsAVI7N.clsMantProductosYServicios
+    Private oConsPOS As New clsALVIVIO.clsMantProductosYServicios
     ''' <summary>
     ''' Set by any accept. It stops Leave from clearing the chosen code and is reset on Load.
     ''' </summary>

@@ -276,6 +276,24 @@ Public Class clsMantProductos
         Return Comm.ExecuteReader
     End Function
 
+    ''' <summary>
+    ''' Purchase record (IdCompraE, IdCompraD) of a product in a warehouse, as ucBuscarXP reads it.
+    ''' </summary>
+    Public Function ConsultaIdCompraEyDPorProducto(BDD As String, SVR As String, Almacen As Integer, Producto As Object) As OleDb.OleDbDataReader
+        Dim Conn As New OleDb.OleDbConnection()
+        Dim Comm As New OleDb.OleDbCommand()
+        Conn = Nothing
+        Comm = Nothing
+        gBDD = BDD
+        gSVR = SVR
+        PrepararConexion(Conn)
+        PrepararComandoPA(Conn, Comm, "sp_ConsultaIdCompraEyDPorProducto")
+        Comm.Parameters.AddWithValue("@Almacen", Almacen)
+        Comm.Parameters.AddWithValue("@Producto", Producto)
+        AbrirConexion(Conn)
+        Return Comm.ExecuteReader
+    End Function
+
     Public Function ConsultaProductosPorProducto(BDD As String, SVR As String, Producto As Object) As OleDb.OleDbDataReader
         Dim Conn As New OleDb.OleDbConnection()
         Dim Comm As New OleDb.OleDbCommand()
