@@ -48,5 +48,5 @@ Partial Class frmBuscarPorProducto
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcBuscarXP1 As clsBuscarXP.ucBuscarXP
+    Public WithEvents UcBuscarXP1 As clsBuscarXP.ucBuscarXP
 End Class

@@ -45,5 +45,5 @@ Partial Class frmBuscarPorProductoPOS
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcBuscarXPOS1 As clsBuscarXP.ucBuscarXPOS
+    Public WithEvents UcBuscarXPOS1 As clsBuscarXP.ucBuscarXPOS
 End Class

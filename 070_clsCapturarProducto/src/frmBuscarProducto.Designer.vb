@@ -48,5 +48,5 @@ Partial Class frmBuscarProducto
 
     End Sub
 
-    Friend WithEvents UcBuscarP1 As clsBuscarP.ucBuscarP
+    Public WithEvents UcBuscarP1 As clsBuscarP.ucBuscarP
 End Class
