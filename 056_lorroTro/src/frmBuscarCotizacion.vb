@@ -1,0 +1,20 @@
+''' <summary>
+''' Host of the quotation search (clsBuscarCotizacion.ucBuscarCotizacion) that ucCaja and
+''' ucCotizador open modally; they read Registro and Fecha from UcBuscarCotizacion1 afterwards.
+''' </summary>
+Public Class frmBuscarCotizacion
+    ''' <summary>
+    ''' Hides instead of closing, so the caller can still read the control's results.
+    ''' </summary>
+    Private Sub UcBuscarCotizacion1_SeleccionTerminada() Handles UcBuscarCotizacion1.SeleccionTerminada
+        Me.Hide()
+    End Sub
+
+    Private Sub frmBuscarCotizacion_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+        ' KeyPreview is on, so Esc reaches the form even when the control has focus.
+        Select Case Asc(e.KeyChar)
+            Case 27 'Esc
+                Me.Hide()
+        End Select
+    End Sub
+End Class
