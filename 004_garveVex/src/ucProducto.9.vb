@@ -290,7 +290,7 @@ Partial Public Class ucProducto
         Dim iDepositoSeriesEncontrados As Integer = 0
 
         '/ VALIDACION 1: Cargamos la forma para ingresar la busqueda del producto
-        Dim oBuscarProducto As New garveVex.frmBuscarProducto
+        Dim oBuscarProducto As New clsBuscarP.frmBuscarProducto
         With oBuscarProducto
             .UcBuscarP1.Servidor = pSRV
             .UcBuscarP1.BaseDeDatos = pBDD
