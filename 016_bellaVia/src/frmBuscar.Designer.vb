@@ -50,5 +50,5 @@ Partial Class frmBuscar
 
     End Sub
 
-    Friend WithEvents UcBuscar1 As clsBuscar.ucBuscar
+    Public WithEvents UcBuscar1 As clsBuscar.ucBuscar
 End Class

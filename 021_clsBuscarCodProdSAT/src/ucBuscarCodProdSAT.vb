@@ -13,7 +13,7 @@ Public Class ucBuscarCodProdSAT
     ''' Raised only from ClicEnBotonAceptar. The args carry SeleccionRealizada and a message; the
     ''' chosen code itself is read through NumeroDeRegistro.
     ''' </summary>
-    Event SeleccionTerminada(ByVal Sender As Object, ByVal e As SeleccionTerminadaEventArgs)
+    Event SeleccionTerminada(ByVal Sender As Object, ByVal e As clsSeleccionTerminadaEventArgs)
 #End Region
 #Region "VARIABLES"
     ''' <summary>
@@ -397,7 +397,7 @@ Public Class ucBuscarCodProdSAT
             tbSalir.Text = "A"
             ' Keeps pRegistro from being blanked by the next Leave.
             ClicEnAceptar = True
-            Dim Eventos As New SeleccionTerminadaEventArgs With {
+            Dim Eventos As New clsSeleccionTerminadaEventArgs With {
                     .ErrorNumber = SeleccionTerminadaEstatus.SeleccionRealizada,
                     .Message = "Registro seleccionado."
                 }
