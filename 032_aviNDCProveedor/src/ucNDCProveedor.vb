@@ -205,7 +205,7 @@ Public Class ucNDCProveedor
     Private Sub btnBuscarProveedor_Click(sender As Object, e As EventArgs) Handles btnBuscarProveedor.Click
         ' Opens the generic search form modally over table "AVI023CLI", keyed by "Cliente" with
         ' "Nombre" as the description, and copies back the chosen key and name.
-        Dim BuscarClientes As New aviNDCProveedor.frmBuscar
+        Dim BuscarClientes As New clsBuscar.frmBuscar
         With BuscarClientes
             .UcBuscar1.Servidor = gSRV
             .UcBuscar1.BaseDeDatos = gBDD
