@@ -40,7 +40,7 @@ Public Class ucTecladoAlfanumerico
     '*************************************************************************
     'PROPIEDAD Indicador para adaptar el comportamiento del teclado
 
-    Property TecladoSELLERIA() As Boolean
+    Property TecladoANEP() As Boolean
         Get
             Return _tecladoSELLERIA
         End Get
