@@ -1,4 +1,9 @@
 Imports System.Data.OleDb
+Imports System.IO
+Imports System.IO.Path
+Imports clsAVI7N
+Imports clsProcGenerales
+Imports clsConfiguraEntorno
 
 Partial Public Class mdiMenuPrincipal
     Inherits System.Windows.Forms.Form
@@ -20,7 +25,7 @@ Partial Public Class mdiMenuPrincipal
     ''' DoEvents lets the splash screen paint before the long, blocking start-up runs on the UI
     ''' thread.
     ''' </summary>
-    Private Sub mdiMenuPrincipal_Load(sender As Object, e As EventArgs)
+    Private Sub mdiMenuPrincipal_Load(sender As Object, e As EventArgs) Handles Me.Load
         FrmSplash.Show()
         FrmSplash.BringToFront()
         Application.DoEvents()
@@ -76,24 +81,6 @@ Partial Public Class mdiMenuPrincipal
             lblMensaje.Visible = False
         End If
         lblMensaje.Left = Me.Width - (lblMensaje.Width + 50)
-    End Sub
-
-    ''' <summary>
-    ''' KeyData holds the whole key combination, so only plain Alt+C, Alt+O or Alt+P match.
-    ''' Alt+Shift+C, for instance, falls through and does nothing.
-    ''' </summary>
-    Private Sub mdiMenuPrincipal_KeyDown(sender As Object, e As KeyEventArgs)
-        Select Case e.KeyData
-            Case Keys.Alt Or Keys.C
-                VenCotizar_Click(sender, e)
-
-            Case Keys.Alt Or Keys.O
-                VenOperarCaja_Click(sender, e)
-
-            Case Keys.Alt Or Keys.P
-                ProProCatalogo_Click(sender, e)
-
-        End Select
     End Sub
 
     ''' <summary>
@@ -366,5 +353,377 @@ Partial Public Class mdiMenuPrincipal
         End If
         Return Resultado
     End Function
+
+#Region "Procedimientos para la Auditoría del Sistema"
+#End Region
+
+    Private Function Main2() As Int32
+        Dim iParametros As Integer = 0
+        Dim MAddendas As New clsMantAddendas
+        Dim MSAT As New clsALVIVIO.clsMantSAT
+        Dim mConfiguracion As Object
+        Dim drParametros As OleDbDataReader
+
+        mConfiguracion = GetSetting("AVI7", "CNFG", "PPT")
+        If mConfiguracion.ToString.Trim.Length = 0 Then
+            iParametros = 0
+            'Es la primera vez que corre el software
+        Else
+            PapelTapiz = mConfiguracion
+        End If
+
+        mConfiguracion = GetSetting("AVI7", "CNFG", "FL")
+        If mConfiguracion.ToString.Trim.Length > 0 Then
+            FL = mConfiguracion
+        End If
+
+        WSLocal = GetSetting("AVI7", "CNFG", "WSL", CStr(False))
+
+        If iParametros > 0 Then
+            Dim mCnfgEntrno As New clsConfEntorno
+            mCnfgEntrno.SolicitarInformacion()
+            If mCnfgEntrno._InformacionOK Then
+                PapelTapiz = mCnfgEntrno._PapelTapiz
+                If PapelTapiz.Trim.Length > 0 Then SaveSetting("AVI7", "CNFG", "PPT", PapelTapiz)
+                iParametros = 0
+            End If
+        End If
+
+        If gUsuario <> "Administrador" Then
+            Dim cAutorizaciones As New clsMantAutorizaciones
+            Dim iRegistros As Integer = 0
+
+            drParametros = cAutorizaciones.ConsultaAutorizacionesPorGrupo(gBaseDeDatos, gServer, gGrupo)
+            If drParametros.HasRows Then
+                mnuMenuPrincipal.Enabled = False
+                Dim DtsAutorizaciones As New DataSet
+                Dim Autorizaciones As New DataTable("Autorizaciones")
+                Autorizaciones.Load(drParametros)
+                DtsAutorizaciones.Tables.Add(Autorizaciones)
+                If DtsAutorizaciones.Tables.Item("Autorizaciones").Rows.Count > 0 Then
+                    iRegistros = DtsAutorizaciones.Tables.Item("Autorizaciones").Rows.Count
+                End If
+                MuestraOcultaOpcionesAutorizadas(DtsAutorizaciones, iRegistros)
+                mnuMenuPrincipal.Enabled = True
+            Else
+                FrmSplash.Close()
+            End If
+        End If
+        If iParametros = 0 Then
+            If Directory.Exists(Combine(Application.StartupPath, "imagenes")) Then
+                Try
+                    Kill(Combine(Application.StartupPath, "imagenes\*.*"))
+                Catch other_exception As Exception
+                End Try
+
+                Directory.Delete(Combine(Application.StartupPath, "imagenes"))
+            End If
+
+
+            If dsDGyCP.Tables.Contains("Generales") AndAlso dsDGyCP.Tables.Item("Generales").Rows.Count > 0 Then
+                With dsDGyCP.Tables("Generales").Rows(0)
+                    gUtilizarMargenDeUtilidad = CBool(.Item("UtilizarMargenDeUtilidad"))
+                    gPermitirSeleccionarAlmacen = CBool(.Item("PermitirSeleccionarAlmacen"))
+
+                    'NO TOCAR...LAS VARIABLES DE SERVICIO WEB TODAVIA NO ESTAN PROGRAMADAS
+                    '          SI SE CAMBIA INICIARAN EN 0 Y SE ROMPERA EL SISTEMA
+                    gServicioPaginaWeb = CBool(.Item("ServicioPaginaWeb"))
+                    gFechaDeInicioWeb = IIf(IsDBNull(.Item("FechaDeInicioWeb")) = True, Nothing, .Item("FechaDeInicioWeb"))
+                    gPuertoTiendaWeb = .Item("PuertoTiendaWeb").ToString.Trim
+                    gServicioWebSuspendido = CBool(.Item("ServicioWebSuspendido"))
+                    gMotivoSuspencionWeb = .Item("MotivoSuspencionWeb").ToString.Trim
+                    gFechaSuspencionWeb = IIf(IsDBNull(.Item("FechaSuspencionWeb")) = True, Nothing, .Item("FechaSuspencionWeb"))
+
+                    gCarpetaImagenesWeb = .Item("CarpetaImagenesWeb").ToString.Trim
+                    gCarpetaInstructivosPDFWeb = .Item("CarpetaInstructivosPDFWeb").ToString.Trim
+                    gCarpetaInformacionTecnicaPDFWeb = .Item("CarpetaInformacionTecnicaPDFWeb").ToString.Trim
+                    gCarpetaDeVideoWeb = .Item("CarpetaDeVideoWeb").ToString.Trim
+
+                    gPuertoFTPWeb = .Item("PuertoFTPWeb").ToString.Trim
+                    gUsuarioFTPWeb = .Item("UsuarioFTPWeb").ToString.Trim
+                    gPasswordFTPWeb = .Item("PasswordFTPWeb").ToString.Trim
+
+                    gFacturacionDePrueba = CBool(.Item("FacturacionDePrueba"))
+                End With
+            End If
+
+
+            If dsDGyCP.Tables.Contains("Almacenes") AndAlso dsDGyCP.Tables.Item("Almacenes").Rows.Count > 0 Then
+                Dim rwAlmacen() As DataRow = dsDGyCP.Tables.Item("Almacenes").Select("Almacen = " & gAlmacen)
+
+                If rwAlmacen.Length > 0 Then
+                    If rwAlmacen(0).Item("ClaveRegimenFiscal").ToString.Trim = "" Then
+                        MsgBox("Actualice el catálogo de Almacenes, especificando el Regimen Fiscal para emitir facturas en la ultima version que corresponda", MsgBoxStyle.Critical, "REGIMEN FISCAL NO ACTUALIZADO")
+                    End If
+
+                    gAlmacenNombre = rwAlmacen(0).Item("Nombre").ToString.Trim
+                    Prefijo = rwAlmacen(0).Item("Prefijo").ToString.Trim
+                    ManejaSistemaDePuntos = CBool(rwAlmacen(0).Item("ManejarSistemaDePuntos"))
+                    VigenciaDeCotizacionesEnDias = CInt(rwAlmacen(0).Item("VigenciaDeCotizacionesEnDias"))
+                    RFCAlmacen = rwAlmacen(0).Item("RFC").ToString.Trim
+                    CERAlmacen = rwAlmacen(0).Item("noCertificado").ToString.Trim
+
+                    If IsNumeric(rwAlmacen(0).Item("ClienteGenerico")) = True Then
+                        ClienteGenerico = rwAlmacen(0).Item("ClienteGenerico")
+                    End If
+
+                    VersionFactura = rwAlmacen(0).Item("VersionFactura").ToString.Trim
+
+                    Me.Text = "AVI7.net      " & Trim(rwAlmacen(0).Item("Nombre")) & " Versión: " & VersionAVI7.Trim
+                End If
+            End If
+        End If
+        tbDisparaMSG.Text = "MCXC"
+        Return iParametros
+    End Function
+
+    Private Function VerificaSiExisteActualizacion(ByRef Descripcion As String, ByRef RutaDeActualizacion As String, ByRef ArchivoDeActualizacion As String, ByRef LMajorPart As Integer, ByRef LMinorPart As Integer, ByRef LBuildPart As Integer, ByRef LPrivatePart As Integer) As Boolean
+        Dim ActualizarSistema As Boolean = False
+        Dim SMajorPart As Integer = 0
+        Dim SMinorPart As Integer = 0
+        Dim SBuildPart As Integer = 0
+        Dim SPrivatePart As Integer = 0
+
+        If IsNumeric(FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).FileMajorPart) Then LMajorPart = FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).FileMajorPart
+        If IsNumeric(FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).FileMinorPart) Then LMinorPart = FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).FileMinorPart
+        If IsNumeric(FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).FileBuildPart) Then LBuildPart = FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).FileBuildPart
+        If IsNumeric(FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).FilePrivatePart) Then LPrivatePart = FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).FilePrivatePart
+
+        Call ObtenerVersionDelSistema(SMajorPart, SMinorPart, SBuildPart, SPrivatePart, Descripcion, RutaDeActualizacion, ArchivoDeActualizacion)
+
+        If SMajorPart > LMajorPart Then
+            ActualizarSistema = True
+        ElseIf SMinorPart > LMinorPart Then
+            ActualizarSistema = True
+        ElseIf SBuildPart > LBuildPart Then
+            ActualizarSistema = True
+        ElseIf SPrivatePart > LPrivatePart Then
+            ActualizarSistema = True
+        End If
+
+        Return ActualizarSistema
+    End Function
+
+    Private Function ActualizarSistema(ByVal Descripcion As String, ByVal RutaDeActualizacion As String, ByVal ArchivoDeActualizacion As String) As Integer
+        Dim iResultado As Integer = 0
+        Dim sUrl As String = ""
+        Dim sRutaDeInstalacion As String = ""
+        Dim sRutaArchivoFuente As String = ""
+        Dim sArchivoFuente As String = ""
+
+
+        If MsgBox("Existe una nueva versión del sistema, con las siguientes modificaciones:" & vbCrLf & vbCrLf &
+                  Descripcion.Trim & vbCrLf & vbCrLf &
+                  "El sistema será actualizado.", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "ACTUALIZACION DEL SISTEMA") = MsgBoxResult.Yes Then
+            If SeparaRutaYNombreDeArchivo(Combine(RutaDeActualizacion.Trim, ArchivoDeActualizacion.Trim), sRutaArchivoFuente, sRutaDeInstalacion, sArchivoFuente) Then
+                'Ruta de descarga
+                sUrl = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\Downloads\"
+
+                If DescargarArchivo(sRutaArchivoFuente, sUrl, sArchivoFuente) Then
+                    'Renombrar Archivo
+                    If RenombrarArchivo(sUrl, sArchivoFuente) Then
+                        Me.Cursor = Cursors.WaitCursor
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(3000)
+                        iResultado = EjecutarArchivo(Descripcion, Combine(sUrl, sArchivoFuente.Trim & ".exe"))
+                        Me.Cursor = Cursors.Default
+                        Application.DoEvents()
+                        If iResultado < 3 Then
+                            MsgBox("Ocurrio un error al realizar la actualizacion. Notifique a su administrador de sistemas.")
+                        End If
+                    Else
+                        MsgBox("Ocurrio un error al realizar la actualizacion. Notifique a su administrador de sistemas.")
+                    End If
+                End If
+            End If
+        End If
+
+        Return iResultado
+    End Function
+
+    Private Function DescargarArchivo(ByVal RutaOrigen As String, ByVal RutaDeDescarga As String, NombreSinExtension As String) As Boolean
+        Dim frmDialogo As New frmDescargaActualizacion
+        With frmDialogo
+            .RutaOrigen = Combine(RutaOrigen.Trim, NombreSinExtension.Trim & ".zip")
+            .RutaDestino = Combine(RutaDeDescarga.Trim, NombreSinExtension.Trim & ".zip")
+            .NombreDeDescarga = NombreSinExtension.Trim & ".zip"
+
+        End With
+        frmDialogo.ShowDialog(Me)
+        Return True
+    End Function
+
+    Private Sub ObtenerVersionDelSistema(ByRef SMajorPart As Integer, ByRef SMinorPart As Integer, ByRef SBuildPart As Integer, ByRef SPrivatePart As Integer, ByRef Descripcion As Object, ByRef RutaDeActualizacion As Object, ByRef ArchivoDeActualizacion As Object)
+        Dim Enc_Dec As New clsEncDec
+        Dim SyraLor As New clsSyraLor
+        Dim CCG3S As String = SyraLor.GetCCG3S
+        Dim G3S As Object = "G" & SyraLor.GetG3S & "S"
+        Dim CadenaDeConexion As String = ""
+
+        CadenaDeConexion = Enc_Dec.DCMP(CCG3S)
+        Enc_Dec.DFZ(CadenaDeConexion, G3S)
+
+        Try
+            Dim Conexion As New OleDbConnection(CadenaDeConexion)
+            Using Conexion
+                Dim COMMAND As New OleDbCommand
+                Dim DRPrincipal As OleDbDataReader
+
+                COMMAND.Connection = Conexion
+                COMMAND.CommandTimeout = 60
+                COMMAND.CommandType = CommandType.StoredProcedure
+                COMMAND.CommandText = "sp_ObtenerVersionesAVI7"
+                Conexion.Open()
+                DRPrincipal = COMMAND.ExecuteReader
+                If DRPrincipal.HasRows Then
+                    DRPrincipal.Read()
+                    SMajorPart = CType(DRPrincipal.Item("MajorPart"), Integer)
+                    SMinorPart = CType(DRPrincipal.Item("MinorPart"), Integer)
+                    SBuildPart = CType(DRPrincipal.Item("BuildPart"), Integer)
+                    SPrivatePart = CType(DRPrincipal.Item("PrivatePart"), Integer)
+                    Descripcion = DRPrincipal.Item("Actualizaciones").ToString.Trim
+                    RutaDeActualizacion = DRPrincipal.Item("LinkDeDescarga").ToString.Trim
+                    ArchivoDeActualizacion = DRPrincipal.Item("ArchivoDeDescarga").ToString.Trim
+                End If
+            End Using
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Every text change is checked, but the queries below run only when the trimmed text equals
+    ''' "MCXC".
+    ''' </summary>
+    Private Sub tbDisparaMSG_TextChanged(sender As Object, e As EventArgs) Handles tbDisparaMSG.TextChanged
+        If tbDisparaMSG.Text.Trim() = "MCXC" Then
+            Dim oDatSet As DataSet = Nothing
+            ' Payables totals (overdue, today, future) and, below, the matching receivables
+            ' totals, all starting at zero.
+            Dim vResRetraso As Decimal = 0.0
+            Dim vResHoy As Decimal = 0.0
+            Dim vResFuturo As Decimal = 0.0
+
+            Dim vResRetrasoC As Decimal = 0.0
+            Dim vResHoyC As Decimal = 0.0
+            Dim vResFuturoC As Decimal = 0.0
+
+            ' Both queries receive today's date as a yyyy-MM-dd string, along with the current
+            ' database and server.
+            oDatSet = oMantCXP.ConsultaAdeudosRHF(gBaseDeDatos, gServer, Format(Now(), "yyyy-MM-dd"))
+            ' Only the first row is read. A value that IsNumeric rejects, such as DBNull, leaves
+            ' its total at zero instead of failing the CDec conversion.
+            If oDatSet.Tables("ResumenCXP").Rows.Count > 0 Then
+                If IsNumeric(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarRetrasado")) Then vResRetraso = CDec(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarRetrasado"))
+                If IsNumeric(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalAPagarHoy")) Then vResHoy = CDec(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalAPagarHoy"))
+                If IsNumeric(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarFuturo")) Then vResFuturo = CDec(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarFuturo"))
+            End If
+            oDatSet = Nothing
+
+            ' Receivables come from the "Resumen" table, using the same three column names as the
+            ' payables table.
+            oDatSet = oMantCXC.ConsultaCobranzaRHF(gBaseDeDatos, gServer, Format(Now(), "yyyy-MM-dd"))
+            If oDatSet.Tables("Resumen").Rows.Count > 0 Then
+                If IsNumeric(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarRetrasado")) Then vResRetrasoC = CDec(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarRetrasado"))
+                If IsNumeric(oDatSet.Tables("Resumen").Rows(0).Item("TotalAPagarHoy")) Then vResHoyC = CDec(oDatSet.Tables("Resumen").Rows(0).Item("TotalAPagarHoy"))
+                If IsNumeric(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarFuturo")) Then vResFuturoC = CDec(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarFuturo"))
+            End If
+
+            ' The dialog appears only if at least one of the six totals is positive. For example,
+            ' payables of 0, 0, 0 with receivables of 0, 150.50, 0 still show it, while all zeros
+            ' or only negative values show nothing.
+            If vResRetraso > 0 Or vResHoy > 0 Or vResFuturo > 0 Or vResRetrasoC > 0 Or vResHoyC > 0 Or vResFuturoC > 0 Then
+                Dim vtMSG As New frmMensaje
+                vtMSG.SaldoPorPagarR = vResRetraso
+                vtMSG.SaldoPorPagarH = vResHoy
+                vtMSG.SaldoPorPagarF = vResFuturo
+                vtMSG.SaldoPorCobrarR = vResRetrasoC
+                vtMSG.SaldoPorCobrarH = vResHoyC
+                vtMSG.SaldoPorCobrarF = vResFuturoC
+                ' Shown modally with this form as owner, so the user must close it before
+                ' returning to the main window.
+                vtMSG.ShowDialog(Me)
+            End If
+        End If
+    End Sub
+
+#Region "MUESTRA O OCULTA OPCIONES AUTORIZADAS DE MENU"
+    Private Sub MuestraOcultaOpcionesAutorizadas(ByVal DS As DataSet, ByVal Total As Integer)
+        Dim Espere As New frmProgressBar
+        Espere.lblTitulo.Text = "CARGANDO OPCIONES AUTORIZADAS"
+        Espere.pbrAvance.Minimum = 0
+        Espere.pbrAvance.Maximum = Total
+        Espere.BringToFront()
+        Espere.StartPosition = FormStartPosition.CenterScreen
+        Espere.Show(Me)
+        For Each ToolP As ToolStripMenuItem In mnuMenuPrincipal.Items
+            For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP.Name.ToString.Trim & "'")
+                If DRX("Nombre en el menu").ToString.Trim = ToolP.Name.ToString.Trim Then
+                    ToolP.Visible = DRX("Autorizado")
+                End If
+            Next
+
+            If ToolP.HasDropDownItems Then
+                For Each ToolP2 As ToolStripMenuItem In ToolP.DropDownItems.OfType(Of ToolStripMenuItem)
+                    For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP2.Name.ToString.Trim & "'")
+                        If DRX("Nombre en el menu").ToString.Trim = ToolP2.Name.ToString.Trim Then
+                            ToolP2.Visible = DRX("Autorizado")
+                        End If
+                    Next
+
+                    If ToolP2.HasDropDownItems Then
+                        For Each ToolP3 As ToolStripMenuItem In ToolP2.DropDownItems.OfType(Of ToolStripMenuItem)
+                            For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP3.Name.ToString.Trim & "'")
+                                If DRX("Nombre en el menu").ToString.Trim = ToolP3.Name.ToString.Trim Then
+                                    ToolP3.Visible = DRX("Autorizado")
+                                End If
+                            Next
+
+                            If ToolP3.HasDropDownItems Then
+                                For Each ToolP4 As ToolStripMenuItem In ToolP3.DropDownItems.OfType(Of ToolStripMenuItem)
+                                    For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP4.Name.ToString.Trim & "'")
+                                        If DRX("Nombre en el menu").ToString.Trim = ToolP4.Name.ToString.Trim Then
+                                            ToolP4.Visible = DRX("Autorizado")
+                                        End If
+                                    Next
+
+                                    If ToolP4.HasDropDownItems Then
+                                        For Each ToolP5 As ToolStripMenuItem In ToolP4.DropDownItems.OfType(Of ToolStripMenuItem)
+                                            For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP5.Name.ToString.Trim & "'")
+                                                If DRX("Nombre en el menu").ToString.Trim = ToolP5.Name.ToString.Trim Then
+                                                    ToolP5.Visible = DRX("Autorizado")
+                                                End If
+                                            Next
+                                        Next
+                                    End If
+                                Next
+                            End If
+                        Next
+                    End If
+                Next
+            End If
+        Next
+        Espere.Dispose()
+    End Sub
+#End Region
+
+#Region "SI CAMBIA EL FORMULARIO"
+    Private Sub mdiMenuPrincipal_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        AcomodaMensaje()
+    End Sub
+#End Region
+
+#Region "Acomodar Mensaje"
+    Private Sub AcomodaMensaje()
+        lblMensaje.Top = 9
+        If Me.Width - (lblMensaje.Width + 90) > 650 Then
+            lblMensaje.Visible = True
+            lblMensaje.Left = Me.Width - (lblMensaje.Width + 90)
+        Else
+            lblMensaje.Visible = False
+        End If
+        lblMensaje.Refresh()
+    End Sub
+#End Region
 
 End Class

@@ -357,62 +357,6 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 
     ''' <summary>
-    ''' Every text change is checked, but the queries below run only when the trimmed text equals
-    ''' "MCXC".
-    ''' </summary>
-    Private Sub tbDisparaMSG_TextChanged(sender As Object, e As EventArgs) Handles tbDisparaMSG.TextChanged
-        If tbDisparaMSG.Text.Trim() = "MCXC" Then
-            Dim oDatSet As DataSet = Nothing
-            ' Payables totals (overdue, today, future) and, below, the matching receivables
-            ' totals, all starting at zero.
-            Dim vResRetraso As Decimal = 0.0
-            Dim vResHoy As Decimal = 0.0
-            Dim vResFuturo As Decimal = 0.0
-
-            Dim vResRetrasoC As Decimal = 0.0
-            Dim vResHoyC As Decimal = 0.0
-            Dim vResFuturoC As Decimal = 0.0
-
-            ' Both queries receive today's date as a yyyy-MM-dd string, along with the current
-            ' database and server.
-            oDatSet = oMantCXP.ConsultaAdeudosRHF(gBaseDeDatos, gServer, Format(Now(), "yyyy-MM-dd"))
-            ' Only the first row is read. A value that IsNumeric rejects, such as DBNull, leaves
-            ' its total at zero instead of failing the CDec conversion.
-            If oDatSet.Tables("ResumenCXP").Rows.Count > 0 Then
-                If IsNumeric(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarRetrasado")) Then vResRetraso = CDec(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarRetrasado"))
-                If IsNumeric(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalAPagarHoy")) Then vResHoy = CDec(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalAPagarHoy"))
-                If IsNumeric(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarFuturo")) Then vResFuturo = CDec(oDatSet.Tables("ResumenCXP").Rows(0).Item("TotalPorPagarFuturo"))
-            End If
-            oDatSet = Nothing
-
-            ' Receivables come from the "Resumen" table, using the same three column names as the
-            ' payables table.
-            oDatSet = oMantCXC.ConsultaCobranzaRHF(gBaseDeDatos, gServer, Format(Now(), "yyyy-MM-dd"))
-            If oDatSet.Tables("Resumen").Rows.Count > 0 Then
-                If IsNumeric(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarRetrasado")) Then vResRetrasoC = CDec(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarRetrasado"))
-                If IsNumeric(oDatSet.Tables("Resumen").Rows(0).Item("TotalAPagarHoy")) Then vResHoyC = CDec(oDatSet.Tables("Resumen").Rows(0).Item("TotalAPagarHoy"))
-                If IsNumeric(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarFuturo")) Then vResFuturoC = CDec(oDatSet.Tables("Resumen").Rows(0).Item("TotalPorPagarFuturo"))
-            End If
-
-            ' The dialog appears only if at least one of the six totals is positive. For example,
-            ' payables of 0, 0, 0 with receivables of 0, 150.50, 0 still show it, while all zeros
-            ' or only negative values show nothing.
-            If vResRetraso > 0 Or vResHoy > 0 Or vResFuturo > 0 Or vResRetrasoC > 0 Or vResHoyC > 0 Or vResFuturoC > 0 Then
-                Dim vtMSG As New frmMensaje
-                vtMSG.SaldoPorPagarR = vResRetraso
-                vtMSG.SaldoPorPagarH = vResHoy
-                vtMSG.SaldoPorPagarF = vResFuturo
-                vtMSG.SaldoPorCobrarR = vResRetrasoC
-                vtMSG.SaldoPorCobrarH = vResHoyC
-                vtMSG.SaldoPorCobrarF = vResFuturoC
-                ' Shown modally with this form as owner, so the user must close it before
-                ' returning to the main window.
-                vtMSG.ShowDialog(Me)
-            End If
-        End If
-    End Sub
-
-    ''' <summary>
     ''' Counts open cash-register forms, meaning forms of type frmCaja whose Name is "frmCaja", and
     ''' returns that count. NumeroDeCaja and FechaDeOperacion get the values of the last match in
     ''' Application.OpenForms order, and Caja0 gets the last match whose Tag is "0".

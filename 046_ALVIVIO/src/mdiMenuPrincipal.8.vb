@@ -103,66 +103,6 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
-#Region "MUESTRA O OCULTA OPCIONES AUTORIZADAS DE MENU"
-    Private Sub MuestraOcultaOpcionesAutorizadas(ByVal DS As DataSet, ByVal Total As Integer)
-        Dim Espere As New frmProgressBar
-        Espere.lblTitulo.Text = "CARGANDO OPCIONES AUTORIZADAS"
-        Espere.pbrAvance.Minimum = 0
-        Espere.pbrAvance.Maximum = Total
-        Espere.BringToFront()
-        Espere.StartPosition = FormStartPosition.CenterScreen
-        Espere.Show(Me)
-        For Each ToolP As ToolStripMenuItem In mnuMenuPrincipal.Items
-            For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP.Name.ToString.Trim & "'")
-                If DRX("Nombre en el menu").ToString.Trim = ToolP.Name.ToString.Trim Then
-                    ToolP.Visible = DRX("Autorizado")
-                End If
-            Next
-
-            If ToolP.HasDropDownItems Then
-                For Each ToolP2 As ToolStripMenuItem In ToolP.DropDownItems.OfType(Of ToolStripMenuItem)
-                    For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP2.Name.ToString.Trim & "'")
-                        If DRX("Nombre en el menu").ToString.Trim = ToolP2.Name.ToString.Trim Then
-                            ToolP2.Visible = DRX("Autorizado")
-                        End If
-                    Next
-
-                    If ToolP2.HasDropDownItems Then
-                        For Each ToolP3 As ToolStripMenuItem In ToolP2.DropDownItems.OfType(Of ToolStripMenuItem)
-                            For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP3.Name.ToString.Trim & "'")
-                                If DRX("Nombre en el menu").ToString.Trim = ToolP3.Name.ToString.Trim Then
-                                    ToolP3.Visible = DRX("Autorizado")
-                                End If
-                            Next
-
-                            If ToolP3.HasDropDownItems Then
-                                For Each ToolP4 As ToolStripMenuItem In ToolP3.DropDownItems.OfType(Of ToolStripMenuItem)
-                                    For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP4.Name.ToString.Trim & "'")
-                                        If DRX("Nombre en el menu").ToString.Trim = ToolP4.Name.ToString.Trim Then
-                                            ToolP4.Visible = DRX("Autorizado")
-                                        End If
-                                    Next
-
-                                    If ToolP4.HasDropDownItems Then
-                                        For Each ToolP5 As ToolStripMenuItem In ToolP4.DropDownItems.OfType(Of ToolStripMenuItem)
-                                            For Each DRX As DataRow In DS.Tables("Autorizaciones").Select("[Nombre en el menu] = '" & ToolP5.Name.ToString.Trim & "'")
-                                                If DRX("Nombre en el menu").ToString.Trim = ToolP5.Name.ToString.Trim Then
-                                                    ToolP5.Visible = DRX("Autorizado")
-                                                End If
-                                            Next
-                                        Next
-                                    End If
-                                Next
-                            End If
-                        Next
-                    End If
-                Next
-            End If
-        Next
-        Espere.Dispose()
-    End Sub
-#End Region
-
 #Region "NOTAS DE CREDITO AL CLIENTE"
     Private Sub NotasDeCreditoMembreteYLeyenda()
         Dim NMYL As New frmMembreteYLeyendaNDC
@@ -296,25 +236,6 @@ Partial Public Class mdiMenuPrincipal
     Private Sub ComRepDetalleDeMovimientos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepDetalleDeMovimientos.Click
         Dim IDMC As New clsImprimirDetalleMovimientosCompras.clsImprimirDetalleMovimientosCompras
         IDMC.ImprimirDetalleDeMovimientos(gServer, gBaseDeDatos, gAlmacen, gAlmacenNombre, True, 1, Prefijo)
-    End Sub
-#End Region
-
-#Region "SI CAMBIA EL FORMULARIO"
-    Private Sub mdiMenuPrincipal_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
-        AcomodaMensaje()
-    End Sub
-#End Region
-
-#Region "Acomodar Mensaje"
-    Private Sub AcomodaMensaje()
-        lblMensaje.Top = 9
-        If Me.Width - (lblMensaje.Width + 90) > 650 Then
-            lblMensaje.Visible = True
-            lblMensaje.Left = Me.Width - (lblMensaje.Width + 90)
-        Else
-            lblMensaje.Visible = False
-        End If
-        lblMensaje.Refresh()
     End Sub
 #End Region
 

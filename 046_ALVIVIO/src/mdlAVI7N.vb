@@ -31,11 +31,11 @@ Module mdlDefinicionesGlobales
     Public oMantProductos As New clsAVI7N.clsMantProductos
     Public oMantTiposDeMoneda As New clsAVI7N.clsMantTpoDeMoneda
     Public oMantAlmacenes As New clsAVI7N.clsMantAlmacenes
-    Public oMantGenerales As New clsAVI7N.clsMantGenerales
+    Public oMantGenerales As New clsALVIVIO.clsMantGenerales
     Public oMantHCGDC As New clsAVI7N.clsMantConfGDC
     Public oProcGrales As New clsProcGenerales.clsProcGenerales
-    Public oMantCXP As New clsAVI7N.clsMantCXP
-    Public oMantCXC As New clsAVI7N.clsMantCXC
+    Public oMantCXP As New clsALVIVIO.clsMantCXP
+    Public oMantCXC As New clsALVIVIO.clsMantCXC
 
     Public Const nIsPV = 1234567890123.0#
 

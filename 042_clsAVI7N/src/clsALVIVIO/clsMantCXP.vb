@@ -434,6 +434,28 @@ Public Class clsMantCXP
         Return CM.ExecuteReader()
     End Function
     ''' <summary>
+    ''' Returns only the payables summary, table "ResumenCXP" (overdue, due today, due later).
+    ''' </summary>
+    Public Function ConsultaAdeudosRHF(ByVal BDD As String, ByVal SVR As String, ByVal Fecha As String) As DataSet
+        Dim DS As New DataSet
+        Dim CN As New OleDbConnection
+        gBDD = BDD
+        gSVR = SVR
+        PrepararConexion(CN)
+        Using CV As OleDbConnection = New OleDbConnection(CN.ConnectionString)
+            Dim oDA As New OleDbDataAdapter
+            Dim CM As New OleDbCommand
+            CM.Connection = CV
+            CM.CommandType = CommandType.StoredProcedure
+            CM.CommandTimeout = 60
+            CM.CommandText = "sp_ObtieneCXPRetActFut"
+            CM.Parameters.AddWithValue("@Fecha", Fecha)
+            oDA.SelectCommand = CM
+            oDA.Fill(DS, "ResumenCXP")
+        End Using
+        Return DS
+    End Function
+    ''' <summary>
     ''' Builds the payables report data into two tables, "Resumen" and "Matriz". Both are filled
     ''' over the same connection string.
     ''' </summary>
