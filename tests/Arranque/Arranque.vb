@@ -15,6 +15,7 @@ Module Arranque
     Private Informado As Boolean = False
 
     Sub Main()
+        Console.OutputEncoding = New System.Text.UTF8Encoding(False)
         Contestador = New ContestadorDeMensajes
         Reloj.Start()
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub(s, e) Informa()

@@ -14,7 +14,8 @@ Public Class Prueba046Arranque
         Dim Carpeta As String = Path.Combine(Path.GetTempPath(), "arranque" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Carpeta)
         Dim Inicio As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Arranque.exe") & """") With {
-            .WorkingDirectory = Carpeta, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+            .WorkingDirectory = Carpeta, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
+            .StandardOutputEncoding = Text.Encoding.UTF8}
         ' A home of its own: no saved settings (AVI7\CNFG\NPRO) from another run.
         Inicio.EnvironmentVariables("HOME") = Carpeta
         Dim Salida As New Text.StringBuilder
