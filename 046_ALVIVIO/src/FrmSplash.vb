@@ -29,7 +29,6 @@ Public Class FrmSplash
         FormBorderStyle = FormBorderStyle.None
         ShowInTaskbar = False
         StartPosition = FormStartPosition.CenterScreen
-        TopMost = True
         Name = "FrmSplash"
         Text = "AVI7"
         ResumeLayout(False)
