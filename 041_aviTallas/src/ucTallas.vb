@@ -69,7 +69,7 @@ Public Class ucTallas
 #End Region
 
 #Region " DECLARACION DE CLASES "
-    Private oMantTallas As New clsAVI7N.clsMantTallas
+    Private oMantTallas As New clsALVIVIO.clsMantTallas
     Private oProcGrales As New clsProcGenerales.clsProcGenerales
 #End Region
 
