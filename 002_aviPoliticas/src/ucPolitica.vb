@@ -42,7 +42,7 @@ Public Class ucPolitica
     Const BorrandoRegistro As Integer = 4
 
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales
-    Private oMantPoliticas As New clsAVI7N.clsMantPoliticas
+    Private oMantPoliticas As New clsALVIVIO.clsMantPoliticas
 
     'PROPIEDAD WRITE
     Public WriteOnly Property Servidor() As String

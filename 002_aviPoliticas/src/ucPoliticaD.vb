@@ -46,7 +46,7 @@ Public Class ucPoliticaD
     Private Const ModificandoRegistro As Integer = 3
     Private Const BorrandoRegistro As Integer = 4
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales
-    Private oMantPoliticas As New clsAVI7N.clsMantPoliticas
+    Private oMantPoliticas As New clsALVIVIO.clsMantPoliticas
     Public WriteOnly Property Servidor As String
         Set(value As String)
             pSVR = value

@@ -1,0 +1,5 @@
+''' <summary>
+''' Hosts the detail lines of one return policy, opened from the policy catalogue.
+''' </summary>
+Public Class frmPoliticasD
+End Class
