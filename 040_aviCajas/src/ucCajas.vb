@@ -115,8 +115,8 @@ Public Class ucCajas
     Private FolioPagos As Integer = 0
     ''' <summary>
     ''' These fields hold the register's printer and scale settings exactly as
-    ''' MoverDatosRsAlFormulario read them. No control on this panel edits them. RegrabarRegistro
-    ''' sends them back unchanged, so an update keeps their stored values. The fields declared
+    ''' MoverDatosRsAlFormulario read them. RegrabarRegistro sends them back unchanged, then saves
+    ''' the printers picked in dgvImpresoras (dgvImpresoras_CellClick) over them. The fields declared
     ''' without a type are Object and take whatever the reader returns.
     ''' </summary>
     Private ImpresoraTermicaTickets = Nothing
@@ -150,10 +150,10 @@ Public Class ucCajas
     Private HandShake = Nothing
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales
     Private oMantAlmacenes As New clsAVI7N.clsMantAlmacenes
-    Private oMantCajas As New clsAVI7N.clsCajas
+    Private oMantCajas As New clsALVIVIO.clsCajas
     Private oMantMembretes As New clsAVI7N.clsMantMembretes
     Private oMantLeyendas As New clsAVI7N.clsMantLeyendas
-    Private oMantPoliticas As New clsAVI7N.clsMantPoliticas
+    Private oMantPoliticas As New clsALVIVIO.clsMantPoliticas
     Private oMantImpresoras As New clsAVI7N.clsMantImpresoras
     ''' <summary>
     ''' Column indexes shared by the header, footer and policy grids: column 0 holds the line number
@@ -410,7 +410,7 @@ FinDeChbUsarCG_CheckedChanger:
         End If
     End Function
 
-    Private Function BuscarElIndiceDelTitulo(ByVal Combo As ComboBox, ByVal Titulo) As Integer
+    Private Function BuscarElIndiceDelTitulo(ByVal Combo As ComboBox, ByVal Titulo As Object) As Integer
         BuscarElIndiceDelTitulo = -1
         With Combo
             If Not IsDBNull(Titulo) Then
@@ -593,6 +593,20 @@ FinDeChbUsarCG_CheckedChanger:
             If rs("Resultado") = "NOK" Then
                 MsgBox("El registro no se actualizo correctamente. Notifique a su adiministrador de sistema.", MsgBoxStyle.Information, "ERROR AL ACTUALIZAR")
             Else
+                '-- Actualiza las impresoras elegidas en dgvImpresoras
+                If dgvImpresoras.Rows.Count > 0 AndAlso dgvImpresoras.Item(2, 0).Value.ToString.Trim.Length > 0 Then
+                    rs = oMantCajas.RegrabarDispositivoDeImpresion(pBaseDeDatos, pServidor, pAlmacen, Caja, dgvImpresoras.Item(2, 0).Value, dgvImpresoras.Item(3, 0).Value, dgvImpresoras.Item(4, 0).Value)
+
+                    If rs.HasRows Then
+                        rs.Read()
+                        If rs("Resultado") = "NOK" Then
+                            MsgBox("El registro de impresora no se actualizo correctamente. Notifique a su adiministrador de sistema.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "ERROR AL ACTUALIZAR IMPRESORA")
+                        End If
+                    End If
+                End If
+
+                ' The register update alone decides the result. A failed printer update only shows
+                ' a message.
                 RegrabarRegistro = 1
             End If
         End If
@@ -1161,4 +1175,113 @@ Fin_InicializarControl:
         tbConsecutivoRetenciones.Enabled = gbConsecutivosLocales.Enabled
     End Sub
 
+    Private Sub dgvImpresoras_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvImpresoras.CellClick
+        Dim oSeleccionarImpresora As frmBuscarImpresora
+
+        ' Printer cells react only while adding or modifying. A negative column index means the
+        ' row header was clicked.
+        If e.ColumnIndex >= 0 AndAlso (pProcesoDeOperacion = AgregandoRegistro Or pProcesoDeOperacion = ModificandoRegistro) Then
+            '--------------------------------------------------------------------------
+            ' Buscar impresora termica tickets
+            '--------------------------------------------------------------------------
+            If dgvImpresoras.Columns(e.ColumnIndex).Name = "dgvImpresoraTermicaTickets" Then
+                oSeleccionarImpresora = New frmBuscarImpresora
+
+                oSeleccionarImpresora.StartPosition = FormStartPosition.CenterParent
+
+                oSeleccionarImpresora.ShowDialog(Me)
+
+                ' If the dialog returns no printer, the cell keeps its previous value.
+                If Not oSeleccionarImpresora.Impresora = Nothing Then
+                    ' Columns 2, 3 and 4 are the thermal, matrix and document printer columns,
+                    ' matching gi_ImpresoraTermicaTickets to gi_ImpresoraDocumentos.
+                    dgvImpresoras.Item(2, e.RowIndex).Value = oSeleccionarImpresora.Impresora.ToString.Trim
+                End If
+
+                oSeleccionarImpresora.Dispose()
+                dgvImpresoras.AutoResizeColumns()
+
+                Exit Sub
+            End If
+
+            '--------------------------------------------------------------------------
+            ' Buscar impresora matriz tickets
+            '--------------------------------------------------------------------------
+            If dgvImpresoras.Columns(e.ColumnIndex).Name = "dgvImpresoraMatrizTickets" Then
+                oSeleccionarImpresora = New frmBuscarImpresora
+
+                oSeleccionarImpresora.StartPosition = FormStartPosition.CenterParent
+
+                oSeleccionarImpresora.ShowDialog(Me)
+
+                If Not oSeleccionarImpresora.Impresora = Nothing Then
+                    dgvImpresoras.Item(3, e.RowIndex).Value = oSeleccionarImpresora.Impresora.ToString.Trim
+                End If
+
+                oSeleccionarImpresora.Dispose()
+                dgvImpresoras.AutoResizeColumns()
+
+                Exit Sub
+            End If
+
+            '--------------------------------------------------------------------------
+            ' Buscar impresora documentos
+            '--------------------------------------------------------------------------
+            If dgvImpresoras.Columns(e.ColumnIndex).Name = "dgvImpresoraDocumentos" Then
+                oSeleccionarImpresora = New frmBuscarImpresora
+
+                oSeleccionarImpresora.StartPosition = FormStartPosition.CenterParent
+
+                oSeleccionarImpresora.ShowDialog(Me)
+
+                If Not oSeleccionarImpresora.Impresora = Nothing Then
+                    dgvImpresoras.Item(4, e.RowIndex).Value = oSeleccionarImpresora.Impresora.ToString.Trim
+                End If
+
+                oSeleccionarImpresora.Dispose()
+                dgvImpresoras.AutoResizeColumns()
+
+                Exit Sub
+            End If
+
+            If dgvImpresoras.Columns(e.ColumnIndex).Name = "dgvQuitarImpresora" Then
+                If MsgBox("Se quitarán las impresoras asignadas. Desea continuar?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "QUITAR IMPRESORAS") = MsgBoxResult.Yes Then
+                    DesasignarImpresora(e.RowIndex)
+                End If
+
+                dgvImpresoras.AutoResizeColumns()
+            End If
+        End If
+    End Sub
+    Private Sub DesasignarImpresora(Impresora As Integer)
+        Dim rsData As OleDbDataReader = Nothing
+        Dim ln_Registro As Integer = 0
+
+        If IsNumeric(tbCaja.Text) Then
+            ln_Registro = tbCaja.Text
+        End If
+
+        ' Grid rows are 0-based and the printer number sent is 1-based, so row 0 is sent as 1.
+        rsData = oMantImpresoras.DesasignarImpresora(pBaseDeDatos, pServidor, pAlmacen, ln_Registro, Impresora + 1)
+
+        If rsData.HasRows Then
+            rsData.Read()
+            If rsData("Resultado") = "NOK" Then
+                MsgBox("Ocurrio un error al desasignar la impresora. Notifique a su Administrador de sistemas.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR AL DESASIGNAR IMPRESORA")
+            Else
+                ' The cells are cleared only after the server confirms. On "NOK" the grid keeps
+                ' showing the old printers.
+                dgvImpresoras.Item(2, Impresora).Value = ""
+                dgvImpresoras.Item(3, Impresora).Value = ""
+                dgvImpresoras.Item(4, Impresora).Value = ""
+            End If
+        End If
+
+        dgvImpresoras.AutoResizeColumns()
+
+        dgvImpresoras.Refresh()
+
+        ' Lets the grid repaint before control returns to the caller.
+        Windows.Forms.Application.DoEvents()
+    End Sub
 End Class
