@@ -48,5 +48,5 @@ Partial Class frmPolitica
 
     End Sub
 
-    Friend WithEvents UcPolitica1 As ucPolitica
+    Public WithEvents UcPolitica1 As ucPolitica
 End Class

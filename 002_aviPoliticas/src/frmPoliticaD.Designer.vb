@@ -48,5 +48,5 @@ Partial Class frmPoliticaD
 
     End Sub
 
-    Friend WithEvents UcPoliticaD1 As ucPoliticaD
+    Public WithEvents UcPoliticaD1 As ucPoliticaD
 End Class

@@ -48,5 +48,5 @@ Partial Class frmPoliticasD
 
     End Sub
 
-    Friend WithEvents UcPoliticasD1 As ucPoliticasD
+    Public WithEvents UcPoliticasD1 As ucPoliticasD
 End Class

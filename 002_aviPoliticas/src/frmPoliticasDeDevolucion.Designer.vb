@@ -48,5 +48,5 @@ Partial Class frmPoliticasDeDevolucion
 
     End Sub
 
-    Friend WithEvents UcPoliticas1 As ucPoliticas
+    Public WithEvents UcPoliticas1 As ucPoliticas
 End Class

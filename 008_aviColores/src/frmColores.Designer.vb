@@ -48,5 +48,5 @@ Partial Class frmColores
 
     End Sub
 
-    Friend WithEvents UcColores1 As ucColores
+    Public WithEvents UcColores1 As ucColores
 End Class

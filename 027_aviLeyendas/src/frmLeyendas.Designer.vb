@@ -48,5 +48,5 @@ Partial Class frmLeyendas
 
     End Sub
 
-    Friend WithEvents UcLeyendas1 As ucLeyendas
+    Public WithEvents UcLeyendas1 As ucLeyendas
 End Class

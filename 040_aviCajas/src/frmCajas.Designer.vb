@@ -48,5 +48,5 @@ Partial Class frmCajas
 
     End Sub
 
-    Friend WithEvents UcCajas1 As ucCajas
+    Public WithEvents UcCajas1 As ucCajas
 End Class

@@ -48,5 +48,5 @@ Partial Class frmTallas
 
     End Sub
 
-    Friend WithEvents UcTallas1 As ucTallas
+    Public WithEvents UcTallas1 As ucTallas
 End Class
