@@ -58,7 +58,7 @@ Public Class ucBuscarCodProdSAT
     ''' Returns the DataSets for each catalog level and for the text search; the table names read
     ''' below ("Divisiones", "SubClasesXTexto", and so on) must match what it produces.
     ''' </summary>
-    Private oConsCatSAT As New clsAVI7N.clsConsCatSAT()
+    Private oConsCatSAT As New clsGARLERA7N.clsConsCatSAT()
     ''' <summary>
     ''' Column positions in the order DefinirGridSeriesRegistradas adds them. RowEnter reads cells
     ''' only when the grid has exactly dgv_Columnas columns.
