@@ -71,7 +71,7 @@ Public Class frmCatalogoGenerico1
     Private oAccBDD As New clsAVI7N.clsAccesarBdD
     Private oMantAlmacenes As New clsAVI7N.clsMantAlmacenes
     Private oMantDepartamentos As New clsAVI7N.clsMantDepartamentos
-    Private oMantTDM As New clsAVI7N.clsMantTiposDeMovimiento
+    Private oMantTDM As New clsALVIVIO.clsMantTiposDeMovimiento
 
     ''' <summary>
     ''' Setters only, with no validation. Load reads these values, so assigning them after the form
@@ -158,25 +158,25 @@ Public Class frmCatalogoGenerico1
 
     End Sub
 
-    Private Sub btnInicio_Click(sender As Object, e As EventArgs)
+    Private Sub btnInicio_Click(sender As Object, e As EventArgs) Handles btnInicio.Click
 
         Call AccionTeclaInicio()
 
     End Sub
 
-    Private Sub btnAtras_Click(sender As Object, e As EventArgs)
+    Private Sub btnAtras_Click(sender As Object, e As EventArgs) Handles btnAtras.Click
 
         Call AccionFlechaIzquierda()
 
     End Sub
 
-    Private Sub btnAdelante_Click(sender As Object, e As EventArgs)
+    Private Sub btnAdelante_Click(sender As Object, e As EventArgs) Handles btnAdelante.Click
 
         Call AccionFlechaDerecha()
 
     End Sub
 
-    Private Sub btnFinal_Click(sender As Object, e As EventArgs)
+    Private Sub btnFinal_Click(sender As Object, e As EventArgs) Handles btnFinal.Click
 
         Call AccionTeclaFin()
 
@@ -273,7 +273,7 @@ Public Class frmCatalogoGenerico1
 
     End Sub
 
-    Private Sub tbPagina_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub tbPagina_KeyPress(sender As Object, e As KeyPressEventArgs) Handles tbPagina.KeyPress
 
         Dim Teclas As Short
         Dim lPagina As Integer = 0

@@ -89,9 +89,9 @@ Public Class frmCatalogoGenerico2
     ''' <summary>
     ''' Runs every grid query of this form through ProcesarCatalogo.
     ''' </summary>
-    Private oAccBDD As New clsALVIVIO.clsAccesarBdD
-    Private oMantAlmacenes As New clsALVIVIO.clsMantAlmacenes
-    Private oMantDepartamentos As New clsALVIVIO.clsMantDepartamentos
+    Private oAccBDD As New clsAVI7N.clsAccesarBdD
+    Private oMantAlmacenes As New clsAVI7N.clsMantAlmacenes
+    Private oMantDepartamentos As New clsAVI7N.clsMantDepartamentos
     Private oMantTDM As New clsALVIVIO.clsMantTiposDeMovimiento
 
     ''' <summary>
@@ -134,20 +134,20 @@ Public Class frmCatalogoGenerico2
         End Select
     End Sub
 
-    Private Sub btnInicio_Click(sender As Object, e As EventArgs)
+    Private Sub btnInicio_Click(sender As Object, e As EventArgs) Handles btnInicio.Click
 
         AccionTeclaInicio()
     End Sub
 
-    Private Sub btnAtras_Click(sender As Object, e As EventArgs)
+    Private Sub btnAtras_Click(sender As Object, e As EventArgs) Handles btnAtras.Click
         AccionFlechaIzquierda()
     End Sub
 
-    Private Sub btnAdelante_Click(sender As Object, e As EventArgs)
+    Private Sub btnAdelante_Click(sender As Object, e As EventArgs) Handles btnAdelante.Click
         AccionFlechaDerecha()
     End Sub
 
-    Private Sub btnFinal_Click(sender As Object, e As EventArgs)
+    Private Sub btnFinal_Click(sender As Object, e As EventArgs) Handles btnFinal.Click
         AccionTeclaFin()
     End Sub
 
@@ -217,7 +217,7 @@ Public Class frmCatalogoGenerico2
         End If
     End Sub
 
-    Private Sub tbPagina_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub tbPagina_KeyPress(sender As Object, e As KeyPressEventArgs) Handles tbPagina.KeyPress
         If e.KeyChar = Chr(13) Then
             Dim paginaactual As Integer = 0
             Dim paginas As Integer = 0

@@ -726,4 +726,354 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Catálogos que abren las rejillas genéricas"
+    Private Sub AlmConTiposDeDocumento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConTiposDeDocumento.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCatalogoGenerico
+        With mNvaFrm
+            .Text = "Catálogo de Tipos de Documento"
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Tabla = "AVI003TDD"
+            .UtilizarMargenDeUtilidad = gUtilizarMargenDeUtilidad
+            .PermitirSeleccionarAlmacen = gPermitirSeleccionarAlmacen
+            .MostrarBotones = "0000"
+            .MostrarBotonCYM = CStr(False)
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmCatMarcas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmCatMarcas.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCatalogoGenerico
+        With mNvaFrm
+            .Text = "Catálogo de Marcas"
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Tabla = "AVI013MAR"
+            .MostrarBotones = CStr(1111)
+            .MostrarBotonCYM = CStr(False)
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmCatDepartamentos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmCatDepartamentos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCatalogoGenerico
+        With mNvaFrm
+            .Text = "Catálogo de Departamentos"
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Tabla = "AVI007DEP"
+            .MostrarBotones = CStr(1111)
+            .MostrarBotonCYM = CStr(False)
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmCatFamilias_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmCatFamilias.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCatalogoGenerico1
+        With mNvaFrm
+            .Text = "Catálogo de Familias"
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Nivel1 = "Departamento"
+            .TablaN1 = "AVI007DEP"
+            .Tabla = "AVI008FAM"
+            .MostrarBotones = CStr(True)
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmCatPresentaciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmCatPresentaciones.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCatalogoGenerico
+        With mNvaFrm
+            .Text = "Catálogo de Presentaciones"
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Tabla = "AVI009PRE"
+            .MostrarBotones = CStr(1111)
+            .MostrarBotonCYM = CStr(False)
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmCatTiposDeMerma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmCatTiposDeMerma.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCatalogoGenerico
+        With mNvaFrm
+            .Text = "Catálogo de Mermas"
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Tabla = "AVI018TDM"
+            .MostrarBotones = CStr(1111)
+            .MostrarBotonCYM = CStr(False)
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmCajMembretes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmCajMembretes.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCatalogoGenerico
+        With mNvaFrm
+            .Text = "Catálogo de Membretes"
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Tabla = "AVI020MEM"
+            .MostrarBotones = CStr(1111)
+            .MostrarBotonCYM = CStr(False)
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmCajLeyendas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmCajLeyendas.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCatalogoGenerico
+        With mNvaFrm
+            .Text = "Catálogo de Leyendas"
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Tabla = "AVI021LEY"
+            .MostrarBotones = CStr(1111)
+            .MostrarBotonCYM = CStr(False)
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmCajCotizadores_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmCajCotizadores.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCatalogoGenerico2
+        With mNvaFrm
+            .Text = "Catálogo de cotizadores"
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Tabla = "vw_AVI024COT"
+
+            .MostrarBotones = CStr(True)
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmCajPoliticas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmCajPoliticas.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmPoliticasDeDevolucion
+        With mNvaFrm
+            .UcPoliticas1.SRV = gServer
+            .UcPoliticas1.BDD = gBaseDeDatos
+            .UcPoliticas1.MostrarBotones = CStr(1111)
+            .UcPoliticas1.NombreDeUsuario = gUsuario
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmCajCajas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmCajCajas.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCatalogoGenerico2
+        With mNvaFrm
+            .Text = "Catálogo de Cajas"
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Tabla = "vw_AVI022CAJ"
+
+            .MostrarBotones = CStr(True)
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Catálogos que abren las rejillas genéricas"
+    ''' <summary>
+    ''' The method name starts with ProDG, but the Handles clause wires it to
+    ''' ProPGPorcentajesGenerales. The Handles clause, not the method name, decides which menu item
+    ''' runs it.
+    ''' </summary>
+    Private Sub ProDGPorcentajesGenerales_Click(sender As Object, e As EventArgs) Handles ProPGPorcentajesGenerales.Click
+        Me.Cursor = Cursors.WaitCursor
+        ' The object initializer sets SRV, BDD, Tabla and MostrarBotones while the form is being
+        ' constructed, so they are already in place before MdiParent is set and Show runs.
+        Dim frmCG As New frmCatalogoGenerico With {
+            .SRV = gServer,
+            .BDD = gBaseDeDatos,
+            .Tabla = "AVI014PLP",
+            .MostrarBotones = "0110"
+        }
+        frmCG.MdiParent = Me
+        frmCG.WindowState = FormWindowState.Maximized
+        frmCG.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProDGPorcentajesGenerales_Click
+    ''' <summary>
+    ''' Opens the applicable-taxes view in the generic catalogue. It connects to the fixed database
+    ''' name "SAT" on the session server instead of gBaseDeDatos.
+    ''' </summary>
+    Private Sub ProPGImpuestosAplicablesSAT_Click(sender As Object, e As EventArgs) Handles ProPGImpuestosAplicablesSAT.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmCatalogoGenerico With {
+            .SRV = gServer,
+            .BDD = "SAT",
+            .Tabla = "vwImpuestosTasaOCuota",
+            .MostrarBotones = "0000"
+        }
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub
+    ''' <summary>
+    ''' Opens the brands catalogue. Like presentaciones, colores and tallas below, it reuses
+    ''' frmCatalogoGenerico with a window title, a table name, the button string "1111" and
+    ''' MostrarBotonCYM off; only Text and Tabla differ between them.
+    ''' </summary>
+    Private Sub ProProMarcas_Click(sender As Object, e As EventArgs) Handles ProProMarcas.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmCatalogoGenerico With {
+            .Text = "Catálogo de Marcas",
+            .SRV = gServer,
+            .BDD = gBaseDeDatos,
+            .Tabla = "AVI013MAR",
+            .MostrarBotones = "1111",
+            .MostrarBotonCYM = False
+        }
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProMarcas_Click
+    Private Sub ProProPresentaciones_Click(sender As Object, e As EventArgs) Handles ProProPresentaciones.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmCatalogoGenerico With {
+            .Text = "Catálogo de Presentaciones",
+            .SRV = gServer,
+            .BDD = gBaseDeDatos,
+            .Tabla = "AVI009PRE",
+            .MostrarBotones = "1111",
+            .MostrarBotonCYM = False
+        }
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProPresentaciones_Click
+    ''' <summary>
+    ''' Opens SAT units of measure from the fixed "SAT" database. It uses the button string "0000",
+    ''' the same one passed for the SAT taxes catalogue.
+    ''' </summary>
+    Private Sub ProProUnidadesDeMedidaSAT_Click(sender As Object, e As EventArgs) Handles ProProUnidadesDeMedidaSAT.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmCatalogoGenerico With {
+            .Text = "Catálogo de Unidades de Medida SAT",
+            .SRV = gServer,
+            .BDD = "SAT",
+            .Tabla = "SATClaveUnidad",
+            .MostrarBotones = "0000",
+            .MostrarBotonCYM = False
+        }
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProUnidadesDeMedidaSAT_Click
+    Private Sub ProProColores_Click(sender As Object, e As EventArgs) Handles ProProColores.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmCatalogoGenerico With {
+            .Text = "Catálogo de Colores",
+            .SRV = gServer,
+            .BDD = gBaseDeDatos,
+            .Tabla = "AVI039COL",
+            .MostrarBotones = "1111",
+            .MostrarBotonCYM = False
+        }
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProColores_Click
+    Private Sub ProProTallas_Click(sender As Object, e As EventArgs) Handles ProProTallas.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmCatalogoGenerico With {
+            .Text = "Catálogo de Tallas",
+            .SRV = gServer,
+            .BDD = gBaseDeDatos,
+            .Tabla = "AVI046TAL",
+            .MostrarBotones = "1111",
+            .MostrarBotonCYM = False
+        }
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProTallas_Click
+#End Region
+
+#Region "Catálogos que abren las rejillas genéricas"
+    Private Sub TerBanCatalogoSAT_Click(sender As Object, e As EventArgs) Handles TerBanCatalogoSAT.Click
+        Cursor = Cursors.WaitCursor
+
+        ' Opens a generic catalog over the "SATBancos" table in the separate "SAT" database, not
+        ' gBaseDeDatos. No DGyCP is passed here.
+        Dim CST As New frmCatalogoGenerico
+        With CST
+            .SRV = gServer
+            .BDD = "SAT"
+            .Tabla = "SATBancos"
+            ' The four-character button setting is all zeros here, while the provider, client and
+            ' payroll catalogs pass "1111".
+            .MostrarBotones = "0000"
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+    Private Sub TerProCatalogo_Click(sender As Object, e As EventArgs) Handles TerProCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The same generic catalog form used for banks, here bound to the AVI010PRV table in the
+        ' main database with the "1111" button setting.
+        Dim TerPC As New frmCatalogoGenerico
+        With TerPC
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Tabla = "AVI010PRV"
+            .MostrarBotones = "1111"
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

@@ -384,27 +384,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Banca"
 
-    Private Sub TerBanCatalogoSAT_Click(sender As Object, e As EventArgs) Handles TerBanCatalogoSAT.Click
-        Cursor = Cursors.WaitCursor
-
-        ' Opens a generic catalog over the "SATBancos" table in the separate "SAT" database, not
-        ' gBaseDeDatos. No DGyCP is passed here.
-        Dim CST As New frmCatalogoGenerico
-        With CST
-            .SRV = gServer
-            .BDD = "SAT"
-            .Tabla = "SATBancos"
-            ' The four-character button setting is all zeros here, while the provider, client and
-            ' payroll catalogs pass "1111".
-            .MostrarBotones = "0000"
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
-
     Private Sub TerBanTDMCatalogo_Click(sender As Object, e As EventArgs) Handles TerBanTDMCatalogo.Click
         Cursor = Cursors.WaitCursor
 
@@ -437,26 +416,6 @@ Partial Public Class mdiMenuPrincipal
 #End Region
 
 #Region "Proveedores"
-
-    Private Sub TerProCatalogo_Click(sender As Object, e As EventArgs) Handles TerProCatalogo.Click
-        Cursor = Cursors.WaitCursor
-
-        ' The same generic catalog form used for banks, here bound to the AVI010PRV table in the
-        ' main database with the "1111" button setting.
-        Dim TerPC As New frmCatalogoGenerico
-        With TerPC
-            .SRV = gServer
-            .BDD = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Tabla = "AVI010PRV"
-            .MostrarBotones = "1111"
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
 
     Private Sub TerProCuentasPorPagar_Click(sender As Object, e As EventArgs) Handles TerProCuentasPorPagar.Click
         Cursor = Cursors.WaitCursor

@@ -40,7 +40,7 @@ Public Class ucMerma
     Dim pRPRecibido As Integer = 0
     Dim pCPRecibido As Integer = 0
     Public Event CerrarElControl()
-    Private oMantCompras As New clsAVI7N.clsMantCompras
+    Private oMantCompras As New clsALVIVIO.clsMantCompras
     Private oMantMermas As New clsAVI7N.clsMantMermas
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales
 

@@ -179,7 +179,7 @@ Public Class ucMermaMBC
     Private pRPRecibido As Integer = Nothing
     Private pCPRecibido As Integer = Nothing
 
-    Dim oMantCompras As New clsAVI7N.clsMantCompras
+    Dim oMantCompras As New clsALVIVIO.clsMantCompras
     Dim oMantMermas As New clsAVI7N.clsMantMermas
 
     Private Sub dgvProductos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvProductosPE.CellClick

@@ -69,7 +69,7 @@ Public Class ucTipoDeMerma
     ''' Each data call on oMantTDM returns an OleDbDataReader and only its first row is read; a
     ''' reader with no rows is treated as not found or failed.
     ''' </summary>
-    Private oMantTDM As New clsAVI7N.clsMantTiposDeMerma
+    Private oMantTDM As New clsALVIVIO.clsMantTiposDeMerma
     Private oProcGrales As New clsProcGenerales.clsProcGenerales
 
     Private rsDocumentos As OleDb.OleDbDataReader = Nothing

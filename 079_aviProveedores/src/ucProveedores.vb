@@ -70,7 +70,7 @@ Public Class ucProveedores
     ''' </summary>
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
     Dim oMantProveedores As New clsAVI7N.clsMantProveedores
-    Dim oMantSAT As New clsAVI7N.clsMantSAT
+    Dim oMantSAT As New clsALVIVIO.clsMantSAT
 
     Public WriteOnly Property Servidor As String
         Set(value As String)
@@ -238,7 +238,7 @@ Public Class ucProveedores
     ''' unchanged. Any exception while reading the result clears both.
     ''' </summary>
     Private Sub btnRegimenFiscal_Click(sender As Object, e As EventArgs) Handles btnRegimenFiscal.Click
-        Dim ofrmBuscar = New fmBuscar()
+        Dim ofrmBuscar = New clsBuscar.frmBuscar()
         With ofrmBuscar
             .UcBuscar1.BaseDeDatos = "SAT"
             .UcBuscar1.Servidor = pServidor

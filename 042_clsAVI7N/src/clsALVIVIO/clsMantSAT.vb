@@ -211,5 +211,24 @@ Public Class clsMantSAT
         AbrirConexion(Conn)
         Return Cmd.ExecuteReader
     End Function
+    ''' <summary>
+    ''' Reads one tax regime (columns RegimenFiscal, Descripcion) by its number; like ObtenerPaises
+    ''' it returns the reader with its connection open.
+    ''' </summary>
+    Public Function ObtenerRegimenFiscal(ByVal BDD As String,
+                                         ByVal SVR As String,
+                                         ByVal RegimenFiscal As Integer) As OleDbDataReader
+        Dim Conn As New OleDbConnection
+        Dim Cmd As New OleDbCommand
+        Conn = Nothing
+        Cmd = Nothing
+        gSVR = SVR
+        gBDD = BDD
+        PrepararConexionSAT(Conn)
+        PrepararComandoPA(Conn, Cmd, "sp_ObtenerRegimenFiscal")
+        Cmd.Parameters.AddWithValue("@RegimenFiscal", RegimenFiscal)
+        AbrirConexion(Conn)
+        Return Cmd.ExecuteReader
+    End Function
 End Class
 End Namespace

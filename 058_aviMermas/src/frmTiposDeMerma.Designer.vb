@@ -1,0 +1,52 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmTiposDeMerma
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.UcTipoDeMerma1 = New ucTipoDeMerma()
+        Me.SuspendLayout()
+        '
+        'UcTipoDeMerma1
+        '
+        Me.UcTipoDeMerma1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.UcTipoDeMerma1.Location = New System.Drawing.Point(0, 0)
+        Me.UcTipoDeMerma1.Name = "UcTipoDeMerma1"
+        Me.UcTipoDeMerma1.Size = New System.Drawing.Size(385, 114)
+        Me.UcTipoDeMerma1.TabIndex = 0
+        '
+        'frmTiposDeMerma
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(385, 114)
+        Me.Controls.Add(Me.UcTipoDeMerma1)
+        Me.MaximizeBox = False
+        Me.Name = "frmTiposDeMerma"
+        Me.Text = "Tipos de merma"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Public WithEvents UcTipoDeMerma1 As ucTipoDeMerma
+End Class
