@@ -1,0 +1,13 @@
+-- Agrega una marca; responde Resultado = 'OK' y la Llave asignada, o 'NOK' y 0
+-- (042 clsMantMarcas.GrabarDatosMarca).
+DROP PROCEDURE IF EXISTS sp_GrabarMarca;
+DELIMITER //
+CREATE PROCEDURE sp_GrabarMarca(IN pDescripcion VARCHAR(60), IN pUsuario VARCHAR(30),
+                                IN pFechaDeActualizacion DATETIME)
+BEGIN
+    DECLARE EXIT HANDLER FOR SQLEXCEPTION SELECT 'NOK' AS Resultado, 0 AS Llave;
+    INSERT INTO AVI013MAR (Descripcion, Usuario, `Fecha de actualizacion`)
+    VALUES (pDescripcion, pUsuario, pFechaDeActualizacion);
+    SELECT 'OK' AS Resultado, LAST_INSERT_ID() AS Llave;
+END //
+DELIMITER ;

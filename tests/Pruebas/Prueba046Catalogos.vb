@@ -1,0 +1,143 @@
+Imports System.Reflection
+Imports Xunit
+Imports MySqlConnector
+
+''' <summary>
+''' The catalogue menus of the main window (046 mdiMenuPrincipal) on the MariaDB of
+''' BaseDeDatos/iniciar.sh. The window is created with the globals its start-up sets after the
+''' licence gate, and is not shown (showing it runs that start-up); its menu items are clicked as
+''' the user clicks them, the grid they open is read, and its record buttons open the editors.
+''' </summary>
+Public Class Prueba046Catalogos
+    Private ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
+
+    ''' <summary>The first row of a query on the store database, read straight from MariaDB, or Nothing.</summary>
+    Private Function Consulta(sql As String, Optional valor As Object = Nothing) As Object()
+        Dim direccion As String = If(String.IsNullOrEmpty(Environ("AVI_MARIADB")), "127.0.0.1:3316", Environ("AVI_MARIADB"))
+        Dim corte As Integer = direccion.LastIndexOf(":"c)
+        Using cn As New MySqlConnection($"Server={direccion.Substring(0, corte)};Port={direccion.Substring(corte + 1)};User ID=avi;Database={Base};SslMode=None")
+            cn.Open()
+            Using cmd As New MySqlCommand(sql, cn)
+                cmd.Parameters.AddWithValue("@v", valor)
+                Using lector = cmd.ExecuteReader()
+                    If Not lector.Read() Then Return Nothing
+                    Dim valores(lector.FieldCount - 1) As Object
+                    lector.GetValues(valores)
+                    Return valores
+                End Using
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The main window, shown, with the session globals the start-up leaves behind the gate. Its
+    ''' Load handler (the start-up itself: licence gate, login) is taken off before it is shown.
+    ''' </summary>
+    Private Function MenuPrincipal() As ALVIVIO.mdiMenuPrincipal
+        Dim Globales As Type = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+        Globales.GetField("gServer").SetValue(Nothing, "SERVIDOR\INSTANCIA,1433")
+        Globales.GetField("gBaseDeDatos").SetValue(Nothing, Base)
+        Globales.GetField("gUsuario").SetValue(Nothing, "CAJERO1")
+        Globales.GetField("gNombre").SetValue(Nothing, "CAJERO UNO")
+        Globales.GetField("gAlmacen").SetValue(Nothing, 1)
+        Globales.GetField("gAlmacenNombre").SetValue(Nothing, "MATRIZ")
+        Dim mdi As New ALVIVIO.mdiMenuPrincipal
+        Dim Arranque = [Delegate].CreateDelegate(GetType(EventHandler), mdi, "mdiMenuPrincipal_Load")
+        GetType(Form).GetEvent("Load").RemoveEventHandler(mdi, Arranque)
+        mdi.Show()
+        Application.DoEvents()
+        Return mdi
+    End Function
+
+    ''' <summary>Clicks a menu item of the main window and returns the child window it opened.</summary>
+    Private Function Abrir(mdi As Form, opcion As String) As Form
+        Dim antes = mdi.MdiChildren.ToList()
+        Dim item = CType(mdi.GetType().GetProperty(opcion, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
+        item.PerformClick()
+        Application.DoEvents()
+        Return mdi.MdiChildren.Except(antes).Single()
+    End Function
+
+    Private Function Caja(f As Control, nombre As String) As Control
+        Return f.Controls.Find(nombre, True)(0)
+    End Function
+
+    ''' <summary>
+    ''' Runs accion on the form named nombre as soon as it is visible (the editors open as modal
+    ''' dialogs, so the test acts from a timer inside their message loop).
+    ''' </summary>
+    Private Sub CuandoAbra(nombre As String, accion As Action(Of Form))
+        Dim reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler reloj.Tick,
+            Sub()
+                Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Name = nombre AndAlso x.Visible)
+                If f Is Nothing Then Exit Sub
+                reloj.Stop()
+                reloj.Dispose()
+                accion(f)
+            End Sub
+        reloj.Start()
+    End Sub
+
+    Private Sub Aceptar(f As Form)
+        CType(Caja(f, "btnAceptar"), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Selects the grid's row whose first cell is llave, as a click on it does.</summary>
+    Private Sub Seleccionar(rejilla As DataGridView, llave As Integer)
+        Dim fila = rejilla.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = llave)
+        rejilla.CurrentCell = fila.Cells(0)
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub MarcasAgregaModificaYBorraDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim descripcion As String = "MARCA " & Now.Ticks
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Abrir(mdi, "AlmCatMarcas")
+            Assert.Equal("frmCatalogoGenerico", rejilla.Name)
+            Assert.Equal("CATALOGO DE MARCAS", rejilla.Text)
+            Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
+            Assert.Equal({"Marca", "Descripcion", "Usuario", "Fecha de actualizacion"}, dgv.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+
+            ' Nuevo: the editor opens in add mode; the brand is typed and accepted.
+            CuandoAbra("frmMarcas", Sub(f)
+                                        Caja(f, "tbDescripcion").Text = descripcion
+                                        Aceptar(f)
+                                    End Sub)
+            CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
+            Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
+            Dim fila = Consulta("SELECT Descripcion, Usuario, `Fecha de actualizacion` FROM AVI013MAR WHERE Marca = @v", numero)
+            Assert.Equal(descripcion, fila(0))
+            Assert.Equal("CAJERO1", fila(1))
+            Assert.Equal(Today, CDate(fila(2)).Date)
+            ' The grid reloads its page when the editor closes: the new brand is on it.
+            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = descripcion)
+
+            ' Modificar the selected row: the editor brings the brand, the new text is saved.
+            Seleccionar(dgv, numero)
+            Dim traida As String = Nothing
+            CuandoAbra("frmMarcas", Sub(f)
+                                        traida = Caja(f, "tbDescripcion").Text
+                                        Caja(f, "tbDescripcion").Text = descripcion & " FINA"
+                                        Aceptar(f)
+                                    End Sub)
+            CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
+            Assert.Equal(descripcion, traida)
+            Assert.Contains("[" & numero & "] se actualizo correctamente", contestador.Mensajes.Last())
+            Assert.Equal(descripcion & " FINA", Consulta("SELECT Descripcion FROM AVI013MAR WHERE Marca = @v", numero)(0))
+
+            ' Borrar the selected row, confirming the question.
+            Seleccionar(dgv, numero)
+            contestador.Respuesta = DialogResult.Yes
+            CuandoAbra("frmMarcas", Sub(f) Aceptar(f))
+            CType(Caja(rejilla, "btnBorrar"), Button).PerformClick()
+            Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
+            Assert.Null(Consulta("SELECT Descripcion FROM AVI013MAR WHERE Marca = @v", numero))
+            Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+            mdi.Dispose()
+        End Using
+    End Sub
+End Class
