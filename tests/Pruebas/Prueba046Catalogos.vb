@@ -91,6 +91,45 @@ Public Class Prueba046Catalogos
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' Each catalogue item of the Almacenes, Productos and Terceros menus opens its grid as a child
+    ''' of the main window, and the grid loads its first page from the database (its columns are
+    ''' the ones it asks for) without an error message.
+    ''' </summary>
+    <Theory>
+    <InlineData("AlmConTiposDeDocumento", "frmCatalogoGenerico", "TipoDeDocumento,Descripcion")>
+    <InlineData("AlmCatDepartamentos", "frmCatalogoGenerico", "Departamento,Descripcion")>
+    <InlineData("AlmCatFamilias", "frmCatalogoGenerico1", "Familia,Descripcion")>
+    <InlineData("AlmCatPresentaciones", "frmCatalogoGenerico", "Presentacion,Descripcion")>
+    <InlineData("AlmCatTiposDeMerma", "frmCatalogoGenerico", "TipoDeMerma,Descripcion")>
+    <InlineData("AlmCajMembretes", "frmCatalogoGenerico", "Membrete,Descripcion")>
+    <InlineData("AlmCajLeyendas", "frmCatalogoGenerico", "Leyenda,Descripcion")>
+    <InlineData("AlmCajCotizadores", "frmCatalogoGenerico2", "Almacen,Cotizador")>
+    <InlineData("AlmCajCajas", "frmCatalogoGenerico2", "Almacen,Caja")>
+    <InlineData("ProPGPorcentajesGenerales", "frmCatalogoGenerico", "Lista,Porcentaje")>
+    <InlineData("ProProMarcas", "frmCatalogoGenerico", "Marca,Descripcion")>
+    <InlineData("ProProPresentaciones", "frmCatalogoGenerico", "Presentacion,Descripcion")>
+    <InlineData("ProProUnidadesDeMedidaSAT", "frmCatalogoGenerico", "ClaveUnidad,Nombre")>
+    <InlineData("ProProColores", "frmCatalogoGenerico", "Color,Descripcion")>
+    <InlineData("ProProTallas", "frmCatalogoGenerico", "Talla,Descripcion")>
+    <InlineData("TerBanCatalogoSAT", "frmCatalogoGenerico", "Banco,Descripcion")>
+    <InlineData("TerProCatalogo", "frmCatalogoGenerico", "Proveedor,Nombre")>
+    Public Sub CadaOpcionDeCatalogoAbreSuRejilla(opcion As String, forma As String, columnas As String)
+        Using contestador As New ContestadorDeMensajes
+            ' The families grid lists the families of the department picked above it.
+            If opcion = "AlmCatFamilias" AndAlso Consulta("SELECT Departamento FROM AVI007DEP") Is Nothing Then
+                Consulta("INSERT INTO AVI007DEP (Descripcion, Usuario) VALUES ('GENERAL', 'CAJERO1')")
+            End If
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Abrir(mdi, opcion)
+            Assert.Equal(forma, rejilla.Name)
+            Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
+            Assert.Equal(columnas, String.Join(",", dgv.Columns.Cast(Of DataGridViewColumn).Take(2).Select(Function(c) c.HeaderText)))
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MarcasAgregaModificaYBorraDesdeElMenu()
         Using contestador As New ContestadorDeMensajes

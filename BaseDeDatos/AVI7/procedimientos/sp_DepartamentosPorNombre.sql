@@ -1,0 +1,11 @@
+-- Departamentos por descripción (042 clsMantDepartamentos.ConsultaDepartamentosPorNombre y
+-- ConsultaDepartamentosPorNombreDS; 046 frmCatalogoGenerico1 llena con ellos su primer nivel).
+DROP PROCEDURE IF EXISTS sp_DepartamentosPorNombre;
+DELIMITER //
+CREATE PROCEDURE sp_DepartamentosPorNombre()
+BEGIN
+    SELECT Departamento, Descripcion, Observaciones, Usuario, `Fecha de actualizacion`
+      FROM AVI007DEP
+     ORDER BY Descripcion;
+END //
+DELIMITER ;

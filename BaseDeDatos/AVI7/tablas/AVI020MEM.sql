@@ -1,0 +1,9 @@
+-- Membretes del ticket (046 frmCatalogoGenerico AVI020MEM; 099 ucMembretes, 042 clsMantMembretes).
+CREATE TABLE IF NOT EXISTS AVI020MEM (
+    Membrete                 INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    Descripcion              VARCHAR(60) NOT NULL,
+    TipoDeImpresora          VARCHAR(30) NULL,
+    AnchoDePapel             INT NULL,
+    Usuario                  VARCHAR(30) NULL,
+    `Fecha de actualizacion` DATETIME NULL
+);

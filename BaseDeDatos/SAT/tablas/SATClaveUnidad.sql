@@ -1,0 +1,11 @@
+-- Claves de unidad del SAT (046 frmCatalogoGenerico SATClaveUnidad en la base SAT; solo consulta).
+CREATE TABLE IF NOT EXISTS SATClaveUnidad (
+    ClaveUnidad    VARCHAR(3) NOT NULL PRIMARY KEY,
+    Nombre         VARCHAR(150) NOT NULL,
+    Descripcion    VARCHAR(700) NULL,
+    Nota           VARCHAR(700) NULL,
+    InicioVigencia DATETIME NULL,
+    FinVigencia    DATETIME NULL,
+    Simbolo        VARCHAR(30) NULL,
+    Predeterminado BIT NOT NULL DEFAULT 0
+);
