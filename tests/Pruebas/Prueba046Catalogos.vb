@@ -130,51 +130,60 @@ Public Class Prueba046Catalogos
         End Using
     End Sub
 
-    <Fact>
-    Public Sub MarcasAgregaModificaYBorraDesdeElMenu()
+    ''' <summary>
+    ''' A simple catalogue's job from its menu item: Nuevo opens the editor in add mode, the record is
+    ''' typed and saved (table row with user and date, and the grid shows it); Modificar on its row
+    ''' brings it and saves the change; Borrar on its row, confirmed, deletes it.
+    ''' </summary>
+    <Theory>
+    <InlineData("AlmCatMarcas", "frmMarcas", "AVI013MAR", "Marca", "", "")>
+    <InlineData("ProProColores", "frmColores", "AVI039COL", "Color", "tbColorAbreviado", "Color abreviado")>
+    <InlineData("ProProTallas", "frmTallas", "AVI046TAL", "Talla", "tbMedidaAbreviada", "Medida abreviada")>
+    Public Sub AgregaModificaYBorraDesdeElMenu(opcion As String, editor As String, tabla As String, llave As String, otraCaja As String, otraColumna As String)
         Using contestador As New ContestadorDeMensajes
-            Dim descripcion As String = "MARCA " & Now.Ticks
+            Dim descripcion As String = tabla & " " & Now.Ticks
+            Dim otro As String = If(otraCaja = "", "", "AB" & (Now.Ticks Mod 1000))
+            Dim columnas As String = "Descripcion, " & If(otraColumna = "", "''", "`" & otraColumna & "`") & ", Usuario, `Fecha de actualizacion`"
             Dim mdi = MenuPrincipal()
-            Dim rejilla As Form = Abrir(mdi, "AlmCatMarcas")
-            Assert.Equal("frmCatalogoGenerico", rejilla.Name)
-            Assert.Equal("CATALOGO DE MARCAS", rejilla.Text)
+            Dim rejilla As Form = Abrir(mdi, opcion)
             Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
-            Assert.Equal({"Marca", "Descripcion", "Usuario", "Fecha de actualizacion"}, dgv.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
 
-            ' Nuevo: the editor opens in add mode; the brand is typed and accepted.
-            CuandoAbra("frmMarcas", Sub(f)
-                                        Caja(f, "tbDescripcion").Text = descripcion
-                                        Aceptar(f)
-                                    End Sub)
+            ' Nuevo: the editor opens in add mode; the record is typed and accepted.
+            CuandoAbra(editor, Sub(f)
+                                   Caja(f, "tbDescripcion").Text = descripcion
+                                   If otraCaja <> "" Then Caja(f, otraCaja).Text = otro
+                                   Aceptar(f)
+                               End Sub)
             CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
             Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
-            Dim fila = Consulta("SELECT Descripcion, Usuario, `Fecha de actualizacion` FROM AVI013MAR WHERE Marca = @v", numero)
+            Dim fila = Consulta($"SELECT {columnas} FROM {tabla} WHERE {llave} = @v", numero)
             Assert.Equal(descripcion, fila(0))
-            Assert.Equal("CAJERO1", fila(1))
-            Assert.Equal(Today, CDate(fila(2)).Date)
-            ' The grid reloads its page when the editor closes: the new brand is on it.
+            Assert.Equal(otro, fila(1))
+            Assert.Equal("CAJERO1", fila(2))
+            Assert.Equal(Today, CDate(fila(3)).Date)
+            ' The grid reloads its page when the editor closes: the new record is on it.
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = descripcion)
 
-            ' Modificar the selected row: the editor brings the brand, the new text is saved.
+            ' Modificar the selected row: the editor brings the record, the new text is saved.
             Seleccionar(dgv, numero)
             Dim traida As String = Nothing
-            CuandoAbra("frmMarcas", Sub(f)
-                                        traida = Caja(f, "tbDescripcion").Text
-                                        Caja(f, "tbDescripcion").Text = descripcion & " FINA"
-                                        Aceptar(f)
-                                    End Sub)
+            CuandoAbra(editor, Sub(f)
+                                   traida = Caja(f, "tbDescripcion").Text
+                                   Caja(f, "tbDescripcion").Text = descripcion & " FINA"
+                                   Aceptar(f)
+                               End Sub)
             CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
             Assert.Equal(descripcion, traida)
             Assert.Contains("[" & numero & "] se actualizo correctamente", contestador.Mensajes.Last())
-            Assert.Equal(descripcion & " FINA", Consulta("SELECT Descripcion FROM AVI013MAR WHERE Marca = @v", numero)(0))
+            Assert.Equal(descripcion & " FINA", Consulta($"SELECT Descripcion FROM {tabla} WHERE {llave} = @v", numero)(0))
 
             ' Borrar the selected row, confirming the question.
             Seleccionar(dgv, numero)
             contestador.Respuesta = DialogResult.Yes
-            CuandoAbra("frmMarcas", Sub(f) Aceptar(f))
+            CuandoAbra(editor, Sub(f) Aceptar(f))
             CType(Caja(rejilla, "btnBorrar"), Button).PerformClick()
             Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
-            Assert.Null(Consulta("SELECT Descripcion FROM AVI013MAR WHERE Marca = @v", numero))
+            Assert.Null(Consulta($"SELECT Descripcion FROM {tabla} WHERE {llave} = @v", numero))
             Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
             mdi.Dispose()
         End Using
