@@ -85,8 +85,8 @@ Public Class Prueba046Catalogos
     End Sub
 
     ''' <summary>Selects the grid's row whose first cell is llave, as a click on it does.</summary>
-    Private Sub Seleccionar(rejilla As DataGridView, llave As Integer)
-        Dim fila = rejilla.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = llave)
+    Private Sub Seleccionar(rejilla As DataGridView, llave As Object)
+        Dim fila = rejilla.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(llave))
         rejilla.CurrentCell = fila.Cells(0)
         Application.DoEvents()
     End Sub
@@ -139,6 +139,7 @@ Public Class Prueba046Catalogos
     <InlineData("AlmCatMarcas", "frmMarcas", "AVI013MAR", "Marca", "", "")>
     <InlineData("ProProColores", "frmColores", "AVI039COL", "Color", "tbColorAbreviado", "Color abreviado")>
     <InlineData("ProProTallas", "frmTallas", "AVI046TAL", "Talla", "tbMedidaAbreviada", "Medida abreviada")>
+    <InlineData("AlmCatDepartamentos", "frmDepartamentos", "AVI007DEP", "Departamento", "tbObservaciones", "Observaciones")>
     Public Sub AgregaModificaYBorraDesdeElMenu(opcion As String, editor As String, tabla As String, llave As String, otraCaja As String, otraColumna As String)
         Using contestador As New ContestadorDeMensajes
             Dim descripcion As String = tabla & " " & Now.Ticks
@@ -185,6 +186,52 @@ Public Class Prueba046Catalogos
             Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
             Assert.Null(Consulta($"SELECT Descripcion FROM {tabla} WHERE {llave} = @v", numero))
             Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
+    ''' Waste types (Almacenes > Catalogos > Tipos de Merma): the user types the two-character key;
+    ''' the editor adds, modifies and deletes it from the grid's buttons.
+    ''' </summary>
+    <Fact>
+    Public Sub TiposDeMermaConSuClaveDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Consulta("DELETE FROM AVI018TDM WHERE TipoDeMerma = @v", "ZQ")
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Abrir(mdi, "AlmCatTiposDeMerma")
+            Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
+
+            ' A key that is not two characters is refused.
+            CuandoAbra("frmTiposDeMerma", Sub(f)
+                                              Caja(f, "tbClave").Text = "Z"
+                                              Caja(f, "tbDescripcion").Text = "CADUCIDAD"
+                                              Aceptar(f)
+                                              Caja(f, "tbClave").Text = "ZQ"
+                                              Aceptar(f)
+                                          End Sub)
+            CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
+            Assert.Contains("clave de dos digitos", contestador.Mensajes(0))
+            Assert.Contains("El registro se grabo con la clave ZQ", contestador.Mensajes.Last())
+            Assert.Equal("CADUCIDAD", Consulta("SELECT Descripcion FROM AVI018TDM WHERE TipoDeMerma = @v", "ZQ")(0))
+            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = "ZQ")
+
+            Seleccionar(dgv, "ZQ")
+            Dim traida As String = Nothing
+            CuandoAbra("frmTiposDeMerma", Sub(f)
+                                              traida = Caja(f, "tbDescripcion").Text
+                                              Caja(f, "tbDescripcion").Text = "CADUCIDAD VENCIDA"
+                                              Aceptar(f)
+                                          End Sub)
+            CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
+            Assert.Equal("CADUCIDAD", traida)
+            Assert.Equal("CADUCIDAD VENCIDA", Consulta("SELECT Descripcion FROM AVI018TDM WHERE TipoDeMerma = @v", "ZQ")(0))
+
+            Seleccionar(dgv, "ZQ")
+            contestador.Respuesta = DialogResult.Yes
+            CuandoAbra("frmTiposDeMerma", Sub(f) Aceptar(f))
+            CType(Caja(rejilla, "btnBorrar"), Button).PerformClick()
+            Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
+            Assert.Null(Consulta("SELECT Descripcion FROM AVI018TDM WHERE TipoDeMerma = @v", "ZQ"))
             mdi.Dispose()
         End Using
     End Sub
