@@ -140,11 +140,14 @@ Public Class Prueba046Catalogos
     <InlineData("ProProColores", "frmColores", "AVI039COL", "Color", "tbColorAbreviado", "Color abreviado")>
     <InlineData("ProProTallas", "frmTallas", "AVI046TAL", "Talla", "tbMedidaAbreviada", "Medida abreviada")>
     <InlineData("AlmCatDepartamentos", "frmDepartamentos", "AVI007DEP", "Departamento", "tbObservaciones", "Observaciones")>
+    <InlineData("AlmCatPresentaciones", "frmPresentaciones", "AVI009PRE", "Presentacion", "chkFracciones", "Permite fracciones")>
     Public Sub AgregaModificaYBorraDesdeElMenu(opcion As String, editor As String, tabla As String, llave As String, otraCaja As String, otraColumna As String)
         Using contestador As New ContestadorDeMensajes
             Dim descripcion As String = tabla & " " & Now.Ticks
-            Dim otro As String = If(otraCaja = "", "", "AB" & (Now.Ticks Mod 1000))
-            Dim columnas As String = "Descripcion, " & If(otraColumna = "", "''", "`" & otraColumna & "`") & ", Usuario, `Fecha de actualizacion`"
+            ' A second box (a check box reads back as "1").
+            Dim casilla As Boolean = otraCaja.StartsWith("chk")
+            Dim otro As String = If(otraCaja = "", "", If(casilla, "1", "AB" & (Now.Ticks Mod 1000)))
+            Dim columnas As String = "Descripcion, " & If(otraColumna = "", "''", "CONCAT(`" & otraColumna & "`" & If(casilla, " + 0", "") & ")") & ", Usuario, `Fecha de actualizacion`"
             Dim mdi = MenuPrincipal()
             Dim rejilla As Form = Abrir(mdi, opcion)
             Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
@@ -152,7 +155,11 @@ Public Class Prueba046Catalogos
             ' Nuevo: the editor opens in add mode; the record is typed and accepted.
             CuandoAbra(editor, Sub(f)
                                    Caja(f, "tbDescripcion").Text = descripcion
-                                   If otraCaja <> "" Then Caja(f, otraCaja).Text = otro
+                                   If casilla Then
+                                       CType(Caja(f, otraCaja), CheckBox).Checked = True
+                                   ElseIf otraCaja <> "" Then
+                                       Caja(f, otraCaja).Text = otro
+                                   End If
                                    Aceptar(f)
                                End Sub)
             CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()

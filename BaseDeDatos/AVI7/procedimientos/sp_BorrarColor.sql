@@ -1,4 +1,4 @@
--- Borra color; Resultado = 'OK' si existía, 'NOK' si no o si otra tabla la usa (042 clsMantColores).
+-- Borra un color; Resultado = 'OK' si existía, 'NOK' si no o si otra tabla lo usa (042 clsMantColores).
 DROP PROCEDURE IF EXISTS sp_BorrarColor;
 DELIMITER //
 CREATE PROCEDURE sp_BorrarColor(IN pColor INT)

@@ -1,4 +1,4 @@
--- Borra departamento; Resultado = 'OK' si existía, 'NOK' si no o si otra tabla la usa (042 clsMantDepartamentos).
+-- Borra un departamento; Resultado = 'OK' si existía, 'NOK' si no o si otra tabla lo usa (042 clsMantDepartamentos).
 DROP PROCEDURE IF EXISTS sp_BorrarDepartamento;
 DELIMITER //
 CREATE PROCEDURE sp_BorrarDepartamento(IN pDepartamento INT)

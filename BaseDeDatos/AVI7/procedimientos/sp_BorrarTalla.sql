@@ -1,4 +1,4 @@
--- Borra talla; Resultado = 'OK' si existía, 'NOK' si no o si otra tabla la usa (042 clsMantTallas).
+-- Borra una talla; Resultado = 'OK' si existía, 'NOK' si no o si otra tabla la usa (042 clsMantTallas).
 DROP PROCEDURE IF EXISTS sp_BorrarTalla;
 DELIMITER //
 CREATE PROCEDURE sp_BorrarTalla(IN pTalla INT)

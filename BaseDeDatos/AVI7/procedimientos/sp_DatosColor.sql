@@ -1,4 +1,4 @@
--- Datos de color por su número (042 clsMantColores).
+-- Datos de un color por su número (042 clsMantColores).
 DROP PROCEDURE IF EXISTS sp_DatosColor;
 DELIMITER //
 CREATE PROCEDURE sp_DatosColor(IN pColor INT)

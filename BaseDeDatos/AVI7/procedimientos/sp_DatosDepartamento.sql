@@ -1,4 +1,4 @@
--- Datos de departamento por su número (042 clsMantDepartamentos).
+-- Datos de un departamento por su número (042 clsMantDepartamentos).
 DROP PROCEDURE IF EXISTS sp_DatosDepartamento;
 DELIMITER //
 CREATE PROCEDURE sp_DatosDepartamento(IN pDepartamento INT)

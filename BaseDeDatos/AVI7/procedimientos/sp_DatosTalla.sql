@@ -1,4 +1,4 @@
--- Datos de talla por su número (042 clsMantTallas).
+-- Datos de una talla por su número (042 clsMantTallas).
 DROP PROCEDURE IF EXISTS sp_DatosTalla;
 DELIMITER //
 CREATE PROCEDURE sp_DatosTalla(IN pTalla INT)

@@ -1,4 +1,4 @@
--- Agrega color; responde Resultado = 'OK' y la Llave asignada, o 'NOK' y 0 (042 clsMantColores).
+-- Agrega un color; responde Resultado = 'OK' y la Llave asignada, o 'NOK' y 0 (042 clsMantColores).
 DROP PROCEDURE IF EXISTS sp_GrabarColor;
 DELIMITER //
 CREATE PROCEDURE sp_GrabarColor(IN pDescripcion VARCHAR(60), IN pColorAbreviado VARCHAR(10), IN pUsuario VARCHAR(30), IN pFechaDeActualizacion DATETIME)

@@ -1,4 +1,4 @@
--- Agrega departamento; responde Resultado = 'OK' y la Llave asignada, o 'NOK' y 0 (042 clsMantDepartamentos).
+-- Agrega un departamento; responde Resultado = 'OK' y la Llave asignada, o 'NOK' y 0 (042 clsMantDepartamentos).
 DROP PROCEDURE IF EXISTS sp_GrabarDepartamento;
 DELIMITER //
 CREATE PROCEDURE sp_GrabarDepartamento(IN pDescripcion VARCHAR(60), IN pObservaciones VARCHAR(250), IN pUsuario VARCHAR(30), IN pFechaDeActualizacion DATETIME)

@@ -1,4 +1,4 @@
--- Agrega talla; responde Resultado = 'OK' y la Llave asignada, o 'NOK' y 0 (042 clsMantTallas).
+-- Agrega una talla; responde Resultado = 'OK' y la Llave asignada, o 'NOK' y 0 (042 clsMantTallas).
 DROP PROCEDURE IF EXISTS sp_GrabarTalla;
 DELIMITER //
 CREATE PROCEDURE sp_GrabarTalla(IN pDescripcion VARCHAR(60), IN pMedidaAbreviada VARCHAR(10), IN pUsuario VARCHAR(30), IN pFechaDeActualizacion DATETIME)

@@ -1,4 +1,4 @@
--- Actualiza color; Resultado = 'OK' si existía, 'NOK' si no (042 clsMantColores).
+-- Actualiza un color; Resultado = 'OK' si existía, 'NOK' si no (042 clsMantColores).
 DROP PROCEDURE IF EXISTS sp_RegrabarColor;
 DELIMITER //
 CREATE PROCEDURE sp_RegrabarColor(IN pColor INT, IN pDescripcion VARCHAR(60), IN pColorAbreviado VARCHAR(10), IN pUsuario VARCHAR(30), IN pFechaDeActualizacion DATETIME)

@@ -1,4 +1,4 @@
--- Actualiza departamento; Resultado = 'OK' si existía, 'NOK' si no (042 clsMantDepartamentos).
+-- Actualiza un departamento; Resultado = 'OK' si existía, 'NOK' si no (042 clsMantDepartamentos).
 DROP PROCEDURE IF EXISTS sp_RegrabarDepartamento;
 DELIMITER //
 CREATE PROCEDURE sp_RegrabarDepartamento(IN pDepartamento INT, IN pDescripcion VARCHAR(60), IN pObservaciones VARCHAR(250), IN pUsuario VARCHAR(30), IN pFechaDeActualizacion DATETIME)

@@ -1,4 +1,4 @@
--- Actualiza talla; Resultado = 'OK' si existía, 'NOK' si no (042 clsMantTallas).
+-- Actualiza una talla; Resultado = 'OK' si existía, 'NOK' si no (042 clsMantTallas).
 DROP PROCEDURE IF EXISTS sp_RegrabarTalla;
 DELIMITER //
 CREATE PROCEDURE sp_RegrabarTalla(IN pTalla INT, IN pDescripcion VARCHAR(60), IN pMedidaAbreviada VARCHAR(10), IN pUsuario VARCHAR(30), IN pFechaDeActualizacion DATETIME)
