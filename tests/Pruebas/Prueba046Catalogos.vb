@@ -242,4 +242,54 @@ Public Class Prueba046Catalogos
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' Product families (Almacenes > Catalogos > Familias): the grid lists the families of the
+    ''' department picked above it; Nuevo adds one to that department, Modificar and Borrar act on
+    ''' the selected row.
+    ''' </summary>
+    <Fact>
+    Public Sub FamiliasDeUnDepartamentoDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim departamento As String = "DEPTO " & Now.Ticks
+            Consulta("INSERT INTO AVI007DEP (Descripcion, Usuario) VALUES (@v, 'CAJERO1')", departamento)
+            Dim clave As Integer = CInt(Consulta("SELECT Departamento FROM AVI007DEP WHERE Descripcion = @v", departamento)(0))
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Abrir(mdi, "AlmCatFamilias")
+            Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
+            CType(Caja(rejilla, "cbNivel1"), ComboBox).SelectedValue = clave
+            Application.DoEvents()
+
+            CuandoAbra("frmFamilias", Sub(f)
+                                          Caja(f, "tbFamiliaDescripcion").Text = "LACTEOS"
+                                          Caja(f, "tbObservaciones").Text = "REFRIGERADOS"
+                                          Aceptar(f)
+                                      End Sub)
+            CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
+            Dim familia As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "número \[(\d+)\]").Groups(1).Value)
+            Dim fila = Consulta("SELECT Departamento, Descripcion, Observaciones, Usuario FROM AVI008FAM WHERE Familia = @v", familia)
+            Assert.Equal({CObj(clave), "LACTEOS", "REFRIGERADOS", "CAJERO1"}, fila)
+            Assert.Equal(1, dgv.Rows.Count)
+            Assert.Equal("LACTEOS", CStr(dgv.Rows(0).Cells(1).Value))
+
+            Seleccionar(dgv, familia)
+            Dim traida As String = Nothing
+            CuandoAbra("frmFamilias", Sub(f)
+                                          traida = Caja(f, "tbFamiliaDescripcion").Text
+                                          Caja(f, "tbFamiliaDescripcion").Text = "LACTEOS Y QUESOS"
+                                          Aceptar(f)
+                                      End Sub)
+            CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
+            Assert.Equal("LACTEOS", traida)
+            Assert.Equal("LACTEOS Y QUESOS", Consulta("SELECT Descripcion FROM AVI008FAM WHERE Familia = @v", familia)(0))
+
+            Seleccionar(dgv, familia)
+            contestador.Respuesta = DialogResult.Yes
+            CuandoAbra("frmFamilias", Sub(f) Aceptar(f))
+            CType(Caja(rejilla, "btnBorrar"), Button).PerformClick()
+            Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
+            Assert.Null(Consulta("SELECT Descripcion FROM AVI008FAM WHERE Familia = @v", familia))
+            Assert.Equal(0, dgv.Rows.Count)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
