@@ -292,4 +292,40 @@ Public Class Prueba046Catalogos
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' General percentages (Productos > Porcentajes generales): lists are only modified; list 0, the
+    ''' base price, is refused before the editor opens; a percentage typed for another list is saved
+    ''' as a discount (negative) with its options.
+    ''' </summary>
+    <Fact>
+    Public Sub PorcentajesGeneralesModificaUnaListaDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Abrir(mdi, "ProPGPorcentajesGenerales")
+            Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
+            Assert.False(Caja(rejilla, "btnNuevo").Enabled)
+            Assert.False(Caja(rejilla, "btnBorrar").Enabled)
+
+            Seleccionar(dgv, 0)
+            CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
+            Assert.Contains("La lista 0 no se puede modificar", contestador.Mensajes.Last())
+            Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(f) f.Name = "frmPorcentajeLDPBase")
+
+            Dim porcentaje As Integer = CInt(Now.Ticks Mod 50) + 1
+            Seleccionar(dgv, 2)
+            CuandoAbra("frmPorcentajeLDPBase", Sub(f)
+                                                   Caja(f, "tbPorcentaje").Text = porcentaje.ToString()
+                                                   CType(Caja(f, "chbRequiereAutorizacion"), CheckBox).Checked = True
+                                                   Aceptar(f)
+                                               End Sub)
+            CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
+            Assert.Contains("El registro se grabo correctamente.", contestador.Mensajes.Last())
+            Dim fila = Consulta("SELECT Porcentaje, `Requiere autorizacion` + 0, Usuario FROM AVI014PLP WHERE Lista = @v", 2)
+            Assert.Equal(CDec(-porcentaje), CDec(fila(0)))
+            Assert.Equal(1L, Convert.ToInt64(fila(1)))
+            Assert.Equal("CAJERO1", fila(2))
+            Assert.Equal(CDec(-porcentaje), CDec(dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 2).Cells(1).Value))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
