@@ -328,4 +328,61 @@ Public Class Prueba046Catalogos
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' Ticket legends and letterheads (Almacenes > Cajas): a header with its printer type and paper
+    ''' width and its lines in order, each with bold and double size; modifying sends every line
+    ''' again (with a new one at the end), deleting takes the lines with it.
+    ''' </summary>
+    <Theory>
+    <InlineData("AlmCajLeyendas", "frmLeyendas", "AVI021LEY", "Leyenda")>
+    <InlineData("AlmCajMembretes", "frmMembretes", "AVI020MEM", "Membrete")>
+    Public Sub TextosDelTicketConSusRenglonesDesdeElMenu(opcion As String, editor As String, tabla As String, llave As String)
+        Using contestador As New ContestadorDeMensajes
+            Dim descripcion As String = tabla & " " & Now.Ticks
+            Dim Renglones = Function(n As Integer) String.Join("|", Enumerable.Range(1, 9).Select(Function(r) Consulta($"SELECT CONCAT(Renglon, ':', Descripcion, ':', Negritas + 0, DobleTamaño + 0) FROM {tabla}D WHERE {llave} = @v AND Renglon = {r}", n)).Where(Function(f) f IsNot Nothing).Select(Function(f) CStr(f(0))))
+            Dim Linea = Sub(f As Form, texto As String, negritas As Boolean)
+                            Caja(f, "tbLinea").Text = texto
+                            CType(Caja(f, "chbBold"), CheckBox).Checked = negritas
+                            CType(Caja(f, "btnAgregarLinea"), Button).PerformClick()
+                        End Sub
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Abrir(mdi, opcion)
+            Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
+
+            CuandoAbra(editor, Sub(f)
+                                   Caja(f, "tbDescripcion").Text = descripcion
+                                   CType(Caja(f, "cmbTipoDeImpresora"), ComboBox).SelectedIndex = 1
+                                   CType(Caja(f, "cmbAnchoDelPapel"), ComboBox).SelectedIndex = 2
+                                   Linea(f, "MI TIENDA", True)
+                                   Linea(f, "GRACIAS POR SU COMPRA", False)
+                                   Aceptar(f)
+                               End Sub)
+            CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
+            Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero: (\d+)").Groups(1).Value)
+            Assert.Equal({CObj(descripcion), "P", 80, "CAJERO1"}, Consulta($"SELECT Descripcion, TipoDeImpresora, AnchoDePapel, Usuario FROM {tabla} WHERE {llave} = @v", numero))
+            Assert.Equal("1:MI TIENDA:10|2:GRACIAS POR SU COMPRA:00", Renglones(numero))
+            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+
+            Seleccionar(dgv, numero)
+            Dim traidas As Integer = -1
+            CuandoAbra(editor, Sub(f)
+                                   traidas = CType(Caja(f, "dgvDescripciones"), DataGridView).Rows.Count
+                                   Linea(f, "VUELVA PRONTO", False)
+                                   Aceptar(f)
+                               End Sub)
+            CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
+            Assert.Equal(2, traidas)
+            Assert.Contains("se actualizo correctamente", contestador.Mensajes.Last())
+            Assert.Equal("1:MI TIENDA:10|2:GRACIAS POR SU COMPRA:00|3:VUELVA PRONTO:00", Renglones(numero))
+
+            Seleccionar(dgv, numero)
+            contestador.Respuesta = DialogResult.Yes
+            CuandoAbra(editor, Sub(f) Aceptar(f))
+            CType(Caja(rejilla, "btnBorrar"), Button).PerformClick()
+            Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
+            Assert.Null(Consulta($"SELECT Descripcion FROM {tabla} WHERE {llave} = @v", numero))
+            Assert.Equal("", Renglones(numero))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
