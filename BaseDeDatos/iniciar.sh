@@ -16,7 +16,8 @@ DATOS="$RAIZ/.db"
 SOCKET="$DATOS/mariadb.sock"
 
 # Everything goes through the loopback as the stand-in's user "avi"; root (socket) only creates it.
-cliente() { mariadb --protocol=tcp --host="$HOST" --port="$PUERTO" --user=avi "$@"; }
+# The files are UTF-8 (names such as DobleTamaño): the client says so whatever the locale.
+cliente() { mariadb --protocol=tcp --host="$HOST" --port="$PUERTO" --user=avi --default-character-set=utf8mb4 "$@"; }
 raiz() { mariadb --protocol=socket --socket="$SOCKET" --user=root "$@"; }
 
 mkdir -p "$DATOS"

@@ -106,6 +106,7 @@ Public Class Prueba046Catalogos
     <InlineData("AlmCajLeyendas", "frmCatalogoGenerico", "Leyenda,Descripcion")>
     <InlineData("AlmCajCotizadores", "frmCatalogoGenerico2", "Almacen,Cotizador")>
     <InlineData("AlmCajCajas", "frmCatalogoGenerico2", "Almacen,Caja")>
+    <InlineData("AlmCajPoliticas", "frmPoliticasDeDevolucion", "IdPoliticaE,Descripcion")>
     <InlineData("ProPGPorcentajesGenerales", "frmCatalogoGenerico", "Lista,Porcentaje")>
     <InlineData("ProProMarcas", "frmCatalogoGenerico", "Marca,Descripcion")>
     <InlineData("ProProPresentaciones", "frmCatalogoGenerico", "Presentacion,Descripcion")>
@@ -382,6 +383,32 @@ Public Class Prueba046Catalogos
             Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
             Assert.Null(Consulta($"SELECT Descripcion FROM {tabla} WHERE {llave} = @v", numero))
             Assert.Equal("", Renglones(numero))
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
+    ''' Cash registers and quoting stations (Almacenes > Cajas): Nuevo on the warehouse's grid opens
+    ''' the editor with the letterheads and legends on record to choose from.
+    ''' </summary>
+    <Theory>
+    <InlineData("AlmCajCajas", "frmCajas")>
+    <InlineData("AlmCajCotizadores", "frmCotizadores")>
+    Public Sub NuevoAbreElEditorConMembretesYLeyendas(opcion As String, editor As String)
+        Using contestador As New ContestadorDeMensajes
+            If Consulta("SELECT Membrete FROM AVI020MEM") Is Nothing Then Consulta("INSERT INTO AVI020MEM (Descripcion) VALUES ('TICKET')")
+            If Consulta("SELECT Leyenda FROM AVI021LEY") Is Nothing Then Consulta("INSERT INTO AVI021LEY (Descripcion) VALUES ('GRACIAS')")
+            Dim membretes = CInt(Consulta("SELECT COUNT(*) FROM AVI020MEM")(0))
+            Dim leyendas = CInt(Consulta("SELECT COUNT(*) FROM AVI021LEY")(0))
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Abrir(mdi, opcion)
+            Dim vistos As Integer() = Nothing
+            CuandoAbra(editor, Sub(f)
+                                   vistos = {CType(Caja(f, "cboMembreteT"), ComboBox).Items.Count, CType(Caja(f, "cboLeyendaT"), ComboBox).Items.Count}
+                                   f.Close()
+                               End Sub)
+            CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
+            Assert.Equal({membretes, leyendas}, vistos)
+            Assert.Empty(contestador.Mensajes)
             mdi.Dispose()
         End Using
     End Sub
