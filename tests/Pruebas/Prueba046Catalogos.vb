@@ -108,6 +108,7 @@ Public Class Prueba046Catalogos
     <InlineData("AlmCajCajas", "frmCatalogoGenerico2", "Almacen,Caja")>
     <InlineData("AlmCajPoliticas", "frmPoliticasDeDevolucion", "IdPoliticaE,Descripcion")>
     <InlineData("ProPGPorcentajesGenerales", "frmCatalogoGenerico", "Lista,Porcentaje")>
+    <InlineData("ProPGImpuestosAplicablesSAT", "frmCatalogoGenerico", "Impuesto,Porcentaje")>
     <InlineData("ProProMarcas", "frmCatalogoGenerico", "Marca,Descripcion")>
     <InlineData("ProProPresentaciones", "frmCatalogoGenerico", "Presentacion,Descripcion")>
     <InlineData("ProProUnidadesDeMedidaSAT", "frmCatalogoGenerico", "ClaveUnidad,Nombre")>

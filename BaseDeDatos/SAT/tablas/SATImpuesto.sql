@@ -1,0 +1,9 @@
+-- Impuestos del SAT (clave 001 ISR, 002 IVA, 003 IEPS), con los que se describe cada tasa o cuota
+-- de la vista vwImpuestosTasaOCuota.
+CREATE TABLE IF NOT EXISTS SATImpuesto (
+    Impuesto      CHAR(3) NOT NULL PRIMARY KEY,
+    Descripcion   VARCHAR(60) NOT NULL,
+    Retencion     BIT NOT NULL DEFAULT 0,
+    Traslado      BIT NOT NULL DEFAULT 0,
+    LocalOFederal VARCHAR(10) NULL
+);
