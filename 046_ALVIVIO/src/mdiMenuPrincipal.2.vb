@@ -726,7 +726,7 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
-#Region "Catálogos que abren las rejillas genéricas"
+#Region "Catálogos de Almacenes (rejillas genéricas)"
     Private Sub AlmConTiposDeDocumento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConTiposDeDocumento.Click
         Me.Cursor = Cursors.WaitCursor
         Dim mNvaFrm As New frmCatalogoGenerico
@@ -910,7 +910,7 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
-#Region "Catálogos que abren las rejillas genéricas"
+#Region "Catálogos de Productos (rejillas genéricas)"
     ''' <summary>
     ''' The method name starts with ProDG, but the Handles clause wires it to
     ''' ProPGPorcentajesGenerales. The Handles clause, not the method name, decides which menu item
@@ -1034,7 +1034,7 @@ Partial Public Class mdiMenuPrincipal
     End Sub 'ProProTallas_Click
 #End Region
 
-#Region "Catálogos que abren las rejillas genéricas"
+#Region "Catálogos de Terceros (rejillas genéricas)"
     Private Sub TerBanCatalogoSAT_Click(sender As Object, e As EventArgs) Handles TerBanCatalogoSAT.Click
         Cursor = Cursors.WaitCursor
 
