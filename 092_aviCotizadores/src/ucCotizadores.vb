@@ -386,9 +386,9 @@ Public Class ucCotizadores
         ' point.
         If IsNumeric(tbCotizador.Text) Then c = tbCotizador.Text
         rsData = oCotizadores.GrabarDatosCotizador(pBaseDeDatos, pServidor,
-                                            pAlmacen, c, cboMembreteT.SelectedValue,
-                                            cboLeyendaT.SelectedValue, cboMembreteM.SelectedValue,
-                                            cboLeyendaM.SelectedValue, chbMostrarCodigo.Checked, chbUsarCG.Checked, chbImprimirEtiquetas.Checked,
+                                            pAlmacen, c, chbMostrarCodigo.Checked, chbUsarCG.Checked, chbImprimirEtiquetas.Checked,
+                                            cboMembreteT.SelectedValue, cboLeyendaT.SelectedValue,
+                                            cboMembreteM.SelectedValue, cboLeyendaM.SelectedValue,
                                             pNombreDeUsuario.Trim, Format(Now, MascaraFechaAMD))
 
         If rsData.HasRows Then
