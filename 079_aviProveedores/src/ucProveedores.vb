@@ -70,7 +70,7 @@ Public Class ucProveedores
     ''' </summary>
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
     Dim oMantProveedores As New clsAVI7N.clsMantProveedores
-    Dim oMantSAT As New clsAVI7N.clsMantSAT
+    Dim oMantSAT As New clsALVIVIO.clsMantSAT
 
     Public WriteOnly Property Servidor As String
         Set(value As String)
