@@ -40,11 +40,11 @@ Public Class frmDesgloseDelIVA
         Cargando = False
     End Sub
 
-    Private Sub tbPrecioDeVenta_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tbPrecioDeVenta_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbPrecioDeVenta.GotFocus
         oProcGenerales.PintaFondoDelObjeto(sender, Color.Yellow)
     End Sub
 
-    Private Sub tbPrecioDeVenta_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub tbPrecioDeVenta_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbPrecioDeVenta.KeyPress, tbPorcentajeDeIVA.KeyPress
         Dim KeyAscii As Short = Asc(UCase(e.KeyChar))
         If KeyAscii = 13 Then
             btnAceptar_Click(sender, e)
@@ -56,7 +56,7 @@ Public Class frmDesgloseDelIVA
         End If
     End Sub
 
-    Private Sub tbPrecioDeVenta_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tbPrecioDeVenta_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbPrecioDeVenta.LostFocus, tbPorcentajeDeIVA.LostFocus
         oProcGenerales.AplicaFormatoDeMoneda(sender, sender.text)
 
         Select Case sender.name
@@ -66,7 +66,7 @@ Public Class frmDesgloseDelIVA
         End Select
     End Sub
 
-    Private Sub tbPrecioDeVenta_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tbPrecioDeVenta_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbPrecioDeVenta.TextChanged, tbPorcentajeDeIVA.TextChanged
         If Cargando = True Then Exit Sub
 
         oProcGenerales.ValidaQueElTextoNoQuedeVacio(sender)

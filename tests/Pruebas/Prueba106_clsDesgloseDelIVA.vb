@@ -1,0 +1,40 @@
+Imports Xunit
+
+''' <summary>
+''' 106_clsDesgloseDelIVA: the VAT is taken out of a sale price as it is typed, and the wrapper
+''' hands back the net price once the dialog is accepted (no database).
+''' </summary>
+Public Class Prueba106_clsDesgloseDelIVA
+
+    Private Function Texto(f As Control, nombre As String) As Control
+        Return f.Controls.Find(nombre, True)(0)
+    End Function
+
+    <Fact>
+    Public Sub ElPrecioSeDesglosaAlTeclearYSeEntregaAlAceptar()
+        Dim Desglosado As String = "", IVA As String = ""
+        Dim Reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler Reloj.Tick,
+            Sub()
+                Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Name = "frmDesgloseDelIVA" AndAlso x.Visible)
+                If f Is Nothing Then Exit Sub
+                Reloj.Stop()
+                Texto(f, "tbPorcentajeDeIVA").Text = "16"
+                Texto(f, "tbPrecioDeVenta").Text = "116"
+                Desglosado = Texto(f, "tbPrecioDesglosado").Text
+                IVA = Texto(f, "tbIVA").Text
+                CType(Texto(f, "btnAceptar"), Button).PerformClick()
+            End Sub
+        Reloj.Start()
+
+        Dim oDesgloseDelIVA As New clsDesgloseDelIVA.clsDesgloseDelIVA
+        oDesgloseDelIVA.CapturarInformacion()
+        Reloj.Dispose()
+
+        ' 116 at 16 % is 100.00 net and 16.00 of VAT.
+        Assert.Equal(100D, CDec(Desglosado))
+        Assert.Equal(16D, CDec(IVA))
+        Assert.Equal(100D, oDesgloseDelIVA.PrecioDesglosado)
+    End Sub
+
+End Class
