@@ -1,0 +1,3 @@
+Module mdlDefinicionesGlobales
+    Public oProcGenerales As New clsProcGenerales.clsProcGenerales
+End Module
