@@ -513,7 +513,7 @@ Public Class ucFiltroVentas1
         Dim IdProducto As Object = Nothing
         Dim IdProveedor As Integer = 0
         Dim DSProducto As New DataSet
-        Dim BP As New frmBuscarProducto
+        Dim BP As New clsBuscarP.frmBuscarProducto
         With BP
             .UcBuscarP1.Servidor = Me.pSRV
             .UcBuscarP1.BaseDeDatos = Me.pBDD
@@ -525,10 +525,9 @@ Public Class ucFiltroVentas1
         End With
 
         Try
-            ' CerrarPorEscape is a shared flag in mdlDefinicionesGlobales. When it is True the
-            ' dialog result is ignored, and it is reset to False afterwards so the next search
-            ' starts clean.
-            If mdlDefinicionesGlobales.CerrarPorEscape = False Then
+            ' CerrarPorEscape is the search form's flag, set when it is closed with Escape. When
+            ' it is True the dialog result is ignored.
+            If BP.CerrarPorEscape = False Then
                 If BP.UcBuscarP1.Producto.ToString.Trim.Length > 0 Then
                     Dim DR As OleDb.OleDbDataReader = Nothing
                     Me.tbProducto.Text = BP.UcBuscarP1.Producto.ToString.Trim
@@ -551,7 +550,7 @@ Public Class ucFiltroVentas1
                     Me.tbProductoDescripcion.Text = ""
                 End If
             End If
-            mdlDefinicionesGlobales.CerrarPorEscape = False
+            BP.CerrarPorEscape = False
         Catch ex As Exception
             ' Any failure while reading the dialog result or running the lookup only blanks the
             ' description. No error is shown.
@@ -613,7 +612,7 @@ Public Class ucFiltroVentas1
         Dim clsMDP As New clsAVI7N.clsMantMetodosDePago
         Dim DRMDP As OleDb.OleDbDataReader = Nothing
         'Se carga el dataset con la información solicitada
-        DRMDP = clsMDP.ConsultaMetodosDePagoSAT(Me.pBDD, Me.pSRV)
+        DRMDP = clsMDP.ConsultaMetodosDePagoPorNumero(Me.pBDD, Me.pSRV)
         If DRMDP.HasRows Then
             DSCAT.Tables.Add("MDP")
             DSCAT.Tables("MDP").Load(DRMDP)
@@ -629,7 +628,7 @@ Public Class ucFiltroVentas1
         Dim clsFDP As New clsAVI7N.clsMantFormasDePago
         Dim DRFDP As OleDb.OleDbDataReader = Nothing
         'Se carga el dataset con la información solicitada
-        DRFDP = clsFDP.ConsultaFormasDePagoSAT(Me.pBDD, Me.pSRV)
+        DRFDP = clsFDP.ConsultaFormasDePagoPorNumero(Me.pBDD, Me.pSRV)
         If DRFDP.HasRows Then
             DSCAT.Tables.Add("FDP")
             DSCAT.Tables("FDP").Load(DRFDP)
