@@ -37,8 +37,8 @@ Public Class Prueba080_clsDispersarConcentrar
             Reloj.Start()
             oclsDispersar.DispersarValor()
             Reloj.Dispose()
-            ' One box: "No puede ingresar un valor de dispersión menor a [2]".
             Assert.Single(Contestador.Mensajes)
+            Assert.Contains("No puede ingresar un valor de dispersión menor a [2]", Contestador.Mensajes(0))
         End Using
 
         ' 4 units split in 12 parts each give 48 pieces.

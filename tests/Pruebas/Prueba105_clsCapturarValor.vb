@@ -34,8 +34,8 @@ Public Class Prueba105_clsCapturarValor
             Reloj.Start()
             oCapturaValor.CapturarValor()
             Reloj.Dispose()
-            ' One box: "No puede ingresar un valor mayor a [2.500]".
             Assert.Single(Contestador.Mensajes)
+            Assert.Contains("No puede ingresar un valor mayor a [2.500]", Contestador.Mensajes(0))
         End Using
 
         Assert.Equal("2.000", Mostrado)
