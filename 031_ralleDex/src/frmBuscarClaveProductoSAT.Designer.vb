@@ -46,5 +46,5 @@ Partial Class frmBuscarClaveProductoSAT
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcBuscarCodProdSAT1 As clsBuscarCodProdSAT.ucBuscarCodProdSAT
+    Public WithEvents UcBuscarCodProdSAT1 As clsBuscarCodProdSAT.ucBuscarCodProdSAT
 End Class

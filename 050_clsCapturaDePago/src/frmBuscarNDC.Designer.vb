@@ -46,5 +46,5 @@ Partial Class frmBuscarNDC
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcBuscarNDC1 As clsBuscarNDC.ucBuscarNDC
+    Public WithEvents UcBuscarNDC1 As clsBuscarNDC.ucBuscarNDC
 End Class

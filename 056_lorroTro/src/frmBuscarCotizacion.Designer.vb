@@ -43,5 +43,5 @@ Partial Class frmBuscarCotizacion
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcBuscarCotizacion1 As clsBuscarCotizacion.ucBuscarCotizacion
+    Public WithEvents UcBuscarCotizacion1 As clsBuscarCotizacion.ucBuscarCotizacion
 End Class

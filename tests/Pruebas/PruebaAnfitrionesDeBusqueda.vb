@@ -1,0 +1,28 @@
+Imports Xunit
+
+''' <summary>
+''' The host forms of the search dialogs 015 (056 frmBuscarCotizacion), 021 (031
+''' frmBuscarClaveProductoSAT) and 024 (050 frmBuscarNDC): each opens with its search control
+''' shown in it (no database: the controls query only when the user searches).
+''' </summary>
+Public Class PruebaAnfitrionesDeBusqueda
+
+    <Fact>
+    Public Sub CadaAnfitrionMuestraSuBusqueda()
+        Dim Cotizacion As New lorroTro.frmBuscarCotizacion
+        Dim ClaveSAT As New ralleDex.frmBuscarClaveProductoSAT
+        Dim NDC As New clsCapturaDePago.frmBuscarNDC
+        Dim Pares As New List(Of (Forma As Form, Control As Control)) From {
+            (Cotizacion, Cotizacion.UcBuscarCotizacion1),
+            (ClaveSAT, ClaveSAT.UcBuscarCodProdSAT1),
+            (NDC, NDC.UcBuscarNDC1)}
+        For Each Par In Pares
+            Par.Forma.Show()
+            Application.DoEvents()
+            Assert.Same(Par.Forma, Par.Control.FindForm())
+            Assert.True(Par.Control.Visible, Par.Forma.Name)
+            Par.Forma.Dispose()
+        Next
+    End Sub
+
+End Class
