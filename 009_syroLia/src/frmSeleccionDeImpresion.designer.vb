@@ -48,5 +48,5 @@ Partial Class frmSeleccionDeImpresion
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcSeleccionDeImpresion1 As valvoTra.ucSeleccionDeImpresion
+    Public WithEvents UcSeleccionDeImpresion1 As valvoTra.ucSeleccionDeImpresion
 End Class

@@ -82,7 +82,7 @@ Public Class ucCXCDiaria : Inherits UserControl
     Dim Datos, Paridad, Handshake As Object
 
     'Declaracion de objetos
-    Private oMantCXC As New clsMantCXC
+    Private oMantCXC As New clsALVIVIO.clsMantCXC
     ''' <summary>
     ''' Supplies the key filters used by the KeyPress handlers of the client and name boxes.
     ''' </summary>

@@ -311,7 +311,7 @@ Public Class frmMotivo
 
     Private Function LeerMotivosDeCancelacionSAT()
         Dim ds As New DataSet
-        Dim clsConsultaCatalogosSAT As New clsAVI7N.clsConsCatSAT
+        Dim clsConsultaCatalogosSAT As New clsGARLERA7N.clsConsCatSAT
 
         ' Returns the catalogue DataSet; LlenarCombo looks in it for the table "MdC".
         ds = clsConsultaCatalogosSAT.DSConsultaMotivosDeCancelacion(pBaseDeDatos, pServidor)

@@ -265,6 +265,8 @@ Partial Public Class ucCancelarFacturas
                             ' The dialog receives the customer from column 12 and "V" to mark a
                             ' sale rather than a payment. InicializarControl must run after these
                             ' are set and before the dialog is shown.
+                            frmMot.Servidor = pServidor
+                            frmMot.BaseDeDatos = pBaseDeDatos
                             frmMot.Cliente = dgvVentas.Item(12, e.RowIndex).Value
                             frmMot.VentaOAbono = "V"
                             frmMot.InicializarControl()
