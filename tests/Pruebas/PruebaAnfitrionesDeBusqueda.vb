@@ -2,8 +2,9 @@ Imports Xunit
 
 ''' <summary>
 ''' The host forms of the search dialogs 015 (056 frmBuscarCotizacion), 021 (031
-''' frmBuscarClaveProductoSAT) and 024 (050 frmBuscarNDC): each opens with its search control
-''' shown in it (no database: the controls query only when the user searches).
+''' frmBuscarClaveProductoSAT) and 024 (050 frmBuscarNDC), and of 069's print selection (009
+''' frmSeleccionDeImpresion): each opens with its control shown in it (no database: the controls
+''' query only when the user searches or picks).
 ''' </summary>
 Public Class PruebaAnfitrionesDeBusqueda
 
@@ -12,10 +13,12 @@ Public Class PruebaAnfitrionesDeBusqueda
         Dim Cotizacion As New lorroTro.frmBuscarCotizacion
         Dim ClaveSAT As New ralleDex.frmBuscarClaveProductoSAT
         Dim NDC As New clsCapturaDePago.frmBuscarNDC
+        Dim Impresion As New syroLia.frmSeleccionDeImpresion
         Dim Pares As New List(Of (Forma As Form, Control As Control)) From {
             (Cotizacion, Cotizacion.UcBuscarCotizacion1),
             (ClaveSAT, ClaveSAT.UcBuscarCodProdSAT1),
-            (NDC, NDC.UcBuscarNDC1)}
+            (NDC, NDC.UcBuscarNDC1),
+            (Impresion, Impresion.UcSeleccionDeImpresion1)}
         For Each Par In Pares
             Par.Forma.Show()
             Application.DoEvents()
