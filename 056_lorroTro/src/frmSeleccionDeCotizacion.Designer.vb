@@ -49,6 +49,6 @@ Partial Public Class frmSeleccionDeCotizacion
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcSeleccionDeCotizacion1 As valvoTra.ucSeleccionDeCotizacion
+    Public WithEvents UcSeleccionDeCotizacion1 As valvoTra.ucSeleccionDeCotizacion
 
 End Class

@@ -51,5 +51,5 @@ Partial Class frmSeleccionDePedido
 
     End Sub
 
-    Friend WithEvents UcSeleccionDePedido1 As valvoTra.ucSeleccionDePedido
+    Public WithEvents UcSeleccionDePedido1 As valvoTra.ucSeleccionDePedido
 End Class
