@@ -1076,4 +1076,14 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Ayuda: Aula virtual (012)"
+    ''' <summary>
+    ''' Hands off to clsVideotecaIndice.VideotecaIndice with no arguments.
+    ''' </summary>
+    Private Sub AulaVirtual_Click(sender As Object, e As EventArgs) Handles AyuAulaVirtual.Click
+        Dim vtVTIndice As New clsVTIndice.clsVideotecaIndice
+        vtVTIndice.VideotecaIndice()
+    End Sub
+#End Region
+
 End Class

@@ -342,14 +342,6 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 
 
-    ''' <summary>
-    ''' Hands off to clsVideotecaIndice.VideotecaIndice with no arguments.
-    ''' </summary>
-    Private Sub AulaVirtual_Click(sender As Object, e As EventArgs) Handles AyuAulaVirtual.Click
-        Dim vtVTIndice As New clsVTIndice.clsVideotecaIndice
-        vtVTIndice.VideotecaIndice()
-    End Sub
-
     Private Sub AyuSyraLor_Click(sender As Object, e As EventArgs) Handles AyuSyraLor.Click
         ' With .NET Framework defaults, Process.Start on a web address opens it in the user's
         ' default browser.

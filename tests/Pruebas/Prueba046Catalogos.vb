@@ -9,7 +9,7 @@ Imports MySqlConnector
 ''' the user clicks them, the grid they open is read, and its record buttons open the editors.
 ''' </summary>
 Public Class Prueba046Catalogos
-    Private ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
+    Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
 
     ''' <summary>The first row of a query on the store database, read straight from MariaDB, or Nothing.</summary>
     Private Function Consulta(sql As String, Optional valor As Object = Nothing) As Object()
@@ -33,7 +33,7 @@ Public Class Prueba046Catalogos
     ''' The main window, shown, with the session globals the start-up leaves behind the gate. Its
     ''' Load handler (the start-up itself: licence gate, login) is taken off before it is shown.
     ''' </summary>
-    Private Function MenuPrincipal() As ALVIVIO.mdiMenuPrincipal
+    Friend Shared Function MenuPrincipal() As ALVIVIO.mdiMenuPrincipal
         Dim Globales As Type = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
         Globales.GetField("gServer").SetValue(Nothing, "SERVIDOR\INSTANCIA,1433")
         Globales.GetField("gBaseDeDatos").SetValue(Nothing, Base)
@@ -50,7 +50,7 @@ Public Class Prueba046Catalogos
     End Function
 
     ''' <summary>Clicks a menu item of the main window and returns the child window it opened.</summary>
-    Private Function Abrir(mdi As Form, opcion As String) As Form
+    Friend Shared Function Abrir(mdi As Form, opcion As String) As Form
         Dim antes = mdi.MdiChildren.ToList()
         Dim item = CType(mdi.GetType().GetProperty(opcion, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
         item.PerformClick()
@@ -58,7 +58,7 @@ Public Class Prueba046Catalogos
         Return mdi.MdiChildren.Except(antes).Single()
     End Function
 
-    Private Function Caja(f As Control, nombre As String) As Control
+    Friend Shared Function Caja(f As Control, nombre As String) As Control
         Return f.Controls.Find(nombre, True)(0)
     End Function
 
@@ -66,7 +66,7 @@ Public Class Prueba046Catalogos
     ''' Runs accion on the form named nombre as soon as it is visible (the editors open as modal
     ''' dialogs, so the test acts from a timer inside their message loop).
     ''' </summary>
-    Private Sub CuandoAbra(nombre As String, accion As Action(Of Form))
+    Friend Shared Sub CuandoAbra(nombre As String, accion As Action(Of Form))
         Dim reloj As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler reloj.Tick,
             Sub()
