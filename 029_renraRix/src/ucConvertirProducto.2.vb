@@ -29,7 +29,7 @@ Partial Public Class ucConvertirProducto
     ''' These helper objects are created by field initializers, which run before the constructor
     ''' body calls InitializeComponent.
     ''' </summary>
-    Dim oMantCompras As New clsAVI7N.clsMantCompras
+    Dim oMantCompras As New clsALVIVIO.clsMantCompras
     Dim oMantMermas As New clsAVI7N.clsMantMermas
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
 

@@ -233,7 +233,7 @@ Public Class ucRepAlamacenCompras
         Dim lProducto As Object = UcFiltroDivInt1.Producto
 
         Dim dsRDC As New DataSet
-        Dim lEN = New clsAVI7N.clsConsEncabezados
+        Dim lEN = New clsGARLERA7N.clsConsEncabezados
         Dim lRDC = New clsAVI7N.clsRptsCompras
 
         Cursor = Cursors.WaitCursor
@@ -317,23 +317,23 @@ Public Class ucRepAlamacenCompras
         ' Anuales ignores PER. A range produces "PERIODO: " followed by both dates joined by " al
         ' ".
         Select Case TDS
-            Case TiposDeReportesPredefinidos.Periodo
+            Case TiposDeSeleccion.PeriodoDefinido
                 Select Case TDP
-                    Case TiposDePeriodos.Meses
+                    Case TiposDePeriodo.Mensual
                         lDescripcionDelPeriodo = lMes(PER - 1)
-                    Case TiposDePeriodos.Bimestres
+                    Case TiposDePeriodo.Bimestral
                         lDescripcionDelPeriodo = lBimestre(PER - 1)
-                    Case TiposDePeriodos.Trimestres
+                    Case TiposDePeriodo.Trimestral
                         lDescripcionDelPeriodo = lTrimestre(PER - 1)
-                    Case TiposDePeriodos.Cuatrimestres
+                    Case TiposDePeriodo.Cuatrimestral
                         lDescripcionDelPeriodo = lCuatrimestre(PER - 1)
-                    Case TiposDePeriodos.Semestres
+                    Case TiposDePeriodo.Semestral
                         lDescripcionDelPeriodo = lSemestre(PER - 1)
-                    Case TiposDePeriodos.Anuales
+                    Case TiposDePeriodo.Anual
                         lDescripcionDelPeriodo = "ANUAL"
                 End Select
                 lDescripcionDelPeriodo = UCase(lDescripcionDelPeriodo) + " " + CStr(AÑO)
-            Case TiposDeReportesPredefinidos.Range
+            Case TiposDeSeleccion.RangoDeFechas
                 lDescripcionDelPeriodo = "PERIODO: " & FDI & " al " & FDT
         End Select
 

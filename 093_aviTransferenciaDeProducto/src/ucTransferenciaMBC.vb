@@ -211,7 +211,7 @@ Public Class ucTransferenciaMBC
     Const ps_Borrar As Integer = 16
     Const ps_Columnas As Integer = 17
     ' Declarar el objeto de clase
-    Public oMantCompras As New clsAVI7N.clsMantCompras
+    Public oMantCompras As New clsALVIVIO.clsMantCompras
 
 #Region "Evento de los controles"
 

@@ -17,6 +17,20 @@ Public Class clsAccesarBdD
     End Sub
 
     ''' <summary>
+    ''' The form for a grid with designer columns (ucConversiones, ucTransferencias, the returns to
+    ''' suppliers): the page's rows go into the grid's first Columnas columns, in the order of Campos.
+    ''' </summary>
+    Public Sub ProcesarCatalogo(ByVal SVR As String, ByVal BDD As String, ByVal Tabla As String, ByVal Campos As Object,
+                                ByVal Condiciones As Object, ByVal OrdenadoPor As Object, ByRef Grid As DataGridView,
+                                ByVal Columnas As Integer, ByRef Pagina As Integer, ByVal TamañoDePagina As Integer, ByRef Paginas As Integer)
+        Dim ds As DataSet = ProcesarCatalogoSimple(SVR, BDD, Tabla, Campos, Condiciones, OrdenadoPor, Pagina, TamañoDePagina, Paginas)
+        Grid.Rows.Clear()
+        For Each Registro As DataRow In ds.Tables("Articulos").Rows
+            Grid.Rows.Add(Registro.ItemArray.Take(Columnas).ToArray())
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Returns the requested page as the table "Articulos" of a DataSet.
     ''' </summary>
     Public Function ProcesarCatalogoSimple(ByVal SVR As String, ByVal BDD As String, ByVal Tabla As String, ByVal Campos As Object,
