@@ -49,5 +49,5 @@ Partial Class frmCapturarSubProducto
 
     End Sub
 
-    Friend WithEvents UcCapturarSubProducto1 As clsCapturarSubProducto.ucCapturarSubProducto
+    Public WithEvents UcCapturarSubProducto1 As clsCapturarSubProducto.ucCapturarSubProducto
 End Class

@@ -3,7 +3,8 @@ Imports Xunit
 ''' <summary>
 ''' 020_clsCapturarSubProducto: the kit's sub-product quantities are accepted only when every line
 ''' has one; then the control hands them back in SProductos (product, description, quantity per
-''' line) and raises SeleccionTerminada. Typed by hand: no scale, no database.
+''' line) and raises SeleccionTerminada, which closes its host (070 frmCapturarSubProducto). Typed
+''' by hand: no scale, no database.
 ''' </summary>
 Public Class Prueba020_clsCapturarSubProducto
 
@@ -17,13 +18,12 @@ Public Class Prueba020_clsCapturarSubProducto
         t.Rows.Add("P1", "TORNILLO", "0")
         t.Rows.Add("P2", "TUERCA", "0")
 
-        Using f As New Form
-            Dim uc As New clsCapturarSubProducto.ucCapturarSubProducto
+        Using f As New clsCapturarProducto.frmCapturarSubProducto
+            Dim uc = f.UcCapturarSubProducto1
             uc.SubProductos = ds
             uc.UsarBascula = False
             Dim Terminadas As Integer = 0
             AddHandler uc.SeleccionTerminada, Sub() Terminadas += 1
-            f.Controls.Add(uc)
             f.Show()
             Application.DoEvents()
 
@@ -43,6 +43,7 @@ Public Class Prueba020_clsCapturarSubProducto
             btnAceptar.PerformClick()
 
             Assert.Equal(1, Terminadas)
+            Assert.False(f.Visible)
             Dim SProductos(,) As Object = uc.SProductos
             Assert.Equal("P1", SProductos(0, 0))
             Assert.Equal("TUERCA", SProductos(1, 1))
