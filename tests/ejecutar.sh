@@ -7,4 +7,19 @@ dotnet build Programa.sln -nologo -v:q
 bash BaseDeDatos/iniciar.sh   # MariaDB, the database stand-in (AVI_MARIADB, AVI_BASEDEDATOS)
 paquetes=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$paquetes/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
-xvfb-run -a mono "$runner" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow "$@"
+# Mono's libgdiplus now and then aborts on a font freed by the finalizer thread ("double free",
+# Native Crash Reporting) and its crash reporter may then hang: a run is bounded in time, and a run
+# that Mono itself brought down (not a failed test) is made once more.
+for intento in 1 2; do
+    registro=$(mktemp)
+    set +e
+    timeout -k 30 1200 xvfb-run -a mono "$runner" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow "$@" 2>&1 | tee "$registro"
+    rc=${PIPESTATUS[0]}
+    set -e
+    if [ "$rc" -ne 0 ] && [ "$intento" -eq 1 ] && grep -q "Native Crash Reporting" "$registro"; then
+        echo "tests/ejecutar.sh: Mono aborted in native code (not a test failure); running the tests once more" >&2
+        rm -f "$registro"; continue
+    fi
+    rm -f "$registro"
+    exit "$rc"
+done
