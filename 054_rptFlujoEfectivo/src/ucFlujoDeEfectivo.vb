@@ -114,7 +114,7 @@ Public Class ucFlujoDeEfectivo
         Dim PRO = UcFiltroPeriodos1.Producto
 
         Dim Datos As New DataSet
-        Dim GenEnc As New clsConsEncabezados
+        Dim GenEnc As New clsGARLERA7N.clsConsEncabezados
 
         Dim GV As New clsRptsVentas
         Dim DR1, DR2 As OleDb.OleDbDataReader
