@@ -1086,4 +1086,30 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Reportes de Almacenes: flujo de efectivo (054)"
+    ''' <summary>
+    ''' Opens the cash-flow report the same way as the general purchases report: a top-level window
+    ''' centered on screen, not an MDI child, with its control initialized after every property is
+    ''' set.
+    ''' </summary>
+    Private Sub AlmRepGenFlujoDeEfectivo_Click(sender As Object, e As EventArgs) Handles AlmRepGenFlujoDeEfectivo.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmRptFlujoEfectivo
+        With frmC.UcFlujoDeEfectivo1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .NombreDeUsuario = gUsuario
+            .Prefijo = Prefijo
+        End With
+        frmC.UcFlujoDeEfectivo1.InicializarControl()
+        frmC.StartPosition = FormStartPosition.CenterScreen
+        frmC.WindowState = FormWindowState.Normal
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

@@ -108,30 +108,6 @@ Partial Public Class mdiMenuPrincipal
     Private Sub AlmRepVentas_Click(sender As Object, e As EventArgs) Handles AlmRepVentas.Click
     End Sub 'AlmRepVentas_Click
 
-    ''' <summary>
-    ''' Opens the cash-flow report the same way as the general purchases report: a top-level window
-    ''' centered on screen, not an MDI child, with its control initialized after every property is
-    ''' set.
-    ''' </summary>
-    Private Sub AlmRepGenFlujoDeEfectivo_Click(sender As Object, e As EventArgs) Handles AlmRepGenFlujoDeEfectivo.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmC As New frmRptFlujoEfectivo
-        With frmC.UcFlujoDeEfectivo1
-            .SVR = gServer
-            .BDD = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .NombreDeUsuario = gUsuario
-            .Prefijo = Prefijo
-        End With
-        frmC.UcFlujoDeEfectivo1.InicializarControl()
-        frmC.StartPosition = FormStartPosition.CenterScreen
-        frmC.WindowState = FormWindowState.Normal
-        frmC.Show()
-        Me.Cursor = Cursors.Default
-    End Sub
-
     Private Sub AlmEstCompras_Click(sender As Object, e As EventArgs) Handles AlmEstCompras.Click
     End Sub 'AlmEstCompras_Click
 
