@@ -158,7 +158,7 @@ Public Class ucGeneralDeVentas
 
         Dim DS As New DataSet
 
-        Dim OBJEncabezado As New clsConsEncabezados
+        Dim OBJEncabezado As New clsGARLERA7N.clsConsEncabezados
         Dim OBJReporte As New clsRptsVentas
         Dim DREncabezado As OleDb.OleDbDataReader = OBJEncabezado.RSEncabezadoDeReportes(pBDD, pSVR, pAlmacen)
         Dim DRVentas As OleDb.OleDbDataReader = OBJReporte.ReporteGeneralDeVentas(pBDD, pSVR, pAlmacen, Departamento, Familia, Marca, Medida, Color, Modelo, TDS, TDP, PER, ANN, FDI, FDT, CMP, PAC, ANC, LLP, Primeros, OBP, DRP)
