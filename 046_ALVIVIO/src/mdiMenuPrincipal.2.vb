@@ -1112,4 +1112,35 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Reportes de Ventas: general de ventas (030)"
+    ''' <summary>
+    ''' Subproceso que ejecuta el formulario [frmRptGeneralDeVentas]
+    ''' 
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub VenRepReporteGeneralDeVentas_Click(sender As Object, e As EventArgs) Handles VenRepGeneralDeVentas.Click
+
+        ' Shown as a normal-sized, centered window that is not an MDI child.
+        Dim fGDV As New frmRptGeneralDeVentas
+        With fGDV
+            With .UcGeneralDeVentas1
+                .SVR = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .NombreDeUsuario = gUsuario
+                ' Initialization runs after connection, data set, warehouse and user are assigned.
+                .InicializarControl()
+            End With
+
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+
+    End Sub
+#End Region
+
 End Class

@@ -229,35 +229,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Ventas de Famacia"
 
-    ''' <summary>
-    ''' Subproceso que ejecuta el formulario [frmRptGeneralDeVentas]
-    ''' 
-    ''' </summary>
-    ''' <param name="sender"></param>
-    ''' <param name="e"></param>
-    Private Sub VenRepReporteGeneralDeVentas_Click(sender As Object, e As EventArgs) Handles VenRepGeneralDeVentas.Click
-
-        ' Shown as a normal-sized, centered window that is not an MDI child.
-        Dim fGDV As New frmRptGeneralDeVentas
-        With fGDV
-            With .UcGeneralDeVentas1
-                .SVR = gServer
-                .BDD = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .AlmacenNombre = gAlmacenNombre
-                .NombreDeUsuario = gUsuario
-                ' Initialization runs after connection, data set, warehouse and user are assigned.
-                .InicializarControl()
-            End With
-
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Normal
-            .Show()
-        End With
-
-    End Sub
-
     Private Sub VenRepReportePorFormaDePago_Click(sender As Object, e As EventArgs) Handles VenRepMetodoYFormaDePago.Click
 
     End Sub

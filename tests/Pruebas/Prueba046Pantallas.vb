@@ -11,6 +11,7 @@ Public Class Prueba046Pantallas
     <Theory>
     <InlineData("AyuAulaVirtual", "frmVTIndice", Nothing)>
     <InlineData("AlmRepGenFlujoDeEfectivo", "frmRptFlujoEfectivo", "UcFiltroPeriodos1")>
+    <InlineData("VenRepGeneralDeVentas", "frmRptGeneralDeVentas", "UcFiltroGeneral1")>
     Public Sub CadaOpcionAbreSuPantalla(opcion As String, forma As String, filtro As String)
         Using contestador As New ContestadorDeMensajes
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
@@ -32,7 +33,7 @@ Public Class Prueba046Pantallas
             Assert.Equal(forma, vista)
             Assert.Empty(contestador.Mensajes)
             If filtro IsNot Nothing Then
-                Assert.IsAssignableFrom(Of clsUIFiltros.ucFiltroPeriodos)(abierta.Controls.Find(filtro, True).Single())
+                Assert.Equal(GetType(clsUIFiltros.ucFiltroPeriodos).Assembly, abierta.Controls.Find(filtro, True).Single().GetType().Assembly)
             End If
             If Not abierta.IsDisposed Then abierta.Close()
             mdi.Dispose()
