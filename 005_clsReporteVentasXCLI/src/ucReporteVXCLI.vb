@@ -140,7 +140,7 @@ Public Class ucReporteVXCLI
 
 
         Dim DS As New DataSet
-        Dim clsEncabezados As New clsAVI7N.clsConsEncabezados
+        Dim clsEncabezados As New clsGARLERA7N.clsConsEncabezados
         Dim clsConsR As New clsAVI7N.clsRptsVentas
         Dim dtrEncabezado As OleDb.OleDbDataReader = clsEncabezados.RSEncabezadoDeReportes(pBDD, pSVR, pAlmacen)
         ' CInt converts the selected store and client, so both selections must hold values

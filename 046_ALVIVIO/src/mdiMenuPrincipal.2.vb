@@ -1143,4 +1143,15 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Reportes de Ventas: productos vendidos por cliente (005)"
+    Private Sub VenRepProductosVendidos_Click(sender As Object, e As EventArgs) Handles VenRepProductosVendidos.Click
+
+        Dim rp As New clsReporteVentasXCLI.clsReporteVXCLI
+        ' The report receives the shared FechaDeOperacion. If no register session was opened in
+        ' this form, that value is still the default Date value.
+        rp.ReporteVentasXCLI(gServer, gBaseDeDatos, dsDGyCP, gAlmacen,
+        gAlmacenNombre, gMonedaNacional, 1D, FechaDeOperacion, gUsuario)
+    End Sub
+#End Region
+
 End Class

@@ -178,15 +178,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Ventas / Reportes"
 
-    Private Sub VenRepProductosVendidos_Click(sender As Object, e As EventArgs) Handles VenRepProductosVendidos.Click
-
-        Dim rp As New clsReporteVentasXCLI.clsReporteVXCLI
-        ' The report receives the shared FechaDeOperacion. If no register session was opened in
-        ' this form, that value is still the default Date value.
-        rp.ReporteVentasXCLI(gServer, gBaseDeDatos, dsDGyCP, gAlmacen,
-        gAlmacenNombre, gMonedaNacional, 1D, FechaDeOperacion, gUsuario)
-    End Sub
-
 #Region "Movimientos de Caja"
 
     Private Sub VenRepDetalleDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepDetalleDeMovimientos.Click
