@@ -12,6 +12,7 @@ Public Class Prueba046Pantallas
     <InlineData("AyuAulaVirtual", "frmVTIndice", Nothing)>
     <InlineData("AlmRepGenFlujoDeEfectivo", "frmRptFlujoEfectivo", "UcFiltroPeriodos1")>
     <InlineData("VenRepGeneralDeVentas", "frmRptGeneralDeVentas", "UcFiltroGeneral1")>
+    <InlineData("VenRepProductosVendidos", "frmReporteVXCLI", "UcFiltroVentas11")>
     Public Sub CadaOpcionAbreSuPantalla(opcion As String, forma As String, filtro As String)
         Using contestador As New ContestadorDeMensajes
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
