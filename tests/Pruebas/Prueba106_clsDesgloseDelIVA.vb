@@ -37,4 +37,34 @@ Public Class Prueba106_clsDesgloseDelIVA
         Assert.Equal(100D, oDesgloseDelIVA.PrecioDesglosado)
     End Sub
 
+    ''' <summary>
+    ''' The screen that opens it: 056's ucCalculaProductoLibre, in its host frmCalculaProductoLibre,
+    ''' takes the net price out of the dialog through DesglosaIVADelPrecioDeVenta. No line of the
+    ''' first commit calls that Private method, so the test calls it as the control would.
+    ''' </summary>
+    <Fact>
+    Public Sub ElProductoLibreRecibeElPrecioDesglosado()
+        Dim Reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler Reloj.Tick,
+            Sub()
+                Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Name = "frmDesgloseDelIVA" AndAlso x.Visible)
+                If f Is Nothing Then Exit Sub
+                Reloj.Stop()
+                Texto(f, "tbPorcentajeDeIVA").Text = "16"
+                Texto(f, "tbPrecioDeVenta").Text = "58"
+                CType(Texto(f, "btnAceptar"), Button).PerformClick()
+            End Sub
+
+        Using Anfitrion As New lorroTro.frmCalculaProductoLibre
+            Anfitrion.Show()
+            Dim Control = Texto(Anfitrion, "UcCalculaProductoLibre1")
+            Dim Argumentos As Object() = {0D}
+            Reloj.Start()
+            Control.GetType().GetMethod("DesglosaIVADelPrecioDeVenta", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Control, Argumentos)
+            Reloj.Dispose()
+            ' 58 at 16 % is 50.00 net.
+            Assert.Equal(50D, CDec(Argumentos(0)))
+        End Using
+    End Sub
+
 End Class
