@@ -59,10 +59,13 @@ Module Reencaminar
                 Next
 
                 Dim conSimbolos As Boolean = File.Exists(pdb) AndAlso modulo.HasSymbols
-                ' Written as new files, so that a copy hard-linked to a part's own output stays as it was.
-                File.Delete(archivo)
-                If conSimbolos Then File.Delete(pdb)
-                ensamblado.Write(archivo, New WriterParameters With {.WriteSymbols = conSimbolos})
+                ' Written as new files put in place by a rename, so that a copy hard-linked to a part's
+                ' own output stays as it was, and a build reading the assembly meanwhile (a project
+                ' that references the program) finds the old file or the new one, never half of one.
+                Dim temporal As String = Path.Combine(carpeta, Guid.NewGuid().ToString("N") & Path.GetExtension(archivo))
+                ensamblado.Write(temporal, New WriterParameters With {.WriteSymbols = conSimbolos})
+                If conSimbolos Then File.Replace(Path.ChangeExtension(temporal, ".pdb"), pdb, Nothing)
+                File.Replace(temporal, archivo, Nothing)
                 Console.WriteLine("Reencaminar: {0} ({1} tipos) -> {2}", Path.GetFileName(archivo), tipos.Count, nombreSustituto)
             End Using
         Next
