@@ -90,10 +90,11 @@ Public Class ucGeneralDeVentas
     ' no se les agrega codigo.
 
     Private Sub ucGeneralDeVentas_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' Each sizing step has its own Try so that a failure widening the filter does not stop the
-        ' viewer from being resized; the viewer keeps 5 pixels of width and 208 of height clear.
+        ' Each sizing step has its own Try so that a failure sizing the filter does not stop the
+        ' viewer from being resized; the filter spans the control (its search button is anchored to
+        ' its right edge), the viewer keeps 5 pixels of width and 208 of height clear.
         Try
-            UcFiltroGeneral1.Width = Me.Width + 525
+            UcFiltroGeneral1.Width = Me.Width - 8
         Catch ex As Exception
 
         End Try
@@ -120,8 +121,9 @@ Public Class ucGeneralDeVentas
         UcFiltroGeneral1.Almacen = pAlmacen
         UcFiltroGeneral1.AlmacenNombre = pAlmacenNombre
         UcFiltroGeneral1.NombreDeUsuario = pNombreDeUsuario
-        ' Only the top-N option is offered to the user; comparison is turned off, although the
-        ' comparison values are still read and forwarded to the sales query.
+        ' The period or date range and the top-N option are offered to the user; comparison is
+        ' turned off, although the comparison values are still read and forwarded to the sales query.
+        UcFiltroGeneral1.HabilitarTipoDeSeleccion = True
         UcFiltroGeneral1.HabilitarPrimeros = True
         UcFiltroGeneral1.HabilitarComparar = False
 

@@ -3,7 +3,7 @@
 ' the report renderer the program's report screens use. It renders nothing: a report renderer is not
 ' rebuilt. It declares only the members the program calls, and keeps what it is given (the report file,
 ' the data of the report and of each subreport, the parameters, the viewer's report) so the report code
-' runs as written. Printing and exporting produce nothing.
+' runs as written, and its viewer shows them in plain grids. Printing and exporting produce nothing.
 
 Namespace CrystalDecisions.Shared
 
@@ -85,7 +85,16 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
     ''' <summary>The subreports of a report, by name; each keeps the data it is given.</summary>
     Public Class Subreports
+        Implements IEnumerable(Of KeyValuePair(Of String, ReportDocument))
         Private ReadOnly pSubreportes As New Dictionary(Of String, ReportDocument)(StringComparer.OrdinalIgnoreCase)
+
+        Public Function GetEnumerator() As IEnumerator(Of KeyValuePair(Of String, ReportDocument)) Implements IEnumerable(Of KeyValuePair(Of String, ReportDocument)).GetEnumerator
+            Return pSubreportes.GetEnumerator()
+        End Function
+
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return GetEnumerator()
+        End Function
 
         Default Public ReadOnly Property Item(ByVal nombre As String) As ReportDocument
             Get
@@ -102,6 +111,15 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Inherits System.ComponentModel.Component
 
         Private pOrigenDeDatos As Object
+
+        ''' <summary>The tables the report was given (a DataSet's tables, or the one table).</summary>
+        Public ReadOnly Property Tablas As IEnumerable(Of DataTable)
+            Get
+                If TypeOf pOrigenDeDatos Is DataSet Then Return CType(pOrigenDeDatos, DataSet).Tables.Cast(Of DataTable)()
+                If TypeOf pOrigenDeDatos Is DataTable Then Return {CType(pOrigenDeDatos, DataTable)}
+                Return {}
+            End Get
+        End Property
 
         Public ReadOnly Property FileName As String = ""
         Public ReadOnly Property Subreports As New Subreports
@@ -174,14 +192,40 @@ Namespace CrystalDecisions.Windows.Forms
     End Enum
 
     ''' <summary>
-    ''' The report viewer: a plain control that keeps the report and the parameters it is given and
-    ''' shows nothing of them.
+    ''' The report viewer: it lays out nothing. It shows what it was handed in plain grids, one tab
+    ''' each: the parameters (name and value), and every table of the report and of its subreports.
     ''' </summary>
     Public Class CrystalReportViewer
         Inherits Control
 
+        Private ReadOnly pPestanas As New TabControl With {.Dock = DockStyle.Fill, .Name = "tcDatos"}
+        Private pReporte As Object
+        Private pParametros As CrystalDecisions.Shared.ParameterFields
+
+        Public Sub New()
+            Controls.Add(pPestanas)
+        End Sub
+
         Public Property ReportSource As Object
+            Get
+                Return pReporte
+            End Get
+            Set(value As Object)
+                pReporte = value
+                MostrarDatos()
+            End Set
+        End Property
+
         Public Property ParameterFieldInfo As CrystalDecisions.Shared.ParameterFields
+            Get
+                Return pParametros
+            End Get
+            Set(value As CrystalDecisions.Shared.ParameterFields)
+                pParametros = value
+                MostrarDatos()
+            End Set
+        End Property
+
         Public Property ActiveViewIndex As Integer = -1
         Public Property BorderStyle As BorderStyle = BorderStyle.None
         Public Property ShowCloseButton As Boolean = True
@@ -194,6 +238,46 @@ Namespace CrystalDecisions.Windows.Forms
         Public Property ShowRefreshButton As Boolean = True
         Public Property ToolPanelView As ToolPanelViewType = ToolPanelViewType.GroupTree
         Public Property ToolPanelWidth As Integer = 200
+
+        ''' <summary>A tab named nombre holding a read-only grid of tabla.</summary>
+        Private Sub AgregarPestana(nombre As String, tabla As DataTable)
+            Dim rejilla As New DataGridView With {.Dock = DockStyle.Fill, .Name = "dgv" & nombre, .ReadOnly = True,
+                                                  .AllowUserToAddRows = False}
+            For Each c As DataColumn In tabla.Columns
+                rejilla.Columns.Add(c.ColumnName, c.ColumnName)
+            Next
+            For Each r As DataRow In tabla.Rows
+                rejilla.Rows.Add(r.ItemArray)
+            Next
+            Dim pestana As New TabPage(nombre) With {.Name = nombre}
+            pestana.Controls.Add(rejilla)
+            pPestanas.TabPages.Add(pestana)
+        End Sub
+
+        Private Sub MostrarDatos()
+            pPestanas.TabPages.Clear()
+            If pParametros IsNot Nothing Then
+                Dim valores As New DataTable("Parametros")
+                valores.Columns.Add("Parametro")
+                valores.Columns.Add("Valor")
+                For Each p As CrystalDecisions.Shared.ParameterField In pParametros
+                    For Each v In p.CurrentValues.OfType(Of CrystalDecisions.Shared.ParameterDiscreteValue)()
+                        valores.Rows.Add(p.ParameterFieldName, v.Value)
+                    Next
+                Next
+                AgregarPestana("Parametros", valores)
+            End If
+            Dim reporte = TryCast(pReporte, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            If reporte Is Nothing Then Exit Sub
+            For Each t In reporte.Tablas
+                AgregarPestana(t.TableName, t)
+            Next
+            For Each s In reporte.Subreports
+                For Each t In s.Value.Tablas
+                    AgregarPestana(s.Key & ": " & t.TableName, t)
+                Next
+            Next
+        End Sub
     End Class
 
 End Namespace

@@ -1,0 +1,12 @@
+-- Productos (046 frmCatalogoGenerico AVI015PRO): la clasificación por la que filtra el reporte general de
+-- ventas (030 con 025 ucFiltroGeneral). Solo las columnas que leen sus llamadores.
+CREATE TABLE IF NOT EXISTS AVI015PRO (
+    Producto     VARCHAR(30) NOT NULL PRIMARY KEY,
+    Descripcion  VARCHAR(250) NOT NULL,
+    Departamento INT NULL,
+    Familia      INT NULL,
+    Marca        INT NULL,
+    Talla        INT NULL,
+    Color        INT NULL,
+    Modelo       VARCHAR(50) NULL
+);

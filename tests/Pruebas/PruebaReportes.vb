@@ -1,0 +1,170 @@
+Imports System.Reflection
+Imports Xunit
+Imports MySqlConnector
+
+''' <summary>
+''' The report screens, opened from their menu items of the main window (behind the licence gate, as
+''' in Prueba046Catalogos): the test writes a branch and its sales of 2031, picks the filters, clicks
+''' the filter's search button, and reads what the Crystal Reports stand-in's viewer was handed: the
+''' report's rows, the branch header and the period caption.
+''' </summary>
+Public Class PruebaReportes
+    Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
+
+    ''' <summary>Runs SQL on the store database straight on MariaDB (statements separated by ;).</summary>
+    Friend Shared Sub Ejecutar(sql As String)
+        Dim direccion As String = If(String.IsNullOrEmpty(Environ("AVI_MARIADB")), "127.0.0.1:3316", Environ("AVI_MARIADB"))
+        Dim corte As Integer = direccion.LastIndexOf(":"c)
+        Using cn As New MySqlConnection($"Server={direccion.Substring(0, corte)};Port={direccion.Substring(corte + 1)};User ID=avi;Database={Base};SslMode=None")
+            cn.Open()
+            Using cmd As New MySqlCommand(sql, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Branch 1 with its header data, and the sales of 2031 (the year only these tests use): each
+    ''' sale is (date, customer, payment form, lines "product:quantity:price").
+    ''' </summary>
+    Friend Shared Sub EscribirVentas(ParamArray ventas As String())
+        Ejecutar("DELETE d FROM VentasD d JOIN VentasE e ON e.IdVentaE = d.IdVentaE WHERE YEAR(e.FechaDeVenta) = 2031;" &
+                 "DELETE FROM VentasE WHERE YEAR(FechaDeVenta) = 2031;" &
+                 "REPLACE INTO AVI002ALM (Almacen, Nombre, RFC) VALUES (1, 'SUCURSAL MATRIZ', 'XAXX010101000');" &
+                 "REPLACE INTO FormasDePago (FormaDePago, Descripcion) VALUES (1, 'EFECTIVO'), (4, 'TARJETA DE CREDITO');" &
+                 "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (901, 'CLIENTE REPORTE UNO'), (902, 'CLIENTE REPORTE DOS');" &
+                 "REPLACE INTO AVI015PRO (Producto, Descripcion, Departamento) VALUES ('R1', 'TORNILLO', 901), ('R2', 'TUERCA', 901), ('R3', 'PINTURA', 902)")
+        For Each venta In ventas
+            Dim partes = venta.Split("|"c)
+            Ejecutar($"INSERT INTO VentasE (FechaDeVenta, Almacen, Cliente, FormaDePago) VALUES ('{partes(0)}', 1, {partes(1)}, {partes(2)});")
+            For Each renglon In partes(3).Split(","c)
+                Dim r = renglon.Split(":"c)
+                Ejecutar($"INSERT INTO VentasD (IdVentaE, Producto, Descripcion, Cantidad, Precio, Importe) SELECT MAX(IdVentaE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM VentasE")
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Clicks a menu item and returns the report window it shows (not an MDI child).</summary>
+    Friend Shared Function AbrirReporte(mdi As Form, opcion As String, forma As String) As Form
+        Dim item = CType(mdi.GetType().GetProperty(opcion, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
+        item.PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = forma AndAlso f.Visible)
+    End Function
+
+    Friend Shared Function Caja(Of T As Control)(f As Control, nombre As String) As T
+        Return CType(f.Controls.Find(nombre, True)(0), T)
+    End Function
+
+    ''' <summary>What the viewer shows in its tab pestana: one text per row, its cells joined by "|".</summary>
+    Friend Shared Function Mostrado(f As Form, pestana As String) As String()
+        Dim rejilla = f.Controls.Find("dgv" & pestana, True).Cast(Of DataGridView).SingleOrDefault()
+        If rejilla Is Nothing Then Return {}
+        Return rejilla.Rows.Cast(Of DataGridViewRow).Select(
+            Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(
+                Function(c) If(TypeOf c.Value Is Decimal, CDec(c.Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture),
+                               If(TypeOf c.Value Is Date, CDate(c.Value).ToString("yyyy-MM-dd"), CStr(If(IsDBNull(c.Value), "", c.Value))))))).ToArray()
+    End Function
+
+    Private Sub Buscar(f As Form)
+        Caja(Of Button)(f, "btnBuscar").PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Almacenes > Reportes > Generales > Flujo de efectivo: the second bimester of 2031, concentrated,
+    ''' gives the branch's income by payment form (sales of March and April, not of July), with the
+    ''' branch header and the bimester's name as the caption.
+    ''' </summary>
+    <Fact>
+    Public Sub FlujoDeEfectivoDelBimestre()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:5", "2031-04-20 12:00|902|1|R3:1:10",
+                       "2031-04-21 12:00|902|4|R3:3:100", "2031-07-01 09:00|901|1|R1:9:10")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "AlmRepGenFlujoDeEfectivo", "frmRptFlujoEfectivo")
+            Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Bimestral"
+            Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 1
+            Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Caja(Of RadioButton)(f, "rbtnConcentrado").Checked = True
+            Caja(Of ComboBox)(f, "cmbOrden").Text = "Importe"
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Ascendente"
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"INGRESOS||EFECTIVO|2|35", "INGRESOS||TARJETA DE CREDITO|1|300"}, Mostrado(f, "IYE"))
+            Assert.StartsWith("1|SUCURSAL MATRIZ|XAXX010101000|", Mostrado(f, "rptEncabezadoGV.rpt: Encabezado").Single())
+            Assert.Equal({"DescripcionPeriodo|Marzo_Abril"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ventas > Reportes > General de ventas: the search button lies inside the window, and a date
+    ''' range with a department gives that department's products sold in the range, by amount, the
+    ''' largest first.
+    ''' </summary>
+    <Fact>
+    Public Sub GeneralDeVentasDeUnDepartamento()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-20 12:00|902|1|R1:1:10,R3:1:10",
+                       "2031-05-01 12:00|902|1|R2:9:50")
+        Using contestador As New ContestadorDeMensajes
+            Dim departamentos As New DataTable("DEP")
+            departamentos.Columns.Add("Departamento", GetType(Integer))
+            departamentos.Columns.Add("Descripcion")
+            departamentos.Rows.Add(901, "FERRETERIA")
+            departamentos.Rows.Add(902, "PINTURAS")
+            ' The departments and families the start-up loads into the general data set.
+            Dim familias As New DataTable("FAM")
+            familias.Columns.Add("Familia", GetType(Integer))
+            familias.Columns.Add("Departamento", GetType(Integer))
+            familias.Columns.Add("Descripcion")
+            Dim datos As New DataSet
+            datos.Tables.Add(departamentos)
+            datos.Tables.Add(familias)
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "VenRepGeneralDeVentas", "frmRptGeneralDeVentas")
+            Dim boton = Caja(Of Button)(f, "btnBuscar")
+            Assert.True(f.ClientRectangle.Contains(f.PointToClient(boton.PointToScreen(New Point(boton.Width, boton.Height)))))
+            Caja(Of RadioButton)(f, "rbtnFechas").Checked = True
+            Caja(Of DateTimePicker)(f, "dtpFechaInicia").Value = New Date(2031, 3, 1)
+            Caja(Of DateTimePicker)(f, "dtpFechaTermina").Value = New Date(2031, 3, 31)
+            Caja(Of ComboBox)(f, "cmbDepartamento").SelectedValue = 901
+            Caja(Of ComboBox)(f, "cmbOrden").Text = "Importe"
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Descendente"
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R2|TUERCA|1|50", "R1|TORNILLO|3|30"}, Mostrado(f, "Ventas"))
+            Assert.Equal({"DescripcionPeriodo|2031-03-01 al 2031-03-31"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ventas > Reportes > Productos vendidos: one customer's lines sold in the year 2031 (not the
+    ''' other customer's).
+    ''' </summary>
+    <Fact>
+    Public Sub ProductosVendidosAUnCliente()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-20 12:00|902|1|R3:1:10",
+                       "2031-11-02 12:00|901|4|R3:4:100")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "VenRepProductosVendidos", "frmReporteVXCLI")
+            Caja(Of ComboBox)(f, "cmbCliente").SelectedValue = 901
+            Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Anual"
+            Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"TORNILLO|2|20", "TUERCA|1|50", "PINTURA|4|400"},
+                         Mostrado(f, "Ventas").Select(Function(r) String.Join("|", r.Split("|"c).Skip(7).Take(2).Concat(r.Split("|"c).Skip(10)))).ToArray())
+            Assert.Equal({"DescripcionPeriodo|ANUAL"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+End Class
