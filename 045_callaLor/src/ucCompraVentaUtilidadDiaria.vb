@@ -29,7 +29,7 @@ Public Class ucCompraVentaUtilidadDiaria
     Private pAlmacen = Nothing ' As Integer
     Private pPFIJO = Nothing ' As String
 
-    Private oMantVentas As New clsMantOpCaja
+    Private oMantVentas As New clsAVI7N.clsMantOpCaja
 
     Public WriteOnly Property SVR() As String
         Set(ByVal Value As String)

@@ -138,51 +138,6 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
-#Region "VISTAS PARA ESTADISTICAS"
-
-    Private Sub VenEstVentasDiariasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasDiariasPorProducto.Click
-        Dim EstDXP As New frmEstadisticaVDXProducto
-        With EstDXP
-            .UcVentasDiarias1.SRV = gServer
-            .UcVentasDiarias1.BDD = gBaseDeDatos
-            .UcVentasDiarias1.Almacen = gAlmacen
-            .UcVentasDiarias1.DGyCP = dsDGyCP
-            .UcVentasDiarias1.InicializarControl()
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Normal
-            .Show()
-        End With
-    End Sub
-
-    Private Sub VentasMensualesPorProductoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasMensualesPorProducto.Click
-        Dim ENP As New frmEstadisticaVMXProducto
-        With ENP
-            .UcVentasMes1.SRV = gServer
-            .UcVentasMes1.BDD = gBaseDeDatos
-            .UcVentasMes1.Almacen = gAlmacen
-            .UcVentasMes1.DGyCP = dsDGyCP
-            .UcVentasMes1.InicializarControl()
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Normal
-            .Show()
-        End With
-    End Sub
-
-    Private Sub VenEstCompraVentaUtilidadDiaria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstCompraVentaUtilidadDiaria.Click
-        Dim CVUD As New frmCompraVentaUtilidadXDD
-        With CVUD
-            .UcCompraVentaUtilidadDiaria1.SVR = gServer
-            .UcCompraVentaUtilidadDiaria1.BDD = gBaseDeDatos
-            .UcCompraVentaUtilidadDiaria1.Almacen = gAlmacen
-            .UcCompraVentaUtilidadDiaria1.DGyCP = dsDGyCP
-            .UcCompraVentaUtilidadDiaria1.Prefijo = Prefijo
-            .UcCompraVentaUtilidadDiaria1.InicializarControl()
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Normal
-            .Show()
-        End With
-    End Sub
-#End Region
 
 #Region "VISTAS PARA REPORTES DE COMPRAS"
     Private Sub ComRepConsultaExistenciasPorCompra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorCompra.Click

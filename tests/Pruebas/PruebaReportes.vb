@@ -25,7 +25,7 @@ Public Class PruebaReportes
 
     ''' <summary>
     ''' Branch 1 with its header data, and the sales of 2031 (the year only these tests use): each
-    ''' sale is (date, customer, payment form, lines "product:quantity:price").
+    ''' sale is (date, customer, payment form, lines "product:quantity:price[:cost]").
     ''' </summary>
     Friend Shared Sub EscribirVentas(ParamArray ventas As String())
         Ejecutar("DELETE d FROM VentasD d JOIN VentasE e ON e.IdVentaE = d.IdVentaE WHERE YEAR(e.FechaDeVenta) = 2031;" &
@@ -39,7 +39,7 @@ Public Class PruebaReportes
             Ejecutar($"INSERT INTO VentasE (FechaDeVenta, Almacen, Cliente, FormaDePago) VALUES ('{partes(0)}', 1, {partes(1)}, {partes(2)});")
             For Each renglon In partes(3).Split(","c)
                 Dim r = renglon.Split(":"c)
-                Ejecutar($"INSERT INTO VentasD (IdVentaE, Producto, Descripcion, Cantidad, Precio, Importe) SELECT MAX(IdVentaE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM VentasE")
+                Ejecutar($"INSERT INTO VentasD (IdVentaE, Producto, Descripcion, Cantidad, Precio, Importe, Costo) SELECT MAX(IdVentaE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)}, {If(r.Length > 3, r(3), "NULL")} FROM VentasE")
             Next
         Next
     End Sub
@@ -163,6 +163,62 @@ Public Class PruebaReportes
             Assert.Equal({"TORNILLO|2|20", "TUERCA|1|50", "PINTURA|4|400"},
                          Mostrado(f, "Ventas").Select(Function(r) String.Join("|", r.Split("|"c).Skip(7).Take(2).Concat(r.Split("|"c).Skip(10)))).ToArray())
             Assert.Equal({"DescripcionPeriodo|ANUAL"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>The points of a chart's first series: "label=value" each.</summary>
+    Private Function Puntos(f As Form, grafica As String) As String()
+        Dim g = Caja(Of DataVisualization.Charting.Chart)(f, grafica)
+        Return g.Series(0).Points.Select(Function(p) p.AxisLabel & "=" & p.YValues(0)).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Ventas > Estadisticas > Ventas diarias por producto and Ventas mensuales por producto: the
+    ''' charts of the day (drawn when the panel is set to refresh) and of the month picked
+    ''' (searched) show each product's quantity and income, the largest at the top (the last point
+    ''' of a bar chart).
+    ''' </summary>
+    <Fact>
+    Public Sub EstadisticasDiariaYMensualPorProducto()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-05 18:00|902|1|R1:1:10",
+                       "2031-03-20 12:00|902|1|R3:9:10")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "VenEstVentasDiariasPorProducto", "frmEstadisticaVDXProducto")
+            Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 3, 5)
+            Caja(Of CheckBox)(f, "chbActualizar").Checked = True
+            Caja(Of CheckBox)(f, "chbActualizar").Checked = False
+            Assert.Equal({"R2=1", "R1=3"}, Puntos(f, "chrtPCantidad"))
+            Assert.Equal({"R1=30", "R2=50"}, Puntos(f, "chrtPIngreso"))
+            f.Close()
+            f = AbrirReporte(mdi, "VenEstVentasMensualesPorProducto", "frmEstadisticaVMXProducto")
+            Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 3, 28)
+            Caja(Of Button)(f, "btnBuscar").PerformClick()
+            Assert.Equal({"R2=1", "R1=3", "R3=9"}, Puntos(f, "chrtPCantidad"))
+            Assert.Empty(contestador.Mensajes)
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ventas > Estadisticas > Compra Venta Utilidad diaria: the day's products at cost, at price and
+    ''' their profit.
+    ''' </summary>
+    <Fact>
+    Public Sub CompraVentaUtilidadDelDia()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10:6,R2:1:50:35", "2031-03-05 18:00|902|1|R1:1:10:6",
+                       "2031-03-06 12:00|902|1|R3:9:10:1")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "VenEstCompraVentaUtilidadDiaria", "frmCompraVentaUtilidadXDD")
+            Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 3, 5)
+            Caja(Of Button)(f, "btnGenerarReporte").PerformClick()
+            Application.DoEvents()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R1|TORNILLO|3|18|30|12", "R2|TUERCA|1|35|50|15"}, Mostrado(f, "Detalle"))
             f.Close()
             mdi.Dispose()
         End Using
