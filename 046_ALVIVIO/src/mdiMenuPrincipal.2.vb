@@ -1199,4 +1199,11 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Compras > Reportes > Detalle de movimientos (088)"
+    Private Sub ComRepDetalleDeMovimientos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepDetalleDeMovimientos.Click
+        Dim IDMC As New clsImprimirDetalleMovimientosCompras.clsImprimirDetalleMovimientosCompras
+        IDMC.ImprimirDetalleDeMovimientos(gServer, gBaseDeDatos, gAlmacen, gAlmacenNombre, True, 1, Prefijo)
+    End Sub
+#End Region
+
 End Class

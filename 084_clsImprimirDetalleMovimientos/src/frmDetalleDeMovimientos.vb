@@ -19,6 +19,16 @@ Public Class frmDetalleDeMovimientos
     ''' one DataSet holding all tables the five reports need.
     ''' </summary>
     Dim oDSMovimientos As clsDSDetalleMovimientos = New clsDSDetalleMovimientos
+    ' What the properties below keep for the search and the printout.
+    Dim pSVR As String = Nothing
+    Dim pBDD As String = Nothing
+    Dim pALM As Integer = 0
+    Dim pALMN As Object = Nothing
+    Dim pCJA As Integer = 0
+    Dim pMI As Boolean = False
+    Dim pID As Object = Nothing
+    Dim pCopias As Integer = 1
+    Dim pPFIJO As Object = Nothing
     'Variables requeridas para la impresion
     Public WriteOnly Property SVR() As String
         Set(value As String)

@@ -21,6 +21,14 @@ Public Class frmDetalleDeMovimientos
     ''' button.
     ''' </summary>
     Dim oDSMovimientos As New clsDSDetalleMovimientos
+    ' What the properties below keep for the search and the printout.
+    Dim pSVR As String = Nothing
+    Dim pBDD As String = Nothing
+    Dim pALM As Integer = 0
+    Dim pALMN As Object = Nothing
+    Dim pMI As Boolean = False
+    Dim pCopias As Integer = 1
+    Dim pPFIJO As Object = Nothing
 
     Public WriteOnly Property SVR() As String
         Set(ByVal Value As String)
