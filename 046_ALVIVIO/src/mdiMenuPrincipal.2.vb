@@ -1206,4 +1206,47 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Productos > Reportes: productos y listas de precios"
+    ''' <summary>
+    ''' Opens the products report as a maximized child. Its control takes SVR, the warehouse,
+    ''' dsDGyCP, the prefix and the user, and it is shown without an InicializarControl call.
+    ''' </summary>
+    Private Sub ProRepProductos_Click(sender As Object, e As EventArgs) Handles ProRepProductos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmReporteDeProductos
+        With frm.UcRptProductos1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .DGyCP = dsDGyCP
+            .Prefijo = Prefijo
+            .Usuario = gUsuario
+        End With
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProRepProductos_Click
+
+    ''' <summary>
+    ''' Opens the price lists report as a maximized child. It receives only the server, database,
+    ''' warehouse and prefix, with no DGyCP or user.
+    ''' </summary>
+    Private Sub ProRepListasDePrecios_Click(sender As Object, e As EventArgs) Handles ProRepListasDePrecios.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmRptListasDePrecios
+        With frm.UcRptListasDePrecios1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .Prefijo = Prefijo
+        End With
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProRepListasDePrecios_Click
+#End Region
+
 End Class

@@ -223,4 +223,51 @@ Public Class PruebaReportes
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Productos > Reportes > Productos and Listas de precios: the products of the department and
+    ''' family picked, by description, with their brand; and each product's price in each list.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportesDeProductosYListasDePrecios()
+        Ejecutar("REPLACE INTO AVI013MAR (Marca, Descripcion) VALUES (901, 'ACME');" &
+                 "REPLACE INTO AVI007DEP (Departamento, Descripcion) VALUES (901, 'FERRETERIA'), (902, 'PINTURAS');" &
+                 "REPLACE INTO AVI008FAM (Familia, Departamento, Descripcion) VALUES (9011, 901, 'FIJACION'), (9012, 901, 'HERRAMIENTA');" &
+                 "REPLACE INTO AVI015PRO (Producto, Descripcion, Departamento, Familia, Marca) VALUES" &
+                 " ('R1', 'TORNILLO', 901, 9011, 901), ('R2', 'TUERCA', 901, 9011, NULL), ('R3', 'PINTURA', 902, NULL, 901), ('R4', 'MARTILLO', 901, 9012, 901);" &
+                 "DELETE FROM AVI015PLP WHERE Producto LIKE 'R_';" &
+                 "INSERT INTO AVI015PLP (Producto, Lista, Precio) VALUES ('R1', 1, 12.5), ('R1', 2, 11), ('R2', 1, 3)")
+        Using contestador As New ContestadorDeMensajes
+            Dim datos As New DataSet
+            For Each consulta In {"AVI013MAR|Marca", "AVI007DEP|Departamento", "AVI008FAM|Familia,Departamento"}
+                Dim t = consulta.Split("|"c)
+                Dim tabla As New DataTable(t(0).Substring(6))
+                For Each columna In t(1).Split(","c)
+                    tabla.Columns.Add(columna, GetType(Integer))
+                Next
+                tabla.Columns.Add("Descripcion")
+                datos.Tables.Add(tabla)
+            Next
+            datos.Tables("MAR").Rows.Add(901, "ACME")
+            datos.Tables("DEP").Rows.Add(901, "FERRETERIA")
+            datos.Tables("FAM").Rows.Add(9011, 901, "FIJACION")
+            datos.Tables("FAM").Rows.Add(9012, 901, "HERRAMIENTA")
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ProRepProductos")
+            Caja(Of ComboBox)(f, "cmbDepartamento").SelectedValue = 901
+            Caja(Of ComboBox)(f, "cmbFamilia").SelectedValue = 9011
+            Caja(Of ComboBox)(f, "cmbOrdenadoPor").Text = "Descripcion"
+            Caja(Of Button)(f, "btnGenerar").PerformClick()
+            Assert.Equal({"R1|TORNILLO|901|ACME", "R2|TUERCA||"}, Mostrado(f, "Productos").Select(Function(r) String.Join("|", r.Split("|"c).Take(4))).ToArray())
+            Assert.StartsWith("1|SUCURSAL MATRIZ|", Mostrado(f, "rptEncabezadoGV.rpt: Encabezado").Single())
+            f = Prueba046Catalogos.Abrir(mdi, "ProRepListasDePrecios")
+            Caja(Of ComboBox)(f, "cmbOrdenadoPor").Text = "Descripcion"
+            Caja(Of Button)(f, "btnGenerar").PerformClick()
+            Assert.Equal({"R1|TORNILLO|1|LISTA 1|12.5", "R1|TORNILLO|2|LISTA 2|11", "R2|TUERCA|1|LISTA 1|3"},
+                         Mostrado(f, "LDP").Where(Function(r) r Like "R#|*").ToArray())
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
