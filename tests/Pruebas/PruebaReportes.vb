@@ -11,17 +11,17 @@ Imports MySqlConnector
 Public Class PruebaReportes
     Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
 
-    ''' <summary>Runs SQL on the store database straight on MariaDB (statements separated by ;).</summary>
-    Friend Shared Sub Ejecutar(sql As String)
+    ''' <summary>Runs SQL on the store database straight on MariaDB (statements separated by ;): its first value.</summary>
+    Friend Shared Function Ejecutar(sql As String) As Object
         Dim direccion As String = If(String.IsNullOrEmpty(Environ("AVI_MARIADB")), "127.0.0.1:3316", Environ("AVI_MARIADB"))
         Dim corte As Integer = direccion.LastIndexOf(":"c)
         Using cn As New MySqlConnection($"Server={direccion.Substring(0, corte)};Port={direccion.Substring(corte + 1)};User ID=avi;Database={Base};SslMode=None")
             cn.Open()
             Using cmd As New MySqlCommand(sql, cn)
-                cmd.ExecuteNonQuery()
+                Return cmd.ExecuteScalar()
             End Using
         End Using
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Branch 1 with its header data, and the sales of 2031 (the year only these tests use): each
@@ -268,6 +268,41 @@ Public Class PruebaReportes
                          Mostrado(f, "LDP").Where(Function(r) r Like "R#|*").ToArray())
             Assert.Empty(contestador.Mensajes)
             mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 107's ticket of a sale, as the cash cut (060) asks for it to be shown: the viewer dialog holds the
+    ''' sale's lines, the till's letterhead and legend, and the sale's taxes and payment calendar.
+    ''' </summary>
+    <Fact>
+    Public Sub TicketDeUnaVenta()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50")
+        Dim venta = CInt(Ejecutar("SELECT MAX(IdVentaE) FROM VentasE"))
+        Ejecutar($"UPDATE VentasE SET Caja = 91 WHERE IdVentaE = {venta};" &
+                 "REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion, MembreteTT, LeyendaTT) VALUES (1, 91, 'CAJA 91', 901, 901);" &
+                 "REPLACE INTO AVI020MEMD (Membrete, Renglon, Descripcion) VALUES (901, 1, 'FERRETERIA LA MATRIZ'), (901, 2, 'RFC XAXX010101000');" &
+                 "REPLACE INTO AVI021LEYD (Leyenda, Renglon, Descripcion) VALUES (901, 1, 'GRACIAS POR SU COMPRA');" &
+                 $"INSERT INTO VentasDImpuestos SELECT IdVentaE, IdVentaD, '002', 'Tasa', 0.16, Importe * 0.16 FROM VentasD WHERE IdVentaE = {venta};" &
+                 $"INSERT INTO CalendarioDePagos VALUES ({venta}, 1, '2031-04-05', 35), ({venta}, 2, '2031-05-05', 35)")
+        Using contestador As New ContestadorDeMensajes
+            Dim detalle As String() = Nothing, membrete As String() = Nothing, leyenda As String() = Nothing
+            Dim impuestos As String() = Nothing, calendario As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmTicket", Sub(f)
+                                                           detalle = Mostrado(f, "Detalle")
+                                                           membrete = Mostrado(f, "rptEncabezadoTkt80.rpt: Membrete")
+                                                           leyenda = Mostrado(f, "rptLeyendaTkt80.rpt: Leyenda")
+                                                           impuestos = Mostrado(f, "siImpuestos: Impuestos")
+                                                           calendario = Mostrado(f, "siCalendario: Calendario")
+                                                           f.Close()
+                                                       End Sub)
+            Call New clsImprimirTicket.clsImprimirTicket().ImprimirTicket("SERVIDOR", Base, venta, True, "", False, False, True, "", False, False, False, 1, "")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R1|TORNILLO|2|10|20", "R2|TUERCA|1|50|50"}, detalle.Select(Function(r) String.Join("|", r.Split("|"c).Skip(7))).ToArray())
+            Assert.Equal({"1|FERRETERIA LA MATRIZ", "2|RFC XAXX010101000"}, membrete.Select(Function(r) String.Join("|", r.Split("|"c).Take(2))).ToArray())
+            Assert.Equal("1|GRACIAS POR SU COMPRA", leyenda.Single().Substring(0, 23))
+            Assert.Equal({"002|Tasa|0.16|11.2"}, impuestos)
+            Assert.Equal({"1|2031-04-05|35", "2|2031-05-05|35"}, calendario)
         End Using
     End Sub
 End Class

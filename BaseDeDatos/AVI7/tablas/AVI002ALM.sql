@@ -1,7 +1,9 @@
--- Almacenes (sucursales): los datos de la sucursal que encabezan los reportes (sp_EncabezadoDeReportes;
--- 042 clsMantAlmacenes.RegrabarAlmacenParte1 los graba). Solo las columnas que leen sus llamadores.
+-- Almacenes (sucursales): los datos de la sucursal que encabezan los reportes (sp_EncabezadoDeReportes) y su
+-- logotipo en el ticket (sp_TicketLogotipo); 042 clsMantAlmacenes.RegrabarAlmacenParte1 los graba. Solo las
+-- columnas que leen sus llamadores.
 CREATE TABLE IF NOT EXISTS AVI002ALM (
     Almacen      INT NOT NULL PRIMARY KEY,
+    Logotipo     LONGBLOB NULL,
     Nombre       VARCHAR(250) NOT NULL,
     RFC          VARCHAR(13) NULL,
     Calle        VARCHAR(250) NULL,
