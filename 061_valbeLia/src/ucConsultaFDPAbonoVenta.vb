@@ -80,7 +80,7 @@ Public Class ucConsultaFDPAbonoVenta
     Public Sub InicializarControl()
         Dim dsData As DataSet = New DataSet
         Dim dr As OleDb.OleDbDataReader = Nothing
-        Dim VF As clsGARLERA7N.clsMantPagos = New clsGARLERA7N.clsMantPagos
+        Dim VF As clsALVIVIO.clsMantPagos = New clsALVIVIO.clsMantPagos
 
         'Consultar las Formas de pago
         dr = VF.FormasDePagoPorIdVentaEeIdAbonoE(pBaseDeDatos, pServidor, pIdVentaE, pIdAbonoE)
