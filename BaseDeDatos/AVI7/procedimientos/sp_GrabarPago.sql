@@ -13,7 +13,7 @@ CREATE PROCEDURE sp_GrabarPago(IN pIdVentaE INT, IN pIdAbonoE INT, IN pAlmacen I
 BEGIN
     INSERT INTO Pagos (IdVentaE, IdAbonoE, Almacen, Caja, FechaPago, MetodoDePago, FormaDePagoP, MonedaP, TipoCambioP, Monto, MontoMN, Pagado, PagadoMN, NumOperacion)
     VALUES (pIdVentaE, pIdAbonoE, pAlmacen, pCaja, pFechaPago, pMetodoDePago, pFormaDePagoP, pMonedaP, pTipoCambioP, pMonto, pMontoMN, pPagado, pPagadoMN, pNumOperacion);
-    UPDATE VentasE SET MetodoDePago = COALESCE(pMetodoDePago, MetodoDePago), FormaDePago = COALESCE(FormaDePago, pFormaDePagoP)
+    UPDATE VentasE SET MetodoDePago = COALESCE(pMetodoDePago, MetodoDePago), FormaDePago = COALESCE(FormaDePago, CAST(pFormaDePagoP AS UNSIGNED))
      WHERE IdVentaE = pIdVentaE AND pIdAbonoE = 0;
     SELECT 'OK' AS Resultado, LAST_INSERT_ID() AS IdPagoE;
 END //

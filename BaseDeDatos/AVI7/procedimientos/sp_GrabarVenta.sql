@@ -10,8 +10,8 @@ BEGIN
     DECLARE vOperacion BIGINT;
     SELECT COALESCE(MAX(Operacion), 0) + 1 INTO vOperacion
       FROM VentasE WHERE Almacen = pAlmacen AND Caja = pCaja;
-    INSERT INTO VentasE (Almacen, Caja, Operacion, `Fecha de venta`, `Hora de venta`, Moneda, TipoCambio, Usuario, `Fecha de actualizacion`)
-    VALUES (pAlmacen, pCaja, vOperacion, DATE(vFecha), TIME(vFecha), pMoneda, pTipoCambio, pUsuario, NOW());
+    INSERT INTO VentasE (FechaDeVenta, Almacen, Caja, Operacion, Moneda, TipoCambio, Usuario, `Fecha de actualizacion`)
+    VALUES (vFecha, pAlmacen, pCaja, vOperacion, pMoneda, pTipoCambio, pUsuario, NOW());
     SELECT 'OK' AS Resultado, vOperacion AS Operacion, LAST_INSERT_ID() AS IdVentaE;
 END //
 DELIMITER ;

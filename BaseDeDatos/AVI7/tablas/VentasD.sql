@@ -1,19 +1,21 @@
--- Renglones de cada venta (042 clsMantOpCaja: sp_ConsecutivoVentaDetalle agrega el producto,
--- sp_RegrabarVentaDetalle graba cantidad y precio).
+-- Ventas, renglones (042 clsMantOpCaja: sp_ConsecutivoVentaDetalle agrega el producto a la venta,
+-- sp_RegrabarVentaDetalle le graba cantidad y precio; Importe es cantidad por precio con su
+-- descuento). Lo leen los reportes de ventas, el visor 051 y 077, 103 y 010.
 CREATE TABLE IF NOT EXISTS VentasD (
+    IdVentaD              INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
     IdVentaE              INT NOT NULL,
-    IdVentaD              INT NOT NULL,
     Producto              VARCHAR(30) NOT NULL,
-    Descripcion           VARCHAR(250) NULL,
-    Cantidad              DECIMAL(18,3) NOT NULL DEFAULT 0,
+    Descripcion           VARCHAR(250) NOT NULL,
+    Cantidad              DECIMAL(18,4) NOT NULL,
+    Precio                DECIMAL(18,4) NOT NULL,
+    Importe               DECIMAL(18,4) NOT NULL,
     Moneda                VARCHAR(3) NULL,
     TipoCambio            DECIMAL(18,6) NOT NULL DEFAULT 1,
-    PrecioUnitario        DECIMAL(18,6) NOT NULL DEFAULT 0,
-    PrecioUnitarioMN      DECIMAL(18,6) NOT NULL DEFAULT 0,
+    PrecioMN              DECIMAL(18,4) NOT NULL DEFAULT 0,
+    ImporteMN             DECIMAL(18,4) NOT NULL DEFAULT 0,
     PorcentajeDeDescuento DECIMAL(9,4) NOT NULL DEFAULT 0,
     ListaDePrecios        INT NOT NULL DEFAULT 0,
     NumeroDeSerie         VARCHAR(60) NULL,
     IdCompraE             INT NULL,
-    IdCompraD             INT NULL,
-    PRIMARY KEY (IdVentaE, IdVentaD)
+    IdCompraD             INT NULL
 );

@@ -1,26 +1,23 @@
--- Encabezado de cada venta de caja (042 clsMantOpCaja: sp_GrabarVenta la crea, la caja le graba
--- cliente y vendedor; la consultan 051, 077, 103, 010 y el corte de caja 060).
+-- Ventas, encabezado (042 clsMantOpCaja.GrabarVenta: fecha, almacén, caja, operación, moneda,
+-- usuario; la caja le graba cliente y vendedor, 042 clsMantPagos.GrabarPago el método y la forma
+-- de pago). Lo leen los reportes de ventas, el visor de ventas 051, 077, 103, 010 y el corte 060.
 CREATE TABLE IF NOT EXISTS VentasE (
     IdVentaE                 INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    FechaDeVenta             DATETIME NOT NULL,
     Almacen                  INT NOT NULL,
-    Caja                     INT NOT NULL,
-    Operacion                BIGINT NOT NULL,
-    `Fecha de venta`         DATE NOT NULL,
-    `Hora de venta`          TIME NOT NULL,
-    Moneda                   VARCHAR(3) NOT NULL,
+    Caja                     INT NULL,
+    Cliente                  INT NULL,
+    MetodoDePago             VARCHAR(3) NULL,
+    FormaDePago              INT NULL,
+    Usuario                  VARCHAR(30) NULL,
+    Operacion                BIGINT NOT NULL DEFAULT 0,
+    Moneda                   VARCHAR(3) NOT NULL DEFAULT 'MXN',
     TipoCambio               DECIMAL(18,6) NOT NULL DEFAULT 1,
-    Cliente                  INT NOT NULL DEFAULT 0,
-    Vendedor                 INT NOT NULL DEFAULT 0,
-    PorcentajeDeComision     DECIMAL(9,4) NOT NULL DEFAULT 0,
+    Vendedor                 INT NULL,
     IdCotizacion             INT NULL,
     OrdenDeCompra            VARCHAR(30) NULL,
-    MetodoDePago             VARCHAR(3) NOT NULL DEFAULT 'PUE',
-    FormaDePago              VARCHAR(2) NULL,
-    `Operacion cancelada`    BIT NOT NULL DEFAULT 0,
-    `Letra de Factura`       VARCHAR(10) NULL,
-    `Numero de Factura`      INT NULL,
-    Observaciones            VARCHAR(250) NULL,
-    Usuario                  VARCHAR(30) NULL,
-    `Fecha de actualizacion` DATETIME NULL,
-    UNIQUE KEY (Almacen, Caja, Operacion)
+    OperacionCancelada       BIT NOT NULL DEFAULT 0,
+    LetraDeFactura           VARCHAR(10) NULL,
+    NumeroDeFactura          INT NULL,
+    `Fecha de actualizacion` DATETIME NULL
 );
