@@ -169,7 +169,7 @@ Public Class ucCorteDeCaja
     ''' Each data class has one instance for the life of the control: the first builds the closing
     ''' DataSet, the second performs cancellations.
     ''' </summary>
-    Private oDSCorteDeCaja As New clsAVI7N.clsDSCorteDeCaja
+    Private oDSCorteDeCaja As New clsGARLERA7N.clsDSCorteDeCaja
     Private oMantOpCaja As New clsAVI7N.clsMantOpCaja
 
 #End Region

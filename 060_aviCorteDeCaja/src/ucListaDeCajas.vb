@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+﻿Imports System.Data.OleDb
 Imports clsAVI7N
 Imports clsImprimirDetalleMovimientos
 Imports System.Windows.Forms
@@ -337,6 +337,24 @@ Public Class ucListaDeCajas
 
             Cursor = Cursors.Default : Application.DoEvents()
 
+    End Sub
+
+    ''' <summary>
+    ''' Copies the rows of table "Cajas" into the designer's columns of Grid, by position: the
+    ''' query's first Columnas columns in the order of the dgv_ constants, the check box columns as
+    ''' True or False. The first row becomes the
+    ''' current one, so its register number stands in tbCajaSeleccionada.
+    ''' </summary>
+    Private Sub LlenarGridCajas(ByVal DS As DataSet, ByVal Grid As DataGridView, ByVal Columnas As Integer)
+        For Each Renglon As DataRow In DS.Tables("Cajas").Rows
+            Dim Valores(Columnas - 1) As Object
+            For c As Integer = 0 To Math.Min(Columnas, DS.Tables("Cajas").Columns.Count) - 1
+                Valores(c) = Renglon(c)
+                If TypeOf Grid.Columns(c) Is DataGridViewCheckBoxColumn Then Valores(c) = Not IsDBNull(Valores(c)) AndAlso CBool(Valores(c))
+            Next
+            Grid.Rows.Add(Valores)
+        Next
+        Grid.AutoResizeColumns()
     End Sub
 
 End Class

@@ -10,19 +10,34 @@ Public Class PruebaVentas
     Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
     Private Const Servidor As String = "SERVIDOR\INSTANCIA,1433"
 
+
     ''' <summary>
-    ''' A sale of till caja made now, paid with the given payment forms and amounts, as the till
-    ''' records it: header (GrabarVenta), then one payment row per form (GrabarPago). Returns IdVentaE.
+    ''' A sale of till caja made now, as the till records it: the header (GrabarVenta), each line
+    ''' (ConsecutivoVentaDetalle, then RegrabarVentaDetalle with quantity and price; lineas holds
+    ''' product, quantity, price in turn) and one payment row per form (GrabarPago; pagos holds form,
+    ''' amount in turn). Returns IdVentaE.
     ''' </summary>
-    Friend Shared Function Venta(caja As Integer, total As Decimal, ParamArray pagos() As Object) As Integer
+    Friend Shared Function Venta(caja As Integer, lineas() As Object, pagos() As Object) As Integer
+        Dim OpCaja As New clsALVIVIO.clsMantOpCaja
         Dim IdVentaE As Integer
-        Using dr = New clsALVIVIO.clsMantOpCaja().GrabarVenta(Base, Servidor, Now, 1, caja, "MXN", 1D, "CAJERO1")
+        Dim total As Decimal = 0
+        Using dr = OpCaja.GrabarVenta(Base, Servidor, Now, 1, caja, "MXN", 1D, "CAJERO1")
             dr.Read()
             IdVentaE = CInt(dr("IdVentaE"))
         End Using
+        For i As Integer = 0 To lineas.Length - 1 Step 3
+            Dim IdVentaD As Integer
+            Using dr = OpCaja.ConsecutivoVentaDetalle(Base, Servidor, IdVentaE, CStr(lineas(i)))
+                dr.Read()
+                IdVentaD = CInt(dr("IdVentaD"))
+            End Using
+            OpCaja.RegrabarVentaDetalle(Base, Servidor, IdVentaE, IdVentaD, "PRODUCTO " & CStr(lineas(i)), CDec(lineas(i + 1)), "MXN", 1D,
+                                        CDec(lineas(i + 2)), CDec(lineas(i + 2)), 0D, 1, "", 0, 0).Close()
+            total += CDec(lineas(i + 1)) * CDec(lineas(i + 2))
+        Next
         For i As Integer = 0 To pagos.Length - 1 Step 2
             Call New clsALVIVIO.clsMantPagos().GrabarPago(Base, Servidor, IdVentaE, 0, 1, caja, Now, "PUE", CStr(pagos(i)), "MXN", 1D,
-                                                     total, total, CDec(pagos(i + 1)), CDec(pagos(i + 1)), "OP" & i).Close()
+                                                          total, total, CDec(pagos(i + 1)), CDec(pagos(i + 1)), "OP" & i).Close()
         Next
         Return IdVentaE
     End Function
@@ -34,7 +49,7 @@ Public Class PruebaVentas
     <Fact>
     Public Sub DesgloseDeFormasDePagoDeUnaVenta()
         Using contestador As New ContestadorDeMensajes
-            Dim IdVentaE = Venta(7, 250D, "01", 200D, "04", 100D)
+            Dim IdVentaE = Venta(7, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
             Using f As New valbeLia.frmFormasDePago
                 f.UcConsultaFDPAbonoVenta1.Servidor = Servidor
                 f.UcConsultaFDPAbonoVenta1.BaseDeDatos = Base
@@ -57,4 +72,5 @@ Public Class PruebaVentas
             Assert.Empty(contestador.Mensajes)
         End Using
     End Sub
+
 End Class

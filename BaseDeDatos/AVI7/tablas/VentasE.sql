@@ -16,7 +16,7 @@ CREATE TABLE IF NOT EXISTS VentasE (
     Vendedor                 INT NULL,
     IdCotizacion             INT NULL,
     OrdenDeCompra            VARCHAR(30) NULL,
-    OperacionCancelada       BIT NOT NULL DEFAULT 0,
+    OperacionCancelada       BOOLEAN NOT NULL DEFAULT FALSE,
     LetraDeFactura           VARCHAR(10) NULL,
     NumeroDeFactura          INT NULL,
     `Fecha de actualizacion` DATETIME NULL
