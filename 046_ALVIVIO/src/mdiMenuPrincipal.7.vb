@@ -161,14 +161,6 @@ Partial Public Class mdiMenuPrincipal
         Application.DoEvents()
     End Sub
 
-    Private Sub HerrGenerarToken_Click(sender As Object, e As EventArgs) Handles HerrGenerarToken.Click
-        Dim vtCrearTKN As New clsCrearUsaTKN.clsCreaTKN
-        Dim vUSAtmpB As Integer = 0
-        Dim vXMLUTilizado As Object = Nothing
-        ' Builds a token for the current server and database, stamped with the current local time;
-        ' vUSAtmpB goes in as 0 and vXMLUTilizado as Nothing.
-        vtCrearTKN.CrearToken(gServer, gBaseDeDatos, vUSAtmpB, Now, vXMLUTilizado)
-    End Sub
 
 
     ''' <summary>

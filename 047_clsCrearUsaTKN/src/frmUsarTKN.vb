@@ -112,7 +112,7 @@ Public Class frmUsarTKN
         Dim dr As OleDb.OleDbDataReader = Nothing
         Dim AccesoDatos As New SqlClient.SqlConnection
         Dim sqlCmd As New SqlClient.SqlCommand
-        Dim MantToken As New clsAVI7N.clsMantToken
+        Dim MantToken As New clsALVIVIO.clsMantToken
 
         If pCTA > 0 Then
             dr = MantToken.UtilizarToken(pBDD, pSVR, pCTA, Now)
