@@ -114,23 +114,6 @@ Partial Public Class mdiMenuPrincipal
     Private Sub AlmEstVentas_Click(sender As Object, e As EventArgs) Handles AlmEstVentas.Click
     End Sub 'AlmEstVentas_Click
 
-    ''' <summary>
-    ''' Logs out by calling CerrarVentanas and then IniciarPrograma, in that order, under a wait
-    ''' cursor. If either call throws, the default cursor is not restored.
-    ''' </summary>
-    Private Sub AlmCerrarSesion_Click(sender As Object, e As EventArgs) Handles AlmCerrarSesion.Click
-        Me.Cursor = Cursors.WaitCursor
-        CerrarVentanas()
-        IniciarPrograma()
-        Me.Cursor = Cursors.Default
-    End Sub 'AlmCerrarSesion_Click
-
-    Private Sub AlmSalir_Click(sender As Object, e As EventArgs) Handles AlmSalir.Click
-        ' Closing the MDI parent also closes every open child screen first. In Windows Forms, each
-        ' child gets its FormClosing event before the parent closes.
-        Me.Close()
-    End Sub 'AlmSalir_Click
-
 
 #End Region
 

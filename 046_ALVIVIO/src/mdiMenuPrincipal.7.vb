@@ -249,86 +249,6 @@ Partial Public Class mdiMenuPrincipal
     Private Sub HerrVerBarraDeHerramientas_Click(sender As Object, e As EventArgs) Handles HerrVerBarraDeHerramientas.Click
     End Sub
 
-    Private Sub HerrVerBarraDeEstado_Click(sender As Object, e As EventArgs) Handles HerrVerBarraDeEstado.Click
-        ' The check mark is flipped in code on every click, so the menu item must not also toggle
-        ' itself on click, or the two flips would cancel out.
-        If HerrVerBarraDeEstado.Checked = True Then HerrVerBarraDeEstado.Checked = False Else HerrVerBarraDeEstado.Checked = True
-        ToolStrip1.Visible = HerrVerBarraDeEstado.Checked
-        ' SaveSetting writes under the current user's VB and VBA Program Settings registry key, as
-        ' "True" or "False", so the choice survives restarts.
-        SaveSetting("AVI7", "CNFG", "VBE", CStr(HerrVerBarraDeEstado.Checked))
-    End Sub
-
-    ''' <summary>
-    ''' LayoutMdi arranges only this window's MDI children; the code generator window is not one of
-    ''' them.
-    ''' </summary>
-    Private Sub VenCascada_Click(sender As Object, e As EventArgs) Handles HerrVenCascada.Click
-        'Mosaico cascada
-        Me.LayoutMdi(MdiLayout.Cascade)
-    End Sub
-
-    Private Sub VenVertical_Click(sender As Object, e As EventArgs) Handles HerrVenVertical.Click
-        'Mosaico vertical
-        Me.LayoutMdi(MdiLayout.TileVertical)
-    End Sub
-
-    Private Sub VenHorizontal_Click(sender As Object, e As EventArgs) Handles HerrVenHorizontal.Click
-        'Mosaico horizontal
-        Me.LayoutMdi(MdiLayout.TileHorizontal)
-    End Sub
-
-    ''' <summary>
-    ''' MdiChildren returns a fresh array, so closing forms inside the loop does not disturb the
-    ''' iteration. A child whose FormClosing handler cancels stays open.
-    ''' </summary>
-    Private Sub VenCerrarTodo_Click(sender As Object, e As EventArgs) Handles HerrVenCerrarTodo.Click
-        'Cerrar todas las hijas
-        For Each ChildForm As Form In Me.MdiChildren
-            ChildForm.Close()
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Lets the user pick a JPG or PNG as the main window background, keeping the path in
-    ''' PapelTapiz and in the registry.
-    ''' </summary>
-    Private Sub HerrCESeleccionarTapiz_Click(sender As Object, e As EventArgs) Handles HerrCESeleccionarTapiz.Click
-        Dim fd As OpenFileDialog = New OpenFileDialog()
-
-        ' Configurar el directorio inicial y los filtros de archivo
-        fd.InitialDirectory = Application.StartupPath
-        fd.Filter = "Imagenes JPG y PNG|*.jpg;*.png"
-        fd.FilterIndex = 1
-        fd.FileName = ""
-
-        If fd.ShowDialog() = DialogResult.OK Then
-            ' Trim guards against a blank name, even after the dialog returns OK.
-            If fd.FileName.ToString().Trim() <> "" Then
-
-                'Grabar en las global y en el registry, para que quede seteado para siguiente vez
-                PapelTapiz = fd.FileName
-                ' The path is saved before the load test, so a file that fails to load is still
-                ' what gets stored.
-                SaveSetting("AVI7", "CNFG", "PapelTapiz", PapelTapiz)
-
-                Try
-                    'Probar si carga la imagen
-                    Me.BackgroundImage = Image.FromFile(PapelTapiz)
-                    Me.BackgroundImageLayout = ImageLayout.Zoom
-                Catch ex As Exception
-                    ' On any load error, TapizSyraLor.jpg from the startup folder is shown
-                    ' instead. This line sits outside the Try, so if that file also fails to load,
-                    ' the exception reaches the caller.
-                    Me.BackgroundImage = Image.FromFile(System.IO.Path.Combine(Application.StartupPath, "TapizSyraLor.jpg"))
-                    Me.BackgroundImageLayout = ImageLayout.Zoom
-                End Try
-
-            End If
-        End If
-        fd = Nothing
-    End Sub
-
     Private Sub HerrCEConfigurarEsteEquipo_Click(sender As Object, e As EventArgs) Handles HerrCEConfigurarEsteEquipo.Click
 
     End Sub
@@ -414,18 +334,6 @@ Partial Public Class mdiMenuPrincipal
         vtMermas.WindowState = FormWindowState.Maximized
         vtMermas.Show()
 
-    End Sub
-    ''' <summary>
-    ''' Public counterpart of VenCerrarTodo that shows the wait cursor while all MDI children close;
-    ''' the same cancellation rule applies.
-    ''' </summary>
-    Public Sub CerrarVentanas()
-        Dim vtForm As Form
-        Me.Cursor = Cursors.WaitCursor
-        For Each vtForm In Me.MdiChildren
-            vtForm.Close()
-        Next vtForm
-        Me.Cursor = Cursors.Default
     End Sub
 
     ''' <summary>

@@ -9,11 +9,11 @@ Imports Xunit
 ''' </summary>
 Public Class Prueba046Arranque
 
-    <Fact>
-    Public Sub ElArranqueSeDetieneEnLaLicenciaRechazada()
+    ''' <summary>Runs tests/Arranque (with its argument) in a folder and home of its own; its printed lines.</summary>
+    Friend Shared Function Arrancar(Optional Argumento As String = "") As String()
         Dim Carpeta As String = Path.Combine(Path.GetTempPath(), "arranque" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Carpeta)
-        Dim Inicio As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Arranque.exe") & """") With {
+        Dim Inicio As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Arranque.exe") & """ " & Argumento) With {
             .WorkingDirectory = Carpeta, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
             .StandardOutputEncoding = Text.Encoding.UTF8}
         ' A home of its own: no saved settings (AVI7\CNFG\NPRO) from another run.
@@ -29,7 +29,13 @@ Public Class Prueba046Arranque
             End If
             Proceso.WaitForExit()
         End Using
-        Dim Lineas As String() = Salida.ToString.Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
+        Directory.Delete(Carpeta, True)
+        Return Salida.ToString.Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    <Fact>
+    Public Sub ElArranqueSeDetieneEnLaLicenciaRechazada()
+        Dim Lineas As String() = Arrancar()
         Dim Formas = Lineas.Where(Function(l) l.StartsWith("FORMA ")).Select(Function(l) l.Substring(6)).ToList()
         Dim Mensajes = Lineas.Where(Function(l) l.StartsWith("MENSAJE ")).ToList()
 
@@ -39,6 +45,5 @@ Public Class Prueba046Arranque
         Assert.Contains("La configuracion inicial no ha sido realizada. El programa terminará.", Mensajes.Last())
         Assert.DoesNotContain("frmLogin", Formas)
         Assert.False(File.Exists(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "avicnfg.cfg")))
-        Directory.Delete(Carpeta, True)
     End Sub
 End Class

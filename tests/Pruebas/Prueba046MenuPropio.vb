@@ -45,6 +45,53 @@ Public Class Prueba046MenuPropio
         End Using
     End Sub
 
+    ''' <summary>Almacenes > Salir closes the main window with the screens open in it.</summary>
+    <Fact>
+    Public Sub SalirCierraLaVentanaPrincipalYSusPantallas()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim rejilla = Prueba046Catalogos.Abrir(mdi, "AlmConTiposDeDocumento")
+            Clic(mdi, "AlmSalir")
+            Assert.True(rejilla.IsDisposed)
+            Assert.True(mdi.IsDisposed)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Almacenes > Cerrar sesión (tests/Arranque, in its own process: the start-up ends it) closes
+    ''' the screens open in the main window and runs the start-up again up to the licence dialog,
+    ''' which still refuses: the program ends with its own message.
+    ''' </summary>
+    <Fact>
+    Public Sub CerrarSesionCierraLasPantallasYVuelveALaLicencia()
+        Dim Lineas = Prueba046Arranque.Arrancar("CerrarSesion")
+        Dim Abiertas = Lineas.Where(Function(l) l.StartsWith("ABIERTAS ")).ToList()
+        Assert.Equal(2, Abiertas.Count)
+        Assert.Contains("frmCatalogoGenerico", Abiertas(0))
+        Assert.DoesNotContain("frmCatalogoGenerico", Abiertas(1))
+        Assert.Contains("frmConfAcceso", Abiertas(1))
+        Assert.Contains("La configuracion inicial no ha sido realizada. El programa terminará.", Lineas.Last(Function(l) l.StartsWith("MENSAJE ")))
+        Assert.DoesNotContain(Lineas, Function(l) l = "FORMA frmLogin")
+    End Sub
+
+    ''' <summary>
+    ''' Herramientas > Ver barra de estado shows or hides the tool bar with its check mark, and keeps
+    ''' the choice in the saved settings the start-up reads (AVI7\CNFG\VBE).
+    ''' </summary>
+    <Fact>
+    Public Sub VerBarraDeEstadoGuardaLaEleccion()
+        Dim mdi = Prueba046Catalogos.MenuPrincipal()
+        Dim item = CType(mdi.GetType().GetProperty("HerrVerBarraDeEstado", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
+        Dim barra = CType(mdi.GetType().GetProperty("ToolStrip1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi), ToolStrip)
+        For Each Esperado In {Not item.Checked, item.Checked}
+            Clic(mdi, "HerrVerBarraDeEstado")
+            Assert.Equal(Esperado, item.Checked)
+            Assert.Equal(Esperado, barra.Visible)
+            Assert.Equal(CStr(Esperado), GetSetting("AVI7", "CNFG", "VBE", ""))
+        Next
+        mdi.Dispose()
+    End Sub
+
     Private Shared Function ConsultaBase() As String
         Return If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
     End Function
