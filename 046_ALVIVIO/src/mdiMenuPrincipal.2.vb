@@ -1279,4 +1279,88 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Herramientas: configurar acceso al sistema y descargar archivo llave (033, 036)"
+    ''' <summary>
+    ''' If avicnfg.cfg exists in the startup folder, the return code of PPPVDOP picks the action.
+    ''' Otherwise an empty access configuration form is shown modally.
+    ''' </summary>
+    Private Sub HerrConfigurarAccesoAlSistema_Click(sender As Object, e As EventArgs) Handles HerrConfigurarAccesoAlSistema.Click
+        Dim vResultadoCnfg As Integer = 0
+
+        Me.Cursor = Cursors.WaitCursor
+        If File.Exists(Application.StartupPath + "\avicnfg.cfg") = True Then
+            ' Handled codes: 0 shows the current values in a non-modal MDI child; 1 and 2 delete
+            ' the configuration file and show nothing; 3 shows the values modally and then ends
+            ' the program. Any other code does nothing.
+            vResultadoCnfg = PPPVDOP()
+            If vResultadoCnfg = 0 Then
+                ' frmConfAcceso is the VB default instance, so repeated clicks reuse one form
+                ' object rather than creating new ones.
+                With frmConfAcceso
+                    .UcConfiguraAcceso1.NDP = NDP
+                    .UcConfiguraAcceso1.SRV = SRV
+                    .UcConfiguraAcceso1.INS = INS
+                    .UcConfiguraAcceso1.PTO = PTO
+                    .UcConfiguraAcceso1.BDD = BDD
+                    .UcConfiguraAcceso1.TDA = TDA
+                    .UcConfiguraAcceso1.FL = FL
+                    ' NDP through FL are copied from the globals so that
+                    ' MuestraLaInformacionRecopilada, called next, has them to display.
+                    .UcConfiguraAcceso1.LICDEF = True
+                    .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                    .MdiParent = Me
+                    .WindowState = FormWindowState.Normal
+                    .TopMost = True
+                    .Show()
+                End With
+            ElseIf vResultadoCnfg = 1 Then
+                File.Delete(Application.StartupPath + "\avicnfg.cfg")
+            ElseIf vResultadoCnfg = 2 Then
+                File.Delete(Application.StartupPath + "\avicnfg.cfg")
+            ElseIf vResultadoCnfg = 3 Then
+                With frmConfAcceso
+                    .UcConfiguraAcceso1.NDP = NDP
+                    .UcConfiguraAcceso1.SRV = SRV
+                    .UcConfiguraAcceso1.INS = INS
+                    .UcConfiguraAcceso1.PTO = PTO
+                    .UcConfiguraAcceso1.BDD = BDD
+                    .UcConfiguraAcceso1.TDA = TDA
+                    .UcConfiguraAcceso1.FL = FL
+                    .UcConfiguraAcceso1.LICDEF = True
+                    .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                    ' End right after the dialog closes stops the whole process at once, without
+                    ' raising the Closing events of any form. The cursor reset at the end of this
+                    ' method is never reached on this path.
+                    .ShowDialog()
+                    End
+                End With
+            End If
+        Else
+            With frmConfAcceso
+                .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                .WindowState = FormWindowState.Normal
+                .ShowDialog()
+                ' A String compared with > "" is true for any non-empty value. So the program ends
+                ' only when server and database were filled in and the license check reported
+                ' exactly "OK"; otherwise control returns and the cursor is restored.
+                If .UcConfiguraAcceso1.pServidor > "" And
+                    .UcConfiguraAcceso1.pBaseDeDatos > "" And
+                    .UcConfiguraAcceso1.pLicenciaOK = "OK" Then
+                    End
+                End If
+            End With
+        End If
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Delegates entirely to clsDscArcPoP.DescargarArcPrueba; nothing is passed in and nothing is
+    ''' read back.
+    ''' </summary>
+    Private Sub HerrDescargarArchivoLlave_Click(sender As Object, e As EventArgs) Handles HerrDescargarArchivoLlave.Click
+        Dim vtclsInicio As New aviDscArcPoP.clsDscArcPoP
+        vtclsInicio.DescargarArcPrueba()
+    End Sub
+#End Region
+
 End Class

@@ -92,6 +92,48 @@ Public Class Prueba046MenuPropio
         mdi.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Herramientas > Descargar archivo llave asks the licence server for the key file: the
+    ''' stand-in refuses, the user sees the program's message and no key file is written.
+    ''' </summary>
+    <Fact>
+    Public Sub DescargarArchivoLlaveEsRechazado()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            SaveSetting("AVI7", "CNFG", "NPRO", "PRUEBA-0001")
+            Clic(mdi, "HerrDescargarArchivoLlave")
+            Assert.Equal({"Ha ocurrido un error al obtener el archivo llave.2. OK ERROR EN ARCHIVO LLAVE"}, contestador.Mensajes)
+            Assert.False(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "avicnfg.cfg")))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Herramientas > Configurar acceso al sistema, with no key file, opens the configuration and
+    ''' licence dialog (036); its trial registration is refused by the licence server's stand-in and
+    ''' closing the dialog leaves the program running, with no key file.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigurarAccesoAbreLaLicenciaYNoPasa()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Prueba046Catalogos.CuandoAbra("frmConfAcceso", Sub(f)
+                                                               Prueba046Catalogos.Caja(f, "tbNombre").Text = "Prueba de menu"
+                                                               Prueba046Catalogos.Caja(f, "tbCelular").Text = "5512345678"
+                                                               Prueba046Catalogos.Caja(f, "tbTelefonoFijo").Text = "5587654321"
+                                                               Prueba046Catalogos.Caja(f, "tbCorreoElectronico").Text = "prueba@ejemplo.mx"
+                                                               Prueba046Catalogos.Caja(f, "tbConfirmarCorreo").Text = "prueba@ejemplo.mx"
+                                                               CType(Prueba046Catalogos.Caja(f, "btnRegistrarDatos"), Button).PerformClick()
+                                                               f.Close()
+                                                           End Sub)
+            Clic(mdi, "HerrConfigurarAccesoAlSistema")
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("ERROR AL REGISTRAR CLIENTE"))
+            Assert.False(mdi.IsDisposed)
+            Assert.False(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "avicnfg.cfg")))
+            mdi.Dispose()
+        End Using
+    End Sub
+
     Private Shared Function ConsultaBase() As String
         Return If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
     End Function
