@@ -1360,6 +1360,9 @@ Partial Public Class mdiMenuPrincipal
     Private Sub HerrDescargarArchivoLlave_Click(sender As Object, e As EventArgs) Handles HerrDescargarArchivoLlave.Click
         Dim vtclsInicio As New aviDscArcPoP.clsDscArcPoP
         vtclsInicio.DescargarArcPrueba()
+    End Sub
+#End Region
+
 #Region "Ventas > Estadisticas (045)"
     Private Sub VenEstVentasDiariasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasDiariasPorProducto.Click
         Dim EstDXP As New frmEstadisticaVDXProducto
