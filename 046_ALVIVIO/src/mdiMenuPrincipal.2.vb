@@ -1154,6 +1154,215 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Herramientas: generar token (047)"
+    Private Sub HerrGenerarToken_Click(sender As Object, e As EventArgs) Handles HerrGenerarToken.Click
+        Dim vtCrearTKN As New clsCrearUsaTKN.clsCreaTKN
+        Dim vUSAtmpB As Integer = 0
+        Dim vXMLUTilizado As Object = Nothing
+        ' Builds a token for the current server and database, stamped with the current local time;
+        ' vUSAtmpB goes in as 0 and vXMLUTilizado as Nothing.
+        vtCrearTKN.CrearToken(gServer, gBaseDeDatos, vUSAtmpB, Now, vXMLUTilizado)
+    End Sub
+#End Region
+
+#Region "Almacenes: cerrar sesión y salir"
+    ''' <summary>
+    ''' Logs out by calling CerrarVentanas and then IniciarPrograma, in that order, under a wait
+    ''' cursor. If either call throws, the default cursor is not restored.
+    ''' </summary>
+    Private Sub AlmCerrarSesion_Click(sender As Object, e As EventArgs) Handles AlmCerrarSesion.Click
+        Me.Cursor = Cursors.WaitCursor
+        CerrarVentanas()
+        IniciarPrograma()
+        Me.Cursor = Cursors.Default
+    End Sub 'AlmCerrarSesion_Click
+
+    Private Sub AlmSalir_Click(sender As Object, e As EventArgs) Handles AlmSalir.Click
+        ' Closing the MDI parent also closes every open child screen first. In Windows Forms, each
+        ' child gets its FormClosing event before the parent closes.
+        Me.Close()
+    End Sub 'AlmSalir_Click
+
+    ''' <summary>
+    ''' Public counterpart of VenCerrarTodo that shows the wait cursor while all MDI children close;
+    ''' the same cancellation rule applies.
+    ''' </summary>
+    Public Sub CerrarVentanas()
+        Dim vtForm As Form
+        Me.Cursor = Cursors.WaitCursor
+        For Each vtForm In Me.MdiChildren
+            vtForm.Close()
+        Next vtForm
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Herramientas: ventanas, barra de estado y tapiz"
+    Private Sub HerrVerBarraDeEstado_Click(sender As Object, e As EventArgs) Handles HerrVerBarraDeEstado.Click
+        ' The check mark is flipped in code on every click, so the menu item must not also toggle
+        ' itself on click, or the two flips would cancel out.
+        If HerrVerBarraDeEstado.Checked = True Then HerrVerBarraDeEstado.Checked = False Else HerrVerBarraDeEstado.Checked = True
+        ToolStrip1.Visible = HerrVerBarraDeEstado.Checked
+        ' SaveSetting writes under the current user's VB and VBA Program Settings registry key, as
+        ' "True" or "False", so the choice survives restarts.
+        SaveSetting("AVI7", "CNFG", "VBE", CStr(HerrVerBarraDeEstado.Checked))
+    End Sub
+
+    ''' <summary>
+    ''' LayoutMdi arranges only this window's MDI children; the code generator window is not one of
+    ''' them.
+    ''' </summary>
+    Private Sub VenCascada_Click(sender As Object, e As EventArgs) Handles HerrVenCascada.Click
+        'Mosaico cascada
+        Me.LayoutMdi(MdiLayout.Cascade)
+    End Sub
+
+    Private Sub VenVertical_Click(sender As Object, e As EventArgs) Handles HerrVenVertical.Click
+        'Mosaico vertical
+        Me.LayoutMdi(MdiLayout.TileVertical)
+    End Sub
+
+    Private Sub VenHorizontal_Click(sender As Object, e As EventArgs) Handles HerrVenHorizontal.Click
+        'Mosaico horizontal
+        Me.LayoutMdi(MdiLayout.TileHorizontal)
+    End Sub
+
+    ''' <summary>
+    ''' MdiChildren returns a fresh array, so closing forms inside the loop does not disturb the
+    ''' iteration. A child whose FormClosing handler cancels stays open.
+    ''' </summary>
+    Private Sub VenCerrarTodo_Click(sender As Object, e As EventArgs) Handles HerrVenCerrarTodo.Click
+        'Cerrar todas las hijas
+        For Each ChildForm As Form In Me.MdiChildren
+            ChildForm.Close()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user pick a JPG or PNG as the main window background, keeping the path in
+    ''' PapelTapiz and in the registry.
+    ''' </summary>
+    Private Sub HerrCESeleccionarTapiz_Click(sender As Object, e As EventArgs) Handles HerrCESeleccionarTapiz.Click
+        Dim fd As OpenFileDialog = New OpenFileDialog()
+
+        ' Configurar el directorio inicial y los filtros de archivo
+        fd.InitialDirectory = Application.StartupPath
+        fd.Filter = "Imagenes JPG y PNG|*.jpg;*.png"
+        fd.FilterIndex = 1
+        fd.FileName = ""
+
+        If fd.ShowDialog() = DialogResult.OK Then
+            ' Trim guards against a blank name, even after the dialog returns OK.
+            If fd.FileName.ToString().Trim() <> "" Then
+
+                'Grabar en las global y en el registry, para que quede seteado para siguiente vez
+                PapelTapiz = fd.FileName
+                ' The path is saved before the load test, so a file that fails to load is still
+                ' what gets stored.
+                SaveSetting("AVI7", "CNFG", "PapelTapiz", PapelTapiz)
+
+                Try
+                    'Probar si carga la imagen
+                    Me.BackgroundImage = Image.FromFile(PapelTapiz)
+                    Me.BackgroundImageLayout = ImageLayout.Zoom
+                Catch ex As Exception
+                    ' On any load error, TapizSyraLor.jpg from the startup folder is shown
+                    ' instead. This line sits outside the Try, so if that file also fails to load,
+                    ' the exception reaches the caller.
+                    Me.BackgroundImage = Image.FromFile(System.IO.Path.Combine(Application.StartupPath, "TapizSyraLor.jpg"))
+                    Me.BackgroundImageLayout = ImageLayout.Zoom
+                End Try
+
+            End If
+        End If
+        fd = Nothing
+    End Sub
+#End Region
+
+#Region "Herramientas: configurar acceso al sistema y descargar archivo llave (033, 036)"
+    ''' <summary>
+    ''' If avicnfg.cfg exists in the startup folder, the return code of PPPVDOP picks the action.
+    ''' Otherwise an empty access configuration form is shown modally.
+    ''' </summary>
+    Private Sub HerrConfigurarAccesoAlSistema_Click(sender As Object, e As EventArgs) Handles HerrConfigurarAccesoAlSistema.Click
+        Dim vResultadoCnfg As Integer = 0
+
+        Me.Cursor = Cursors.WaitCursor
+        If File.Exists(Application.StartupPath + "\avicnfg.cfg") = True Then
+            ' Handled codes: 0 shows the current values in a non-modal MDI child; 1 and 2 delete
+            ' the configuration file and show nothing; 3 shows the values modally and then ends
+            ' the program. Any other code does nothing.
+            vResultadoCnfg = PPPVDOP()
+            If vResultadoCnfg = 0 Then
+                ' frmConfAcceso is the VB default instance, so repeated clicks reuse one form
+                ' object rather than creating new ones.
+                With frmConfAcceso
+                    .UcConfiguraAcceso1.NDP = NDP
+                    .UcConfiguraAcceso1.SRV = SRV
+                    .UcConfiguraAcceso1.INS = INS
+                    .UcConfiguraAcceso1.PTO = PTO
+                    .UcConfiguraAcceso1.BDD = BDD
+                    .UcConfiguraAcceso1.TDA = TDA
+                    .UcConfiguraAcceso1.FL = FL
+                    ' NDP through FL are copied from the globals so that
+                    ' MuestraLaInformacionRecopilada, called next, has them to display.
+                    .UcConfiguraAcceso1.LICDEF = True
+                    .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                    .MdiParent = Me
+                    .WindowState = FormWindowState.Normal
+                    .TopMost = True
+                    .Show()
+                End With
+            ElseIf vResultadoCnfg = 1 Then
+                File.Delete(Application.StartupPath + "\avicnfg.cfg")
+            ElseIf vResultadoCnfg = 2 Then
+                File.Delete(Application.StartupPath + "\avicnfg.cfg")
+            ElseIf vResultadoCnfg = 3 Then
+                With frmConfAcceso
+                    .UcConfiguraAcceso1.NDP = NDP
+                    .UcConfiguraAcceso1.SRV = SRV
+                    .UcConfiguraAcceso1.INS = INS
+                    .UcConfiguraAcceso1.PTO = PTO
+                    .UcConfiguraAcceso1.BDD = BDD
+                    .UcConfiguraAcceso1.TDA = TDA
+                    .UcConfiguraAcceso1.FL = FL
+                    .UcConfiguraAcceso1.LICDEF = True
+                    .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                    ' End right after the dialog closes stops the whole process at once, without
+                    ' raising the Closing events of any form. The cursor reset at the end of this
+                    ' method is never reached on this path.
+                    .ShowDialog()
+                    End
+                End With
+            End If
+        Else
+            With frmConfAcceso
+                .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                .WindowState = FormWindowState.Normal
+                .ShowDialog()
+                ' A String compared with > "" is true for any non-empty value. So the program ends
+                ' only when server and database were filled in and the license check reported
+                ' exactly "OK"; otherwise control returns and the cursor is restored.
+                If .UcConfiguraAcceso1.pServidor > "" And
+                    .UcConfiguraAcceso1.pBaseDeDatos > "" And
+                    .UcConfiguraAcceso1.pLicenciaOK = "OK" Then
+                    End
+                End If
+            End With
+        End If
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Delegates entirely to clsDscArcPoP.DescargarArcPrueba; nothing is passed in and nothing is
+    ''' read back.
+    ''' </summary>
+    Private Sub HerrDescargarArchivoLlave_Click(sender As Object, e As EventArgs) Handles HerrDescargarArchivoLlave.Click
+        Dim vtclsInicio As New aviDscArcPoP.clsDscArcPoP
+        vtclsInicio.DescargarArcPrueba()
+    End Sub
+#End Region
+
 #Region "Ventas > Estadisticas (045)"
     Private Sub VenEstVentasDiariasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasDiariasPorProducto.Click
         Dim EstDXP As New frmEstadisticaVDXProducto

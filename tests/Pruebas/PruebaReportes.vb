@@ -63,7 +63,7 @@ Public Class PruebaReportes
         Return rejilla.Rows.Cast(Of DataGridViewRow).Select(
             Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(
                 Function(c) If(TypeOf c.Value Is Decimal, CDec(c.Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture),
-                               If(TypeOf c.Value Is Date, CDate(c.Value).ToString("yyyy-MM-dd"), CStr(If(IsDBNull(c.Value), "", c.Value))))))).ToArray()
+                               If(TypeOf c.Value Is Date, CDate(c.Value).ToString("yyyy-MM-dd"), If(IsDBNull(c.Value) OrElse c.Value Is Nothing, "", c.Value.ToString())))))).ToArray()
     End Function
 
     Private Sub Buscar(f As Form)
@@ -303,6 +303,50 @@ Public Class PruebaReportes
             Assert.Equal("1|GRACIAS POR SU COMPRA", leyenda.Single().Substring(0, 23))
             Assert.Equal({"002|Tasa|0.16|11.2"}, impuestos)
             Assert.Equal({"1|2031-04-05|35", "2|2031-05-05|35"}, calendario)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 084's movements printout of a till and a day, as 060's till list opens it: the cover by
+    ''' payment form (sales and instalments), the day's sales, instalments and service payments, and
+    ''' the instalments due that day.
+    ''' </summary>
+    <Fact>
+    Public Sub MovimientosDeUnaCajaEnUnDia()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-05 12:00|902|4|R3:1:10", "2031-03-06 12:00|902|1|R3:5:10")
+        Dim primera = CInt(Ejecutar("SELECT MIN(IdVentaE) FROM VentasE WHERE YEAR(FechaDeVenta) = 2031"))
+        Ejecutar("UPDATE VentasE SET Caja = 92 WHERE YEAR(FechaDeVenta) = 2031;" &
+                 "DELETE FROM Pagos WHERE YEAR(FechaPago) = 2031; DELETE FROM PagosPOSE WHERE YEAR(FechaDePago) = 2031;" &
+                 "INSERT INTO Pagos (IdVentaE, IdAbonoE, Almacen, Caja, FechaPago, FormaDePagoP, MonedaP, Monto, MontoMN, Pagado, PagadoMN) VALUES" &
+                 $" ({primera}, 0, 1, 92, '2031-03-05 10:01', '01', 'MXN', 70, 70, 70, 70), ({primera + 1}, 0, 1, 92, '2031-03-05 12:01', '04', 'MXN', 10, 10, 10, 10)," &
+                 $" ({primera + 1}, 1, 1, 92, '2031-03-05 13:00', '01', 'MXN', 15, 15, 15, 15), ({primera + 2}, 0, 1, 92, '2031-03-06 12:01', '01', 'MXN', 50, 50, 50, 50);" &
+                 "INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja, Conceptos, ValorTotal, ValorTotalMN) VALUES ('2031-03-05 11:00', 1, 92, 2, 120, 120);" &
+                 $"INSERT INTO CalendarioDePagos VALUES ({primera + 2}, 1, '2031-03-05', 25)")
+        Using contestador As New ContestadorDeMensajes
+            Dim caratula As String() = Nothing, ventas As String() = Nothing, abonos As String() = Nothing
+            Dim servicios As String() = Nothing, porRecibir As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmDetalleDeMovimientos",
+                Sub(f)
+                    Try
+                        Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 3, 5, 9, 0, 0)
+                        Caja(Of Button)(f, "btnProcesar").PerformClick()
+                        caratula = Mostrado(f, "Caratula")
+                        ventas = Mostrado(f, "Ventas")
+                        abonos = Mostrado(f, "Abonos")
+                        servicios = Mostrado(f, "Servicios")
+                        porRecibir = Mostrado(f, "AbonosPR")
+                    Finally
+                        f.Close()
+                    End Try
+                End Sub)
+            Call New clsImprimirDetalleMovimientos.clsImprimirDetalleMovimientos().ImprimirDetalleDeMovimientos("SERVIDOR", Base, 1, "MATRIZ", 92, True, "", 1, "")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"01|EFECTIVO|70|15|85", "04|TARJETA DE CREDITO|10|0|10"}, caratula)
+            Assert.Equal({$"{primera}|10:00:00|901|CLIENTE REPORTE UNO||70|70|False", $"{primera + 1}|12:00:00|902|CLIENTE REPORTE DOS||10|10|False"},
+                         ventas)
+            Assert.Equal({$"{primera + 1}|1|13:00:00|01|15"}, abonos)
+            Assert.Equal({"2|120"}, servicios.Select(Function(r) String.Join("|", r.Split("|"c).Skip(2).Take(2))).ToArray())
+            Assert.Equal({$"{primera + 2}|902|CLIENTE REPORTE DOS|1|2031-03-05|25"}, porRecibir)
         End Using
     End Sub
 End Class
