@@ -1154,4 +1154,31 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Terceros / Clientes: Catálogo (096)"
+    Private Sub TerCliCatalogo_Click(sender As Object, e As EventArgs) Handles TerCliCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The client catalog reads from the vwClientesDatosCompletos view, with the "1111" button
+        ' setting and the user name.
+        Dim fCTE As New frmClientes
+        With fCTE
+            With .UcClientes1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Tabla = "vwClientesDatosCompletos"
+                .MostrarBotones = "1111"
+                .NombreDeUsuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

@@ -518,31 +518,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Clientes"
 
-    Private Sub TerCliCatalogo_Click(sender As Object, e As EventArgs) Handles TerCliCatalogo.Click
-        Cursor = Cursors.WaitCursor
-
-        ' The client catalog reads from the vwClientesDatosCompletos view, with the "1111" button
-        ' setting and the user name.
-        Dim fCTE As New frmClientes
-        With fCTE
-            With .UcClientes1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .Tabla = "vwClientesDatosCompletos"
-                .MostrarBotones = "1111"
-                .NombreDeUsuario = gUsuario
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
-
     Private Sub TerCliGruposOEmpresas_Click(sender As Object, e As EventArgs) Handles TerCliGruposOEmpresas.Click
         Cursor = Cursors.WaitCursor
 

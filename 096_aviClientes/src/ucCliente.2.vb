@@ -132,7 +132,7 @@ Partial Public Class ucCliente
                 Else
                     ' Column 0 is the product key used both for the delete call and for the
                     ' confirmation text.
-                    oConsulta = New clsAVI7N.clsMantPreciosPC().EliminarPrecioPorCliente(pBaseDeDatos, pServidor, pCliente, Me.dgvProductosAsignados.Item(0, e.RowIndex).Value)
+                    oConsulta = New clsALVIVIO.clsMantPreciosPC().EliminarPrecioPorCliente(pBaseDeDatos, pServidor, pCliente, Me.dgvProductosAsignados.Item(0, e.RowIndex).Value)
                     ' No rows, or a Resultado other than "NOK", removes the row. RemoveAt raises
                     ' RowsRemoved, which sets PAModificados.
                     If oConsulta.HasRows Then
@@ -179,7 +179,7 @@ Partial Public Class ucCliente
     End Sub
 
     Private Sub btnRegimenFiscal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRegimenFiscal.Click
-        Dim ofBuscar As New frmBuscar
+        Dim ofBuscar As New clsBuscar.frmBuscar
 
         With ofBuscar
             ' The fiscal regime catalog is always read from the SAT database on the configured

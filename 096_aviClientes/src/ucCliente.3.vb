@@ -150,7 +150,7 @@ Partial Public Class ucCliente
             ' Prices are written only when the grid is flagged as modified. Cells 0, 1 and 3 are
             ' sent in that order, so changing the grid's column order changes what is stored.
             If PAModificados Then
-                With New clsAVI7N.clsMantPreciosPC
+                With New clsALVIVIO.clsMantPreciosPC
                     Dim d As DataGridViewRow
                     For Each d In dgvProductosAsignados.Rows
                         rs = .AgregarPrecioAsignadoPorCliente(pBaseDeDatos _
@@ -333,7 +333,7 @@ Partial Public Class ucCliente
                     'cuando los elementos fueron modificados
                     'entonces se deben grabar con el nuevo detalle
                     'aunque primero se debe borrar el detalle anterior
-                    With New clsAVI7N.clsMantPreciosPC
+                    With New clsALVIVIO.clsMantPreciosPC
                         rs = .EliminarPreciosPorCliente(pBaseDeDatos, pServidor, iNumCliente)
                         If rs.HasRows Then
                             rs.Read()

@@ -51,7 +51,7 @@ Partial Public Class ucCliente
     ''' </summary>
     Private Sub BuscarProducto(ByRef IdCompraE As Integer, ByRef IdCompraD As Integer)
 
-        Dim fBProd As New frmBuscarProducto
+        Dim fBProd As New clsBuscarP.frmBuscarProducto
         With fBProd
 
             .UcBuscarP1.BaseDeDatos = pBaseDeDatos
@@ -64,7 +64,7 @@ Partial Public Class ucCliente
             .ShowDialog(Me)
 
             Try
-                If CerrarPorEscape = False AndAlso Not IsNothing(.UcBuscarP1.Producto) AndAlso .UcBuscarP1.Producto.ToString.Trim.Length > 0 Then
+                If .CerrarPorEscape = False AndAlso Not IsNothing(.UcBuscarP1.Producto) AndAlso .UcBuscarP1.Producto.ToString.Trim.Length > 0 Then
                     tbProducto.Text = .UcBuscarP1.Producto
 
                     'Buscar producto
@@ -73,7 +73,7 @@ Partial Public Class ucCliente
 
                 ' Reset so the next search starts with the escape flag cleared, whether or not a
                 ' product was taken.
-                CerrarPorEscape = False
+                .CerrarPorEscape = False
 
             Catch ex As Exception
 
@@ -508,7 +508,7 @@ Partial Public Class ucCliente
         tbLimiteDeCredito.Text = IIf(DR.Item("Limite de credito").ToString.Trim.Length = 0, "", Format(DR.Item("Limite de credito"), "###,###,###,##0.00"))
         tbListaAsignada.Text = IIf(DR.Item("Lista de precios asignada").ToString.Trim.Length = 0, "", DR.Item("Lista de precios asignada").ToString.Trim)
         If IsNumeric(tbListaAsignada.Text) Then
-            clbListasDePrecios.SelectedValue = tbListaAsignada.Text
+            clbListasDePrecios.SelectedValue = CInt(tbListaAsignada.Text)
 
             If clbListasDePrecios.GetItemChecked(CType(clbListasDePrecios.SelectedValue, Integer)) = False Then
                 clbListasDePrecios.SetItemChecked(clbListasDePrecios.SelectedIndex, True)

@@ -96,7 +96,7 @@ Partial Public Class ucCliente
 
     Dim oMantClientes As New clsAVI7N.clsMantClientes
     Dim oMantListasDePrecios As New clsAVI7N.clsMantListasDePrecios
-    Dim oConsAddendas As New clsAVI7N.clsConsAddendaRenmeno
+    Dim oConsAddendas As New clsGARLERA7N.clsConsAddendaRenmeno
     Dim oMantAddendas As New clsAVI7N.clsMantAddendas
 
     Const gc_Registro As Integer = 0

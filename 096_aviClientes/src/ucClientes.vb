@@ -577,6 +577,7 @@ Public Class ucClientes
                     oFrmCliente.Visible = False
                     oFrmCliente.UcCliente1.Servidor = pSRV
                     oFrmCliente.UcCliente1.BaseDeDatos = pBDD
+                    oFrmCliente.UcCliente1.DGyCP = pDGyCP
                     oFrmCliente.UcCliente1.NombreDeUsuario = pNombreDeUsuario
                     oFrmCliente.UcCliente1.Cliente = lIdInterno
                     oFrmCliente.UcCliente1.ProcesoDeOperacion = 4

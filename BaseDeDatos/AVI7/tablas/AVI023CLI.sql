@@ -1,6 +1,36 @@
 -- Catálogo de clientes (025 ucFiltroVentas1 llena su lista de clientes con sp_ClientesPorNombre;
--- 042 clsMantClientes). Solo las columnas que leen sus llamadores.
+-- 042 clsMantClientes graba, regraba, lee y borra; 096 ucCliente/ucClientes; 049 los agrupa por
+-- Empresa). Solo las columnas que leen sus llamadores.
 CREATE TABLE IF NOT EXISTS AVI023CLI (
-    Cliente INT NOT NULL PRIMARY KEY,
-    Nombre  VARCHAR(250) NOT NULL
+    Cliente                      INT NOT NULL PRIMARY KEY,
+    Nombre                       VARCHAR(250) NOT NULL,
+    RFC                          VARCHAR(20) NULL,
+    RegimenDeCapital             VARCHAR(60) NULL,
+    Calle                        VARCHAR(100) NULL,
+    NoExterior                   VARCHAR(20) NULL,
+    NoInterior                   VARCHAR(20) NULL,
+    Colonia                      VARCHAR(100) NULL,
+    Localidad                    VARCHAR(100) NULL,
+    Referencia                   VARCHAR(100) NULL,
+    Municipio                    VARCHAR(10) NULL,
+    Estado                       VARCHAR(10) NULL,
+    Pais                         VARCHAR(10) NULL,
+    CodigoPostal                 VARCHAR(10) NULL,
+    Telefono                     VARCHAR(30) NULL,
+    Movil                        VARCHAR(30) NULL,
+    `e-mail1`                    VARCHAR(100) NULL,
+    `e-mail2`                    VARCHAR(100) NULL,
+    `Limite de credito`          DECIMAL(18,2) NOT NULL DEFAULT 0,
+    `Lista de precios asignada`  INT NULL,
+    Activo                       BIT NOT NULL DEFAULT 1,
+    `Enviar factura por correo`  BIT NOT NULL DEFAULT 1,
+    `Enviar XML por correo`      BIT NOT NULL DEFAULT 1,
+    NumRegIdTrib                 VARCHAR(40) NULL,
+    RfcEmisorCtaOrd              VARCHAR(20) NULL,
+    NomBancoOrdExt               VARCHAR(100) NULL,
+    ClaveRegimenFiscal           VARCHAR(5) NULL,
+    UsoCFDI                      VARCHAR(5) NULL,
+    Empresa                      INT NULL,
+    Usuario                      VARCHAR(30) NULL,
+    `Fecha de actualizacion`     DATETIME NULL
 );

@@ -1,0 +1,9 @@
+-- El cliente que tiene un RFC (sin guiones) (042 clsMantClientes.ClientePorRFC; 096 y 049 validan
+-- que el RFC no esté ya registrado).
+DROP PROCEDURE IF EXISTS sp_ClientePorRFC;
+DELIMITER //
+CREATE PROCEDURE sp_ClientePorRFC(IN pRFC VARCHAR(20))
+BEGIN
+    SELECT Cliente, Nombre, RFC FROM AVI023CLI WHERE RFC = REPLACE(pRFC, '-', '');
+END //
+DELIMITER ;

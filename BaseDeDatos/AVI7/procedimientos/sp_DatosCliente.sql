@@ -1,0 +1,17 @@
+-- Los datos de un cliente como los lee 096 ucCliente (042 clsMantClientes.ConsultaDatosClientes y
+-- DSInformacionGeneralCliente, tabla "Cliente"); el régimen fiscal con su descripción del SAT.
+DROP PROCEDURE IF EXISTS sp_DatosCliente;
+DELIMITER //
+CREATE PROCEDURE sp_DatosCliente(IN pCliente INT)
+BEGIN
+    SELECT c.Cliente, c.Nombre, c.RFC, c.RegimenDeCapital, c.Calle, c.NoExterior, c.NoInterior,
+           c.Colonia AS NombreColonia, c.Localidad, c.Referencia, c.Pais, c.Estado, c.Municipio,
+           c.CodigoPostal, c.Telefono, c.Movil, c.`e-mail1`, c.`e-mail2`, c.ClaveRegimenFiscal,
+           CAST(NULL AS CHAR(200)) AS RegimenFiscalDescripcion, c.NumRegIdTrib, c.RfcEmisorCtaOrd,
+           c.NomBancoOrdExt, c.`Limite de credito`, c.`Lista de precios asignada`, c.Activo,
+           c.`Enviar factura por correo`, c.`Enviar XML por correo`, c.UsoCFDI, c.Empresa, c.Usuario,
+           c.`Fecha de actualizacion`
+      FROM AVI023CLI c
+     WHERE c.Cliente = pCliente;
+END //
+DELIMITER ;

@@ -1,0 +1,116 @@
+Imports Xunit
+Imports MySqlConnector
+
+''' <summary>
+''' Terceros > Clientes (096's catalogue and customer editor, 049's groups or companies) on the
+''' MariaDB of BaseDeDatos/iniciar.sh, driven from the main window's menu as the user does.
+''' </summary>
+Public Class Prueba096Clientes
+    Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
+
+    ''' <summary>Runs a statement on the store database and returns its first row, or Nothing.</summary>
+    Friend Shared Function Consulta(sql As String, ParamArray valores() As Object) As Object()
+        Dim direccion As String = If(String.IsNullOrEmpty(Environ("AVI_MARIADB")), "127.0.0.1:3316", Environ("AVI_MARIADB"))
+        Dim corte As Integer = direccion.LastIndexOf(":"c)
+        Using cn As New MySqlConnection($"Server={direccion.Substring(0, corte)};Port={direccion.Substring(corte + 1)};User ID=avi;Database={Base};SslMode=None")
+            cn.Open()
+            Using cmd As New MySqlCommand(sql, cn)
+                For i As Integer = 0 To valores.Length - 1
+                    cmd.Parameters.AddWithValue("@v" & i, valores(i))
+                Next
+                Using lector = cmd.ExecuteReader()
+                    If Not lector.Read() Then Return Nothing
+                    Dim fila(lector.FieldCount - 1) As Object
+                    lector.GetValues(fila)
+                    Return fila
+                End Using
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The main window with the general data set its start-up loads (countries, states and
+    ''' municipalities of the SAT, and the price lists) as the customer editor reads it.
+    ''' </summary>
+    Friend Shared Function MenuPrincipal() As ALVIVIO.mdiMenuPrincipal
+        Dim ds As New DataSet
+        Dim paises = ds.Tables.Add("PaisesSAT")
+        paises.Columns.Add("Pais") : paises.Columns.Add("Descripcion") : paises.Columns.Add("Predeterminado", GetType(Integer))
+        paises.Rows.Add("MEX", "México", 1)
+        Dim estados = ds.Tables.Add("EstadosSAT")
+        estados.Columns.Add("Pais") : estados.Columns.Add("Estado") : estados.Columns.Add("Nombre")
+        estados.Rows.Add("MEX", "JAL", "Jalisco")
+        Dim municipios = ds.Tables.Add("MunicipiosSAT")
+        municipios.Columns.Add("Pais") : municipios.Columns.Add("Estado") : municipios.Columns.Add("Municipio") : municipios.Columns.Add("Descripcion")
+        municipios.Rows.Add("MEX", "JAL", "039", "Guadalajara")
+        Dim listas = ds.Tables.Add("LDPB")
+        listas.Columns.Add("Lista", GetType(Integer)) : listas.Columns.Add("Descripcion")
+        listas.Rows.Add(0, "PUBLICO") : listas.Rows.Add(1, "MAYOREO") : listas.Rows.Add(2, "DISTRIBUIDOR")
+        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, ds)
+        Return Prueba046Catalogos.MenuPrincipal()
+    End Function
+
+    Private Shared Function Caja(f As Control, nombre As String) As Control
+        Return Prueba046Catalogos.Caja(f, nombre)
+    End Function
+
+    Private Shared Sub Aceptar(f As Control)
+        CType(Caja(f, "btnAceptar"), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Seleccionar(rejilla As DataGridView, llave As Integer)
+        Dim fila = rejilla.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = llave)
+        rejilla.CurrentCell = fila.Cells(0)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Catálogo: Nuevo opens the editor; a customer without a name is refused, then it is saved
+    ''' with its credit limit and price list; Modificar brings it back and saves a new limit; Borrar,
+    ''' confirmed, deletes it.
+    ''' </summary>
+    <Fact>
+    Public Sub ClienteConLimiteYListaDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim nombre As String = "CLIENTE " & Now.Ticks
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Prueba046Catalogos.Abrir(mdi, "TerCliCatalogo")
+            Assert.Equal("frmClientes", rejilla.Name)
+            Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
+
+            Prueba046Catalogos.CuandoAbra("frmCliente", Sub(f)
+                                                            Aceptar(f)
+                                                            Caja(f, "tbNombre").Text = nombre
+                                                            Caja(f, "tbLimiteDeCredito").Text = "15000"
+                                                            CType(Caja(f, "clbListasDePrecios"), CheckedListBox).SetItemChecked(2, True)
+                                                            Aceptar(f)
+                                                        End Sub)
+            CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
+            Assert.Contains("Debe especificar un nombre para el cliente", contestador.Mensajes(0))
+            Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
+            Dim fila = Consulta("SELECT Nombre, `Limite de credito`, `Lista de precios asignada`, Usuario, Pais, Estado, Municipio FROM AVI023CLI WHERE Cliente = @v0", numero)
+            Assert.Equal(New Object() {nombre, 15000D, 2, "CAJERO1", "MEX", "JAL", "039"}, fila)
+            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = nombre)
+
+            Seleccionar(dgv, numero)
+            Dim traido As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmCliente", Sub(f)
+                                                            traido = Caja(f, "tbNombre").Text & "|" & Caja(f, "tbLimiteDeCredito").Text & "|" & Caja(f, "tbListaAsignada").Text
+                                                            Caja(f, "tbLimiteDeCredito").Text = "20000"
+                                                            Aceptar(f)
+                                                        End Sub)
+            CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
+            Assert.Equal(nombre & "|15,000.00|2", traido)
+            Assert.Equal(20000D, CDec(Consulta("SELECT `Limite de credito` FROM AVI023CLI WHERE Cliente = @v0", numero)(0)))
+
+            Seleccionar(dgv, numero)
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmCliente", Sub(f) Aceptar(f))
+            CType(Caja(rejilla, "btnBorrar"), Button).PerformClick()
+            Assert.Null(Consulta("SELECT Nombre FROM AVI023CLI WHERE Cliente = @v0", numero))
+            Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+            mdi.Dispose()
+        End Using
+    End Sub
+End Class
