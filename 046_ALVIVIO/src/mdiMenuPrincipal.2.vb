@@ -1181,4 +1181,31 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Terceros / Clientes: Grupos o empresas (049)"
+    Private Sub TerCliGruposOEmpresas_Click(sender As Object, e As EventArgs) Handles TerCliGruposOEmpresas.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fG As New frmGruposOEmpresas
+        With fG
+            .MdiParent = Me
+            With .UcGruposOEmpresas1
+
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Usuario = gUsuario.Trim
+            End With
+
+            ' Initialization follows the property assignments, so the groups control starts with
+            ' server, database, DGyCP and the trimmed user.
+            .UcGruposOEmpresas1.InicializarControl()
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

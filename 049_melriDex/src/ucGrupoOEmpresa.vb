@@ -70,7 +70,7 @@ Public Class ucGrupoOEmpresa
     Private oMantEmpresas As New clsAVI7N.clsMantEmpresas
     Private oMantClientes As New clsAVI7N.clsMantClientes
     Private oMantListasDePrecios As New clsAVI7N.clsMantListasDePrecios
-    Private oConsAddendas As New clsAVI7N.clsConsAddendaRenmeno
+    Private oConsAddendas As New clsGARLERA7N.clsConsAddendaRenmeno
     Private oMantAddendas As New clsAVI7N.clsMantAddendas
 
     Private Const gc_Registro As Integer = 0

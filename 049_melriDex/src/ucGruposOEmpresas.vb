@@ -119,11 +119,11 @@ Public Class ucGruposOEmpresas
     ''' Service object behind every page request for the group grid. It is created with the control
     ''' and reused for all calls.
     ''' </summary>
-    Private oMantEmpresas As New clsGARLERA7N.clsMantEmpresas
+    Private oMantEmpresas As New clsAVI7N.clsMantEmpresas
     ''' <summary>
     ''' Service object that returns a group's customers for the lower grid.
     ''' </summary>
-    Private oMantClientes As New clsGARLERA7N.clsMantClientes
+    Private oMantClientes As New clsAVI7N.clsMantClientes
 
     ''' <summary>
     ''' The four write-only properties only store values. The host has to set them before the first
@@ -587,6 +587,7 @@ Public Class ucGruposOEmpresas
         frmCliente.Visible = False
         frmCliente.UcCliente1.Servidor = pSRV
         frmCliente.UcCliente1.BaseDeDatos = pBDD
+        frmCliente.UcCliente1.DGyCP = pDGyCP
         frmCliente.UcCliente1.NombreDeUsuario = pUsuario
         frmCliente.UcCliente1.Cliente = Cliente
         frmCliente.UcCliente1.ProcesoDeOperacion = 7

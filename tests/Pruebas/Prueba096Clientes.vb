@@ -113,4 +113,61 @@ Public Class Prueba096Clientes
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Grupos o empresas: Agregar opens the group editor, the group is saved with its credit limit
+    ''' and price list; Buscar by its number lists it, and its IdEmpresa button lists the customers
+    ''' that belong to it; Modificar saves a new limit; Eliminar, confirmed, deletes it.
+    ''' </summary>
+    <Fact>
+    Public Sub GrupoConSusClientesDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim nombre As String = "GRUPO " & Now.Ticks
+            Dim mdi = MenuPrincipal()
+            Dim pantalla As Form = Prueba046Catalogos.Abrir(mdi, "TerCliGruposOEmpresas")
+            Assert.Equal("frmGruposOEmpresas", pantalla.Name)
+            Dim grupos = CType(Caja(pantalla, "dgvGruposOEmpresas"), DataGridView)
+
+            Prueba046Catalogos.CuandoAbra("frmGrupoOEmpresa", Sub(f)
+                                                                  Aceptar(f)
+                                                                  Caja(f, "tbNombre").Text = nombre
+                                                                  Caja(f, "tbLimiteDeCredito").Text = "50000"
+                                                                  CType(Caja(f, "clbListasDePrecios"), CheckedListBox).SetItemChecked(1, True)
+                                                                  Aceptar(f)
+                                                              End Sub)
+            CType(Caja(pantalla, "btnAgregar"), Button).PerformClick()
+            Assert.Contains("Debe especificar un nombre para el cliente", contestador.Mensajes(0))
+            Dim grupo As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
+            Assert.Equal(New Object() {nombre, 50000D, 1}, Consulta("SELECT Nombre, `Limite de credito`, `Lista de precios asignada` FROM AVI023CLI WHERE Cliente = @v0", grupo))
+
+            ' A customer of the group (the customers table keeps its group in Empresa).
+            Dim socio As Integer = CInt(Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
+            Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, `Limite de credito`, `Lista de precios asignada`, Empresa) VALUES (@v0, @v1, 'SOCI010101AB1', 1000, 1, @v2)", socio, "SOCIO " & nombre, grupo)
+            Caja(pantalla, "tbGrupoOEmpresa").Text = CStr(grupo)
+            CType(Caja(pantalla, "btnBuscar"), Button).PerformClick()
+            Assert.Equal(1, grupos.Rows.Count)
+            Assert.Equal(nombre, grupos.Item(2, 0).Value)
+            Dim columna = grupos.Columns("dgvIdEmpresa").Index
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grupos, {New DataGridViewCellEventArgs(columna, 0)})
+            Dim clientes = CType(Caja(pantalla, "dgvClientes"), DataGridView)
+            Assert.Equal(New Object() {socio, "SOCIO " & nombre}, {CInt(clientes.Item(0, 0).Value), clientes.Item(2, 0).Value})
+
+            Dim traido As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmGrupoOEmpresa", Sub(f)
+                                                                  traido = Caja(f, "tbNombre").Text
+                                                                  Caja(f, "tbLimiteDeCredito").Text = "60000"
+                                                                  Aceptar(f)
+                                                              End Sub)
+            CType(Caja(pantalla, "btnModificar"), Button).PerformClick()
+            Assert.Equal(nombre, traido)
+            Assert.Equal(60000D, CDec(Consulta("SELECT `Limite de credito` FROM AVI023CLI WHERE Cliente = @v0", grupo)(0)))
+
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmGrupoOEmpresa", Sub(f) Aceptar(f))
+            CType(Caja(pantalla, "btnEliminar"), Button).PerformClick()
+            Assert.Null(Consulta("SELECT Nombre FROM AVI023CLI WHERE Cliente = @v0", grupo))
+            Consulta("DELETE FROM AVI023CLI WHERE Cliente = @v0", socio)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
