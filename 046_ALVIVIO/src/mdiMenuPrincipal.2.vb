@@ -1208,4 +1208,27 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Terceros / Clientes: Estado de cuenta (091)"
+    Private Sub TerCliEstadoDeCuenta_Click(sender As Object, e As EventArgs) Handles TerCliEstadoDeCuenta.Click
+
+        Cursor = Cursors.WaitCursor
+
+        ' The account-statement control receives only server and database, with no data set,
+        ' warehouse or user.
+        Dim fEC As New frmEstadoDeCuenta
+        With fEC
+            .MdiParent = Me
+            With .UcEstadoDeCuenta1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

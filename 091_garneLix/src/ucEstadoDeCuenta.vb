@@ -56,7 +56,7 @@ Public Class ucEstadoDeCuenta
     ''' Data access object whose DSEstadoDeCuentaPorCliente call supplies the "EDC" table that fills
     ''' the grid.
     ''' </summary>
-    Dim oEDC As New clsGARLERA7N.clsEstadoDeCuenta
+    Dim oEDC As New clsAVI7N.clsEstadoDeCuenta
 
     Public WriteOnly Property Servidor() As String
         Set(ByVal pValue As String)
@@ -692,10 +692,11 @@ Public Class ucEstadoDeCuenta
     End Sub
 
     ''' <summary>
-    ''' Reloads the statement for the current pCliente through ProcesoCliente, adding its rows to
-    ''' those already in the grid.
+    ''' Reloads the statement for the customer typed in tbCliente (or the current pCliente) through
+    ''' ProcesoCliente, adding its rows to those already in the grid.
     ''' </summary>
-    Private Sub btnProcesar_Click(sender As Object, e As EventArgs)
+    Private Sub btnProcesar_Click(sender As Object, e As EventArgs) Handles btnProcesar.Click
+        If IsNumeric(tbCliente.Text) Then pCliente = tbCliente.Text
         ProcesoCliente()
     End Sub
 End Class

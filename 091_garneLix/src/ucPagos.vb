@@ -14,7 +14,7 @@ Imports clsAVI7N
 ''' </summary>
 Public Class ucPagos
 
-    Dim oMantPagos As New clsMantPagos
+    Dim oMantPagos As New clsALVIVIO.clsMantPagos
     Dim ColActual As Integer = 0
     Dim RowActual As Integer = 0
     ''' <summary>

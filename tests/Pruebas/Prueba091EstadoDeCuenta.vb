@@ -1,0 +1,57 @@
+Imports Xunit
+
+''' <summary>
+''' Terceros > Clientes > Estado de cuenta (091): a customer's credit sales and the payments made to
+''' them, written through the procedures the till and the payment capture call (042 clsMantOpCaja,
+''' clsMantPagos), listed with their running balance.
+''' </summary>
+Public Class Prueba091EstadoDeCuenta
+    Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
+    Private Const Servidor As String = "SERVIDOR\INSTANCIA,1433"
+
+    ''' <summary>A sale on credit (payment method PPD, form 99) of the amount, for the customer.</summary>
+    Friend Shared Function VentaACredito(cliente As Integer, fecha As Date, monto As Decimal) As Integer
+        Dim lector = New clsALVIVIO.clsMantOpCaja().GrabarVenta(Base, Servidor, fecha, 1, 1, "MXN", 1D, "CAJERO1")
+        lector.Read()
+        Dim venta As Integer = CInt(lector("IdVentaE"))
+        lector.Close()
+        Call New clsALVIVIO.clsMantOpCaja().RegrabarClienteDeVenta(Base, Servidor, venta, cliente).Close()
+        Call New clsALVIVIO.clsMantPagos().GrabarPago(Base, Servidor, venta, 0, 1, 1, fecha, "PPD", "99", "MXN", 1D, monto, monto, 0D, 0D).Close()
+        Return venta
+    End Function
+
+    ''' <summary>A payment (abono) of the amount to a credit sale, in cash.</summary>
+    Friend Shared Sub Abono(venta As Integer, abono As Integer, fecha As Date, monto As Decimal)
+        Call New clsALVIVIO.clsMantPagos().GrabarPago(Base, Servidor, venta, abono, 1, 1, fecha, "PPD", "01", "MXN", 1D, monto, monto, monto, monto).Close()
+    End Sub
+
+    <Fact>
+    Public Sub EstadoDeCuentaListaVentasACreditoYPagosDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim cliente As Integer = CInt(Prueba096Clientes.Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
+            Prueba096Clientes.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`) VALUES (@v0, 'CLIENTE A CREDITO', 5000)", cliente)
+            Dim dia As Date = Today.AddDays(-3).AddHours(10)
+            Dim primera = VentaACredito(cliente, dia, 1000D)
+            Abono(primera, 1, dia.AddDays(1), 300D)
+            Dim segunda = VentaACredito(cliente, dia.AddDays(2), 250D)
+            ' Another customer's sale is not on this statement.
+            VentaACredito(cliente + 1000, dia, 999D)
+
+            Dim mdi = Prueba096Clientes.MenuPrincipal()
+            Dim pantalla As Form = Prueba046Catalogos.Abrir(mdi, "TerCliEstadoDeCuenta")
+            Assert.Equal("frmEstadoDeCuenta", pantalla.Name)
+            Prueba046Catalogos.Caja(pantalla, "tbCliente").Text = CStr(cliente)
+            CType(Prueba046Catalogos.Caja(pantalla, "btnProcesar"), Button).PerformClick()
+            Application.DoEvents()
+
+            Dim rejilla = CType(Prueba046Catalogos.Caja(pantalla, "dgvDetalle"), DataGridView)
+            Dim filas = rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value} {r.Cells(1).Value} {r.Cells(9).Value} {r.Cells(11).Value} {CDec(r.Cells(18).Value):0.00}").ToList()
+            Assert.Equal({$"A {primera} 1000.00  1000.00", $"C {primera}  300.00 700.00", $"A {segunda} 250.00  950.00"}, filas)
+            Assert.Equal(Color.Orange, rejilla.Rows(0).DefaultCellStyle.BackColor)
+            Assert.Equal(Color.LightGreen, rejilla.Rows(1).DefaultCellStyle.BackColor)
+            Assert.Equal("950.00", Prueba046Catalogos.Caja(pantalla, "tbAdeudoTotal").Text)
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
+End Class
