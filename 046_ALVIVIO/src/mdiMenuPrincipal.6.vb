@@ -518,56 +518,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Clientes"
 
-    Private Sub TerCliCatalogo_Click(sender As Object, e As EventArgs) Handles TerCliCatalogo.Click
-        Cursor = Cursors.WaitCursor
-
-        ' The client catalog reads from the vwClientesDatosCompletos view, with the "1111" button
-        ' setting and the user name.
-        Dim fCTE As New frmClientes
-        With fCTE
-            With .UcClientes1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .Tabla = "vwClientesDatosCompletos"
-                .MostrarBotones = "1111"
-                .NombreDeUsuario = gUsuario
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
-
-    Private Sub TerCliGruposOEmpresas_Click(sender As Object, e As EventArgs) Handles TerCliGruposOEmpresas.Click
-        Cursor = Cursors.WaitCursor
-
-        Dim fG As New frmGruposOEmpresas
-        With fG
-            .MdiParent = Me
-            With .UcGruposOEmpresas1
-
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Usuario = gUsuario.Trim
-            End With
-
-            ' Initialization follows the property assignments, so the groups control starts with
-            ' server, database, DGyCP and the trimmed user.
-            .UcGruposOEmpresas1.InicializarControl()
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
-
     Private Sub TerCliSubClientes_Click(sender As Object, e As EventArgs) Handles TerCliSubClientes.Click
 
     End Sub
@@ -627,27 +577,6 @@ Partial Public Class mdiMenuPrincipal
 
     Private Sub TerCliDevReporteDeNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerCliDevReporteDeNotasDeCredito.Click
 
-    End Sub
-
-    Private Sub TerCliEstadoDeCuenta_Click(sender As Object, e As EventArgs) Handles TerCliEstadoDeCuenta.Click
-
-        Cursor = Cursors.WaitCursor
-
-        ' The account-statement control receives only server and database, with no data set,
-        ' warehouse or user.
-        Dim fEC As New frmEstadoDeCuenta
-        With fEC
-            .MdiParent = Me
-            With .UcEstadoDeCuenta1
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-            End With
-
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
     End Sub
 
     Private Sub TerCliRepPreciosPorCliente_Click(sender As Object, e As EventArgs) Handles TerCliRepPreciosPorCliente.Click
