@@ -579,22 +579,6 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-    Private Sub TerCliRepPreciosPorCliente_Click(sender As Object, e As EventArgs) Handles TerCliRepPreciosPorCliente.Click
-
-
-        Dim CPA As New clsRptClientesConPA.clsClientesConPA
-        ' Passes fixed arguments, including "MXN" and the current time from Now(), instead of
-        ' gMonedaNacional or the shared FechaDeOperacion.
-        CPA.ImprimirClientesConPA(gServer, gBaseDeDatos, gAlmacen, 0, "", "MXN", Now(), 1, Prefijo)
-    End Sub
-
-    Private Sub TerCliRepProductosPorCliente_Click(sender As Object, e As EventArgs) Handles TerCliRepProductosPorCliente.Click
-
-        Dim PXC As New clsRptProductosXC.clsProductosXC
-        ' Prints the products-per-client report with the same server, database, warehouse and
-        ' Prefijo values used by the other printed reports.
-        PXC.ImprimirProductosXC(gServer, gBaseDeDatos, gAlmacen, Prefijo)
-    End Sub
 
 #End Region
 

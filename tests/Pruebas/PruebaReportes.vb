@@ -349,4 +349,42 @@ Public Class PruebaReportes
             Assert.Equal({$"{primera + 2}|902|CLIENTE REPORTE DOS|1|2031-03-05|25"}, porRecibir)
         End Using
     End Sub
+
+    ''' <summary>Clicks a menu item whose report opens as a dialog and returns what its viewer showed in the tab named.</summary>
+    Private Function ReporteDelMenu(mdi As Form, opcion As String, forma As String, pestana As String) As String()
+        Dim filas As String() = Nothing
+        Prueba046Catalogos.CuandoAbra(forma, Sub(f)
+                                                 Try
+                                                     filas = Mostrado(f, pestana)
+                                                 Finally
+                                                     f.Close()
+                                                 End Try
+                                             End Sub)
+        CType(mdi.GetType().GetProperty(opcion, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+        Return filas
+    End Function
+
+    ''' <summary>
+    ''' Terceros > Clientes > Reportes > Precios por cliente and Productos por cliente: each
+    ''' customer's assigned products (by customer name), with the price of the list the customer keeps.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportesDePreciosYProductosPorCliente()
+        EscribirVentas()
+        Ejecutar("DELETE FROM AVI023CLIP WHERE Cliente IN (901, 902);" &
+                 "INSERT INTO AVI023CLIP (Cliente, Producto, Lista) VALUES (901, 'R1', 1), (901, 'R2', 1), (902, 'R1', 2);" &
+                 "DELETE FROM AVI015PLP WHERE Producto LIKE 'R_';" &
+                 "INSERT INTO AVI015PLP (Producto, Lista, Precio) VALUES ('R1', 1, 12.5), ('R1', 2, 11), ('R2', 1, 3)")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim clientes = ReporteDelMenu(mdi, "TerCliRepPreciosPorCliente", "frmClientesConPA", "Clientes")
+            Assert.Equal({"902|CLIENTE REPORTE DOS|R1|TORNILLO||2|11", "901|CLIENTE REPORTE UNO|R1|TORNILLO||1|12.5", "901|CLIENTE REPORTE UNO|R2|TUERCA||1|3"},
+                         clientes.Where(Function(r) r.StartsWith("90")).ToArray())
+            Dim productos = ReporteDelMenu(mdi, "TerCliRepProductosPorCliente", "frmProductosXC", "Productos")
+            Assert.Equal({"902|R1|2", "901|R1|1", "901|R2|1"},
+                         productos.Where(Function(r) r.StartsWith("90")).Select(Function(r) String.Join("|", r.Split("|"c)(0), r.Split("|"c)(2), r.Split("|"c)(5))).ToArray())
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class

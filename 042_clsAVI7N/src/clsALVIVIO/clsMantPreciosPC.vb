@@ -88,6 +88,7 @@ Public Class clsMantPreciosPC
         Reporte.Tables.Add("Clientes")
 
         'Preparar la conexión
+        gBDD = BDD : gSVR = SVR
         PrepararConexion(cnnReportes)
         ' One open connection serves both procedures. It is still open when the DataSet is
         ' returned.
