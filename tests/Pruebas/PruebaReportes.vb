@@ -387,4 +387,48 @@ Public Class PruebaReportes
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' 007: the delivery address of a sale is refused without who receives it and registered once
+    ''' complete; then the sale note, as the till asks for it, holds the sale's lines, that address
+    ''' and the till's return policy.
+    ''' </summary>
+    <Fact>
+    Public Sub DomicilioDeEntregaYNotaDeVenta()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50")
+        Dim venta = CInt(Ejecutar("SELECT MAX(IdVentaE) FROM VentasE"))
+        Dim politica = CInt(Ejecutar("INSERT INTO AVI026PDD (Descripcion) VALUES ('SIN DEVOLUCION EN OFERTAS'); SELECT LAST_INSERT_ID()"))
+        Ejecutar($"UPDATE VentasE SET Caja = 93 WHERE IdVentaE = {venta};" &
+                 $"REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion, IdPoliticaE) VALUES (1, 93, 'CAJA 93', {politica})")
+        Using contestador As New ContestadorDeMensajes
+            Using f As New clsImprimirNota.frmDomicilioDeEntrega With {.Servidor = "SERVIDOR", .BaseDeDatos = Base, .IdVentaE = venta}
+                f.Show()
+                Caja(Of TextBox)(f, "tbDomicilio").Text = "AV. JUAREZ 10"
+                Caja(Of TextBox)(f, "tbColonia").Text = "CENTRO"
+                Caja(Of Button)(f, "btnRegistrar").PerformClick()
+                Application.DoEvents()
+                Assert.Single(contestador.Mensajes)
+                Assert.Null(Ejecutar($"SELECT Recibe FROM DomiciliosDeEntrega WHERE IdVentaE = {venta}"))
+                Caja(Of TextBox)(f, "tbRecibe").Text = "ANA PEREZ"
+                Caja(Of Button)(f, "btnRegistrar").PerformClick()
+                Assert.False(f.Visible)
+            End Using
+            contestador.Mensajes.Clear()
+            Dim tablas As New Dictionary(Of String, String())
+            Prueba046Catalogos.CuandoAbra("frmNota", Sub(f)
+                                                         Try
+                                                             For Each t In {"NDVD", "DDE", "PDD"}
+                                                                 tablas(t) = Mostrado(f, t)
+                                                             Next
+                                                         Finally
+                                                             f.Close()
+                                                         End Try
+                                                     End Sub)
+            Call New clsImprimirNota.clsImprimirNota().ImprimirNota("SERVIDOR", Base, venta, "")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R1|TORNILLO|2|10|20", "R2|TUERCA|1|50|50"}, tablas("NDVD"))
+            Assert.Equal($"{venta}|AV. JUAREZ 10||CENTRO||||ANA PEREZ|||", tablas("DDE").Single())
+            Assert.Equal({$"{politica}|SIN DEVOLUCION EN OFERTAS"}, tablas("PDD"))
+        End Using
+    End Sub
 End Class
