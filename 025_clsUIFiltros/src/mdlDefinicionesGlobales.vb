@@ -2,7 +2,7 @@
 ''' The periods the filter panels offer. Each enum counts up from 1 in calendar order, and the
 ''' panels fill their period combos from GetNames, so the order is the captions' order.
 ''' </summary>
-Module mdlDefinicionesGlobales
+Public Module mdlDefinicionesGlobales
     Public Enum Meses
         Enero = 1
         Febrero

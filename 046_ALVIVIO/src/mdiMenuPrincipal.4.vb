@@ -52,32 +52,6 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 
     ''' <summary>
-    ''' Opens the general purchases report in its own top-level window, centered on screen, because
-    ''' no MdiParent is set. This control names its server property SVR rather than SRV, so property
-    ''' names must be checked per control.
-    ''' </summary>
-    Private Sub AlmRepComGeneralDeCompras_Click(sender As Object, e As EventArgs) Handles AlmRepComGeneralDeCompras.Click
-        ' Wait cursor covers building and initializing the report control. There is no
-        ' Try/Finally, so if any step throws, the cursor stays as the wait cursor.
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmC As New frmRptGeneralDeCompras
-        With frmC.UcGeneralDeCompras1
-            .SVR = gServer
-            .BDD = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .NombreDeUsuario = gUsuario
-            .Prefijo = Prefijo
-        End With
-        frmC.UcGeneralDeCompras1.InicializarControl()
-        frmC.StartPosition = FormStartPosition.CenterScreen
-        frmC.WindowState = FormWindowState.Normal
-        frmC.Show()
-        Me.Cursor = Cursors.Default
-    End Sub
-
-    ''' <summary>
     ''' Opens the purchases report as a maximized child. The paired DoEvents calls let the cursor
     ''' changes paint before and after the form is built.
     ''' </summary>

@@ -431,4 +431,41 @@ Public Class PruebaReportes
             Assert.Equal({$"{politica}|SIN DEVOLUCION EN OFERTAS"}, tablas("PDD"))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Almacenes > Reportes > Compras > General de compras: the first quarter of 2031,
+    ''' concentrated, gives each product bought in the branch (not in April), the most bought first.
+    ''' </summary>
+    <Fact>
+    Public Sub GeneralDeComprasDelTrimestre()
+        EscribirVentas()
+        Ejecutar("DELETE d FROM ComprasD d JOIN ComprasE e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.FechaDeCompra) = 2031;" &
+                 "DELETE FROM ComprasE WHERE YEAR(FechaDeCompra) = 2031;" &
+                 "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE');")
+        For Each compra In {"2031-01-10|R1:10:5", "2031-02-11|R1:5:5,R2:3:20", "2031-04-01|R2:100:20"}
+            Dim partes = compra.Split("|"c)
+            Ejecutar($"INSERT INTO ComprasE (Almacen, Proveedor, FechaDeCompra, Documento) VALUES (1, 901, '{partes(0)}', 'F-{partes(0)}')")
+            For Each renglon In partes(1).Split(","c)
+                Dim r = renglon.Split(":"c)
+                Ejecutar($"INSERT INTO ComprasD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM ComprasE")
+            Next
+        Next
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "AlmRepComGeneralDeCompras", "frmRptGeneralDeCompras")
+            Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Trimestral"
+            Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 0
+            Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Caja(Of RadioButton)(f, "rbtnConcentrado").Checked = True
+            Caja(Of ComboBox)(f, "cmbOrden").Text = "Cantidad"
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Descendente"
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"||||R1|TORNILLO|15|75", "||||R2|TUERCA|3|60"}, Mostrado(f, "Compras"))
+            Assert.Equal({"DescripcionPeriodo|Enero_Febrero_Marzo"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
