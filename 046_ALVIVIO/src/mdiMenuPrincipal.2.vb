@@ -1363,4 +1363,40 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Productos, Terceros y Ayuda: página web, SPEI, soporte, historial de actualizaciones e impresora USB"
+    Private Sub ProProPaginaWeb_Click(sender As Object, e As EventArgs) Handles ProProPaginaWeb.Click
+        ' And evaluates both flags. The else message appears whenever the web service flag is
+        ' False or the suspended flag is True; for example, both True still shows the message.
+        If gServicioPaginaWeb = True And gServicioWebSuspendido = False Then
+            Me.Cursor = Cursors.WaitCursor
+            Me.Cursor = Cursors.Default
+        Else
+            ' Warning dialog with an exclamation icon, stating that the web page service is not
+            ' contracted.
+            MsgBox("No cuenta con el servicio de Página Web contratado. Si lo requiere comuniquese con SyraLor.", MsgBoxStyle.Exclamation, "SERVICIO NO CONTRATADO")
+        End If
+    End Sub 'ProProPaginaWeb_Click
+
+    Private Sub TerBanSPEI_Click(sender As Object, e As EventArgs) Handles TerBanSPEI.Click
+        ' Process.Start with an address uses the shell, so the page opens in the system's default
+        ' browser rather than inside the application.
+        System.Diagnostics.Process.Start("http://www.banxico.org.mx/cep/")
+    End Sub
+
+    Private Sub AyuSyraLor_Click(sender As Object, e As EventArgs) Handles AyuSyraLor.Click
+        ' With .NET Framework defaults, Process.Start on a web address opens it in the user's
+        ' default browser.
+        Process.Start("https://www.soporte-sistemas.example/")
+    End Sub
+
+    Private Sub AyuHistorialDeActualizaciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AyuHistorialDeActualizaciones.Click
+        Dim SFP As New frmHistorialDeModificaciones
+        SFP.Show()
+    End Sub
+
+    Private Sub ImpresoraUSBToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImpresoraUSB.Click
+        frmImpresoraUSB.Show()
+    End Sub
+#End Region
+
 End Class

@@ -364,19 +364,6 @@ Partial Public Class mdiMenuPrincipal
         Me.Cursor = Cursors.Default
     End Sub 'ProProCatalogo_Click
 
-    Private Sub ProProPaginaWeb_Click(sender As Object, e As EventArgs) Handles ProProPaginaWeb.Click
-        ' And evaluates both flags. The else message appears whenever the web service flag is
-        ' False or the suspended flag is True; for example, both True still shows the message.
-        If gServicioPaginaWeb = True And gServicioWebSuspendido = False Then
-            Me.Cursor = Cursors.WaitCursor
-            Me.Cursor = Cursors.Default
-        Else
-            ' Warning dialog with an exclamation icon, stating that the web page service is not
-            ' contracted.
-            MsgBox("No cuenta con el servicio de Página Web contratado. Si lo requiere comuniquese con SyraLor.", MsgBoxStyle.Exclamation, "SERVICIO NO CONTRATADO")
-        End If
-    End Sub 'ProProPaginaWeb_Click
-
 
     Private Sub ProMermas_Click(sender As Object, e As EventArgs) Handles ProMermas.Click
         AbrirOpcionMermas()

@@ -369,12 +369,6 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-    Private Sub TerBanSPEI_Click(sender As Object, e As EventArgs) Handles TerBanSPEI.Click
-        ' Process.Start with an address uses the shell, so the page opens in the system's default
-        ' browser rather than inside the application.
-        System.Diagnostics.Process.Start("http://www.banxico.org.mx/cep/")
-    End Sub
-
 #End Region
 
 #Region "Proveedores"

@@ -171,12 +171,6 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 
 
-    Private Sub AyuSyraLor_Click(sender As Object, e As EventArgs) Handles AyuSyraLor.Click
-        ' With .NET Framework defaults, Process.Start on a web address opens it in the user's
-        ' default browser.
-        Process.Start("https://www.soporte-sistemas.example/")
-    End Sub
-
     ''' <summary>
     ''' Counts open cash-register forms, meaning forms of type frmCaja whose Name is "frmCaja", and
     ''' returns that count. NumeroDeCaja and FechaDeOperacion get the values of the last match in

@@ -239,13 +239,4 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
-    Private Sub ImpresoraUSBToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImpresoraUSB.Click
-        frmImpresoraUSB.Show()
-    End Sub
-
-    Private Sub AyuHistorialDeActualizaciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AyuHistorialDeActualizaciones.Click
-        Dim SFP As New frmHistorialDeModificaciones
-        SFP.Show()
-    End Sub
-
 End Class

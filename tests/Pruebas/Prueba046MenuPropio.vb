@@ -134,6 +134,18 @@ Public Class Prueba046MenuPropio
         End Using
     End Sub
 
+    ''' <summary>Ayuda > Historial de actualizaciones shows the version in use that the start-up read.</summary>
+    <Fact>
+    Public Sub HistorialDeActualizacionesMuestraLaVersion()
+        Dim mdi = Prueba046Catalogos.MenuPrincipal()
+        mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("VersionAVI7").SetValue(Nothing, "7.3.1.25")
+        Clic(mdi, "AyuHistorialDeActualizaciones")
+        Dim historial = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmHistorialDeModificaciones")
+        Assert.Contains("7.3.1.25", Prueba046Catalogos.Caja(historial, "tbHistorial").Text)
+        historial.Close()
+        mdi.Dispose()
+    End Sub
+
     Private Shared Function ConsultaBase() As String
         Return If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
     End Function
