@@ -1399,4 +1399,18 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Herramientas: actualizar XMLs"
+    Private Sub HerrActualizarXMLs_Click(sender As Object, e As EventArgs) Handles HerrActualizarXMLs.Click
+        ' The wait cursor plus DoEvents lets the cursor repaint before CrearTablasYArchivosXML
+        ' blocks the UI thread; the second DoEvents does the same when the cursor is restored.
+        Me.Cursor = Cursors.WaitCursor
+        Application.DoEvents()
+
+        CrearTablasYArchivosXML(dsDGyCP)
+
+        Me.Cursor = Cursors.Default
+        Application.DoEvents()
+    End Sub
+#End Region
+
 End Class

@@ -149,18 +149,6 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-    Private Sub HerrActualizarXMLs_Click(sender As Object, e As EventArgs) Handles HerrActualizarXMLs.Click
-        ' The wait cursor plus DoEvents lets the cursor repaint before CrearTablasYArchivosXML
-        ' blocks the UI thread; the second DoEvents does the same when the cursor is restored.
-        Me.Cursor = Cursors.WaitCursor
-        Application.DoEvents()
-
-        CrearTablasYArchivosXML(dsDGyCP)
-
-        Me.Cursor = Cursors.Default
-        Application.DoEvents()
-    End Sub
-
 
 
     Private Sub HerrVerBarraDeHerramientas_Click(sender As Object, e As EventArgs) Handles HerrVerBarraDeHerramientas.Click

@@ -146,6 +146,38 @@ Public Class Prueba046MenuPropio
         mdi.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Herramientas > Actualizar XMLs writes the local catalogue files from the store database: a
+    ''' brand and a colour just recorded, and the SAT months, are in their files, which the
+    ''' program's own reader (LeerXMLyLlenarDataSet) loads back; a catalogue with no rows leaves no
+    ''' file.
+    ''' </summary>
+    <Fact>
+    Public Sub ActualizarXMLsEscribeLosArchivosDesdeLaBase()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = "MARCA XML " & Now.Ticks
+            Dim color As String = "COLOR XML " & Now.Ticks
+            Prueba046Catalogos.Consulta("INSERT INTO AVI013MAR (Descripcion, Usuario) VALUES (@v, 'CAJERO1')", marca)
+            Prueba046Catalogos.Consulta("INSERT INTO AVI039COL (Descripcion, `Color abreviado`, Usuario) VALUES (@v, 'CX', 'CAJERO1')", color)
+            Prueba046Catalogos.Consulta("DELETE FROM AVI002ANA")
+            IO.File.WriteAllText(IO.Path.Combine(Application.StartupPath, "ANA.xml"), "<ANA />")
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Clic(mdi, "HerrActualizarXMLs")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Contains(marca, IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "MAR.xml")))
+            Assert.False(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "ANA.xml")))
+
+            Dim leido As New DataSet
+            Dim Archivos As Type = mdi.GetType().Assembly.GetType("ALVIVIO.mdlArchivosXML")
+            Archivos.GetMethod("LeerXMLyLlenarDataSet").Invoke(Nothing, New Object() {leido})
+            Assert.Contains(leido.Tables("MAR").Rows.Cast(Of DataRow), Function(r) CStr(r("Descripcion")) = marca)
+            Assert.Contains(leido.Tables("COL").Rows.Cast(Of DataRow), Function(r) CStr(r("Descripcion")) = color AndAlso CStr(r("ColorAbreviado")) = "CX")
+            Assert.Equal(18, leido.Tables("MesesSAT").Rows.Count)
+            Assert.Equal("Diciembre", leido.Tables("MesesSAT").Rows(11)("Descripcion"))
+            mdi.Dispose()
+        End Using
+    End Sub
+
     Private Shared Function ConsultaBase() As String
         Return If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
     End Function

@@ -1,0 +1,12 @@
+-- Anaqueles de cada zona (archivo ANA.xml).
+CREATE TABLE IF NOT EXISTS AVI002ANA (
+    Almacen INT NOT NULL,
+    IdNave INT NOT NULL,
+    IdZona INT NOT NULL,
+    IdAnaquel INT NOT NULL,
+    Descripcion VARCHAR(60) NOT NULL,
+    StockMinimo DECIMAL(18,3) NULL,
+    StockMaximo DECIMAL(18,3) NULL,
+    Activo BIT NOT NULL DEFAULT 1,
+    PRIMARY KEY (Almacen, IdNave, IdZona, IdAnaquel)
+);

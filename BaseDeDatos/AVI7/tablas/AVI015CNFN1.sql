@@ -1,0 +1,7 @@
+-- Códigos del nivel 1 del catálogo general de productos (023 ucCapturaNivel; archivo GCPLN1.xml).
+CREATE TABLE IF NOT EXISTS AVI015CNFN1 (
+    IdEstructura INT NOT NULL,
+    Codigo VARCHAR(20) NOT NULL,
+    Descripcion VARCHAR(60) NOT NULL,
+    PRIMARY KEY (IdEstructura, Codigo)
+);
