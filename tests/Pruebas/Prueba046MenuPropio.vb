@@ -178,6 +178,61 @@ Public Class Prueba046MenuPropio
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Herramientas > Seleccionar tapiz: the image picked in the file dialog becomes the main
+    ''' window's background and is kept in the saved settings (AVI7\CNFG\PapelTapiz).
+    ''' </summary>
+    <Fact>
+    Public Sub SeleccionarTapizPoneYGuardaLaImagen()
+        Dim imagen As String = IO.Path.Combine(IO.Path.GetTempPath(), "tapiz" & Now.Ticks & ".png")
+        Using mapa As New Bitmap(3, 2)
+            mapa.Save(imagen, Imaging.ImageFormat.Png)
+        End Using
+        Dim mdi = Prueba046Catalogos.MenuPrincipal()
+        Dim reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler reloj.Tick,
+            Sub()
+                Dim dialogo = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                If dialogo Is Nothing Then Exit Sub
+                reloj.Stop()
+                ' Mono's file dialog: the file name box is its editable combo box.
+                Dim controles As New List(Of Control) From {dialogo}
+                Dim i As Integer = 0
+                While i < controles.Count
+                    controles.AddRange(controles(i).Controls.Cast(Of Control))
+                    i += 1
+                End While
+                controles.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = imagen
+                CType(dialogo.AcceptButton, Button).PerformClick()
+            End Sub
+        reloj.Start()
+        Clic(mdi, "HerrCESeleccionarTapiz")
+        reloj.Dispose()
+        Assert.Equal(New Size(3, 2), mdi.BackgroundImage.Size)
+        Assert.Equal(imagen, GetSetting("AVI7", "CNFG", "PapelTapiz", ""))
+        mdi.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Herramientas > Ventanas: Vertical places the open screens side by side, Cerrar todo closes
+    ''' them all.
+    ''' </summary>
+    <Fact>
+    Public Sub VentanasAcomodaYCierraLasPantallas()
+        Dim mdi = Prueba046Catalogos.MenuPrincipal()
+        Dim pantallas = {Prueba046Catalogos.Abrir(mdi, "AlmConTiposDeDocumento"), Prueba046Catalogos.Abrir(mdi, "ProProColores")}
+        For Each p In pantallas
+            p.WindowState = FormWindowState.Normal
+        Next
+        Clic(mdi, "HerrVenVertical")
+        Assert.Equal(0, pantallas.Min(Function(p) p.Left))
+        Assert.True(pantallas.Max(Function(p) p.Left) >= pantallas.Min(Function(p) p.Width))
+        Clic(mdi, "HerrVenCerrarTodo")
+        Assert.All(pantallas, Sub(p) Assert.True(p.IsDisposed))
+        Assert.Empty(mdi.MdiChildren)
+        mdi.Dispose()
+    End Sub
+
     Private Shared Function ConsultaBase() As String
         Return If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
     End Function
