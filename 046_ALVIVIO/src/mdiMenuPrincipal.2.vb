@@ -1413,4 +1413,176 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Ventas > Estadisticas (045)"
+    Private Sub VenEstVentasDiariasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasDiariasPorProducto.Click
+        Dim EstDXP As New frmEstadisticaVDXProducto
+        With EstDXP
+            .UcVentasDiarias1.SRV = gServer
+            .UcVentasDiarias1.BDD = gBaseDeDatos
+            .UcVentasDiarias1.Almacen = gAlmacen
+            .UcVentasDiarias1.DGyCP = dsDGyCP
+            .UcVentasDiarias1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub VentasMensualesPorProductoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasMensualesPorProducto.Click
+        Dim ENP As New frmEstadisticaVMXProducto
+        With ENP
+            .UcVentasMes1.SRV = gServer
+            .UcVentasMes1.BDD = gBaseDeDatos
+            .UcVentasMes1.Almacen = gAlmacen
+            .UcVentasMes1.DGyCP = dsDGyCP
+            .UcVentasMes1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub VenEstCompraVentaUtilidadDiaria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstCompraVentaUtilidadDiaria.Click
+        Dim CVUD As New frmCompraVentaUtilidadXDD
+        With CVUD
+            .UcCompraVentaUtilidadDiaria1.SVR = gServer
+            .UcCompraVentaUtilidadDiaria1.BDD = gBaseDeDatos
+            .UcCompraVentaUtilidadDiaria1.Almacen = gAlmacen
+            .UcCompraVentaUtilidadDiaria1.DGyCP = dsDGyCP
+            .UcCompraVentaUtilidadDiaria1.Prefijo = Prefijo
+            .UcCompraVentaUtilidadDiaria1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+#End Region
+
+#Region "Compras > Reportes > Detalle de movimientos (088)"
+    Private Sub ComRepDetalleDeMovimientos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepDetalleDeMovimientos.Click
+        Dim IDMC As New clsImprimirDetalleMovimientosCompras.clsImprimirDetalleMovimientosCompras
+        IDMC.ImprimirDetalleDeMovimientos(gServer, gBaseDeDatos, gAlmacen, gAlmacenNombre, True, 1, Prefijo)
+    End Sub
+#End Region
+
+#Region "Productos > Reportes: productos y listas de precios"
+    ''' <summary>
+    ''' Opens the products report as a maximized child. Its control takes SVR, the warehouse,
+    ''' dsDGyCP, the prefix and the user, and it is shown without an InicializarControl call.
+    ''' </summary>
+    Private Sub ProRepProductos_Click(sender As Object, e As EventArgs) Handles ProRepProductos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmReporteDeProductos
+        With frm.UcRptProductos1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .DGyCP = dsDGyCP
+            .Prefijo = Prefijo
+            .Usuario = gUsuario
+        End With
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProRepProductos_Click
+
+    ''' <summary>
+    ''' Opens the price lists report as a maximized child. It receives only the server, database,
+    ''' warehouse and prefix, with no DGyCP or user.
+    ''' </summary>
+    Private Sub ProRepListasDePrecios_Click(sender As Object, e As EventArgs) Handles ProRepListasDePrecios.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmRptListasDePrecios
+        With frm.UcRptListasDePrecios1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .Prefijo = Prefijo
+        End With
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProRepListasDePrecios_Click
+#End Region
+
+#Region "Terceros / Clientes: Catálogo (096)"
+    Private Sub TerCliCatalogo_Click(sender As Object, e As EventArgs) Handles TerCliCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The client catalog reads from the vwClientesDatosCompletos view, with the "1111" button
+        ' setting and the user name.
+        Dim fCTE As New frmClientes
+        With fCTE
+            With .UcClientes1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Tabla = "vwClientesDatosCompletos"
+                .MostrarBotones = "1111"
+                .NombreDeUsuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros / Clientes: Grupos o empresas (049)"
+    Private Sub TerCliGruposOEmpresas_Click(sender As Object, e As EventArgs) Handles TerCliGruposOEmpresas.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fG As New frmGruposOEmpresas
+        With fG
+            .MdiParent = Me
+            With .UcGruposOEmpresas1
+
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Usuario = gUsuario.Trim
+            End With
+
+            ' Initialization follows the property assignments, so the groups control starts with
+            ' server, database, DGyCP and the trimmed user.
+            .UcGruposOEmpresas1.InicializarControl()
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros / Clientes: Estado de cuenta (091)"
+    Private Sub TerCliEstadoDeCuenta_Click(sender As Object, e As EventArgs) Handles TerCliEstadoDeCuenta.Click
+
+        Cursor = Cursors.WaitCursor
+
+        ' The account-statement control receives only server and database, with no data set,
+        ' warehouse or user.
+        Dim fEC As New frmEstadoDeCuenta
+        With fEC
+            .MdiParent = Me
+            With .UcEstadoDeCuenta1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class
