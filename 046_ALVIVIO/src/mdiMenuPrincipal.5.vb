@@ -748,12 +748,6 @@ Partial Public Class mdiMenuPrincipal
         '
     End Sub
     '
-    Private Sub VenNDCCambiarProductosDeUnaVenta_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
-    Handles VenNDCCambiarProductosDeUnaVenta.Click
-        '
-        CambiarProductosDeUnaVenta()
-        '
-    End Sub
     '
     Private Sub VenNDCNotasDeCredito_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles VenNDCDevolucion.Click

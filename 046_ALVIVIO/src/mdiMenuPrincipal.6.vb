@@ -619,11 +619,6 @@ Partial Public Class mdiMenuPrincipal
         NotasDeCreditoCliente()
     End Sub
 
-    Private Sub TerCliCambiarProductosDeUnaVenta_Click(sender As Object, e As EventArgs) Handles TerCliCambiarProductosDeUnaVenta.Click
-
-        ' Delegates to CambiarProductosDeUnaVenta.
-        CambiarProductosDeUnaVenta()
-    End Sub
 
     Private Sub TerCliDevReporteDeNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerCliDevReporteDeNotasDeCredito.Click
 

@@ -253,30 +253,6 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-    ''' <summary>
-    ''' InicializarControl runs after the properties are set and before Show, so the control starts
-    ''' with the current server, database, warehouse and user.
-    ''' </summary>
-    Private Sub CambiarProductosDeUnaVenta()
-        Dim vtCambiarVenta As New frmCambiarProductosVenta
-
-        'Pasamos las propiedades al control
-        vtCambiarVenta.UcCambiarProductosVenta1.Servidor = gServer
-        vtCambiarVenta.UcCambiarProductosVenta1.BaseDeDatos = gBaseDeDatos
-        vtCambiarVenta.UcCambiarProductosVenta1.DGyCP = dsDGyCP
-        vtCambiarVenta.UcCambiarProductosVenta1.Almacen = gAlmacen
-        vtCambiarVenta.UcCambiarProductosVenta1.Usuario = gUsuario
-
-
-        'Con estas instrucciones se inicializa:
-        vtCambiarVenta.UcCambiarProductosVenta1.InicializarControl()
-
-        'Vamos a proceder a mostrar
-        vtCambiarVenta.WindowState = FormWindowState.Maximized
-        ' WindowState is set before MdiParent, so the form opens maximized in the MDI client area.
-        vtCambiarVenta.MdiParent = Me
-        vtCambiarVenta.Show()
-    End Sub
 
 
 End Class

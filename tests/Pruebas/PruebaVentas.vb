@@ -10,6 +10,23 @@ Public Class PruebaVentas
     Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
     Private Const Servidor As String = "SERVIDOR\INSTANCIA,1433"
 
+    ''' <summary>The first row of a query on the store database, read straight from MariaDB, or Nothing.</summary>
+    Private Shared Function Consulta(sql As String, Optional valor As Object = Nothing) As Object()
+        Dim direccion As String = If(String.IsNullOrEmpty(Environ("AVI_MARIADB")), "127.0.0.1:3316", Environ("AVI_MARIADB"))
+        Dim corte As Integer = direccion.LastIndexOf(":"c)
+        Using cn As New MySqlConnector.MySqlConnection($"Server={direccion.Substring(0, corte)};Port={direccion.Substring(corte + 1)};User ID=avi;Database={Base};SslMode=None")
+            cn.Open()
+            Using cmd As New MySqlConnector.MySqlCommand(sql, cn)
+                cmd.Parameters.AddWithValue("@v", valor)
+                Using lector = cmd.ExecuteReader()
+                    If Not lector.Read() Then Return Nothing
+                    Dim valores(lector.FieldCount - 1) As Object
+                    lector.GetValues(valores)
+                    Return valores
+                End Using
+            End Using
+        End Using
+    End Function
 
     ''' <summary>
     ''' A sale of till caja made now, as the till records it: the header (GrabarVenta), each line
@@ -73,4 +90,54 @@ Public Class PruebaVentas
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Ventas > Notas de crédito > Cambiar productos de una venta (and its twin under Terceros >
+    ''' Clientes): the till's sales of the day are found, a sale's line is exchanged for another
+    ''' product with the same quantity and price; an empty or unknown product is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub CambiaUnProductoDeUnaVentaDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Consulta("INSERT IGNORE INTO AVI015PRO (Producto, Descripcion) VALUES ('CAM-ROJA', 'CAMISA ROJA'), ('CAM-AZUL', 'CAMISA AZUL'), ('GORRA', 'GORRA')")
+            Consulta("DELETE FROM VentasD WHERE IdVentaE IN (SELECT IdVentaE FROM VentasE WHERE Almacen = 1 AND Caja = 8)")
+            Consulta("DELETE FROM VentasE WHERE Almacen = 1 AND Caja = 8")
+            Dim IdVentaE = Venta(8, {"CAM-ROJA", 2D, 100D, "GORRA", 1D, 50D}, {"01", 250D})
+
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Assert.Equal("frmCambiarProductosVenta", Prueba046Catalogos.Abrir(mdi, "TerCliCambiarProductosDeUnaVenta").Name)
+            Dim f = Prueba046Catalogos.Abrir(mdi, "VenNDCCambiarProductosDeUnaVenta")
+            Prueba046Catalogos.Caja(f, "tbCaja").Text = "8"
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim ventas = CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView)
+            Dim articulos = CType(Prueba046Catalogos.Caja(f, "dgvArticulos"), DataGridView)
+            Assert.Equal({IdVentaE}, ventas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("IdVentaE").Value)).ToArray())
+            ventas.CurrentCell = ventas.Rows(0).Cells(0)
+            Application.DoEvents()
+            Dim Productos = Function() String.Join(",", articulos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Producto").Value)))
+            Assert.Equal("CAM-ROJA,GORRA", Productos())
+            articulos.CurrentCell = articulos.Rows(0).Cells(0)
+
+            Dim Cambiar = Sub(producto As String)
+                              Prueba046Catalogos.Caja(f, "tbProductoNuevo").Text = producto
+                              CType(Prueba046Catalogos.Caja(f, "btnCambiar"), Button).PerformClick()
+                              Application.DoEvents()
+                          End Sub
+            Cambiar("")
+            Assert.Contains("Capture el producto", contestador.Mensajes.Last())
+            Cambiar("NO-EXISTE")
+            Assert.Contains("No se encontró el producto [NO-EXISTE]", contestador.Mensajes.Last())
+            Assert.Equal("CAM-ROJA,GORRA", Productos())
+
+            contestador.Respuesta = DialogResult.Yes
+            Cambiar("CAM-AZUL")
+            Assert.Contains("se cambiará por [CAM-AZUL] CAMISA AZUL", contestador.Mensajes(contestador.Mensajes.Count - 2))
+            Assert.Contains("El producto se cambió correctamente", contestador.Mensajes.Last())
+            Assert.Equal("GORRA,CAM-AZUL", Productos())
+            Dim linea = Consulta("SELECT Descripcion, Cantidad, Precio, Importe FROM VentasD WHERE IdVentaE = @v AND Producto = 'CAM-AZUL'", IdVentaE)
+            Assert.Equal({CObj("CAMISA AZUL"), 2D, 100D, 200D}, linea.Select(Function(v) If(TypeOf v Is String, v, CObj(CDec(v)))).ToArray())
+            Assert.Null(Consulta("SELECT Producto FROM VentasD WHERE IdVentaE = @v AND Producto = 'CAM-ROJA'", IdVentaE))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
