@@ -1498,4 +1498,76 @@ Partial Public Class mdiMenuPrincipal
     End Sub 'ProRepListasDePrecios_Click
 #End Region
 
+#Region "Ventas: corte de caja y detalle de movimientos (060)"
+    Private Sub VenCorteDeCaja_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenCorteDeCaja.Click
+        '
+        Cursor = Cursors.WaitCursor
+        '
+        Dim frmListaDeCajas As New frmListaDeCajas()
+        ' The wait cursor covers the whole setup of the list form and is restored once Show
+        ' returns.
+        With frmListaDeCajas
+            '
+            .Text = "Corte de Caja"
+            ' The form stays hidden while its list control is configured, and Show below makes it
+            ' visible.
+            .Visible = False
+            .UcListaDeCajas1.SRV = gServer
+            .UcListaDeCajas1.BDD = gBaseDeDatos
+            .UcListaDeCajas1.Almacen = gAlmacen
+            .UcListaDeCajas1.AlmacenNombre = gAlmacenNombre
+            .UcListaDeCajas1.Usuario = gUsuario
+            .UcListaDeCajas1.Prefijo = Prefijo
+            ' Funcion "DALRIVIK" is the mode passed for the cash cut; the list control receives no
+            ' InicializarControl call here, unlike the reprint and cancellation forms.
+            .UcListaDeCajas1.Funcion = "DALRIVIK"
+            '
+            .MdiParent = Me
+            '
+            .StartPosition = FormStartPosition.CenterScreen
+            ' The form is maximized, so its CenterScreen start position has no visible effect.
+            .WindowState = FormWindowState.Maximized
+            ' MdiParent is set before Show, so the cash-cut list opens inside this menu.
+            .Show()
+            '
+        End With
+        '
+        Cursor = Cursors.Default
+        '
+    End Sub
+
+    Private Sub VenRepDetalleDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepDetalleDeMovimientos.Click
+        ' The wait cursor only covers building and showing the form. Show returns immediately, so
+        ' the cursor is restored right after.
+        Cursor = Cursors.WaitCursor
+
+        Dim fLC As New frmListaDeCajas
+        With fLC
+            .Text = "Movimientos de Caja"
+            ' Kept hidden while its list control is configured; Show below makes it visible.
+            .Visible = False
+            With .UcListaDeCajas1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .Usuario = gUsuario
+                .Prefijo = Prefijo
+                ' "MDC" is the function code this list receives for the cash-movement detail
+                ' option.
+                .Funcion = "MDC"
+            End With
+            ' Unlike the sales and stock reports below, this list is hosted inside the main MDI
+            ' window.
+            .MdiParent = Me
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

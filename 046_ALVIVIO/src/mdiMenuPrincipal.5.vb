@@ -642,43 +642,6 @@ Partial Public Class mdiMenuPrincipal
         '
     End Sub
     '
-    Private Sub VenCorteDeCaja_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
-    Handles VenCorteDeCaja.Click
-        '
-        Cursor = Cursors.WaitCursor
-        '
-        Dim frmListaDeCajas As New frmListaDeCajas()
-        ' The wait cursor covers the whole setup of the list form and is restored once Show
-        ' returns.
-        With frmListaDeCajas
-            '
-            .Text = "Corte de Caja"
-            ' The form stays hidden while its list control is configured, and Show below makes it
-            ' visible.
-            .Visible = False
-            .UcListaDeCajas1.SRV = gServer
-            .UcListaDeCajas1.BDD = gBaseDeDatos
-            .UcListaDeCajas1.Almacen = gAlmacen
-            .UcListaDeCajas1.AlmacenNombre = gAlmacenNombre
-            .UcListaDeCajas1.Usuario = gUsuario
-            .UcListaDeCajas1.Prefijo = Prefijo
-            ' Funcion "DALRIVIK" is the mode passed for the cash cut; the list control receives no
-            ' InicializarControl call here, unlike the reprint and cancellation forms.
-            .UcListaDeCajas1.Funcion = "DALRIVIK"
-            '
-            .MdiParent = Me
-            '
-            .StartPosition = FormStartPosition.CenterScreen
-            ' The form is maximized, so its CenterScreen start position has no visible effect.
-            .WindowState = FormWindowState.Maximized
-            ' MdiParent is set before Show, so the cash-cut list opens inside this menu.
-            .Show()
-            '
-        End With
-        '
-        Cursor = Cursors.Default
-        '
-    End Sub
     '
     Private Sub VenReimprimirVentas_Click(ByVal sender As Object, ByVal e As EventArgs) _
     Handles VenReimprimirVentas.Click

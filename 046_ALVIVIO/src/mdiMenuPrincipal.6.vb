@@ -180,37 +180,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Movimientos de Caja"
 
-    Private Sub VenRepDetalleDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepDetalleDeMovimientos.Click
-        ' The wait cursor only covers building and showing the form. Show returns immediately, so
-        ' the cursor is restored right after.
-        Cursor = Cursors.WaitCursor
-
-        Dim fLC As New frmListaDeCajas
-        With fLC
-            .Text = "Movimientos de Caja"
-            ' Kept hidden while its list control is configured; Show below makes it visible.
-            .Visible = False
-            With .UcListaDeCajas1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .Almacen = gAlmacen
-                .AlmacenNombre = gAlmacenNombre
-                .Usuario = gUsuario
-                .Prefijo = Prefijo
-                ' "MDC" is the function code this list receives for the cash-movement detail
-                ' option.
-                .Funcion = "MDC"
-            End With
-            ' Unlike the sales and stock reports below, this list is hosted inside the main MDI
-            ' window.
-            .MdiParent = Me
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
 
     Private Sub VenRepResumenDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepResumenDeMovimientos.Click
 

@@ -90,6 +90,79 @@ Public Class PruebaVentas
         End Using
     End Sub
 
+    ''' <summary>The rows of a bound grid as "column=value" texts of the given columns, joined by "|".</summary>
+    Private Shared Function Filas(dgv As DataGridView, ParamArray columnas() As String) As String
+        Return String.Join("|", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(",", columnas.Select(Function(c) CDec(r.Cells(c).Value).ToString("0.00")))))
+    End Function
+
+    ''' <summary>
+    ''' Ventas > Corte de caja: the till list of the warehouse opens from the menu; the cut of the
+    ''' chosen till lists the day's sales and totals what was paid by payment form, the change given
+    ''' in cash. A sale cancelled from the cut, with its reason, leaves the sales and the totals.
+    ''' The movements report's menu item opens the same list, whose button opens the printout.
+    ''' </summary>
+    <Fact>
+    Public Sub CorteDeCajaTotalizaLasVentasYSusPagos()
+        Using contestador As New ContestadorDeMensajes
+            Consulta("DELETE FROM Pagos WHERE Almacen = 1 AND Caja = 9")
+            Consulta("DELETE FROM VentasD WHERE IdVentaE IN (SELECT IdVentaE FROM VentasE WHERE Almacen = 1 AND Caja = 9)")
+            Consulta("DELETE FROM VentasE WHERE Almacen = 1 AND Caja = 9")
+            Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 9, 'CAJA 9')")
+            Dim A = Venta(9, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
+            Dim B = Venta(9, {"P1", 1D, 80D}, {"01", 100D})
+
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista = Prueba046Catalogos.Abrir(mdi, "VenCorteDeCaja")
+            Dim cajas = CType(Prueba046Catalogos.Caja(lista, "dgvCajas"), DataGridView)
+            cajas.CurrentCell = cajas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = 9).Cells(0)
+            Application.DoEvents()
+            Assert.Equal("9", Prueba046Catalogos.Caja(lista, "tbCajaSeleccionada").Text)
+            CType(Prueba046Catalogos.Caja(lista, "btnCorteDeCaja"), Button).PerformClick()
+            Application.DoEvents()
+            Dim corte = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmCorteDeCaja")
+            Dim ventas = CType(Prueba046Catalogos.Caja(corte, "dgvVentas"), DataGridView)
+            Dim totales = CType(Prueba046Catalogos.Caja(corte, "dgvTotalesVXFDP"), DataGridView)
+            Assert.Equal({A, B}, ventas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
+            Assert.Equal("330.00", Prueba046Catalogos.Caja(corte, "lblVentasRegistradas").Text)
+            Assert.Equal("2", Prueba046Catalogos.Caja(corte, "lblTotalTickets").Text)
+            ' Cash: 200 + 100 paid, 50 + 20 change; card: 100.
+            Assert.Equal("300.00,70.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
+            Assert.Empty(contestador.Mensajes)
+
+            ' Cancel B from the cut: confirmed, with its reason.
+            ventas.CurrentCell = ventas.Rows(1).Cells(0)
+            Application.DoEvents()
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmMotivoDeCancelacion", Sub(f)
+                                                                      Prueba046Catalogos.Caja(f, "tbMotivo").Text = "ERROR DE CAPTURA"
+                                                                      CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                                                                  End Sub)
+            CType(Prueba046Catalogos.Caja(corte, "btnCancelaVenta"), Button).PerformClick()
+            Assert.Contains("El ticket número [" & B & "] será cancelado", contestador.Mensajes(0))
+            Assert.Contains("Proceso terminado correctamente", contestador.Mensajes.Last())
+            Assert.Equal(1L, Convert.ToInt64(Consulta("SELECT OperacionCancelada FROM VentasE WHERE IdVentaE = @v", B)(0)))
+            Assert.Equal({A}, ventas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
+            Assert.Equal("250.00", Prueba046Catalogos.Caja(corte, "lblVentasRegistradas").Text)
+            Assert.Equal("200.00,50.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
+            corte.Dispose()
+
+            ' Ventas > Reportes > Detalle de movimientos: the same list, with the movements button,
+            ' which opens 084's movements printout of the chosen till.
+            Dim movimientos = Prueba046Catalogos.Abrir(mdi, "VenRepDetalleDeMovimientos")
+            Assert.False(Prueba046Catalogos.Caja(movimientos, "btnCorteDeCaja").Visible)
+            cajas = CType(Prueba046Catalogos.Caja(movimientos, "dgvCajas"), DataGridView)
+            cajas.CurrentCell = cajas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = 9).Cells(0)
+            Dim abierto As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmDetalleDeMovimientos", Sub(f)
+                                                                       abierto = f.Name
+                                                                       f.Close()
+                                                                   End Sub)
+            CType(Prueba046Catalogos.Caja(movimientos, "btnMovimientosDeCaja"), Button).PerformClick()
+            Assert.Equal("frmDetalleDeMovimientos", abierto)
+            mdi.Dispose()
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Ventas > Notas de crédito > Cambiar productos de una venta (and its twin under Terceros >
     ''' Clientes): the till's sales of the day are found, a sale's line is exchanged for another
@@ -140,4 +213,5 @@ Public Class PruebaVentas
             mdi.Dispose()
         End Using
     End Sub
+
 End Class
