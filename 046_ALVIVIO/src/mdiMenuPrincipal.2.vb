@@ -1154,4 +1154,33 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Terceros > Proveedores: cuentas por pagar (052)"
+
+    Private Sub TerProCuentasPorPagar_Click(sender As Object, e As EventArgs) Handles TerProCuentasPorPagar.Click
+        Cursor = Cursors.WaitCursor
+
+        ' Accounts payable receives warehouse name, national currency and user besides the
+        ' connection settings.
+        Dim fCXP As New frmCXPagar
+        With fCXP
+            With .UcCXPagar1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .MonedaNacional = gMonedaNacional
+                .Usuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
 End Class

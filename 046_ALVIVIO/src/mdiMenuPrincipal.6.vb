@@ -379,31 +379,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Proveedores"
 
-    Private Sub TerProCuentasPorPagar_Click(sender As Object, e As EventArgs) Handles TerProCuentasPorPagar.Click
-        Cursor = Cursors.WaitCursor
-
-        ' Accounts payable receives warehouse name, national currency and user besides the
-        ' connection settings.
-        Dim fCXP As New frmCXPagar
-        With fCXP
-            With .UcCXPagar1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .AlmacenNombre = gAlmacenNombre
-                .MonedaNacional = gMonedaNacional
-                .Usuario = gUsuario
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
-
     ''' <summary>
     ''' This handler is Public, unlike most handlers here, so other code can open the daily payments
     ''' screen by calling it directly.

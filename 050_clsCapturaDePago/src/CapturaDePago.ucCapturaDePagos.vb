@@ -42,7 +42,7 @@ Partial Public Class ucCapturaDePagos
         Dim ImporteCobro As Decimal = 0
         Dim FDPInt As String = ""
         ' One data-access instance serves every row in this call.
-        Dim clsBD As New clsAVI7N.clsMantPagos
+        Dim clsBD As New clsALVIVIO.clsMantPagos
         ' Receives the reader returned by each recording call; it is overwritten on each row and
         ' not read here.
         Dim drBD As OleDb.OleDbDataReader = Nothing
@@ -153,7 +153,7 @@ Partial Public Class ucCapturaDePagos
 
         ' True only when the vouchers reach the amount due.
         Dim BanPagoCompleto As Boolean = False
-        Dim clsBD As New clsAVI7N.clsMantPagos
+        Dim clsBD As New clsALVIVIO.clsMantPagos
         Dim drBD As OleDb.OleDbDataReader = Nothing
         'Si el importe de los vales es mayor al importe del pago en la venta en pesos se quita la fracción del pago de la venta
         'pesos porque el pago se está haciendo con pesos, en realidad se debería dar cambio, aun no se contempla en nuestro sistema
@@ -198,7 +198,7 @@ Partial Public Class ucCapturaDePagos
 
         ' Set only when IEVMN reaches ImporteDOCMN.
         Dim BanPagoCompleto As Boolean = False
-        Dim clsBD As New clsAVI7N.clsMantPagos
+        Dim clsBD As New clsALVIVIO.clsMantPagos
         Dim drBD As OleDb.OleDbDataReader = Nothing
         'Si el importe de los vales es mayor al importe del pago en la venta en pesos se quita la fracción del pago de la venta
         'pesos porque el pago se está haciendo con pesos, en realidad se debería dar cambio, aun no se contempla en nuestro sistema
@@ -275,7 +275,7 @@ Partial Public Class ucCapturaDePagos
         ' Refreshed on every row and passed as that row's form of payment.
         Dim FDPInt As String = ""
         ' One data-access instance serves every row in this call.
-        Dim clsBD As New clsAVI7N.clsMantPagos
+        Dim clsBD As New clsALVIVIO.clsMantPagos
         ' Receives each call's reader and is overwritten on the next row.
         Dim drBD As OleDb.OleDbDataReader = Nothing
         ' The ByRef totals start from zero on each call.

@@ -1,6 +1,7 @@
 Option Explicit On
 
 Imports clsAVI7N
+Imports clsGARLERA7N
 
 Module mdlDefinicionesGlobales
 

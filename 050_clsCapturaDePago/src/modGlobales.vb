@@ -7,69 +7,6 @@ Imports System.Data.DataTableExtensions
 Imports clsProcGenerales
 Imports clsAVI7N
 
-''' <summary>
-''' Holds the module-wide state and constants shared by the three capture forms; the form fields
-''' start as Nothing and CerrarPorEscape starts as False.
-''' </summary>
-Module mdlDefinicionesGlobales
-    Public frmCapPag As frmCapturaDePagos
-    Public frmCapAbo As frmCapturaDeAbonos
-    Public frmCapPagPOS As frmCapturaDePagosPOS
-    Public CerrarPorEscape As Boolean = False
-
-    ''' <summary>
-    ''' Matches what MascaraMoneda gives for zero, so a formatted total can be compared against it
-    ''' directly.
-    ''' </summary>
-    Public Const CeroPesos As String = "$0.00"
-
-    ''' <summary>
-    ''' Three decimals for quantities, e.g. 1234.5 formats as "1,234.500".
-    ''' </summary>
-    Public Const MascaraCantidad As String = "###,###,###,##0.000"
-    Public Const MascaraMoneda As String = "$###,###,###,##0.00"
-    Public Const MascaraMonedaSS As String = "###,###,###,##0.00"
-    ''' <summary>
-    ''' Always shows two decimals and up to four, e.g. 1.5 gives "1.50" and 1.23456 gives "1.2346";
-    ''' MascaraMonedaSS6D extends this to six.
-    ''' </summary>
-    Public Const MascaraMonedaSS4D As String = "###,###,###,##0.00##"
-    Public Const MascaraMonedaSS6D As String = "###,###,###,##0.00####"
-    Public Const MascaraFechaAMD As String = "yyyy-MM-dd"        'Perfecto para Access
-    ''' <summary>
-    ''' HH is the 24-hour clock, so 2:05:09 pm shows as "14:05:09".
-    ''' </summary>
-    Public Const MascaraHoraHMS As String = "HH:mm:ss"
-    Public Const MascaraPuntos As String = "###,###,###,##0.00"
-
-    ''' <summary>
-    ''' The six tab indexes run 0 to 5 without gaps, one per payment kind.
-    ''' </summary>
-    Public Const tab_ImporteMN As Integer = 0
-    Public Const tab_ImporteEnVales As Integer = 1
-    Public Const tab_NotasDeCredito As Integer = 2
-    Public Const tab_OtrasFormasDePago As Integer = 3
-    Public Const tab_CreditoLocal As Integer = 4
-    Public Const tab_ACT As Integer = 5
-
-    ''' <summary>
-    ''' A jagged array of 501 slots (0 to 500); each slot is a two-dimensional Object array that
-    ''' stays Nothing until assigned.
-    ''' </summary>
-    Public cArrReceptor(500)(,) As Object
-    ''' <summary>
-    ''' These service objects are created once when the module is first used and are shared by every
-    ''' form, so state they hold carries across captures.
-    ''' </summary>
-    Public oMantAlmacenes As New clsMantAlmacenes()
-    Public oMantProveedores As New clsMantProveedores()
-    Public oMantNDC As New clsMantNotasDeCredito()
-    Public oProcGenerales As New clsProcGenerales.clsProcGenerales()
-    Public oConsTCP As New clsConsTpoCadenaPago()
-
-    Public ImpNDC As New clsImprimirNotaDeCredito.clsImprimirNotaDeCredito()
-
-End Module
 
 Module mdlProcesosGlobales
 

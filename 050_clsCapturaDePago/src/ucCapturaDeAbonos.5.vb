@@ -62,7 +62,7 @@ Partial Public Class ucCapturaDeAbonos
                     ' shows as "18.50" and 19.1234 as "19.1234".
                     tbTipoCambio.Text = Format(pTipoCambio, "###,###,###,##0.00##")
                 Else
-                    Dim oCNHMM As New clsAVI7N.clsMantHistoricoMonedas
+                    Dim oCNHMM As New clsALVIVIO.clsMantHistoricoMonedas
                     Dim drHistoricoMonedas As OleDb.OleDbDataReader = Nothing
 
                     Dim ValorDeCompra As Object = Nothing
@@ -308,8 +308,8 @@ Partial Public Class ucCapturaDeAbonos
     End Sub
     Private Sub HabilitarControlesBancarizados2(ByVal Habilitar As Boolean)
 
-        garveVex.Visible = Habilitar
-        garveVex.Enabled = Habilitar
+        btnSPEI.Visible = Habilitar
+        btnSPEI.Enabled = Habilitar
         btnLeerCEP.Visible = Habilitar
         btnLeerCEP.Enabled = Habilitar
 

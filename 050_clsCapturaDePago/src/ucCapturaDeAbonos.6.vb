@@ -12,7 +12,7 @@ Partial Public Class ucCapturaDeAbonos
                                   ByRef DIED As Object, ByRef IED As Decimal, ByRef IEDMN As Decimal, ByRef IMN As Decimal,
                                   ByRef Pagado As Boolean)
 
-        Dim objMantPagos As New clsAVI7N.clsMantPagos
+        Dim objMantPagos As New clsALVIVIO.clsMantPagos
         Dim dtrPagoAProveedor As OleDbDataReader = Nothing
         Dim cMD = "01"
         Dim bREpuesta As Boolean = True
@@ -107,7 +107,7 @@ Partial Public Class ucCapturaDeAbonos
                                              ByRef ImporteUtilizadoMN As Decimal, ByRef Pagado As Boolean) As Boolean
 
         Dim RegresaBien As Boolean = True
-        Dim objMantPagos As New clsAVI7N.clsMantPagos
+        Dim objMantPagos As New clsALVIVIO.clsMantPagos
         Dim dtrPagoAProveedor As OleDbDataReader = Nothing
 
         Dim DatosAPI As Object = Nothing
@@ -239,7 +239,7 @@ Partial Public Class ucCapturaDeAbonos
                                                ByRef ImporteUtilizadoMN As Decimal, ByRef Pagado As Boolean) As Boolean
 
         Dim RegresaBien As Boolean = True
-        Dim objMantPagos As New clsAVI7N.clsMantPagos
+        Dim objMantPagos As New clsALVIVIO.clsMantPagos
         Dim dtrPagoAProveedor As OleDbDataReader = Nothing
 
         Dim REGauxDIED As Object = Nothing
@@ -361,7 +361,7 @@ Partial Public Class ucCapturaDeAbonos
                                              ByRef ImporteUtilizadoMN As Decimal, ByRef Pagado As Boolean) As Boolean
 
         Dim RegresaBien As Boolean = True
-        Dim objMantPagos As New clsAVI7N.clsMantPagos
+        Dim objMantPagos As New clsALVIVIO.clsMantPagos
         Dim dtrPagoAProveedor As OleDbDataReader = Nothing
 
         Dim DatosAPI As Object = Nothing
@@ -580,7 +580,7 @@ Partial Public Class ucCapturaDeAbonos
         Dim ImporteCubiertoMN As Decimal = 0
         Dim ImporteCubierto As Decimal = 0
 
-        Dim objMantPagos As New clsAVI7N.clsMantPagos
+        Dim objMantPagos As New clsALVIVIO.clsMantPagos
         Dim dtrPagoAProveedor As OleDbDataReader = Nothing
         Dim REspuestaGenerica As Boolean = True
 

@@ -133,12 +133,12 @@ Partial Public Class ucCapturaDePagos
     Private EquivalenciaEnDias As Integer = 0
 
     'Variables del Complemento de Pago
-    Private FechaOperacion = Nothing, HoraOperacion = Nothing, ClaveSPEI = Nothing, TipoCadPago = Nothing
+    Private FechaOperacion = Nothing, HoraOperacion = Nothing, ClaveSPEI = Nothing
     ''' <summary>
     ''' Every field in this group is an untyped Object set to Nothing, so a value never assigned
     ''' stays distinguishable from a zero amount or blank text.
     ''' </summary>
-    Private CertPago = Nothing, CadPago = Nothing, SelloPago = Nothing
+    Private CertPago = Nothing
     Private EBanco = Nothing, ENombre = Nothing, ETipoCuenta = Nothing, ECuenta = Nothing, ERFC = Nothing
     Private RBanco = Nothing, RNombre = Nothing, RTipoCuenta = Nothing, RCuenta = Nothing, RRFC = Nothing
     Private RConcepto = Nothing, RIVA = Nothing, RMontoPago = Nothing

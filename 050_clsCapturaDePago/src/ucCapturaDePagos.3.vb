@@ -341,7 +341,7 @@ Partial Public Class ucCapturaDePagos
     ''' The wait cursor covers only the launch of the default browser. Process.Start returns without
     ''' waiting for the page, so the cursor is restored right away.
     ''' </summary>
-    Private Sub btnSPEI_Click(sender As Object, e As EventArgs) Handles garveVex.Click
+    Private Sub btnSPEI_Click(sender As Object, e As EventArgs) Handles btnSPEI.Click
         Cursor = Cursors.WaitCursor
 
         Process.Start("http://www.banxico.org.mx/cep/")

@@ -510,7 +510,7 @@ Partial Public Class ucCapturaDePagos
                 tbTipoCambio.Text = Format(pTdCSel, "###,###,###,##0.00##")
             Else
 
-                Dim oMantHistoricoMonedas As New clsAVI7N.clsMantHistoricoMonedas
+                Dim oMantHistoricoMonedas As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim oConLaUltimaTdCPorMdA As OleDbDataReader = Nothing
 
 

@@ -396,7 +396,7 @@ Partial Public Class ucCapturaDePagos
         Dim Importe As Decimal = 0
         Dim ImporteMN As Decimal = 0
         Dim _FormadePago As String = ""
-        Dim pAjusteE As New clsAVI7N.clsMantPagos
+        Dim pAjusteE As New clsALVIVIO.clsMantPagos
         Dim RegistroAjuste As OleDbDataReader = Nothing
 
         ' The outputs are cleared, so a call that applies nothing reports 0.

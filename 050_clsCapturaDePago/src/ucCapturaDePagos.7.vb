@@ -2,7 +2,7 @@ Imports clsAVI7N
 Imports clsAVI7N.clsVenta
 Imports clsAVI7N.clsCaja
 Imports clsAVI7N.clsTiposDeCambio
-Imports clsAVI7N.clsMantPagos
+Imports clsALVIVIO
 Imports clsImprimirNotaDeCredito
 Imports clsAVI7N.clsBonificaciones
 Imports clsAVI7N.clsCtasPorCobrar

@@ -188,7 +188,7 @@ Partial Public Class ucCapturaDePagos
             'el pago inicial siempre se efectua al ingresar el anticipo
             Dim pCodigoDeEstado As Integer = 0
             Dim pResultadoDB As OleDbDataReader = Nothing
-            Dim pCuentasPorCobrar As New clsAVI7N.clsMantCXC
+            Dim pCuentasPorCobrar As New clsALVIVIO.clsMantCXC
             ' Down payment and credit balance come from the boxes that SumarizaValoresComoAnticipo
             ' fills; a non-numeric box gives zero.
             If IsNumeric(tbAnticipo.Text) Then pValorDeAnticipo = CDec(tbAnticipo.Text)
@@ -252,7 +252,7 @@ Partial Public Class ucCapturaDePagos
             Dim pValorAplicadoMN As Decimal = 0
             Dim pCreditosAplicados As Decimal = 0
             Dim pCreditosAplicadosMN As Decimal = 0
-            Dim pMantenimiento As New clsAVI7N.clsMantPagos
+            Dim pMantenimiento As New clsALVIVIO.clsMantPagos
             Dim pResultado As OleDbDataReader = Nothing
             Dim pPasarControl As Boolean = True
 

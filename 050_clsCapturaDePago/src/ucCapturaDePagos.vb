@@ -84,20 +84,6 @@ Partial Public Class ucCapturaDePagos
     Private pRegimenACT
     Private pDomicilioACT
 
-    Private PatronCB As String
-    Private SPEI As Boolean
-    Private HoraOperacion
-    Private ClaveSPEI
-    Private ENombre
-    Private ETipoCuenta
-    Private ECuenta
-    Private ERFC
-    Private RNombre
-    Private RTipoCuenta
-    Private RCuenta
-    Private RRFC
-    Private RIVA
-    Private RMontoPago
     ''' <summary>
     ''' The ga_ constants name positions 0 to 26 of a 27-slot row. Most amounts come in pairs whose
     ''' MN twin sits at the next index: for example, ga_Abono = 8 and ga_AbonoMN = 9, and ga_Saldo =

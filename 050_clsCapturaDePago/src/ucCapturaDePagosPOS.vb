@@ -318,7 +318,7 @@ Public Class ucCapturaDePagosPOS
     End Sub
 
     Private Sub RegistrarPagoDeAbono(ByVal IdPOSE As Integer, ByVal MDP As String, ByVal ImporteDocumento As Decimal, ByVal ImporteDocumentoMN As Decimal, ByRef ImporteCubierto As Decimal, ByRef ImporteCubiertoMN As Decimal, ByRef IMN As Decimal, ByRef Pagado As Boolean)
-        Dim MantPagos As New clsAVI7N.clsMantPagos
+        Dim MantPagos As New clsALVIVIO.clsMantPagos
         Dim drMantPagos As OleDb.OleDbDataReader = Nothing
         Dim sMetodoDePago As String = "01"
         Dim vResultado As Boolean = True
@@ -354,7 +354,7 @@ Public Class ucCapturaDePagosPOS
 
     Private Function RegistrarEfectivoPagado(ByVal IdPOSE As Integer, ByRef IMN As Decimal, ByVal ImporteDocumento As Decimal, ByVal ImporteDocumentoMN As Decimal, ByRef ImporteCubierto As Decimal, ByRef ImporteCubiertoMN As Decimal, ByVal MDP As String, ByRef ImporteUtilizadoMN As Decimal, ByRef Pagado As Boolean) As Boolean
         Dim vResultado As Boolean = True
-        Dim MantPagos As New clsAVI7N.clsMantPagos
+        Dim MantPagos As New clsALVIVIO.clsMantPagos
         Dim drMantPagos As OleDb.OleDbDataReader = Nothing
         Dim Estatus, Fault, Autorizacion, Referencia, VoucherImpreso_, RespuestaURL As Object
         Estatus = Nothing
@@ -456,7 +456,7 @@ Public Class ucCapturaDePagosPOS
         Dim MontoUtilizadoDLLIVAKardex As Decimal = 0.0
         Dim MontoUtilizadoMNIVAKardex As Decimal = 0.0
 
-        Dim MantPagos = New clsAVI7N.clsMantPagos
+        Dim MantPagos = New clsALVIVIO.clsMantPagos
         Dim drMantPagos As OleDb.OleDbDataReader = Nothing
         Dim ResultadoRegistro As Boolean = True
         Dim Estatus, Fault, Autorizacion, Referencia, VoucherImpreso_, RespuestaURL As Object

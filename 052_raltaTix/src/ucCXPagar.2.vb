@@ -29,7 +29,7 @@ Partial Public Class ucCXPagar
     ''' InitializeComponent.
     ''' </summary>
     Private oMantProveedores As New clsAVI7N.clsMantProveedores
-    Private oMantCXP As New clsAVI7N.clsMantCXP
+    Private oMantCXP As New clsALVIVIO.clsMantCXP
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales
     Private oAccBDD As New clsAVI7N.clsAccesarBdD
     Private oCapturarPago As New clsCapturaDePago.clsCapturaDePagos

@@ -61,10 +61,11 @@ Public Class clsMantCXC
     ''' neither is derived here from the other.
     ''' </summary>
     Public Function GrabaCuentasPorCobrar(ByVal BDD As String, ByVal SVR As String, _
-                                        ByVal IdVentaE As Integer,
+                                        ByVal IdVentaE As Integer, ByVal CodigoDeEstado As Object, _
+                                        ByVal FormaDePago As Object, ByVal MetodoDePago As Object, _
+                                        ByVal Anticipo As Decimal, ByVal AnticipoMN As Decimal, ByVal CvePagoAp As Object, _
                                         ByVal CantidadDeAbonos As Integer, ByVal PeriodoDeTiempo As Object, _
-                                        ByVal APartirDe As Object, ByVal TotalACobrar As Decimal, _
-                                        ByVal TotalACobrarMN As Decimal, ByVal Moneda As Object, ByVal TipoCambio As Decimal _
+                                        ByVal APartirDe As Object _
                                         ) As OleDbDataReader
         Dim cnConsultas As New OleDbConnection
         Dim cmdConsultas As New OleDbCommand
@@ -77,13 +78,15 @@ Public Class clsMantCXC
         PrepararComandoPA(cnConsultas, cmdConsultas, "sp_GrabarCuentasPorCobrar")
         '...Parametros del procedimiento almacenado
         cmdConsultas.Parameters.AddWithValue("@IdVentaE", IdVentaE)
+        cmdConsultas.Parameters.AddWithValue("@CodigoDeEstado", CodigoDeEstado)
+        cmdConsultas.Parameters.AddWithValue("@FormaDePago", FormaDePago)
+        cmdConsultas.Parameters.AddWithValue("@MetodoDePago", MetodoDePago)
+        cmdConsultas.Parameters.AddWithValue("@Anticipo", Anticipo)
+        cmdConsultas.Parameters.AddWithValue("@AnticipoMN", AnticipoMN)
+        cmdConsultas.Parameters.AddWithValue("@CvePagoAp", CvePagoAp)
         cmdConsultas.Parameters.AddWithValue("@CantidadDeAbonos", CantidadDeAbonos)
         cmdConsultas.Parameters.AddWithValue("@PeriodoDeTiempo", PeriodoDeTiempo)
         cmdConsultas.Parameters.AddWithValue("@APartirDe", APartirDe)
-        cmdConsultas.Parameters.AddWithValue("@TotalACobrar", TotalACobrar)
-        cmdConsultas.Parameters.AddWithValue("@TotalACobrarMN", TotalACobrarMN)
-        cmdConsultas.Parameters.AddWithValue("@Moneda", Moneda)
-        cmdConsultas.Parameters.AddWithValue("@TipoCambio", TipoCambio)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
         Return cmdConsultas.ExecuteReader

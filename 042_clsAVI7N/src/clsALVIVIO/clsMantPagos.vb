@@ -701,6 +701,7 @@ Public Class clsMantPagos
                                ByVal Almacen As Integer,
                                ByVal Caja As Integer,
                                ByVal FechaDelPago As Date,
+                               ByVal MetodoDePagoP As String,
                                ByVal FormaDePagoP As String,
                                ByVal MonedaP As String,
                                ByVal TipoCambioP As Decimal,
@@ -750,6 +751,7 @@ Public Class clsMantPagos
         sqlCmd.Parameters.AddWithValue("@Almacen", Almacen)
         sqlCmd.Parameters.AddWithValue("@Caja", Caja)
         sqlCmd.Parameters.AddWithValue("@FechaPago", FechaDelPago)
+        sqlCmd.Parameters.AddWithValue("@MetodoDePagoP", MetodoDePagoP)
         sqlCmd.Parameters.AddWithValue("@FormaDePagoP", FormaDePagoP)
         sqlCmd.Parameters.AddWithValue("@MonedaP", MonedaP)
         sqlCmd.Parameters.AddWithValue("@TipoCambioP", TipoCambioP)

@@ -1,0 +1,20 @@
+-- Compras, encabezado (042 clsMantCompras.RegistrarCompraEncabezado); las cuentas por pagar (052)
+-- toman de aquí proveedor, fechas y documentos. Solo las columnas que usan sus llamadores.
+CREATE TABLE IF NOT EXISTS AVI014COM (
+    IdCompraE       INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    Almacen         INT NOT NULL,
+    Proveedor       INT NOT NULL,
+    TipoDeDocumento VARCHAR(2) NULL,
+    ViaXML          BIT NOT NULL DEFAULT 0,
+    Fecha           DATETIME NOT NULL,
+    SFactura        VARCHAR(25) NULL,
+    NFactura        VARCHAR(40) NULL,
+    Remision        VARCHAR(40) NULL,
+    OrdenDeCompra   VARCHAR(40) NULL,
+    FechaPedido     DATETIME NULL,
+    FechaSurtido    DATETIME NULL,
+    TotalPedido     DECIMAL(18,6) NOT NULL DEFAULT 0,
+    TotalSurtido    DECIMAL(18,6) NOT NULL DEFAULT 0,
+    FechaFactura    DATETIME NULL,
+    MetodoDePago    VARCHAR(3) NOT NULL DEFAULT 'PPD'
+);

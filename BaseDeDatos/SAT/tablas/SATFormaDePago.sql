@@ -1,0 +1,14 @@
+-- Formas de pago del SAT (catálogo c_FormaPago): las cuentas por pagar muestran la descripción de
+-- la forma con que se pagó cada abono (sp_ConsultaPagosPorCompra).
+CREATE TABLE IF NOT EXISTS SATFormaDePago (
+    FormaDePago VARCHAR(2) NOT NULL PRIMARY KEY,
+    Descripcion VARCHAR(100) NOT NULL
+);
+INSERT IGNORE INTO SATFormaDePago (FormaDePago, Descripcion) VALUES
+('01', 'Efectivo'), ('02', 'Cheque nominativo'), ('03', 'Transferencia electrónica de fondos'),
+('04', 'Tarjeta de crédito'), ('05', 'Monedero electrónico'), ('06', 'Dinero electrónico'),
+('08', 'Vales de despensa'), ('12', 'Dación en pago'), ('13', 'Pago por subrogación'),
+('14', 'Pago por consignación'), ('15', 'Condonación'), ('17', 'Compensación'), ('23', 'Novación'),
+('24', 'Confusión'), ('25', 'Remisión de deuda'), ('26', 'Prescripción o caducidad'),
+('27', 'A satisfacción del acreedor'), ('28', 'Tarjeta de débito'), ('29', 'Tarjeta de servicios'),
+('30', 'Aplicación de anticipos'), ('31', 'Intermediario pagos'), ('99', 'Por definir');

@@ -1,0 +1,130 @@
+Imports System.Reflection
+Imports Xunit
+Imports MySqlConnector
+
+''' <summary>
+''' Terceros > Proveedores > Cuentas por pagar (052 ucCXPagar in frmCXPagar) on the MariaDB of
+''' BaseDeDatos/iniciar.sh: a purchase on credit in two instalments, written through the calls the
+''' purchase screens make (clsMantCompras.RegistrarCompraEncabezado, clsMantCXP.GrabarCuentaPorPagar),
+''' is listed with its balance; each instalment is paid in cash through 050's capture of abonos.
+''' </summary>
+Public Class Prueba052CuentasPorPagar
+    Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
+    Private Const Servidor As String = "SERVIDOR\INSTANCIA,1433"
+
+    Friend Shared Function Consulta(sql As String) As Object
+        Dim direccion As String = If(String.IsNullOrEmpty(Environ("AVI_MARIADB")), "127.0.0.1:3316", Environ("AVI_MARIADB"))
+        Dim corte As Integer = direccion.LastIndexOf(":"c)
+        Using cn As New MySqlConnection($"Server={direccion.Substring(0, corte)};Port={direccion.Substring(corte + 1)};User ID=avi;Database={Base};SslMode=None")
+            cn.Open()
+            Using cmd As New MySqlCommand(sql, cn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A supplier and a purchase of Total on credit in Abonos instalments every 15 days from today,
+    ''' saved as the purchase screens save them; gives back IdCompraE.
+    ''' </summary>
+    Friend Shared Function CompraACredito(Nombre As String, Total As Decimal, Abonos As Integer, Optional APartirDe As Date = Nothing) As Integer
+        Consulta($"INSERT INTO AVI010PRV (Nombre) VALUES ('{Nombre}')")
+        Dim Proveedor As Integer = Consulta($"SELECT MAX(Proveedor) FROM AVI010PRV WHERE Nombre = '{Nombre}'")
+        If APartirDe = Nothing Then APartirDe = Today
+        Dim dr = New clsALVIVIO.clsMantCompras().RegistrarCompraEncabezado(Base, Servidor, 1, Proveedor, "CO", False, Today, "A", "1001", "R-1", Nothing, Nothing, Nothing, Total, Total, Today)
+        dr.Read()
+        Dim IdCompraE As Integer = dr("IdCompraE")
+        Dim cxp = New clsALVIVIO.clsMantCXP().GrabarCuentaPorPagar(Base, Servidor, IdCompraE, 0D, Abonos, 15, APartirDe, Total, Total, "MXN", 1D)
+        cxp.Read()
+        Assert.Equal("OK", cxp("Resultado"))
+        Return IdCompraE
+    End Function
+
+    Friend Shared Function MenuPrincipal() As ALVIVIO.mdiMenuPrincipal
+        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gMonedaNacional").SetValue(Nothing, "MXN")
+        Return Prueba046Catalogos.MenuPrincipal()
+    End Function
+
+    Private Shared Sub Pulsar(rejilla As DataGridView, metodo As String, columna As Integer, renglon As Integer)
+        GetType(DataGridView).GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(columna, renglon)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Pays the instalment on the given row of the payments grid with Importe in cash.</summary>
+    Private Shared Sub PagarAbono(pagos As DataGridView, renglon As Integer, importe As String)
+        Prueba046Catalogos.CuandoAbra("frmCapturaDeAbonos",
+            Sub(f)
+                Prueba046Catalogos.Caja(f, "tbImporteMN").Text = importe
+                CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
+            End Sub)
+        Pulsar(pagos, "OnCellContentClick", 7, renglon)
+    End Sub
+
+    Private Shared Function Fila(rejilla As DataGridView, IdCompraE As Integer) As DataGridViewRow
+        Return rejilla.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells(0).Value) = CStr(IdCompraE))
+    End Function
+
+    ''' <summary>
+    ''' The debt shows with its balance; paying the first instalment leaves half of it, paying the
+    ''' second moves the account to the paid tab, and each payment is on record.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaDeudaSePagaEnPartesDesdeSusAbonos()
+        Dim IdCompraE = CompraACredito("PROVEEDOR CXP " & Now.Ticks, 1000D, 2)
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "TerProCuentasPorPagar")
+            Assert.Equal("frmCXPagar", f.Name)
+            Dim cuentas = CType(Prueba046Catalogos.Caja(f, "dgvCuentasPorPagar"), DataGridView)
+            Dim pagos = CType(Prueba046Catalogos.Caja(f, "dgvPagosCXP"), DataGridView)
+            Dim cuenta = Fila(cuentas, IdCompraE)
+            Assert.Equal("1,000.00", cuenta.Cells(12).Value)
+
+            Pulsar(cuentas, "OnCellClick", 2, cuenta.Index)
+            Assert.Equal(2, pagos.Rows.Count)
+            Assert.Equal("500.00", pagos.Item(4, 0).Value)
+
+            PagarAbono(pagos, 0, "500")
+            Assert.Equal(500D, CDec(Consulta($"SELECT ImporteDelPago FROM AVI016CPG WHERE IdCompraE = {IdCompraE} AND IdAbonoE = 1")))
+            Assert.Equal("500.00", Fila(cuentas, IdCompraE).Cells(12).Value)
+            Assert.Equal("500.00", pagos.Item(6, 0).Value)
+
+            PagarAbono(pagos, 1, "500")
+            Assert.Equal(2L, Consulta($"SELECT COUNT(*) FROM AVI016PAG WHERE IdCompraE = {IdCompraE} AND FormaDePago = '01'"))
+            Assert.Null(Fila(cuentas, IdCompraE))
+            CType(Prueba046Catalogos.Caja(f, "TabFacturas"), TabControl).SelectedIndex = 1
+            Application.DoEvents()
+            Assert.NotNull(Fila(CType(Prueba046Catalogos.Caja(f, "dgvCuentasPagadas"), DataGridView), IdCompraE))
+            Assert.DoesNotContain(contestador.Mensajes, Function(m) m.Contains("no cubre"))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An amount short of the instalment is refused by the capture with its own message, and nothing
+    ''' is paid.
+    ''' </summary>
+    <Fact>
+    Public Sub UnPagoQueNoCubreElAbonoSeRechaza()
+        Dim IdCompraE = CompraACredito("PROVEEDOR CORTO " & Now.Ticks, 300D, 1)
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "TerProCuentasPorPagar")
+            Dim cuentas = CType(Prueba046Catalogos.Caja(f, "dgvCuentasPorPagar"), DataGridView)
+            Dim pagos = CType(Prueba046Catalogos.Caja(f, "dgvPagosCXP"), DataGridView)
+            Pulsar(cuentas, "OnCellClick", 2, Fila(cuentas, IdCompraE).Index)
+            Prueba046Catalogos.CuandoAbra("frmCapturaDeAbonos",
+                Sub(c)
+                    Prueba046Catalogos.Caja(c, "tbImporteMN").Text = "100"
+                    CType(Prueba046Catalogos.Caja(c, "btnRegistrar"), Button).PerformClick()
+                    Application.DoEvents()
+                    c.Hide()
+                End Sub)
+            Pulsar(pagos, "OnCellContentClick", 7, 0)
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("no cubre"))
+            Assert.Equal(0L, Consulta($"SELECT COUNT(*) FROM AVI016PAG WHERE IdCompraE = {IdCompraE}"))
+            Assert.Equal("300.00", Fila(cuentas, IdCompraE).Cells(12).Value)
+            mdi.Dispose()
+        End Using
+    End Sub
+End Class
