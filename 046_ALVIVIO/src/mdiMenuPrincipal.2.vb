@@ -1183,4 +1183,36 @@ Partial Public Class mdiMenuPrincipal
 
 #End Region
 
+#Region "Terceros > Proveedores: pagos diarios (006)"
+
+    ''' <summary>
+    ''' This handler is Public, unlike most handlers here, so other code can open the daily payments
+    ''' screen by calling it directly.
+    ''' </summary>
+    Public Sub TerProPagosDiarios_Click(sender As Object, e As EventArgs) Handles TerProPagosDiarios.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fCXP As New frmCXPDiarios
+        With fCXP
+            ' The MDI parent is assigned before the daily-payments control is configured; the
+            ' control gets no initialization call here.
+            .MdiParent = Me
+            With .UcCXPDiaria1
+
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .MonedaNacional = gMonedaNacional
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
 End Class
