@@ -358,12 +358,12 @@ Module mdlDefinicionesGlobales
 
     Public oMantAlmacenes As New clsAVI7N.clsMantAlmacenes
     Public oConsTiposDeMoneda As New clsAVI7N.clsMantTpoDeMoneda
-    Public oMantBancos As New clsAVI7N.clsMantBancos
+    Public oMantBancos As New clsALVIVIO.clsMantBancos
     Public oMantProveedores As New clsAVI7N.clsMantProveedores
     Public oMantClientes As New clsAVI7N.clsMantClientes
-    Public oConsSubClientes As New clsAVI7N.clsMantSubClientes
+    Public oConsSubClientes As New clsALVIVIO.clsMantSubClientes
     Public oMantProductos As New clsAVI7N.clsMantProductos
-    Public oMantPOS As New clsAVI7N.clsMantProductosYServicios
+    Public oMantPOS As New clsALVIVIO.clsMantProductosYServicios
     Public oMantLdP As New clsAVI7N.clsMantListasDePrecios
     Public oMantCotizaciones As New clsAVI7N.clsMantCotizaciones
     Public oMantPedidos As New clsAVI7N.clsMantPedidos
@@ -372,8 +372,8 @@ Module mdlDefinicionesGlobales
     Public oMantOpCaja As New clsAVI7N.clsMantOpCaja
     Public oMantNDC As New clsAVI7N.clsMantNotasDeCredito
     Public oMantPDT As New clsAVI7N.clsMantPerDeTiempo
-    Public oMantPagos As New clsAVI7N.clsMantPagos
-    Public oMantCXC As New clsAVI7N.clsMantCXC
+    Public oMantPagos As New clsALVIVIO.clsMantPagos
+    Public oMantCXC As New clsALVIVIO.clsMantCXC
     Public oMantCajas As New clsAVI7N.clsMantCajas
     Public oMantImpuestos As New clsAVI7N.clsMantImpuestos
     Public oMantFormasDePago As New clsAVI7N.clsMantFormasDePago
@@ -386,7 +386,7 @@ Module mdlDefinicionesGlobales
     ''' </summary>
     Public oImpPedido As New aviRptPedidos.clsRptPedidos
 
-    Public oConsSAT As New clsAVI7N.clsConsCatSAT
+    Public oConsSAT As New clsGARLERA7N.clsConsCatSAT
     '*-*
     ' --------------------------------------------
 End Module
