@@ -127,4 +127,35 @@ Public Class Prueba052CuentasPorPagar
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Buscar lists only the accounts of the supplier typed: by its number (the numeric query) or by
+    ''' part of its name (the alphanumeric one).
+    ''' </summary>
+    <Fact>
+    Public Sub ElProveedorFiltraLasCuentasPorNumeroOPorNombre()
+        Dim Marca As String = Now.Ticks.ToString
+        Dim Uno = CompraACredito("FILTRO UNO " & Marca, 100D, 1)
+        Dim Dos = CompraACredito("FILTRO DOS " & Marca, 200D, 1)
+        Dim ProveedorDos As Integer = Consulta($"SELECT Proveedor FROM AVI014COM WHERE IdCompraE = {Dos}")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "TerProCuentasPorPagar")
+            Dim cuentas = CType(Prueba046Catalogos.Caja(f, "dgvCuentasPorPagar"), DataGridView)
+            Dim proveedor = Prueba046Catalogos.Caja(f, "tbProveedor")
+            Dim buscar = CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button)
+
+            proveedor.Text = ProveedorDos.ToString
+            buscar.PerformClick()
+            Application.DoEvents()
+            Assert.Equal({Dos}, cuentas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
+
+            proveedor.Text = "UNO " & Marca
+            buscar.PerformClick()
+            Application.DoEvents()
+            Assert.Equal({Uno}, cuentas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class

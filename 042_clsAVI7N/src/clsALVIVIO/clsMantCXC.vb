@@ -57,8 +57,7 @@ Public Class clsMantCXC
     End Function
     ''' <summary>
     ''' The Object-typed arguments go to the procedure untyped, and AddWithValue infers the OLE DB
-    ''' type from each runtime value. TotalACobrarMN and TipoCambio are both supplied by the caller;
-    ''' neither is derived here from the other.
+    ''' type from each runtime value.
     ''' </summary>
     Public Function GrabaCuentasPorCobrar(ByVal BDD As String, ByVal SVR As String, _
                                         ByVal IdVentaE As Integer, ByVal CodigoDeEstado As Object, _
