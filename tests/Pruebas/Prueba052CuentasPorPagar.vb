@@ -28,7 +28,7 @@ Public Class Prueba052CuentasPorPagar
     ''' saved as the purchase screens save them; gives back IdCompraE.
     ''' </summary>
     Friend Shared Function CompraACredito(Nombre As String, Total As Decimal, Abonos As Integer, Optional APartirDe As Date = Nothing) As Integer
-        Consulta($"INSERT INTO AVI010PRV (Nombre) VALUES ('{Nombre}')")
+        Consulta($"INSERT INTO AVI010PRV (Nombre) SELECT '{Nombre}' WHERE NOT EXISTS (SELECT 1 FROM AVI010PRV WHERE Nombre = '{Nombre}')")
         Dim Proveedor As Integer = Consulta($"SELECT MAX(Proveedor) FROM AVI010PRV WHERE Nombre = '{Nombre}'")
         If APartirDe = Nothing Then APartirDe = Today
         Dim dr = New clsALVIVIO.clsMantCompras().RegistrarCompraEncabezado(Base, Servidor, 1, Proveedor, "CO", False, Today, "A", "1001", "R-1", Nothing, Nothing, Nothing, Total, Total, Today)
@@ -60,6 +60,15 @@ Public Class Prueba052CuentasPorPagar
         Pulsar(pagos, "OnCellContentClick", 7, renglon)
     End Sub
 
+    ''' <summary>Opens accounts payable from the menu and looks up the accounts of the supplier named.</summary>
+    Private Shared Function CuentasDe(mdi As Form, Nombre As String) As Form
+        Dim f = Prueba046Catalogos.Abrir(mdi, "TerProCuentasPorPagar")
+        Prueba046Catalogos.Caja(f, "tbProveedor").Text = Nombre
+        CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+        Application.DoEvents()
+        Return f
+    End Function
+
     Private Shared Function Fila(rejilla As DataGridView, IdCompraE As Integer) As DataGridViewRow
         Return rejilla.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells(0).Value) = CStr(IdCompraE))
     End Function
@@ -70,10 +79,11 @@ Public Class Prueba052CuentasPorPagar
     ''' </summary>
     <Fact>
     Public Sub UnaDeudaSePagaEnPartesDesdeSusAbonos()
-        Dim IdCompraE = CompraACredito("PROVEEDOR CXP " & Now.Ticks, 1000D, 2)
+        Dim Nombre As String = "PROVEEDOR CXP " & Now.Ticks
+        Dim IdCompraE = CompraACredito(Nombre, 1000D, 2)
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
             Dim mdi = MenuPrincipal()
-            Dim f = Prueba046Catalogos.Abrir(mdi, "TerProCuentasPorPagar")
+            Dim f = CuentasDe(mdi, Nombre)
             Assert.Equal("frmCXPagar", f.Name)
             Dim cuentas = CType(Prueba046Catalogos.Caja(f, "dgvCuentasPorPagar"), DataGridView)
             Dim pagos = CType(Prueba046Catalogos.Caja(f, "dgvPagosCXP"), DataGridView)
@@ -106,10 +116,11 @@ Public Class Prueba052CuentasPorPagar
     ''' </summary>
     <Fact>
     Public Sub UnPagoQueNoCubreElAbonoSeRechaza()
-        Dim IdCompraE = CompraACredito("PROVEEDOR CORTO " & Now.Ticks, 300D, 1)
+        Dim Nombre As String = "PROVEEDOR CORTO " & Now.Ticks
+        Dim IdCompraE = CompraACredito(Nombre, 300D, 1)
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
             Dim mdi = MenuPrincipal()
-            Dim f = Prueba046Catalogos.Abrir(mdi, "TerProCuentasPorPagar")
+            Dim f = CuentasDe(mdi, Nombre)
             Dim cuentas = CType(Prueba046Catalogos.Caja(f, "dgvCuentasPorPagar"), DataGridView)
             Dim pagos = CType(Prueba046Catalogos.Caja(f, "dgvPagosCXP"), DataGridView)
             Pulsar(cuentas, "OnCellClick", 2, Fila(cuentas, IdCompraE).Index)
@@ -154,6 +165,46 @@ Public Class Prueba052CuentasPorPagar
             buscar.PerformClick()
             Application.DoEvents()
             Assert.Equal({Uno}, cuentas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' With more accounts than a page holds (50), the arrows and the first and last page buttons
+    ''' move between the pages of the typed supplier's accounts.
+    ''' </summary>
+    <Fact>
+    Public Sub LasCuentasSePaginan()
+        Dim Nombre As String = "PAGINAS " & Now.Ticks
+        Dim Ultima As Integer
+        For i As Integer = 1 To 51
+            Ultima = CompraACredito(Nombre, 10D * i, 1)
+        Next
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "TerProCuentasPorPagar")
+            Dim cuentas = CType(Prueba046Catalogos.Caja(f, "dgvCuentasPorPagar"), DataGridView)
+            Dim Pulsa = Sub(boton As String)
+                            CType(Prueba046Catalogos.Caja(f, boton), Button).PerformClick()
+                            Application.DoEvents()
+                        End Sub
+            Prueba046Catalogos.Caja(f, "tbProveedor").Text = Nombre
+            Pulsa("btnBuscar")
+            Assert.Equal(50, cuentas.Rows.Count)
+            Assert.Equal("1", Prueba046Catalogos.Caja(f, "tbPagina").Text)
+            Assert.Equal("2", Prueba046Catalogos.Caja(f, "tbPaginas").Text)
+
+            Pulsa("btnAdelante")
+            Assert.Equal(1, cuentas.Rows.Count)
+            Assert.Equal(CStr(Ultima), CStr(cuentas.Rows(0).Cells(0).Value))
+            Pulsa("btnAtras")
+            Assert.Equal(50, cuentas.Rows.Count)
+            Pulsa("btnFinal")
+            Assert.Equal("2", Prueba046Catalogos.Caja(f, "tbPagina").Text)
+            Assert.Equal(1, cuentas.Rows.Count)
+            Pulsa("btnInicio")
+            Assert.Equal(50, cuentas.Rows.Count)
             Assert.Empty(contestador.Mensajes)
             mdi.Dispose()
         End Using
