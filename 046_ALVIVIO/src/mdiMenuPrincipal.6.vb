@@ -681,24 +681,6 @@ Partial Public Class mdiMenuPrincipal
 #End Region
 #Region "Nomina"
 
-    Private Sub PerCatGrupos_Click(sender As Object, e As EventArgs) Handles PerCatGrupos.Click
-        ' The payroll catalogs share one pattern: server, database, the "1111" button setting and
-        ' the user are set on the inner control, then the form opens maximized as an MDI child.
-        Dim Grp As New frmGrupos
-        With Grp
-            With .UcGrupos1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .MostrarBotones = "1111"
-                .Usuario = gUsuario
-            End With
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Maximized
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
-
     Private Sub PerCatTipoDeEmpleado_Click(sender As Object, e As EventArgs) Handles PerCatTipoDeEmpleado.Click
         Dim Tps As New frmTiposDeEmpleado
         With Tps
