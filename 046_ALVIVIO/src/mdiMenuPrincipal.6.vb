@@ -681,21 +681,6 @@ Partial Public Class mdiMenuPrincipal
 #End Region
 #Region "Nomina"
 
-    Private Sub PerCatTipoDeEmpleado_Click(sender As Object, e As EventArgs) Handles PerCatTipoDeEmpleado.Click
-        Dim Tps As New frmTiposDeEmpleado
-        With Tps
-            With .UcTiposDeEmpleado1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .MostrarBotones = "1111"
-                .Usuario = gUsuario
-            End With
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-    End Sub
-
     Private Sub PerCatNivelDeEscalafon_Click(sender As Object, e As EventArgs) Handles PerCatNivelDeEscalafon.Click
         Dim Grp As New frmNiveles
         With Grp

@@ -51,6 +51,7 @@ Public Class PruebaPersonal
     ''' </summary>
     <Theory>
     <InlineData("PerCatGrupos", "frmGrupo", "AVI090GRU", "Grupo")>
+    <InlineData("PerCatTipoDeEmpleado", "frmTipoDeEmpleado", "AVI081TEM", "TipoEmpleado")>
     Public Sub CatalogoDeUnaDescripcionDesdeElMenu(opcion As String, editor As String, tabla As String, llave As String)
         Using contestador As New ContestadorDeMensajes
             Dim descripcion As String = tabla & " " & Now.Ticks
