@@ -221,8 +221,8 @@ Public Class clsCotizadores
         ' Object-typed text fields mostly use ValidaNulosCampoA with True, and the letterhead and
         ' legend fields use ValidaNulosCampoN with True.
         Comando.Parameters.AddWithValue("@MostrarCodigoDeProducto", oProcGenerales.ValidaNulosCampoN(MostrarCodigoDeProducto, False))
-        Comando.Parameters.AddWithValue("@FolioCotizacion", oProcGenerales.ValidaNulosCampoN(UsarConsecutivoGeneral, False))
-        Comando.Parameters.AddWithValue("@UsarConsecutivoGeneral", oProcGenerales.ValidaNulosCampoN(FolioCotizacion, False))
+        Comando.Parameters.AddWithValue("@FolioCotizacion", oProcGenerales.ValidaNulosCampoN(FolioCotizacion, False))
+        Comando.Parameters.AddWithValue("@UsarConsecutivoGeneral", oProcGenerales.ValidaNulosCampoN(UsarConsecutivoGeneral, False))
         Comando.Parameters.AddWithValue("@ImpresoraTermicaTickets", oProcGenerales.ValidaNulosCampoA(ImpresoraTermicaTickets, True))
         Comando.Parameters.AddWithValue("@TipoDeImpresoraTT", oProcGenerales.ValidaNulosCampoA(TipoDeImpresoraTT, True))
         Comando.Parameters.AddWithValue("@MembreteTT", oProcGenerales.ValidaNulosCampoN(MembreteTT, True))

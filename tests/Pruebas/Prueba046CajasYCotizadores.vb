@@ -1,0 +1,100 @@
+Imports Xunit
+Imports Pruebas.Prueba046Catalogos
+
+''' <summary>
+''' Almacenes > Cajas > Cajas and Cotizadores: the warehouse's grid opens 040's ucCajas or 092's
+''' ucCotizadores (in frmCajas / frmCotizadores) to add, modify and delete a till or quoting
+''' station on the MariaDB of BaseDeDatos/iniciar.sh.
+''' </summary>
+Public Class Prueba046CajasYCotizadores
+
+    Private Sub Aceptar(f As Form)
+        CType(Caja(f, "btnAceptar"), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Selects the grid's row whose second cell (the till or station number) is numero.</summary>
+    Private Sub Seleccionar(rejilla As DataGridView, numero As Integer)
+        Dim fila = rejilla.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = numero)
+        rejilla.CurrentCell = fila.Cells(0)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Nuevo: the number, a letterhead and legend for the ticket and the show-code flag are saved
+    ''' under the warehouse with the description the control builds; Modificar brings them back and
+    ''' saves the flag cleared; Borrar, confirmed, deletes the record.
+    ''' </summary>
+    <Theory>
+    <InlineData("AlmCajCajas", "frmCajas", "tbCaja", "chkMostrarCodigo", "AVI022CAJ", "Caja", "CAJA")>
+    <InlineData("AlmCajCotizadores", "frmCotizadores", "tbCotizador", "chbMostrarCodigo", "AVI024COT", "Cotizador", "COTIZADOR")>
+    Public Sub AgregaModificaYBorraDesdeElMenu(opcion As String, editor As String, tbNumero As String, chkCodigo As String, tabla As String, llave As String, titulo As String)
+        Using contestador As New ContestadorDeMensajes
+            Consulta("INSERT INTO AVI020MEM (Descripcion) VALUES ('TICKET')")
+            Consulta("INSERT INTO AVI021LEY (Descripcion) VALUES ('GRACIAS')")
+            Dim membrete = CInt(Consulta("SELECT MAX(Membrete) FROM AVI020MEM")(0))
+            Dim leyenda = CInt(Consulta("SELECT MAX(Leyenda) FROM AVI021LEY")(0))
+            Dim numero As Integer = CInt(Now.Ticks Mod 900) + 100
+            Consulta($"DELETE FROM {tabla} WHERE Almacen = 1 AND {llave} = @v", numero)
+            Dim Fila = Function() Consulta($"SELECT Descripcion, MembreteTT, LeyendaTT, CONCAT(MostrarCodigoDeProducto + 0), Usuario FROM {tabla} WHERE Almacen = 1 AND {llave} = @v", numero)
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Abrir(mdi, opcion)
+            Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
+
+            CuandoAbra(editor, Sub(f)
+                                   Caja(f, tbNumero).Text = numero.ToString()
+                                   CType(Caja(f, "cboMembreteT"), ComboBox).SelectedValue = membrete
+                                   CType(Caja(f, "cboLeyendaT"), ComboBox).SelectedValue = leyenda
+                                   CType(Caja(f, chkCodigo), CheckBox).Checked = True
+                                   Aceptar(f)
+                               End Sub)
+            CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
+            Assert.Contains("El registro se grabo con el numero [" & numero & "]", contestador.Mensajes.Last())
+            Assert.Equal({CObj($"{titulo} 001-{numero:000}"), membrete, leyenda, "1", "CAJERO1"}, Fila())
+            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(1).Value) = numero)
+
+            Seleccionar(dgv, numero)
+            Dim traido As String = Nothing
+            CuandoAbra(editor, Sub(f)
+                                   traido = CType(Caja(f, chkCodigo), CheckBox).Checked & " " & CType(Caja(f, "cboLeyendaT"), ComboBox).SelectedValue
+                                   CType(Caja(f, chkCodigo), CheckBox).Checked = False
+                                   Aceptar(f)
+                               End Sub)
+            CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
+            Assert.Equal("True " & leyenda, traido)
+            Assert.Equal({CObj($"{titulo} 001-{numero:000}"), membrete, leyenda, "0", "CAJERO1"}, Fila())
+
+            Seleccionar(dgv, numero)
+            contestador.Respuesta = DialogResult.Yes
+            CuandoAbra(editor, Sub(f) Aceptar(f))
+            CType(Caja(rejilla, "btnBorrar"), Button).PerformClick()
+            Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
+            Assert.Null(Fila())
+            Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(1).Value) = numero)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' With no letterhead on record, Nuevo shows the editor's own message and the editor closes
+    ''' before it opens: the grid stays, and nothing is saved.
+    ''' </summary>
+    <Theory>
+    <InlineData("AlmCajCajas", "frmCajas")>
+    <InlineData("AlmCajCotizadores", "frmCotizadores")>
+    Public Sub SinMembretesNuevoAvisaYNoAbreElEditor(opcion As String, editor As String)
+        Using contestador As New ContestadorDeMensajes
+            Consulta("DELETE FROM AVI020MEMD")
+            Consulta("DELETE FROM AVI020MEM")
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Abrir(mdi, opcion)
+            CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("Aun no se tiene registrado algun registro de membrete y/o leyenda", contestador.Mensajes.Single())
+            Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(f) f.Name = editor)
+            Assert.False(rejilla.IsDisposed)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+End Class
