@@ -209,4 +209,33 @@ Public Class Prueba052CuentasPorPagar
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The start-up's debt reminder (tbDisparaMSG set to "MCXC") counts in what is owed to suppliers
+    ''' today a new debt due today.
+    ''' </summary>
+    <Fact>
+    Public Sub ElAvisoDelArranqueSumaLoQueVenceHoy()
+        CompraACredito("AVISO " & Now.Ticks, 100D, 1)
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = MenuPrincipal()
+            Dim aviso = Prueba046Catalogos.Caja(mdi, "tbDisparaMSG")
+            Dim Hoy = Function() As Decimal
+                          Dim saldo As Decimal = -1
+                          Prueba046Catalogos.CuandoAbra("frmMensaje",
+                              Sub(m)
+                                  saldo = CType(m, ALVIVIO.frmMensaje).SaldoPorPagarH
+                                  m.Close()
+                              End Sub)
+                          aviso.Text = ""
+                          aviso.Text = "MCXC"
+                          Return saldo
+                      End Function
+            Dim Antes = Hoy()
+            CompraACredito("AVISO " & Now.Ticks, 250D, 1)
+            Assert.Equal(250D, Hoy() - Antes)
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
