@@ -1363,6 +1363,56 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Productos, Terceros y Ayuda: página web, SPEI, soporte, historial de actualizaciones e impresora USB"
+    Private Sub ProProPaginaWeb_Click(sender As Object, e As EventArgs) Handles ProProPaginaWeb.Click
+        ' And evaluates both flags. The else message appears whenever the web service flag is
+        ' False or the suspended flag is True; for example, both True still shows the message.
+        If gServicioPaginaWeb = True And gServicioWebSuspendido = False Then
+            Me.Cursor = Cursors.WaitCursor
+            Me.Cursor = Cursors.Default
+        Else
+            ' Warning dialog with an exclamation icon, stating that the web page service is not
+            ' contracted.
+            MsgBox("No cuenta con el servicio de Página Web contratado. Si lo requiere comuniquese con SyraLor.", MsgBoxStyle.Exclamation, "SERVICIO NO CONTRATADO")
+        End If
+    End Sub 'ProProPaginaWeb_Click
+
+    Private Sub TerBanSPEI_Click(sender As Object, e As EventArgs) Handles TerBanSPEI.Click
+        ' Process.Start with an address uses the shell, so the page opens in the system's default
+        ' browser rather than inside the application.
+        System.Diagnostics.Process.Start("http://www.banxico.org.mx/cep/")
+    End Sub
+
+    Private Sub AyuSyraLor_Click(sender As Object, e As EventArgs) Handles AyuSyraLor.Click
+        ' With .NET Framework defaults, Process.Start on a web address opens it in the user's
+        ' default browser.
+        Process.Start("https://www.soporte-sistemas.example/")
+    End Sub
+
+    Private Sub AyuHistorialDeActualizaciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AyuHistorialDeActualizaciones.Click
+        Dim SFP As New frmHistorialDeModificaciones
+        SFP.Show()
+    End Sub
+
+    Private Sub ImpresoraUSBToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImpresoraUSB.Click
+        frmImpresoraUSB.Show()
+    End Sub
+#End Region
+
+#Region "Herramientas: actualizar XMLs"
+    Private Sub HerrActualizarXMLs_Click(sender As Object, e As EventArgs) Handles HerrActualizarXMLs.Click
+        ' The wait cursor plus DoEvents lets the cursor repaint before CrearTablasYArchivosXML
+        ' blocks the UI thread; the second DoEvents does the same when the cursor is restored.
+        Me.Cursor = Cursors.WaitCursor
+        Application.DoEvents()
+
+        CrearTablasYArchivosXML(dsDGyCP)
+
+        Me.Cursor = Cursors.Default
+        Application.DoEvents()
+    End Sub
+#End Region
+
 #Region "Ventas > Estadisticas (045)"
     Private Sub VenEstVentasDiariasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasDiariasPorProducto.Click
         Dim EstDXP As New frmEstadisticaVDXProducto
@@ -1412,6 +1462,46 @@ Partial Public Class mdiMenuPrincipal
     Private Sub ComRepDetalleDeMovimientos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepDetalleDeMovimientos.Click
         Dim IDMC As New clsImprimirDetalleMovimientosCompras.clsImprimirDetalleMovimientosCompras
         IDMC.ImprimirDetalleDeMovimientos(gServer, gBaseDeDatos, gAlmacen, gAlmacenNombre, True, 1, Prefijo)
+    End Sub
+#End Region
+
+#Region "Ventas > Notas de crédito y Terceros > Clientes: cambiar productos de una venta (010)"
+    Private Sub VenNDCCambiarProductosDeUnaVenta_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenNDCCambiarProductosDeUnaVenta.Click
+        '
+        CambiarProductosDeUnaVenta()
+        '
+    End Sub
+
+    Private Sub TerCliCambiarProductosDeUnaVenta_Click(sender As Object, e As EventArgs) Handles TerCliCambiarProductosDeUnaVenta.Click
+
+        ' Delegates to CambiarProductosDeUnaVenta.
+        CambiarProductosDeUnaVenta()
+    End Sub
+
+    ''' <summary>
+    ''' InicializarControl runs after the properties are set and before Show, so the control starts
+    ''' with the current server, database, warehouse and user.
+    ''' </summary>
+    Private Sub CambiarProductosDeUnaVenta()
+        Dim vtCambiarVenta As New frmCambiarProductosVenta
+
+        'Pasamos las propiedades al control
+        vtCambiarVenta.UcCambiarProductosVenta1.Servidor = gServer
+        vtCambiarVenta.UcCambiarProductosVenta1.BaseDeDatos = gBaseDeDatos
+        vtCambiarVenta.UcCambiarProductosVenta1.DGyCP = dsDGyCP
+        vtCambiarVenta.UcCambiarProductosVenta1.Almacen = gAlmacen
+        vtCambiarVenta.UcCambiarProductosVenta1.Usuario = gUsuario
+
+
+        'Con estas instrucciones se inicializa:
+        vtCambiarVenta.UcCambiarProductosVenta1.InicializarControl()
+
+        'Vamos a proceder a mostrar
+        vtCambiarVenta.WindowState = FormWindowState.Maximized
+        ' WindowState is set before MdiParent, so the form opens maximized in the MDI client area.
+        vtCambiarVenta.MdiParent = Me
+        vtCambiarVenta.Show()
     End Sub
 #End Region
 
@@ -1580,6 +1670,176 @@ Partial Public Class mdiMenuPrincipal
         frmC.Show()
         Me.Cursor = Cursors.Default
     End Sub
+#End Region
+
+#Region "Ventas: corte de caja y detalle de movimientos (060)"
+    Private Sub VenCorteDeCaja_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenCorteDeCaja.Click
+        '
+        Cursor = Cursors.WaitCursor
+        '
+        Dim frmListaDeCajas As New frmListaDeCajas()
+        ' The wait cursor covers the whole setup of the list form and is restored once Show
+        ' returns.
+        With frmListaDeCajas
+            '
+            .Text = "Corte de Caja"
+            ' The form stays hidden while its list control is configured, and Show below makes it
+            ' visible.
+            .Visible = False
+            .UcListaDeCajas1.SRV = gServer
+            .UcListaDeCajas1.BDD = gBaseDeDatos
+            .UcListaDeCajas1.Almacen = gAlmacen
+            .UcListaDeCajas1.AlmacenNombre = gAlmacenNombre
+            .UcListaDeCajas1.Usuario = gUsuario
+            .UcListaDeCajas1.Prefijo = Prefijo
+            ' Funcion "DALRIVIK" is the mode passed for the cash cut; the list control receives no
+            ' InicializarControl call here, unlike the reprint and cancellation forms.
+            .UcListaDeCajas1.Funcion = "DALRIVIK"
+            '
+            .MdiParent = Me
+            '
+            .StartPosition = FormStartPosition.CenterScreen
+            ' The form is maximized, so its CenterScreen start position has no visible effect.
+            .WindowState = FormWindowState.Maximized
+            ' MdiParent is set before Show, so the cash-cut list opens inside this menu.
+            .Show()
+            '
+        End With
+        '
+        Cursor = Cursors.Default
+        '
+    End Sub
+
+    Private Sub VenRepDetalleDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepDetalleDeMovimientos.Click
+        ' The wait cursor only covers building and showing the form. Show returns immediately, so
+        ' the cursor is restored right after.
+        Cursor = Cursors.WaitCursor
+
+        Dim fLC As New frmListaDeCajas
+        With fLC
+            .Text = "Movimientos de Caja"
+            ' Kept hidden while its list control is configured; Show below makes it visible.
+            .Visible = False
+            With .UcListaDeCajas1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .Usuario = gUsuario
+                .Prefijo = Prefijo
+                ' "MDC" is the function code this list receives for the cash-movement detail
+                ' option.
+                .Funcion = "MDC"
+            End With
+            ' Unlike the sales and stock reports below, this list is hosted inside the main MDI
+            ' window.
+            .MdiParent = Me
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros > Proveedores: cuentas por pagar (052)"
+
+    Private Sub TerProCuentasPorPagar_Click(sender As Object, e As EventArgs) Handles TerProCuentasPorPagar.Click
+        Cursor = Cursors.WaitCursor
+
+        ' Accounts payable receives warehouse name, national currency and user besides the
+        ' connection settings.
+        Dim fCXP As New frmCXPagar
+        With fCXP
+            With .UcCXPagar1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .MonedaNacional = gMonedaNacional
+                .Usuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
+#Region "Terceros > Proveedores: pagos diarios (006)"
+
+    ''' <summary>
+    ''' This handler is Public, unlike most handlers here, so other code can open the daily payments
+    ''' screen by calling it directly.
+    ''' </summary>
+    Public Sub TerProPagosDiarios_Click(sender As Object, e As EventArgs) Handles TerProPagosDiarios.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fCXP As New frmCXPDiarios
+        With fCXP
+            ' The MDI parent is assigned before the daily-payments control is configured; the
+            ' control gets no initialization call here.
+            .MdiParent = Me
+            With .UcCXPDiaria1
+
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .MonedaNacional = gMonedaNacional
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
+#Region "Personal: catálogos y control de ingreso"
+
+    Private Sub PerCatGrupos_Click(sender As Object, e As EventArgs) Handles PerCatGrupos.Click
+        ' The payroll catalogs share one pattern: server, database, the "1111" button setting and
+        ' the user are set on the inner control, then the form opens maximized as an MDI child.
+        Dim Grp As New frmGrupos
+        With Grp
+            With .UcGrupos1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerCatTipoDeEmpleado_Click(sender As Object, e As EventArgs) Handles PerCatTipoDeEmpleado.Click
+        Dim Tps As New frmTiposDeEmpleado
+        With Tps
+            With .UcTiposDeEmpleado1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+    End Sub
+
 #End Region
 
 End Class

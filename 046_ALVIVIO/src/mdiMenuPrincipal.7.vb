@@ -149,18 +149,6 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-    Private Sub HerrActualizarXMLs_Click(sender As Object, e As EventArgs) Handles HerrActualizarXMLs.Click
-        ' The wait cursor plus DoEvents lets the cursor repaint before CrearTablasYArchivosXML
-        ' blocks the UI thread; the second DoEvents does the same when the cursor is restored.
-        Me.Cursor = Cursors.WaitCursor
-        Application.DoEvents()
-
-        CrearTablasYArchivosXML(dsDGyCP)
-
-        Me.Cursor = Cursors.Default
-        Application.DoEvents()
-    End Sub
-
 
 
     Private Sub HerrVerBarraDeHerramientas_Click(sender As Object, e As EventArgs) Handles HerrVerBarraDeHerramientas.Click
@@ -170,12 +158,6 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-
-    Private Sub AyuSyraLor_Click(sender As Object, e As EventArgs) Handles AyuSyraLor.Click
-        ' With .NET Framework defaults, Process.Start on a web address opens it in the user's
-        ' default browser.
-        Process.Start("https://www.soporte-sistemas.example/")
-    End Sub
 
     ''' <summary>
     ''' Counts open cash-register forms, meaning forms of type frmCaja whose Name is "frmCaja", and
@@ -253,30 +235,6 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-    ''' <summary>
-    ''' InicializarControl runs after the properties are set and before Show, so the control starts
-    ''' with the current server, database, warehouse and user.
-    ''' </summary>
-    Private Sub CambiarProductosDeUnaVenta()
-        Dim vtCambiarVenta As New frmCambiarProductosVenta
-
-        'Pasamos las propiedades al control
-        vtCambiarVenta.UcCambiarProductosVenta1.Servidor = gServer
-        vtCambiarVenta.UcCambiarProductosVenta1.BaseDeDatos = gBaseDeDatos
-        vtCambiarVenta.UcCambiarProductosVenta1.DGyCP = dsDGyCP
-        vtCambiarVenta.UcCambiarProductosVenta1.Almacen = gAlmacen
-        vtCambiarVenta.UcCambiarProductosVenta1.Usuario = gUsuario
-
-
-        'Con estas instrucciones se inicializa:
-        vtCambiarVenta.UcCambiarProductosVenta1.InicializarControl()
-
-        'Vamos a proceder a mostrar
-        vtCambiarVenta.WindowState = FormWindowState.Maximized
-        ' WindowState is set before MdiParent, so the form opens maximized in the MDI client area.
-        vtCambiarVenta.MdiParent = Me
-        vtCambiarVenta.Show()
-    End Sub
 
 
 End Class

@@ -134,6 +134,105 @@ Public Class Prueba046MenuPropio
         End Using
     End Sub
 
+    ''' <summary>Ayuda > Historial de actualizaciones shows the version in use that the start-up read.</summary>
+    <Fact>
+    Public Sub HistorialDeActualizacionesMuestraLaVersion()
+        Dim mdi = Prueba046Catalogos.MenuPrincipal()
+        mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("VersionAVI7").SetValue(Nothing, "7.3.1.25")
+        Clic(mdi, "AyuHistorialDeActualizaciones")
+        Dim historial = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmHistorialDeModificaciones")
+        Assert.Contains("7.3.1.25", Prueba046Catalogos.Caja(historial, "tbHistorial").Text)
+        historial.Close()
+        mdi.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Herramientas > Actualizar XMLs writes the local catalogue files from the store database: a
+    ''' brand and a colour just recorded, and the SAT months, are in their files, which the
+    ''' program's own reader (LeerXMLyLlenarDataSet) loads back; a catalogue with no rows leaves no
+    ''' file.
+    ''' </summary>
+    <Fact>
+    Public Sub ActualizarXMLsEscribeLosArchivosDesdeLaBase()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = "MARCA XML " & Now.Ticks
+            Dim color As String = "COLOR XML " & Now.Ticks
+            Prueba046Catalogos.Consulta("INSERT INTO AVI013MAR (Descripcion, Usuario) VALUES (@v, 'CAJERO1')", marca)
+            Prueba046Catalogos.Consulta("INSERT INTO AVI039COL (Descripcion, `Color abreviado`, Usuario) VALUES (@v, 'CX', 'CAJERO1')", color)
+            Prueba046Catalogos.Consulta("DELETE FROM AVI002ANA")
+            IO.File.WriteAllText(IO.Path.Combine(Application.StartupPath, "ANA.xml"), "<ANA />")
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Clic(mdi, "HerrActualizarXMLs")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Contains(marca, IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "MAR.xml")))
+            Assert.False(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "ANA.xml")))
+
+            Dim leido As New DataSet
+            Dim Archivos As Type = mdi.GetType().Assembly.GetType("ALVIVIO.mdlArchivosXML")
+            Archivos.GetMethod("LeerXMLyLlenarDataSet").Invoke(Nothing, New Object() {leido})
+            Assert.Contains(leido.Tables("MAR").Rows.Cast(Of DataRow), Function(r) CStr(r("Descripcion")) = marca)
+            Assert.Contains(leido.Tables("COL").Rows.Cast(Of DataRow), Function(r) CStr(r("Descripcion")) = color AndAlso CStr(r("ColorAbreviado")) = "CX")
+            Assert.Equal(18, leido.Tables("MesesSAT").Rows.Count)
+            Assert.Equal("Diciembre", leido.Tables("MesesSAT").Rows(11)("Descripcion"))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Herramientas > Seleccionar tapiz: the image picked in the file dialog becomes the main
+    ''' window's background and is kept in the saved settings (AVI7\CNFG\PapelTapiz).
+    ''' </summary>
+    <Fact>
+    Public Sub SeleccionarTapizPoneYGuardaLaImagen()
+        Dim imagen As String = IO.Path.Combine(IO.Path.GetTempPath(), "tapiz" & Now.Ticks & ".png")
+        Using mapa As New Bitmap(3, 2)
+            mapa.Save(imagen, Imaging.ImageFormat.Png)
+        End Using
+        Dim mdi = Prueba046Catalogos.MenuPrincipal()
+        Dim reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler reloj.Tick,
+            Sub()
+                Dim dialogo = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                If dialogo Is Nothing Then Exit Sub
+                reloj.Stop()
+                ' Mono's file dialog: the file name box is its editable combo box.
+                Dim controles As New List(Of Control) From {dialogo}
+                Dim i As Integer = 0
+                While i < controles.Count
+                    controles.AddRange(controles(i).Controls.Cast(Of Control))
+                    i += 1
+                End While
+                controles.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = imagen
+                CType(dialogo.AcceptButton, Button).PerformClick()
+            End Sub
+        reloj.Start()
+        Clic(mdi, "HerrCESeleccionarTapiz")
+        reloj.Dispose()
+        Assert.Equal(New Size(3, 2), mdi.BackgroundImage.Size)
+        Assert.Equal(imagen, GetSetting("AVI7", "CNFG", "PapelTapiz", ""))
+        mdi.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Herramientas > Ventanas: Vertical places the open screens side by side, Cerrar todo closes
+    ''' them all.
+    ''' </summary>
+    <Fact>
+    Public Sub VentanasAcomodaYCierraLasPantallas()
+        Dim mdi = Prueba046Catalogos.MenuPrincipal()
+        Dim pantallas = {Prueba046Catalogos.Abrir(mdi, "AlmConTiposDeDocumento"), Prueba046Catalogos.Abrir(mdi, "ProProColores")}
+        For Each p In pantallas
+            p.WindowState = FormWindowState.Normal
+        Next
+        Clic(mdi, "HerrVenVertical")
+        Assert.Equal(0, pantallas.Min(Function(p) p.Left))
+        Assert.True(pantallas.Max(Function(p) p.Left) >= pantallas.Min(Function(p) p.Width))
+        Clic(mdi, "HerrVenCerrarTodo")
+        Assert.All(pantallas, Sub(p) Assert.True(p.IsDisposed))
+        Assert.Empty(mdi.MdiChildren)
+        mdi.Dispose()
+    End Sub
+
     Private Shared Function ConsultaBase() As String
         Return If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
     End Function

@@ -439,15 +439,15 @@ Public Class PruebaReportes
     <Fact>
     Public Sub GeneralDeComprasDelTrimestre()
         EscribirVentas()
-        Ejecutar("DELETE d FROM ComprasD d JOIN ComprasE e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.FechaDeCompra) = 2031;" &
-                 "DELETE FROM ComprasE WHERE YEAR(FechaDeCompra) = 2031;" &
+        Ejecutar("DELETE d FROM AVI014COMD d JOIN AVI014COM e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.Fecha) = 2031;" &
+                 "DELETE FROM AVI014COM WHERE YEAR(Fecha) = 2031;" &
                  "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE');")
         For Each compra In {"2031-01-10|R1:10:5", "2031-02-11|R1:5:5,R2:3:20", "2031-04-01|R2:100:20"}
             Dim partes = compra.Split("|"c)
-            Ejecutar($"INSERT INTO ComprasE (Almacen, Proveedor, FechaDeCompra, Documento) VALUES (1, 901, '{partes(0)}', 'F-{partes(0)}')")
+            Ejecutar($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha, NFactura) VALUES (1, 901, '{partes(0)}', 'F-{partes(0)}')")
             For Each renglon In partes(1).Split(","c)
                 Dim r = renglon.Split(":"c)
-                Ejecutar($"INSERT INTO ComprasD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM ComprasE")
+                Ejecutar($"INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM AVI014COM")
             Next
         Next
         Using contestador As New ContestadorDeMensajes

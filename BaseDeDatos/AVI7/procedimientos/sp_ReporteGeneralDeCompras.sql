@@ -10,14 +10,14 @@ CREATE PROCEDURE sp_ReporteGeneralDeCompras(IN pAlmacen INT, IN pTipoDeSeleccion
 BEGIN
     DECLARE vLimite INT DEFAULT IF(pSoloLosPrimeros = 1, pPrimeros, 2147483647);
     DECLARE vSigno INT DEFAULT IF(pDireccion = 'Descendente', -1, 1);
-    SELECT IF(pConcentrado = 1, NULL, DATE(e.FechaDeCompra)) AS Fecha, IF(pConcentrado = 1, NULL, e.Proveedor) AS Proveedor,
-           IF(pConcentrado = 1, NULL, MAX(v.Nombre)) AS Nombre, IF(pConcentrado = 1, NULL, e.Documento) AS Documento,
+    SELECT IF(pConcentrado = 1, NULL, DATE(e.Fecha)) AS Fecha, IF(pConcentrado = 1, NULL, e.Proveedor) AS Proveedor,
+           IF(pConcentrado = 1, NULL, MAX(v.Nombre)) AS Nombre, IF(pConcentrado = 1, NULL, COALESCE(e.NFactura, e.Remision)) AS Documento,
            d.Producto, MAX(d.Descripcion) AS Descripcion, SUM(d.Cantidad) AS Cantidad, SUM(d.Importe) AS Importe
-      FROM ComprasE e
-      JOIN ComprasD d ON d.IdCompraE = e.IdCompraE
+      FROM AVI014COM e
+      JOIN AVI014COMD d ON d.IdCompraE = e.IdCompraE
       LEFT JOIN AVI010PRV v ON v.Proveedor = e.Proveedor
      WHERE e.Almacen = pAlmacen
-       AND fn_EnPeriodo(e.FechaDeCompra, pTipoDeSeleccion, pTipoDePeriodo, pPeriodo, pAnio, pFechaInicio, pFechaTermino)
+       AND fn_EnPeriodo(e.Fecha, pTipoDeSeleccion, pTipoDePeriodo, pPeriodo, pAnio, pFechaInicio, pFechaTermino)
      GROUP BY d.Producto, IF(pConcentrado = 1, 0, d.IdCompraD)
      ORDER BY CASE pOrden WHEN 'Cantidad' THEN vSigno * SUM(d.Cantidad) WHEN 'Importe' THEN vSigno * SUM(d.Importe) END,
               CASE WHEN pOrden = 'Descripcion' AND vSigno = 1 THEN MAX(d.Descripcion) END,
