@@ -468,4 +468,40 @@ Public Class PruebaReportes
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Compras > Reportes > Detalle de movimientos (088): the day's purchases of the branch with
+    ''' their amounts, and the day's payments to suppliers.
+    ''' </summary>
+    <Fact>
+    Public Sub MovimientosDeComprasDeUnDia()
+        EscribirVentas()
+        Ejecutar("DELETE d FROM AVI014COMD d JOIN AVI014COM e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.Fecha) = 2031;" &
+                 "DELETE FROM AVI014COM WHERE YEAR(Fecha) = 2031; DELETE FROM AVI016PAG WHERE YEAR(FechaPago) = 2031;" &
+                 "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE');" &
+                 "INSERT INTO AVI014COM (Almacen, Proveedor, Fecha, NFactura) VALUES (1, 901, '2031-01-10 09:30', 'F-1'), (1, 901, '2031-01-11 09:30', 'F-2')")
+        Dim compra = CInt(Ejecutar("SELECT MIN(IdCompraE) FROM AVI014COM WHERE YEAR(Fecha) = 2031"))
+        Ejecutar($"INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) VALUES ({compra}, 'R1', 'TORNILLO', 10, 5, 50), ({compra}, 'R2', 'TUERCA', 2, 20, 40);" &
+                 $"INSERT INTO AVI016PAG (IdCompraE, IdAbonoE, Almacen, FechaPago, FormaDePago, Pagado, PagadoMN) VALUES ({compra}, 1, 1, '2031-01-10 12:00', '03', 90, 90), ({compra}, 2, 1, '2031-01-12 12:00', '01', 5, 5)")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim compras As String() = Nothing, pagos As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmDetalleDeMovimientos",
+                Sub(f)
+                    Try
+                        Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 1, 10, 8, 0, 0)
+                        Caja(Of Button)(f, "btnProcesar").PerformClick()
+                        compras = Mostrado(f, "Compras")
+                        pagos = Mostrado(f, "Pagos")
+                    Finally
+                        f.Close()
+                    End Try
+                End Sub)
+            CType(mdi.GetType().GetProperty("ComRepDetalleDeMovimientos", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({$"{compra}|09:30:00|901|PROVEEDOR REPORTE||F-1|PPD|90"}, compras)
+            Assert.Equal({$"{compra}|901|PROVEEDOR REPORTE|1|12:00:00|03|90"}, pagos)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
