@@ -1,0 +1,14 @@
+-- Cotizaciones, encabezado (042 clsMantCotizaciones.GrabarCotizacion: fecha, almacén, cotizador,
+-- número de cotización, moneda, usuario; el cotizador le graba el cliente). 037 las reimprime.
+CREATE TABLE IF NOT EXISTS CotizacionesE (
+    IdCotizacionE            INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    FechaDeCotizacion        DATETIME NOT NULL,
+    Almacen                  INT NOT NULL,
+    Cotizador                INT NOT NULL,
+    Cotizacion               BIGINT NOT NULL,
+    Moneda                   VARCHAR(3) NOT NULL DEFAULT 'MXN',
+    TipoCambio               DECIMAL(18,6) NOT NULL DEFAULT 1,
+    Cliente                  INT NULL,
+    Usuario                  VARCHAR(30) NULL,
+    `Fecha de actualizacion` DATETIME NULL
+);
