@@ -1570,4 +1570,81 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Terceros / Clientes: Catálogo (096)"
+    Private Sub TerCliCatalogo_Click(sender As Object, e As EventArgs) Handles TerCliCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The client catalog reads from the vwClientesDatosCompletos view, with the "1111" button
+        ' setting and the user name.
+        Dim fCTE As New frmClientes
+        With fCTE
+            With .UcClientes1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Tabla = "vwClientesDatosCompletos"
+                .MostrarBotones = "1111"
+                .NombreDeUsuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros / Clientes: Grupos o empresas (049)"
+    Private Sub TerCliGruposOEmpresas_Click(sender As Object, e As EventArgs) Handles TerCliGruposOEmpresas.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fG As New frmGruposOEmpresas
+        With fG
+            .MdiParent = Me
+            With .UcGruposOEmpresas1
+
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Usuario = gUsuario.Trim
+            End With
+
+            ' Initialization follows the property assignments, so the groups control starts with
+            ' server, database, DGyCP and the trimmed user.
+            .UcGruposOEmpresas1.InicializarControl()
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros / Clientes: Estado de cuenta (091)"
+    Private Sub TerCliEstadoDeCuenta_Click(sender As Object, e As EventArgs) Handles TerCliEstadoDeCuenta.Click
+
+        Cursor = Cursors.WaitCursor
+
+        ' The account-statement control receives only server and database, with no data set,
+        ' warehouse or user.
+        Dim fEC As New frmEstadoDeCuenta
+        With fEC
+            .MdiParent = Me
+            With .UcEstadoDeCuenta1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class
