@@ -46,7 +46,7 @@ Partial Public Class ucCancelarVentas
     ''' Switches between national currency (combo hidden, rate fixed at 1) and a foreign currency
     ''' picked in cmbMoneda, whose rate comes from the rate history.
     ''' </summary>
-    Private Sub chbMonedaNacional_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chbMonedaNacional_CheckedChanged(sender As Object, e As EventArgs) Handles chbMonedaNacional.CheckedChanged
         If chbMonedaNacional.Checked Then
             cmbMoneda.Enabled = False
             cmbMoneda.Visible = False
@@ -64,7 +64,7 @@ Partial Public Class ucCancelarVentas
             tbMonedaNacional.Visible = False
 
             If cmbMoneda.Items.Count > 0 Then
-                Dim objHisMon As New clsGARLERA7N.clsMantHistoricoMonedas
+                Dim objHisMon As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim RsHisMon As OleDb.OleDbDataReader = Nothing
 
                 ' Looks up the rate record for the currency now selected in the combo, which is
@@ -113,7 +113,7 @@ Partial Public Class ucCancelarVentas
     ''' changes which action runs. Column 0 holds the sale id, 8 the currency, 12 the client id and
     ''' 13 the client name.
     ''' </summary>
-    Private Sub dgvVentas_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvVentas_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvVentas.CellClick
         ' Header clicks give index -1 and would fail when the grid is indexed, so they are
         ' ignored.
         If e.ColumnIndex < 0 Then Exit Sub
@@ -177,7 +177,7 @@ Partial Public Class ucCancelarVentas
     ''' <summary>
     ''' Only column 3 of the items grid responds, and it opens the product.
     ''' </summary>
-    Private Sub dgvArticulos_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvArticulos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvArticulos.CellClick
         If e.ColumnIndex < 0 Then Exit Sub
         If e.RowIndex < 0 Then Exit Sub
 
@@ -219,7 +219,7 @@ Partial Public Class ucCancelarVentas
     ''' Chooses a pair of position fields by the sender's Name, so each grid's Name must match one
     ''' of the three strings exactly. Senders with other names change nothing.
     ''' </summary>
-    Private Sub dgvVentas_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvPagos.CellEnter
+    Private Sub dgvVentas_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvVentas.CellEnter, dgvArticulos.CellEnter, dgvPagos.CellEnter
         Select Case sender.name
 
             Case "dgvVentas"

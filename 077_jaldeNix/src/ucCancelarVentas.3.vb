@@ -33,7 +33,7 @@ Partial Public Class ucCancelarVentas
     ''' Runs the search first, then reads every filter control and writes the filters to user
     ''' settings under section "RIV", where the Load handler reads them back.
     ''' </summary>
-    Private Sub btnBuscar_Click(sender As Object, e As EventArgs)
+    Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
         Dim TipoDeAlmacen As String = ""
         Dim Almacen As Integer = 0
         Dim Cliente As Integer = 0
@@ -138,7 +138,7 @@ Partial Public Class ucCancelarVentas
     ''' Opens the generic lookup form over the client table. It keys on "Cliente", shows "Nombre"
     ''' and "Fotografia", and reuses this control's server and database.
     ''' </summary>
-    Private Sub btnBuscarCliente_Click(sender As Object, e As EventArgs)
+    Private Sub btnBuscarCliente_Click(sender As Object, e As EventArgs) Handles btnBuscarCliente.Click
         Dim frmB As New frmBuscar
 
         With frmB
@@ -178,19 +178,19 @@ Partial Public Class ucCancelarVentas
 
     End Sub
 
-    Private Sub btnInicio_Click(sender As Object, e As EventArgs)
+    Private Sub btnInicio_Click(sender As Object, e As EventArgs) Handles btnInicio.Click
         AccionTeclaInicio()
     End Sub
 
-    Private Sub btnAtras_Click(sender As Object, e As EventArgs)
+    Private Sub btnAtras_Click(sender As Object, e As EventArgs) Handles btnAtras.Click
         AccionFlechaIzquierda()
     End Sub
 
-    Private Sub btnAdelante_Click(sender As Object, e As EventArgs)
+    Private Sub btnAdelante_Click(sender As Object, e As EventArgs) Handles btnAdelante.Click
         AccionFlechaDerecha()
     End Sub
 
-    Private Sub btnFinal_Click(sender As Object, e As EventArgs)
+    Private Sub btnFinal_Click(sender As Object, e As EventArgs) Handles btnFinal.Click
         AccionTeclaFin()
     End Sub
 
@@ -198,7 +198,7 @@ Partial Public Class ucCancelarVentas
     ''' Keeps the date pickers usable only while the date filter is on. This matches
     ''' btnBuscar_Click, which reads the dates only when the box is checked.
     ''' </summary>
-    Private Sub chbIncluirFechas_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chbIncluirFechas_CheckedChanged(sender As Object, e As EventArgs) Handles chbIncluirFechas.CheckedChanged
         If (chbIncluirFechas.Checked = True) Then
             dtpFechaDesde.Enabled = True
             dtpFechaHasta.Enabled = True
@@ -208,7 +208,7 @@ Partial Public Class ucCancelarVentas
         End If
     End Sub
 
-    Private Sub tbCliente_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub tbCliente_KeyPress(sender As Object, e As KeyPressEventArgs) Handles tbCliente.KeyPress
         ' The key is upper-cased before taking its code, so letters are compared in their
         ' upper-case form.
         Dim KeyAscii As Short = Asc(UCase(e.KeyChar))
@@ -314,7 +314,7 @@ Partial Public Class ucCancelarVentas
         End If
     End Sub
 
-    Private Sub cmbAlmacenes_SelectedValueChanged(sender As Object, e As EventArgs)
+    Private Sub cmbAlmacenes_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbAlmacenes.SelectedValueChanged
 
         'Guardando el valor seleccionado en el combo de Almacenes
         Try
@@ -326,7 +326,7 @@ Partial Public Class ucCancelarVentas
         End Try
     End Sub
 
-    Private Sub cmbCajas_SelectedValueChanged(sender As Object, e As EventArgs)
+    Private Sub cmbCajas_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbCajas.SelectedValueChanged
 
         'Guardando el valor seleccionado en el combo de cajas
         Try
@@ -342,7 +342,7 @@ Partial Public Class ucCancelarVentas
     ''' Tells the grids apart by the sender's control name (late-bound under Option Strict Off). The
     ''' row index is stored for the matching grid so later detail queries read the right row.
     ''' </summary>
-    Private Sub Grids_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvPagos.RowEnter
+    Private Sub Grids_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvVentas.RowEnter, dgvArticulos.RowEnter, dgvPagos.RowEnter
 
         Select Case sender.name
             Case "dgvVentas"
@@ -778,6 +778,119 @@ Partial Public Class ucCancelarVentas
             cmbMoneda.DisplayMember = "Moneda"
             cmbMoneda.SelectedValue = "USD"
         End If
+    End Sub
+    Private Sub LlenarGridVentas(ByVal DS As DataSet)
+
+        ' New String(24) makes 25 empty elements (indices 0–24), one blank cell per column, which
+        ' are filled in below.
+        Dim r() As String = New String(24) {}
+
+        ' Rows are appended, so the caller must clear dgvVentas first or the earlier results stay
+        ' in the grid.
+        For Each Renglon As DataRow In DS.Tables("Registros").Rows
+
+            With dgvVentas
+                .Rows.Add(r)
+                .Item(0, dgvVentas.Rows.Count - 1).Value = Renglon.Item("IdVentaE")
+                .Item(1, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Almacen")
+                .Item(2, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Caja")
+                .Item(3, dgvVentas.Rows.Count - 1).Value = Renglon.Item("IdVentaE")
+                .Item(4, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Credito")
+                .Item(5, dgvVentas.Rows.Count - 1).Value = Renglon.Item("CreditoCliente")
+                .Item(6, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Fecha de Venta")
+                ' "hh" is a 12-hour clock with no AM/PM marker, so a sale at 14:05:00 is shown as
+                ' 02:05:00.
+                .Item(7, dgvVentas.Rows.Count - 1).Value = Format(CDate(Renglon.Item("Hora de Venta")), "hh:mm:ss")
+                .Item(8, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Moneda")
+                .Item(9, dgvVentas.Rows.Count - 1).Value = Renglon.Item("TipoCambio")
+                .Item(10, dgvVentas.Rows.Count - 1).Value = Renglon.Item("MetodoDePago").ToString.Trim
+                .Item(11, dgvVentas.Rows.Count - 1).Value = "Ver"
+                .Item(12, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Cliente")
+                .Item(13, dgvVentas.Rows.Count - 1).Value = Renglon.Item("ClienteNombre").ToString.Trim
+                .Item(14, dgvVentas.Rows.Count - 1).Value = Renglon.Item("RFC").ToString.Trim
+                .Item(15, dgvVentas.Rows.Count - 1).Value = Renglon.Item("ImporteVenta")
+                .Item(16, dgvVentas.Rows.Count - 1).Value = Renglon.Item("ImporteVentaMN")
+                .Item(gv_SerieFactura, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Letra de factura").ToString.Trim
+                .Item(gv_NumeroFactura, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Numero de factura").ToString.Trim
+                .Item(gv_version, dgvVentas.Rows.Count - 1).Value = Renglon.Item("VersionDeFactura")
+                .Item(gv_Cancelada, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Operacion cancelada")
+                .Item(gv_VerArticulos, dgvVentas.Rows.Count - 1).Value = "Articulos"
+                ' Only sales paid with method PPD get an "Abonos" link; every other sale shows a
+                ' blank cell.
+                If Renglon.Item("MetodoDePago").ToString.Trim = "PPD" Then
+                    .Item(gv_VerAbonos, dgvVentas.Rows.Count - 1).Value = "Abonos"
+                Else
+                    .Item(gv_VerAbonos, dgvVentas.Rows.Count - 1).Value = ""
+                End If
+                .Item(gv_Cancelar, dgvVentas.Rows.Count - 1).Value = "Cancelar"
+            End With
+
+        Next
+
+        ' Column 15 holds the amount in the sale's currency. It is hidden when it would match the
+        ' national-currency amount in column 16.
+        If chbMonedaNacional.Checked Then
+            dgvVentas.Columns(15).Visible = False
+        Else
+            If tbMonedaNacional.Text.Trim = cmbMoneda.SelectedValue Then
+                dgvVentas.Columns(15).Visible = False
+            Else
+                dgvVentas.Columns(15).Visible = True
+            End If
+        End If
+
+        dgvVentas.Refresh()
+        Application.DoEvents()
+
+    End Sub
+    Private Sub MostrarArticulo(ByVal IdCompraE As Integer, ByVal IdCompraD As Integer, ByVal Producto As String, ByVal MON As String, ByVal TDC As Decimal, ByVal DDM As String)
+
+        ' 11AGO20. Se cambió la forma de llamar a la pantalla de captura de productos para que tenga la misma información que se tomó de la compra.
+        Dim FrmProductos As New frmProducto
+        With FrmProductos
+            .Text = "PRODUCTOS"
+            .UcProducto1.ProcesoDeOperacion = 8 ' Resguardo del producto que existe en el sistema para que pueda ser devuelta si es que se cancela el producto en la pantalla siguiente
+            .UcProducto1.SRV = pServidor
+            .UcProducto1.BDD = pBaseDeDatos
+            .UcProducto1.AlmacenCompra = pAlmacen
+            .UcProducto1.IdCompraE = IdCompraE
+            .UcProducto1.TipoDeCambio = TDC
+            .UcProducto1.Moneda = MON
+            .UcProducto1.TipoMoneda = DDM
+            .UcProducto1.DGyCP = pDGyCP
+            .UcProducto1.FormaDeIngreso = "CP"
+            .UcProducto1.NombreDeUsuario = pUsuario.Trim
+            .UcProducto1.InicializarControl()
+            .UcProducto1.IdCompraD = IdCompraD
+            .UcProducto1.Producto = Producto.Trim
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .ShowDialog(Me)
+        End With
+
+    End Sub
+    ''' <summary>
+    ''' The grid is unbound and emptied before loading, so articles from the previous sale never
+    ''' remain.
+    ''' </summary>
+    Private Sub MostrarArticulos(ByVal IdVentaE As Integer)
+
+        Dim Articulos_Dr As OleDb.OleDbDataReader = Nothing
+
+        dgvArticulos.DataSource = Nothing
+        dgvArticulos.Rows.Clear()
+
+        ObtenerInformacionDeArticulos(IdVentaE, Articulos_Dr)
+
+        If Articulos_Dr.HasRows Then
+            MoverInformacionDeArticulosAPantalla(Articulos_Dr)
+        Else
+            MsgBox("No se encontraron articulos de la venta seleccionada. Verifique con su administrador de sistemas.", vbInformation + vbOKOnly, "ARTICULOS DE VENTA NO ENCONTRADOS")
+        End If
+
+        ' The reader is closed only after its rows have been copied to the screen.
+        Articulos_Dr.Close()
+
     End Sub
 #End Region
 

@@ -1,10 +1,10 @@
 -- Los renglones de una venta (042 clsMantOpCaja.DatosVentaDetalle y DSDatosVentaYVentaDetalle;
--- 010, 065, 097).
+-- 010, 065, 077, 097). Las piezas devueltas por el cliente no se registran aún: PiezasDCliente es 0.
 DROP PROCEDURE IF EXISTS sp_DatosVentaDetalle;
 DELIMITER //
 CREATE PROCEDURE sp_DatosVentaDetalle(IN pIdVenta INT)
 BEGIN
-    SELECT IdVentaE, IdVentaD, Producto, Descripcion, Cantidad, Moneda, TipoCambio,
+    SELECT IdVentaE, IdVentaD, NULL AS ClaveProdServ, Producto, Descripcion, Cantidad, 0 AS PiezasDCliente, Moneda, TipoCambio,
            Precio AS PrecioFinal, PrecioMN AS PrecioFinalMN, PorcentajeDeDescuento,
            Importe AS ImporteVenta, ImporteMN AS ImporteVentaMN, ListaDePrecios AS `Lista de precios`,
            NumeroDeSerie, IdCompraE, IdCompraD

@@ -5,7 +5,7 @@ DELIMITER //
 CREATE PROCEDURE sp_VentasPorAlmacenCajaYFecha(IN pAlmacen INT, IN pCaja INT, IN pFecha DATE)
 BEGIN
     SELECT v.IdVentaE, v.Almacen, v.Caja, v.Operacion, DATE(v.FechaDeVenta) AS `Fecha de venta`,
-           TIME(v.FechaDeVenta) AS `Hora de venta`, v.Moneda, v.Cliente,
+           v.FechaDeVenta AS `Hora de venta`, v.Moneda, v.Cliente,
            COALESCE((SELECT SUM(d.Importe) FROM VentasD d WHERE d.IdVentaE = v.IdVentaE), 0) AS ImporteVenta,
            v.OperacionCancelada AS `Operacion cancelada`
       FROM VentasE v
