@@ -11,7 +11,7 @@ Public Class PruebaVentas
     Private Const Servidor As String = "SERVIDOR\INSTANCIA,1433"
 
     ''' <summary>The first row of a query on the store database, read straight from MariaDB, or Nothing.</summary>
-    Private Shared Function Consulta(sql As String, Optional valor As Object = Nothing) As Object()
+    Friend Shared Function Consulta(sql As String, Optional valor As Object = Nothing) As Object()
         Dim direccion As String = If(String.IsNullOrEmpty(Environ("AVI_MARIADB")), "127.0.0.1:3316", Environ("AVI_MARIADB"))
         Dim corte As Integer = direccion.LastIndexOf(":"c)
         Using cn As New MySqlConnector.MySqlConnection($"Server={direccion.Substring(0, corte)};Port={direccion.Substring(corte + 1)};User ID=avi;Database={Base};SslMode=None")
