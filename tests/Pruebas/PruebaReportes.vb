@@ -504,4 +504,43 @@ Public Class PruebaReportes
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' 078's quotation printouts as the quoting station asks for them (not printed): the full page
+    ''' and the 58 mm ticket open the quotation window with the quotation's lines, the customer's
+    ''' mail to send it to, and, on the ticket, the station's letterhead.
+    ''' </summary>
+    <Fact>
+    Public Sub CotizacionCompletaYEnTicket()
+        EscribirVentas()
+        Ejecutar("UPDATE AVI023CLI SET `e-mail1` = 'uno@cliente.mx', Movil = '5512345678' WHERE Cliente = 901;" &
+                 "REPLACE INTO AVI024COT (Almacen, Cotizador, Descripcion, MembreteTT) VALUES (1, 91, 'COTIZADOR 91', 902);" &
+                 "REPLACE INTO AVI020MEMD (Membrete, Renglon, Descripcion) VALUES (902, 1, 'COTIZACIONES LA MATRIZ');" &
+                 "INSERT INTO CotizacionesE (FechaDeCotizacion, Almacen, Cotizador, Cotizacion, Cliente) VALUES ('2031-03-05 10:00', 1, 91, 1, 901)")
+        Dim cotizacion = CInt(Ejecutar("SELECT MAX(IdCotizacionE) FROM CotizacionesE"))
+        Ejecutar($"INSERT INTO CotizacionesD (IdCotizacionE, Producto, Descripcion, Cantidad, Precio, Importe) VALUES ({cotizacion}, 'R1', 'TORNILLO', 4, 10, 40), ({cotizacion}, 'R3', 'PINTURA', 1, 200, 200)")
+        Using contestador As New ContestadorDeMensajes
+            For Each ancho In {"H", "58"}
+                Dim lineas As String() = Nothing, membrete As String() = Nothing, correo As String = Nothing
+                Prueba046Catalogos.CuandoAbra("frmRptCotizaciones", Sub(f)
+                                                                        Try
+                                                                            lineas = Mostrado(f, "Cotizacion")
+                                                                            membrete = Mostrado(f, "rptEncabezadoCot58.rpt: Membrete")
+                                                                            correo = Caja(Of TextBox)(f, "tbEMail1").Text
+                                                                        Finally
+                                                                            f.Close()
+                                                                        End Try
+                                                                    End Sub)
+                If ancho = "H" Then
+                    Call New melbeTor.clsRptCotizaciones().ImprimirCotizacionH("SERVIDOR", Base, cotizacion, False, 1, "")
+                Else
+                    Call New melbeTor.clsRptCotizaciones().ImprimirCotizacionT("SERVIDOR", Base, cotizacion, False, "", False, True, False, "", False, False, False, 1, "")
+                    Assert.Equal("1|COTIZACIONES LA MATRIZ", membrete.Single().Substring(0, 24))
+                End If
+                Assert.Equal({"R1|TORNILLO|4|10|40", "R3|PINTURA|1|200|200"}, lineas.Select(Function(r) String.Join("|", r.Split("|"c).Skip(11))).ToArray())
+                Assert.Equal("uno@cliente.mx", correo)
+            Next
+            Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
 End Class
