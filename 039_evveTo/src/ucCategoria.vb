@@ -76,7 +76,7 @@ Public Class ucCategoria
     Dim pCategoria As String = ""
     Dim pProcesoDeOperacion As Integer = 0
 
-    Dim oMantPYS As New clsAVI7N.clsMantProductosYServicios
+    Dim oMantPYS As New clsALVIVIO.clsMantProductosYServicios
     Dim oProcGrales As New clsProcGenerales.clsProcGenerales
 
     ''' <summary>

@@ -58,7 +58,7 @@ Public Class ucCategoriasPYS
     ''' <summary>
     ''' One data-access object, created with the control and reused for every page query.
     ''' </summary>
-    Private oMantPYS As New clsMantProductosYServicios
+    Private oMantPYS As New clsALVIVIO.clsMantProductosYServicios
 
     ''' <summary>
     ''' The connection settings are write-only and stored in fields. They must be assigned before
@@ -131,19 +131,19 @@ Public Class ucCategoriasPYS
 
     End Sub
 
-    Private Sub btnInicio_Click(sender As Object, e As EventArgs)
+    Private Sub btnInicio_Click(sender As Object, e As EventArgs) Handles btnInicio.Click
         AccionTeclaInicio()
     End Sub
 
-    Private Sub btnAtras_Click(sender As Object, e As EventArgs)
+    Private Sub btnAtras_Click(sender As Object, e As EventArgs) Handles btnAtras.Click
         AccionFlechaIzquierda()
     End Sub
 
-    Private Sub btnAdelante_Click(sender As Object, e As EventArgs)
+    Private Sub btnAdelante_Click(sender As Object, e As EventArgs) Handles btnAdelante.Click
         AccionFlechaDerecha()
     End Sub
 
-    Private Sub btnFinal_Click(sender As Object, e As EventArgs)
+    Private Sub btnFinal_Click(sender As Object, e As EventArgs) Handles btnFinal.Click
         AccionTeclaFin()
     End Sub
     Private Sub btnAgregar_Click(sender As Object, e As EventArgs) Handles btnAgregar.Click
@@ -197,7 +197,7 @@ Public Class ucCategoriasPYS
     End Sub
 
 
-    Private Sub tbPagina_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub tbPagina_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles tbPagina.KeyPress
         If e.KeyChar = vbCr Then
             Dim lirPagina As Integer = 0
             Dim liPaginas As Integer = 0

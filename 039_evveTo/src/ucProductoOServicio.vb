@@ -35,7 +35,7 @@ Public Class ucProductoOServicio
     ''' Data access object used by every lookup, insert, update and delete; this one instance serves
     ''' the control for its whole lifetime.
     ''' </summary>
-    Dim oMantPYS As New clsMantProductosYServicios
+    Dim oMantPYS As New clsALVIVIO.clsMantProductosYServicios
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
     Dim ProcesarPorCombo As Boolean = False
 

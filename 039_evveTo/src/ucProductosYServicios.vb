@@ -59,9 +59,9 @@ Public Class ucProductosYServicios
     ''' The same class serves the category lookups (oConsCategorias, used for both combos) and the
     ''' paging (oMantPYS).
     ''' </summary>
-    Private oConsCategorias As New clsAVI7N.clsMantProductosYServicios
-    Private oConsSCategorias As New clsAVI7N.clsMantProductosYServicios
-    Private oMantPYS As New clsAVI7N.clsMantProductosYServicios
+    Private oConsCategorias As New clsALVIVIO.clsMantProductosYServicios
+    Private oConsSCategorias As New clsALVIVIO.clsMantProductosYServicios
+    Private oMantPYS As New clsALVIVIO.clsMantProductosYServicios
 #End Region
 #Region "Propiedades_Publicas"
     Public WriteOnly Property SRV() As String
@@ -110,19 +110,19 @@ Public Class ucProductosYServicios
     End Sub
     ' -- Procedimientos que facilitan la paginación
     'Procedimiento llamado cuando se presiona el botón que nos lleva a la primera pagina.
-    Private Sub btnInicio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnInicio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInicio.Click
         Call AccionTeclaInicio()
     End Sub
     'Procedimiento llamado cuando se presiona el botón que nos lleva a la página anterior
-    Private Sub btnAtras_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnAtras_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAtras.Click
         Call AccionFlechaIzquierda()
     End Sub
     'Procedimiento llamado cuando se presiona el botón que nos lleva a la página siguiente
-    Private Sub btnAdelante_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnAdelante_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdelante.Click
         Call AccionFlechaDerecha()
     End Sub
     'Procedimiento llamado cuando se presiona el botón que nos lleva a la última página
-    Private Sub btnFinal_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnFinal_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFinal.Click
         Call AccionTeclaFin()
     End Sub
     'Procedimiento llamado al hacer clic en el botón de Nuevo
@@ -185,7 +185,7 @@ Public Class ucProductosYServicios
             Call BuscarInformacion()
         End If
     End Sub
-    Private Sub tbPagina_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub tbPagina_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbPagina.KeyPress
         Dim lNumero As Integer
         Dim lNumeroDePaginas As Integer
         If e.KeyChar = Chr(Keys.Enter) Then

@@ -1,4 +1,4 @@
-Imports clsGARLERA7N
+Imports clsALVIVIO
 
 ''' <summary>
 ''' Keeps one subcategory record under a category chosen by the host, in an operation mode the host
@@ -41,12 +41,12 @@ Public Class ucSubCategoria
     ''' sets it to Consultar for a moment while it loads a record.
     ''' </summary>
     Private pProcesoDeOperacion As Integer
-    Dim oConsCategorias As New clsGARLERA7N.clsMantProductosYServicios
+    Dim oConsCategorias As New clsALVIVIO.clsMantProductosYServicios
     ''' <summary>
     ''' Runs every query, insert, update and delete here. Each call returns an OleDbDataReader that
     ''' the caller checks for rows and a Resultado column.
     ''' </summary>
-    Dim oMantSCategorias As New clsGARLERA7N.clsMantProductosYServicios
+    Dim oMantSCategorias As New clsALVIVIO.clsMantProductosYServicios
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales
     Private ProcesarPorCombo As Boolean
 

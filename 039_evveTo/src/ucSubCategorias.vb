@@ -56,8 +56,8 @@ Public Class ucSubCategorias
     ''' Two instances of the same maintenance class: one reads the category list, the other pages
     ''' subcategories.
     ''' </summary>
-    Private oMantCategorias As New clsMantProductosYServicios
-    Private oMantSCategorias As New clsMantProductosYServicios
+    Private oMantCategorias As New clsALVIVIO.clsMantProductosYServicios
+    Private oMantSCategorias As New clsALVIVIO.clsMantProductosYServicios
 
     ''' <summary>
     ''' Write-only; the host must set this before the control loads, because Load already queries
@@ -119,22 +119,22 @@ Public Class ucSubCategorias
     ''' calls.
     ''' </summary>
     Private Sub btnInicio_Click(ByVal sender As Object,
-                                ByVal e As System.EventArgs)
+                                ByVal e As System.EventArgs) Handles btnInicio.Click
         AccionTeclaInicio()
     End Sub
 
     Private Sub btnAtras_Click(ByVal sender As Object,
-                               ByVal e As System.EventArgs)
+                               ByVal e As System.EventArgs) Handles btnAtras.Click
         AccionFlechaIzquierda()
     End Sub
 
     Private Sub btnAdelante_Click(ByVal sender As Object,
-                                  ByVal e As System.EventArgs)
+                                  ByVal e As System.EventArgs) Handles btnAdelante.Click
         AccionFlechaDerecha()
     End Sub
 
     Private Sub btnFinal_Click(ByVal sender As Object,
-                               ByVal e As System.EventArgs)
+                               ByVal e As System.EventArgs) Handles btnFinal.Click
         AccionTeclaFin()
     End Sub
 
@@ -215,7 +215,7 @@ Public Class ucSubCategorias
     ''' result discards it.
     ''' </summary>
     Private Sub tbPagina_KeyPress(ByVal sender As System.Object,
-                                  ByVal e As KeyPressEventArgs)
+                                  ByVal e As KeyPressEventArgs) Handles tbPagina.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
             Dim lPaginaIr As Integer = 0
             Dim lPaginas As Integer = 0

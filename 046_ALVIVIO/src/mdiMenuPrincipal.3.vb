@@ -92,45 +92,6 @@ Partial Public Class mdiMenuPrincipal
 #Region "Procedimientos para el manejo de CFDi"
 #End Region
 #Region "Procedimientos para el manejo de productos y servicios"
-    Private Sub AlmSerCategorias_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmSerCategorias.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim mNvaFrm As New frmCategoriasPYS
-        With mNvaFrm
-            .UcCategoriasPYS1.Servidor = gServer
-            .UcCategoriasPYS1.BaseDeDatos = gBaseDeDatos
-            .UcCategoriasPYS1.Usuario = gUsuario
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-        Me.Cursor = Cursors.Default
-    End Sub
-    Private Sub AlmSerSubCategorias_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmSerSubCategorias.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim mNvaFrm As New frmSubCategoriasPYS
-        With mNvaFrm
-            .UcSubCategorias1.SRV = gServer
-            .UcSubCategorias1.BDD = gBaseDeDatos
-            .UcSubCategorias1.Usuario = gUsuario
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-        Me.Cursor = Cursors.Default
-    End Sub
-    Private Sub AlmSerProductosYServicios_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmSerProductosYServicios.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim mNvaFrm As New frmProductosYServicios
-        With mNvaFrm
-            .UcProductosYServicios1.SRV = gServer
-            .UcProductosYServicios1.BDD = gBaseDeDatos
-            .UcProductosYServicios1.Usuario = gUsuario
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-        Me.Cursor = Cursors.Default
-    End Sub
 #End Region
 
 End Class

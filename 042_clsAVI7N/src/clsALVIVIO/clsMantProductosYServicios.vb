@@ -10,6 +10,15 @@ Namespace clsALVIVIO
 ''' </summary>
 Public Class clsMantProductosYServicios
 
+    ''' <summary>The editor modes 039's lists hand to ucSubCategoria (Consultar loads the record).</summary>
+    Public Enum OpcionMenu
+        Consultar = 0
+        Agregar = 2
+        Modificar = 3
+        Borrar = 4
+        Imprimir = 8
+    End Enum
+
 #Region "Categorias"
 
     Public Function ConsultaCategoriaPYS(ByVal BDD As String, ByVal SVR As String, ByVal Categoria As String) As OleDbDataReader
