@@ -114,23 +114,6 @@ Partial Public Class mdiMenuPrincipal
     Private Sub AlmEstVentas_Click(sender As Object, e As EventArgs) Handles AlmEstVentas.Click
     End Sub 'AlmEstVentas_Click
 
-    ''' <summary>
-    ''' Logs out by calling CerrarVentanas and then IniciarPrograma, in that order, under a wait
-    ''' cursor. If either call throws, the default cursor is not restored.
-    ''' </summary>
-    Private Sub AlmCerrarSesion_Click(sender As Object, e As EventArgs) Handles AlmCerrarSesion.Click
-        Me.Cursor = Cursors.WaitCursor
-        CerrarVentanas()
-        IniciarPrograma()
-        Me.Cursor = Cursors.Default
-    End Sub 'AlmCerrarSesion_Click
-
-    Private Sub AlmSalir_Click(sender As Object, e As EventArgs) Handles AlmSalir.Click
-        ' Closing the MDI parent also closes every open child screen first. In Windows Forms, each
-        ' child gets its FormClosing event before the parent closes.
-        Me.Close()
-    End Sub 'AlmSalir_Click
-
 
 #End Region
 
@@ -381,64 +364,11 @@ Partial Public Class mdiMenuPrincipal
         Me.Cursor = Cursors.Default
     End Sub 'ProProCatalogo_Click
 
-    Private Sub ProProPaginaWeb_Click(sender As Object, e As EventArgs) Handles ProProPaginaWeb.Click
-        ' And evaluates both flags. The else message appears whenever the web service flag is
-        ' False or the suspended flag is True; for example, both True still shows the message.
-        If gServicioPaginaWeb = True And gServicioWebSuspendido = False Then
-            Me.Cursor = Cursors.WaitCursor
-            Me.Cursor = Cursors.Default
-        Else
-            ' Warning dialog with an exclamation icon, stating that the web page service is not
-            ' contracted.
-            MsgBox("No cuenta con el servicio de Página Web contratado. Si lo requiere comuniquese con SyraLor.", MsgBoxStyle.Exclamation, "SERVICIO NO CONTRATADO")
-        End If
-    End Sub 'ProProPaginaWeb_Click
-
 
     Private Sub ProMermas_Click(sender As Object, e As EventArgs) Handles ProMermas.Click
         AbrirOpcionMermas()
     End Sub 'ProMermas_Click
 
-    ''' <summary>
-    ''' Opens the products report as a maximized child. Its control takes SVR, the warehouse,
-    ''' dsDGyCP, the prefix and the user, and it is shown without an InicializarControl call.
-    ''' </summary>
-    Private Sub ProRepProductos_Click(sender As Object, e As EventArgs) Handles ProRepProductos.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frm As New frmReporteDeProductos
-        With frm.UcRptProductos1
-            .SVR = gServer
-            .BDD = gBaseDeDatos
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .DGyCP = dsDGyCP
-            .Prefijo = Prefijo
-            .Usuario = gUsuario
-        End With
-        frm.MdiParent = Me
-        frm.WindowState = FormWindowState.Maximized
-        frm.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ProRepProductos_Click
-
-    ''' <summary>
-    ''' Opens the price lists report as a maximized child. It receives only the server, database,
-    ''' warehouse and prefix, with no DGyCP or user.
-    ''' </summary>
-    Private Sub ProRepListasDePrecios_Click(sender As Object, e As EventArgs) Handles ProRepListasDePrecios.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frm As New frmRptListasDePrecios
-        With frm.UcRptListasDePrecios1
-            .SVR = gServer
-            .BDD = gBaseDeDatos
-            .Almacen = gAlmacen
-            .Prefijo = Prefijo
-        End With
-        frm.MdiParent = Me
-        frm.WindowState = FormWindowState.Maximized
-        frm.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ProRepListasDePrecios_Click
 
     Private Sub ProRepDesplazamiento_Click(sender As Object, e As EventArgs) Handles ProRepDesplazamiento.Click
     End Sub 'ProRepDesplazamiento_Click
