@@ -29,10 +29,10 @@ Public Class frmPagoServicios
 #Region "OBJETOS DE CONSULTA / MANTENIMIENTO"
 
     Dim oConsCajas As New clsAVI7N.clsMantCajas
-    Dim oConsCategorias As New clsAVI7N.clsMantProductosYServicios
-    Dim oConsSCategorias As New clsAVI7N.clsMantProductosYServicios
-    Dim oConsEncabezados As New clsAVI7N.clsConsEncabezados
-    Dim oMantPYS As New clsAVI7N.clsMantProductosYServicios
+    Dim oConsCategorias As New clsALVIVIO.clsMantProductosYServicios
+    Dim oConsSCategorias As New clsALVIVIO.clsMantProductosYServicios
+    Dim oConsEncabezados As New clsGARLERA7N.clsConsEncabezados
+    Dim oMantPYS As New clsALVIVIO.clsMantProductosYServicios
 #End Region
 
 #Region "PROPIEDADES GENERALES"
@@ -280,6 +280,9 @@ Public Class frmPagoServicios
         If cmbCaja.SelectedIndex >= 0 Then pCajas = cmbCaja.SelectedValue
         If cmbCategorias.SelectedIndex >= 0 Then pCategoria = cmbCategorias.SelectedValue
         If cmbSubCategorias.SelectedIndex >= 0 Then pSubCategoria = cmbSubCategorias.SelectedValue
+        ' The range is the one the two date pickers show, whole days.
+        pFD = dtpFechaDesde.Value.Date
+        pFH = dtpFechaHasta.Value.Date
 
 
         ' The file name is the trimmed PFIJO prefix followed by rptPagoServicios.rpt, in the

@@ -1884,4 +1884,13 @@ Partial Public Class mdiMenuPrincipal
 
 #End Region
 
+#Region "Ventas > Pagar servicios > Reportes de pago de servicios (014)"
+    Private Sub VenPSReporteDePagoDeServicios_Click(sender As Object, e As EventArgs) Handles VenPSReporteDePagoDeServicios.Click
+        ' Prints the service-payment report for the current server, database and warehouse,
+        ' passing the form's Prefijo as well.
+        Dim PS As New clsRptPagoServicios.clsPagoServicios
+        PS.ImprimirPagoDeServicios(gServer, gBaseDeDatos, gAlmacen, Prefijo)
+    End Sub
+#End Region
+
 End Class

@@ -167,12 +167,6 @@ Partial Public Class mdiMenuPrincipal
         End If
     End Sub
 
-    Private Sub VenPSReporteDePagoDeServicios_Click(sender As Object, e As EventArgs) Handles VenPSReporteDePagoDeServicios.Click
-        ' Prints the service-payment report for the current server, database and warehouse,
-        ' passing the form's Prefijo as well.
-        Dim PS As New clsRptPagoServicios.clsPagoServicios
-        PS.ImprimirPagoDeServicios(gServer, gBaseDeDatos, gAlmacen, Prefijo)
-    End Sub
 
 #End Region
 

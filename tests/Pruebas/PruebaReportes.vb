@@ -543,4 +543,42 @@ Public Class PruebaReportes
             Assert.Empty(contestador.Mensajes)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Ventas > Pagar servicios > Reportes de pago de servicios (014): the services paid at one
+    ''' till between two dates, of the category picked, with their quantities and amounts.
+    ''' </summary>
+    <Fact>
+    Public Sub ReporteDePagoDeServicios()
+        Ejecutar("REPLACE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ');" &
+                 "REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 94, 'CAJA 94');" &
+                 "INSERT IGNORE INTO CategoriasPYS (Categoria, Descripcion) VALUES ('R9LUZ', 'R9 LUZ'), ('R9AGUA', 'R9 AGUA');" &
+                 "INSERT IGNORE INTO SubCategoriasPYS (Categoria, SubCategoria, Descripcion) VALUES ('R9LUZ', 'R9CFE', 'R9 CFE'), ('R9AGUA', 'R9SAC', 'R9 SACMEX');" &
+                 "INSERT IGNORE INTO ProductosYServicios (Codigo, Descripcion, Categoria, SubCategoria) VALUES ('R9L1', 'RECIBO DE LUZ', 'R9LUZ', 'R9CFE'), ('R9A1', 'RECIBO DE AGUA', 'R9AGUA', 'R9SAC');" &
+                 "DELETE d FROM PagosPOSD d JOIN PagosPOSE e ON e.IdPOSE = d.IdPOSE WHERE e.Caja = 94;" &
+                 "DELETE FROM PagosPOSE WHERE Caja = 94")
+        For Each pago In {"2031-03-05 10:00|R9L1:1:350,R9A1:1:120", "2031-03-07 10:00|R9L1:2:200", "2031-03-20 10:00|R9L1:1:999"}
+            Dim partes = pago.Split("|"c)
+            Ejecutar($"INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja) VALUES ('{partes(0)}', 1, 94)")
+            For Each renglon In partes(1).Split(","c)
+                Dim r = renglon.Split(":"c)
+                Ejecutar($"INSERT INTO PagosPOSD (IdPOSE, Codigo, Descripcion, Cantidad, PrecioUnitario, PrecioFinalMN) SELECT MAX(IdPOSE), '{r(0)}', (SELECT Descripcion FROM ProductosYServicios WHERE Codigo = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM PagosPOSE")
+            Next
+        Next
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "VenPSReporteDePagoDeServicios", "frmPagoServicios")
+            Caja(Of ComboBox)(f, "cmbCaja").SelectedValue = 94
+            Caja(Of CheckBox)(f, "chbUsarC").Checked = True
+            Caja(Of ComboBox)(f, "cmbCategorias").SelectedValue = "R9LUZ"
+            Caja(Of DateTimePicker)(f, "dtpFechaDesde").Value = New Date(2031, 3, 1)
+            Caja(Of DateTimePicker)(f, "dtpFechaHasta").Value = New Date(2031, 3, 10)
+            Caja(Of Button)(f, "btnImprimir").PerformClick()
+            Application.DoEvents()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R9L1|RECIBO DE LUZ|R9LUZ|R9 LUZ|R9CFE|R9 CFE|3|750"}, Mostrado(f, "PYS"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
