@@ -581,4 +581,33 @@ Public Class PruebaReportes
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' 107's ticket of a services payment at 48 mm, as 060 asks for it to be shown: the services
+    ''' paid and the till's letterhead.
+    ''' </summary>
+    <Fact>
+    Public Sub TicketDeUnPagoDeServicios()
+        Ejecutar("REPLACE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ');" &
+                 "REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion, MembreteTT) VALUES (1, 95, 'CAJA 95', 903);" &
+                 "REPLACE INTO AVI020MEMD (Membrete, Renglon, Descripcion) VALUES (903, 1, 'PAGO DE SERVICIOS');" &
+                 "INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja) VALUES ('2031-03-05 10:00', 1, 95)")
+        Dim pago = CInt(Ejecutar("SELECT MAX(IdPOSE) FROM PagosPOSE"))
+        Ejecutar($"INSERT INTO PagosPOSD (IdPOSE, Codigo, Descripcion, Cantidad, PrecioUnitario, PrecioFinalMN) VALUES ({pago}, 'R9L1', 'RECIBO DE LUZ', 1, 350, 350)")
+        Using contestador As New ContestadorDeMensajes
+            Dim detalle As String() = Nothing, membrete As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmTicket", Sub(f)
+                                                           Try
+                                                               detalle = Mostrado(f, "Detalle")
+                                                               membrete = Mostrado(f, "rptEncabezadoTkt48.rpt: Membrete")
+                                                           Finally
+                                                               f.Close()
+                                                           End Try
+                                                       End Sub)
+            Call New clsImprimirTicket.clsImprimirTicketPOS().ImprimirTicketPOS("SERVIDOR", Base, pago, True, "", True, False, False, "", False, False, False, 1, "")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R9L1|RECIBO DE LUZ|1|350|350"}, detalle.Select(Function(r) String.Join("|", r.Split("|"c).Skip(5))).ToArray())
+            Assert.Equal("1|PAGO DE SERVICIOS", membrete.Single().Substring(0, 19))
+        End Using
+    End Sub
 End Class
