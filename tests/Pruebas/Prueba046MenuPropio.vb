@@ -162,7 +162,12 @@ Public Class Prueba046MenuPropio
             Prueba046Catalogos.Consulta("DELETE FROM AVI002ANA")
             IO.File.WriteAllText(IO.Path.Combine(Application.StartupPath, "ANA.xml"), "<ANA />")
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            ' The item replaces the session's data set (dsDGyCP); the other tests' screens get it back.
+            Dim Sesion = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP")
+            Dim anterior = Sesion.GetValue(Nothing)
             Clic(mdi, "HerrActualizarXMLs")
+            Assert.Contains(marca, CType(Sesion.GetValue(Nothing), DataSet).Tables("MAR").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Descripcion"))))
+            Sesion.SetValue(Nothing, anterior)
             Assert.Empty(contestador.Mensajes)
             Assert.Contains(marca, IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "MAR.xml")))
             Assert.False(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "ANA.xml")))
