@@ -180,37 +180,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Movimientos de Caja"
 
-    Private Sub VenRepDetalleDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepDetalleDeMovimientos.Click
-        ' The wait cursor only covers building and showing the form. Show returns immediately, so
-        ' the cursor is restored right after.
-        Cursor = Cursors.WaitCursor
-
-        Dim fLC As New frmListaDeCajas
-        With fLC
-            .Text = "Movimientos de Caja"
-            ' Kept hidden while its list control is configured; Show below makes it visible.
-            .Visible = False
-            With .UcListaDeCajas1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .Almacen = gAlmacen
-                .AlmacenNombre = gAlmacenNombre
-                .Usuario = gUsuario
-                .Prefijo = Prefijo
-                ' "MDC" is the function code this list receives for the cash-movement detail
-                ' option.
-                .Funcion = "MDC"
-            End With
-            ' Unlike the sales and stock reports below, this list is hosted inside the main MDI
-            ' window.
-            .MdiParent = Me
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
 
     Private Sub VenRepResumenDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepResumenDeMovimientos.Click
 
@@ -373,59 +342,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Proveedores"
 
-    Private Sub TerProCuentasPorPagar_Click(sender As Object, e As EventArgs) Handles TerProCuentasPorPagar.Click
-        Cursor = Cursors.WaitCursor
-
-        ' Accounts payable receives warehouse name, national currency and user besides the
-        ' connection settings.
-        Dim fCXP As New frmCXPagar
-        With fCXP
-            With .UcCXPagar1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .AlmacenNombre = gAlmacenNombre
-                .MonedaNacional = gMonedaNacional
-                .Usuario = gUsuario
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
-
-    ''' <summary>
-    ''' This handler is Public, unlike most handlers here, so other code can open the daily payments
-    ''' screen by calling it directly.
-    ''' </summary>
-    Public Sub TerProPagosDiarios_Click(sender As Object, e As EventArgs) Handles TerProPagosDiarios.Click
-        Cursor = Cursors.WaitCursor
-
-        Dim fCXP As New frmCXPDiarios
-        With fCXP
-            ' The MDI parent is assigned before the daily-payments control is configured; the
-            ' control gets no initialization call here.
-            .MdiParent = Me
-            With .UcCXPDiaria1
-
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .MonedaNacional = gMonedaNacional
-            End With
-
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
-
     Private Sub TerProPedidos_Click(sender As Object, e As EventArgs) Handles TerProPedidos.Click
         Cursor = Cursors.WaitCursor
 
@@ -512,56 +428,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Clientes"
 
-    Private Sub TerCliCatalogo_Click(sender As Object, e As EventArgs) Handles TerCliCatalogo.Click
-        Cursor = Cursors.WaitCursor
-
-        ' The client catalog reads from the vwClientesDatosCompletos view, with the "1111" button
-        ' setting and the user name.
-        Dim fCTE As New frmClientes
-        With fCTE
-            With .UcClientes1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .Tabla = "vwClientesDatosCompletos"
-                .MostrarBotones = "1111"
-                .NombreDeUsuario = gUsuario
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
-
-    Private Sub TerCliGruposOEmpresas_Click(sender As Object, e As EventArgs) Handles TerCliGruposOEmpresas.Click
-        Cursor = Cursors.WaitCursor
-
-        Dim fG As New frmGruposOEmpresas
-        With fG
-            .MdiParent = Me
-            With .UcGruposOEmpresas1
-
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Usuario = gUsuario.Trim
-            End With
-
-            ' Initialization follows the property assignments, so the groups control starts with
-            ' server, database, DGyCP and the trimmed user.
-            .UcGruposOEmpresas1.InicializarControl()
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
-
     Private Sub TerCliSubClientes_Click(sender As Object, e As EventArgs) Handles TerCliSubClientes.Click
 
     End Sub
@@ -613,35 +479,9 @@ Partial Public Class mdiMenuPrincipal
         NotasDeCreditoCliente()
     End Sub
 
-    Private Sub TerCliCambiarProductosDeUnaVenta_Click(sender As Object, e As EventArgs) Handles TerCliCambiarProductosDeUnaVenta.Click
-
-        ' Delegates to CambiarProductosDeUnaVenta.
-        CambiarProductosDeUnaVenta()
-    End Sub
 
     Private Sub TerCliDevReporteDeNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerCliDevReporteDeNotasDeCredito.Click
 
-    End Sub
-
-    Private Sub TerCliEstadoDeCuenta_Click(sender As Object, e As EventArgs) Handles TerCliEstadoDeCuenta.Click
-
-        Cursor = Cursors.WaitCursor
-
-        ' The account-statement control receives only server and database, with no data set,
-        ' warehouse or user.
-        Dim fEC As New frmEstadoDeCuenta
-        With fEC
-            .MdiParent = Me
-            With .UcEstadoDeCuenta1
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-            End With
-
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
     End Sub
 
     Private Sub TerCliRepPreciosPorCliente_Click(sender As Object, e As EventArgs) Handles TerCliRepPreciosPorCliente.Click
@@ -674,39 +514,6 @@ Partial Public Class mdiMenuPrincipal
 
 #End Region
 #Region "Nomina"
-
-    Private Sub PerCatGrupos_Click(sender As Object, e As EventArgs) Handles PerCatGrupos.Click
-        ' The payroll catalogs share one pattern: server, database, the "1111" button setting and
-        ' the user are set on the inner control, then the form opens maximized as an MDI child.
-        Dim Grp As New frmGrupos
-        With Grp
-            With .UcGrupos1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .MostrarBotones = "1111"
-                .Usuario = gUsuario
-            End With
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Maximized
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
-
-    Private Sub PerCatTipoDeEmpleado_Click(sender As Object, e As EventArgs) Handles PerCatTipoDeEmpleado.Click
-        Dim Tps As New frmTiposDeEmpleado
-        With Tps
-            With .UcTiposDeEmpleado1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .MostrarBotones = "1111"
-                .Usuario = gUsuario
-            End With
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-    End Sub
 
     Private Sub PerCatNivelDeEscalafon_Click(sender As Object, e As EventArgs) Handles PerCatNivelDeEscalafon.Click
         Dim Grp As New frmNiveles
