@@ -100,7 +100,6 @@ Public Class Prueba046MenuPropio
     Public Sub DescargarArchivoLlaveEsRechazado()
         Using contestador As New ContestadorDeMensajes
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            SaveSetting("AVI7", "CNFG", "NPRO", "PRUEBA-0001")
             Clic(mdi, "HerrDescargarArchivoLlave")
             Assert.Equal({"Ha ocurrido un error al obtener el archivo llave.2. OK ERROR EN ARCHIVO LLAVE"}, contestador.Mensajes)
             Assert.False(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "avicnfg.cfg")))
