@@ -1154,6 +1154,48 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Almacenes > Servicios: categorías, subcategorías, productos y servicios (039)"
+    Private Sub AlmSerCategorias_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmSerCategorias.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCategoriasPYS
+        With mNvaFrm
+            .UcCategoriasPYS1.Servidor = gServer
+            .UcCategoriasPYS1.BaseDeDatos = gBaseDeDatos
+            .UcCategoriasPYS1.Usuario = gUsuario
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmSerSubCategorias_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmSerSubCategorias.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmSubCategoriasPYS
+        With mNvaFrm
+            .UcSubCategorias1.SRV = gServer
+            .UcSubCategorias1.BDD = gBaseDeDatos
+            .UcSubCategorias1.Usuario = gUsuario
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmSerProductosYServicios_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmSerProductosYServicios.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmProductosYServicios
+        With mNvaFrm
+            .UcProductosYServicios1.SRV = gServer
+            .UcProductosYServicios1.BDD = gBaseDeDatos
+            .UcProductosYServicios1.Usuario = gUsuario
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
 #Region "Herramientas: generar token (047)"
     Private Sub HerrGenerarToken_Click(sender As Object, e As EventArgs) Handles HerrGenerarToken.Click
         Dim vtCrearTKN As New clsCrearUsaTKN.clsCreaTKN
@@ -1548,6 +1590,78 @@ Partial Public Class mdiMenuPrincipal
     End Sub 'ProRepListasDePrecios_Click
 #End Region
 
+#Region "Ventas: corte de caja y detalle de movimientos (060)"
+    Private Sub VenCorteDeCaja_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenCorteDeCaja.Click
+        '
+        Cursor = Cursors.WaitCursor
+        '
+        Dim frmListaDeCajas As New frmListaDeCajas()
+        ' The wait cursor covers the whole setup of the list form and is restored once Show
+        ' returns.
+        With frmListaDeCajas
+            '
+            .Text = "Corte de Caja"
+            ' The form stays hidden while its list control is configured, and Show below makes it
+            ' visible.
+            .Visible = False
+            .UcListaDeCajas1.SRV = gServer
+            .UcListaDeCajas1.BDD = gBaseDeDatos
+            .UcListaDeCajas1.Almacen = gAlmacen
+            .UcListaDeCajas1.AlmacenNombre = gAlmacenNombre
+            .UcListaDeCajas1.Usuario = gUsuario
+            .UcListaDeCajas1.Prefijo = Prefijo
+            ' Funcion "DALRIVIK" is the mode passed for the cash cut; the list control receives no
+            ' InicializarControl call here, unlike the reprint and cancellation forms.
+            .UcListaDeCajas1.Funcion = "DALRIVIK"
+            '
+            .MdiParent = Me
+            '
+            .StartPosition = FormStartPosition.CenterScreen
+            ' The form is maximized, so its CenterScreen start position has no visible effect.
+            .WindowState = FormWindowState.Maximized
+            ' MdiParent is set before Show, so the cash-cut list opens inside this menu.
+            .Show()
+            '
+        End With
+        '
+        Cursor = Cursors.Default
+        '
+    End Sub
+
+    Private Sub VenRepDetalleDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepDetalleDeMovimientos.Click
+        ' The wait cursor only covers building and showing the form. Show returns immediately, so
+        ' the cursor is restored right after.
+        Cursor = Cursors.WaitCursor
+
+        Dim fLC As New frmListaDeCajas
+        With fLC
+            .Text = "Movimientos de Caja"
+            ' Kept hidden while its list control is configured; Show below makes it visible.
+            .Visible = False
+            With .UcListaDeCajas1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .Usuario = gUsuario
+                .Prefijo = Prefijo
+                ' "MDC" is the function code this list receives for the cash-movement detail
+                ' option.
+                .Funcion = "MDC"
+            End With
+            ' Unlike the sales and stock reports below, this list is hosted inside the main MDI
+            ' window.
+            .MdiParent = Me
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 #Region "Terceros / Clientes: Catálogo (096)"
     Private Sub TerCliCatalogo_Click(sender As Object, e As EventArgs) Handles TerCliCatalogo.Click
         Cursor = Cursors.WaitCursor
@@ -1625,75 +1739,50 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
-#Region "Ventas: corte de caja y detalle de movimientos (060)"
-    Private Sub VenCorteDeCaja_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
-    Handles VenCorteDeCaja.Click
-        '
-        Cursor = Cursors.WaitCursor
-        '
-        Dim frmListaDeCajas As New frmListaDeCajas()
-        ' The wait cursor covers the whole setup of the list form and is restored once Show
-        ' returns.
-        With frmListaDeCajas
-            '
-            .Text = "Corte de Caja"
-            ' The form stays hidden while its list control is configured, and Show below makes it
-            ' visible.
-            .Visible = False
-            .UcListaDeCajas1.SRV = gServer
-            .UcListaDeCajas1.BDD = gBaseDeDatos
-            .UcListaDeCajas1.Almacen = gAlmacen
-            .UcListaDeCajas1.AlmacenNombre = gAlmacenNombre
-            .UcListaDeCajas1.Usuario = gUsuario
-            .UcListaDeCajas1.Prefijo = Prefijo
-            ' Funcion "DALRIVIK" is the mode passed for the cash cut; the list control receives no
-            ' InicializarControl call here, unlike the reprint and cancellation forms.
-            .UcListaDeCajas1.Funcion = "DALRIVIK"
-            '
-            .MdiParent = Me
-            '
-            .StartPosition = FormStartPosition.CenterScreen
-            ' The form is maximized, so its CenterScreen start position has no visible effect.
-            .WindowState = FormWindowState.Maximized
-            ' MdiParent is set before Show, so the cash-cut list opens inside this menu.
-            .Show()
-            '
-        End With
-        '
-        Cursor = Cursors.Default
-        '
+#Region "Terceros > Clientes > Reportes: precios y productos por cliente (122, 123)"
+    Private Sub TerCliRepPreciosPorCliente_Click(sender As Object, e As EventArgs) Handles TerCliRepPreciosPorCliente.Click
+
+
+        Dim CPA As New clsRptClientesConPA.clsClientesConPA
+        ' Passes fixed arguments, including "MXN" and the current time from Now(), instead of
+        ' gMonedaNacional or the shared FechaDeOperacion.
+        CPA.ImprimirClientesConPA(gServer, gBaseDeDatos, gAlmacen, 0, "", "MXN", Now(), 1, Prefijo)
     End Sub
 
-    Private Sub VenRepDetalleDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepDetalleDeMovimientos.Click
-        ' The wait cursor only covers building and showing the form. Show returns immediately, so
-        ' the cursor is restored right after.
-        Cursor = Cursors.WaitCursor
+    Private Sub TerCliRepProductosPorCliente_Click(sender As Object, e As EventArgs) Handles TerCliRepProductosPorCliente.Click
 
-        Dim fLC As New frmListaDeCajas
-        With fLC
-            .Text = "Movimientos de Caja"
-            ' Kept hidden while its list control is configured; Show below makes it visible.
-            .Visible = False
-            With .UcListaDeCajas1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .Almacen = gAlmacen
-                .AlmacenNombre = gAlmacenNombre
-                .Usuario = gUsuario
-                .Prefijo = Prefijo
-                ' "MDC" is the function code this list receives for the cash-movement detail
-                ' option.
-                .Funcion = "MDC"
-            End With
-            ' Unlike the sales and stock reports below, this list is hosted inside the main MDI
-            ' window.
-            .MdiParent = Me
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Maximized
-            .Show()
+        Dim PXC As New clsRptProductosXC.clsProductosXC
+        ' Prints the products-per-client report with the same server, database, warehouse and
+        ' Prefijo values used by the other printed reports.
+        PXC.ImprimirProductosXC(gServer, gBaseDeDatos, gAlmacen, Prefijo)
+    End Sub
+#End Region
+
+#Region "Almacenes > Reportes > Compras > General de compras (124)"
+    ''' <summary>
+    ''' Opens the general purchases report in its own top-level window, centered on screen, because
+    ''' no MdiParent is set. This control names its server property SVR rather than SRV, so property
+    ''' names must be checked per control.
+    ''' </summary>
+    Private Sub AlmRepComGeneralDeCompras_Click(sender As Object, e As EventArgs) Handles AlmRepComGeneralDeCompras.Click
+        ' Wait cursor covers building and initializing the report control. There is no
+        ' Try/Finally, so if any step throws, the cursor stays as the wait cursor.
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmRptGeneralDeCompras
+        With frmC.UcGeneralDeCompras1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .NombreDeUsuario = gUsuario
+            .Prefijo = Prefijo
         End With
-
-        Cursor = Cursors.Default
+        frmC.UcGeneralDeCompras1.InicializarControl()
+        frmC.StartPosition = FormStartPosition.CenterScreen
+        frmC.WindowState = FormWindowState.Normal
+        frmC.Show()
+        Me.Cursor = Cursors.Default
     End Sub
 #End Region
 

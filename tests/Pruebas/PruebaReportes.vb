@@ -349,4 +349,198 @@ Public Class PruebaReportes
             Assert.Equal({$"{primera + 2}|902|CLIENTE REPORTE DOS|1|2031-03-05|25"}, porRecibir)
         End Using
     End Sub
+
+    ''' <summary>Clicks a menu item whose report opens as a dialog and returns what its viewer showed in the tab named.</summary>
+    Private Function ReporteDelMenu(mdi As Form, opcion As String, forma As String, pestana As String) As String()
+        Dim filas As String() = Nothing
+        Prueba046Catalogos.CuandoAbra(forma, Sub(f)
+                                                 Try
+                                                     filas = Mostrado(f, pestana)
+                                                 Finally
+                                                     f.Close()
+                                                 End Try
+                                             End Sub)
+        CType(mdi.GetType().GetProperty(opcion, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+        Return filas
+    End Function
+
+    ''' <summary>
+    ''' Terceros > Clientes > Reportes > Precios por cliente and Productos por cliente: each
+    ''' customer's assigned products (by customer name), with the price of the list the customer keeps.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportesDePreciosYProductosPorCliente()
+        EscribirVentas()
+        Ejecutar("DELETE FROM AVI023CLIP WHERE Cliente IN (901, 902);" &
+                 "INSERT INTO AVI023CLIP (Cliente, Producto, Lista) VALUES (901, 'R1', 1), (901, 'R2', 1), (902, 'R1', 2);" &
+                 "DELETE FROM AVI015PLP WHERE Producto LIKE 'R_';" &
+                 "INSERT INTO AVI015PLP (Producto, Lista, Precio) VALUES ('R1', 1, 12.5), ('R1', 2, 11), ('R2', 1, 3)")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim clientes = ReporteDelMenu(mdi, "TerCliRepPreciosPorCliente", "frmClientesConPA", "Clientes")
+            Assert.Equal({"902|CLIENTE REPORTE DOS|R1|TORNILLO||2|11", "901|CLIENTE REPORTE UNO|R1|TORNILLO||1|12.5", "901|CLIENTE REPORTE UNO|R2|TUERCA||1|3"},
+                         clientes.Where(Function(r) r.StartsWith("90")).ToArray())
+            Dim productos = ReporteDelMenu(mdi, "TerCliRepProductosPorCliente", "frmProductosXC", "Productos")
+            Assert.Equal({"902|R1|2", "901|R1|1", "901|R2|1"},
+                         productos.Where(Function(r) r.StartsWith("90")).Select(Function(r) String.Join("|", r.Split("|"c)(0), r.Split("|"c)(2), r.Split("|"c)(5))).ToArray())
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 007: the delivery address of a sale is refused without who receives it and registered once
+    ''' complete; then the sale note, as the till asks for it, holds the sale's lines, that address
+    ''' and the till's return policy.
+    ''' </summary>
+    <Fact>
+    Public Sub DomicilioDeEntregaYNotaDeVenta()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50")
+        Dim venta = CInt(Ejecutar("SELECT MAX(IdVentaE) FROM VentasE"))
+        Dim politica = CInt(Ejecutar("INSERT INTO AVI026PDD (Descripcion) VALUES ('SIN DEVOLUCION EN OFERTAS'); SELECT LAST_INSERT_ID()"))
+        Ejecutar($"UPDATE VentasE SET Caja = 93 WHERE IdVentaE = {venta};" &
+                 $"REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion, IdPoliticaE) VALUES (1, 93, 'CAJA 93', {politica})")
+        Using contestador As New ContestadorDeMensajes
+            Using f As New clsImprimirNota.frmDomicilioDeEntrega With {.Servidor = "SERVIDOR", .BaseDeDatos = Base, .IdVentaE = venta}
+                f.Show()
+                Caja(Of TextBox)(f, "tbDomicilio").Text = "AV. JUAREZ 10"
+                Caja(Of TextBox)(f, "tbColonia").Text = "CENTRO"
+                Caja(Of Button)(f, "btnRegistrar").PerformClick()
+                Application.DoEvents()
+                Assert.Single(contestador.Mensajes)
+                Assert.Null(Ejecutar($"SELECT Recibe FROM DomiciliosDeEntrega WHERE IdVentaE = {venta}"))
+                Caja(Of TextBox)(f, "tbRecibe").Text = "ANA PEREZ"
+                Caja(Of Button)(f, "btnRegistrar").PerformClick()
+                Assert.False(f.Visible)
+            End Using
+            contestador.Mensajes.Clear()
+            Dim tablas As New Dictionary(Of String, String())
+            Prueba046Catalogos.CuandoAbra("frmNota", Sub(f)
+                                                         Try
+                                                             For Each t In {"NDVD", "DDE", "PDD"}
+                                                                 tablas(t) = Mostrado(f, t)
+                                                             Next
+                                                         Finally
+                                                             f.Close()
+                                                         End Try
+                                                     End Sub)
+            Call New clsImprimirNota.clsImprimirNota().ImprimirNota("SERVIDOR", Base, venta, "")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R1|TORNILLO|2|10|20", "R2|TUERCA|1|50|50"}, tablas("NDVD"))
+            Assert.Equal($"{venta}|AV. JUAREZ 10||CENTRO||||ANA PEREZ|||", tablas("DDE").Single())
+            Assert.Equal({$"{politica}|SIN DEVOLUCION EN OFERTAS"}, tablas("PDD"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Almacenes > Reportes > Compras > General de compras: the first quarter of 2031,
+    ''' concentrated, gives each product bought in the branch (not in April), the most bought first.
+    ''' </summary>
+    <Fact>
+    Public Sub GeneralDeComprasDelTrimestre()
+        EscribirVentas()
+        Ejecutar("DELETE d FROM AVI014COMD d JOIN AVI014COM e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.Fecha) = 2031;" &
+                 "DELETE FROM AVI014COM WHERE YEAR(Fecha) = 2031;" &
+                 "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE');")
+        For Each compra In {"2031-01-10|R1:10:5", "2031-02-11|R1:5:5,R2:3:20", "2031-04-01|R2:100:20"}
+            Dim partes = compra.Split("|"c)
+            Ejecutar($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha, NFactura) VALUES (1, 901, '{partes(0)}', 'F-{partes(0)}')")
+            For Each renglon In partes(1).Split(","c)
+                Dim r = renglon.Split(":"c)
+                Ejecutar($"INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM AVI014COM")
+            Next
+        Next
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "AlmRepComGeneralDeCompras", "frmRptGeneralDeCompras")
+            Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Trimestral"
+            Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 0
+            Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Caja(Of RadioButton)(f, "rbtnConcentrado").Checked = True
+            Caja(Of ComboBox)(f, "cmbOrden").Text = "Cantidad"
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Descendente"
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"||||R1|TORNILLO|15|75", "||||R2|TUERCA|3|60"}, Mostrado(f, "Compras"))
+            Assert.Equal({"DescripcionPeriodo|Enero_Febrero_Marzo"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Compras > Reportes > Detalle de movimientos (088): the day's purchases of the branch with
+    ''' their amounts, and the day's payments to suppliers.
+    ''' </summary>
+    <Fact>
+    Public Sub MovimientosDeComprasDeUnDia()
+        EscribirVentas()
+        Ejecutar("DELETE d FROM AVI014COMD d JOIN AVI014COM e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.Fecha) = 2031;" &
+                 "DELETE FROM AVI014COM WHERE YEAR(Fecha) = 2031; DELETE FROM AVI016PAG WHERE YEAR(FechaPago) = 2031;" &
+                 "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE');" &
+                 "INSERT INTO AVI014COM (Almacen, Proveedor, Fecha, NFactura) VALUES (1, 901, '2031-01-10 09:30', 'F-1'), (1, 901, '2031-01-11 09:30', 'F-2')")
+        Dim compra = CInt(Ejecutar("SELECT MIN(IdCompraE) FROM AVI014COM WHERE YEAR(Fecha) = 2031"))
+        Ejecutar($"INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) VALUES ({compra}, 'R1', 'TORNILLO', 10, 5, 50), ({compra}, 'R2', 'TUERCA', 2, 20, 40);" &
+                 $"INSERT INTO AVI016PAG (IdCompraE, IdAbonoE, Almacen, FechaPago, FormaDePago, Pagado, PagadoMN) VALUES ({compra}, 1, 1, '2031-01-10 12:00', '03', 90, 90), ({compra}, 2, 1, '2031-01-12 12:00', '01', 5, 5)")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim compras As String() = Nothing, pagos As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmDetalleDeMovimientos",
+                Sub(f)
+                    Try
+                        Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 1, 10, 8, 0, 0)
+                        Caja(Of Button)(f, "btnProcesar").PerformClick()
+                        compras = Mostrado(f, "Compras")
+                        pagos = Mostrado(f, "Pagos")
+                    Finally
+                        f.Close()
+                    End Try
+                End Sub)
+            CType(mdi.GetType().GetProperty("ComRepDetalleDeMovimientos", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({$"{compra}|09:30:00|901|PROVEEDOR REPORTE||F-1|PPD|90"}, compras)
+            Assert.Equal({$"{compra}|901|PROVEEDOR REPORTE|1|12:00:00|03|90"}, pagos)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 078's quotation printouts as the quoting station asks for them (not printed): the full page
+    ''' and the 58 mm ticket open the quotation window with the quotation's lines, the customer's
+    ''' mail to send it to, and, on the ticket, the station's letterhead.
+    ''' </summary>
+    <Fact>
+    Public Sub CotizacionCompletaYEnTicket()
+        EscribirVentas()
+        Ejecutar("UPDATE AVI023CLI SET `e-mail1` = 'uno@cliente.mx', Movil = '5512345678' WHERE Cliente = 901;" &
+                 "REPLACE INTO AVI024COT (Almacen, Cotizador, Descripcion, MembreteTT) VALUES (1, 91, 'COTIZADOR 91', 902);" &
+                 "REPLACE INTO AVI020MEMD (Membrete, Renglon, Descripcion) VALUES (902, 1, 'COTIZACIONES LA MATRIZ');" &
+                 "INSERT INTO CotizacionesE (FechaDeCotizacion, Almacen, Cotizador, Cotizacion, Cliente) VALUES ('2031-03-05 10:00', 1, 91, 1, 901)")
+        Dim cotizacion = CInt(Ejecutar("SELECT MAX(IdCotizacionE) FROM CotizacionesE"))
+        Ejecutar($"INSERT INTO CotizacionesD (IdCotizacionE, Producto, Descripcion, Cantidad, Precio, Importe) VALUES ({cotizacion}, 'R1', 'TORNILLO', 4, 10, 40), ({cotizacion}, 'R3', 'PINTURA', 1, 200, 200)")
+        Using contestador As New ContestadorDeMensajes
+            For Each ancho In {"H", "58"}
+                Dim lineas As String() = Nothing, membrete As String() = Nothing, correo As String = Nothing
+                Prueba046Catalogos.CuandoAbra("frmRptCotizaciones", Sub(f)
+                                                                        Try
+                                                                            lineas = Mostrado(f, "Cotizacion")
+                                                                            membrete = Mostrado(f, "rptEncabezadoCot58.rpt: Membrete")
+                                                                            correo = Caja(Of TextBox)(f, "tbEMail1").Text
+                                                                        Finally
+                                                                            f.Close()
+                                                                        End Try
+                                                                    End Sub)
+                If ancho = "H" Then
+                    Call New melbeTor.clsRptCotizaciones().ImprimirCotizacionH("SERVIDOR", Base, cotizacion, False, 1, "")
+                Else
+                    Call New melbeTor.clsRptCotizaciones().ImprimirCotizacionT("SERVIDOR", Base, cotizacion, False, "", False, True, False, "", False, False, False, 1, "")
+                    Assert.Equal("1|COTIZACIONES LA MATRIZ", membrete.Single().Substring(0, 24))
+                End If
+                Assert.Equal({"R1|TORNILLO|4|10|40", "R3|PINTURA|1|200|200"}, lineas.Select(Function(r) String.Join("|", r.Split("|"c).Skip(11))).ToArray())
+                Assert.Equal("uno@cliente.mx", correo)
+            Next
+            Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
 End Class
