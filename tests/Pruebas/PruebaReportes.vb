@@ -63,7 +63,7 @@ Public Class PruebaReportes
         Return rejilla.Rows.Cast(Of DataGridViewRow).Select(
             Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(
                 Function(c) If(TypeOf c.Value Is Decimal, CDec(c.Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture),
-                               If(TypeOf c.Value Is Date, CDate(c.Value).ToString("yyyy-MM-dd"), CStr(If(IsDBNull(c.Value), "", c.Value))))))).ToArray()
+                               If(TypeOf c.Value Is Date, CDate(c.Value).ToString("yyyy-MM-dd"), If(IsDBNull(c.Value) OrElse c.Value Is Nothing, "", c.Value.ToString())))))).ToArray()
     End Function
 
     Private Sub Buscar(f As Form)
@@ -303,6 +303,169 @@ Public Class PruebaReportes
             Assert.Equal("1|GRACIAS POR SU COMPRA", leyenda.Single().Substring(0, 23))
             Assert.Equal({"002|Tasa|0.16|11.2"}, impuestos)
             Assert.Equal({"1|2031-04-05|35", "2|2031-05-05|35"}, calendario)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 084's movements printout of a till and a day, as 060's till list opens it: the cover by
+    ''' payment form (sales and instalments), the day's sales, instalments and service payments, and
+    ''' the instalments due that day.
+    ''' </summary>
+    <Fact>
+    Public Sub MovimientosDeUnaCajaEnUnDia()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-05 12:00|902|4|R3:1:10", "2031-03-06 12:00|902|1|R3:5:10")
+        Dim primera = CInt(Ejecutar("SELECT MIN(IdVentaE) FROM VentasE WHERE YEAR(FechaDeVenta) = 2031"))
+        Ejecutar("UPDATE VentasE SET Caja = 92 WHERE YEAR(FechaDeVenta) = 2031;" &
+                 "DELETE FROM Pagos WHERE YEAR(FechaPago) = 2031; DELETE FROM PagosPOSE WHERE YEAR(FechaDePago) = 2031;" &
+                 "INSERT INTO Pagos (IdVentaE, IdAbonoE, Almacen, Caja, FechaPago, FormaDePagoP, MonedaP, Monto, MontoMN, Pagado, PagadoMN) VALUES" &
+                 $" ({primera}, 0, 1, 92, '2031-03-05 10:01', '01', 'MXN', 70, 70, 70, 70), ({primera + 1}, 0, 1, 92, '2031-03-05 12:01', '04', 'MXN', 10, 10, 10, 10)," &
+                 $" ({primera + 1}, 1, 1, 92, '2031-03-05 13:00', '01', 'MXN', 15, 15, 15, 15), ({primera + 2}, 0, 1, 92, '2031-03-06 12:01', '01', 'MXN', 50, 50, 50, 50);" &
+                 "INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja, Conceptos, ValorTotal, ValorTotalMN) VALUES ('2031-03-05 11:00', 1, 92, 2, 120, 120);" &
+                 $"INSERT INTO CalendarioDePagos VALUES ({primera + 2}, 1, '2031-03-05', 25)")
+        Using contestador As New ContestadorDeMensajes
+            Dim caratula As String() = Nothing, ventas As String() = Nothing, abonos As String() = Nothing
+            Dim servicios As String() = Nothing, porRecibir As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmDetalleDeMovimientos",
+                Sub(f)
+                    Try
+                        Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 3, 5, 9, 0, 0)
+                        Caja(Of Button)(f, "btnProcesar").PerformClick()
+                        caratula = Mostrado(f, "Caratula")
+                        ventas = Mostrado(f, "Ventas")
+                        abonos = Mostrado(f, "Abonos")
+                        servicios = Mostrado(f, "Servicios")
+                        porRecibir = Mostrado(f, "AbonosPR")
+                    Finally
+                        f.Close()
+                    End Try
+                End Sub)
+            Call New clsImprimirDetalleMovimientos.clsImprimirDetalleMovimientos().ImprimirDetalleDeMovimientos("SERVIDOR", Base, 1, "MATRIZ", 92, True, "", 1, "")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"01|EFECTIVO|70|15|85", "04|TARJETA DE CREDITO|10|0|10"}, caratula)
+            Assert.Equal({$"{primera}|10:00:00|901|CLIENTE REPORTE UNO||70|70|False", $"{primera + 1}|12:00:00|902|CLIENTE REPORTE DOS||10|10|False"},
+                         ventas)
+            Assert.Equal({$"{primera + 1}|1|13:00:00|01|15"}, abonos)
+            Assert.Equal({"2|120"}, servicios.Select(Function(r) String.Join("|", r.Split("|"c).Skip(2).Take(2))).ToArray())
+            Assert.Equal({$"{primera + 2}|902|CLIENTE REPORTE DOS|1|2031-03-05|25"}, porRecibir)
+        End Using
+    End Sub
+
+    ''' <summary>Clicks a menu item whose report opens as a dialog and returns what its viewer showed in the tab named.</summary>
+    Private Function ReporteDelMenu(mdi As Form, opcion As String, forma As String, pestana As String) As String()
+        Dim filas As String() = Nothing
+        Prueba046Catalogos.CuandoAbra(forma, Sub(f)
+                                                 Try
+                                                     filas = Mostrado(f, pestana)
+                                                 Finally
+                                                     f.Close()
+                                                 End Try
+                                             End Sub)
+        CType(mdi.GetType().GetProperty(opcion, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+        Return filas
+    End Function
+
+    ''' <summary>
+    ''' Terceros > Clientes > Reportes > Precios por cliente and Productos por cliente: each
+    ''' customer's assigned products (by customer name), with the price of the list the customer keeps.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportesDePreciosYProductosPorCliente()
+        EscribirVentas()
+        Ejecutar("DELETE FROM AVI023CLIP WHERE Cliente IN (901, 902);" &
+                 "INSERT INTO AVI023CLIP (Cliente, Producto, Lista) VALUES (901, 'R1', 1), (901, 'R2', 1), (902, 'R1', 2);" &
+                 "DELETE FROM AVI015PLP WHERE Producto LIKE 'R_';" &
+                 "INSERT INTO AVI015PLP (Producto, Lista, Precio) VALUES ('R1', 1, 12.5), ('R1', 2, 11), ('R2', 1, 3)")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim clientes = ReporteDelMenu(mdi, "TerCliRepPreciosPorCliente", "frmClientesConPA", "Clientes")
+            Assert.Equal({"902|CLIENTE REPORTE DOS|R1|TORNILLO||2|11", "901|CLIENTE REPORTE UNO|R1|TORNILLO||1|12.5", "901|CLIENTE REPORTE UNO|R2|TUERCA||1|3"},
+                         clientes.Where(Function(r) r.StartsWith("90")).ToArray())
+            Dim productos = ReporteDelMenu(mdi, "TerCliRepProductosPorCliente", "frmProductosXC", "Productos")
+            Assert.Equal({"902|R1|2", "901|R1|1", "901|R2|1"},
+                         productos.Where(Function(r) r.StartsWith("90")).Select(Function(r) String.Join("|", r.Split("|"c)(0), r.Split("|"c)(2), r.Split("|"c)(5))).ToArray())
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 007: the delivery address of a sale is refused without who receives it and registered once
+    ''' complete; then the sale note, as the till asks for it, holds the sale's lines, that address
+    ''' and the till's return policy.
+    ''' </summary>
+    <Fact>
+    Public Sub DomicilioDeEntregaYNotaDeVenta()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50")
+        Dim venta = CInt(Ejecutar("SELECT MAX(IdVentaE) FROM VentasE"))
+        Dim politica = CInt(Ejecutar("INSERT INTO AVI026PDD (Descripcion) VALUES ('SIN DEVOLUCION EN OFERTAS'); SELECT LAST_INSERT_ID()"))
+        Ejecutar($"UPDATE VentasE SET Caja = 93 WHERE IdVentaE = {venta};" &
+                 $"REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion, IdPoliticaE) VALUES (1, 93, 'CAJA 93', {politica})")
+        Using contestador As New ContestadorDeMensajes
+            Using f As New clsImprimirNota.frmDomicilioDeEntrega With {.Servidor = "SERVIDOR", .BaseDeDatos = Base, .IdVentaE = venta}
+                f.Show()
+                Caja(Of TextBox)(f, "tbDomicilio").Text = "AV. JUAREZ 10"
+                Caja(Of TextBox)(f, "tbColonia").Text = "CENTRO"
+                Caja(Of Button)(f, "btnRegistrar").PerformClick()
+                Application.DoEvents()
+                Assert.Single(contestador.Mensajes)
+                Assert.Null(Ejecutar($"SELECT Recibe FROM DomiciliosDeEntrega WHERE IdVentaE = {venta}"))
+                Caja(Of TextBox)(f, "tbRecibe").Text = "ANA PEREZ"
+                Caja(Of Button)(f, "btnRegistrar").PerformClick()
+                Assert.False(f.Visible)
+            End Using
+            contestador.Mensajes.Clear()
+            Dim tablas As New Dictionary(Of String, String())
+            Prueba046Catalogos.CuandoAbra("frmNota", Sub(f)
+                                                         Try
+                                                             For Each t In {"NDVD", "DDE", "PDD"}
+                                                                 tablas(t) = Mostrado(f, t)
+                                                             Next
+                                                         Finally
+                                                             f.Close()
+                                                         End Try
+                                                     End Sub)
+            Call New clsImprimirNota.clsImprimirNota().ImprimirNota("SERVIDOR", Base, venta, "")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R1|TORNILLO|2|10|20", "R2|TUERCA|1|50|50"}, tablas("NDVD"))
+            Assert.Equal($"{venta}|AV. JUAREZ 10||CENTRO||||ANA PEREZ|||", tablas("DDE").Single())
+            Assert.Equal({$"{politica}|SIN DEVOLUCION EN OFERTAS"}, tablas("PDD"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Almacenes > Reportes > Compras > General de compras: the first quarter of 2031,
+    ''' concentrated, gives each product bought in the branch (not in April), the most bought first.
+    ''' </summary>
+    <Fact>
+    Public Sub GeneralDeComprasDelTrimestre()
+        EscribirVentas()
+        Ejecutar("DELETE d FROM ComprasD d JOIN ComprasE e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.FechaDeCompra) = 2031;" &
+                 "DELETE FROM ComprasE WHERE YEAR(FechaDeCompra) = 2031;" &
+                 "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE');")
+        For Each compra In {"2031-01-10|R1:10:5", "2031-02-11|R1:5:5,R2:3:20", "2031-04-01|R2:100:20"}
+            Dim partes = compra.Split("|"c)
+            Ejecutar($"INSERT INTO ComprasE (Almacen, Proveedor, FechaDeCompra, Documento) VALUES (1, 901, '{partes(0)}', 'F-{partes(0)}')")
+            For Each renglon In partes(1).Split(","c)
+                Dim r = renglon.Split(":"c)
+                Ejecutar($"INSERT INTO ComprasD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM ComprasE")
+            Next
+        Next
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "AlmRepComGeneralDeCompras", "frmRptGeneralDeCompras")
+            Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Trimestral"
+            Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 0
+            Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Caja(Of RadioButton)(f, "rbtnConcentrado").Checked = True
+            Caja(Of ComboBox)(f, "cmbOrden").Text = "Cantidad"
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Descendente"
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"||||R1|TORNILLO|15|75", "||||R2|TUERCA|3|60"}, Mostrado(f, "Compras"))
+            Assert.Equal({"DescripcionPeriodo|Enero_Febrero_Marzo"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
         End Using
     End Sub
 End Class
