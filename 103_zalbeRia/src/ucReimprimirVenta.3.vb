@@ -51,7 +51,7 @@ Partial Public Class ucReimprimirVenta
             If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
             tbMonedaNacional.Visible = False
             If cmbMoneda.Items.Count > 0 Then
-                Dim hist As New clsAVI7N.clsMantHistoricoMonedas
+                Dim hist As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim drHist As OleDbDataReader = Nothing
                 drHist = hist.TipoDeCambioPorMoneda(pBaseDeDatos, pServidor, cmbMoneda.SelectedValue)
                 ' With no history row, the previous currency and rate are kept.
