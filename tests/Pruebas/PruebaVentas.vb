@@ -7,7 +7,7 @@ Imports Xunit
 ''' clsMantPagos), on the MariaDB of BaseDeDatos/iniciar.sh.
 ''' </summary>
 Public Class PruebaVentas
-    Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
+    Friend Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
     Private Const Servidor As String = "SERVIDOR\INSTANCIA,1433"
 
     ''' <summary>The first row of a query on the store database, read straight from MariaDB, or Nothing.</summary>
