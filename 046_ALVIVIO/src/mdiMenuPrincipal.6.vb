@@ -338,68 +338,9 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-    Private Sub TerBanSPEI_Click(sender As Object, e As EventArgs) Handles TerBanSPEI.Click
-        ' Process.Start with an address uses the shell, so the page opens in the system's default
-        ' browser rather than inside the application.
-        System.Diagnostics.Process.Start("http://www.banxico.org.mx/cep/")
-    End Sub
-
 #End Region
 
 #Region "Proveedores"
-
-    Private Sub TerProCuentasPorPagar_Click(sender As Object, e As EventArgs) Handles TerProCuentasPorPagar.Click
-        Cursor = Cursors.WaitCursor
-
-        ' Accounts payable receives warehouse name, national currency and user besides the
-        ' connection settings.
-        Dim fCXP As New frmCXPagar
-        With fCXP
-            With .UcCXPagar1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .AlmacenNombre = gAlmacenNombre
-                .MonedaNacional = gMonedaNacional
-                .Usuario = gUsuario
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
-
-    ''' <summary>
-    ''' This handler is Public, unlike most handlers here, so other code can open the daily payments
-    ''' screen by calling it directly.
-    ''' </summary>
-    Public Sub TerProPagosDiarios_Click(sender As Object, e As EventArgs) Handles TerProPagosDiarios.Click
-        Cursor = Cursors.WaitCursor
-
-        Dim fCXP As New frmCXPDiarios
-        With fCXP
-            ' The MDI parent is assigned before the daily-payments control is configured; the
-            ' control gets no initialization call here.
-            .MdiParent = Me
-            With .UcCXPDiaria1
-
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .MonedaNacional = gMonedaNacional
-            End With
-
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
 
     Private Sub TerProPedidos_Click(sender As Object, e As EventArgs) Handles TerProPedidos.Click
         Cursor = Cursors.WaitCursor
@@ -557,39 +498,6 @@ Partial Public Class mdiMenuPrincipal
 
 #End Region
 #Region "Nomina"
-
-    Private Sub PerCatGrupos_Click(sender As Object, e As EventArgs) Handles PerCatGrupos.Click
-        ' The payroll catalogs share one pattern: server, database, the "1111" button setting and
-        ' the user are set on the inner control, then the form opens maximized as an MDI child.
-        Dim Grp As New frmGrupos
-        With Grp
-            With .UcGrupos1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .MostrarBotones = "1111"
-                .Usuario = gUsuario
-            End With
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Maximized
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
-
-    Private Sub PerCatTipoDeEmpleado_Click(sender As Object, e As EventArgs) Handles PerCatTipoDeEmpleado.Click
-        Dim Tps As New frmTiposDeEmpleado
-        With Tps
-            With .UcTiposDeEmpleado1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .MostrarBotones = "1111"
-                .Usuario = gUsuario
-            End With
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-    End Sub
 
     Private Sub PerCatNivelDeEscalafon_Click(sender As Object, e As EventArgs) Handles PerCatNivelDeEscalafon.Click
         Dim Grp As New frmNiveles

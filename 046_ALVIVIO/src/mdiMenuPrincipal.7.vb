@@ -149,18 +149,6 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-    Private Sub HerrActualizarXMLs_Click(sender As Object, e As EventArgs) Handles HerrActualizarXMLs.Click
-        ' The wait cursor plus DoEvents lets the cursor repaint before CrearTablasYArchivosXML
-        ' blocks the UI thread; the second DoEvents does the same when the cursor is restored.
-        Me.Cursor = Cursors.WaitCursor
-        Application.DoEvents()
-
-        CrearTablasYArchivosXML(dsDGyCP)
-
-        Me.Cursor = Cursors.Default
-        Application.DoEvents()
-    End Sub
-
 
 
     Private Sub HerrVerBarraDeHerramientas_Click(sender As Object, e As EventArgs) Handles HerrVerBarraDeHerramientas.Click
@@ -170,12 +158,6 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-
-    Private Sub AyuSyraLor_Click(sender As Object, e As EventArgs) Handles AyuSyraLor.Click
-        ' With .NET Framework defaults, Process.Start on a web address opens it in the user's
-        ' default browser.
-        Process.Start("https://www.soporte-sistemas.example/")
-    End Sub
 
     ''' <summary>
     ''' Counts open cash-register forms, meaning forms of type frmCaja whose Name is "frmCaja", and

@@ -439,15 +439,15 @@ Public Class PruebaReportes
     <Fact>
     Public Sub GeneralDeComprasDelTrimestre()
         EscribirVentas()
-        Ejecutar("DELETE d FROM ComprasD d JOIN ComprasE e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.FechaDeCompra) = 2031;" &
-                 "DELETE FROM ComprasE WHERE YEAR(FechaDeCompra) = 2031;" &
+        Ejecutar("DELETE d FROM AVI014COMD d JOIN AVI014COM e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.Fecha) = 2031;" &
+                 "DELETE FROM AVI014COM WHERE YEAR(Fecha) = 2031;" &
                  "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE');")
         For Each compra In {"2031-01-10|R1:10:5", "2031-02-11|R1:5:5,R2:3:20", "2031-04-01|R2:100:20"}
             Dim partes = compra.Split("|"c)
-            Ejecutar($"INSERT INTO ComprasE (Almacen, Proveedor, FechaDeCompra, Documento) VALUES (1, 901, '{partes(0)}', 'F-{partes(0)}')")
+            Ejecutar($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha, NFactura) VALUES (1, 901, '{partes(0)}', 'F-{partes(0)}')")
             For Each renglon In partes(1).Split(","c)
                 Dim r = renglon.Split(":"c)
-                Ejecutar($"INSERT INTO ComprasD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM ComprasE")
+                Ejecutar($"INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM AVI014COM")
             Next
         Next
         Using contestador As New ContestadorDeMensajes
@@ -466,6 +466,81 @@ Public Class PruebaReportes
             Assert.Equal({"DescripcionPeriodo|Enero_Febrero_Marzo"}, Mostrado(f, "Parametros"))
             f.Close()
             mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Compras > Reportes > Detalle de movimientos (088): the day's purchases of the branch with
+    ''' their amounts, and the day's payments to suppliers.
+    ''' </summary>
+    <Fact>
+    Public Sub MovimientosDeComprasDeUnDia()
+        EscribirVentas()
+        Ejecutar("DELETE d FROM AVI014COMD d JOIN AVI014COM e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.Fecha) = 2031;" &
+                 "DELETE FROM AVI014COM WHERE YEAR(Fecha) = 2031; DELETE FROM AVI016PAG WHERE YEAR(FechaPago) = 2031;" &
+                 "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE');" &
+                 "INSERT INTO AVI014COM (Almacen, Proveedor, Fecha, NFactura) VALUES (1, 901, '2031-01-10 09:30', 'F-1'), (1, 901, '2031-01-11 09:30', 'F-2')")
+        Dim compra = CInt(Ejecutar("SELECT MIN(IdCompraE) FROM AVI014COM WHERE YEAR(Fecha) = 2031"))
+        Ejecutar($"INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) VALUES ({compra}, 'R1', 'TORNILLO', 10, 5, 50), ({compra}, 'R2', 'TUERCA', 2, 20, 40);" &
+                 $"INSERT INTO AVI016PAG (IdCompraE, IdAbonoE, Almacen, FechaPago, FormaDePago, Pagado, PagadoMN) VALUES ({compra}, 1, 1, '2031-01-10 12:00', '03', 90, 90), ({compra}, 2, 1, '2031-01-12 12:00', '01', 5, 5)")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim compras As String() = Nothing, pagos As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmDetalleDeMovimientos",
+                Sub(f)
+                    Try
+                        Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 1, 10, 8, 0, 0)
+                        Caja(Of Button)(f, "btnProcesar").PerformClick()
+                        compras = Mostrado(f, "Compras")
+                        pagos = Mostrado(f, "Pagos")
+                    Finally
+                        f.Close()
+                    End Try
+                End Sub)
+            CType(mdi.GetType().GetProperty("ComRepDetalleDeMovimientos", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({$"{compra}|09:30:00|901|PROVEEDOR REPORTE||F-1|PPD|90"}, compras)
+            Assert.Equal({$"{compra}|901|PROVEEDOR REPORTE|1|12:00:00|03|90"}, pagos)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 078's quotation printouts as the quoting station asks for them (not printed): the full page
+    ''' and the 58 mm ticket open the quotation window with the quotation's lines, the customer's
+    ''' mail to send it to, and, on the ticket, the station's letterhead.
+    ''' </summary>
+    <Fact>
+    Public Sub CotizacionCompletaYEnTicket()
+        EscribirVentas()
+        Ejecutar("UPDATE AVI023CLI SET `e-mail1` = 'uno@cliente.mx', Movil = '5512345678' WHERE Cliente = 901;" &
+                 "REPLACE INTO AVI024COT (Almacen, Cotizador, Descripcion, MembreteTT) VALUES (1, 91, 'COTIZADOR 91', 902);" &
+                 "REPLACE INTO AVI020MEMD (Membrete, Renglon, Descripcion) VALUES (902, 1, 'COTIZACIONES LA MATRIZ');" &
+                 "INSERT INTO CotizacionesE (FechaDeCotizacion, Almacen, Cotizador, Cotizacion, Cliente) VALUES ('2031-03-05 10:00', 1, 91, 1, 901)")
+        Dim cotizacion = CInt(Ejecutar("SELECT MAX(IdCotizacionE) FROM CotizacionesE"))
+        Ejecutar($"INSERT INTO CotizacionesD (IdCotizacionE, Producto, Descripcion, Cantidad, Precio, Importe) VALUES ({cotizacion}, 'R1', 'TORNILLO', 4, 10, 40), ({cotizacion}, 'R3', 'PINTURA', 1, 200, 200)")
+        Using contestador As New ContestadorDeMensajes
+            For Each ancho In {"H", "58"}
+                Dim lineas As String() = Nothing, membrete As String() = Nothing, correo As String = Nothing
+                Prueba046Catalogos.CuandoAbra("frmRptCotizaciones", Sub(f)
+                                                                        Try
+                                                                            lineas = Mostrado(f, "Cotizacion")
+                                                                            membrete = Mostrado(f, "rptEncabezadoCot58.rpt: Membrete")
+                                                                            correo = Caja(Of TextBox)(f, "tbEMail1").Text
+                                                                        Finally
+                                                                            f.Close()
+                                                                        End Try
+                                                                    End Sub)
+                If ancho = "H" Then
+                    Call New melbeTor.clsRptCotizaciones().ImprimirCotizacionH("SERVIDOR", Base, cotizacion, False, 1, "")
+                Else
+                    Call New melbeTor.clsRptCotizaciones().ImprimirCotizacionT("SERVIDOR", Base, cotizacion, False, "", False, True, False, "", False, False, False, 1, "")
+                    Assert.Equal("1|COTIZACIONES LA MATRIZ", membrete.Single().Substring(0, 24))
+                End If
+                Assert.Equal({"R1|TORNILLO|4|10|40", "R3|PINTURA|1|200|200"}, lineas.Select(Function(r) String.Join("|", r.Split("|"c).Skip(11))).ToArray())
+                Assert.Equal("uno@cliente.mx", correo)
+            Next
+            Assert.Empty(contestador.Mensajes)
         End Using
     End Sub
 End Class
