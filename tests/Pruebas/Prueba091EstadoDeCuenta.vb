@@ -3,7 +3,7 @@ Imports Xunit
 ''' <summary>
 ''' Terceros > Clientes > Estado de cuenta (091): a customer's credit sales and the payments made to
 ''' them, written through the procedures the till and the payment capture call (042 clsMantOpCaja,
-''' clsMantPagos), listed with their running balance.
+''' clsMantPagos), listed with their running balance; such a customer cannot be deleted.
 ''' </summary>
 Public Class Prueba091EstadoDeCuenta
     Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
@@ -29,7 +29,7 @@ Public Class Prueba091EstadoDeCuenta
     Public Sub EstadoDeCuentaListaVentasACreditoYPagosDesdeElMenu()
         Using contestador As New ContestadorDeMensajes
             Dim cliente As Integer = CInt(Prueba096Clientes.Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
-            Prueba096Clientes.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`) VALUES (@v0, 'CLIENTE A CREDITO', 5000)", cliente)
+            Prueba096Clientes.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v0, 'CLIENTE A CREDITO', 5000, 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
             Dim dia As Date = Today.AddDays(-3).AddHours(10)
             Dim primera = VentaACredito(cliente, dia, 1000D)
             Abono(primera, 1, dia.AddDays(1), 300D)
@@ -51,6 +51,19 @@ Public Class Prueba091EstadoDeCuenta
             Assert.Equal(Color.LightGreen, rejilla.Rows(1).DefaultCellStyle.BackColor)
             Assert.Equal("950.00", Prueba046Catalogos.Caja(pantalla, "tbAdeudoTotal").Text)
             Assert.Empty(contestador.Mensajes)
+
+            ' A customer with sales is kept: the catalogue's Borrar is refused with its message.
+            Dim catalogo As Form = Prueba046Catalogos.Abrir(mdi, "TerCliCatalogo")
+            Prueba046Catalogos.Caja(catalogo, "tbBuscar").Text = CStr(cliente)
+            CType(Prueba046Catalogos.Caja(catalogo, "btnBuscar"), Button).PerformClick()
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmCliente", Sub(f)
+                                                            CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                                                            f.Close()
+                                                        End Sub)
+            CType(Prueba046Catalogos.Caja(catalogo, "btnBorrar"), Button).PerformClick()
+            Assert.Contains("ya tiene relacion con otras tablas", contestador.Mensajes.Last())
+            Assert.NotNull(Prueba096Clientes.Consulta("SELECT Nombre FROM AVI023CLI WHERE Cliente = @v0", cliente))
             mdi.Dispose()
         End Using
     End Sub
