@@ -67,7 +67,8 @@ Public Class Prueba096Clientes
 
     ''' <summary>
     ''' Catálogo: Nuevo opens the editor; a customer without a name is refused, then it is saved
-    ''' with its credit limit and price list; Modificar brings it back and saves a new limit; Borrar,
+    ''' with its credit limit and price list; Modificar brings it back, adds a bank account and saves
+    ''' a new limit; Borrar,
     ''' confirmed, deletes it.
     ''' </summary>
     <Fact>
@@ -94,14 +95,24 @@ Public Class Prueba096Clientes
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = nombre)
 
             Seleccionar(dgv, numero)
-            Dim traido As String = Nothing
+            Dim traido As String = Nothing, cuenta As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmCliente", Sub(f)
                                                             traido = Caja(f, "tbNombre").Text & "|" & Caja(f, "tbLimiteDeCredito").Text & "|" & Caja(f, "tbListaAsignada").Text
+                                                            ' A bank account added from the editor shows in its grid.
+                                                            Prueba046Catalogos.CuandoAbra("frmAgregarCuentasFinancieras", Sub(c)
+                                                                                                                             Caja(c, "tbBanco").Text = "002"
+                                                                                                                             Caja(c, "tbCuenta").Text = "012180001234567897"
+                                                                                                                             Aceptar(c)
+                                                                                                                         End Sub)
+                                                            CType(Caja(f, "btnAgregarCuentas"), Button).PerformClick()
+                                                            Dim cuentas = CType(Caja(f, "dgvCuentasBancarias"), DataGridView)
+                                                            cuenta = cuentas.Rows.Count & "|" & CStr(cuentas.Item(1, 0).Value) & "|" & CStr(cuentas.Item(4, 0).Value)
                                                             Caja(f, "tbLimiteDeCredito").Text = "20000"
                                                             Aceptar(f)
                                                         End Sub)
             CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
             Assert.Equal(nombre & "|15,000.00|2", traido)
+            Assert.Equal("1|002|012180001234567897", cuenta)
             Assert.Equal(20000D, CDec(Consulta("SELECT `Limite de credito` FROM AVI023CLI WHERE Cliente = @v0", numero)(0)))
 
             Seleccionar(dgv, numero)
