@@ -579,8 +579,8 @@ Public Class ucGruposOEmpresas
     End Sub
 
     ''' <summary>
-    ''' Opens the customer detail modally in mode 7 with the clicked customer id. Nothing is
-    ''' reloaded after it closes.
+    ''' Opens the customer detail modally in the editor's consultation mode (8, as the other callers of
+    ''' ucCliente pass it) with the clicked customer id. Nothing is reloaded after it closes.
     ''' </summary>
     Private Sub ConsultarCliente(ByVal Cliente As Integer)
         Dim frmCliente As New frmCliente
@@ -590,7 +590,7 @@ Public Class ucGruposOEmpresas
         frmCliente.UcCliente1.DGyCP = pDGyCP
         frmCliente.UcCliente1.NombreDeUsuario = pUsuario
         frmCliente.UcCliente1.Cliente = Cliente
-        frmCliente.UcCliente1.ProcesoDeOperacion = 7
+        frmCliente.UcCliente1.ProcesoDeOperacion = 8
         frmCliente.UcCliente1.InicializarControl()
         frmCliente.WindowState = FormWindowState.Normal
         frmCliente.Tag = Me.Tag

@@ -128,7 +128,8 @@ Public Class Prueba096Clientes
     ''' <summary>
     ''' Grupos o empresas: Agregar opens the group editor, the group is saved with its credit limit
     ''' and price list; Buscar by its number lists it, and its IdEmpresa button lists the customers
-    ''' that belong to it; Modificar saves a new limit; Eliminar, confirmed, deletes it.
+    ''' that belong to it, each of which its Consultar button shows; Modificar saves a new limit;
+    ''' Eliminar, confirmed, deletes it.
     ''' </summary>
     <Fact>
     Public Sub GrupoConSusClientesDesdeElMenu()
@@ -153,7 +154,7 @@ Public Class Prueba096Clientes
 
             ' A customer of the group (the customers table keeps its group in Empresa).
             Dim socio As Integer = CInt(Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
-            Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, `Limite de credito`, `Lista de precios asignada`, Empresa) VALUES (@v0, @v1, 'SOCI010101AB1', 1000, 1, @v2)", socio, "SOCIO " & nombre, grupo)
+            Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, `Limite de credito`, `Lista de precios asignada`, Empresa, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v0, @v1, 'SOCI010101AB1', 1000, 1, @v2, 'MEX', 'JAL', '039', 'CAJERO1', NOW())", socio, "SOCIO " & nombre, grupo)
             Caja(pantalla, "tbGrupoOEmpresa").Text = CStr(grupo)
             CType(Caja(pantalla, "btnBuscar"), Button).PerformClick()
             Assert.Equal(1, grupos.Rows.Count)
@@ -162,6 +163,14 @@ Public Class Prueba096Clientes
             GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grupos, {New DataGridViewCellEventArgs(columna, 0)})
             Dim clientes = CType(Caja(pantalla, "dgvClientes"), DataGridView)
             Assert.Equal(New Object() {socio, "SOCIO " & nombre}, {CInt(clientes.Item(0, 0).Value), clientes.Item(2, 0).Value})
+            ' Its Consultar button shows that customer in the customer editor.
+            Dim consultado As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmCliente", Sub(f)
+                                                            consultado = Caja(f, "tbNombre").Text
+                                                            f.Close()
+                                                        End Sub)
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(clientes, {New DataGridViewCellEventArgs(clientes.Columns("dgvConsultar").Index, 0)})
+            Assert.Equal("SOCIO " & nombre, consultado)
 
             Dim traido As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmGrupoOEmpresa", Sub(f)
