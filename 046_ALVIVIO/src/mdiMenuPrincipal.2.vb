@@ -1154,6 +1154,400 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Herramientas: generar token (047)"
+    Private Sub HerrGenerarToken_Click(sender As Object, e As EventArgs) Handles HerrGenerarToken.Click
+        Dim vtCrearTKN As New clsCrearUsaTKN.clsCreaTKN
+        Dim vUSAtmpB As Integer = 0
+        Dim vXMLUTilizado As Object = Nothing
+        ' Builds a token for the current server and database, stamped with the current local time;
+        ' vUSAtmpB goes in as 0 and vXMLUTilizado as Nothing.
+        vtCrearTKN.CrearToken(gServer, gBaseDeDatos, vUSAtmpB, Now, vXMLUTilizado)
+    End Sub
+#End Region
+
+#Region "Almacenes: cerrar sesión y salir"
+    ''' <summary>
+    ''' Logs out by calling CerrarVentanas and then IniciarPrograma, in that order, under a wait
+    ''' cursor. If either call throws, the default cursor is not restored.
+    ''' </summary>
+    Private Sub AlmCerrarSesion_Click(sender As Object, e As EventArgs) Handles AlmCerrarSesion.Click
+        Me.Cursor = Cursors.WaitCursor
+        CerrarVentanas()
+        IniciarPrograma()
+        Me.Cursor = Cursors.Default
+    End Sub 'AlmCerrarSesion_Click
+
+    Private Sub AlmSalir_Click(sender As Object, e As EventArgs) Handles AlmSalir.Click
+        ' Closing the MDI parent also closes every open child screen first. In Windows Forms, each
+        ' child gets its FormClosing event before the parent closes.
+        Me.Close()
+    End Sub 'AlmSalir_Click
+
+    ''' <summary>
+    ''' Public counterpart of VenCerrarTodo that shows the wait cursor while all MDI children close;
+    ''' the same cancellation rule applies.
+    ''' </summary>
+    Public Sub CerrarVentanas()
+        Dim vtForm As Form
+        Me.Cursor = Cursors.WaitCursor
+        For Each vtForm In Me.MdiChildren
+            vtForm.Close()
+        Next vtForm
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Herramientas: ventanas, barra de estado y tapiz"
+    Private Sub HerrVerBarraDeEstado_Click(sender As Object, e As EventArgs) Handles HerrVerBarraDeEstado.Click
+        ' The check mark is flipped in code on every click, so the menu item must not also toggle
+        ' itself on click, or the two flips would cancel out.
+        If HerrVerBarraDeEstado.Checked = True Then HerrVerBarraDeEstado.Checked = False Else HerrVerBarraDeEstado.Checked = True
+        ToolStrip1.Visible = HerrVerBarraDeEstado.Checked
+        ' SaveSetting writes under the current user's VB and VBA Program Settings registry key, as
+        ' "True" or "False", so the choice survives restarts.
+        SaveSetting("AVI7", "CNFG", "VBE", CStr(HerrVerBarraDeEstado.Checked))
+    End Sub
+
+    ''' <summary>
+    ''' LayoutMdi arranges only this window's MDI children; the code generator window is not one of
+    ''' them.
+    ''' </summary>
+    Private Sub VenCascada_Click(sender As Object, e As EventArgs) Handles HerrVenCascada.Click
+        'Mosaico cascada
+        Me.LayoutMdi(MdiLayout.Cascade)
+    End Sub
+
+    Private Sub VenVertical_Click(sender As Object, e As EventArgs) Handles HerrVenVertical.Click
+        'Mosaico vertical
+        Me.LayoutMdi(MdiLayout.TileVertical)
+    End Sub
+
+    Private Sub VenHorizontal_Click(sender As Object, e As EventArgs) Handles HerrVenHorizontal.Click
+        'Mosaico horizontal
+        Me.LayoutMdi(MdiLayout.TileHorizontal)
+    End Sub
+
+    ''' <summary>
+    ''' MdiChildren returns a fresh array, so closing forms inside the loop does not disturb the
+    ''' iteration. A child whose FormClosing handler cancels stays open.
+    ''' </summary>
+    Private Sub VenCerrarTodo_Click(sender As Object, e As EventArgs) Handles HerrVenCerrarTodo.Click
+        'Cerrar todas las hijas
+        For Each ChildForm As Form In Me.MdiChildren
+            ChildForm.Close()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user pick a JPG or PNG as the main window background, keeping the path in
+    ''' PapelTapiz and in the registry.
+    ''' </summary>
+    Private Sub HerrCESeleccionarTapiz_Click(sender As Object, e As EventArgs) Handles HerrCESeleccionarTapiz.Click
+        Dim fd As OpenFileDialog = New OpenFileDialog()
+
+        ' Configurar el directorio inicial y los filtros de archivo
+        fd.InitialDirectory = Application.StartupPath
+        fd.Filter = "Imagenes JPG y PNG|*.jpg;*.png"
+        fd.FilterIndex = 1
+        fd.FileName = ""
+
+        If fd.ShowDialog() = DialogResult.OK Then
+            ' Trim guards against a blank name, even after the dialog returns OK.
+            If fd.FileName.ToString().Trim() <> "" Then
+
+                'Grabar en las global y en el registry, para que quede seteado para siguiente vez
+                PapelTapiz = fd.FileName
+                ' The path is saved before the load test, so a file that fails to load is still
+                ' what gets stored.
+                SaveSetting("AVI7", "CNFG", "PapelTapiz", PapelTapiz)
+
+                Try
+                    'Probar si carga la imagen
+                    Me.BackgroundImage = Image.FromFile(PapelTapiz)
+                    Me.BackgroundImageLayout = ImageLayout.Zoom
+                Catch ex As Exception
+                    ' On any load error, TapizSyraLor.jpg from the startup folder is shown
+                    ' instead. This line sits outside the Try, so if that file also fails to load,
+                    ' the exception reaches the caller.
+                    Me.BackgroundImage = Image.FromFile(System.IO.Path.Combine(Application.StartupPath, "TapizSyraLor.jpg"))
+                    Me.BackgroundImageLayout = ImageLayout.Zoom
+                End Try
+
+            End If
+        End If
+        fd = Nothing
+    End Sub
+#End Region
+
+#Region "Herramientas: configurar acceso al sistema y descargar archivo llave (033, 036)"
+    ''' <summary>
+    ''' If avicnfg.cfg exists in the startup folder, the return code of PPPVDOP picks the action.
+    ''' Otherwise an empty access configuration form is shown modally.
+    ''' </summary>
+    Private Sub HerrConfigurarAccesoAlSistema_Click(sender As Object, e As EventArgs) Handles HerrConfigurarAccesoAlSistema.Click
+        Dim vResultadoCnfg As Integer = 0
+
+        Me.Cursor = Cursors.WaitCursor
+        If File.Exists(Application.StartupPath + "\avicnfg.cfg") = True Then
+            ' Handled codes: 0 shows the current values in a non-modal MDI child; 1 and 2 delete
+            ' the configuration file and show nothing; 3 shows the values modally and then ends
+            ' the program. Any other code does nothing.
+            vResultadoCnfg = PPPVDOP()
+            If vResultadoCnfg = 0 Then
+                ' frmConfAcceso is the VB default instance, so repeated clicks reuse one form
+                ' object rather than creating new ones.
+                With frmConfAcceso
+                    .UcConfiguraAcceso1.NDP = NDP
+                    .UcConfiguraAcceso1.SRV = SRV
+                    .UcConfiguraAcceso1.INS = INS
+                    .UcConfiguraAcceso1.PTO = PTO
+                    .UcConfiguraAcceso1.BDD = BDD
+                    .UcConfiguraAcceso1.TDA = TDA
+                    .UcConfiguraAcceso1.FL = FL
+                    ' NDP through FL are copied from the globals so that
+                    ' MuestraLaInformacionRecopilada, called next, has them to display.
+                    .UcConfiguraAcceso1.LICDEF = True
+                    .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                    .MdiParent = Me
+                    .WindowState = FormWindowState.Normal
+                    .TopMost = True
+                    .Show()
+                End With
+            ElseIf vResultadoCnfg = 1 Then
+                File.Delete(Application.StartupPath + "\avicnfg.cfg")
+            ElseIf vResultadoCnfg = 2 Then
+                File.Delete(Application.StartupPath + "\avicnfg.cfg")
+            ElseIf vResultadoCnfg = 3 Then
+                With frmConfAcceso
+                    .UcConfiguraAcceso1.NDP = NDP
+                    .UcConfiguraAcceso1.SRV = SRV
+                    .UcConfiguraAcceso1.INS = INS
+                    .UcConfiguraAcceso1.PTO = PTO
+                    .UcConfiguraAcceso1.BDD = BDD
+                    .UcConfiguraAcceso1.TDA = TDA
+                    .UcConfiguraAcceso1.FL = FL
+                    .UcConfiguraAcceso1.LICDEF = True
+                    .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                    ' End right after the dialog closes stops the whole process at once, without
+                    ' raising the Closing events of any form. The cursor reset at the end of this
+                    ' method is never reached on this path.
+                    .ShowDialog()
+                    End
+                End With
+            End If
+        Else
+            With frmConfAcceso
+                .UcConfiguraAcceso1.MuestraLaInformacionRecopilada()
+                .WindowState = FormWindowState.Normal
+                .ShowDialog()
+                ' A String compared with > "" is true for any non-empty value. So the program ends
+                ' only when server and database were filled in and the license check reported
+                ' exactly "OK"; otherwise control returns and the cursor is restored.
+                If .UcConfiguraAcceso1.pServidor > "" And
+                    .UcConfiguraAcceso1.pBaseDeDatos > "" And
+                    .UcConfiguraAcceso1.pLicenciaOK = "OK" Then
+                    End
+                End If
+            End With
+        End If
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Delegates entirely to clsDscArcPoP.DescargarArcPrueba; nothing is passed in and nothing is
+    ''' read back.
+    ''' </summary>
+    Private Sub HerrDescargarArchivoLlave_Click(sender As Object, e As EventArgs) Handles HerrDescargarArchivoLlave.Click
+        Dim vtclsInicio As New aviDscArcPoP.clsDscArcPoP
+        vtclsInicio.DescargarArcPrueba()
+    End Sub
+#End Region
+
+#Region "Productos, Terceros y Ayuda: página web, SPEI, soporte, historial de actualizaciones e impresora USB"
+    Private Sub ProProPaginaWeb_Click(sender As Object, e As EventArgs) Handles ProProPaginaWeb.Click
+        ' And evaluates both flags. The else message appears whenever the web service flag is
+        ' False or the suspended flag is True; for example, both True still shows the message.
+        If gServicioPaginaWeb = True And gServicioWebSuspendido = False Then
+            Me.Cursor = Cursors.WaitCursor
+            Me.Cursor = Cursors.Default
+        Else
+            ' Warning dialog with an exclamation icon, stating that the web page service is not
+            ' contracted.
+            MsgBox("No cuenta con el servicio de Página Web contratado. Si lo requiere comuniquese con SyraLor.", MsgBoxStyle.Exclamation, "SERVICIO NO CONTRATADO")
+        End If
+    End Sub 'ProProPaginaWeb_Click
+
+    Private Sub TerBanSPEI_Click(sender As Object, e As EventArgs) Handles TerBanSPEI.Click
+        ' Process.Start with an address uses the shell, so the page opens in the system's default
+        ' browser rather than inside the application.
+        System.Diagnostics.Process.Start("http://www.banxico.org.mx/cep/")
+    End Sub
+
+    Private Sub AyuSyraLor_Click(sender As Object, e As EventArgs) Handles AyuSyraLor.Click
+        ' With .NET Framework defaults, Process.Start on a web address opens it in the user's
+        ' default browser.
+        Process.Start("https://www.soporte-sistemas.example/")
+    End Sub
+
+    Private Sub AyuHistorialDeActualizaciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AyuHistorialDeActualizaciones.Click
+        Dim SFP As New frmHistorialDeModificaciones
+        SFP.Show()
+    End Sub
+
+    Private Sub ImpresoraUSBToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImpresoraUSB.Click
+        frmImpresoraUSB.Show()
+    End Sub
+#End Region
+
+#Region "Herramientas: actualizar XMLs"
+    Private Sub HerrActualizarXMLs_Click(sender As Object, e As EventArgs) Handles HerrActualizarXMLs.Click
+        ' The wait cursor plus DoEvents lets the cursor repaint before CrearTablasYArchivosXML
+        ' blocks the UI thread; the second DoEvents does the same when the cursor is restored.
+        Me.Cursor = Cursors.WaitCursor
+        Application.DoEvents()
+
+        CrearTablasYArchivosXML(dsDGyCP)
+
+        Me.Cursor = Cursors.Default
+        Application.DoEvents()
+    End Sub
+#End Region
+
+#Region "Ventas > Estadisticas (045)"
+    Private Sub VenEstVentasDiariasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasDiariasPorProducto.Click
+        Dim EstDXP As New frmEstadisticaVDXProducto
+        With EstDXP
+            .UcVentasDiarias1.SRV = gServer
+            .UcVentasDiarias1.BDD = gBaseDeDatos
+            .UcVentasDiarias1.Almacen = gAlmacen
+            .UcVentasDiarias1.DGyCP = dsDGyCP
+            .UcVentasDiarias1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub VentasMensualesPorProductoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasMensualesPorProducto.Click
+        Dim ENP As New frmEstadisticaVMXProducto
+        With ENP
+            .UcVentasMes1.SRV = gServer
+            .UcVentasMes1.BDD = gBaseDeDatos
+            .UcVentasMes1.Almacen = gAlmacen
+            .UcVentasMes1.DGyCP = dsDGyCP
+            .UcVentasMes1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub VenEstCompraVentaUtilidadDiaria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstCompraVentaUtilidadDiaria.Click
+        Dim CVUD As New frmCompraVentaUtilidadXDD
+        With CVUD
+            .UcCompraVentaUtilidadDiaria1.SVR = gServer
+            .UcCompraVentaUtilidadDiaria1.BDD = gBaseDeDatos
+            .UcCompraVentaUtilidadDiaria1.Almacen = gAlmacen
+            .UcCompraVentaUtilidadDiaria1.DGyCP = dsDGyCP
+            .UcCompraVentaUtilidadDiaria1.Prefijo = Prefijo
+            .UcCompraVentaUtilidadDiaria1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+#End Region
+
+#Region "Compras > Reportes > Detalle de movimientos (088)"
+    Private Sub ComRepDetalleDeMovimientos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepDetalleDeMovimientos.Click
+        Dim IDMC As New clsImprimirDetalleMovimientosCompras.clsImprimirDetalleMovimientosCompras
+        IDMC.ImprimirDetalleDeMovimientos(gServer, gBaseDeDatos, gAlmacen, gAlmacenNombre, True, 1, Prefijo)
+    End Sub
+#End Region
+
+#Region "Ventas > Notas de crédito y Terceros > Clientes: cambiar productos de una venta (010)"
+    Private Sub VenNDCCambiarProductosDeUnaVenta_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenNDCCambiarProductosDeUnaVenta.Click
+        '
+        CambiarProductosDeUnaVenta()
+        '
+    End Sub
+
+    Private Sub TerCliCambiarProductosDeUnaVenta_Click(sender As Object, e As EventArgs) Handles TerCliCambiarProductosDeUnaVenta.Click
+
+        ' Delegates to CambiarProductosDeUnaVenta.
+        CambiarProductosDeUnaVenta()
+    End Sub
+
+    ''' <summary>
+    ''' InicializarControl runs after the properties are set and before Show, so the control starts
+    ''' with the current server, database, warehouse and user.
+    ''' </summary>
+    Private Sub CambiarProductosDeUnaVenta()
+        Dim vtCambiarVenta As New frmCambiarProductosVenta
+
+        'Pasamos las propiedades al control
+        vtCambiarVenta.UcCambiarProductosVenta1.Servidor = gServer
+        vtCambiarVenta.UcCambiarProductosVenta1.BaseDeDatos = gBaseDeDatos
+        vtCambiarVenta.UcCambiarProductosVenta1.DGyCP = dsDGyCP
+        vtCambiarVenta.UcCambiarProductosVenta1.Almacen = gAlmacen
+        vtCambiarVenta.UcCambiarProductosVenta1.Usuario = gUsuario
+
+
+        'Con estas instrucciones se inicializa:
+        vtCambiarVenta.UcCambiarProductosVenta1.InicializarControl()
+
+        'Vamos a proceder a mostrar
+        vtCambiarVenta.WindowState = FormWindowState.Maximized
+        ' WindowState is set before MdiParent, so the form opens maximized in the MDI client area.
+        vtCambiarVenta.MdiParent = Me
+        vtCambiarVenta.Show()
+    End Sub
+#End Region
+
+#Region "Productos > Reportes: productos y listas de precios"
+    ''' <summary>
+    ''' Opens the products report as a maximized child. Its control takes SVR, the warehouse,
+    ''' dsDGyCP, the prefix and the user, and it is shown without an InicializarControl call.
+    ''' </summary>
+    Private Sub ProRepProductos_Click(sender As Object, e As EventArgs) Handles ProRepProductos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmReporteDeProductos
+        With frm.UcRptProductos1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .DGyCP = dsDGyCP
+            .Prefijo = Prefijo
+            .Usuario = gUsuario
+        End With
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProRepProductos_Click
+
+    ''' <summary>
+    ''' Opens the price lists report as a maximized child. It receives only the server, database,
+    ''' warehouse and prefix, with no DGyCP or user.
+    ''' </summary>
+    Private Sub ProRepListasDePrecios_Click(sender As Object, e As EventArgs) Handles ProRepListasDePrecios.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmRptListasDePrecios
+        With frm.UcRptListasDePrecios1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .Prefijo = Prefijo
+        End With
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProRepListasDePrecios_Click
+#End Region
+
 #Region "Terceros / Clientes: Catálogo (096)"
     Private Sub TerCliCatalogo_Click(sender As Object, e As EventArgs) Handles TerCliCatalogo.Click
         Cursor = Cursors.WaitCursor
@@ -1229,6 +1623,176 @@ Partial Public Class mdiMenuPrincipal
 
         Cursor = Cursors.Default
     End Sub
+#End Region
+
+#Region "Ventas: corte de caja y detalle de movimientos (060)"
+    Private Sub VenCorteDeCaja_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenCorteDeCaja.Click
+        '
+        Cursor = Cursors.WaitCursor
+        '
+        Dim frmListaDeCajas As New frmListaDeCajas()
+        ' The wait cursor covers the whole setup of the list form and is restored once Show
+        ' returns.
+        With frmListaDeCajas
+            '
+            .Text = "Corte de Caja"
+            ' The form stays hidden while its list control is configured, and Show below makes it
+            ' visible.
+            .Visible = False
+            .UcListaDeCajas1.SRV = gServer
+            .UcListaDeCajas1.BDD = gBaseDeDatos
+            .UcListaDeCajas1.Almacen = gAlmacen
+            .UcListaDeCajas1.AlmacenNombre = gAlmacenNombre
+            .UcListaDeCajas1.Usuario = gUsuario
+            .UcListaDeCajas1.Prefijo = Prefijo
+            ' Funcion "DALRIVIK" is the mode passed for the cash cut; the list control receives no
+            ' InicializarControl call here, unlike the reprint and cancellation forms.
+            .UcListaDeCajas1.Funcion = "DALRIVIK"
+            '
+            .MdiParent = Me
+            '
+            .StartPosition = FormStartPosition.CenterScreen
+            ' The form is maximized, so its CenterScreen start position has no visible effect.
+            .WindowState = FormWindowState.Maximized
+            ' MdiParent is set before Show, so the cash-cut list opens inside this menu.
+            .Show()
+            '
+        End With
+        '
+        Cursor = Cursors.Default
+        '
+    End Sub
+
+    Private Sub VenRepDetalleDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepDetalleDeMovimientos.Click
+        ' The wait cursor only covers building and showing the form. Show returns immediately, so
+        ' the cursor is restored right after.
+        Cursor = Cursors.WaitCursor
+
+        Dim fLC As New frmListaDeCajas
+        With fLC
+            .Text = "Movimientos de Caja"
+            ' Kept hidden while its list control is configured; Show below makes it visible.
+            .Visible = False
+            With .UcListaDeCajas1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .Usuario = gUsuario
+                .Prefijo = Prefijo
+                ' "MDC" is the function code this list receives for the cash-movement detail
+                ' option.
+                .Funcion = "MDC"
+            End With
+            ' Unlike the sales and stock reports below, this list is hosted inside the main MDI
+            ' window.
+            .MdiParent = Me
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros > Proveedores: cuentas por pagar (052)"
+
+    Private Sub TerProCuentasPorPagar_Click(sender As Object, e As EventArgs) Handles TerProCuentasPorPagar.Click
+        Cursor = Cursors.WaitCursor
+
+        ' Accounts payable receives warehouse name, national currency and user besides the
+        ' connection settings.
+        Dim fCXP As New frmCXPagar
+        With fCXP
+            With .UcCXPagar1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .MonedaNacional = gMonedaNacional
+                .Usuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
+#Region "Terceros > Proveedores: pagos diarios (006)"
+
+    ''' <summary>
+    ''' This handler is Public, unlike most handlers here, so other code can open the daily payments
+    ''' screen by calling it directly.
+    ''' </summary>
+    Public Sub TerProPagosDiarios_Click(sender As Object, e As EventArgs) Handles TerProPagosDiarios.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fCXP As New frmCXPDiarios
+        With fCXP
+            ' The MDI parent is assigned before the daily-payments control is configured; the
+            ' control gets no initialization call here.
+            .MdiParent = Me
+            With .UcCXPDiaria1
+
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .MonedaNacional = gMonedaNacional
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
+#Region "Personal: catálogos y control de ingreso"
+
+    Private Sub PerCatGrupos_Click(sender As Object, e As EventArgs) Handles PerCatGrupos.Click
+        ' The payroll catalogs share one pattern: server, database, the "1111" button setting and
+        ' the user are set on the inner control, then the form opens maximized as an MDI child.
+        Dim Grp As New frmGrupos
+        With Grp
+            With .UcGrupos1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerCatTipoDeEmpleado_Click(sender As Object, e As EventArgs) Handles PerCatTipoDeEmpleado.Click
+        Dim Tps As New frmTiposDeEmpleado
+        With Tps
+            With .UcTiposDeEmpleado1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+    End Sub
+
 #End Region
 
 End Class

@@ -1,6 +1,6 @@
 -- Ventas, renglones (042 clsMantOpCaja: sp_ConsecutivoVentaDetalle agrega el producto a la venta,
 -- sp_RegrabarVentaDetalle le graba cantidad y precio; Importe es cantidad por precio con su
--- descuento). Lo leen los reportes de ventas, el visor 051 y 077, 103 y 010.
+-- descuento; Costo el de lo vendido). Lo leen los reportes de ventas, el visor 051 y 077, 103 y 010.
 CREATE TABLE IF NOT EXISTS VentasD (
     IdVentaD              INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
     IdVentaE              INT NOT NULL,
@@ -17,5 +17,6 @@ CREATE TABLE IF NOT EXISTS VentasD (
     ListaDePrecios        INT NOT NULL DEFAULT 0,
     NumeroDeSerie         VARCHAR(60) NULL,
     IdCompraE             INT NULL,
-    IdCompraD             INT NULL
+    IdCompraD             INT NULL,
+    Costo                 DECIMAL(18,4) NULL
 );

@@ -1,0 +1,352 @@
+Imports System.Reflection
+Imports Xunit
+Imports MySqlConnector
+
+''' <summary>
+''' The report screens, opened from their menu items of the main window (behind the licence gate, as
+''' in Prueba046Catalogos): the test writes a branch and its sales of 2031, picks the filters, clicks
+''' the filter's search button, and reads what the Crystal Reports stand-in's viewer was handed: the
+''' report's rows, the branch header and the period caption.
+''' </summary>
+Public Class PruebaReportes
+    Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
+
+    ''' <summary>Runs SQL on the store database straight on MariaDB (statements separated by ;): its first value.</summary>
+    Friend Shared Function Ejecutar(sql As String) As Object
+        Dim direccion As String = If(String.IsNullOrEmpty(Environ("AVI_MARIADB")), "127.0.0.1:3316", Environ("AVI_MARIADB"))
+        Dim corte As Integer = direccion.LastIndexOf(":"c)
+        Using cn As New MySqlConnection($"Server={direccion.Substring(0, corte)};Port={direccion.Substring(corte + 1)};User ID=avi;Database={Base};SslMode=None")
+            cn.Open()
+            Using cmd As New MySqlCommand(sql, cn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Branch 1 with its header data, and the sales of 2031 (the year only these tests use): each
+    ''' sale is (date, customer, payment form, lines "product:quantity:price[:cost]").
+    ''' </summary>
+    Friend Shared Sub EscribirVentas(ParamArray ventas As String())
+        Ejecutar("DELETE d FROM VentasD d JOIN VentasE e ON e.IdVentaE = d.IdVentaE WHERE YEAR(e.FechaDeVenta) = 2031;" &
+                 "DELETE FROM VentasE WHERE YEAR(FechaDeVenta) = 2031;" &
+                 "REPLACE INTO AVI002ALM (Almacen, Nombre, RFC) VALUES (1, 'SUCURSAL MATRIZ', 'XAXX010101000');" &
+                 "REPLACE INTO FormasDePago (FormaDePago, Descripcion) VALUES (1, 'EFECTIVO'), (4, 'TARJETA DE CREDITO');" &
+                 "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (901, 'CLIENTE REPORTE UNO'), (902, 'CLIENTE REPORTE DOS');" &
+                 "REPLACE INTO AVI015PRO (Producto, Descripcion, Departamento) VALUES ('R1', 'TORNILLO', 901), ('R2', 'TUERCA', 901), ('R3', 'PINTURA', 902)")
+        For Each venta In ventas
+            Dim partes = venta.Split("|"c)
+            Ejecutar($"INSERT INTO VentasE (FechaDeVenta, Almacen, Cliente, FormaDePago) VALUES ('{partes(0)}', 1, {partes(1)}, {partes(2)});")
+            For Each renglon In partes(3).Split(","c)
+                Dim r = renglon.Split(":"c)
+                Ejecutar($"INSERT INTO VentasD (IdVentaE, Producto, Descripcion, Cantidad, Precio, Importe, Costo) SELECT MAX(IdVentaE), '{r(0)}', (SELECT Descripcion FROM AVI015PRO WHERE Producto = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)}, {If(r.Length > 3, r(3), "NULL")} FROM VentasE")
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Clicks a menu item and returns the report window it shows (not an MDI child).</summary>
+    Friend Shared Function AbrirReporte(mdi As Form, opcion As String, forma As String) As Form
+        Dim item = CType(mdi.GetType().GetProperty(opcion, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
+        item.PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = forma AndAlso f.Visible)
+    End Function
+
+    Friend Shared Function Caja(Of T As Control)(f As Control, nombre As String) As T
+        Return CType(f.Controls.Find(nombre, True)(0), T)
+    End Function
+
+    ''' <summary>What the viewer shows in its tab pestana: one text per row, its cells joined by "|".</summary>
+    Friend Shared Function Mostrado(f As Form, pestana As String) As String()
+        Dim rejilla = f.Controls.Find("dgv" & pestana, True).Cast(Of DataGridView).SingleOrDefault()
+        If rejilla Is Nothing Then Return {}
+        Return rejilla.Rows.Cast(Of DataGridViewRow).Select(
+            Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(
+                Function(c) If(TypeOf c.Value Is Decimal, CDec(c.Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture),
+                               If(TypeOf c.Value Is Date, CDate(c.Value).ToString("yyyy-MM-dd"), If(IsDBNull(c.Value) OrElse c.Value Is Nothing, "", c.Value.ToString())))))).ToArray()
+    End Function
+
+    Private Sub Buscar(f As Form)
+        Caja(Of Button)(f, "btnBuscar").PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Almacenes > Reportes > Generales > Flujo de efectivo: the second bimester of 2031, concentrated,
+    ''' gives the branch's income by payment form (sales of March and April, not of July), with the
+    ''' branch header and the bimester's name as the caption.
+    ''' </summary>
+    <Fact>
+    Public Sub FlujoDeEfectivoDelBimestre()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:5", "2031-04-20 12:00|902|1|R3:1:10",
+                       "2031-04-21 12:00|902|4|R3:3:100", "2031-07-01 09:00|901|1|R1:9:10")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "AlmRepGenFlujoDeEfectivo", "frmRptFlujoEfectivo")
+            Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Bimestral"
+            Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 1
+            Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Caja(Of RadioButton)(f, "rbtnConcentrado").Checked = True
+            Caja(Of ComboBox)(f, "cmbOrden").Text = "Importe"
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Ascendente"
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"INGRESOS||EFECTIVO|2|35", "INGRESOS||TARJETA DE CREDITO|1|300"}, Mostrado(f, "IYE"))
+            Assert.StartsWith("1|SUCURSAL MATRIZ|XAXX010101000|", Mostrado(f, "rptEncabezadoGV.rpt: Encabezado").Single())
+            Assert.Equal({"DescripcionPeriodo|Marzo_Abril"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ventas > Reportes > General de ventas: the search button lies inside the window, and a date
+    ''' range with a department gives that department's products sold in the range, by amount, the
+    ''' largest first.
+    ''' </summary>
+    <Fact>
+    Public Sub GeneralDeVentasDeUnDepartamento()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-20 12:00|902|1|R1:1:10,R3:1:10",
+                       "2031-05-01 12:00|902|1|R2:9:50")
+        Using contestador As New ContestadorDeMensajes
+            Dim departamentos As New DataTable("DEP")
+            departamentos.Columns.Add("Departamento", GetType(Integer))
+            departamentos.Columns.Add("Descripcion")
+            departamentos.Rows.Add(901, "FERRETERIA")
+            departamentos.Rows.Add(902, "PINTURAS")
+            ' The departments and families the start-up loads into the general data set.
+            Dim familias As New DataTable("FAM")
+            familias.Columns.Add("Familia", GetType(Integer))
+            familias.Columns.Add("Departamento", GetType(Integer))
+            familias.Columns.Add("Descripcion")
+            Dim datos As New DataSet
+            datos.Tables.Add(departamentos)
+            datos.Tables.Add(familias)
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "VenRepGeneralDeVentas", "frmRptGeneralDeVentas")
+            Dim boton = Caja(Of Button)(f, "btnBuscar")
+            Assert.True(f.ClientRectangle.Contains(f.PointToClient(boton.PointToScreen(New Point(boton.Width, boton.Height)))))
+            Caja(Of RadioButton)(f, "rbtnFechas").Checked = True
+            Caja(Of DateTimePicker)(f, "dtpFechaInicia").Value = New Date(2031, 3, 1)
+            Caja(Of DateTimePicker)(f, "dtpFechaTermina").Value = New Date(2031, 3, 31)
+            Caja(Of ComboBox)(f, "cmbDepartamento").SelectedValue = 901
+            Caja(Of ComboBox)(f, "cmbOrden").Text = "Importe"
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Descendente"
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R2|TUERCA|1|50", "R1|TORNILLO|3|30"}, Mostrado(f, "Ventas"))
+            Assert.Equal({"DescripcionPeriodo|2031-03-01 al 2031-03-31"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ventas > Reportes > Productos vendidos: one customer's lines sold in the year 2031 (not the
+    ''' other customer's).
+    ''' </summary>
+    <Fact>
+    Public Sub ProductosVendidosAUnCliente()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-20 12:00|902|1|R3:1:10",
+                       "2031-11-02 12:00|901|4|R3:4:100")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "VenRepProductosVendidos", "frmReporteVXCLI")
+            Caja(Of ComboBox)(f, "cmbCliente").SelectedValue = 901
+            Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Anual"
+            Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"TORNILLO|2|20", "TUERCA|1|50", "PINTURA|4|400"},
+                         Mostrado(f, "Ventas").Select(Function(r) String.Join("|", r.Split("|"c).Skip(7).Take(2).Concat(r.Split("|"c).Skip(10)))).ToArray())
+            Assert.Equal({"DescripcionPeriodo|ANUAL"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>The points of a chart's first series: "label=value" each.</summary>
+    Private Function Puntos(f As Form, grafica As String) As String()
+        Dim g = Caja(Of DataVisualization.Charting.Chart)(f, grafica)
+        Return g.Series(0).Points.Select(Function(p) p.AxisLabel & "=" & p.YValues(0)).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Ventas > Estadisticas > Ventas diarias por producto and Ventas mensuales por producto: the
+    ''' charts of the day (drawn when the panel is set to refresh) and of the month picked
+    ''' (searched) show each product's quantity and income, the largest at the top (the last point
+    ''' of a bar chart).
+    ''' </summary>
+    <Fact>
+    Public Sub EstadisticasDiariaYMensualPorProducto()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-05 18:00|902|1|R1:1:10",
+                       "2031-03-20 12:00|902|1|R3:9:10")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "VenEstVentasDiariasPorProducto", "frmEstadisticaVDXProducto")
+            Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 3, 5)
+            Caja(Of CheckBox)(f, "chbActualizar").Checked = True
+            Caja(Of CheckBox)(f, "chbActualizar").Checked = False
+            Assert.Equal({"R2=1", "R1=3"}, Puntos(f, "chrtPCantidad"))
+            Assert.Equal({"R1=30", "R2=50"}, Puntos(f, "chrtPIngreso"))
+            f.Close()
+            f = AbrirReporte(mdi, "VenEstVentasMensualesPorProducto", "frmEstadisticaVMXProducto")
+            Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 3, 28)
+            Caja(Of Button)(f, "btnBuscar").PerformClick()
+            Assert.Equal({"R2=1", "R1=3", "R3=9"}, Puntos(f, "chrtPCantidad"))
+            Assert.Empty(contestador.Mensajes)
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ventas > Estadisticas > Compra Venta Utilidad diaria: the day's products at cost, at price and
+    ''' their profit.
+    ''' </summary>
+    <Fact>
+    Public Sub CompraVentaUtilidadDelDia()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10:6,R2:1:50:35", "2031-03-05 18:00|902|1|R1:1:10:6",
+                       "2031-03-06 12:00|902|1|R3:9:10:1")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "VenEstCompraVentaUtilidadDiaria", "frmCompraVentaUtilidadXDD")
+            Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 3, 5)
+            Caja(Of Button)(f, "btnGenerarReporte").PerformClick()
+            Application.DoEvents()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R1|TORNILLO|3|18|30|12", "R2|TUERCA|1|35|50|15"}, Mostrado(f, "Detalle"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Productos > Reportes > Productos and Listas de precios: the products of the department and
+    ''' family picked, by description, with their brand; and each product's price in each list.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportesDeProductosYListasDePrecios()
+        Ejecutar("REPLACE INTO AVI013MAR (Marca, Descripcion) VALUES (901, 'ACME');" &
+                 "REPLACE INTO AVI007DEP (Departamento, Descripcion) VALUES (901, 'FERRETERIA'), (902, 'PINTURAS');" &
+                 "REPLACE INTO AVI008FAM (Familia, Departamento, Descripcion) VALUES (9011, 901, 'FIJACION'), (9012, 901, 'HERRAMIENTA');" &
+                 "REPLACE INTO AVI015PRO (Producto, Descripcion, Departamento, Familia, Marca) VALUES" &
+                 " ('R1', 'TORNILLO', 901, 9011, 901), ('R2', 'TUERCA', 901, 9011, NULL), ('R3', 'PINTURA', 902, NULL, 901), ('R4', 'MARTILLO', 901, 9012, 901);" &
+                 "DELETE FROM AVI015PLP WHERE Producto LIKE 'R_';" &
+                 "INSERT INTO AVI015PLP (Producto, Lista, Precio) VALUES ('R1', 1, 12.5), ('R1', 2, 11), ('R2', 1, 3)")
+        Using contestador As New ContestadorDeMensajes
+            Dim datos As New DataSet
+            For Each consulta In {"AVI013MAR|Marca", "AVI007DEP|Departamento", "AVI008FAM|Familia,Departamento"}
+                Dim t = consulta.Split("|"c)
+                Dim tabla As New DataTable(t(0).Substring(6))
+                For Each columna In t(1).Split(","c)
+                    tabla.Columns.Add(columna, GetType(Integer))
+                Next
+                tabla.Columns.Add("Descripcion")
+                datos.Tables.Add(tabla)
+            Next
+            datos.Tables("MAR").Rows.Add(901, "ACME")
+            datos.Tables("DEP").Rows.Add(901, "FERRETERIA")
+            datos.Tables("FAM").Rows.Add(9011, 901, "FIJACION")
+            datos.Tables("FAM").Rows.Add(9012, 901, "HERRAMIENTA")
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ProRepProductos")
+            Caja(Of ComboBox)(f, "cmbDepartamento").SelectedValue = 901
+            Caja(Of ComboBox)(f, "cmbFamilia").SelectedValue = 9011
+            Caja(Of ComboBox)(f, "cmbOrdenadoPor").Text = "Descripcion"
+            Caja(Of Button)(f, "btnGenerar").PerformClick()
+            Assert.Equal({"R1|TORNILLO|901|ACME", "R2|TUERCA||"}, Mostrado(f, "Productos").Select(Function(r) String.Join("|", r.Split("|"c).Take(4))).ToArray())
+            Assert.StartsWith("1|SUCURSAL MATRIZ|", Mostrado(f, "rptEncabezadoGV.rpt: Encabezado").Single())
+            f = Prueba046Catalogos.Abrir(mdi, "ProRepListasDePrecios")
+            Caja(Of ComboBox)(f, "cmbOrdenadoPor").Text = "Descripcion"
+            Caja(Of Button)(f, "btnGenerar").PerformClick()
+            Assert.Equal({"R1|TORNILLO|1|LISTA 1|12.5", "R1|TORNILLO|2|LISTA 2|11", "R2|TUERCA|1|LISTA 1|3"},
+                         Mostrado(f, "LDP").Where(Function(r) r Like "R#|*").ToArray())
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 107's ticket of a sale, as the cash cut (060) asks for it to be shown: the viewer dialog holds the
+    ''' sale's lines, the till's letterhead and legend, and the sale's taxes and payment calendar.
+    ''' </summary>
+    <Fact>
+    Public Sub TicketDeUnaVenta()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50")
+        Dim venta = CInt(Ejecutar("SELECT MAX(IdVentaE) FROM VentasE"))
+        Ejecutar($"UPDATE VentasE SET Caja = 91 WHERE IdVentaE = {venta};" &
+                 "REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion, MembreteTT, LeyendaTT) VALUES (1, 91, 'CAJA 91', 901, 901);" &
+                 "REPLACE INTO AVI020MEMD (Membrete, Renglon, Descripcion) VALUES (901, 1, 'FERRETERIA LA MATRIZ'), (901, 2, 'RFC XAXX010101000');" &
+                 "REPLACE INTO AVI021LEYD (Leyenda, Renglon, Descripcion) VALUES (901, 1, 'GRACIAS POR SU COMPRA');" &
+                 $"INSERT INTO VentasDImpuestos SELECT IdVentaE, IdVentaD, '002', 'Tasa', 0.16, Importe * 0.16 FROM VentasD WHERE IdVentaE = {venta};" &
+                 $"INSERT INTO CalendarioDePagos VALUES ({venta}, 1, '2031-04-05', 35), ({venta}, 2, '2031-05-05', 35)")
+        Using contestador As New ContestadorDeMensajes
+            Dim detalle As String() = Nothing, membrete As String() = Nothing, leyenda As String() = Nothing
+            Dim impuestos As String() = Nothing, calendario As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmTicket", Sub(f)
+                                                           detalle = Mostrado(f, "Detalle")
+                                                           membrete = Mostrado(f, "rptEncabezadoTkt80.rpt: Membrete")
+                                                           leyenda = Mostrado(f, "rptLeyendaTkt80.rpt: Leyenda")
+                                                           impuestos = Mostrado(f, "siImpuestos: Impuestos")
+                                                           calendario = Mostrado(f, "siCalendario: Calendario")
+                                                           f.Close()
+                                                       End Sub)
+            Call New clsImprimirTicket.clsImprimirTicket().ImprimirTicket("SERVIDOR", Base, venta, True, "", False, False, True, "", False, False, False, 1, "")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R1|TORNILLO|2|10|20", "R2|TUERCA|1|50|50"}, detalle.Select(Function(r) String.Join("|", r.Split("|"c).Skip(7))).ToArray())
+            Assert.Equal({"1|FERRETERIA LA MATRIZ", "2|RFC XAXX010101000"}, membrete.Select(Function(r) String.Join("|", r.Split("|"c).Take(2))).ToArray())
+            Assert.Equal("1|GRACIAS POR SU COMPRA", leyenda.Single().Substring(0, 23))
+            Assert.Equal({"002|Tasa|0.16|11.2"}, impuestos)
+            Assert.Equal({"1|2031-04-05|35", "2|2031-05-05|35"}, calendario)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 084's movements printout of a till and a day, as 060's till list opens it: the cover by
+    ''' payment form (sales and instalments), the day's sales, instalments and service payments, and
+    ''' the instalments due that day.
+    ''' </summary>
+    <Fact>
+    Public Sub MovimientosDeUnaCajaEnUnDia()
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-05 12:00|902|4|R3:1:10", "2031-03-06 12:00|902|1|R3:5:10")
+        Dim primera = CInt(Ejecutar("SELECT MIN(IdVentaE) FROM VentasE WHERE YEAR(FechaDeVenta) = 2031"))
+        Ejecutar("UPDATE VentasE SET Caja = 92 WHERE YEAR(FechaDeVenta) = 2031;" &
+                 "DELETE FROM Pagos WHERE YEAR(FechaPago) = 2031; DELETE FROM PagosPOSE WHERE YEAR(FechaDePago) = 2031;" &
+                 "INSERT INTO Pagos (IdVentaE, IdAbonoE, Almacen, Caja, FechaPago, FormaDePagoP, MonedaP, Monto, MontoMN, Pagado, PagadoMN) VALUES" &
+                 $" ({primera}, 0, 1, 92, '2031-03-05 10:01', '01', 'MXN', 70, 70, 70, 70), ({primera + 1}, 0, 1, 92, '2031-03-05 12:01', '04', 'MXN', 10, 10, 10, 10)," &
+                 $" ({primera + 1}, 1, 1, 92, '2031-03-05 13:00', '01', 'MXN', 15, 15, 15, 15), ({primera + 2}, 0, 1, 92, '2031-03-06 12:01', '01', 'MXN', 50, 50, 50, 50);" &
+                 "INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja, Conceptos, ValorTotal, ValorTotalMN) VALUES ('2031-03-05 11:00', 1, 92, 2, 120, 120);" &
+                 $"INSERT INTO CalendarioDePagos VALUES ({primera + 2}, 1, '2031-03-05', 25)")
+        Using contestador As New ContestadorDeMensajes
+            Dim caratula As String() = Nothing, ventas As String() = Nothing, abonos As String() = Nothing
+            Dim servicios As String() = Nothing, porRecibir As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmDetalleDeMovimientos",
+                Sub(f)
+                    Try
+                        Caja(Of DateTimePicker)(f, "dtpFecha").Value = New Date(2031, 3, 5, 9, 0, 0)
+                        Caja(Of Button)(f, "btnProcesar").PerformClick()
+                        caratula = Mostrado(f, "Caratula")
+                        ventas = Mostrado(f, "Ventas")
+                        abonos = Mostrado(f, "Abonos")
+                        servicios = Mostrado(f, "Servicios")
+                        porRecibir = Mostrado(f, "AbonosPR")
+                    Finally
+                        f.Close()
+                    End Try
+                End Sub)
+            Call New clsImprimirDetalleMovimientos.clsImprimirDetalleMovimientos().ImprimirDetalleDeMovimientos("SERVIDOR", Base, 1, "MATRIZ", 92, True, "", 1, "")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"01|EFECTIVO|70|15|85", "04|TARJETA DE CREDITO|10|0|10"}, caratula)
+            Assert.Equal({$"{primera}|10:00:00|901|CLIENTE REPORTE UNO||70|70|False", $"{primera + 1}|12:00:00|902|CLIENTE REPORTE DOS||10|10|False"},
+                         ventas)
+            Assert.Equal({$"{primera + 1}|1|13:00:00|01|15"}, abonos)
+            Assert.Equal({"2|120"}, servicios.Select(Function(r) String.Join("|", r.Split("|"c).Skip(2).Take(2))).ToArray())
+            Assert.Equal({$"{primera + 2}|902|CLIENTE REPORTE DOS|1|2031-03-05|25"}, porRecibir)
+        End Using
+    End Sub
+End Class
