@@ -3,7 +3,8 @@ Imports Xunit
 ''' <summary>
 ''' Terceros > Clientes > Estado de cuenta (091): a customer's credit sales and the payments made to
 ''' them, written through the procedures the till and the payment capture call (042 clsMantOpCaja,
-''' clsMantPagos), listed with their running balance; such a customer cannot be deleted.
+''' clsMantPagos), listed with the instalments of their payment calendars and their running balance;
+''' such a customer cannot be deleted.
 ''' </summary>
 Public Class Prueba091EstadoDeCuenta
     Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
@@ -32,6 +33,8 @@ Public Class Prueba091EstadoDeCuenta
             Prueba096Clientes.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v0, 'CLIENTE A CREDITO', 5000, 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
             Dim dia As Date = Today.AddDays(-3).AddHours(10)
             Dim primera = VentaACredito(cliente, dia, 1000D)
+            ' Its payment calendar: two instalments of 500.
+            Prueba096Clientes.Consulta("INSERT INTO CalendarioDePagos (IdVentaE, NumeroDePago, FechaDePago, Importe) VALUES (@v0, 1, @v1, 500), (@v0, 2, @v2, 500)", primera, dia.Date.AddDays(1), dia.Date.AddDays(15))
             Abono(primera, 1, dia.AddDays(1), 300D)
             Dim segunda = VentaACredito(cliente, dia.AddDays(2), 250D)
             ' Another customer's sale is not on this statement.
@@ -45,10 +48,10 @@ Public Class Prueba091EstadoDeCuenta
             Application.DoEvents()
 
             Dim rejilla = CType(Prueba046Catalogos.Caja(pantalla, "dgvDetalle"), DataGridView)
-            Dim filas = rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value} {r.Cells(1).Value} {r.Cells(9).Value} {r.Cells(11).Value} {CDec(r.Cells(18).Value):0.00}").ToList()
-            Assert.Equal({$"A {primera} 1000.00  1000.00", $"C {primera}  300.00 700.00", $"A {segunda} 250.00  950.00"}, filas)
-            Assert.Equal(Color.Orange, rejilla.Rows(0).DefaultCellStyle.BackColor)
-            Assert.Equal(Color.LightGreen, rejilla.Rows(1).DefaultCellStyle.BackColor)
+            Dim filas = rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value} {r.Cells(1).Value} {r.Cells(9).Value} {r.Cells(10).Value} {r.Cells(11).Value} {CDec(r.Cells(18).Value):0.00}").ToList()
+            Assert.Equal({$"A {primera} 1000.00   1000.00", $"B {primera}  500.00  1000.00", $"C {primera}   300.00 700.00",
+                          $"A {segunda} 250.00   950.00", $"B {primera}  500.00  950.00"}, filas)
+            Assert.Equal({Color.Orange, Color.White, Color.LightGreen}, rejilla.Rows.Cast(Of DataGridViewRow).Take(3).Select(Function(r) r.DefaultCellStyle.BackColor))
             Assert.Equal("950.00", Prueba046Catalogos.Caja(pantalla, "tbAdeudoTotal").Text)
             Assert.Empty(contestador.Mensajes)
 
