@@ -688,7 +688,18 @@ Public Class ucEstadoDeCuenta
         Panel2.Enabled = Mostrar
     End Sub
 
+    ''' <summary>
+    ''' Shows the sale with its products in frmVenta, as ucEstadoDeCuentaO does.
+    ''' </summary>
     Private Sub MostrarVenta(ByVal IdVentaE As Integer)
+        Dim nVenta As New frmVenta
+        Dim uscVenta As ucVenta = nVenta.UcVenta1
+        uscVenta.Servidor = pServidor
+        uscVenta.BaseDeDatos = pBaseDeDatos
+        uscVenta.IdVentaE = IdVentaE
+        uscVenta.ShowInformation = True
+
+        nVenta.ShowDialog()
     End Sub
 
     ''' <summary>

@@ -4,7 +4,7 @@ Imports Xunit
 ''' Terceros > Clientes > Estado de cuenta (091): a customer's credit sales and the payments made to
 ''' them, written through the procedures the till and the payment capture call (042 clsMantOpCaja,
 ''' clsMantPagos), listed with the instalments of their payment calendars and their running balance;
-''' such a customer cannot be deleted.
+''' a sale's products open from its row; such a customer cannot be deleted.
 ''' </summary>
 Public Class Prueba091EstadoDeCuenta
     Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
@@ -17,6 +17,12 @@ Public Class Prueba091EstadoDeCuenta
         Dim venta As Integer = CInt(lector("IdVentaE"))
         lector.Close()
         Call New clsALVIVIO.clsMantOpCaja().RegrabarClienteDeVenta(Base, Servidor, venta, cliente).Close()
+        ' One product: two pieces at half the amount each.
+        lector = New clsALVIVIO.clsMantOpCaja().ConsecutivoVentaDetalle(Base, Servidor, venta, "P1")
+        lector.Read()
+        Dim renglon As Integer = CInt(lector("IdVentaD"))
+        lector.Close()
+        Call New clsALVIVIO.clsMantOpCaja().RegrabarVentaDetalle(Base, Servidor, venta, renglon, "TALADRO", 2D, "MXN", 1D, monto / 2, monto / 2, 0D, 1, Nothing, Nothing, Nothing).Close()
         Call New clsALVIVIO.clsMantPagos().GrabarPago(Base, Servidor, venta, 0, 1, 1, fecha, "PPD", "99", "MXN", 1D, monto, monto, 0D, 0D).Close()
         Return venta
     End Function
@@ -53,6 +59,17 @@ Public Class Prueba091EstadoDeCuenta
                           $"A {segunda} 250.00   950.00", $"B {primera}  500.00  950.00"}, filas)
             Assert.Equal({Color.Orange, Color.White, Color.LightGreen}, rejilla.Rows.Cast(Of DataGridViewRow).Take(3).Select(Function(r) r.DefaultCellStyle.BackColor))
             Assert.Equal("950.00", Prueba046Catalogos.Caja(pantalla, "tbAdeudoTotal").Text)
+
+            ' The Articulos button of a credit sale shows the sale with its products.
+            Dim venta As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmVenta", Sub(f)
+                                                          Dim productos = CType(Prueba046Catalogos.Caja(f, "dgvCaja"), DataGridView)
+                                                          venta = Prueba046Catalogos.Caja(f, "txtNombreDelCliente").Text & "|" & Prueba046Catalogos.Caja(f, "txtTotalAPagar").Text & "|" &
+                                                                  productos.Rows.Count & "|" & CStr(productos.Rows(0).Cells(2).Value)
+                                                          f.Close()
+                                                      End Sub)
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(rejilla.Columns("dgvArticulos").Index, 0)})
+            Assert.Equal("CLIENTE A CREDITO|$1,000.00|1|TALADRO", venta)
             Assert.Empty(contestador.Mensajes)
 
             ' A customer with sales is kept: the catalogue's Borrar is refused with its message.

@@ -1,0 +1,32 @@
+-- Una venta, un renglón por producto con los datos del encabezado repetidos: cliente, totales de la
+-- venta e impuestos (los de VentasDImpuestos son trasladados) (042 clsMantOpCaja.DatosVenta, que 091
+-- ucVenta muestra desde el estado de cuenta; DSDatosVentaYVentaDetalle, tabla VentaE).
+DROP PROCEDURE IF EXISTS sp_DatosVenta;
+DELIMITER //
+CREATE PROCEDURE sp_DatosVenta(IN pIdVentaE INT)
+BEGIN
+    SELECT v.IdVentaE, v.FechaDeVenta, v.Almacen, v.Caja, v.Operacion, v.Moneda, v.TipoCambio, v.MetodoDePago,
+           v.Vendedor, CAST(NULL AS CHAR(100)) AS VendedorNombre, v.Cliente, c.Nombre AS ClienteNombre,
+           c.`Lista de precios asignada`, t.ImporteVenta, t.ImporteVentaMN, t.ImporteDescuentoMN,
+           0 AS TotalImpuestosRetenidos, t.TotalImpuestosTrasladados,
+           d.IdVentaD AS Secuencia, d.Producto, d.Descripcion, d.Cantidad, CAST(NULL AS CHAR(20)) AS Unidad,
+           d.Precio AS `Precio unitario`,
+           d.Precio + IF(d.Cantidad = 0, 0, COALESCE(i.Importe, 0) / d.Cantidad) AS `Precio unitario con impuestos`,
+           d.Importe AS `Importe de venta`, d.Importe + COALESCE(i.Importe, 0) AS `Importe de venta con impuestos`,
+           d.Cantidad * d.Precio - d.Importe AS `Importe de descuento`, d.NumeroDeSerie AS `Numero de serie`,
+           0 AS `Impuestos retenidos`, COALESCE(i.Importe, 0) AS `Impuestos trasladados`,
+           0 AS `Importe de aportacion excenta`, 1 AS `Valor significativo`, d.ListaDePrecios AS `Lista de precios`,
+           0 AS `Puntos por venta`
+      FROM VentasE v
+      JOIN VentasD d ON d.IdVentaE = v.IdVentaE
+      LEFT JOIN AVI023CLI c ON c.Cliente = v.Cliente
+      LEFT JOIN (SELECT IdVentaD, SUM(Importe) AS Importe FROM VentasDImpuestos WHERE IdVentaE = pIdVentaE GROUP BY IdVentaD) i
+             ON i.IdVentaD = d.IdVentaD
+      JOIN (SELECT SUM(d2.Importe) AS ImporteVenta, SUM(d2.ImporteMN) AS ImporteVentaMN,
+                   SUM(d2.Cantidad * d2.PrecioMN - d2.ImporteMN) AS ImporteDescuentoMN,
+                   (SELECT COALESCE(SUM(Importe), 0) FROM VentasDImpuestos WHERE IdVentaE = pIdVentaE) AS TotalImpuestosTrasladados
+              FROM VentasD d2 WHERE d2.IdVentaE = pIdVentaE) t
+     WHERE v.IdVentaE = pIdVentaE
+     ORDER BY d.IdVentaD;
+END //
+DELIMITER ;
