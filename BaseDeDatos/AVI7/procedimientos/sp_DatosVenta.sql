@@ -1,18 +1,36 @@
--- El encabezado de una venta con su cliente e importes (042 clsMantOpCaja.DatosVenta y
--- DSDatosVentaYVentaDetalle; 051 frmConsultaVenta). No hay catálogo de vendedores aún:
--- VendedorNombre sale vacío.
+-- Una venta, un renglón por producto con los datos del encabezado repetidos: cliente, totales de la
+-- venta e impuestos (los de VentasDImpuestos son trasladados) (042 clsMantOpCaja.DatosVenta y
+-- DSDatosVentaYVentaDetalle, tabla VentaE; 051 frmConsultaVenta lee el encabezado, 091 ucVenta
+-- los renglones). No hay catálogo de vendedores aún: VendedorNombre sale vacío.
 DROP PROCEDURE IF EXISTS sp_DatosVenta;
 DELIMITER //
 CREATE PROCEDURE sp_DatosVenta(IN pIdVentaE INT)
 BEGIN
-    SELECT v.Almacen, v.Caja, v.Operacion, v.IdVentaE, DATE(v.FechaDeVenta) AS `Fecha de venta`, v.FechaDeVenta AS `Hora de venta`,
-           v.IdCotizacion, v.OrdenDeCompra, v.Moneda, v.TipoCambio, v.Vendedor, NULL AS VendedorNombre,
-           v.Cliente, c.Nombre AS ClienteNombre, v.OperacionCancelada AS `Operacion cancelada`,
-           v.LetraDeFactura AS `Letra de Factura`, v.NumeroDeFactura AS `Numero de Factura`, v.MetodoDePago, v.FormaDePago,
-           COALESCE((SELECT SUM(d.Importe) FROM VentasD d WHERE d.IdVentaE = v.IdVentaE), 0) AS ImporteVenta,
-           COALESCE((SELECT SUM(d.ImporteMN) FROM VentasD d WHERE d.IdVentaE = v.IdVentaE), 0) AS ImporteVentaMN
+    SELECT v.IdVentaE, v.FechaDeVenta, DATE(v.FechaDeVenta) AS `Fecha de venta`, v.FechaDeVenta AS `Hora de venta`,
+           v.Almacen, v.Caja, v.Operacion, v.Moneda, v.TipoCambio, v.MetodoDePago, v.FormaDePago,
+           v.IdCotizacion, v.OrdenDeCompra, v.OperacionCancelada AS `Operacion cancelada`,
+           v.LetraDeFactura AS `Letra de Factura`, v.NumeroDeFactura AS `Numero de Factura`,
+           v.Vendedor, CAST(NULL AS CHAR(100)) AS VendedorNombre, v.Cliente, c.Nombre AS ClienteNombre,
+           c.`Lista de precios asignada`, t.ImporteVenta, t.ImporteVentaMN, t.ImporteDescuentoMN,
+           0 AS TotalImpuestosRetenidos, t.TotalImpuestosTrasladados,
+           d.IdVentaD AS Secuencia, d.Producto, d.Descripcion, d.Cantidad, CAST(NULL AS CHAR(20)) AS Unidad,
+           d.Precio AS `Precio unitario`,
+           d.Precio + IF(d.Cantidad = 0, 0, COALESCE(i.Importe, 0) / d.Cantidad) AS `Precio unitario con impuestos`,
+           d.Importe AS `Importe de venta`, d.Importe + COALESCE(i.Importe, 0) AS `Importe de venta con impuestos`,
+           d.Cantidad * d.Precio - d.Importe AS `Importe de descuento`, d.NumeroDeSerie AS `Numero de serie`,
+           0 AS `Impuestos retenidos`, COALESCE(i.Importe, 0) AS `Impuestos trasladados`,
+           0 AS `Importe de aportacion excenta`, 1 AS `Valor significativo`, d.ListaDePrecios AS `Lista de precios`,
+           0 AS `Puntos por venta`
       FROM VentasE v
+      LEFT JOIN VentasD d ON d.IdVentaE = v.IdVentaE
       LEFT JOIN AVI023CLI c ON c.Cliente = v.Cliente
-     WHERE v.IdVentaE = pIdVentaE;
+      LEFT JOIN (SELECT IdVentaD, SUM(Importe) AS Importe FROM VentasDImpuestos WHERE IdVentaE = pIdVentaE GROUP BY IdVentaD) i
+             ON i.IdVentaD = d.IdVentaD
+      JOIN (SELECT COALESCE(SUM(d2.Importe), 0) AS ImporteVenta, COALESCE(SUM(d2.ImporteMN), 0) AS ImporteVentaMN,
+                   COALESCE(SUM(d2.Cantidad * d2.PrecioMN - d2.ImporteMN), 0) AS ImporteDescuentoMN,
+                   (SELECT COALESCE(SUM(Importe), 0) FROM VentasDImpuestos WHERE IdVentaE = pIdVentaE) AS TotalImpuestosTrasladados
+              FROM VentasD d2 WHERE d2.IdVentaE = pIdVentaE) t
+     WHERE v.IdVentaE = pIdVentaE
+     ORDER BY d.IdVentaD;
 END //
 DELIMITER ;
