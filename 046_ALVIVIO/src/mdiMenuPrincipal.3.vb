@@ -34,42 +34,6 @@ Partial Public Class mdiMenuPrincipal
         End With
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub AlmConNaves_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConNaves.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim mNvaFrm As New frmNaves
-        With mNvaFrm
-            .UcNaves1.SRV = gServer
-            .UcNaves1.BDD = gBaseDeDatos
-            .UcNaves1.DGyCP = dsDGyCP
-            .UcNaves1.Almacen = gAlmacen
-            .UcNaves1.AlmacenNombre = gAlmacenNombre
-            .UcNaves1.MostrarBotones = CStr(1111)
-            .UcNaves1.NombreDeUsuario = gNombre
-            .UcNaves1.InicializarControl()
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-        Me.Cursor = Cursors.Default
-    End Sub
-    Private Sub AlmConZonas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConZonas.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim mNvaFrm As New frmZonas
-        With mNvaFrm
-            .UcZonas1.SRV = gServer
-            .UcZonas1.BDD = gBaseDeDatos
-            .UcZonas1.DGyCP = dsDGyCP
-            .UcZonas1.Almacen = gAlmacen
-            .UcZonas1.AlmacenNombre = gAlmacenNombre
-            .UcZonas1.MostrarBotones = CStr(1111)
-            .UcZonas1.NombreDeUsuario = gNombre
-            .UcZonas1.InicializarControl()
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-        Me.Cursor = Cursors.Default
-    End Sub
     Private Sub AlmConAnaqueles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConAnaqueles.Click
         Me.Cursor = Cursors.WaitCursor
         Dim mNvaFrm As New frmAnaqueles
