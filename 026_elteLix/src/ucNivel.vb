@@ -22,7 +22,7 @@ Public Class ucNivel
     ''' </summary>
     Private pProcesoDeOperacion As Integer = 0
 
-    Private oMantNiveles As New clsMantNiveles
+    Private oMantNiveles As New clsGARLERA7N.clsMantNiveles
     Private oProcGrales As New clsProcGenerales.clsProcGenerales
 
     ''' <summary>

@@ -50,7 +50,7 @@ Public Class ucNiveles
 
 
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales
-    Private oMantGrupos As New clsAVI7N.clsMantGrupos
+    Private oMantGrupos As New clsALVIVIO.clsMantGrupos
     Private oAccBDD As New clsAVI7N.clsAccesarBdD
 
     Public WriteOnly Property SRV() As String

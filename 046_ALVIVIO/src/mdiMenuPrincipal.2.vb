@@ -1189,6 +1189,22 @@ Partial Public Class mdiMenuPrincipal
         End With
     End Sub
 
+    Private Sub PerCatNivelDeEscalafon_Click(sender As Object, e As EventArgs) Handles PerCatNivelDeEscalafon.Click
+        Dim Grp As New frmNiveles
+        With Grp
+            With .UcNiveles1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
 #End Region
 
 End Class

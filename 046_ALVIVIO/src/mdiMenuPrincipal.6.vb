@@ -681,22 +681,6 @@ Partial Public Class mdiMenuPrincipal
 #End Region
 #Region "Nomina"
 
-    Private Sub PerCatNivelDeEscalafon_Click(sender As Object, e As EventArgs) Handles PerCatNivelDeEscalafon.Click
-        Dim Grp As New frmNiveles
-        With Grp
-            With .UcNiveles1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .MostrarBotones = "1111"
-                .Usuario = gUsuario
-            End With
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Maximized
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
-
     Private Sub PerCatPlazas_Click(sender As Object, e As EventArgs) Handles PerCatPlazas.Click
         ' Positions additionally receive the warehouse and DGyCP, which the groups, employee-type,
         ' level and schedule catalogs do not get.

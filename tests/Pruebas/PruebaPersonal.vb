@@ -45,32 +45,37 @@ Public Class PruebaPersonal
     End Sub
 
     ''' <summary>
-    ''' A list of this group with its one-description editor, from its menu item: Nuevo with an empty
-    ''' description is refused and then saved, Modificar brings the record and saves the change,
-    ''' Borrar on its row, confirmed, deletes it; the grid follows each step.
+    ''' A list of this group with its one-description editor, from its menu item: Nuevo with nothing
+    ''' typed is refused and then saved (under the key typed in claveCaja, or the one assigned),
+    ''' Modificar brings the record and saves the change, Borrar on its row, confirmed, deletes it;
+    ''' the grid follows each step.
     ''' </summary>
     <Theory>
-    <InlineData("PerCatGrupos", "frmGrupo", "AVI090GRU", "Grupo")>
-    <InlineData("PerCatTipoDeEmpleado", "frmTipoDeEmpleado", "AVI081TEM", "TipoEmpleado")>
-    Public Sub CatalogoDeUnaDescripcionDesdeElMenu(opcion As String, editor As String, tabla As String, llave As String)
+    <InlineData("PerCatGrupos", "frmGrupo", "AVI090GRU", "Grupo", "dgvRegistros", "btnBorrar", "")>
+    <InlineData("PerCatTipoDeEmpleado", "frmTipoDeEmpleado", "AVI081TEM", "TipoEmpleado", "dgvRegistros", "btnBorrar", "")>
+    <InlineData("PerCatNivelDeEscalafon", "frmNivel", "AVI080NIV", "Nivel", "dgvEmpleados", "btnBaja", "tbNivel")>
+    Public Sub CatalogoDeUnaDescripcionDesdeElMenu(opcion As String, editor As String, tabla As String, llave As String, rejilla As String, borrar As String, claveCaja As String)
         Using contestador As New ContestadorDeMensajes
             Dim descripcion As String = tabla & " " & Now.Ticks
+            Dim clave As String = "N" & (Now.Ticks Mod 100000000)
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, opcion)
-            Dim dgv = CType(Caja(lista, "dgvRegistros"), DataGridView)
+            Dim dgv = CType(Caja(lista, rejilla), DataGridView)
 
             Prueba046Catalogos.CuandoAbra(editor, Sub(f)
                                                       Pulsar(f, "btnAceptar")
+                                                      If claveCaja <> "" Then Caja(f, claveCaja).Text = clave
                                                       Caja(f, "tbDescripcion").Text = descripcion
                                                       Pulsar(f, "btnAceptar")
                                                   End Sub)
             Pulsar(lista, "btnNuevo")
-            Assert.Contains("Debe especificar una descripción", contestador.Mensajes(0))
-            Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
+            Assert.Contains("Debe especificar un", contestador.Mensajes(0))
+            Dim numero As String = Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\w+)").Groups(1).Value
+            If claveCaja <> "" Then Assert.Equal(clave, numero)
             Dim fila = Consulta($"SELECT Descripcion, Usuario, `Fecha de actualizacion` FROM {tabla} WHERE {llave} = @v0", numero)
             Assert.Equal({descripcion, "CAJERO1"}, fila.Take(2).Select(Function(c) CStr(c)))
             Assert.Equal(Today, CDate(fila(2)).Date)
-            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = descripcion)
+            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = descripcion)
 
             Seleccionar(dgv, numero)
             Dim traida As String = Nothing
@@ -87,10 +92,10 @@ Public Class PruebaPersonal
             Seleccionar(dgv, numero)
             contestador.Respuesta = DialogResult.Yes
             Prueba046Catalogos.CuandoAbra(editor, Sub(f) Pulsar(f, "btnAceptar"))
-            Pulsar(lista, "btnBorrar")
+            Pulsar(lista, borrar)
             Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
             Assert.Null(Consulta($"SELECT Descripcion FROM {tabla} WHERE {llave} = @v0", numero))
-            Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+            Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = numero)
             mdi.Dispose()
         End Using
     End Sub
