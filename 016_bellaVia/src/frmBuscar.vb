@@ -3,10 +3,12 @@ Imports clsBuscar.clsBuscar
 Public Class frmBuscar
 
     ''' <summary>
-    ''' Hides, not closes, once the search control reports a finished selection.
+    ''' Hides and closes once the search control reports a finished selection (Mono re-enables the
+    ''' owner windows of a modal dialog only when it closes); the caller still reads UcBuscar1.
     ''' </summary>
     Private Sub UcBuscar1_SeleccionTerminada() Handles UcBuscar1.SeleccionTerminada
         Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub frmBuscar_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress

@@ -1,4 +1,6 @@
--- Proveedores (046 frmCatalogoGenerico AVI010PRV, las columnas que lista la rejilla).
+-- Proveedores (046 frmCatalogoGenerico AVI010PRV, las columnas que lista la rejilla; 079
+-- ucProveedores lee, graba y borra el registro completo con sp_DatosProveedor, sp_GrabarProveedor,
+-- sp_RegrabarProveedor y sp_BorrarProveedor).
 CREATE TABLE IF NOT EXISTS AVI010PRV (
     Proveedor            INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
     Nombre               VARCHAR(250) NOT NULL,
@@ -16,5 +18,16 @@ CREATE TABLE IF NOT EXISTS AVI010PRV (
     Telefono2            VARCHAR(20) NULL,
     `Pagina Web`         VARCHAR(100) NULL,
     eMail1               VARCHAR(100) NULL,
-    eMail2               VARCHAR(100) NULL
+    eMail2               VARCHAR(100) NULL,
+    Activo               BIT NOT NULL DEFAULT 1,
+    `Plazo del credito`  INT NOT NULL DEFAULT 0,
+    `Periodo de tiempo`  INT NULL,
+    Estado               VARCHAR(3) NULL,
+    Municipio            VARCHAR(3) NULL,
+    Colonia              VARCHAR(100) NULL,
+    Localidad            VARCHAR(100) NULL,
+    Referencia           VARCHAR(250) NULL,
+    `Codigo postal`      VARCHAR(5) NULL,
+    Usuario              VARCHAR(30) NULL,
+    `Fecha de actualizacion` DATETIME NULL
 );
