@@ -1399,4 +1399,400 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Herramientas: actualizar XMLs"
+    Private Sub HerrActualizarXMLs_Click(sender As Object, e As EventArgs) Handles HerrActualizarXMLs.Click
+        ' The wait cursor plus DoEvents lets the cursor repaint before CrearTablasYArchivosXML
+        ' blocks the UI thread; the second DoEvents does the same when the cursor is restored.
+        Me.Cursor = Cursors.WaitCursor
+        Application.DoEvents()
+
+        CrearTablasYArchivosXML(dsDGyCP)
+
+        Me.Cursor = Cursors.Default
+        Application.DoEvents()
+    End Sub
+#End Region
+
+#Region "Ventas > Estadisticas (045)"
+    Private Sub VenEstVentasDiariasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasDiariasPorProducto.Click
+        Dim EstDXP As New frmEstadisticaVDXProducto
+        With EstDXP
+            .UcVentasDiarias1.SRV = gServer
+            .UcVentasDiarias1.BDD = gBaseDeDatos
+            .UcVentasDiarias1.Almacen = gAlmacen
+            .UcVentasDiarias1.DGyCP = dsDGyCP
+            .UcVentasDiarias1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub VentasMensualesPorProductoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstVentasMensualesPorProducto.Click
+        Dim ENP As New frmEstadisticaVMXProducto
+        With ENP
+            .UcVentasMes1.SRV = gServer
+            .UcVentasMes1.BDD = gBaseDeDatos
+            .UcVentasMes1.Almacen = gAlmacen
+            .UcVentasMes1.DGyCP = dsDGyCP
+            .UcVentasMes1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+
+    Private Sub VenEstCompraVentaUtilidadDiaria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VenEstCompraVentaUtilidadDiaria.Click
+        Dim CVUD As New frmCompraVentaUtilidadXDD
+        With CVUD
+            .UcCompraVentaUtilidadDiaria1.SVR = gServer
+            .UcCompraVentaUtilidadDiaria1.BDD = gBaseDeDatos
+            .UcCompraVentaUtilidadDiaria1.Almacen = gAlmacen
+            .UcCompraVentaUtilidadDiaria1.DGyCP = dsDGyCP
+            .UcCompraVentaUtilidadDiaria1.Prefijo = Prefijo
+            .UcCompraVentaUtilidadDiaria1.InicializarControl()
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+#End Region
+
+#Region "Compras > Reportes > Detalle de movimientos (088)"
+    Private Sub ComRepDetalleDeMovimientos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepDetalleDeMovimientos.Click
+        Dim IDMC As New clsImprimirDetalleMovimientosCompras.clsImprimirDetalleMovimientosCompras
+        IDMC.ImprimirDetalleDeMovimientos(gServer, gBaseDeDatos, gAlmacen, gAlmacenNombre, True, 1, Prefijo)
+    End Sub
+#End Region
+
+#Region "Ventas > Notas de crédito y Terceros > Clientes: cambiar productos de una venta (010)"
+    Private Sub VenNDCCambiarProductosDeUnaVenta_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenNDCCambiarProductosDeUnaVenta.Click
+        '
+        CambiarProductosDeUnaVenta()
+        '
+    End Sub
+
+    Private Sub TerCliCambiarProductosDeUnaVenta_Click(sender As Object, e As EventArgs) Handles TerCliCambiarProductosDeUnaVenta.Click
+
+        ' Delegates to CambiarProductosDeUnaVenta.
+        CambiarProductosDeUnaVenta()
+    End Sub
+
+    ''' <summary>
+    ''' InicializarControl runs after the properties are set and before Show, so the control starts
+    ''' with the current server, database, warehouse and user.
+    ''' </summary>
+    Private Sub CambiarProductosDeUnaVenta()
+        Dim vtCambiarVenta As New frmCambiarProductosVenta
+
+        'Pasamos las propiedades al control
+        vtCambiarVenta.UcCambiarProductosVenta1.Servidor = gServer
+        vtCambiarVenta.UcCambiarProductosVenta1.BaseDeDatos = gBaseDeDatos
+        vtCambiarVenta.UcCambiarProductosVenta1.DGyCP = dsDGyCP
+        vtCambiarVenta.UcCambiarProductosVenta1.Almacen = gAlmacen
+        vtCambiarVenta.UcCambiarProductosVenta1.Usuario = gUsuario
+
+
+        'Con estas instrucciones se inicializa:
+        vtCambiarVenta.UcCambiarProductosVenta1.InicializarControl()
+
+        'Vamos a proceder a mostrar
+        vtCambiarVenta.WindowState = FormWindowState.Maximized
+        ' WindowState is set before MdiParent, so the form opens maximized in the MDI client area.
+        vtCambiarVenta.MdiParent = Me
+        vtCambiarVenta.Show()
+    End Sub
+#End Region
+
+#Region "Productos > Reportes: productos y listas de precios"
+    ''' <summary>
+    ''' Opens the products report as a maximized child. Its control takes SVR, the warehouse,
+    ''' dsDGyCP, the prefix and the user, and it is shown without an InicializarControl call.
+    ''' </summary>
+    Private Sub ProRepProductos_Click(sender As Object, e As EventArgs) Handles ProRepProductos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmReporteDeProductos
+        With frm.UcRptProductos1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .DGyCP = dsDGyCP
+            .Prefijo = Prefijo
+            .Usuario = gUsuario
+        End With
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProRepProductos_Click
+
+    ''' <summary>
+    ''' Opens the price lists report as a maximized child. It receives only the server, database,
+    ''' warehouse and prefix, with no DGyCP or user.
+    ''' </summary>
+    Private Sub ProRepListasDePrecios_Click(sender As Object, e As EventArgs) Handles ProRepListasDePrecios.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frm As New frmRptListasDePrecios
+        With frm.UcRptListasDePrecios1
+            .SVR = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .Prefijo = Prefijo
+        End With
+        frm.MdiParent = Me
+        frm.WindowState = FormWindowState.Maximized
+        frm.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProRepListasDePrecios_Click
+#End Region
+
+#Region "Terceros / Clientes: Catálogo (096)"
+    Private Sub TerCliCatalogo_Click(sender As Object, e As EventArgs) Handles TerCliCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The client catalog reads from the vwClientesDatosCompletos view, with the "1111" button
+        ' setting and the user name.
+        Dim fCTE As New frmClientes
+        With fCTE
+            With .UcClientes1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Tabla = "vwClientesDatosCompletos"
+                .MostrarBotones = "1111"
+                .NombreDeUsuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros / Clientes: Grupos o empresas (049)"
+    Private Sub TerCliGruposOEmpresas_Click(sender As Object, e As EventArgs) Handles TerCliGruposOEmpresas.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fG As New frmGruposOEmpresas
+        With fG
+            .MdiParent = Me
+            With .UcGruposOEmpresas1
+
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Usuario = gUsuario.Trim
+            End With
+
+            ' Initialization follows the property assignments, so the groups control starts with
+            ' server, database, DGyCP and the trimmed user.
+            .UcGruposOEmpresas1.InicializarControl()
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros / Clientes: Estado de cuenta (091)"
+    Private Sub TerCliEstadoDeCuenta_Click(sender As Object, e As EventArgs) Handles TerCliEstadoDeCuenta.Click
+
+        Cursor = Cursors.WaitCursor
+
+        ' The account-statement control receives only server and database, with no data set,
+        ' warehouse or user.
+        Dim fEC As New frmEstadoDeCuenta
+        With fEC
+            .MdiParent = Me
+            With .UcEstadoDeCuenta1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Ventas: corte de caja y detalle de movimientos (060)"
+    Private Sub VenCorteDeCaja_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenCorteDeCaja.Click
+        '
+        Cursor = Cursors.WaitCursor
+        '
+        Dim frmListaDeCajas As New frmListaDeCajas()
+        ' The wait cursor covers the whole setup of the list form and is restored once Show
+        ' returns.
+        With frmListaDeCajas
+            '
+            .Text = "Corte de Caja"
+            ' The form stays hidden while its list control is configured, and Show below makes it
+            ' visible.
+            .Visible = False
+            .UcListaDeCajas1.SRV = gServer
+            .UcListaDeCajas1.BDD = gBaseDeDatos
+            .UcListaDeCajas1.Almacen = gAlmacen
+            .UcListaDeCajas1.AlmacenNombre = gAlmacenNombre
+            .UcListaDeCajas1.Usuario = gUsuario
+            .UcListaDeCajas1.Prefijo = Prefijo
+            ' Funcion "DALRIVIK" is the mode passed for the cash cut; the list control receives no
+            ' InicializarControl call here, unlike the reprint and cancellation forms.
+            .UcListaDeCajas1.Funcion = "DALRIVIK"
+            '
+            .MdiParent = Me
+            '
+            .StartPosition = FormStartPosition.CenterScreen
+            ' The form is maximized, so its CenterScreen start position has no visible effect.
+            .WindowState = FormWindowState.Maximized
+            ' MdiParent is set before Show, so the cash-cut list opens inside this menu.
+            .Show()
+            '
+        End With
+        '
+        Cursor = Cursors.Default
+        '
+    End Sub
+
+    Private Sub VenRepDetalleDeMovimientos_Click(sender As Object, e As EventArgs) Handles VenRepDetalleDeMovimientos.Click
+        ' The wait cursor only covers building and showing the form. Show returns immediately, so
+        ' the cursor is restored right after.
+        Cursor = Cursors.WaitCursor
+
+        Dim fLC As New frmListaDeCajas
+        With fLC
+            .Text = "Movimientos de Caja"
+            ' Kept hidden while its list control is configured; Show below makes it visible.
+            .Visible = False
+            With .UcListaDeCajas1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .Usuario = gUsuario
+                .Prefijo = Prefijo
+                ' "MDC" is the function code this list receives for the cash-movement detail
+                ' option.
+                .Funcion = "MDC"
+            End With
+            ' Unlike the sales and stock reports below, this list is hosted inside the main MDI
+            ' window.
+            .MdiParent = Me
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros > Proveedores: cuentas por pagar (052)"
+
+    Private Sub TerProCuentasPorPagar_Click(sender As Object, e As EventArgs) Handles TerProCuentasPorPagar.Click
+        Cursor = Cursors.WaitCursor
+
+        ' Accounts payable receives warehouse name, national currency and user besides the
+        ' connection settings.
+        Dim fCXP As New frmCXPagar
+        With fCXP
+            With .UcCXPagar1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .MonedaNacional = gMonedaNacional
+                .Usuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
+#Region "Terceros > Proveedores: pagos diarios (006)"
+
+    ''' <summary>
+    ''' This handler is Public, unlike most handlers here, so other code can open the daily payments
+    ''' screen by calling it directly.
+    ''' </summary>
+    Public Sub TerProPagosDiarios_Click(sender As Object, e As EventArgs) Handles TerProPagosDiarios.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fCXP As New frmCXPDiarios
+        With fCXP
+            ' The MDI parent is assigned before the daily-payments control is configured; the
+            ' control gets no initialization call here.
+            .MdiParent = Me
+            With .UcCXPDiaria1
+
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .MonedaNacional = gMonedaNacional
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
+#Region "Personal: catálogos y control de ingreso"
+
+    Private Sub PerCatGrupos_Click(sender As Object, e As EventArgs) Handles PerCatGrupos.Click
+        ' The payroll catalogs share one pattern: server, database, the "1111" button setting and
+        ' the user are set on the inner control, then the form opens maximized as an MDI child.
+        Dim Grp As New frmGrupos
+        With Grp
+            With .UcGrupos1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerCatTipoDeEmpleado_Click(sender As Object, e As EventArgs) Handles PerCatTipoDeEmpleado.Click
+        Dim Tps As New frmTiposDeEmpleado
+        With Tps
+            With .UcTiposDeEmpleado1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+    End Sub
+
+#End Region
+
 End Class

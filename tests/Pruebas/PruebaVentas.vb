@@ -1,0 +1,217 @@
+Imports Xunit
+
+''' <summary>
+''' The screens that work on sales already made (issue 18: the sale viewer and its payment
+''' breakdown, reprints, cancellations, exchanges, the cash cut). The till does not run here: each
+''' sale is written through the same 042 procedures the till's code calls (clsMantOpCaja,
+''' clsMantPagos), on the MariaDB of BaseDeDatos/iniciar.sh.
+''' </summary>
+Public Class PruebaVentas
+    Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
+    Private Const Servidor As String = "SERVIDOR\INSTANCIA,1433"
+
+    ''' <summary>The first row of a query on the store database, read straight from MariaDB, or Nothing.</summary>
+    Private Shared Function Consulta(sql As String, Optional valor As Object = Nothing) As Object()
+        Dim direccion As String = If(String.IsNullOrEmpty(Environ("AVI_MARIADB")), "127.0.0.1:3316", Environ("AVI_MARIADB"))
+        Dim corte As Integer = direccion.LastIndexOf(":"c)
+        Using cn As New MySqlConnector.MySqlConnection($"Server={direccion.Substring(0, corte)};Port={direccion.Substring(corte + 1)};User ID=avi;Database={Base};SslMode=None")
+            cn.Open()
+            Using cmd As New MySqlConnector.MySqlCommand(sql, cn)
+                cmd.Parameters.AddWithValue("@v", valor)
+                Using lector = cmd.ExecuteReader()
+                    If Not lector.Read() Then Return Nothing
+                    Dim valores(lector.FieldCount - 1) As Object
+                    lector.GetValues(valores)
+                    Return valores
+                End Using
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A sale of till caja made now, as the till records it: the header (GrabarVenta), each line
+    ''' (ConsecutivoVentaDetalle, then RegrabarVentaDetalle with quantity and price; lineas holds
+    ''' product, quantity, price in turn) and one payment row per form (GrabarPago; pagos holds form,
+    ''' amount in turn). Returns IdVentaE.
+    ''' </summary>
+    Friend Shared Function Venta(caja As Integer, lineas() As Object, pagos() As Object) As Integer
+        Dim OpCaja As New clsALVIVIO.clsMantOpCaja
+        Dim IdVentaE As Integer
+        Dim total As Decimal = 0
+        Using dr = OpCaja.GrabarVenta(Base, Servidor, Now, 1, caja, "MXN", 1D, "CAJERO1")
+            dr.Read()
+            IdVentaE = CInt(dr("IdVentaE"))
+        End Using
+        For i As Integer = 0 To lineas.Length - 1 Step 3
+            Dim IdVentaD As Integer
+            Using dr = OpCaja.ConsecutivoVentaDetalle(Base, Servidor, IdVentaE, CStr(lineas(i)))
+                dr.Read()
+                IdVentaD = CInt(dr("IdVentaD"))
+            End Using
+            OpCaja.RegrabarVentaDetalle(Base, Servidor, IdVentaE, IdVentaD, "PRODUCTO " & CStr(lineas(i)), CDec(lineas(i + 1)), "MXN", 1D,
+                                        CDec(lineas(i + 2)), CDec(lineas(i + 2)), 0D, 1, "", 0, 0).Close()
+            total += CDec(lineas(i + 1)) * CDec(lineas(i + 2))
+        Next
+        For i As Integer = 0 To pagos.Length - 1 Step 2
+            Call New clsALVIVIO.clsMantPagos().GrabarPago(Base, Servidor, IdVentaE, 0, 1, caja, Now, "PUE", CStr(pagos(i)), "MXN", 1D,
+                                                          total, total, CDec(pagos(i + 1)), CDec(pagos(i + 1)), "OP" & i).Close()
+        Next
+        Return IdVentaE
+    End Function
+
+    ''' <summary>
+    ''' 061's breakdown in its host frmFormasDePago, opened as 051's viewer opens it: each payment
+    ''' form of the sale is a line, and the paid total and change are worked out from them.
+    ''' </summary>
+    <Fact>
+    Public Sub DesgloseDeFormasDePagoDeUnaVenta()
+        Using contestador As New ContestadorDeMensajes
+            Dim IdVentaE = Venta(7, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
+            Using f As New valbeLia.frmFormasDePago
+                f.UcConsultaFDPAbonoVenta1.Servidor = Servidor
+                f.UcConsultaFDPAbonoVenta1.BaseDeDatos = Base
+                f.UcConsultaFDPAbonoVenta1.IdVentaE = IdVentaE
+                f.UcConsultaFDPAbonoVenta1.IdAbonoE = 0
+                f.UcConsultaFDPAbonoVenta1.MonedaNacional = "MXN"
+                f.UcConsultaFDPAbonoVenta1.MonedaVenta = "MXN"
+                f.UcConsultaFDPAbonoVenta1.InicializarControl()
+                f.Show()
+                Application.DoEvents()
+                Dim dgv = CType(Prueba046Catalogos.Caja(f, "dgvPagos"), DataGridView)
+                Assert.Equal({"01", "04"}, dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)).ToArray())
+                Assert.Equal("200.00", CStr(dgv.Rows(0).Cells(9).Value))
+                Assert.Equal("250.00", Prueba046Catalogos.Caja(f, "tbMontoMN").Text)
+                Assert.Equal("300.00", Prueba046Catalogos.Caja(f, "tbPagadoMN").Text)
+                Assert.Equal("50.00", Prueba046Catalogos.Caja(f, "tbCambioMN").Text)
+                ' Both currencies are the same: the sale-currency amounts stay hidden.
+                Assert.False(Prueba046Catalogos.Caja(f, "tbPagado").Visible)
+            End Using
+            Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
+
+    ''' <summary>The rows of a bound grid as "column=value" texts of the given columns, joined by "|".</summary>
+    Private Shared Function Filas(dgv As DataGridView, ParamArray columnas() As String) As String
+        Return String.Join("|", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(",", columnas.Select(Function(c) CDec(r.Cells(c).Value).ToString("0.00")))))
+    End Function
+
+    ''' <summary>
+    ''' Ventas > Corte de caja: the till list of the warehouse opens from the menu; the cut of the
+    ''' chosen till lists the day's sales and totals what was paid by payment form, the change given
+    ''' in cash. A sale cancelled from the cut, with its reason, leaves the sales and the totals.
+    ''' The movements report's menu item opens the same list, whose button opens the printout.
+    ''' </summary>
+    <Fact>
+    Public Sub CorteDeCajaTotalizaLasVentasYSusPagos()
+        Using contestador As New ContestadorDeMensajes
+            Consulta("DELETE FROM Pagos WHERE Almacen = 1 AND Caja = 9")
+            Consulta("DELETE FROM VentasD WHERE IdVentaE IN (SELECT IdVentaE FROM VentasE WHERE Almacen = 1 AND Caja = 9)")
+            Consulta("DELETE FROM VentasE WHERE Almacen = 1 AND Caja = 9")
+            Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 9, 'CAJA 9')")
+            Dim A = Venta(9, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
+            Dim B = Venta(9, {"P1", 1D, 80D}, {"01", 100D})
+
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista = Prueba046Catalogos.Abrir(mdi, "VenCorteDeCaja")
+            Dim cajas = CType(Prueba046Catalogos.Caja(lista, "dgvCajas"), DataGridView)
+            cajas.CurrentCell = cajas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = 9).Cells(0)
+            Application.DoEvents()
+            Assert.Equal("9", Prueba046Catalogos.Caja(lista, "tbCajaSeleccionada").Text)
+            CType(Prueba046Catalogos.Caja(lista, "btnCorteDeCaja"), Button).PerformClick()
+            Application.DoEvents()
+            Dim corte = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmCorteDeCaja")
+            Dim ventas = CType(Prueba046Catalogos.Caja(corte, "dgvVentas"), DataGridView)
+            Dim totales = CType(Prueba046Catalogos.Caja(corte, "dgvTotalesVXFDP"), DataGridView)
+            Assert.Equal({A, B}, ventas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
+            Assert.Equal("330.00", Prueba046Catalogos.Caja(corte, "lblVentasRegistradas").Text)
+            Assert.Equal("2", Prueba046Catalogos.Caja(corte, "lblTotalTickets").Text)
+            ' Cash: 200 + 100 paid, 50 + 20 change; card: 100.
+            Assert.Equal("300.00,70.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
+            Assert.Empty(contestador.Mensajes)
+
+            ' Cancel B from the cut: confirmed, with its reason.
+            ventas.CurrentCell = ventas.Rows(1).Cells(0)
+            Application.DoEvents()
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmMotivoDeCancelacion", Sub(f)
+                                                                      Prueba046Catalogos.Caja(f, "tbMotivo").Text = "ERROR DE CAPTURA"
+                                                                      CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                                                                  End Sub)
+            CType(Prueba046Catalogos.Caja(corte, "btnCancelaVenta"), Button).PerformClick()
+            Assert.Contains("El ticket número [" & B & "] será cancelado", contestador.Mensajes(0))
+            Assert.Contains("Proceso terminado correctamente", contestador.Mensajes.Last())
+            Assert.Equal(1L, Convert.ToInt64(Consulta("SELECT OperacionCancelada FROM VentasE WHERE IdVentaE = @v", B)(0)))
+            Assert.Equal({A}, ventas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
+            Assert.Equal("250.00", Prueba046Catalogos.Caja(corte, "lblVentasRegistradas").Text)
+            Assert.Equal("200.00,50.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
+            corte.Dispose()
+
+            ' Ventas > Reportes > Detalle de movimientos: the same list, with the movements button,
+            ' which opens 084's movements printout of the chosen till.
+            Dim movimientos = Prueba046Catalogos.Abrir(mdi, "VenRepDetalleDeMovimientos")
+            Assert.False(Prueba046Catalogos.Caja(movimientos, "btnCorteDeCaja").Visible)
+            cajas = CType(Prueba046Catalogos.Caja(movimientos, "dgvCajas"), DataGridView)
+            cajas.CurrentCell = cajas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = 9).Cells(0)
+            Dim abierto As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmDetalleDeMovimientos", Sub(f)
+                                                                       abierto = f.Name
+                                                                       f.Close()
+                                                                   End Sub)
+            CType(Prueba046Catalogos.Caja(movimientos, "btnMovimientosDeCaja"), Button).PerformClick()
+            Assert.Equal("frmDetalleDeMovimientos", abierto)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ventas > Notas de crédito > Cambiar productos de una venta (and its twin under Terceros >
+    ''' Clientes): the till's sales of the day are found, a sale's line is exchanged for another
+    ''' product with the same quantity and price; an empty or unknown product is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub CambiaUnProductoDeUnaVentaDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Consulta("INSERT IGNORE INTO AVI015PRO (Producto, Descripcion) VALUES ('CAM-ROJA', 'CAMISA ROJA'), ('CAM-AZUL', 'CAMISA AZUL'), ('GORRA', 'GORRA')")
+            Consulta("DELETE FROM VentasD WHERE IdVentaE IN (SELECT IdVentaE FROM VentasE WHERE Almacen = 1 AND Caja = 8)")
+            Consulta("DELETE FROM VentasE WHERE Almacen = 1 AND Caja = 8")
+            Dim IdVentaE = Venta(8, {"CAM-ROJA", 2D, 100D, "GORRA", 1D, 50D}, {"01", 250D})
+
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Assert.Equal("frmCambiarProductosVenta", Prueba046Catalogos.Abrir(mdi, "TerCliCambiarProductosDeUnaVenta").Name)
+            Dim f = Prueba046Catalogos.Abrir(mdi, "VenNDCCambiarProductosDeUnaVenta")
+            Prueba046Catalogos.Caja(f, "tbCaja").Text = "8"
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim ventas = CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView)
+            Dim articulos = CType(Prueba046Catalogos.Caja(f, "dgvArticulos"), DataGridView)
+            Assert.Equal({IdVentaE}, ventas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("IdVentaE").Value)).ToArray())
+            ventas.CurrentCell = ventas.Rows(0).Cells(0)
+            Application.DoEvents()
+            Dim Productos = Function() String.Join(",", articulos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Producto").Value)))
+            Assert.Equal("CAM-ROJA,GORRA", Productos())
+            articulos.CurrentCell = articulos.Rows(0).Cells(0)
+
+            Dim Cambiar = Sub(producto As String)
+                              Prueba046Catalogos.Caja(f, "tbProductoNuevo").Text = producto
+                              CType(Prueba046Catalogos.Caja(f, "btnCambiar"), Button).PerformClick()
+                              Application.DoEvents()
+                          End Sub
+            Cambiar("")
+            Assert.Contains("Capture el producto", contestador.Mensajes.Last())
+            Cambiar("NO-EXISTE")
+            Assert.Contains("No se encontró el producto [NO-EXISTE]", contestador.Mensajes.Last())
+            Assert.Equal("CAM-ROJA,GORRA", Productos())
+
+            contestador.Respuesta = DialogResult.Yes
+            Cambiar("CAM-AZUL")
+            Assert.Contains("se cambiará por [CAM-AZUL] CAMISA AZUL", contestador.Mensajes(contestador.Mensajes.Count - 2))
+            Assert.Contains("El producto se cambió correctamente", contestador.Mensajes.Last())
+            Assert.Equal("GORRA,CAM-AZUL", Productos())
+            Dim linea = Consulta("SELECT Descripcion, Cantidad, Precio, Importe FROM VentasD WHERE IdVentaE = @v AND Producto = 'CAM-AZUL'", IdVentaE)
+            Assert.Equal({CObj("CAMISA AZUL"), 2D, 100D, 200D}, linea.Select(Function(v) If(TypeOf v Is String, v, CObj(CDec(v)))).ToArray())
+            Assert.Null(Consulta("SELECT Producto FROM VentasD WHERE IdVentaE = @v AND Producto = 'CAM-ROJA'", IdVentaE))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+End Class
