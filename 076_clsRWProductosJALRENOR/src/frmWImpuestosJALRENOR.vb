@@ -70,7 +70,7 @@ Public Class frmWImpuestosJALRENOR
         GrabarSegundoPlano.RunWorkerAsync()
     End Sub
 
-    Private Sub GrabarSegundoPlano_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub GrabarSegundoPlano_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles GrabarSegundoPlano.DoWork
         Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
         ' Hands over the stored fields as they are when the work runs, and puts the returned count
         ' in e.Result.

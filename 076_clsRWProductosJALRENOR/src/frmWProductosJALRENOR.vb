@@ -151,7 +151,7 @@ Public Class frmWProductosJALRENOR
     ''' Gets the worker from sender and passes the current value of every field, the worker and the
     ''' event args to GrabarProductoSP, storing the returned value as the worker result.
     ''' </summary>
-    Private Sub GrabarSegundoPlano_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub GrabarSegundoPlano_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles GrabarSegundoPlano.DoWork
         Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
         e.Result = GrabarProductoSP(pBDD,
                                     pSVR,
@@ -181,12 +181,12 @@ Public Class frmWProductosJALRENOR
                                       ByVal IdCompraD As Integer,
                                       ByVal Lista As Integer,
                                       ByVal PrecioDeVenta As Decimal,
-                                      ByVal Moneda,
+                                      ByVal Moneda As Object,
                                       ByVal TipoCambio As Decimal,
                                       ByVal Descuento As Decimal,
                                       ByVal HastaAgotarExistencias As Boolean,
-                                      ByVal FechaDesde,
-                                      ByVal FechaHasta,
+                                      ByVal FechaDesde As Object,
+                                      ByVal FechaHasta As Object,
                                       ByVal ValorEnPuntos As Decimal,
                                       ByVal CantidadInicialDeProductoParaPrecio As Decimal,
                                       ByVal CantidadFinalDeProductoParaPrecio As Decimal,
@@ -280,12 +280,12 @@ Public Class frmWProductosJALRENOR
                                         ByVal IdCompraD As Integer,
                                         ByVal Lista As Integer,
                                         ByVal PrecioDeVenta As Decimal,
-                                        ByVal Moneda,
+                                        ByVal Moneda As Object,
                                         ByVal TipoCambio As Decimal,
                                         ByVal Descuento As Decimal,
                                         ByVal HastaAgotarExistencias As Boolean,
-                                        ByVal FechaDesde,
-                                        ByVal FechaHasta,
+                                        ByVal FechaDesde As Object,
+                                        ByVal FechaHasta As Object,
                                         ByVal ValorEnPuntos As Decimal,
                                         ByVal CantidadInicialDeProductoParaPrecio As Decimal,
                                         ByVal CantidadFinalDeProductoParaPrecio As Decimal,

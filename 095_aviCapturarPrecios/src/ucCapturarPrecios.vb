@@ -97,7 +97,7 @@ Public Class ucCapturarPrecios
     Dim Cargando As Boolean = True
     Dim oMantImpuestos As New clsAVI7N.clsMantImpuestos
     Dim oMantListasDePrecios As New clsAVI7N.clsMantListasDePrecios
-    Dim oMantPorcGenerales As New clsAVI7N.clsMantPorcGenerales
+    Dim oMantPorcGenerales As New clsALVIVIO.clsMantPorcGenerales
     Dim oMantTdM As New clsAVI7N.clsMantTpoDeMoneda
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
     Private pServidor As String = ""
@@ -1586,11 +1586,11 @@ Public Class ucCapturarPrecios
                                                         ByVal IdCompraD As Integer, _
                                                         ByVal Lista As Integer, _
                                                         ByVal PrecioDeVenta As Decimal, _
-                                                        ByVal Moneda, _
+                                                        ByVal Moneda As Object, _
                                                         ByVal TipoCambio As Decimal, _
                                                         ByVal Descuento As Decimal, _
                                                         ByVal HastaAgotarExistencias As Boolean, _
-                                                        ByVal FechaDesde, ByVal FechaHasta, _
+                                                        ByVal FechaDesde As Object, ByVal FechaHasta As Object, _
                                                         ByVal ValorEnPuntos As Decimal, _
                                                         ByVal CantidadInicialDeProductoParaPrecio As Decimal, _
                                                         ByVal CantidadFinalDeProductoParaPrecio As Decimal) As Boolean
