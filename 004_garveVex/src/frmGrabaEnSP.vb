@@ -456,7 +456,7 @@ Public Class frmGrabaEnSP
 
         ' The detail update returns a reader whose first row must carry Resultado equal to OK. An
         ' empty result or any other value counts as failure.
-        lector = oMantCompras.ActualizarRegistroCompraDetalle(BaseDeDatos, Servidor, IdCompraE, IdCompraD, NoIdentificacion, Producto, Descripcion, ClaveProdServ, ProductoPP, KitArmado, RequiereSP, CantidadSP, Presentacion, Contenido, ClaveUnidad, Marca, Departamento, Familia, Almacen, Nave, Zona, Anaquel, Moneda, TipoCambio, Cantidad, Costo, CostoMN, PorcentajeDescuento, CodigoAlterno, Modelo, Color, Talla, Alto, Ancho, Largo, Volumen, Observaciones, ProductoS1, ProductoS2, ProductoS3, ProductoSP, IdPedidoD, Usuario, Fecha, IdCompraEO, IdCompraDO)
+        lector = oMantCompras.ActualizarRegistroCompraDetalle(BaseDeDatos, Servidor, IdCompraE, IdCompraD, NoIdentificacion, Producto, Descripcion, ClaveProdServ, ProductoPP, KitArmado, RequiereSP, CantidadSP, Presentacion, Contenido, ClaveUnidad, Marca, Departamento, Familia, Almacen, Nave, Zona, Anaquel, Moneda, TipoCambio, Cantidad, Costo, PorcentajeDescuento, CodigoAlterno, Modelo, Color, Talla, Alto, Ancho, Largo, Volumen, Observaciones, ProductoS1, ProductoS2, ProductoS3, Usuario, Fecha, IdCompraEO, IdCompraDO)
 
         ' Only the first row is read; any later rows are ignored.
         If lector.HasRows = True Then

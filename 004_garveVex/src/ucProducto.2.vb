@@ -39,9 +39,9 @@ Partial Public Class ucProducto
     Private oConsDepto As New clsAVI7N.clsMantDepartamentos
     Private oConsFamilia As New clsAVI7N.clsMantFamilias
     Private oConsColor As New clsAVI7N.clsMantColores
-    Private oConsTalla As New clsAVI7N.clsMantTallas
+    Private oConsTalla As New clsALVIVIO.clsMantTallas
     Private oConsTdM As New clsAVI7N.clsMantTpoDeMoneda
-    Private oConsCatSAT As New clsAVI7N.clsConsCatSAT
+    Private oConsCatSAT As New clsGARLERA7N.clsConsCatSAT
     Private oConsImagenes As New clsAVI7N.clsMantProductos
     Private oConsAnaqueles As New clsAVI7N.clsMantAnaqueles
 

@@ -202,7 +202,7 @@ Partial Public Class ucProducto
         ' Only an existing line is rewritten. When pIdCompraD is 0, nothing is sent and the method
         ' returns 0.
         If pIdCompraD > 0 Then
-            Dim oRecompraDetalleSP As New clsGARLERA7NL.clsMantCompras.clsRegistrarProductoSP
+            Dim oRecompraDetalleSP As New clsRegistrarProductoSP
             oRecompraDetalleSP.BaseDeDatos = pBDD.Trim
             oRecompraDetalleSP.Servidor = pSRV.Trim
             oRecompraDetalleSP.IdCompraE = pIdCompraE

@@ -64,7 +64,7 @@ Partial Public Class ucProducto
     Friend WithEvents dgvModificar As DataGridViewButtonColumn
     Friend WithEvents dgvBorrar As DataGridViewButtonColumn
     Friend WithEvents Label31 As Label
-    Friend WithEvents UcCapturarPrecios1 As garleraCapturarPrecios.ucCapturarPrecios
+    Friend WithEvents UcCapturarPrecios1 As aviCapturarPrecios.ucCapturarPrecios
     Friend WithEvents btnBorrarColor As Button
     Friend WithEvents btnBorrarTalla As Button
     Friend WithEvents ProgressBar As ProgressBar

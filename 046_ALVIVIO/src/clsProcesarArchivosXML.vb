@@ -17,6 +17,11 @@ Namespace Global.clsArchivosXML
             If File.Exists(Ruta(Clave)) Then File.Delete(Ruta(Clave))
         End Sub
 
+        ''' <summary>Takes the table Clave out of the data set, so that it can be read again.</summary>
+        Public Sub BorrarDataTable(ByVal DS As DataSet, ByVal Clave As String)
+            If DS.Tables.Contains(Clave) Then DS.Tables.Remove(Clave)
+        End Sub
+
         Public Sub CrearArchivoXML(ByVal DS As DataSet, ByVal Clave As String)
             If Not DS.Tables.Contains(Clave) Then Exit Sub
             Dim Tabla As DataTable = DS.Tables(Clave)
