@@ -8,7 +8,7 @@ Imports clsAVI7N
 ''' </summary>
 Public Class ucCalendarioDeOfertas
     ' Mantenimiento de ofertas
-    Dim oMantOfertas As New clsAVI7N.clsMantOfertas
+    Dim oMantOfertas As New clsALVIVIO.clsMantOfertas
 
     ' Conexion con la base de datos
     Dim pSRV As String = Nothing

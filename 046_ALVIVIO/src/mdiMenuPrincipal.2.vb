@@ -1795,4 +1795,56 @@ Partial Public Class mdiMenuPrincipal
 
 #End Region
 
+#Region "Almacenes > Ofertas: configuración y calendario (053, 018)"
+
+    ''' <summary>
+    ''' Opens the offers screen as a maximized child inside this window. The session values
+    ''' (gServer, gBaseDeDatos, gAlmacen, gUsuario and dsDGyCP) are copied onto the hosted
+    ''' UcOfertas1 control before it is initialized.
+    ''' </summary>
+    Private Sub AlmOfeConfiguracion_Click(sender As Object, e As EventArgs) Handles AlmOfeConfiguracion.Click
+        Dim frmN As New frmOfertas
+        With frmN.UcOfertas1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            ' Four-character button string, kept as the control expects it. Other screens here
+            ' pass different strings such as "0110", "0111" or "0000".
+            .MostrarBotones = "1111"
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .NombreDeUsuario = gUsuario
+        End With
+        ' InicializarControl runs only after the With block has set every property, so the control
+        ' starts with the server, database and warehouse already assigned. Moving this call above
+        ' the With block would initialize it with those properties unset.
+        frmN.UcOfertas1.InicializarControl()
+        frmN.WindowState = FormWindowState.Maximized
+        ' Setting MdiParent before Show makes the form open inside this window's client area as an
+        ' MDI child. Together with the Maximized state, the screen fills that area instead of
+        ' floating as its own window.
+        frmN.MdiParent = Me
+        frmN.Show()
+    End Sub 'AlmOfeConfiguracion_click
+
+    ''' <summary>
+    ''' Opens the offers calendar as a maximized child. Only the server, database and warehouse are
+    ''' set, and no InicializarControl call is made, so the form is shown with just these three
+    ''' properties assigned.
+    ''' </summary>
+    Private Sub AlmOfeCalendarioDeOfertas_Click(sender As Object, e As EventArgs) Handles AlmOfeCalendarioDeOfertas.Click
+        Dim frmC As New frmCalendarioDeOfertas
+        With frmC.UcCalendarioDeOfertas1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+        End With
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.MdiParent = Me
+        frmC.Show()
+    End Sub
+
+
+#End Region
+
 End Class

@@ -71,7 +71,7 @@ Public Class ucOferta
     ''' returns an OleDb reader whose first row carries a "Resultado" column.
     ''' </summary>
     Private oMantDepartamentos As New clsAVI7N.clsMantDepartamentos()
-    Private oMantOfertas As New clsAVI7N.clsMantOfertas()
+    Private oMantOfertas As New clsALVIVIO.clsMantOfertas()
 
     ''' <summary>
     ''' Helper used only by CamposNumericos_KeyPress to decide which typed characters are accepted.
@@ -369,7 +369,7 @@ Public Class ucOferta
     ''' keys the upper-cased character code is compared with what the helper returns for it, and any
     ''' difference cancels the key through e.Handled.
     ''' </summary>
-    Private Sub CamposNumericos_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CamposNumericos_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbPorcDescuento.KeyPress, tbCantMaxPiezas.KeyPress
         Select Case Asc(UCase(e.KeyChar))
             Case 27, 13
             Case Else

@@ -97,7 +97,7 @@ Public Class ucOfertaPorcentual
     ''' Data-access helpers created once per control instance and shared by all methods.
     ''' </summary>
     Dim oMantDepartamentos As New clsMantDepartamentos
-    Dim oMantOfertas As New clsMantOfertas
+    Dim oMantOfertas As New clsALVIVIO.clsMantOfertas
     ''' <summary>
     ''' Supplies the keystroke filters used by CamposNumericos_KeyPress.
     ''' </summary>
@@ -389,7 +389,7 @@ Public Class ucOfertaPorcentual
     ''' Keystroke filter chosen by the name of the sending box: a key is kept only when the helper
     ''' returns the same code, otherwise e.Handled discards it.
     ''' </summary>
-    Private Sub CamposNumericos_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub CamposNumericos_KeyPress(sender As Object, e As KeyPressEventArgs) Handles tbPorcDescuento.KeyPress, tbCantMaxPiezas.KeyPress
         Dim nTecla As Short
 
         nTecla = Asc(UCase(e.KeyChar))

@@ -43,7 +43,7 @@ Public Class ucOfertas
     ''' <summary>
     ''' Single data-access object that every query and the product reset go through.
     ''' </summary>
-    Dim oMantOfertas As New clsAVI7N.clsMantOfertas
+    Dim oMantOfertas As New clsALVIVIO.clsMantOfertas
 
     Public WriteOnly Property SRV As String
         Set(ByVal value As String)

@@ -308,6 +308,22 @@ Public Class clsMantProductos
         Return Comm.ExecuteReader
     End Function
 
+    ''' <summary>
+    ''' The products an offer can be applied to, each once (053 ucOfertaPorcentual, ucOferta).
+    ''' </summary>
+    Public Function ConsultaProductosUnicosParaOfertar(BDD As String, SVR As String) As OleDb.OleDbDataReader
+        Dim Conn As New OleDb.OleDbConnection()
+        Dim Comm As New OleDb.OleDbCommand()
+        Conn = Nothing
+        Comm = Nothing
+        gBDD = BDD
+        gSVR = SVR
+        PrepararConexion(Conn)
+        PrepararComandoPA(Conn, Comm, "sp_ConsultaProductosUnicosParaOfertar")
+        AbrirConexion(Conn)
+        Return Comm.ExecuteReader
+    End Function
+
     Public Function ConsultaProductosPorCodigoAlterno(BDD As String, SVR As String, Producto As Object) As OleDb.OleDbDataReader
         Dim Conn As New OleDb.OleDbConnection()
         Dim Comm As New OleDb.OleDbCommand()
