@@ -47,7 +47,7 @@ Public Class ucConsExistencias
     ''' </summary>
     Dim ClicEnAceptar As Boolean = False
     Dim PermitirSeleccionarAlmacen As Boolean = False
-    Dim AlmacenPoliticas As String = ""
+    Dim AlmacenPoliticas As Integer = 0
     Dim pCargando As Boolean = True
 
     ''' <summary>
@@ -194,11 +194,11 @@ Public Class ucConsExistencias
         SaveSetting("AVI7", "OLEDB", "BPMFotografias", chbVerFotografia.CheckState)
     End Sub
 
-    Private Sub chbBuscarEnProducto_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub chbBuscarEnProducto_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chbBuscarEnProducto.CheckedChanged
         SaveSetting("AVI7", "CNFG", "BuscarEnProducto", chbBuscarEnProducto.Checked)
     End Sub
 
-    Private Sub chbBuscarEnCodigoAlterno_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub chbBuscarEnCodigoAlterno_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chbBuscarEnCodigoAlterno.CheckedChanged
         SaveSetting("AVI7", "CNFG", "BuscarCodigoAlterno", chbBuscarEnCodigoAlterno.Checked)
     End Sub
 

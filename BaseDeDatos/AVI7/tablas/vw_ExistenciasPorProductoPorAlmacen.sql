@@ -1,0 +1,12 @@
+-- Existencia de cada producto en cada sucursal: lo comprado (AVI014COMD) menos lo vendido en ventas no
+-- canceladas (VentasD); nada apartado (055 ucConsExistencias).
+CREATE OR REPLACE VIEW vw_ExistenciasPorProductoPorAlmacen AS
+SELECT m.Almacen, m.Producto, p.Descripcion, SUM(m.Piezas) AS PiezasExistencia, 0 AS PiezasApartado
+  FROM (SELECT c.Almacen, d.Producto, d.Cantidad AS Piezas
+          FROM AVI014COMD d JOIN AVI014COM c ON c.IdCompraE = d.IdCompraE
+        UNION ALL
+        SELECT v.Almacen, d.Producto, -d.Cantidad
+          FROM VentasD d JOIN VentasE v ON v.IdVentaE = d.IdVentaE
+         WHERE NOT v.OperacionCancelada) m
+  JOIN AVI015PRO p ON p.Producto = m.Producto
+ GROUP BY m.Almacen, m.Producto, p.Descripcion;
