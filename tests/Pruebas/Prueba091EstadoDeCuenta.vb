@@ -3,7 +3,8 @@ Imports Xunit
 ''' <summary>
 ''' Terceros > Clientes > Estado de cuenta (091): a customer's credit sales and the payments made to
 ''' them, written through the procedures the till and the payment capture call (042 clsMantOpCaja,
-''' clsMantPagos), listed with their running balance.
+''' clsMantPagos), listed with the instalments of their payment calendars and their running balance;
+''' a sale's products open from its row; such a customer cannot be deleted.
 ''' </summary>
 Public Class Prueba091EstadoDeCuenta
     Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
@@ -16,6 +17,12 @@ Public Class Prueba091EstadoDeCuenta
         Dim venta As Integer = CInt(lector("IdVentaE"))
         lector.Close()
         Call New clsALVIVIO.clsMantOpCaja().RegrabarClienteDeVenta(Base, Servidor, venta, cliente).Close()
+        ' One product: two pieces at half the amount each.
+        lector = New clsALVIVIO.clsMantOpCaja().ConsecutivoVentaDetalle(Base, Servidor, venta, "P1")
+        lector.Read()
+        Dim renglon As Integer = CInt(lector("IdVentaD"))
+        lector.Close()
+        Call New clsALVIVIO.clsMantOpCaja().RegrabarVentaDetalle(Base, Servidor, venta, renglon, "TALADRO", 2D, "MXN", 1D, monto / 2, monto / 2, 0D, 1, Nothing, Nothing, Nothing).Close()
         Call New clsALVIVIO.clsMantPagos().GrabarPago(Base, Servidor, venta, 0, 1, 1, fecha, "PPD", "99", "MXN", 1D, monto, monto, 0D, 0D).Close()
         Return venta
     End Function
@@ -29,9 +36,11 @@ Public Class Prueba091EstadoDeCuenta
     Public Sub EstadoDeCuentaListaVentasACreditoYPagosDesdeElMenu()
         Using contestador As New ContestadorDeMensajes
             Dim cliente As Integer = CInt(Prueba096Clientes.Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
-            Prueba096Clientes.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`) VALUES (@v0, 'CLIENTE A CREDITO', 5000)", cliente)
+            Prueba096Clientes.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v0, 'CLIENTE A CREDITO', 5000, 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
             Dim dia As Date = Today.AddDays(-3).AddHours(10)
             Dim primera = VentaACredito(cliente, dia, 1000D)
+            ' Its payment calendar: two instalments of 500.
+            Prueba096Clientes.Consulta("INSERT INTO CalendarioDePagos (IdVentaE, NumeroDePago, FechaDePago, Importe) VALUES (@v0, 1, @v1, 500), (@v0, 2, @v2, 500)", primera, dia.Date.AddDays(1), dia.Date.AddDays(15))
             Abono(primera, 1, dia.AddDays(1), 300D)
             Dim segunda = VentaACredito(cliente, dia.AddDays(2), 250D)
             ' Another customer's sale is not on this statement.
@@ -45,12 +54,36 @@ Public Class Prueba091EstadoDeCuenta
             Application.DoEvents()
 
             Dim rejilla = CType(Prueba046Catalogos.Caja(pantalla, "dgvDetalle"), DataGridView)
-            Dim filas = rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value} {r.Cells(1).Value} {r.Cells(9).Value} {r.Cells(11).Value} {CDec(r.Cells(18).Value):0.00}").ToList()
-            Assert.Equal({$"A {primera} 1000.00  1000.00", $"C {primera}  300.00 700.00", $"A {segunda} 250.00  950.00"}, filas)
-            Assert.Equal(Color.Orange, rejilla.Rows(0).DefaultCellStyle.BackColor)
-            Assert.Equal(Color.LightGreen, rejilla.Rows(1).DefaultCellStyle.BackColor)
+            Dim filas = rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value} {r.Cells(1).Value} {r.Cells(9).Value} {r.Cells(10).Value} {r.Cells(11).Value} {CDec(r.Cells(18).Value):0.00}").ToList()
+            Assert.Equal({$"A {primera} 1000.00   1000.00", $"B {primera}  500.00  1000.00", $"C {primera}   300.00 700.00",
+                          $"A {segunda} 250.00   950.00", $"B {primera}  500.00  950.00"}, filas)
+            Assert.Equal({Color.Orange, Color.White, Color.LightGreen}, rejilla.Rows.Cast(Of DataGridViewRow).Take(3).Select(Function(r) r.DefaultCellStyle.BackColor))
             Assert.Equal("950.00", Prueba046Catalogos.Caja(pantalla, "tbAdeudoTotal").Text)
+
+            ' The Articulos button of a credit sale shows the sale with its products.
+            Dim venta As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmVenta", Sub(f)
+                                                          Dim productos = CType(Prueba046Catalogos.Caja(f, "dgvCaja"), DataGridView)
+                                                          venta = Prueba046Catalogos.Caja(f, "txtNombreDelCliente").Text & "|" & Prueba046Catalogos.Caja(f, "txtTotalAPagar").Text & "|" &
+                                                                  productos.Rows.Count & "|" & CStr(productos.Rows(0).Cells(2).Value)
+                                                          f.Close()
+                                                      End Sub)
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(rejilla.Columns("dgvArticulos").Index, 0)})
+            Assert.Equal("CLIENTE A CREDITO|$1,000.00|1|TALADRO", venta)
             Assert.Empty(contestador.Mensajes)
+
+            ' A customer with sales is kept: the catalogue's Borrar is refused with its message.
+            Dim catalogo As Form = Prueba046Catalogos.Abrir(mdi, "TerCliCatalogo")
+            Prueba046Catalogos.Caja(catalogo, "tbBuscar").Text = CStr(cliente)
+            CType(Prueba046Catalogos.Caja(catalogo, "btnBuscar"), Button).PerformClick()
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmCliente", Sub(f)
+                                                            CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                                                            f.Close()
+                                                        End Sub)
+            CType(Prueba046Catalogos.Caja(catalogo, "btnBorrar"), Button).PerformClick()
+            Assert.Contains("ya tiene relacion con otras tablas", contestador.Mensajes.Last())
+            Assert.NotNull(Prueba096Clientes.Consulta("SELECT Nombre FROM AVI023CLI WHERE Cliente = @v0", cliente))
             mdi.Dispose()
         End Using
     End Sub
