@@ -128,6 +128,7 @@ Public Class PruebaReportes
             Dim f = AbrirReporte(mdi, "VenRepGeneralDeVentas", "frmRptGeneralDeVentas")
             Dim boton = Caja(Of Button)(f, "btnBuscar")
             Assert.True(f.ClientRectangle.Contains(f.PointToClient(boton.PointToScreen(New Point(boton.Width, boton.Height)))))
+            Assert.True(Caja(Of RadioButton)(f, "rbtnFechas").Enabled)
             Caja(Of RadioButton)(f, "rbtnFechas").Checked = True
             Caja(Of DateTimePicker)(f, "dtpFechaInicia").Value = New Date(2031, 3, 1)
             Caja(Of DateTimePicker)(f, "dtpFechaTermina").Value = New Date(2031, 3, 31)
