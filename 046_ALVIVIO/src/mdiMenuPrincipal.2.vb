@@ -2000,4 +2000,25 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Compras > Reportes > Productos comprados (125)"
+    Private Sub ComRepProductosComprados_Click(sender As Object, e As EventArgs) Handles ComRepProductosComprados.Click
+        ' Builds the purchases-by-supplier report object, a class nested inside
+        ' clsReporteComprasXPRV. No form is opened in this handler; ReporteComprasXPRV receives
+        ' everything it needs as arguments.
+        Dim frmRepCXPRV As New clsReporteComprasXPRV.clsReporteCXPRV
+        ' The arguments are positional: server, database, dsDGyCP, warehouse code and name,
+        ' national currency, the literal 1, the operation date and the user. Reordering them
+        ' changes what the report receives.
+        frmRepCXPRV.ReporteComprasXPRV(gServer,
+                                            gBaseDeDatos,
+                                            dsDGyCP,
+                                            gAlmacen,
+                                            gAlmacenNombre,
+                                            gMonedaNacional,
+                                            1,
+                                            FechaDeOperacion,
+                                            gUsuario)
+    End Sub 'ComRepProductosComprados_Click
+#End Region
+
 End Class

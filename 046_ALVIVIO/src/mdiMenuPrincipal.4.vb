@@ -219,24 +219,6 @@ Partial Public Class mdiMenuPrincipal
     Private Sub ComReportes_Click(sender As Object, e As EventArgs) Handles ComReportes.Click
     End Sub 'ComReportes_Click
 
-    Private Sub ComRepProductosComprados_Click(sender As Object, e As EventArgs) Handles ComRepProductosComprados.Click
-        ' Builds the purchases-by-supplier report object, a class nested inside
-        ' clsReporteComprasXPRV. No form is opened in this handler; ReporteComprasXPRV receives
-        ' everything it needs as arguments.
-        Dim frmRepCXPRV As New clsReporteComprasXPRV.clsReporteCXPRV
-        ' The arguments are positional: server, database, dsDGyCP, warehouse code and name,
-        ' national currency, the literal 1, the operation date and the user. Reordering them
-        ' changes what the report receives.
-        frmRepCXPRV.ReporteComprasXPRV(gServer,
-                                            gBaseDeDatos,
-                                            dsDGyCP,
-                                            gAlmacen,
-                                            gAlmacenNombre,
-                                            gMonedaNacional,
-                                            1,
-                                            FechaDeOperacion,
-                                            gUsuario)
-    End Sub 'ComRepProductosComprados_Click
 
     Private Sub ComEstadisticas_Click(sender As Object, e As EventArgs) Handles ComEstadisticas.Click
     End Sub 'ComEstadisticas_Click

@@ -611,4 +611,37 @@ Public Class PruebaReportes
             Assert.Equal("1|PAGO DE SERVICIOS", membrete.Single().Substring(0, 19))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Compras > Reportes > Productos comprados (125): the lines bought from the supplier picked in
+    ''' the month picked, not another supplier's nor another month's.
+    ''' </summary>
+    <Fact>
+    Public Sub ProductosCompradosAUnProveedor()
+        EscribirVentas()
+        Ejecutar("DELETE d FROM AVI014COMD d JOIN AVI014COM e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.Fecha) = 2031;" &
+                 "DELETE FROM AVI014COM WHERE YEAR(Fecha) = 2031;" &
+                 "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE'), (902, 'PROVEEDOR OTRO');" &
+                 "INSERT INTO AVI014COM (Almacen, Proveedor, Fecha, NFactura) VALUES (1, 901, '2031-02-10', 'F-1'), (1, 902, '2031-02-11', 'F-2'), (1, 901, '2031-03-01', 'F-3')")
+        Dim compra = CInt(Ejecutar("SELECT MIN(IdCompraE) FROM AVI014COM WHERE YEAR(Fecha) = 2031"))
+        Ejecutar($"INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) VALUES ({compra}, 'R1', 'TORNILLO', 10, 5, 50)," &
+                 $" ({compra + 1}, 'R2', 'TUERCA', 3, 20, 60), ({compra + 2}, 'R1', 'TORNILLO', 7, 5, 35)")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "ComRepProductosComprados", "frmReporteCXPRV")
+            Caja(Of ComboBox)(f, "cmbProveedor").SelectedValue = 901
+            Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Mensual"
+            Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 1
+            Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Caja(Of ComboBox)(f, "cmbOrden").Text = "Producto"
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Ascendente"
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({$"901|PROVEEDOR REPORTE|{compra}|2031-02-10|F-1|R1|TORNILLO|10|5|50"}, Mostrado(f, "Compras"))
+            Assert.Equal({"DescripcionPeriodo|Febrero"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
