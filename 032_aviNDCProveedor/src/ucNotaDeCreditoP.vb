@@ -66,7 +66,7 @@ Public Class ucNotaDeCreditoP
     ''' <summary>
     ''' Single data-access object shared by the load, insert, update, delete and PDF-upload calls.
     ''' </summary>
-    Private oMantNDCP As New clsAVI7N.clsMantNDCProveedor
+    Private oMantNDCP As New clsGARLERA7N.clsMantNDCProveedor
     ''' <summary>
     ''' Reader returned by the last DatosNDCProveedor call in btnAceptarClick. Its rows are copied
     ''' into a DataSet before the form is filled.
@@ -163,7 +163,7 @@ Public Class ucNotaDeCreditoP
 
             If cmbMoneda.Items.Count > 0 Then
                 Dim rsTdC As OleDb.OleDbDataReader = Nothing
-                Dim oTdC As New clsAVI7N.clsMantHistoricoMonedas
+                Dim oTdC As New clsALVIVIO.clsMantHistoricoMonedas
                 rsTdC = oTdC.TipoDeCambioPorMoneda(pBaseDeDatos, pServidor, cmbMoneda.SelectedValue)
                 ' With no rate rows, pMonSel and pTdCSel keep their earlier values, and those are
                 ' what the message and tbTipoCambio show.

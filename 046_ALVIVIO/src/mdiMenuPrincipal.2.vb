@@ -1795,4 +1795,54 @@ Partial Public Class mdiMenuPrincipal
 
 #End Region
 
+#Region "Compras y Terceros: Notas de credito de proveedores (032)"
+    ''' <summary>
+    ''' Opens supplier credit notes as a maximized child. The user name is passed untrimmed here,
+    ''' unlike the purchases, purchase orders, subdivision, transfers and conversions screens, which
+    ''' pass gUsuario.Trim.
+    ''' </summary>
+    Private Sub ComNotasDeCredito_Click(sender As Object, e As EventArgs) Handles ComNotasDeCredito.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmNotasDeCreditoProveedor
+        With frmC.UcNDCProveedor1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .MonedaNacional = gMonedaNacional
+            .Usuario = gUsuario
+        End With
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComNotasDeCredito_Click
+
+    Private Sub TerProNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerProNotasDeCredito.Click
+        Cursor = Cursors.WaitCursor
+
+        ' Supplier credit notes get national currency and user; no initialization call is made
+        ' before showing.
+        Dim fNDC As New frmNotasDeCreditoProveedor
+        With fNDC
+            With .UcNDCProveedor1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .MonedaNacional = gMonedaNacional
+                .Usuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

@@ -243,28 +243,7 @@ Partial Public Class mdiMenuPrincipal
         Me.Cursor = Cursors.Default
     End Sub 'ComConversionUDM_Click
 
-    ''' <summary>
-    ''' Opens supplier credit notes as a maximized child. The user name is passed untrimmed here,
-    ''' unlike the purchases, purchase orders, subdivision, transfers and conversions screens, which
-    ''' pass gUsuario.Trim.
-    ''' </summary>
-    Private Sub ComNotasDeCredito_Click(sender As Object, e As EventArgs) Handles ComNotasDeCredito.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmC As New frmNotasDeCreditoProveedor
-        With frmC.UcNDCProveedor1
-            .SRV = gServer
-            .BDD = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .MonedaNacional = gMonedaNacional
-            .Usuario = gUsuario
-        End With
-        frmC.MdiParent = Me
-        frmC.WindowState = FormWindowState.Maximized
-        frmC.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ComNotasDeCredito_Click
+
 
     ''' <summary>
     ''' Opens product kits as a maximized child. Its control gets the national currency and is

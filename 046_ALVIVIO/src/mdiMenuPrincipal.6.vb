@@ -398,30 +398,7 @@ Partial Public Class mdiMenuPrincipal
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub TerProNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerProNotasDeCredito.Click
-        Cursor = Cursors.WaitCursor
 
-        ' Supplier credit notes get national currency and user; no initialization call is made
-        ' before showing.
-        Dim fNDC As New frmNotasDeCreditoProveedor
-        With fNDC
-            With .UcNDCProveedor1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .AlmacenNombre = gAlmacenNombre
-                .MonedaNacional = gMonedaNacional
-                .Usuario = gUsuario
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
 
 
 #End Region

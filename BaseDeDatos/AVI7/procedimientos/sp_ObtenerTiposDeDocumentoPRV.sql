@@ -3,6 +3,7 @@ DROP PROCEDURE IF EXISTS sp_ObtenerTiposDeDocumentoPRV;
 DELIMITER //
 CREATE PROCEDURE sp_ObtenerTiposDeDocumentoPRV()
 BEGIN
-    SELECT TipoDeDocumento, Descripcion, Usuario, FechaDeActualizacion FROM AVI003TDD ORDER BY TipoDeDocumento;
+    SELECT TipoDeDocumento, Descripcion, MostrarEnCompras = 1 AS MostrarEnCompras,
+           PermitirCapturaDirecta = 1 AS PermitirCapturaDirecta, Usuario, FechaDeActualizacion FROM AVI003TDD ORDER BY TipoDeDocumento;
 END //
 DELIMITER ;

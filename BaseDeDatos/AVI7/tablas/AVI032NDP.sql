@@ -1,5 +1,8 @@
 -- Notas de crédito de proveedores con saldo por aplicar (042
--- clsMantProveedores.NDCVigentesPorProveedor, que la captura de abonos consulta).
+-- clsMantProveedores.NDCVigentesPorProveedor, que la captura de abonos consulta; 032
+-- ucNDCProveedor y ucNotaDeCreditoP las capturan, listan, cambian y borran con
+-- sp_GrabarNDCProveedor, sp_PaginarNDCProveedor, sp_DatosNDCProveedor, sp_RegrabarNDCProveedor y
+-- sp_BorrarNDCProveedor).
 CREATE TABLE IF NOT EXISTS AVI032NDP (
     IdNDCE              INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
     NotaDeCredito       INT NOT NULL,
@@ -9,5 +12,14 @@ CREATE TABLE IF NOT EXISTS AVI032NDP (
     ImporteDevolucion   DECIMAL(18,6) NOT NULL,
     ImporteDevolucionMN DECIMAL(18,6) NOT NULL,
     Complemento_UUID    VARCHAR(40) NULL,
-    Saldo               DECIMAL(18,6) NOT NULL
+    Saldo               DECIMAL(18,6) NOT NULL,
+    Descripcion         VARCHAR(250) NULL,
+    TipoDeDocumento     INT NULL,
+    SFactura            VARCHAR(20) NULL,
+    NFactura            VARCHAR(20) NULL,
+    TipoCambio          DECIMAL(18,6) NOT NULL DEFAULT 1,
+    IdCompraE           INT NULL,
+    NombrePDF           VARCHAR(250) NULL,
+    Usuario             VARCHAR(30) NULL,
+    FechaActualizacion  DATETIME NULL
 );

@@ -1,0 +1,61 @@
+Imports Xunit
+
+''' <summary>
+''' Compras > Notas de crédito: 032's list (ucNDCProveedor in 046's frmNotasDeCreditoProveedor)
+''' opens the editor (ucNotaDeCreditoP in frmNotaDeCreditoP) for the supplier in its filter; the
+''' note is captured, saved with its balance to apply, and listed.
+''' </summary>
+Public Class Prueba032NotasDeCreditoProveedor
+
+    Private Shared Function Caja(f As Control, nombre As String) As Control
+        Return Prueba046Catalogos.Caja(f, nombre)
+    End Function
+
+    ''' <summary>The session's currencies (MXN national) and document types, as the start-up loads them.</summary>
+    Private Shared Sub DatosDeSesion()
+        Dim ds As New DataSet
+        Dim monedas = ds.Tables.Add("TdeMSAT")
+        monedas.Columns.Add("Moneda") : monedas.Columns.Add("Descripcion") : monedas.Columns.Add("Predeterminado", GetType(Boolean))
+        monedas.Rows.Add("MXN", "Peso Mexicano", True) : monedas.Rows.Add("USD", "Dolar americano", False)
+        Dim documentos = ds.Tables.Add("TDD")
+        documentos.Columns.Add("TipoDeDocumento", GetType(Integer)) : documentos.Columns.Add("Descripcion") : documentos.Columns.Add("MostrarEnCompras", GetType(Boolean))
+        documentos.Rows.Add(1, "FACTURA", True) : documentos.Rows.Add(2, "REMISION", True) : documentos.Rows.Add(3, "TICKET", False)
+        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, ds)
+    End Sub
+
+    ''' <summary>
+    ''' Nuevo with the filter's supplier: a note with no description is refused; with one it is
+    ''' saved (currency MXN, rate 1, whole value as balance) and the list shows it.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaNotaDeCreditoSeRegistraYSeLista()
+        Using contestador As New ContestadorDeMensajes
+            Dim nombre As String = "PROVEEDOR NDC " & Now.Ticks
+            Prueba046Catalogos.Consulta("INSERT INTO AVI010PRV (Nombre) VALUES (@v)", nombre)
+            Dim proveedor As Integer = CInt(Prueba046Catalogos.Consulta("SELECT Proveedor FROM AVI010PRV WHERE Nombre = @v", nombre)(0))
+            DatosDeSesion()
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ComNotasDeCredito")
+            Caja(lista, "tbProveedor").Text = proveedor.ToString()
+            Caja(lista, "tbProveedorNombre").Text = nombre
+
+            Prueba046Catalogos.CuandoAbra("frmNotaDeCreditoP",
+                Sub(f)
+                    CType(Caja(f, "cmbTipoDeDocumento"), ComboBox).SelectedValue = 2
+                    Caja(f, "tbImporteDeLaNota").Text = "150.50"
+                    CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                    Caja(f, "tbDescripcionNDC").Text = "DEVOLUCION DE MERCANCIA"
+                    CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Caja(lista, "btnNuevo"), Button).PerformClick()
+            Assert.Contains("Debe especificar una descripcion", contestador.Mensajes(0))
+            Dim nota As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero \[(\d+)\]").Groups(1).Value)
+            Dim fila = Prueba046Catalogos.Consulta("SELECT Proveedor, Descripcion, TipoDeDocumento, Moneda, ImporteDevolucion, Saldo, Usuario FROM AVI032NDP WHERE IdNDCE = @v", nota)
+            Assert.Equal($"{proveedor}|DEVOLUCION DE MERCANCIA|2|MXN|150.50|150.50|CAJERO1", String.Join("|", fila.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v))))
+            Dim rejilla = CType(Caja(lista, "dgvNotasDeCredito"), DataGridView)
+            Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(2).Value) = nota AndAlso CStr(r.Cells(1).Value) = nombre)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+End Class
