@@ -15,16 +15,17 @@ Module mdlDefinicionesGlobales
 
     ''' <summary>
     ''' Returns the supplier's name and fills RFC, RegFis and PersonaFoM from its record; with no
-    ''' record it shows a message and returns "".
+    ''' record it shows a message and returns "". RegFis is an Integer, as both callers hold it (0
+    ''' for a supplier with no regime).
     ''' </summary>
-    Public Function BuscarNombreDelProveedor(ByVal BDD As String, ByVal SRV As String, ByVal Proveedor As Integer, ByRef RFC As String, ByRef RegFis As String, ByRef PersonaFoM As String) As String
+    Public Function BuscarNombreDelProveedor(ByVal BDD As String, ByVal SRV As String, ByVal Proveedor As Integer, ByRef RFC As String, ByRef RegFis As Integer, ByRef PersonaFoM As String) As String
         Dim Resultado As String = ""
         Dim dr As OleDb.OleDbDataReader = oMantProveedores.ConsultaDatosProveedores(BDD, SRV, Proveedor)
         If dr.HasRows Then
             dr.Read()
             Resultado = dr("Nombre").ToString.Trim
             RFC = dr("RFC").ToString.Trim
-            RegFis = dr("RegimenFiscal").ToString.Trim
+            RegFis = Val(dr("RegimenFiscal").ToString)
             PersonaFoM = dr("PersonaFisicaOMoral").ToString.Trim
         Else
             MsgBox("No se ha encontrado el registro del proveedor especificado.", MsgBoxStyle.Exclamation, "PROVEEDOR")

@@ -24,7 +24,7 @@ Public Class Prueba032NotasDeCreditoProveedor
     End Sub
 
     ''' <summary>
-    ''' Nuevo with the filter's supplier: a note with no description is refused; with one it is
+    ''' Nuevo with the supplier looked up in the filter: a note with no description is refused; with one it is
     ''' saved (currency MXN, rate 1, whole value as balance) and the list shows it.
     ''' </summary>
     <Fact>
@@ -36,8 +36,10 @@ Public Class Prueba032NotasDeCreditoProveedor
             DatosDeSesion()
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ComNotasDeCredito")
+            ' The supplier typed in the filter, Enter looks up its name.
             Caja(lista, "tbProveedor").Text = proveedor.ToString()
-            Caja(lista, "tbProveedorNombre").Text = nombre
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Caja(lista, "tbProveedor"), {New KeyPressEventArgs(ChrW(13))})
+            Assert.Equal(nombre, Caja(lista, "tbProveedorNombre").Text)
 
             Prueba046Catalogos.CuandoAbra("frmNotaDeCreditoP",
                 Sub(f)
