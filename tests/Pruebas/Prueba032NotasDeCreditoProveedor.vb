@@ -21,11 +21,13 @@ Public Class Prueba032NotasDeCreditoProveedor
         documentos.Columns.Add("TipoDeDocumento", GetType(Integer)) : documentos.Columns.Add("Descripcion") : documentos.Columns.Add("MostrarEnCompras", GetType(Boolean))
         documentos.Rows.Add(1, "FACTURA", True) : documentos.Rows.Add(2, "REMISION", True) : documentos.Rows.Add(3, "TICKET", False)
         GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, ds)
+        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gMonedaNacional").SetValue(Nothing, "MXN")
     End Sub
 
     ''' <summary>
     ''' Nuevo with the supplier looked up in the filter: a note with no description is refused; with one it is
-    ''' saved (currency MXN, rate 1, whole value as balance) and the list shows it.
+    ''' saved (currency MXN, rate 1, whole value as balance) and the list shows it; Modificar
+    ''' changes its value and balance, Borrar deletes it.
     ''' </summary>
     <Fact>
     Public Sub UnaNotaDeCreditoSeRegistraYSeLista()
@@ -56,6 +58,37 @@ Public Class Prueba032NotasDeCreditoProveedor
             Assert.Equal($"{proveedor}|DEVOLUCION DE MERCANCIA|2|MXN|150.50|150.50|CAJERO1", String.Join("|", fila.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v))))
             Dim rejilla = CType(Caja(lista, "dgvNotasDeCredito"), DataGridView)
             Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(2).Value) = nota AndAlso CStr(r.Cells(1).Value) = nombre)
+
+            ' Modificar on its row brings the note; a new value is saved with its balance.
+            Dim Seleccionar = Sub()
+                                  rejilla.CurrentCell = rejilla.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(2).Value) = nota).Cells(0)
+                                  Application.DoEvents()
+                              End Sub
+            Seleccionar()
+            Dim traida As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmNotaDeCreditoP",
+                Sub(f)
+                    traida = Caja(f, "tbDescripcionNDC").Text & "|" & CType(Caja(f, "cmbTipoDeDocumento"), ComboBox).Text
+                    Caja(f, "tbImporteDeLaNota").Text = "99.00"
+                    CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Caja(lista, "btnModificar"), Button).PerformClick()
+            Assert.Equal("DEVOLUCION DE MERCANCIA|REMISION", traida)
+            Assert.Contains("[" & nota & "] se actualizo correctamente", contestador.Mensajes.Last())
+            Assert.Equal("99.00|99.00", String.Join("|", Prueba046Catalogos.Consulta("SELECT ImporteDevolucion, Saldo FROM AVI032NDP WHERE IdNDCE = @v", nota).Select(Function(v) CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture))))
+
+            ' Borrar on its row opens it; Aceptar, confirmed, deletes it.
+            Seleccionar()
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmNotaDeCreditoP", Sub(f) CType(Caja(f, "btnAceptar"), Button).PerformClick())
+            CType(Caja(lista, "btnBorrar"), Button).PerformClick()
+            For i = 1 To 30
+                If Prueba046Catalogos.Consulta("SELECT IdNDCE FROM AVI032NDP WHERE IdNDCE = @v", nota) Is Nothing Then Exit For
+                Threading.Thread.Sleep(100)
+                Application.DoEvents()
+            Next
+            Assert.Contains("será eliminada", contestador.Mensajes.Last())
+            Assert.Null(Prueba046Catalogos.Consulta("SELECT IdNDCE FROM AVI032NDP WHERE IdNDCE = @v", nota))
             mdi.Dispose()
         End Using
     End Sub
