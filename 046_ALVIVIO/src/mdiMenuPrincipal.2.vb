@@ -1876,4 +1876,24 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Herramientas > Código > Configurar generador (083)"
+    Private Sub HerCGCConfiguraGenerador_Click(sender As Object, e As EventArgs) Handles HerCGCConfiguraGenerador.Click
+
+        ' The structure window receives the trimmed user. It is shown as an MDI child without
+        ' changing its window state.
+        Dim fGenEst As New frmEstructurasGDC
+        With fGenEst
+            With .UcEstructuras1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Usuario = gUsuario.Trim
+            End With
+
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+#End Region
+
 End Class

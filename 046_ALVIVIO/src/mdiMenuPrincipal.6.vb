@@ -628,24 +628,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Herramientas/Generador de Codigo"
 
-    Private Sub HerCGCConfiguraGenerador_Click(sender As Object, e As EventArgs) Handles HerCGCConfiguraGenerador.Click
-
-        ' The structure window receives the trimmed user. It is shown as an MDI child without
-        ' changing its window state.
-        Dim fGenEst As New frmEstructurasGDC
-        With fGenEst
-            With .UcEstructuras1
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Usuario = gUsuario.Trim
-            End With
-
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
-
     Private Sub HerCGCCapturaNivel1_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel1.Click
 
         ' Capture needs a selected code-generation structure; while gEstructuraGDC is 0, a message

@@ -60,7 +60,7 @@ Public Class ucEstructuras
     ''' Data access used by this control: DatosEstructuraDeCodigo returns a reader for one
     ''' structure, and DSHistorialDeConfiguracionesGDC returns the full list.
     ''' </summary>
-    Dim oMantHCGDC As New clsGARLERA7N.clsMantConfGDC
+    Dim oMantHCGDC As New clsAVI7N.clsMantConfGDC
 
     Private Sub dgvHistorial_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvHistorial.CellClick
 

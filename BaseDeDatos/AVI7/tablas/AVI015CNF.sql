@@ -1,8 +1,39 @@
--- Configuraciones del catálogo general de productos, la vigente al final (archivo ConfCPL.xml).
+-- Configuraciones del catálogo general de productos, la vigente al final (archivo ConfCPL.xml): las
+-- estructuras del generador de códigos, con el tipo, la cantidad de caracteres, la descripción y la tabla
+-- de cada uno de sus seis niveles (083 ucCapturarEstructura, ucEstructuras).
 CREATE TABLE IF NOT EXISTS AVI015CNF (
     Id INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
     Descripcion VARCHAR(60) NOT NULL,
     Uso VARCHAR(1) NULL,
+    TipoDeCaracteresN1 VARCHAR(1) NULL,
+    CantidadDeCaracteresN1 INT NOT NULL DEFAULT 0,
+    DescripcionN1 VARCHAR(60) NULL,
+    UsarTablaN1 VARCHAR(30) NULL,
+    UltimoNivelN2 BOOLEAN NOT NULL DEFAULT 0,
+    TipoDeCaracteresN2 VARCHAR(1) NULL,
+    CantidadDeCaracteresN2 INT NOT NULL DEFAULT 0,
+    DescripcionN2 VARCHAR(60) NULL,
+    UsarTablaN2 VARCHAR(30) NULL,
+    UltimoNivelN3 BOOLEAN NOT NULL DEFAULT 0,
+    TipoDeCaracteresN3 VARCHAR(1) NULL,
+    CantidadDeCaracteresN3 INT NOT NULL DEFAULT 0,
+    DescripcionN3 VARCHAR(60) NULL,
+    UsarTablaN3 VARCHAR(30) NULL,
+    UltimoNivelN4 BOOLEAN NOT NULL DEFAULT 0,
+    TipoDeCaracteresN4 VARCHAR(1) NULL,
+    CantidadDeCaracteresN4 INT NOT NULL DEFAULT 0,
+    DescripcionN4 VARCHAR(60) NULL,
+    UsarTablaN4 VARCHAR(30) NULL,
+    UltimoNivelN5 BOOLEAN NOT NULL DEFAULT 0,
+    TipoDeCaracteresN5 VARCHAR(1) NULL,
+    CantidadDeCaracteresN5 INT NOT NULL DEFAULT 0,
+    DescripcionN5 VARCHAR(60) NULL,
+    UsarTablaN5 VARCHAR(30) NULL,
+    UltimoNivelN6 BOOLEAN NOT NULL DEFAULT 0,
+    TipoDeCaracteresN6 VARCHAR(1) NULL,
+    CantidadDeCaracteresN6 INT NOT NULL DEFAULT 0,
+    DescripcionN6 VARCHAR(60) NULL,
+    UsarTablaN6 VARCHAR(30) NULL,
     Usuario VARCHAR(30) NULL,
     FechaDeActualizacion DATETIME NULL
 );
