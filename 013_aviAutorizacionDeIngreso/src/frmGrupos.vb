@@ -11,10 +11,10 @@ Public Class frmGrupos
     Private pSRV As String = Nothing
     Private pBDD As String = Nothing
     Private pAlmacenCompra As Integer = 0
-    Private pUsuario As String = Nothing
+    Private pUsuario As String = ""
     Private pProcesoDeOperacion As Integer = 0
 
-    Private oMantGrupos As New clsAVI7N.clsMantGrupos
+    Private oMantGrupos As New clsALVIVIO.clsMantGrupos
     ''' <summary>
     ''' Group keys kept parallel to the clbGrupos items: ArrGrupos(i) is the key of item i.
     ''' </summary>
@@ -87,13 +87,13 @@ Public Class frmGrupos
             End If
         End If
 
-        dtrGrupoCopia = oMantGrupos.CopiarAutorizaciones(pBDD, pSRV, GrupoParaCopia, GrupoOrigen)
+        dtrGrupoCopia = oMantGrupos.CopiarAutorizaciones(pBaseDeDatos, pServidor, GrupoParaCopia, GrupoOrigen)
 
         ' Reloading rebuilds ArrGrupos, so the new group appears with its key before the form is
         ' hidden.
         Call LlenarListaDeGrupos()
 
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub frmGrupos_Load(sender As Object, e As EventArgs) Handles MyBase.Load

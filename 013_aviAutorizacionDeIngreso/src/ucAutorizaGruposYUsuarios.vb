@@ -15,7 +15,7 @@ Public Class ucAutorizaGruposYUsuarios
     ''' Each maintenance object returns an OleDbDataReader. For write operations, the code reads the
     ''' first row's "Resultado" column and compares it with "OK" or "NOK".
     ''' </summary>
-    Dim oMantGrupos As New clsAVI7N.clsMantGrupos
+    Dim oMantGrupos As New clsALVIVIO.clsMantGrupos
     Dim oMantUsuarios As New clsAVI7N.clsMantUsuarios
     Dim oMantAutorizaciones As New clsAVI7N.clsMantAutorizaciones
 

@@ -749,26 +749,6 @@ Partial Public Class mdiMenuPrincipal
         End With
     End Sub
 
-    Private Sub PerControlDeIngreso_Click(sender As Object, e As EventArgs) Handles PerControlDeIngreso.Click
-
-        ' The access-control control is initialized with only server and database; no user is
-        ' passed.
-        Dim fAGEU As New frmAutorizaGruposYUsuarios
-        With fAGEU
-            With .UcAutorizaGruposYUsuarios1
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-
-
-                .InicializarControl()
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-    End Sub
-
     Private Sub PerBitacoraES_Click(sender As Object, e As EventArgs) Handles PerBitacoraES.Click
 
     End Sub

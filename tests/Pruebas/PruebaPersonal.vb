@@ -99,4 +99,137 @@ Public Class PruebaPersonal
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>Checks a node of the access tree as a click on its box does (the tree's AfterCheck, by mouse).</summary>
+    Private Shared Sub MarcarConElRaton(arbol As TreeView, nodo As TreeNode)
+        nodo.Checked = True
+        GetType(TreeView).GetMethod("OnAfterCheck", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(arbol, {New TreeViewEventArgs(nodo, TreeViewAction.ByMouse)})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Nodos(raiz As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return raiz.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Nodos(n.Nodes)))
+    End Function
+
+    Private Shared Function Autorizado(grupo As Integer, opcion As String) As Boolean
+        Dim fila = Consulta("SELECT a.Autorizado FROM AVI092AUT a JOIN AVI093OPC o ON o.Opcion = a.Opcion WHERE a.Grupo = @v0 AND o.`Nombre en el menu` = @v1", grupo, opcion)
+        Return fila IsNot Nothing AndAlso Convert.ToBoolean(fila(0))
+    End Function
+
+    ''' <summary>
+    ''' Personal > Control de ingreso, then the sign-in: the group's Personal options are authorised on
+    ''' its tree and applied; the user of the group gets a password (a confirmation that differs is
+    ''' refused); a new group copies those authorisations and is deleted again. Then frmLogin refuses
+    ''' a wrong password and lets the user in with the right one in the warehouse chosen, and the main
+    ''' window's start-up after the login (Main2) shows the group's options only.
+    ''' </summary>
+    <Fact>
+    Public Sub ControlDeIngresoYLaEntradaConSusOpciones()
+        Using contestador As New ContestadorDeMensajes
+            ' A group listed first ("0 ...") with one user who has no password yet.
+            Consulta("DELETE u FROM AVI091USU u JOIN AVI090GRU g ON g.Grupo = u.Grupo WHERE g.Descripcion LIKE '0 %'")
+            Consulta("DELETE FROM AVI090GRU WHERE Descripcion LIKE '0 %'")
+            Dim perfil As String = "CAJERA" & (Now.Ticks Mod 1000000)
+            Consulta("INSERT INTO AVI090GRU (Descripcion, Usuario) VALUES ('0 CAJEROS', 'PRUEBA')")
+            Dim grupo As Integer = CInt(Consulta("SELECT Grupo FROM AVI090GRU WHERE Descripcion = '0 CAJEROS'")(0))
+            Consulta("INSERT INTO AVI091USU (Grupo, Perfil, Nombre, Ubicacion) VALUES (@v0, @v1, 'CAJERA DE PRUEBA', 'CAJA 1')", grupo, perfil)
+
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim control As Form = Prueba046Catalogos.Abrir(mdi, "PerControlDeIngreso")
+            Assert.Equal("0 CAJEROS", CType(Caja(control, "lbGrupos"), ListBox).Text)
+            Assert.Equal(perfil, CType(Caja(control, "lbUsuarios"), ListBox).Text)
+
+            ' The Personal menu and everything under it, for this group.
+            Dim arbol = CType(Caja(control, "TreeView1"), TreeView)
+            MarcarConElRaton(arbol, Nodos(arbol.Nodes).First(Function(n) n.Text = "Personal"))
+            Assert.True(Nodos(arbol.Nodes).First(Function(n) n.Text = "Control de Ingreso").Checked)
+            Pulsar(control, "btnAplicarCambios")
+            Assert.True(Autorizado(grupo, "PerControlDeIngreso"))
+            Assert.True(Autorizado(grupo, "PerCatGrupos"))
+            Assert.False(Autorizado(grupo, "mnuAlmacenes"))
+
+            ' The user's password, typed twice, once the user is picked on the list.
+            Dim usuarios = CType(Caja(control, "lbUsuarios"), ListBox)
+            usuarios.ClearSelected()
+            usuarios.SelectedIndex = 0
+            Prueba046Catalogos.CuandoAbra("frmAsignarPassword", Sub(f)
+                                                                    Caja(f, "tbPassword").Text = "Secreta1"
+                                                                    Caja(f, "tbVerificaContraseña").Text = "Secreta2"
+                                                                    Pulsar(f, "btnAceptar")
+                                                                    Caja(f, "tbVerificaContraseña").Text = "Secreta1"
+                                                                    Pulsar(f, "btnAceptar")
+                                                                    If f.Visible Then f.Close()
+                                                                End Sub)
+            Pulsar(control, "btnAsignarPassword")
+            Assert.Contains("no coinciden", contestador.Mensajes(0))
+            Assert.Contains("ha sido asignada", contestador.Mensajes.Last())
+            Dim guardada As String = CStr(Consulta("SELECT Contraseña FROM AVI091USU WHERE Perfil = @v0", perfil)(0))
+            Assert.NotEqual("", guardada)
+            Assert.DoesNotContain("Secreta1", guardada)
+
+            ' A new group with this group's authorisations; then deleted from a fresh list.
+            Prueba046Catalogos.CuandoAbra("frmGrupos", Sub(f)
+                                                           Caja(f, "tbNombreDelGrupo").Text = "0 SUPERVISORE"
+                                                           Dim grupos = CType(Caja(f, "clbGrupos"), CheckedListBox)
+                                                           grupos.SelectedIndex = grupos.Items.IndexOf("0 CAJEROS")
+                                                           grupos.SetItemChecked(grupos.SelectedIndex, True)
+                                                           Caja(f, "tbNombreDelGrupo").Text = "0 SUPERVISORES"
+                                                           Pulsar(f, "btnAceptar")
+                                                           If f.Visible Then f.Close()
+                                                       End Sub)
+            Pulsar(control, "btnAgregarGrupo")
+            Dim copia As Integer = CInt(Consulta("SELECT Grupo FROM AVI090GRU WHERE Descripcion = '0 SUPERVISORES'")(0))
+            Assert.True(Autorizado(copia, "PerCatGrupos"))
+            Assert.False(Autorizado(copia, "mnuAlmacenes"))
+            control.Close()
+            control = Prueba046Catalogos.Abrir(mdi, "PerControlDeIngreso")
+            CType(Caja(control, "lbGrupos"), ListBox).SelectedItem = "0 SUPERVISORES"
+            contestador.Respuesta = DialogResult.Yes
+            Pulsar(control, "btnEliminarGrupo")
+            Assert.Null(Consulta("SELECT Grupo FROM AVI090GRU WHERE Grupo = @v0", copia))
+            Assert.False(Autorizado(copia, "PerCatGrupos"))
+            control.Close()
+
+            ' The sign-in, with the general data the start-up hands to it (the warehouses to choose).
+            Dim Globales As Type = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Dim almacenes As New DataTable("Almacenes")
+            For Each columna In {"Almacen", "Nombre", "ClaveRegimenFiscal", "Prefijo", "ManejarSistemaDePuntos", "VigenciaDeCotizacionesEnDias", "RFC", "noCertificado", "ClienteGenerico", "VersionFactura"}
+                almacenes.Columns.Add(columna, If(columna = "Almacen" OrElse columna.StartsWith("Vigencia"), GetType(Integer), If(columna.StartsWith("Manejar"), GetType(Boolean), GetType(String))))
+            Next
+            almacenes.Rows.Add(1, "MATRIZ", "601", "M", False, 15, "AAA010101AAA", "", "1", "4.0")
+            almacenes.Rows.Add(2, "SUCURSAL", "601", "S", False, 15, "AAA010101AAA", "", "1", "4.0")
+            Dim generales As New DataSet
+            generales.Tables.Add(almacenes)
+            Globales.GetField("dsDGyCP").SetValue(Nothing, generales)
+            Dim login As New ALVIVIO.frmLogin With {.Servidor = "SERVIDOR\INSTANCIA,1433", .BaseDeDatos = Base, .DGyCP = generales}
+            contestador.Mensajes.Clear()
+            contestador.Respuesta = DialogResult.OK
+            Prueba046Catalogos.CuandoAbra("frmLogin", Sub(f)
+                                                          CType(Caja(f, "cmbAlmacen"), ComboBox).SelectedValue = 2
+                                                          Caja(f, "tbUsuario").Text = perfil
+                                                          Caja(f, "tbPassword").Text = "Secreta2"
+                                                          Pulsar(f, "OK")
+                                                          Caja(f, "tbPassword").Text = "Secreta1"
+                                                          Pulsar(f, "OK")
+                                                          If f.Visible Then f.Close()
+                                                      End Sub)
+            login.ShowDialog(mdi)
+            Assert.Contains("Credenciales invalidas. Verifique", contestador.Mensajes.Single())
+            Assert.Equal(perfil, Globales.GetField("gUsuario").GetValue(Nothing))
+            Assert.Equal(grupo, Globales.GetField("gGrupo").GetValue(Nothing))
+            Assert.Equal(2, login.Almacen)
+
+            ' The start-up after the login (its summary of debts and credits left aside).
+            Dim Resumen = [Delegate].CreateDelegate(GetType(EventHandler), mdi, "tbDisparaMSG_TextChanged")
+            Dim disparador = CType(mdi.GetType().GetProperty("tbDisparaMSG", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mdi), Control)
+            RemoveHandler disparador.TextChanged, CType(Resumen, EventHandler)
+            Globales.GetField("gAlmacen").SetValue(Nothing, login.Almacen)
+            Assert.Equal(0, mdi.GetType().GetMethod("Main2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(mdi, Nothing))
+            Dim Opcion = Function(nombre As String) CType(mdi.GetType().GetProperty(nombre, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
+            Assert.True(Opcion("mnuPersonal").Available)
+            Assert.True(Opcion("PerControlDeIngreso").Available)
+            Assert.False(Opcion("mnuAlmacenes").Available)
+            Assert.False(Opcion("mnuVentas").Available)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
