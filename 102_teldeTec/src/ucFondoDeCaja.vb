@@ -21,8 +21,8 @@ Public Class ucFondoDeCaja
     Dim pProcesoDeOperacion As Integer = 0  '1= nuevo, 2= Abrir caja, 3= modificar incremento
 
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
-    Dim oAlmacenes As New clsGARLERA7N.clsMantAlmacenes
-    Dim oCajas As New clsGARLERA7N.clsMantCajas
+    Dim oAlmacenes As New clsAVI7N.clsMantAlmacenes
+    Dim oCajas As New clsAVI7N.clsMantCajas
     Dim oConsFechaHora As New clsGARLERA7N.clsConsFechaHora
 
     <Browsable(True)>

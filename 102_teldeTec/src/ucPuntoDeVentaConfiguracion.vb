@@ -62,6 +62,25 @@ Public Class ucPuntoDeVentaConfiguracion
     Private pDatos = Nothing
     Private pParidad = Nothing
     Private pHandshake = Nothing
+    Private pVendorId As Integer = 0
+    Private pProductId As Integer = 0
+    Private pStopBits As Integer = 0
+    ' What 046 reads besides the printers: each printer's type, the ticket printers' description,
+    ' letterhead and legend, the width flags and the MAC addresses, as the till's row holds them.
+    Private pTipoDeImpresoraTT As Object = Nothing
+    Private pDescripcionTT As Object = Nothing
+    Private pMembreteTT As Object = Nothing
+    Private pLeyendaTT As Object = Nothing
+    Private pEAITT As Boolean = False
+    Private pITTMAC As Object = Nothing
+    Private pTipoDeImpresoraMT As Object = Nothing
+    Private pDescripcionMT As Object = Nothing
+    Private pMembreteMT As Object = Nothing
+    Private pLeyendaMT As Object = Nothing
+    Private pEAIMT As Boolean = False
+    Private pIMTMAC As Object = Nothing
+    Private pTipoDeImpresoraD As Object = Nothing
+    Private pIDMAC As Object = Nothing
 
     ''' <summary>
     ''' "S" tells the host not to proceed and "A" tells it to go ahead with the box. AbrirCaja sets
@@ -73,48 +92,59 @@ Public Class ucPuntoDeVentaConfiguracion
 
 #Region " DECLARACION DE CONSTANTES "
 
+    ' The columns in the order sp_CajasPorAlmacen gives them (042 ConsultaCajasPorAlmacen, as 060's
+    ' list of tills reads them); Cajero comes last.
     Const dgv_Almacen As Integer = 0
     Const dgv_Caja As Integer = 1
     Const dgv_Descripcion As Integer = 2
-    Const dgv_Cajero As Integer = 3
-    Const dgv_ImprimirTicket As Integer = 4
-    Const dgv_Membrete As Integer = 5
-    Const dgv_Leyenda As Integer = 6
-    Const dgv_MostrarCodigo As Integer = 7
-    Const dgv_FolioVenta As Integer = 8
-    Const dgv_FolioPagos As Integer = 9
+    Const dgv_MostrarCodigo As Integer = 3
+    Const dgv_FolioVenta As Integer = 4
+    Const dgv_FolioPagos As Integer = 5
 
-    Const dgv_MostrarImpresion As Integer = 10
-    Const dgv_ImpresoraT1 As Integer = 11
-    Const dgv_EAITT As Integer = 12
+    Const dgv_MostrarImpresion As Integer = 17
+    Const dgv_ImpresoraT1 As Integer = 18
+    Const dgv_TipoDeImpresoraTT As Integer = 19
+    Const dgv_DescripcionTT As Integer = 20
+    Const dgv_MembreteTT As Integer = 21
+    Const dgv_LeyendaTT As Integer = 22
+    Const dgv_EAITT As Integer = 23
 
-    Const dgv_ITT48 As Integer = 13
-    Const dgv_ITT58 As Integer = 14
-    Const dgv_ITT80 As Integer = 15
-    Const dgv_ITTMAC As Integer = 16
+    Const dgv_ITT48 As Integer = 24
+    Const dgv_ITT58 As Integer = 25
+    Const dgv_ITT80 As Integer = 26
+    Const dgv_ITTMAC As Integer = 27
 
-    Const dgv_ImpresoraT2 As Integer = 17
-    Const dgv_IEIMT As Integer = 18
-    Const dgv_EAIMT As Integer = 19
+    Const dgv_ImpresoraT2 As Integer = 28
+    Const dgv_TipoDeImpresoraMT As Integer = 29
+    Const dgv_DescripcionMT As Integer = 30
+    Const dgv_MembreteMT As Integer = 31
+    Const dgv_LeyendaMT As Integer = 32
+    Const dgv_IEIMT As Integer = 33
+    Const dgv_EAIMT As Integer = 34
 
-    Const dgv_IMT48 As Integer = 20
-    Const dgv_IMT58 As Integer = 21
-    Const dgv_IMT80 As Integer = 22
-    Const dgv_IMTMAC As Integer = 23
+    Const dgv_IMT48 As Integer = 35
+    Const dgv_IMT58 As Integer = 36
+    Const dgv_IMT80 As Integer = 37
+    Const dgv_IMTMAC As Integer = 38
 
-    Const dgv_ImpresoraD As Integer = 24
-    Const dgv_IDMAC As Integer = 25
+    Const dgv_ImpresoraD As Integer = 39
+    Const dgv_TipoDeImpresoraD As Integer = 40
+    Const dgv_IDMAC As Integer = 42
 
-    Const dgv_UsarBascula As Integer = 26
-    Const dgv_Puerto As Integer = 27
-    Const dgv_BaudRate As Integer = 28
-    Const dgv_Datos As Integer = 29
-    Const dgv_Paridad As Integer = 30
-    Const dgv_Handshake As Integer = 31
+    Const dgv_UsarBascula As Integer = 43
+    Const dgv_Puerto As Integer = 44
+    Const dgv_VendorId As Integer = 45
+    Const dgv_ProductId As Integer = 46
+    Const dgv_BaudRate As Integer = 47
+    Const dgv_Datos As Integer = 48
+    Const dgv_StopBits As Integer = 49
+    Const dgv_Paridad As Integer = 50
+    Const dgv_Handshake As Integer = 51
 
-    Const dgv_Usuario As Integer = 32
-    Const dgv_FechaActualizacion As Integer = 33
-    Const dgv_Columnas As Integer = 34
+    Const dgv_Usuario As Integer = 52
+    Const dgv_FechaActualizacion As Integer = 53
+    Const dgv_Cajero As Integer = 54
+    Const dgv_Columnas As Integer = 55
 
 #End Region
 
@@ -282,6 +312,108 @@ Public Class ucPuntoDeVentaConfiguracion
     Public ReadOnly Property Handshake()
         Get
             Handshake = pHandshake
+        End Get
+    End Property
+
+    Public ReadOnly Property TipoDeImpresoraTT() As Object
+        Get
+            Return pTipoDeImpresoraTT
+        End Get
+    End Property
+
+    Public ReadOnly Property DescripcionTT() As Object
+        Get
+            Return pDescripcionTT
+        End Get
+    End Property
+
+    Public ReadOnly Property MembreteTT() As Object
+        Get
+            Return pMembreteTT
+        End Get
+    End Property
+
+    Public ReadOnly Property LeyendaTT() As Object
+        Get
+            Return pLeyendaTT
+        End Get
+    End Property
+
+    Public ReadOnly Property EAITT() As Boolean
+        Get
+            Return pEAITT
+        End Get
+    End Property
+
+    Public ReadOnly Property ITTMAC() As Object
+        Get
+            Return pITTMAC
+        End Get
+    End Property
+
+    Public ReadOnly Property TipoDeImpresoraMT() As Object
+        Get
+            Return pTipoDeImpresoraMT
+        End Get
+    End Property
+
+    Public ReadOnly Property DescripcionMT() As Object
+        Get
+            Return pDescripcionMT
+        End Get
+    End Property
+
+    Public ReadOnly Property MembreteMT() As Object
+        Get
+            Return pMembreteMT
+        End Get
+    End Property
+
+    Public ReadOnly Property LeyendaMT() As Object
+        Get
+            Return pLeyendaMT
+        End Get
+    End Property
+
+    Public ReadOnly Property EAIMT() As Boolean
+        Get
+            Return pEAIMT
+        End Get
+    End Property
+
+    Public ReadOnly Property IMTMAC() As Object
+        Get
+            Return pIMTMAC
+        End Get
+    End Property
+
+    Public ReadOnly Property TipoDeImpresoraD() As Object
+        Get
+            Return pTipoDeImpresoraD
+        End Get
+    End Property
+
+    Public ReadOnly Property IDMAC() As Object
+        Get
+            Return pIDMAC
+        End Get
+    End Property
+
+    Public ReadOnly Property VendorId() As Integer
+        Get
+            Return pVendorId
+        End Get
+    End Property
+
+    Public ReadOnly Property ProductId() As Integer
+        Get
+            Return pProductId
+        End Get
+    End Property
+
+    Public ReadOnly Property StopBits() As Integer
+        Get
+            Return pStopBits
         End Get
     End Property
 
@@ -459,7 +591,7 @@ Public Class ucPuntoDeVentaConfiguracion
 
     End Sub
 
-    Private Sub tbCajaSeleccionada_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub tbCajaSeleccionada_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbCajaSeleccionada.KeyPress
         Dim lAscii As Short
 
         lAscii = Asc(UCase(e.KeyChar))
@@ -691,6 +823,23 @@ Public Class ucPuntoDeVentaConfiguracion
         pDatos = dgvCajas.Item(dgv_Datos, pRenglon).Value
         pParidad = dgvCajas.Item(dgv_Paridad, pRenglon).Value
         pHandshake = dgvCajas.Item(dgv_Handshake, pRenglon).Value
+        pVendorId = Val(dgvCajas.Item(dgv_VendorId, pRenglon).Value.ToString)
+        pProductId = Val(dgvCajas.Item(dgv_ProductId, pRenglon).Value.ToString)
+        pStopBits = Val(dgvCajas.Item(dgv_StopBits, pRenglon).Value.ToString)
+        pTipoDeImpresoraTT = dgvCajas.Item(dgv_TipoDeImpresoraTT, pRenglon).Value
+        pDescripcionTT = dgvCajas.Item(dgv_DescripcionTT, pRenglon).Value
+        pMembreteTT = dgvCajas.Item(dgv_MembreteTT, pRenglon).Value
+        pLeyendaTT = dgvCajas.Item(dgv_LeyendaTT, pRenglon).Value
+        pEAITT = dgvCajas.Item(dgv_EAITT, pRenglon).Value.ToString = "True"
+        pITTMAC = dgvCajas.Item(dgv_ITTMAC, pRenglon).Value
+        pTipoDeImpresoraMT = dgvCajas.Item(dgv_TipoDeImpresoraMT, pRenglon).Value
+        pDescripcionMT = dgvCajas.Item(dgv_DescripcionMT, pRenglon).Value
+        pMembreteMT = dgvCajas.Item(dgv_MembreteMT, pRenglon).Value
+        pLeyendaMT = dgvCajas.Item(dgv_LeyendaMT, pRenglon).Value
+        pEAIMT = dgvCajas.Item(dgv_EAIMT, pRenglon).Value.ToString = "True"
+        pIMTMAC = dgvCajas.Item(dgv_IMTMAC, pRenglon).Value
+        pTipoDeImpresoraD = dgvCajas.Item(dgv_TipoDeImpresoraD, pRenglon).Value
+        pIDMAC = dgvCajas.Item(dgv_IDMAC, pRenglon).Value
 
         lString = GetSetting("AVI7", "AJUSTES", "CFGPRT", "")
         lDate = Now

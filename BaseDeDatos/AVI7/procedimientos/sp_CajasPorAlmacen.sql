@@ -1,6 +1,7 @@
 -- Las cajas de un almacén con su configuración, en el orden de las columnas de 060
 -- ucListaDeCajas (042 clsMantCajas.ConsultaCajasPorAlmacen); Folio venta es la última operación
--- de la caja. Lo que AVI022CAJ no guarda sale vacío.
+-- de la caja. Lo que AVI022CAJ no guarda sale vacío; los dispositivos son los de la caja; Cajero, al final, lo lee 102
+-- ucPuntoDeVentaConfiguracion.
 DROP PROCEDURE IF EXISTS sp_CajasPorAlmacen;
 DELIMITER //
 CREATE PROCEDURE sp_CajasPorAlmacen(IN pAlmacen INT)
@@ -10,13 +11,13 @@ BEGIN
            0 AS FolioPago, c.UsarConsecutivoGeneral, c.LetraDeFacturas, c.ConsecutivoDeFacturas,
            c.LetraDeComplementosDePago, c.ConsecutivoDeComplementosDePago, c.LetraDeNotasDeCredito, c.ConsecutivoDeNotasDeCredito,
            c.LetraDeTraslados, c.ConsecutivoDeTraslados, c.LetraDeRetenciones, c.ConsecutivoDeRetenciones,
-           0 AS MostrarImpresion, c.ImpresoraTickets1, c.TipoDeImpresoraTT, NULL AS DescripcionTT, c.MembreteTT, c.LeyendaTT,
-           0 AS EAITT, 0 AS ITT48, 0 AS ITT58, 0 AS ITT80, NULL AS ITTMAC,
-           c.ImpresoraTickets2, c.TipoDeImpresoraMT, NULL AS DescripcionMT, c.MembreteMT, c.LeyendaMT, c.ImprimirEtiquetasIMT,
-           0 AS EAIMT, 0 AS IMT48, 0 AS IMT58, 0 AS IMT80, NULL AS IMTMAC,
-           c.ImpresoraDocumentos, c.TipoDeImpresoraD, NULL AS DescripcionD, NULL AS IDMAC,
-           0 AS UsarBascula, NULL AS Puerto, 0 AS VendorId, 0 AS ProductId, 0 AS BaudRate, NULL AS Datos, 0 AS StopBits,
-           NULL AS Paridad, NULL AS HandShake, c.Usuario, c.FechaDeActualizacion
+           0 AS MostrarImpresion, c.ImpresoraTickets1, c.TipoDeImpresoraTT, c.DescripcionITT AS DescripcionTT, c.MembreteTT, c.LeyendaTT,
+           c.EspecificarAnchoITT AS EAITT, c.ITT48, c.ITT58, c.ITT80, c.ITTMAC,
+           c.ImpresoraTickets2, c.TipoDeImpresoraMT, c.DescripcionIMT AS DescripcionMT, c.MembreteMT, c.LeyendaMT, c.ImprimirEtiquetasIMT,
+           c.EspecificarAnchoIMT AS EAIMT, c.IMT48, c.IMT58, c.IMT80, c.IMTMAC,
+           c.ImpresoraDocumentos, c.TipoDeImpresoraD, c.DescripcionD, c.IDMAC,
+           c.UsarBascula, c.Puerto, c.VendorId, c.ProductId, c.BaudRate, c.Datos, c.StopBits,
+           c.Paridad, c.HandShake, c.Usuario, c.FechaDeActualizacion, NULL AS Cajero
       FROM AVI022CAJ c
      WHERE c.Almacen = pAlmacen
      ORDER BY c.Caja;
