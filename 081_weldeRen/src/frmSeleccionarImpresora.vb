@@ -340,7 +340,7 @@ Public Class frmSeleccionarImpresora
     '=================================================================
     '                               Objetos
     '=================================================================
-    Dim oMantCotizadores As New clsMantCotizadores
+    Dim oMantCotizadores As New clsAVI7N.clsMantCotizadores
     '=================================================================
     '                               Métodos
     '=================================================================

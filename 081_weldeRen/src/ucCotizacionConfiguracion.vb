@@ -351,7 +351,7 @@ Public Class ucCotizacionConfiguracion
     ''' oMantCotizadores runs the per-warehouse station query; oProcGenerales supplies SoloNumeros
     ''' for key filtering.
     ''' </summary>
-    Dim oMantCotizadores As New clsMantCotizadores
+    Dim oMantCotizadores As New clsAVI7N.clsMantCotizadores
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
 
     ''' <summary>

@@ -8,7 +8,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 Imports CrystalDecisions.Windows.Forms
 
-Module mdlProcesosGenerales
+Public Module mdlProcesosGenerales
 
     ''' <summary>
     ''' Sends the configuration test report to the first printer, then sends either a label or the

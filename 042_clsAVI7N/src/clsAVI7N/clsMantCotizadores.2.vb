@@ -426,7 +426,7 @@ Public Class clsMantCotizadores
     ''' Unlike the other methods, this one consumes its own reader and returns an Integer: 1 for
     ''' success, 0 when the procedure answers "NOK".
     ''' </summary>
-    Public Function RegistraDispositivosParaUnCotizador(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Cotizador As Integer, ByVal Impresora1 As Object, ByVal EAITT As Boolean, ByVal ITT48 As Boolean, ByVal ITT58 As Boolean, ByVal ITT80 As Boolean, ByVal ITTMAC As Object, ByVal Impresora2 As Object, ByVal IEIMT As Boolean, ByVal EAIMT As Boolean, ByVal IMT48 As Boolean, ByVal IMT58 As Boolean, ByVal IMT80 As Boolean, ByVal IMTMAC As Object, ByVal Impresora3 As Object, ByVal IDMAC As Object, ByVal UsarBascula As Boolean, ByVal Puerto As Object, ByVal BaudRate As Integer, ByVal Datos As Object, ByVal Paridad As Object, ByVal Handshake As Object) As Integer
+    Public Function RegistraDispositivosParaUnCotizador(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Cotizador As Integer, ByVal Impresora1 As Object, ByVal TipoDeImpresoraTT As Object, ByVal EAITT As Boolean, ByVal ITT48 As Boolean, ByVal ITT58 As Boolean, ByVal ITT80 As Boolean, ByVal ITTMAC As Object, ByVal Impresora2 As Object, ByVal TipoDeImpresoraMT As Object, ByVal IEIMT As Boolean, ByVal EAIMT As Boolean, ByVal IMT48 As Boolean, ByVal IMT58 As Boolean, ByVal IMT80 As Boolean, ByVal IMTMAC As Object, ByVal Impresora3 As Object, ByVal TipoDeImpresoraD As Object, ByVal IDMAC As Object, ByVal UsarBascula As Boolean, ByVal VendorId As Integer, ByVal ProductId As Integer, ByVal Puerto As Object, ByVal BaudRate As Integer, ByVal Datos As Object, ByVal StopBits As Integer, ByVal Paridad As Object, ByVal Handshake As Object) As Integer
 
         ' The result starts at 1. An empty result set, or any Resultado other than "NOK",
         ' therefore counts as success, and only "NOK" turns it into 0.
@@ -455,6 +455,7 @@ Public Class clsMantCotizadores
 
         'Impresora de tickets #1
         cm.Parameters.AddWithValue("@ImpresoraT1", Impresora1.ToString.Trim)
+        cm.Parameters.AddWithValue("@TipoDeImpresoraTT", TipoDeImpresoraTT)
         cm.Parameters.AddWithValue("@EspecificarAnchoITT", EAITT)
         cm.Parameters.AddWithValue("@ITT48", ITT48)
         cm.Parameters.AddWithValue("@ITT58", ITT58)
@@ -465,6 +466,7 @@ Public Class clsMantCotizadores
 
         'Impresora de tickets #2
         cm.Parameters.AddWithValue("@ImpresoraT2", Impresora2.ToString.Trim)
+        cm.Parameters.AddWithValue("@TipoDeImpresoraMT", TipoDeImpresoraMT)
         cm.Parameters.AddWithValue("@ImprimirEtiquetasIMT", IEIMT)
         cm.Parameters.AddWithValue("@EspecificarAnchoIMT", EAIMT)
         cm.Parameters.AddWithValue("@IMT48", IMT48)
@@ -474,10 +476,13 @@ Public Class clsMantCotizadores
 
         'Impresora de documentos
         cm.Parameters.AddWithValue("@ImpresoraD", Impresora3.ToString.Trim)
+        cm.Parameters.AddWithValue("@TipoDeImpresoraD", TipoDeImpresoraD)
         cm.Parameters.AddWithValue("@IDMAC", IDMAC)
 
         'Balanza electrónica
         cm.Parameters.AddWithValue("@UsarBascula", UsarBascula)
+        cm.Parameters.AddWithValue("@VendorId", VendorId)
+        cm.Parameters.AddWithValue("@ProductId", ProductId)
 
         'Puerto de comunicación
         If IsNothing(Puerto) Then
@@ -497,6 +502,7 @@ Public Class clsMantCotizadores
             Datos = DBNull.Value
         End If
         cm.Parameters.AddWithValue("@Datos", oProcGenerales.ValidaNulosCampoA(Datos.ToString.Trim, 1))
+        cm.Parameters.AddWithValue("@StopBits", StopBits)
 
         'Paridad
         If IsNothing(Paridad) Then
