@@ -34,7 +34,8 @@ Public Class Prueba102AbrirCaja
     End Function
 
     ''' <summary>Shows frmFondoDeCaja for the till as the menu does, types the float and accepts it.</summary>
-    Private Function Fondo(numero As Integer, fecha As Date, importe As String, ByRef mostrado As String) As Decimal
+    Private Function Fondo(numero As Integer, fecha As Date, importe As String, ByRef mostrado As String,
+                           Optional incremento As String = Nothing) As Decimal
         Dim f As New ALVIVIO.frmFondoDeCaja
         Dim uc = CType(Caja(f, "UcFondoDeCaja1"), teldeTec.ucFondoDeCaja)
         uc.Almacen = 1
@@ -47,6 +48,10 @@ Public Class Prueba102AbrirCaja
         CuandoAbra("frmFondoDeCaja", Sub(d)
                                          visto = Caja(d, "tbEfectivoAlIniciarElDia").Text
                                          If importe IsNot Nothing Then Caja(d, "tbEfectivoAlIniciarElDia").Text = importe
+                                         If incremento IsNot Nothing Then
+                                             Caja(d, "tbIncremento1").Text = incremento
+                                             Caja(d, "tbHoraIncremento1").Text = "10:30:00"
+                                         End If
                                          Application.DoEvents()
                                          CType(Caja(d, "btnAbrir"), Button).PerformClick()
                                          Application.DoEvents()
@@ -59,18 +64,19 @@ Public Class Prueba102AbrirCaja
         Return total
     End Function
 
-    Private Function NuevaCaja() As Integer
+    Private Function NuevaCaja(Optional bascula As Boolean = False) As Integer
         Dim numero As Integer = CInt(Now.Ticks Mod 800) + 100
         Consulta("DELETE FROM AVI022CAJ WHERE Almacen = 1 AND Caja = @v", numero)
         Consulta("DELETE FROM AperturasDeCaja WHERE Almacen = 1 AND Caja = @v", numero)
-        Consulta("INSERT INTO AVI022CAJ (Almacen, Caja, Descripcion, ImpresoraTickets1, ITT58, UsarBascula) VALUES (1, @v, 'CAJA DE PRUEBA', 'TICKETS', 1, 0)", numero)
+        Consulta("INSERT INTO AVI022CAJ (Almacen, Caja, Descripcion, ImpresoraTickets1, ITT58, UsarBascula) VALUES (1, @v, 'CAJA DE PRUEBA', 'TICKETS', 1, " & If(bascula, 1, 0) & ")", numero)
+        Consulta("UPDATE AVI022CAJ SET Puerto = 'COM9' WHERE Almacen = 1 AND Caja = @v", numero)
         Return numero
     End Function
 
     ''' <summary>
     ''' The till picked in frmAbrirCaja is opened in frmFondoDeCaja with the float typed: the
-    ''' opening is recorded with that float, and the till opened again that day shows it and keeps
-    ''' one opening.
+    ''' opening is recorded with that float; the till opened again that day shows it, keeps one
+    ''' opening and records the increment typed.
     ''' </summary>
     <Fact>
     Public Sub UnaCajaSeAbreConSuFondo()
@@ -88,9 +94,20 @@ Public Class Prueba102AbrirCaja
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Caja abierta a las"))
             Assert.Equal({CObj(750.5D), CObj(Today)}, Consulta("SELECT EfectivoAlIniciarElDia, FechaDeOperacion FROM AperturasDeCaja WHERE Almacen = 1 AND Caja = @v", numero))
 
-            Assert.Equal(750.5D, Fondo(numero, uc.FechaDeOperacion, Nothing, visto))
+            Assert.Equal(750.5D, Fondo(numero, uc.FechaDeOperacion, Nothing, visto, "200"))
             Assert.Equal(Format(750.5, "###,###,###,##0.00"), visto)
-            Assert.Equal(1L, CLng(Consulta("SELECT COUNT(*) FROM AperturasDeCaja WHERE Almacen = 1 AND Caja = @v", numero)(0)))
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Fondo de caja modificado"))
+            Assert.Equal({CObj(1L), CObj(200D), CObj(New TimeSpan(10, 30, 0))}, Consulta("SELECT COUNT(*), MAX(ImporteDeIncremento1), MAX(HoraDeIncremento1) FROM AperturasDeCaja WHERE Almacen = 1 AND Caja = @v", numero))
+        End Using
+    End Sub
+
+    ''' <summary>A till set to use a scale on a port this machine lacks is not accepted, with its message.</summary>
+    <Fact>
+    Public Sub UnaBasculaSinPuertoNoAbreLaCaja()
+        Using contestador As New ContestadorDeMensajes
+            Dim uc = ElegirCaja(NuevaCaja(bascula:=True))
+            Assert.Equal("S", uc.Salir)
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("El puerto asignado [COM9]. No esta disponible."))
         End Using
     End Sub
 
