@@ -1842,4 +1842,38 @@ Partial Public Class mdiMenuPrincipal
 
 #End Region
 
+#Region "Ventas > Reimprimir cotizaciones (037)"
+    Private Sub VenReimprimirCotizaciones_Click(ByVal sender As Object, ByVal e As EventArgs) _
+    Handles VenReimprimirCotizaciones.Click
+        '
+        Dim frmReimprimirCotizaciones As New frmReimprimirCotizaciones
+        '
+        With frmReimprimirCotizaciones
+            '
+            With .UcReimprimirCotizacion1
+                '
+                .Servidor = gServer
+                ' The reprint control gets only connection, data set, warehouse and user values
+                ' before InicializarControl; it needs no printer settings from this menu.
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Usuario = gUsuario
+                '
+            End With
+            '
+            .UcReimprimirCotizacion1.InicializarControl()
+            '
+            .WindowState = FormWindowState.Maximized
+            '
+            .MdiParent = Me
+            ' MdiParent is set before Show, so the reprint window opens maximized inside the main
+            ' menu.
+            .Show()
+            '
+        End With
+        '
+    End Sub
+#End Region
+
 End Class

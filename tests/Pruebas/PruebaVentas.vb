@@ -214,4 +214,65 @@ Public Class PruebaVentas
         End Using
     End Sub
 
+    ''' <summary>A quotation of quoting station 5 as the station records it (header, then each line).</summary>
+    Private Shared Function Cotizacion(fecha As Date, lineas() As Object) As Integer
+        Dim Cotizaciones As New clsAVI7N.clsMantCotizaciones
+        Dim IdCotizacionE As Integer
+        Using dr = Cotizaciones.GrabarCotizacion(Base, Servidor, fecha, 1, 5, "MXN", 1D, "CAJERO1")
+            dr.Read()
+            IdCotizacionE = CInt(dr("IdCotizacionE"))
+        End Using
+        For i As Integer = 0 To lineas.Length - 1 Step 3
+            Dim IdDetalle As Integer
+            Using dr = Cotizaciones.ConsecutivoCotizacionDetalle(Base, Servidor, IdCotizacionE, CStr(lineas(i)))
+                dr.Read()
+                IdDetalle = CInt(dr("IdDetalle"))
+            End Using
+            Cotizaciones.RegrabarCotizacionDetalle(Base, Servidor, IdCotizacionE, IdDetalle, "PRODUCTO " & CStr(lineas(i)), CDec(lineas(i + 1)), "MXN", 1D,
+                                                   CDec(lineas(i + 2)), CDec(lineas(i + 2)), 0D, 1, "", 0, 0).Close()
+        Next
+        Return IdCotizacionE
+    End Function
+
+    ''' <summary>
+    ''' Ventas > Reimprimir cotizaciones: the warehouse's quotations are listed newest first with
+    ''' their amount, the date filter leaves out yesterday's, a customer number that is not a number
+    ''' is refused, and the selected quotation is shown in the quoting station's printout.
+    ''' </summary>
+    <Fact>
+    Public Sub ReimprimeUnaCotizacionDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim Ayer = Cotizacion(Now.AddDays(-1), {"P1", 3D, 10D})
+            Dim Hoy = Cotizacion(Now, {"P1", 1D, 100D, "P2", 2D, 25D})
+
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "VenReimprimirCotizaciones")
+            Dim dgv = CType(Prueba046Catalogos.Caja(f, "dgvCotizaciones"), DataGridView)
+            Dim Listadas = Function() dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("IdCotizacionE").Value)).ToList()
+            Assert.Equal({Hoy, Ayer}, Listadas().Take(2).ToArray())
+            Assert.Equal({150D, 30D}, dgv.Rows.Cast(Of DataGridViewRow).Take(2).Select(Function(r) CDec(r.Cells("Importe").Value)).ToArray())
+
+            CType(Prueba046Catalogos.Caja(f, "chbIncluirFechas"), CheckBox).Checked = True
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Assert.Contains(Hoy, Listadas())
+            Assert.DoesNotContain(Ayer, Listadas())
+
+            Prueba046Catalogos.Caja(f, "tbCliente").Text = "X1"
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Assert.Contains("El número de cliente no es válido", contestador.Mensajes.Last())
+            Prueba046Catalogos.Caja(f, "tbCliente").Text = ""
+
+            ' Reimprimir shows the quotation's full page in 078's quotation window.
+            Dim lineas As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmRptCotizaciones", Sub(v)
+                                                                  lineas = PruebaReportes.Mostrado(v, "Cotizacion")
+                                                                  v.Close()
+                                                              End Sub)
+            dgv.CurrentCell = dgv.Rows(Listadas().IndexOf(Hoy)).Cells(0)
+            CType(Prueba046Catalogos.Caja(f, "btnReimprimir"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal({"P1|PRODUCTO P1|1|100|100", "P2|PRODUCTO P2|2|25|50"}, lineas.Select(Function(r) String.Join("|", r.Split("|"c).Skip(11))).ToArray())
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
