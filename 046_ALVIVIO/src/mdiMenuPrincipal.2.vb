@@ -1154,6 +1154,48 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Almacenes > Servicios: categorías, subcategorías, productos y servicios (039)"
+    Private Sub AlmSerCategorias_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmSerCategorias.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmCategoriasPYS
+        With mNvaFrm
+            .UcCategoriasPYS1.Servidor = gServer
+            .UcCategoriasPYS1.BaseDeDatos = gBaseDeDatos
+            .UcCategoriasPYS1.Usuario = gUsuario
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmSerSubCategorias_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmSerSubCategorias.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmSubCategoriasPYS
+        With mNvaFrm
+            .UcSubCategorias1.SRV = gServer
+            .UcSubCategorias1.BDD = gBaseDeDatos
+            .UcSubCategorias1.Usuario = gUsuario
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmSerProductosYServicios_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmSerProductosYServicios.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmProductosYServicios
+        With mNvaFrm
+            .UcProductosYServicios1.SRV = gServer
+            .UcProductosYServicios1.BDD = gBaseDeDatos
+            .UcProductosYServicios1.Usuario = gUsuario
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
 #Region "Herramientas: generar token (047)"
     Private Sub HerrGenerarToken_Click(sender As Object, e As EventArgs) Handles HerrGenerarToken.Click
         Dim vtCrearTKN As New clsCrearUsaTKN.clsCreaTKN
@@ -1839,6 +1881,113 @@ Partial Public Class mdiMenuPrincipal
             .Show()
         End With
     End Sub
+
+    Private Sub PerCatNivelDeEscalafon_Click(sender As Object, e As EventArgs) Handles PerCatNivelDeEscalafon.Click
+        Dim Grp As New frmNiveles
+        With Grp
+            With .UcNiveles1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+#End Region
+
+#Region "Almacenes > Configurar: naves y zonas (064)"
+    Private Sub AlmConNaves_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConNaves.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmNaves
+        With mNvaFrm
+            .UcNaves1.SRV = gServer
+            .UcNaves1.BDD = gBaseDeDatos
+            .UcNaves1.DGyCP = dsDGyCP
+            .UcNaves1.Almacen = gAlmacen
+            .UcNaves1.AlmacenNombre = gAlmacenNombre
+            .UcNaves1.MostrarBotones = CStr(1111)
+            .UcNaves1.NombreDeUsuario = gNombre
+            .UcNaves1.InicializarControl()
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub AlmConZonas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConZonas.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmZonas
+        With mNvaFrm
+            .UcZonas1.SRV = gServer
+            .UcZonas1.BDD = gBaseDeDatos
+            .UcZonas1.DGyCP = dsDGyCP
+            .UcZonas1.Almacen = gAlmacen
+            .UcZonas1.AlmacenNombre = gAlmacenNombre
+            .UcZonas1.MostrarBotones = CStr(1111)
+            .UcZonas1.NombreDeUsuario = gNombre
+            .UcZonas1.InicializarControl()
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Almacenes > Ofertas: configuración y calendario (053, 018)"
+
+    ''' <summary>
+    ''' Opens the offers screen as a maximized child inside this window. The session values
+    ''' (gServer, gBaseDeDatos, gAlmacen, gUsuario and dsDGyCP) are copied onto the hosted
+    ''' UcOfertas1 control before it is initialized.
+    ''' </summary>
+    Private Sub AlmOfeConfiguracion_Click(sender As Object, e As EventArgs) Handles AlmOfeConfiguracion.Click
+        Dim frmN As New frmOfertas
+        With frmN.UcOfertas1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            ' Four-character button string, kept as the control expects it. Other screens here
+            ' pass different strings such as "0110", "0111" or "0000".
+            .MostrarBotones = "1111"
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .NombreDeUsuario = gUsuario
+        End With
+        ' InicializarControl runs only after the With block has set every property, so the control
+        ' starts with the server, database and warehouse already assigned. Moving this call above
+        ' the With block would initialize it with those properties unset.
+        frmN.UcOfertas1.InicializarControl()
+        frmN.WindowState = FormWindowState.Maximized
+        ' Setting MdiParent before Show makes the form open inside this window's client area as an
+        ' MDI child. Together with the Maximized state, the screen fills that area instead of
+        ' floating as its own window.
+        frmN.MdiParent = Me
+        frmN.Show()
+    End Sub 'AlmOfeConfiguracion_click
+
+    ''' <summary>
+    ''' Opens the offers calendar as a maximized child. Only the server, database and warehouse are
+    ''' set, and no InicializarControl call is made, so the form is shown with just these three
+    ''' properties assigned.
+    ''' </summary>
+    Private Sub AlmOfeCalendarioDeOfertas_Click(sender As Object, e As EventArgs) Handles AlmOfeCalendarioDeOfertas.Click
+        Dim frmC As New frmCalendarioDeOfertas
+        With frmC.UcCalendarioDeOfertas1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+        End With
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.MdiParent = Me
+        frmC.Show()
+    End Sub
+
 
 #End Region
 
