@@ -138,7 +138,7 @@ Partial Public Class ucHorario
     ''' Each control instance creates its own helper objects when its fields are initialized, which
     ''' happens before InitializeComponent runs in New.
     ''' </summary>
-    Dim oMantHorarios As New clsAVI7N.clsMantHorarios
+    Dim oMantHorarios As New clsALVIVIO.clsMantHorarios
     Dim oProcGrales As New clsProcGenerales.clsProcGenerales
     ''' <summary>
     ''' An open OleDbDataReader keeps its connection busy until it is closed. Starting another

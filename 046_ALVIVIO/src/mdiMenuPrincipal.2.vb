@@ -1225,6 +1225,23 @@ Partial Public Class mdiMenuPrincipal
         End With
     End Sub
 
+    Private Sub PerCatHorarios_Click(sender As Object, e As EventArgs) Handles PerCatHorarios.Click
+        Dim Hrs As New frmHorarios
+        With Hrs
+            With .UcHorarios1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
 #End Region
 
 End Class

@@ -232,4 +232,65 @@ Public Class PruebaPersonal
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' Personal > Catálogos > Horarios: Nuevo asks for a day with hours (a schedule with none is
+    ''' refused); Monday's first shift, kept with Guardar, is saved with the schedule; Modificar
+    ''' brings it and saves the new description; Borrar deletes it with its days.
+    ''' </summary>
+    <Fact>
+    Public Sub HorarioConSusDiasDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim descripcion As String = "TURNO " & Now.Ticks
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatHorarios")
+            Dim dgv = CType(Caja(lista, "dgvRegistros"), DataGridView)
+            Dim PonerHora = Sub(f As Form, nombre As String, valor As Integer) CType(Caja(f, nombre), NumericUpDown).Value = valor
+
+            Prueba046Catalogos.CuandoAbra("frmHorario", Sub(f)
+                                                            Caja(f, "tbDescripcion").Text = descripcion
+                                                            Pulsar(f, "btnAceptar")
+                                                            CType(Caja(f, "clbSemana"), CheckedListBox).SetItemChecked(0, True)
+                                                            PonerHora(f, "nudHHIngreso1", 9)
+                                                            PonerHora(f, "nudHHSalida1", 18)
+                                                            PonerHora(f, "nudMMSalida1", 30)
+                                                            Pulsar(f, "btnGuardar")
+                                                            Pulsar(f, "btnAceptar")
+                                                            If f.Visible Then f.Close()
+                                                        End Sub)
+            Pulsar(lista, "btnNuevo")
+            Assert.Contains("al menos un ingreso y salida", contestador.Mensajes(0))
+            Assert.Contains("Valores guardados", contestador.Mensajes(2))
+            Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
+            Assert.Equal(descripcion, Consulta("SELECT Descripcion FROM AVI082HOR WHERE IdHorarioE = @v0", numero)(0))
+            Assert.Equal({9, 0, 18, 30}, Consulta("SELECT HHIngreso1, MMIngreso1, HHSalida1, MMSalida1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 1", numero).Select(Function(c) CInt(c)))
+            Assert.Equal(0, CInt(Consulta("SELECT HHIngreso1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 2", numero)(0)))
+            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+
+            Seleccionar(dgv, numero)
+            Dim traida As Decimal = -1
+            Prueba046Catalogos.CuandoAbra("frmHorario", Sub(f)
+                                                            traida = CType(Caja(f, "nudHHSalida1"), NumericUpDown).Value
+                                                            Caja(f, "tbDescripcion").Text = descripcion & " B"
+                                                            Pulsar(f, "btnAceptar")
+                                                            If f.Visible Then f.Close()
+                                                        End Sub)
+            Pulsar(lista, "btnModificar")
+            Assert.Equal(18D, traida)
+            Assert.Contains("[" & numero & "] se actualizo correctamente", contestador.Mensajes.Last())
+            Assert.Equal(descripcion & " B", Consulta("SELECT Descripcion FROM AVI082HOR WHERE IdHorarioE = @v0", numero)(0))
+            Assert.Equal(18, CInt(Consulta("SELECT HHSalida1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 1", numero)(0)))
+
+            Seleccionar(dgv, numero)
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmHorario", Sub(f)
+                                                            Pulsar(f, "btnAceptar")
+                                                            If f.Visible Then f.Close()
+                                                        End Sub)
+            Pulsar(lista, "btnBorrar")
+            Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
+            Assert.Null(Consulta("SELECT Descripcion FROM AVI082HOR WHERE IdHorarioE = @v0", numero))
+            Assert.Null(Consulta("SELECT Dia FROM AVI082HORD WHERE IdHorarioE = @v0", numero))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
