@@ -681,27 +681,6 @@ Partial Public Class mdiMenuPrincipal
 #End Region
 #Region "Nomina"
 
-    Private Sub PerCatPlazas_Click(sender As Object, e As EventArgs) Handles PerCatPlazas.Click
-        ' Positions additionally receive the warehouse and DGyCP, which the groups, employee-type,
-        ' level and schedule catalogs do not get.
-        Dim Pza As New frmPlazas
-        With Pza
-            With .UcPlazas1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .Almacen = gAlmacen
-                .DGyCP = dsDGyCP
-                .MostrarBotones = "1111"
-                .Usuario = gUsuario
-            End With
-
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Maximized
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
-
 
     Private Sub PerCatPercepciones_Click(sender As Object, e As EventArgs) Handles PerCatPercepciones.Click
 

@@ -51,7 +51,7 @@ Public Class ucPlaza
     ''' Declared without a type, so it holds an Object; InicializarControl trims it through late
     ''' binding, which needs a string to have been assigned first.
     ''' </summary>
-    Dim pAlmacenNombre = Nothing
+    Dim pAlmacenNombre = ""
     Public WriteOnly Property AlmacenNombre() As Object
         Set(ByVal value As Object)
             pAlmacenNombre = value
@@ -796,7 +796,7 @@ Public Class ucPlaza
     ''' </summary>
     Private Sub LlenarComboGrupos()
 
-        Dim oMantGrupos As New clsAVI7N.clsMantGrupos
+        Dim oMantGrupos As New clsALVIVIO.clsMantGrupos
         Dim RS As OleDb.OleDbDataReader = Nothing
         Dim DS As New DataSet
 
@@ -823,7 +823,7 @@ Public Class ucPlaza
     ''' </summary>
     Private Sub LlenarComboTipoEmpleado()
 
-        Dim oMantTiposDeEmpleado As New clsAVI7N.clsMantTiposDeEmpleado
+        Dim oMantTiposDeEmpleado As New clsALVIVIO.clsMantTiposDeEmpleado
         Dim RS As OleDb.OleDbDataReader = Nothing
         Dim DS As New DataSet
 
@@ -850,7 +850,7 @@ Public Class ucPlaza
     ''' </summary>
     Private Sub LlenarComboNiveles()
 
-        Dim oMantNiveles As New clsAVI7N.clsMantNiveles
+        Dim oMantNiveles As New clsGARLERA7N.clsMantNiveles
         Dim RS As OleDb.OleDbDataReader = Nothing
         Dim DS As New DataSet
 
@@ -878,7 +878,7 @@ Public Class ucPlaza
     ''' </summary>
     Private Sub LlenarComboHorarios()
 
-        Dim oMantHorarios As New clsAVI7N.clsMantHorarios
+        Dim oMantHorarios As New clsALVIVIO.clsMantHorarios
         Dim RS As OleDb.OleDbDataReader = Nothing
         Dim DS As New DataSet
 

@@ -1,7 +1,7 @@
 Public Class frmPlaza
 
     Private Sub UcPlaza1_CerrarElControl() Handles UcPlaza1.CerrarElControl
-        ' Only hidden, never disposed here, so the editor can reappear.
-        Me.Hide()
+        ' Closed, not only hidden: under Mono a hidden modal dialog leaves its owner disabled.
+        Me.Close()
     End Sub
 End Class

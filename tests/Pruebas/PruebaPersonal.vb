@@ -293,4 +293,77 @@ Public Class PruebaPersonal
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' Personal > Catálogos > Plazas: a position of the warehouse with its group, employee type,
+    ''' level, schedule, salary and one activity (one with no description is refused); Modificar
+    ''' brings it and saves the new salary; Borrar deletes it with its activities.
+    ''' </summary>
+    <Fact>
+    Public Sub PlazaConSuActividadDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = CStr(Now.Ticks Mod 100000000)
+            Consulta("INSERT INTO AVI090GRU (Descripcion) VALUES (@v0)", "GRUPO " & marca)
+            Consulta("INSERT INTO AVI081TEM (Descripcion) VALUES (@v0)", "TIPO " & marca)
+            Consulta("INSERT INTO AVI080NIV (Nivel, Descripcion) VALUES (@v0, 'NIVEL DE PLAZA')", "P" & marca)
+            Dim grupo As Integer = CInt(Consulta("SELECT Grupo FROM AVI090GRU WHERE Descripcion = @v0", "GRUPO " & marca)(0))
+            Dim tipo As Integer = CInt(Consulta("SELECT TipoEmpleado FROM AVI081TEM WHERE Descripcion = @v0", "TIPO " & marca)(0))
+            If Consulta("SELECT IdHorarioE FROM AVI082HOR") Is Nothing Then Consulta("INSERT INTO AVI082HOR (Descripcion) VALUES ('MATUTINO')")
+            Dim descripcion As String = "CAJERO " & marca
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatPlazas")
+            Dim dgv = CType(Caja(lista, "dgvRegistros"), DataGridView)
+
+            Dim horario As Object = Nothing
+            Prueba046Catalogos.CuandoAbra("frmPlaza", Sub(f)
+                                                          Pulsar(f, "btnAceptar")
+                                                          Caja(f, "tbDescripcion").Text = descripcion
+                                                          CType(Caja(f, "cmbGrupos"), ComboBox).SelectedValue = grupo
+                                                          CType(Caja(f, "cmbTiposEmpleado"), ComboBox).SelectedValue = tipo
+                                                          CType(Caja(f, "cmbNiveles"), ComboBox).SelectedValue = "P" & marca
+                                                          horario = CType(Caja(f, "cmbHorarios"), ComboBox).SelectedValue
+                                                          Caja(f, "tbSueldo").Text = "1500"
+                                                          Caja(f, "tbPorcComision").Text = "2"
+                                                          Prueba046Catalogos.CuandoAbra("frmActividad", Sub(a)
+                                                                                                            Caja(a, "tbActividad").Text = "ATENDER LA CAJA"
+                                                                                                            Pulsar(a, "btnAceptar")
+                                                                                                        End Sub)
+                                                          Pulsar(f, "btnAgregar")
+                                                          Pulsar(f, "btnAceptar")
+                                                          If f.Visible Then f.Close()
+                                                      End Sub)
+            Pulsar(lista, "btnNuevo")
+            Assert.Contains("Debe especificar una descripcion para la plaza", contestador.Mensajes(0))
+            Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
+            Dim fila = Consulta("SELECT Almacen, Descripcion, Grupo, TipoEmpleado, Nivel, Sueldo, PorcentajeComision, Horario, Usuario FROM AVI084PLA WHERE Plaza = @v0", numero)
+            Assert.Equal({"1", descripcion, CStr(grupo), CStr(tipo), "P" & marca, "1500", "2", CStr(horario), "CAJERO1"},
+                         fila.Select(Function(c) If(TypeOf c Is Decimal, CStr(CInt(c)), CStr(c))))
+            Assert.Equal("ATENDER LA CAJA", Consulta("SELECT Descripcion FROM AVI084PLAA WHERE Plaza = @v0", numero)(0))
+            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+
+            Seleccionar(dgv, numero)
+            Dim traida As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmPlaza", Sub(f)
+                                                          traida = Caja(f, "tbDescripcion").Text & "|" & CType(Caja(f, "dgvActividades"), DataGridView).Rows.Count
+                                                          Caja(f, "tbSueldo").Text = "1800"
+                                                          Pulsar(f, "btnAceptar")
+                                                          If f.Visible Then f.Close()
+                                                      End Sub)
+            Pulsar(lista, "btnModificar")
+            Assert.Equal(descripcion & "|1", traida)
+            Assert.Equal(1800D, CDec(Consulta("SELECT Sueldo FROM AVI084PLA WHERE Plaza = @v0", numero)(0)))
+            Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM AVI084PLAA WHERE Plaza = @v0", numero)(0)))
+
+            Seleccionar(dgv, numero)
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmPlaza", Sub(f)
+                                                          Pulsar(f, "btnAceptar")
+                                                          If f.Visible Then f.Close()
+                                                      End Sub)
+            Pulsar(lista, "btnBorrar")
+            Assert.Null(Consulta("SELECT Descripcion FROM AVI084PLA WHERE Plaza = @v0", numero))
+            Assert.Null(Consulta("SELECT Descripcion FROM AVI084PLAA WHERE Plaza = @v0", numero))
+            Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class

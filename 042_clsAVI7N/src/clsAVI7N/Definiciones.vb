@@ -362,7 +362,7 @@ Public Class clsMantPlazas
         gBDD = BDD
         gSVR = SVR
         PrepararConexion(Conexion)
-        PrepararComandoPA(Conexion, cmd, "sp_GrabarPlaza")
+        PrepararComandoPA(Conexion, cmd, "sp_GrabarActividad")
         cmd.Parameters.AddWithValue("@Almacen", Almacen)
         cmd.Parameters.AddWithValue("@Plaza", Plaza)
         cmd.Parameters.AddWithValue("@Descripcion", Descripcion.Trim)
