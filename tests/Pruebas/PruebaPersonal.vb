@@ -366,4 +366,57 @@ Public Class PruebaPersonal
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' A password reset in Control de ingreso, then the first sign-in: frmLogin asks for the new
+    ''' password's confirmation, stores it, and the user signs in with it the next time.
+    ''' </summary>
+    <Fact>
+    Public Sub ContraseñaReseteadaSePideEnElPrimerIngreso()
+        Using contestador As New ContestadorDeMensajes
+            Consulta("DELETE u FROM AVI091USU u JOIN AVI090GRU g ON g.Grupo = u.Grupo WHERE g.Descripcion LIKE '0 %'")
+            Consulta("DELETE FROM AVI090GRU WHERE Descripcion LIKE '0 %'")
+            Dim perfil As String = "VENDEDOR" & (Now.Ticks Mod 1000000)
+            Consulta("INSERT INTO AVI090GRU (Descripcion, Usuario) VALUES ('0 VENDEDORES', 'PRUEBA')")
+            Dim grupo As Integer = CInt(Consulta("SELECT Grupo FROM AVI090GRU WHERE Descripcion = '0 VENDEDORES'")(0))
+            Consulta("INSERT INTO AVI091USU (Grupo, Perfil, Nombre, Ubicacion, Contraseña) VALUES (@v0, @v1, 'VENDEDOR', 'PISO', '4142')", grupo, perfil)
+
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim control As Form = Prueba046Catalogos.Abrir(mdi, "PerControlDeIngreso")
+            Dim usuarios = CType(Caja(control, "lbUsuarios"), ListBox)
+            usuarios.ClearSelected()
+            usuarios.SelectedIndex = 0
+            contestador.Respuesta = DialogResult.Yes
+            Pulsar(control, "btnResetearPassword")
+            Assert.Contains("será reseteada", contestador.Mensajes.Single())
+            Assert.Equal("", Consulta("SELECT Contraseña FROM AVI091USU WHERE Perfil = @v0", perfil)(0))
+            control.Close()
+
+            Dim Globales As Type = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Dim Ingresar = Sub(clave As String, confirmacion As String)
+                               Dim login As New ALVIVIO.frmLogin With {.Servidor = "SERVIDOR\INSTANCIA,1433", .BaseDeDatos = Base, .DGyCP = New DataSet}
+                               Prueba046Catalogos.CuandoAbra("frmLogin", Sub(f)
+                                                                             Caja(f, "tbUsuario").Text = perfil
+                                                                             Caja(f, "tbPassword").Text = clave
+                                                                             Pulsar(f, "OK")
+                                                                             If confirmacion <> "" Then
+                                                                                 Assert.True(Caja(f, "tbVerificaContraseña").Visible)
+                                                                                 Caja(f, "tbVerificaContraseña").Text = confirmacion
+                                                                                 Pulsar(f, "OK")
+                                                                             End If
+                                                                             If f.Visible Then f.Close()
+                                                                         End Sub)
+                               Globales.GetField("gUsuario").SetValue(Nothing, "")
+                               login.ShowDialog(mdi)
+                           End Sub
+            contestador.Mensajes.Clear()
+            contestador.Respuesta = DialogResult.OK
+            Ingresar("Nueva1", "Nueva1")
+            Assert.Equal(perfil, Globales.GetField("gUsuario").GetValue(Nothing))
+            Assert.NotEqual("", Consulta("SELECT Contraseña FROM AVI091USU WHERE Perfil = @v0", perfil)(0))
+            Ingresar("Nueva1", "")
+            Assert.Equal(perfil, Globales.GetField("gUsuario").GetValue(Nothing))
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
