@@ -232,4 +232,191 @@ Public Class PruebaPersonal
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' Personal > Catálogos > Horarios: Nuevo asks for a day with hours (a schedule with none is
+    ''' refused); Monday's first shift, kept with Guardar, is saved with the schedule; Modificar
+    ''' brings it and saves the new description; Borrar deletes it with its days.
+    ''' </summary>
+    <Fact>
+    Public Sub HorarioConSusDiasDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim descripcion As String = "TURNO " & Now.Ticks
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatHorarios")
+            Dim dgv = CType(Caja(lista, "dgvRegistros"), DataGridView)
+            Dim PonerHora = Sub(f As Form, nombre As String, valor As Integer) CType(Caja(f, nombre), NumericUpDown).Value = valor
+
+            Prueba046Catalogos.CuandoAbra("frmHorario", Sub(f)
+                                                            Caja(f, "tbDescripcion").Text = descripcion
+                                                            Pulsar(f, "btnAceptar")
+                                                            CType(Caja(f, "clbSemana"), CheckedListBox).SetItemChecked(0, True)
+                                                            PonerHora(f, "nudHHIngreso1", 9)
+                                                            PonerHora(f, "nudHHSalida1", 18)
+                                                            PonerHora(f, "nudMMSalida1", 30)
+                                                            Pulsar(f, "btnGuardar")
+                                                            Pulsar(f, "btnAceptar")
+                                                            If f.Visible Then f.Close()
+                                                        End Sub)
+            Pulsar(lista, "btnNuevo")
+            Assert.Contains("al menos un ingreso y salida", contestador.Mensajes(0))
+            Assert.Contains("Valores guardados", contestador.Mensajes(2))
+            Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
+            Assert.Equal(descripcion, Consulta("SELECT Descripcion FROM AVI082HOR WHERE IdHorarioE = @v0", numero)(0))
+            Assert.Equal({9, 0, 18, 30}, Consulta("SELECT HHIngreso1, MMIngreso1, HHSalida1, MMSalida1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 1", numero).Select(Function(c) CInt(c)))
+            Assert.Equal(0, CInt(Consulta("SELECT HHIngreso1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 2", numero)(0)))
+            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+
+            Seleccionar(dgv, numero)
+            Dim traida As Decimal = -1
+            Prueba046Catalogos.CuandoAbra("frmHorario", Sub(f)
+                                                            traida = CType(Caja(f, "nudHHSalida1"), NumericUpDown).Value
+                                                            Caja(f, "tbDescripcion").Text = descripcion & " B"
+                                                            Pulsar(f, "btnAceptar")
+                                                            If f.Visible Then f.Close()
+                                                        End Sub)
+            Pulsar(lista, "btnModificar")
+            Assert.Equal(18D, traida)
+            Assert.Contains("[" & numero & "] se actualizo correctamente", contestador.Mensajes.Last())
+            Assert.Equal(descripcion & " B", Consulta("SELECT Descripcion FROM AVI082HOR WHERE IdHorarioE = @v0", numero)(0))
+            Assert.Equal(18, CInt(Consulta("SELECT HHSalida1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 1", numero)(0)))
+
+            Seleccionar(dgv, numero)
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmHorario", Sub(f)
+                                                            Pulsar(f, "btnAceptar")
+                                                            If f.Visible Then f.Close()
+                                                        End Sub)
+            Pulsar(lista, "btnBorrar")
+            Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
+            Assert.Null(Consulta("SELECT Descripcion FROM AVI082HOR WHERE IdHorarioE = @v0", numero))
+            Assert.Null(Consulta("SELECT Dia FROM AVI082HORD WHERE IdHorarioE = @v0", numero))
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
+    ''' Personal > Catálogos > Plazas: a position of the warehouse with its group, employee type,
+    ''' level, schedule, salary and one activity (one with no description is refused); Modificar
+    ''' brings it and saves the new salary; Borrar deletes it with its activities.
+    ''' </summary>
+    <Fact>
+    Public Sub PlazaConSuActividadDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = CStr(Now.Ticks Mod 100000000)
+            Consulta("INSERT INTO AVI090GRU (Descripcion) VALUES (@v0)", "GRUPO " & marca)
+            Consulta("INSERT INTO AVI081TEM (Descripcion) VALUES (@v0)", "TIPO " & marca)
+            Consulta("INSERT INTO AVI080NIV (Nivel, Descripcion) VALUES (@v0, 'NIVEL DE PLAZA')", "P" & marca)
+            Dim grupo As Integer = CInt(Consulta("SELECT Grupo FROM AVI090GRU WHERE Descripcion = @v0", "GRUPO " & marca)(0))
+            Dim tipo As Integer = CInt(Consulta("SELECT TipoEmpleado FROM AVI081TEM WHERE Descripcion = @v0", "TIPO " & marca)(0))
+            If Consulta("SELECT IdHorarioE FROM AVI082HOR") Is Nothing Then Consulta("INSERT INTO AVI082HOR (Descripcion) VALUES ('MATUTINO')")
+            Dim descripcion As String = "CAJERO " & marca
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatPlazas")
+            Dim dgv = CType(Caja(lista, "dgvRegistros"), DataGridView)
+
+            Dim horario As Object = Nothing
+            Prueba046Catalogos.CuandoAbra("frmPlaza", Sub(f)
+                                                          Pulsar(f, "btnAceptar")
+                                                          Caja(f, "tbDescripcion").Text = descripcion
+                                                          CType(Caja(f, "cmbGrupos"), ComboBox).SelectedValue = grupo
+                                                          CType(Caja(f, "cmbTiposEmpleado"), ComboBox).SelectedValue = tipo
+                                                          CType(Caja(f, "cmbNiveles"), ComboBox).SelectedValue = "P" & marca
+                                                          horario = CType(Caja(f, "cmbHorarios"), ComboBox).SelectedValue
+                                                          Caja(f, "tbSueldo").Text = "1500"
+                                                          Caja(f, "tbPorcComision").Text = "2"
+                                                          Prueba046Catalogos.CuandoAbra("frmActividad", Sub(a)
+                                                                                                            Caja(a, "tbActividad").Text = "ATENDER LA CAJA"
+                                                                                                            Pulsar(a, "btnAceptar")
+                                                                                                        End Sub)
+                                                          Pulsar(f, "btnAgregar")
+                                                          Pulsar(f, "btnAceptar")
+                                                          If f.Visible Then f.Close()
+                                                      End Sub)
+            Pulsar(lista, "btnNuevo")
+            Assert.Contains("Debe especificar una descripcion para la plaza", contestador.Mensajes(0))
+            Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
+            Dim fila = Consulta("SELECT Almacen, Descripcion, Grupo, TipoEmpleado, Nivel, Sueldo, PorcentajeComision, Horario, Usuario FROM AVI084PLA WHERE Plaza = @v0", numero)
+            Assert.Equal({"1", descripcion, CStr(grupo), CStr(tipo), "P" & marca, "1500", "2", CStr(horario), "CAJERO1"},
+                         fila.Select(Function(c) If(TypeOf c Is Decimal, CStr(CInt(c)), CStr(c))))
+            Assert.Equal("ATENDER LA CAJA", Consulta("SELECT Descripcion FROM AVI084PLAA WHERE Plaza = @v0", numero)(0))
+            Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+
+            Seleccionar(dgv, numero)
+            Dim traida As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmPlaza", Sub(f)
+                                                          traida = Caja(f, "tbDescripcion").Text & "|" & CType(Caja(f, "dgvActividades"), DataGridView).Rows.Count
+                                                          Caja(f, "tbSueldo").Text = "1800"
+                                                          Pulsar(f, "btnAceptar")
+                                                          If f.Visible Then f.Close()
+                                                      End Sub)
+            Pulsar(lista, "btnModificar")
+            Assert.Equal(descripcion & "|1", traida)
+            Assert.Equal(1800D, CDec(Consulta("SELECT Sueldo FROM AVI084PLA WHERE Plaza = @v0", numero)(0)))
+            Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM AVI084PLAA WHERE Plaza = @v0", numero)(0)))
+
+            Seleccionar(dgv, numero)
+            contestador.Respuesta = DialogResult.Yes
+            Prueba046Catalogos.CuandoAbra("frmPlaza", Sub(f)
+                                                          Pulsar(f, "btnAceptar")
+                                                          If f.Visible Then f.Close()
+                                                      End Sub)
+            Pulsar(lista, "btnBorrar")
+            Assert.Null(Consulta("SELECT Descripcion FROM AVI084PLA WHERE Plaza = @v0", numero))
+            Assert.Null(Consulta("SELECT Descripcion FROM AVI084PLAA WHERE Plaza = @v0", numero))
+            Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
+    ''' A password reset in Control de ingreso, then the first sign-in: frmLogin asks for the new
+    ''' password's confirmation, stores it, and the user signs in with it the next time.
+    ''' </summary>
+    <Fact>
+    Public Sub ContraseñaReseteadaSePideEnElPrimerIngreso()
+        Using contestador As New ContestadorDeMensajes
+            Consulta("DELETE u FROM AVI091USU u JOIN AVI090GRU g ON g.Grupo = u.Grupo WHERE g.Descripcion LIKE '0 %'")
+            Consulta("DELETE FROM AVI090GRU WHERE Descripcion LIKE '0 %'")
+            Dim perfil As String = "VENDEDOR" & (Now.Ticks Mod 1000000)
+            Consulta("INSERT INTO AVI090GRU (Descripcion, Usuario) VALUES ('0 VENDEDORES', 'PRUEBA')")
+            Dim grupo As Integer = CInt(Consulta("SELECT Grupo FROM AVI090GRU WHERE Descripcion = '0 VENDEDORES'")(0))
+            Consulta("INSERT INTO AVI091USU (Grupo, Perfil, Nombre, Ubicacion, Contraseña) VALUES (@v0, @v1, 'VENDEDOR', 'PISO', '4142')", grupo, perfil)
+
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim control As Form = Prueba046Catalogos.Abrir(mdi, "PerControlDeIngreso")
+            Dim usuarios = CType(Caja(control, "lbUsuarios"), ListBox)
+            usuarios.ClearSelected()
+            usuarios.SelectedIndex = 0
+            contestador.Respuesta = DialogResult.Yes
+            Pulsar(control, "btnResetearPassword")
+            Assert.Contains("será reseteada", contestador.Mensajes.Single())
+            Assert.Equal("", Consulta("SELECT Contraseña FROM AVI091USU WHERE Perfil = @v0", perfil)(0))
+            control.Close()
+
+            Dim Globales As Type = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Dim Ingresar = Sub(clave As String, confirmacion As String)
+                               Dim login As New ALVIVIO.frmLogin With {.Servidor = "SERVIDOR\INSTANCIA,1433", .BaseDeDatos = Base, .DGyCP = New DataSet}
+                               Prueba046Catalogos.CuandoAbra("frmLogin", Sub(f)
+                                                                             Caja(f, "tbUsuario").Text = perfil
+                                                                             Caja(f, "tbPassword").Text = clave
+                                                                             Pulsar(f, "OK")
+                                                                             If confirmacion <> "" Then
+                                                                                 Assert.True(Caja(f, "tbVerificaContraseña").Visible)
+                                                                                 Caja(f, "tbVerificaContraseña").Text = confirmacion
+                                                                                 Pulsar(f, "OK")
+                                                                             End If
+                                                                             If f.Visible Then f.Close()
+                                                                         End Sub)
+                               Globales.GetField("gUsuario").SetValue(Nothing, "")
+                               login.ShowDialog(mdi)
+                           End Sub
+            contestador.Mensajes.Clear()
+            contestador.Respuesta = DialogResult.OK
+            Ingresar("Nueva1", "Nueva1")
+            Assert.Equal(perfil, Globales.GetField("gUsuario").GetValue(Nothing))
+            Assert.NotEqual("", Consulta("SELECT Contraseña FROM AVI091USU WHERE Perfil = @v0", perfil)(0))
+            Ingresar("Nueva1", "")
+            Assert.Equal(perfil, Globales.GetField("gUsuario").GetValue(Nothing))
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
