@@ -1,9 +1,13 @@
--- Monedas del SAT por descripción (TdeMSAT.xml) (046 mdlArchivosXML.CrearTablasYArchivosXML, por 042 clsMantGenerales.DSDatosGeneralesYCombosDeProductos).
+-- Monedas del SAT por descripción, con su último tipo de cambio (TdeMSAT.xml) (046 mdlArchivosXML.CrearTablasYArchivosXML, por 042 clsMantGenerales.DSDatosGeneralesYCombosDeProductos).
 DROP PROCEDURE IF EXISTS sp_TiposDeMonedaPorDescripcionSAT;
 DELIMITER //
 CREATE PROCEDURE sp_TiposDeMonedaPorDescripcionSAT()
 BEGIN
-    SELECT Moneda, Descripcion, Decimales, PorcentajeVariacion, InicioVigencia, FinVigencia, Predeterminado + 0 AS Predeterminado, Visible + 0 AS Visible
-      FROM SAT.SATMoneda ORDER BY Descripcion;
+    SELECT m.Moneda, m.Descripcion, m.Decimales, m.PorcentajeVariacion, m.InicioVigencia, m.FinVigencia, m.Predeterminado + 0 AS Predeterminado, m.Visible + 0 AS Visible,
+           IFNULL(h.ValorDeCompra, 1) AS ValorDeCompra, IFNULL(h.ValorDeVenta, 1) AS ValorDeVenta, IFNULL(h.ValorPromedio, 1) AS ValorPromedio
+      FROM SAT.SATMoneda m
+      LEFT JOIN HistoricoMonedas h ON h.Moneda = m.Moneda
+       AND h.Fecha = (SELECT MAX(u.Fecha) FROM HistoricoMonedas u WHERE u.Moneda = m.Moneda)
+     ORDER BY m.Descripcion;
 END //
 DELIMITER ;

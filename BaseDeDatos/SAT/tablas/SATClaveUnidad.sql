@@ -9,3 +9,6 @@ CREATE TABLE IF NOT EXISTS SATClaveUnidad (
     Simbolo        VARCHAR(30) NULL,
     Predeterminado BIT NOT NULL DEFAULT 0
 );
+-- Solo las claves que usan las pruebas (la pieza, en el editor de productos de 004).
+INSERT IGNORE INTO SATClaveUnidad (ClaveUnidad, Nombre, Descripcion, Simbolo) VALUES
+    ('H87', 'Pieza', 'Número de objetos individuales.', NULL);

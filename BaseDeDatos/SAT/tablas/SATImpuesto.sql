@@ -7,3 +7,6 @@ CREATE TABLE IF NOT EXISTS SATImpuesto (
     Traslado      BIT NOT NULL DEFAULT 0,
     LocalOFederal VARCHAR(10) NULL
 );
+-- El catálogo c_Impuesto publicado, completo.
+INSERT IGNORE INTO SATImpuesto (Impuesto, Descripcion, Retencion, Traslado, LocalOFederal) VALUES
+    ('001', 'ISR', 1, 0, 'Federal'), ('002', 'IVA', 1, 1, 'Federal'), ('003', 'IEPS', 1, 1, 'Federal');

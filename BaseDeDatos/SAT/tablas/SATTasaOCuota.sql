@@ -11,3 +11,7 @@ CREATE TABLE IF NOT EXISTS SATTasaOCuota (
     InicioVigencia DATETIME NULL,
     FinVigencia    DATETIME NULL
 );
+-- Solo las tasas que usan las pruebas (el IVA trasladado al 16 %, en la captura de precios de 095).
+INSERT INTO SATTasaOCuota (RangoOFijo, ValorMinimo, ValorMaximo, Impuesto, Factor, Traslado, Retencion)
+SELECT 'Fijo', NULL, 0.160000, '002', 'Tasa', 1, 0 FROM DUAL
+ WHERE NOT EXISTS (SELECT 1 FROM SATTasaOCuota WHERE Impuesto = '002' AND ValorMaximo = 0.160000 AND Traslado = 1);

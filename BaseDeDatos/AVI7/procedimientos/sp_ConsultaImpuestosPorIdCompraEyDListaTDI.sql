@@ -1,0 +1,16 @@
+-- Los impuestos retenidos (R) o trasladados (T) de una lista en una partida de compra, con la
+-- clave del impuesto del SAT y su tasa (042 clsMantImpuestos.ConsultaImpuestosPorIdCompraEyDListaTDI;
+-- 095 ucCapturarPrecios los marca en sus rejillas).
+DROP PROCEDURE IF EXISTS sp_ConsultaImpuestosPorIdCompraEyDListaTDI;
+DELIMITER //
+CREATE PROCEDURE sp_ConsultaImpuestosPorIdCompraEyDListaTDI(IN pIdCompraE INT, IN pIdCompraD INT, IN pLista INT,
+                                                            IN pTipoDeImpuesto VARCHAR(1))
+BEGIN
+    SELECT DISTINCT s.Impuesto AS ClaveImpuesto, i.Porcentaje AS LlaveToC
+      FROM AVI014COMDI i
+      JOIN SAT.vwImpuestosTasaOCuota s ON s.Porcentaje = i.Porcentaje
+       AND ((i.TipoDeImpuesto = 'R' AND s.Retencion = 1) OR (i.TipoDeImpuesto = 'T' AND s.Traslado = 1))
+     WHERE i.IdCompraE = pIdCompraE AND i.IdCompraD = pIdCompraD AND i.Lista = pLista
+       AND i.TipoDeImpuesto = pTipoDeImpuesto;
+END //
+DELIMITER ;

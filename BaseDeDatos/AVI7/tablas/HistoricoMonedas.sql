@@ -1,0 +1,10 @@
+-- Tipos de cambio de cada moneda por fecha (042 clsMantHistoricoMonedas); las monedas del SAT
+-- (sp_TiposDeMonedaPorDescripcionSAT) llevan el último, y 1 la que no tiene ninguno.
+CREATE TABLE IF NOT EXISTS HistoricoMonedas (
+    Moneda        VARCHAR(3) NOT NULL,
+    Fecha         DATE NOT NULL,
+    ValorDeCompra DECIMAL(18,6) NOT NULL,
+    ValorDeVenta  DECIMAL(18,6) NOT NULL,
+    ValorPromedio DECIMAL(18,6) NOT NULL,
+    PRIMARY KEY (Moneda, Fecha)
+);
