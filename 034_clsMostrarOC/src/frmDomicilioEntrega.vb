@@ -15,12 +15,12 @@ Public Class frmDomicilioEntrega
     ''' <summary>
     ''' Business object for the sales-note path, used only when pIdVentaE is positive.
     ''' </summary>
-    Dim oMantOpCaja As New clsALVIVIO.clsMantOpCaja
+    Dim oMantOpCaja As New clsAVI7N.clsMantOpCaja
     ''' <summary>
     ''' Business object for the order path, used only when pIdVentaE is not positive and pIdPedidoE
     ''' is.
     ''' </summary>
-    Dim oMantPedidos As New clsALVIVIO.clsMantPedidos
+    Dim oMantPedidos As New clsAVI7N.clsMantPedidos
 
     ''' <summary>
     ''' Supplies the focus highlighting and the digit filter used by the text box handlers below.
