@@ -2041,4 +2041,37 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Terceros > Proveedores > Pedidos (089)"
+
+    Private Sub TerProPedidos_Click(sender As Object, e As EventArgs) Handles TerProPedidos.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The orders screen is the only supplier screen that receives the shared FechaDeOperacion.
+        Dim Pedidos As New frmPedidos
+        With Pedidos
+
+            .MdiParent = Me
+            With .UcPedidos1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .FechaDeOperacion = FechaDeOperacion
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                ' The user name is trimmed before it is handed over.
+                .Usuario = gUsuario.Trim
+            End With
+
+            ' InicializarControl is called only after every property above has been set.
+            .UcPedidos1.InicializarControl()
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

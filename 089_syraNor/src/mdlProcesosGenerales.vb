@@ -5,7 +5,7 @@ Module mdlProcesosGenerales
     ''' search leaves them as they were. If reading the choice throws, both become empty strings.
     ''' </summary>
     Public Sub BuscarProveedor(ByVal BDD As String, ByVal SRV As String, ByRef Llave As Object, ByRef Descripcion As Object)
-        Dim frmBuscarPrv As New frmBuscarProveedor
+        Dim frmBuscarPrv As New frmBuscar
         With frmBuscarPrv
             With .UcBuscar1
                 .BaseDeDatos = BDD

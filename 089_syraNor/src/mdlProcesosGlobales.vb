@@ -563,7 +563,7 @@ Module mdlProcesosGlobales
   ''' leaves the list empty.
   ''' </summary>
   Public Sub LLenarComboMonedasYTDC(BDD As String, SVR As String, FechaDeOperacion As Date, ByRef cmbMoneda As ToolStripComboBox)
-    Dim oMonedas As New clsGARLERA7N.clsMantHistoricoMonedas
+    Dim oMonedas As New clsALVIVIO.clsMantHistoricoMonedas
     Dim olrMonedas As OleDb.OleDbDataReader = Nothing
     Dim dsMonedas As New DataSet
     olrMonedas = oMonedas.TipoDeCambioPorFecha(BDD, SVR, FechaDeOperacion)

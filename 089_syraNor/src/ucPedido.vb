@@ -521,7 +521,7 @@ Public Class ucPedido
                 MsgBox("El numero de cliente debe ser mayor a cero. Verifique.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "CLIENTE")
             Else
                 Dim oCte As New clsAVI7N.clsMantClientes
-                CteReader = oCte.ConsultaNombreCliente(pBaseDeDatos, pServidor, ClienteNumero)
+                CteReader = oCte.ConsultaDatosClientes(pBaseDeDatos, pServidor, ClienteNumero)
                 ' When the reader has no rows, the name box keeps its previous text.
                 If CteReader.HasRows = True Then
                     ' The old Cliente table is dropped first because Tables.Add throws on a name
@@ -767,7 +767,7 @@ Public Class ucPedido
             If VendedorNumero = 0 Then
                 MsgBox("El numero de vendedor debe ser mayor a cero. Verifique.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "VENDEDOR")
             Else
-                Dim oVend As New clsAVI7N.clsMantEmpleados
+                Dim oVend As New clsALVIVIO.clsMantEmpleados
                 EmpReader = oVend.ConsultaDatosEmpleado(pBaseDeDatos, pServidor, VendedorNumero)
                 If EmpReader.HasRows = True Then
                     If dsPCV.Tables.Contains("Vendedor") = True Then
@@ -839,7 +839,7 @@ Public Class ucPedido
                     Dim xNumeroDeCliente As Integer = Integer.Parse(tbCliente.Text.Trim)
                     If xNumeroDeCliente > 0 Then
                         Dim oCte As New clsAVI7N.clsMantClientes
-                        BCteReader = oCte.ConsultaNombreCliente(pBaseDeDatos, pServidor, xNumeroDeCliente)
+                        BCteReader = oCte.ConsultaDatosClientes(pBaseDeDatos, pServidor, xNumeroDeCliente)
                         If BCteReader.HasRows = True Then
                             If dsPCV.Tables.Contains("Cliente") = True Then
                                 dsPCV.Tables.Remove("Cliente")
@@ -860,7 +860,7 @@ Public Class ucPedido
                     BEmpReader = Nothing
                     Dim xNumeroDeVendedor As Integer = Integer.Parse(tbVendedor.Text.Trim)
                     If xNumeroDeVendedor > 0 Then
-                        Dim oVend As New clsAVI7N.clsMantEmpleados
+                        Dim oVend As New clsALVIVIO.clsMantEmpleados
                         BEmpReader = oVend.ConsultaDatosEmpleado(pBaseDeDatos, pServidor, xNumeroDeVendedor)
                         If BEmpReader.HasRows = True Then
                             If dsPCV.Tables.Contains("Vendedor") = True Then

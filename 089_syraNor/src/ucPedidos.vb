@@ -504,7 +504,7 @@ Public Class ucPedidos
         If IsNumeric(dgvPedidos.Item(9, pRenglon).Value) Then
             lNumeroDeCliente = CType(dgvPedidos.Item(9, pRenglon).Value, Integer)
         End If
-        Dim ofrmConsultaCliente As New frmConsultaCliente
+        Dim ofrmConsultaCliente As New frmInformacionCliente
         With ofrmConsultaCliente
             .Text = "CLIENTES"
             .UcConsultaInformacion1.Servidor = pServidor
