@@ -11,5 +11,5 @@ CREATE TABLE IF NOT EXISTS PedidosE (
     Vendedor      INT NULL,
     Usuario       VARCHAR(30) NULL,
     Observaciones VARCHAR(500) NULL,
-    Estatus       VARCHAR(2) NOT NULL DEFAULT 'PE'
+    Estatus       CHAR(1) NOT NULL DEFAULT 'S'
 );
