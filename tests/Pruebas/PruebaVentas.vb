@@ -28,6 +28,12 @@ Public Class PruebaVentas
         End Using
     End Function
 
+    ''' <summary>The stock of a product in warehouse 1 (the view the stock screens read).</summary>
+    Private Shared Function Existencia(producto As String) As Decimal
+        Dim fila = Consulta("SELECT COALESCE(SUM(PiezasExistencia), 0) FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v", producto)
+        Return CDec(fila(0))
+    End Function
+
     ''' <summary>
     ''' A sale of till caja made now, as the till records it: the header (GrabarVenta), each line
     ''' (ConsecutivoVentaDetalle, then RegrabarVentaDetalle with quantity and price; lineas holds
@@ -98,7 +104,8 @@ Public Class PruebaVentas
     ''' <summary>
     ''' Ventas > Corte de caja: the till list of the warehouse opens from the menu; the cut of the
     ''' chosen till lists the day's sales and totals what was paid by payment form, the change given
-    ''' in cash. A sale cancelled from the cut, with its reason, leaves the sales and the totals.
+    ''' in cash. A sale cancelled from the cut, with its reason, leaves the sales and the totals and
+    ''' its pieces are back in stock.
     ''' The movements report's menu item opens the same list, whose button opens the printout.
     ''' </summary>
     <Fact>
@@ -108,6 +115,7 @@ Public Class PruebaVentas
             Consulta("DELETE FROM VentasD WHERE IdVentaE IN (SELECT IdVentaE FROM VentasE WHERE Almacen = 1 AND Caja = 9)")
             Consulta("DELETE FROM VentasE WHERE Almacen = 1 AND Caja = 9")
             Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 9, 'CAJA 9')")
+            Consulta("INSERT IGNORE INTO AVI015PRO (Producto, Descripcion) VALUES ('P1', 'PRODUCTO P1')")
             Dim A = Venta(9, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
             Dim B = Venta(9, {"P1", 1D, 80D}, {"01", 100D})
 
@@ -137,10 +145,13 @@ Public Class PruebaVentas
                                                                       Prueba046Catalogos.Caja(f, "tbMotivo").Text = "ERROR DE CAPTURA"
                                                                       CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
                                                                   End Sub)
+            Dim antes = Existencia("P1")
             CType(Prueba046Catalogos.Caja(corte, "btnCancelaVenta"), Button).PerformClick()
             Assert.Contains("El ticket número [" & B & "] será cancelado", contestador.Mensajes(0))
             Assert.Contains("Proceso terminado correctamente", contestador.Mensajes.Last())
             Assert.Equal(1L, Convert.ToInt64(Consulta("SELECT OperacionCancelada FROM VentasE WHERE IdVentaE = @v", B)(0)))
+            ' The piece sold in B is back in stock.
+            Assert.Equal(antes + 1D, Existencia("P1"))
             Assert.Equal({A}, ventas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
             Assert.Equal("250.00", Prueba046Catalogos.Caja(corte, "lblVentasRegistradas").Text)
             Assert.Equal("200.00,50.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
@@ -202,6 +213,7 @@ Public Class PruebaVentas
             Assert.Contains("No se encontró el producto [NO-EXISTE]", contestador.Mensajes.Last())
             Assert.Equal("CAM-ROJA,GORRA", Productos())
 
+            Dim Roja = Existencia("CAM-ROJA"), Azul = Existencia("CAM-AZUL")
             contestador.Respuesta = DialogResult.Yes
             Cambiar("CAM-AZUL")
             Assert.Contains("se cambiará por [CAM-AZUL] CAMISA AZUL", contestador.Mensajes(contestador.Mensajes.Count - 2))
@@ -210,6 +222,8 @@ Public Class PruebaVentas
             Dim linea = Consulta("SELECT Descripcion, Cantidad, Precio, Importe FROM VentasD WHERE IdVentaE = @v AND Producto = 'CAM-AZUL'", IdVentaE)
             Assert.Equal({CObj("CAMISA AZUL"), 2D, 100D, 200D}, linea.Select(Function(v) If(TypeOf v Is String, v, CObj(CDec(v)))).ToArray())
             Assert.Null(Consulta("SELECT Producto FROM VentasD WHERE IdVentaE = @v AND Producto = 'CAM-ROJA'", IdVentaE))
+            ' The two pieces given back are in stock again, the two taken are out.
+            Assert.Equal({Roja + 2D, Azul - 2D}, {Existencia("CAM-ROJA"), Existencia("CAM-AZUL")})
             mdi.Dispose()
         End Using
     End Sub
