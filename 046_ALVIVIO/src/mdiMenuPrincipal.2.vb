@@ -1898,6 +1898,26 @@ Partial Public Class mdiMenuPrincipal
         End With
     End Sub
 
+    Private Sub PerControlDeIngreso_Click(sender As Object, e As EventArgs) Handles PerControlDeIngreso.Click
+
+        ' The access-control control is initialized with only server and database; no user is
+        ' passed.
+        Dim fAGEU As New frmAutorizaGruposYUsuarios
+        With fAGEU
+            With .UcAutorizaGruposYUsuarios1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+
+
+                .InicializarControl()
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+    End Sub
+
 #End Region
 
 #Region "Almacenes > Configurar: naves y zonas (064)"
@@ -1989,6 +2009,106 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 
 
+#End Region
+
+#Region "Ventas > Pagar servicios > Reportes de pago de servicios (014)"
+    Private Sub VenPSReporteDePagoDeServicios_Click(sender As Object, e As EventArgs) Handles VenPSReporteDePagoDeServicios.Click
+        ' Prints the service-payment report for the current server, database and warehouse,
+        ' passing the form's Prefijo as well.
+        Dim PS As New clsRptPagoServicios.clsPagoServicios
+        PS.ImprimirPagoDeServicios(gServer, gBaseDeDatos, gAlmacen, Prefijo)
+    End Sub
+#End Region
+
+#Region "Compras > Reportes > Productos comprados (125)"
+    Private Sub ComRepProductosComprados_Click(sender As Object, e As EventArgs) Handles ComRepProductosComprados.Click
+        ' Builds the purchases-by-supplier report object, a class nested inside
+        ' clsReporteComprasXPRV. No form is opened in this handler; ReporteComprasXPRV receives
+        ' everything it needs as arguments.
+        Dim frmRepCXPRV As New clsReporteComprasXPRV.clsReporteCXPRV
+        ' The arguments are positional: server, database, dsDGyCP, warehouse code and name,
+        ' national currency, the literal 1, the operation date and the user. Reordering them
+        ' changes what the report receives.
+        frmRepCXPRV.ReporteComprasXPRV(gServer,
+                                            gBaseDeDatos,
+                                            dsDGyCP,
+                                            gAlmacen,
+                                            gAlmacenNombre,
+                                            gMonedaNacional,
+                                            1,
+                                            FechaDeOperacion,
+                                            gUsuario)
+    End Sub 'ComRepProductosComprados_Click
+#End Region
+
+#Region "Compras y Terceros: Notas de credito de proveedores (032)"
+    ''' <summary>
+    ''' Opens supplier credit notes as a maximized child. The user name is passed untrimmed here,
+    ''' unlike the purchases, purchase orders, subdivision, transfers and conversions screens, which
+    ''' pass gUsuario.Trim.
+    ''' </summary>
+    Private Sub ComNotasDeCredito_Click(sender As Object, e As EventArgs) Handles ComNotasDeCredito.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmNotasDeCreditoProveedor
+        With frmC.UcNDCProveedor1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .MonedaNacional = gMonedaNacional
+            .Usuario = gUsuario
+        End With
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComNotasDeCredito_Click
+
+    Private Sub TerProNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerProNotasDeCredito.Click
+        Cursor = Cursors.WaitCursor
+
+        ' Supplier credit notes get national currency and user; no initialization call is made
+        ' before showing.
+        Dim fNDC As New frmNotasDeCreditoProveedor
+        With fNDC
+            With .UcNDCProveedor1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .MonedaNacional = gMonedaNacional
+                .Usuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Herramientas > Código > Configurar generador (083)"
+    Private Sub HerCGCConfiguraGenerador_Click(sender As Object, e As EventArgs) Handles HerCGCConfiguraGenerador.Click
+
+        ' The structure window receives the trimmed user. It is shown as an MDI child without
+        ' changing its window state.
+        Dim fGenEst As New frmEstructurasGDC
+        With fGenEst
+            With .UcEstructuras1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Usuario = gUsuario.Trim
+            End With
+
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
 #End Region
 
 #Region "Ventas > Reimprimir cotizaciones (037)"

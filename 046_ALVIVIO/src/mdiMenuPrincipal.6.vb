@@ -167,12 +167,6 @@ Partial Public Class mdiMenuPrincipal
         End If
     End Sub
 
-    Private Sub VenPSReporteDePagoDeServicios_Click(sender As Object, e As EventArgs) Handles VenPSReporteDePagoDeServicios.Click
-        ' Prints the service-payment report for the current server, database and warehouse,
-        ' passing the form's Prefijo as well.
-        Dim PS As New clsRptPagoServicios.clsPagoServicios
-        PS.ImprimirPagoDeServicios(gServer, gBaseDeDatos, gAlmacen, Prefijo)
-    End Sub
 
 #End Region
 
@@ -398,30 +392,7 @@ Partial Public Class mdiMenuPrincipal
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub TerProNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerProNotasDeCredito.Click
-        Cursor = Cursors.WaitCursor
 
-        ' Supplier credit notes get national currency and user; no initialization call is made
-        ' before showing.
-        Dim fNDC As New frmNotasDeCreditoProveedor
-        With fNDC
-            With .UcNDCProveedor1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .AlmacenNombre = gAlmacenNombre
-                .MonedaNacional = gMonedaNacional
-                .Usuario = gUsuario
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
 
 
 #End Region
@@ -567,26 +538,6 @@ Partial Public Class mdiMenuPrincipal
         End With
     End Sub
 
-    Private Sub PerControlDeIngreso_Click(sender As Object, e As EventArgs) Handles PerControlDeIngreso.Click
-
-        ' The access-control control is initialized with only server and database; no user is
-        ' passed.
-        Dim fAGEU As New frmAutorizaGruposYUsuarios
-        With fAGEU
-            With .UcAutorizaGruposYUsuarios1
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-
-
-                .InicializarControl()
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-    End Sub
-
     Private Sub PerBitacoraES_Click(sender As Object, e As EventArgs) Handles PerBitacoraES.Click
 
     End Sub
@@ -595,24 +546,6 @@ Partial Public Class mdiMenuPrincipal
 #End Region
 
 #Region "Herramientas/Generador de Codigo"
-
-    Private Sub HerCGCConfiguraGenerador_Click(sender As Object, e As EventArgs) Handles HerCGCConfiguraGenerador.Click
-
-        ' The structure window receives the trimmed user. It is shown as an MDI child without
-        ' changing its window state.
-        Dim fGenEst As New frmEstructurasGDC
-        With fGenEst
-            With .UcEstructuras1
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Usuario = gUsuario.Trim
-            End With
-
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
 
     Private Sub HerCGCCapturaNivel1_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel1.Click
 

@@ -1,6 +1,6 @@
 -- Almacenes (sucursales): los datos de la sucursal que encabezan los reportes (sp_EncabezadoDeReportes) y su
 -- logotipo en el ticket (sp_TicketLogotipo); 042 clsMantAlmacenes.RegrabarAlmacenParte1 los graba. Solo las
--- columnas que leen sus llamadores.
+-- columnas que leen sus llamadores; 046 frmLogin toma su moneda nacional (sp_DatosAlmacen).
 CREATE TABLE IF NOT EXISTS AVI002ALM (
     Almacen      INT NOT NULL PRIMARY KEY,
     Logotipo     LONGBLOB NULL,
@@ -13,5 +13,6 @@ CREATE TABLE IF NOT EXISTS AVI002ALM (
     Municipio    VARCHAR(250) NULL,
     Estado       VARCHAR(250) NULL,
     CodigoPostal VARCHAR(5) NULL,
-    Telefono     VARCHAR(50) NULL
+    Telefono     VARCHAR(50) NULL,
+    MonedaNacional VARCHAR(3) NULL
 );
