@@ -44,6 +44,7 @@ Partial Public Class ucCapturarEstructura
     Public WriteOnly Property Registro() As Integer
         Set(ByVal value As Integer)
             pRegistro = value
+            pNEstructura = value
         End Set
     End Property
 

@@ -249,9 +249,8 @@ Partial Public Class ucCapturarEstructura
 
             If pRegistro > 0 Then
                 rsDatos = oMantHCGDC.DatosEstructuraDeCodigo(pBaseDeDatos, pServidor, pRegistro)
-                ' HasRows tells only whether the result has rows. MoverDatosRsAFormulario reads
-                ' the columns of the current row without calling Read, so the reader must already
-                ' be on that row.
+                ' HasRows tells only whether the result has rows; MoverDatosRsAFormulario reads
+                ' the first one.
                 If rsDatos.HasRows Then
                     MoverDatosRsAFormulario(rsDatos)
                     ' After loading, every input is locked and the accept button hidden. In modes
@@ -586,6 +585,7 @@ Partial Public Class ucCapturarEstructura
     ''' en los controles para su posterior edición
     ''' </param>
     Private Sub MoverDatosRsAFormulario(ByVal rsData As OleDbDataReader)
+        rsData.Read()
 
         ' Uso is copied only when it is not null; otherwise tbUso keeps its previous text.
         If IsDBNull(rsData.Item("Uso")) = False Then

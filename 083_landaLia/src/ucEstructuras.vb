@@ -63,6 +63,7 @@ Public Class ucEstructuras
     Dim oMantHCGDC As New clsAVI7N.clsMantConfGDC
 
     Private Sub dgvHistorial_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvHistorial.CellClick
+        pRenglon = e.RowIndex
 
         ' Header clicks report -1 as the row or column index, so both checks keep header clicks
         ' from reaching the Id lookup.

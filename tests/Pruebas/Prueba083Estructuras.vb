@@ -1,0 +1,76 @@
+Imports Xunit
+Imports Pruebas.Prueba046Catalogos
+
+''' <summary>
+''' Herramientas > Código > Configurar generador (083): a code structure of two levels is added
+''' through ucCapturarEstructura, modified and deleted from the structure list, on the MariaDB of
+''' BaseDeDatos/iniciar.sh.
+''' </summary>
+Public Class Prueba083Estructuras
+
+    Private Sub Aceptar(f As Form)
+        CType(Caja(f, "btnAceptar"), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Sub Nivel(f As Form, n As Integer, caracteres As Integer, descripcion As String)
+        CType(Caja(f, "rbtnNumericoN" & n), RadioButton).Checked = True
+        CType(Caja(f, "nudCdeCN" & n), NumericUpDown).Value = caracteres
+        Caja(f, "tbDescripcionN" & n).Text = descripcion
+        CType(Caja(f, "cmbTablaAUtilizarN" & n), ComboBox).SelectedIndex = n - 1
+    End Sub
+
+    <Fact>
+    Public Sub EstructuraDeDosNivelesDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = MenuPrincipal()
+            Dim lista As Form = Abrir(mdi, "HerCGCConfiguraGenerador")
+            Dim dgv = CType(Caja(lista, "dgvHistorial"), DataGridView)
+            Dim antes = CInt(Consulta("SELECT IFNULL(MAX(Id), 0) FROM AVI015CNF")(0))
+
+            ' Without a last level the structure is refused; with level 2 as the last it is saved.
+            CuandoAbra("frmCapturarEstructura", Sub(f)
+                                                    Caja(f, "tbUso").Text = "P"
+                                                    Nivel(f, 1, 2, "DEPARTAMENTO")
+                                                    Nivel(f, 2, 3, "FAMILIA")
+                                                    Aceptar(f)
+                                                    CType(Caja(f, "chbUltimoNivelN2"), CheckBox).Checked = True
+                                                    Aceptar(f)
+                                                End Sub)
+            CType(Caja(lista, "btnAgregar"), Button).PerformClick()
+            Assert.Contains("debe tener checado la casilla [Ultimo nivel]", contestador.Mensajes(0))
+            Assert.Contains("Configuracion actualizada.", contestador.Mensajes.Last())
+            Dim id = CInt(Consulta("SELECT MAX(Id) FROM AVI015CNF")(0))
+            Assert.True(id > antes)
+            Dim Fila = Function() Consulta("SELECT CONCAT_WS('|', Uso, TipoDeCaracteresN1, CantidadDeCaracteresN1, DescripcionN1, UsarTablaN1, UltimoNivelN2 + 0, TipoDeCaracteresN2, CantidadDeCaracteresN2, DescripcionN2, UsarTablaN2, CantidadDeCaracteresN3) FROM AVI015CNF WHERE Id = @v", id)
+            Assert.Equal("P|N|2|DEPARTAMENTO|AVI015CNFN1|1|N|3|FAMILIA|AVI015CNFN2|0", Fila()(0))
+
+            ' The list reloads once the editor closes; Modificar on the structure's row brings it.
+            Dim renglon = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = id).Index
+            Dim Clic = Sub() CType(dgv.GetType().GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance), Reflection.MethodInfo).Invoke(dgv, {New DataGridViewCellEventArgs(1, renglon)})
+            Clic()
+            Dim traida As String = Nothing
+            CuandoAbra("frmCapturarEstructura", Sub(f)
+                                                    traida = Caja(f, "tbDescripcionN2").Text
+                                                    Caja(f, "tbDescripcionN2").Text = "LINEA"
+                                                    ' The editor brings the levels back, not their tables: they are picked again.
+                                                    CType(Caja(f, "cmbTablaAUtilizarN1"), ComboBox).SelectedIndex = 0
+                                                    CType(Caja(f, "cmbTablaAUtilizarN2"), ComboBox).SelectedIndex = 1
+                                                    Aceptar(f)
+                                                End Sub)
+            CType(Caja(lista, "btnModificar"), Button).PerformClick()
+            Assert.Equal("FAMILIA", traida)
+            Assert.Equal("P|N|2|DEPARTAMENTO|AVI015CNFN1|1|N|3|LINEA|AVI015CNFN2|0", Fila()(0))
+            Assert.Equal(id, CInt(Consulta("SELECT MAX(Id) FROM AVI015CNF")(0)))
+
+            Clic()
+            CuandoAbra("frmCapturarEstructura", Sub(f) Aceptar(f))
+            CType(Caja(lista, "btnEliminar"), Button).PerformClick()
+            Assert.Contains("Configuracion actualizada.", contestador.Mensajes.Last())
+            Assert.Null(Fila())
+            Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = id)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+End Class
