@@ -36,4 +36,59 @@ Public Class Prueba089Pedidos
             mdi.Dispose()
         End Using
     End Sub
+
+    Private Shared Sub Teclear(caja As Control, texto As String)
+        caja.Text = texto
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caja, {New KeyPressEventArgs(ChrW(13))})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Agregar: the supplier and two products typed in the order window (code, description, quantity,
+    ''' price, each with Enter), the customer, then Enter on the empty capture saves the order, which
+    ''' shows its purchase order and closes; the list shows it with its quantity and amount.
+    ''' </summary>
+    <Fact>
+    Public Sub UnPedidoDeDosProductosSeCapturaYGraba()
+        PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion, ClaveProdServ, ClaveUnidad) VALUES ('PD1', 'TORNILLO', '31161500', 'H87'), ('PD2', 'PINTURA', '31211500', 'LTR');" &
+                                "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (935, 'CLIENTE PEDIDO')")
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR CAPTURA'); SELECT LAST_INSERT_ID()"))
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            ' The day the start-up sets (mdiMenuPrincipal_Load), which the orders take as their date.
+            mdi.GetType().GetField("FechaDeOperacion", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(mdi, Now)
+            Dim f = Prueba046Catalogos.Abrir(mdi, "TerProPedidos")
+            Dim oc As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmPedido",
+                Sub(p)
+                    Teclear(Prueba046Catalogos.Caja(p, "tbProveedor"), CStr(proveedor))
+                    Assert.Equal("PROVEEDOR CAPTURA", Prueba046Catalogos.Caja(p, "tbProveedorNombre").Text)
+                    Dim captura = Prueba046Catalogos.Caja(p, "tbCaptura")
+                    For Each valor In {"PD1", "TORNILLO 1/4", "10", "2.5", "PD2", "PINTURA", "3", "40"}
+                        Teclear(captura, valor)
+                    Next
+                    Dim limite = Now.AddSeconds(10)
+                    Do While Now < limite AndAlso CInt(PruebaReportes.Ejecutar("SELECT COUNT(*) FROM PedidosD D JOIN PedidosE E ON E.IdPedidoE = D.IdPedidoE WHERE E.Proveedor = " & proveedor & " AND D.Descripcion IS NOT NULL")) < 2
+                        Application.DoEvents()
+                    Loop
+                    Prueba046Catalogos.Caja(p, "tbCliente").Text = "935"
+                    Prueba046Catalogos.Caja(p, "tbVendedor").Text = "0"
+                    Teclear(captura, "")
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim ordenDeCompra = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmOrdenDeCompra" AndAlso x.Visible)
+            oc = PruebaReportes.Mostrado(ordenDeCompra, "ODC")
+            ordenDeCompra.Close()
+            Dim IdPedidoE = CInt(PruebaReportes.Ejecutar("SELECT MAX(IdPedidoE) FROM PedidosE WHERE Proveedor = " & proveedor))
+            Assert.Equal("935|S", CStr(PruebaReportes.Ejecutar($"SELECT CONCAT(Cliente, '|', Estatus) FROM PedidosE WHERE IdPedidoE = {IdPedidoE}")))
+            Assert.Equal("PD1|TORNILLO 1/4|10.000|H87;PD2|PINTURA|3.000|LTR", CStr(PruebaReportes.Ejecutar($"SELECT GROUP_CONCAT(CONCAT_WS('|', Producto, Descripcion, Cantidad, ClaveUnidad) ORDER BY IdPedidoD SEPARATOR ';') FROM PedidosD WHERE IdPedidoE = {IdPedidoE}")))
+            Assert.Equal(2, oc.Length)
+            Dim renglon = CType(Prueba046Catalogos.Caja(f, "dgvPedidos"), DataGridView).Rows(0)
+            Assert.Equal(IdPedidoE, CInt(renglon.Cells(0).Value))
+            Assert.Equal("13.000", renglon.Cells(11).Value)
+            Assert.StartsWith("El registro se grabo con el numero " & IdPedidoE & " ", contestador.Mensajes.Single())
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class

@@ -1,5 +1,6 @@
 -- Productos (046 frmCatalogoGenerico AVI015PRO): la clasificación por la que filtra el reporte general de
--- ventas (030 con 025 ucFiltroGeneral); el código alterno y si es kit, que muestra la oferta (053). Solo las columnas que leen sus llamadores.
+-- ventas (030 con 025 ucFiltroGeneral); el código alterno y si es kit, que muestra la oferta (053); las claves SAT de producto y unidad y
+-- los subproductos que pide, que lee la captura de un pedido (089). Solo las columnas que leen sus llamadores.
 CREATE TABLE IF NOT EXISTS AVI015PRO (
     Producto     VARCHAR(30) NOT NULL PRIMARY KEY,
     Descripcion  VARCHAR(250) NOT NULL,
@@ -10,5 +11,9 @@ CREATE TABLE IF NOT EXISTS AVI015PRO (
     Color        INT NULL,
     Modelo       VARCHAR(50) NULL,
     CodigoAlterno VARCHAR(50) NULL,
-    KitArmado    BIT NOT NULL DEFAULT 0
+    KitArmado    BIT NOT NULL DEFAULT 0,
+    ClaveProdServ VARCHAR(10) NULL,
+    ClaveUnidad  VARCHAR(5) NULL,
+    RequiereSubProducto BIT NOT NULL DEFAULT 0,
+    CantidadSubProductos DECIMAL(18,3) NOT NULL DEFAULT 0
 );

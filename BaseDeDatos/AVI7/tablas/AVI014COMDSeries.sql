@@ -1,0 +1,7 @@
+-- Números de serie de un renglón de compra (042 clsMantProductos.DSDatosProductoVenta los lee con
+-- sp_ObtenerNumerosDeSeriePorProducto).
+CREATE TABLE IF NOT EXISTS AVI014COMDSeries (
+    IdCompraE    INT NOT NULL,
+    IdCompraD    INT NOT NULL,
+    NumeroDeSerie VARCHAR(60) NOT NULL
+);
