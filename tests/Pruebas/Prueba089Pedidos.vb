@@ -102,4 +102,28 @@ Public Class Prueba089Pedidos
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>An order accepted with no products is refused with the code's message and nothing is saved.</summary>
+    <Fact>
+    Public Sub UnPedidoSinProductosNoSeGraba()
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR SIN PRODUCTOS'); SELECT LAST_INSERT_ID()"))
+        PruebaReportes.Ejecutar("REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (935, 'CLIENTE PEDIDO')")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "TerProPedidos")
+            Prueba046Catalogos.CuandoAbra("frmPedido",
+                Sub(p)
+                    Teclear(Prueba046Catalogos.Caja(p, "tbProveedor"), CStr(proveedor))
+                    Prueba046Catalogos.Caja(p, "tbCliente").Text = "935"
+                    Prueba046Catalogos.Caja(p, "tbVendedor").Text = "0"
+                    Teclear(Prueba046Catalogos.Caja(p, "tbCaptura"), "")
+                    p.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.StartsWith("Debe contener productos la orden de compra", contestador.Mensajes.Single())
+            Assert.Equal(0L, CLng(PruebaReportes.Ejecutar("SELECT COUNT(*) FROM PedidosE WHERE Proveedor = " & proveedor)))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
