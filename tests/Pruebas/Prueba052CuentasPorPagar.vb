@@ -41,7 +41,12 @@ Public Class Prueba052CuentasPorPagar
     End Function
 
     Friend Shared Function MenuPrincipal() As ALVIVIO.mdiMenuPrincipal
-        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gMonedaNacional").SetValue(Nothing, "MXN")
+        Dim Globales As Type = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+        Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
+        ' The session's currencies (with their decimals and validity) as the start-up reads them.
+        Dim Sesion As New DataSet
+        Sesion.Tables.Add(New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(Base, Servidor).Tables("TdeMSAT").Copy())
+        Globales.GetField("dsDGyCP").SetValue(Nothing, Sesion)
         Return Prueba046Catalogos.MenuPrincipal()
     End Function
 

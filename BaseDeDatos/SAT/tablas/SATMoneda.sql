@@ -9,6 +9,6 @@ CREATE TABLE IF NOT EXISTS SATMoneda (
     Predeterminado BIT NOT NULL DEFAULT 0,
     Visible BIT NOT NULL DEFAULT 1
 );
-INSERT IGNORE INTO SATMoneda (Moneda, Descripcion, Predeterminado) VALUES
-    ('MXN', 'Peso Mexicano', 1),
-    ('USD', 'Dolar americano', 0);
+INSERT IGNORE INTO SATMoneda (Moneda, Descripcion, Decimales, PorcentajeVariacion, InicioVigencia, Predeterminado) VALUES
+    ('MXN', 'Peso Mexicano', 2, 500, '2017-01-01', 1),
+    ('USD', 'Dolar americano', 2, 500, '2017-01-01', 0);
