@@ -5,7 +5,8 @@ Namespace clsImprimirCorteDeCaja
     ''' Prints the cut of a till (ucCorteDeCaja's Corte button): the report header, the till's state
     ''' and its totals by payment form for the day (042 clsDSCorteDeCaja.DSCorteDeCajaTotales), in the
     ''' report of the ticket printer's width (Prefijo + rptCorteDeCaja48/58/80.rpt beside the program),
-    ''' on the till's first ticket printer.
+    ''' shown on screen when MostrarImpresion is set (as 107's ticket is), else printed on the till's
+    ''' first ticket printer.
     ''' </summary>
     Public Class clsImprimirCorteDeCaja
         Public Sub ImprimirCorteDeCaja(ByVal SVR As String, ByVal BDD As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Fecha As Date,
@@ -22,8 +23,17 @@ Namespace clsImprimirCorteDeCaja
             Using Reporte As New ReportDocument
                 Reporte.Load(Archivo)
                 Reporte.SetDataSource(DS)
-                Reporte.PrintOptions.PrinterName = If(Impresora1, "").ToString.Trim
-                Reporte.PrintToPrinter(Copias, False, 0, 0)
+                If MostrarImpresion Then
+                    Using Visor As New Form With {.Name = "frmReporteCorteDeCaja", .Text = "Corte de caja", .Width = 420, .Height = 640, .StartPosition = FormStartPosition.CenterScreen}
+                        Dim crv As New CrystalDecisions.Windows.Forms.CrystalReportViewer With {.Dock = DockStyle.Fill, .Name = "CrystalReportViewer1"}
+                        Visor.Controls.Add(crv)
+                        crv.ReportSource = Reporte
+                        Visor.ShowDialog()
+                    End Using
+                Else
+                    Reporte.PrintOptions.PrinterName = If(Impresora1, "").ToString.Trim
+                    Reporte.PrintToPrinter(Copias, False, 0, 0)
+                End If
             End Using
         End Sub
     End Class

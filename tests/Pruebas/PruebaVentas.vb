@@ -104,8 +104,8 @@ Public Class PruebaVentas
     ''' <summary>
     ''' Ventas > Corte de caja: the till list of the warehouse opens from the menu; the cut of the
     ''' chosen till lists the day's sales and totals what was paid by payment form, the change given
-    ''' in cash. A sale cancelled from the cut, with its reason, leaves the sales and the totals and
-    ''' its pieces are back in stock.
+    ''' in cash, and its printout holds those totals. A sale cancelled from the cut, with its reason,
+    ''' leaves the sales and the totals and its pieces are back in stock.
     ''' The movements report's menu item opens the same list, whose button opens the printout.
     ''' </summary>
     <Fact>
@@ -136,6 +136,16 @@ Public Class PruebaVentas
             ' Cash: 200 + 100 paid, 50 + 20 change; card: 100.
             Assert.Equal("300.00,70.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
             Assert.Empty(contestador.Mensajes)
+
+            ' Corte: the cut's printout (shown, as the till list asks) holds the same totals.
+            Dim impresos As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmReporteCorteDeCaja", Sub(f)
+                                                                     impresos = PruebaReportes.Mostrado(f, "Totales")
+                                                                     f.Close()
+                                                                 End Sub)
+            CType(Prueba046Catalogos.Caja(corte, "btnCorte"), Button).PerformClick()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"300|300|70|70", "100|100|0|0"}, impresos.Select(Function(r) String.Join("|", r.Split("|"c).Skip(5))).ToArray())
 
             ' Cancel B from the cut: confirmed, with its reason.
             ventas.CurrentCell = ventas.Rows(1).Cells(0)
