@@ -119,6 +119,8 @@ Public Class PruebaVentas
             Dim A = Venta(9, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
             Dim B = Venta(9, {"P1", 1D, 80D}, {"01", 100D})
 
+            ' The branch's report prefix the sign-in leaves: none, the reports beside the program.
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("Prefijo").SetValue(Nothing, "")
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim lista = Prueba046Catalogos.Abrir(mdi, "VenCorteDeCaja")
             Dim cajas = CType(Prueba046Catalogos.Caja(lista, "dgvCajas"), DataGridView)
