@@ -104,8 +104,8 @@ Public Class PruebaVentas
     ''' <summary>
     ''' Ventas > Corte de caja: the till list of the warehouse opens from the menu; the cut of the
     ''' chosen till lists the day's sales and totals what was paid by payment form, the change given
-    ''' in cash. A sale cancelled from the cut, with its reason, leaves the sales and the totals and
-    ''' its pieces are back in stock.
+    ''' in cash, and its printout holds those totals. A sale cancelled from the cut, with its reason,
+    ''' leaves the sales and the totals and its pieces are back in stock.
     ''' The movements report's menu item opens the same list, whose button opens the printout.
     ''' </summary>
     <Fact>
@@ -119,6 +119,8 @@ Public Class PruebaVentas
             Dim A = Venta(9, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
             Dim B = Venta(9, {"P1", 1D, 80D}, {"01", 100D})
 
+            ' The branch's report prefix the sign-in leaves: none, the reports beside the program.
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("Prefijo").SetValue(Nothing, "")
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim lista = Prueba046Catalogos.Abrir(mdi, "VenCorteDeCaja")
             Dim cajas = CType(Prueba046Catalogos.Caja(lista, "dgvCajas"), DataGridView)
@@ -136,6 +138,16 @@ Public Class PruebaVentas
             ' Cash: 200 + 100 paid, 50 + 20 change; card: 100.
             Assert.Equal("300.00,70.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
             Assert.Empty(contestador.Mensajes)
+
+            ' Corte: the cut's printout (shown, as the till list asks) holds the same totals.
+            Dim impresos As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmReporteCorteDeCaja", Sub(f)
+                                                                     impresos = PruebaReportes.Mostrado(f, "Totales")
+                                                                     f.Close()
+                                                                 End Sub)
+            CType(Prueba046Catalogos.Caja(corte, "btnCorte"), Button).PerformClick()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"300|300|70|70", "100|100|0|0"}, impresos.Select(Function(r) String.Join("|", r.Split("|"c).Skip(5))).ToArray())
 
             ' Cancel B from the cut: confirmed, with its reason.
             ventas.CurrentCell = ventas.Rows(1).Cells(0)
