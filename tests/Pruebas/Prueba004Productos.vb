@@ -98,4 +98,94 @@ Public Class Prueba004Productos
             Assert.Empty(contestador.Mensajes)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The editor keeps a product without its SAT product key from being saved: it says so, stays
+    ''' open, and the purchase line keeps its description.
+    ''' </summary>
+    <Fact>
+    Public Sub SinClaveDeProductoSATNoSeGraba()
+        Using contestador As New ContestadorDeMensajes
+            Dim producto = ProductoComprado("ARANDELA")
+            Dim f = Catalogo()
+            Dim rejilla = Buscar(f, producto)
+            Dim abierto As Boolean = False
+            Prueba046Catalogos.CuandoAbra("frmProducto",
+                Sub(editor)
+                    Caja(editor, "tbDescripcion").Text = "ARANDELA PLANA"
+                    Caja(editor, "tbClaveSAT").Text = ""
+                    Caja(editor, "tbDescripcionSAT").Text = ""
+                    CType(Caja(editor, "btnAceptar"), Button).PerformClick()
+                    abierto = editor.Visible
+                    editor.Close()
+                End Sub)
+            rejilla.CurrentCell = rejilla(0, 0)
+            CType(Caja(f, "btnModificar"), Button).PerformClick()
+            Assert.True(abierto)
+            Assert.Contains(contestador.Mensajes, Function(m) m.StartsWith("Debe especificar la clave de producto SAT"))
+            Threading.Thread.Sleep(500)
+            Application.DoEvents()
+            Assert.Equal("ARANDELA", CStr(Consulta("SELECT Descripcion FROM AVI014COMD WHERE Producto = @v0", producto)(0)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The editor's layout import (Excel stand-in over ClosedXML): the workbook picked in the file
+    ''' dialog gives one series row per sheet row from row 5 until column A is empty, the serial
+    ''' from column B and the consecutive number from the row.
+    ''' </summary>
+    <Fact>
+    Public Sub ElLayoutDeExcelLlenaLasSeries()
+        Dim libro As String = IO.Path.Combine(IO.Path.GetTempPath(), "layout" & Now.Ticks & ".xlsm")
+        Using xl As New ClosedXML.Excel.XLWorkbook()
+            Dim hoja = xl.AddWorksheet("LAYOUT")
+            hoja.Cell(5, 1).Value = 1 : hoja.Cell(5, 2).Value = "SERIE-A1"
+            hoja.Cell(6, 1).Value = 2 : hoja.Cell(6, 2).Value = "SERIE-B2"
+            hoja.Cell(8, 1).Value = 4 : hoja.Cell(8, 2).Value = "NO SE LEE"
+            xl.SaveAs(libro)
+        End Using
+        Using contestador As New ContestadorDeMensajes
+            Dim producto = ProductoComprado("BROCA")
+            Dim f = Catalogo()
+            Dim rejilla = Buscar(f, producto)
+            Dim series As New List(Of String)
+            Dim reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler reloj.Tick,
+                Sub()
+                    Dim dialogo = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                    If dialogo Is Nothing Then Exit Sub
+                    reloj.Stop()
+                    Dim controles As New List(Of Control) From {dialogo}
+                    Dim i As Integer = 0
+                    While i < controles.Count
+                        controles.AddRange(controles(i).Controls.Cast(Of Control))
+                        i += 1
+                    End While
+                    controles.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = libro
+                    CType(dialogo.AcceptButton, Button).PerformClick()
+                End Sub
+            Prueba046Catalogos.CuandoAbra("frmProducto",
+                Sub(editor)
+                    reloj.Start()
+                    ' The import button is on the series tab, which is brought up first.
+                    Dim boton = CType(Caja(editor, "btnLeerXL"), Button)
+                    Dim pagina As Control = boton
+                    While Not TypeOf pagina Is TabPage
+                        pagina = pagina.Parent
+                    End While
+                    CType(pagina.Parent, TabControl).SelectedTab = CType(pagina, TabPage)
+                    Application.DoEvents()
+                    boton.PerformClick()
+                    For Each r As DataGridViewRow In CType(Caja(editor, "dgvSeries"), DataGridView).Rows
+                        If Not r.IsNewRow Then series.Add(r.Cells(2).Value & "|" & r.Cells(3).Value)
+                    Next
+                    editor.Close()
+                End Sub)
+            rejilla.CurrentCell = rejilla(0, 0)
+            CType(Caja(f, "btnModificar"), Button).PerformClick()
+            reloj.Dispose()
+            Assert.Equal({"1|SERIE-A1", "2|SERIE-B2"}, series.ToArray())
+            Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
 End Class
