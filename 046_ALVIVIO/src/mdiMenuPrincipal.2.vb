@@ -1847,4 +1847,40 @@ Partial Public Class mdiMenuPrincipal
 
 #End Region
 
+#Region "Compras > Mermas y Productos > Mermas (058)"
+
+    ''' <summary>
+    ''' Shares AbrirOpcionMermas with ProMermas_Click, so the purchases menu and the products menu
+    ''' open the same waste option through one routine.
+    ''' </summary>
+    Private Sub ComMermas_Click(sender As Object, e As EventArgs) Handles ComMermas.Click
+        AbrirOpcionMermas()
+    End Sub 'ComMermas_Click
+
+    Private Sub ProMermas_Click(sender As Object, e As EventArgs) Handles ProMermas.Click
+        AbrirOpcionMermas()
+    End Sub 'ProMermas_Click
+
+    ''' <summary>
+    ''' Opens the shrinkage screen maximized inside this window for the current warehouse, with its
+    ''' code and name taken from gAlmacen and gAlmacenNombre.
+    ''' </summary>
+    Private Sub AbrirOpcionMermas()
+        Dim vtMermas As New frmMermas
+
+        'Pasamos las propiedades al control de captura
+        vtMermas.UcMermas1.Servidor = gServer
+        vtMermas.UcMermas1.BaseDeDatos = gBaseDeDatos
+        vtMermas.UcMermas1.DGyCP = dsDGyCP
+        vtMermas.UcMermas1.Almacen = gAlmacen
+        vtMermas.UcMermas1.AlmacenNombre = gAlmacenNombre
+        vtMermas.UcMermas1.Usuario = gUsuario.Trim
+        vtMermas.MdiParent = Me
+        vtMermas.WindowState = FormWindowState.Maximized
+        vtMermas.Show()
+
+    End Sub
+
+#End Region
+
 End Class

@@ -167,13 +167,6 @@ Partial Public Class mdiMenuPrincipal
         Me.Cursor = Cursors.Default
     End Sub 'ComTransferenciaDeProducto_Click
 
-    ''' <summary>
-    ''' Shares AbrirOpcionMermas with ProMermas_Click, so the purchases menu and the products menu
-    ''' open the same waste option through one routine.
-    ''' </summary>
-    Private Sub ComMermas_Click(sender As Object, e As EventArgs) Handles ComMermas.Click
-        AbrirOpcionMermas()
-    End Sub 'ComMermas_Click
 
     ''' <summary>
     ''' Opens unit-of-measure conversions as a maximized child. As with transfers, the form is shown
@@ -318,9 +311,6 @@ Partial Public Class mdiMenuPrincipal
     End Sub 'ProProCatalogo_Click
 
 
-    Private Sub ProMermas_Click(sender As Object, e As EventArgs) Handles ProMermas.Click
-        AbrirOpcionMermas()
-    End Sub 'ProMermas_Click
 
 
     Private Sub ProRepDesplazamiento_Click(sender As Object, e As EventArgs) Handles ProRepDesplazamiento.Click

@@ -215,25 +215,6 @@ Partial Public Class mdiMenuPrincipal
     End Function
 
 
-    ''' <summary>
-    ''' Opens the shrinkage screen maximized inside this window for the current warehouse, with its
-    ''' code and name taken from gAlmacen and gAlmacenNombre.
-    ''' </summary>
-    Private Sub AbrirOpcionMermas()
-        Dim vtMermas As New frmMermas
-
-        'Pasamos las propiedades al control de captura
-        vtMermas.UcMermas1.Servidor = gServer
-        vtMermas.UcMermas1.BaseDeDatos = gBaseDeDatos
-        vtMermas.UcMermas1.DGyCP = dsDGyCP
-        vtMermas.UcMermas1.Almacen = gAlmacen
-        vtMermas.UcMermas1.AlmacenNombre = gAlmacenNombre
-        vtMermas.UcMermas1.Usuario = gUsuario.Trim
-        vtMermas.MdiParent = Me
-        vtMermas.WindowState = FormWindowState.Maximized
-        vtMermas.Show()
-
-    End Sub
 
 
 

@@ -16,6 +16,7 @@ Public Class frmOfertaPorcentual
     End Sub
 
     Private Sub UcOfertaPorcentual1_CerrarElControl() Handles UcOfertaPorcentual1.CerrarElControl
+        Me.Hide()
         Me.Close()
     End Sub
 End Class

@@ -603,7 +603,7 @@ Public Class ucMerma
     ''' strings set in the Catch fail the caller's length check, so the supplier box is not changed.
     ''' </summary>
     Private Sub BuscarProveedor(ByRef Llave As Object, ByRef Descripcion As Object)
-        Dim oCatalogo As New frmBuscarProveedor
+        Dim oCatalogo As New clsBuscar.frmBuscar
         '
         With oCatalogo
             .UcBuscar1.BaseDeDatos = pBaseDeDatos

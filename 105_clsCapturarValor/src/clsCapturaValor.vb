@@ -42,7 +42,9 @@ Public Class clsCapturaValor
     End Sub
 
     Private Sub UcCapturarValor1_SalirDelControl() Handles UcCapturarValor1.SalirDelControl
+        ' Closed after hiding, so Mono gives input back to the screen that asked for the value.
         frmCaptura.Hide()
+        frmCaptura.Close()
     End Sub
 
     Public Sub Finalizar()

@@ -54,4 +54,70 @@ Public Class PruebaExistencias
             f.Dispose()
         End Using
     End Sub
+
+    ''' <summary>Answers the quantity dialog (105's clsCapturaValor) with valor when it opens.</summary>
+    Private Shared Sub CapturarCantidad(valor As String)
+        Dim reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler reloj.Tick,
+            Sub()
+                Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Text = "Capturar valor" AndAlso x.Visible)
+                If f Is Nothing Then Exit Sub
+                reloj.Stop()
+                reloj.Dispose()
+                Prueba046Catalogos.Caja(f, "tbValor").Text = valor
+                CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+            End Sub
+        reloj.Start()
+    End Sub
+
+    ''' <summary>Enters a grid row as a click on it does (its RowEnter runs even when it was current).</summary>
+    Private Shared Sub Entrar(rejilla As DataGridView, renglon As Integer, columna As Integer)
+        rejilla.CurrentCell = Nothing
+        rejilla.CurrentCell = rejilla(columna, renglon)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Compras > Mermas: Nuevo opens the capture; the branch's latest purchase is found, a quantity of one
+    ''' of its lines is taken (accepting with none is refused first) and saved: the waste is listed and
+    ''' the branch's stock of the product goes down by it.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaMermaBajaLaExistencia()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = "MR" & (Now.Ticks Mod 100000000)
+            Dim proveedor As Integer = 700000 + CInt(Now.Ticks Mod 100000)
+            Prueba046Catalogos.Consulta("INSERT IGNORE INTO AVI018TDM (TipoDeMerma, Descripcion) VALUES ('CD', 'CADUCIDAD')")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI010PRV (Proveedor, Nombre) VALUES ({proveedor}, 'DISTRIBUIDORA')")
+            Prueba046Catalogos.Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, 'LECHE')", marca)
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES (1, {proveedor}, NOW())")
+            Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), @v, 'LECHE', 10, 20, 200 FROM AVI014COM", marca)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ComMermas")
+            Prueba046Catalogos.CuandoAbra("frmMerma",
+                Sub(f)
+                    CType(Prueba046Catalogos.Caja(f, "cmbTipoDeMerma"), ComboBox).SelectedValue = "CD"
+                    Prueba046Catalogos.Caja(f, "tbDescripcion").Text = "CADUCADA " & marca
+                    Prueba046Catalogos.Caja(f, "tbMotivo").Text = "VENCIO EN ANAQUEL"
+                    CType(Prueba046Catalogos.Caja(f, "btnProcesar"), Button).PerformClick()
+                    CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                    Entrar(CType(Prueba046Catalogos.Caja(f, "dgvCompras"), DataGridView), 0, 0)
+                    Dim productos = CType(Prueba046Catalogos.Caja(f, "dgvProductosPE"), DataGridView)
+                    Entrar(productos, 0, 3)
+                    CapturarCantidad("4")
+                    GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(productos, {New DataGridViewCellEventArgs(3, 0)})
+                    CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(lista, "btnNuevo"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("Debe seleccionar productos", contestador.Mensajes(0))
+            Assert.Contains("Merma generada", contestador.Mensajes.Last())
+            Dim merma = Prueba046Catalogos.Consulta("SELECT e.TipoDeMerma, e.Almacen, e.Usuario, d.PiezasMerma FROM AVI018MMA e JOIN AVI018MMAD d ON d.IdMermaE = e.IdMermaE WHERE e.Descripcion = @v", "CADUCADA " & marca)
+            Assert.Equal({"CD", "1", "CAJERO1", "4"}, {CStr(merma(0)), CStr(merma(1)), CStr(merma(2)), CStr(CInt(merma(3)))})
+            Assert.Equal(6D, CDec(Prueba046Catalogos.Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v", marca)(0)))
+            Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvRegistros"), DataGridView)
+            Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("Descripcion").Value) = "CADUCADA " & marca)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class

@@ -1,5 +1,5 @@
 -- Existencia de cada producto en cada sucursal: lo comprado (AVI014COMD) menos lo vendido en ventas no
--- canceladas (VentasD); nada apartado (055 ucConsExistencias).
+-- canceladas (VentasD) y lo dado por merma (AVI018MMAD); nada apartado (055 ucConsExistencias).
 CREATE OR REPLACE VIEW vw_ExistenciasPorProductoPorAlmacen AS
 SELECT m.Almacen, m.Producto, p.Descripcion, SUM(m.Piezas) AS PiezasExistencia, 0 AS PiezasApartado
   FROM (SELECT c.Almacen, d.Producto, d.Cantidad AS Piezas
@@ -7,6 +7,9 @@ SELECT m.Almacen, m.Producto, p.Descripcion, SUM(m.Piezas) AS PiezasExistencia, 
         UNION ALL
         SELECT v.Almacen, d.Producto, -d.Cantidad
           FROM VentasD d JOIN VentasE v ON v.IdVentaE = d.IdVentaE
-         WHERE NOT v.OperacionCancelada) m
+         WHERE NOT v.OperacionCancelada
+        UNION ALL
+        SELECT e.Almacen, d.Producto, -d.PiezasMerma
+          FROM AVI018MMAD d JOIN AVI018MMA e ON e.IdMermaE = d.IdMermaE) m
   JOIN AVI015PRO p ON p.Producto = m.Producto
  GROUP BY m.Almacen, m.Producto, p.Descripcion;
