@@ -589,9 +589,10 @@ Public Class frmSeleccionarImpresora
 
                 mdlProcesosGenerales.ImprimirMensajeDeConfiguracionDeImpresoras(pImpresoraT1, T48, pImpresoraT2, pIEIMT, IMT48)
             End If
-            ' Hide rather than Close keeps the instance alive, so the caller can still read the
-            ' properties after the dialog returns.
+            ' Hidden and closed (Mono ends a modal dialog only when it closes); a dialog shown modally
+            ' is not disposed on closing, so the caller can still read the properties after it returns.
             Me.Hide()
+            Me.Close()
         End If
 
     End Sub

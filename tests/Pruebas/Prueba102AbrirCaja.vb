@@ -9,7 +9,7 @@ Imports Pruebas.Prueba046Catalogos
 Public Class Prueba102AbrirCaja
 
     ''' <summary>Shows frmAbrirCaja as the menu does, picks the till and accepts it.</summary>
-    Private Function ElegirCaja(numero As Integer) As teldeTec.ucPuntoDeVentaConfiguracion
+    Private Function ElegirCaja(numero As Integer, Optional antes As Action(Of Form) = Nothing) As teldeTec.ucPuntoDeVentaConfiguracion
         ' The printers' test page is printed once a day; today's is taken as printed.
         SaveSetting("AVI7", "AJUSTES", "CFGPRT", Format(Now, "yyyy-MM-dd"))
         Dim f As New ALVIVIO.frmAbrirCaja
@@ -27,6 +27,7 @@ Public Class Prueba102AbrirCaja
                                        Dim fila = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = numero)
                                        dgv.CurrentCell = fila.Cells(0)
                                        Application.DoEvents()
+                                       If antes IsNot Nothing Then antes(d)
                                        CType(Caja(d, "btnAbrirCaja"), Button).PerformClick()
                                    End Sub)
         f.ShowDialog()
@@ -98,6 +99,33 @@ Public Class Prueba102AbrirCaja
             Assert.Equal(Format(750.5, "###,###,###,##0.00"), visto)
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Fondo de caja modificado"))
             Assert.Equal({CObj(1L), CObj(200D), CObj(New TimeSpan(10, 30, 0))}, Consulta("SELECT COUNT(*), MAX(ImporteDeIncremento1), MAX(HoraDeIncremento1) FROM AperturasDeCaja WHERE Almacen = 1 AND Caja = @v", numero))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Seleccionar impresoras records the printers and scale chosen for the till (no printer, a
+    ''' scale at 9600 bauds), and the till is then accepted with them.
+    ''' </summary>
+    <Fact>
+    Public Sub LasImpresorasElegidasQuedanEnLaCaja()
+        Using contestador As New ContestadorDeMensajes
+            contestador.Respuesta = DialogResult.No
+            Dim numero = NuevaCaja()
+            Dim uc = ElegirCaja(numero, Sub(d)
+                                            CuandoAbra("frmSeleccionarImpresora", Sub(s)
+                                                                                       CType(Caja(s, "cmbImpresoraT1"), ComboBox).Text = "Ninguna"
+                                                                                       CType(Caja(s, "chbUsarBascula"), CheckBox).Checked = True
+                                                                                       CType(Caja(s, "cmbBaudRate"), ComboBox).SelectedIndex = 3
+                                                                                       CType(Caja(s, "btnRegistrar"), Button).PerformClick()
+                                                                                       If s.Visible Then s.Close()
+                                                                                   End Sub)
+                                            CType(Caja(d, "btnSeleccionarImpresoras"), Button).PerformClick()
+                                            Application.DoEvents()
+                                        End Sub)
+            Assert.Equal({CObj(DBNull.Value), CObj(True), CObj(9600)}, Consulta("SELECT ImpresoraTickets1, UsarBascula, BaudRate FROM AVI022CAJ WHERE Almacen = 1 AND Caja = @v", numero))
+            Assert.Equal("", uc.ImpresoraT1)
+            Assert.True(uc.UsarBascula)
+            Assert.Equal(9600, uc.BaudRate)
         End Using
     End Sub
 
