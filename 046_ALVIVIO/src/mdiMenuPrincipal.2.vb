@@ -1898,6 +1898,64 @@ Partial Public Class mdiMenuPrincipal
         End With
     End Sub
 
+    Private Sub PerControlDeIngreso_Click(sender As Object, e As EventArgs) Handles PerControlDeIngreso.Click
+
+        ' The access-control control is initialized with only server and database; no user is
+        ' passed.
+        Dim fAGEU As New frmAutorizaGruposYUsuarios
+        With fAGEU
+            With .UcAutorizaGruposYUsuarios1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+
+
+                .InicializarControl()
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerCatHorarios_Click(sender As Object, e As EventArgs) Handles PerCatHorarios.Click
+        Dim Hrs As New frmHorarios
+        With Hrs
+            With .UcHorarios1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+    Private Sub PerCatPlazas_Click(sender As Object, e As EventArgs) Handles PerCatPlazas.Click
+        ' Positions additionally receive the warehouse and DGyCP, which the groups, employee-type,
+        ' level and schedule catalogs do not get.
+        Dim Pza As New frmPlazas
+        With Pza
+            With .UcPlazas1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .Almacen = gAlmacen
+                .DGyCP = dsDGyCP
+                .MostrarBotones = "1111"
+                .Usuario = gUsuario
+            End With
+
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
 #End Region
 
 #Region "Almacenes > Configurar: naves y zonas (064)"
@@ -1991,6 +2049,36 @@ Partial Public Class mdiMenuPrincipal
 
 #End Region
 
+#Region "Ventas > Pagar servicios > Reportes de pago de servicios (014)"
+    Private Sub VenPSReporteDePagoDeServicios_Click(sender As Object, e As EventArgs) Handles VenPSReporteDePagoDeServicios.Click
+        ' Prints the service-payment report for the current server, database and warehouse,
+        ' passing the form's Prefijo as well.
+        Dim PS As New clsRptPagoServicios.clsPagoServicios
+        PS.ImprimirPagoDeServicios(gServer, gBaseDeDatos, gAlmacen, Prefijo)
+    End Sub
+#End Region
+
+#Region "Compras > Reportes > Productos comprados (125)"
+    Private Sub ComRepProductosComprados_Click(sender As Object, e As EventArgs) Handles ComRepProductosComprados.Click
+        ' Builds the purchases-by-supplier report object, a class nested inside
+        ' clsReporteComprasXPRV. No form is opened in this handler; ReporteComprasXPRV receives
+        ' everything it needs as arguments.
+        Dim frmRepCXPRV As New clsReporteComprasXPRV.clsReporteCXPRV
+        ' The arguments are positional: server, database, dsDGyCP, warehouse code and name,
+        ' national currency, the literal 1, the operation date and the user. Reordering them
+        ' changes what the report receives.
+        frmRepCXPRV.ReporteComprasXPRV(gServer,
+                                            gBaseDeDatos,
+                                            dsDGyCP,
+                                            gAlmacen,
+                                            gAlmacenNombre,
+                                            gMonedaNacional,
+                                            1,
+                                            FechaDeOperacion,
+                                            gUsuario)
+    End Sub 'ComRepProductosComprados_Click
+#End Region
+
 #Region "Compras y Terceros: Notas de credito de proveedores (032)"
     ''' <summary>
     ''' Opens supplier credit notes as a maximized child. The user name is passed untrimmed here,
@@ -2038,6 +2126,60 @@ Partial Public Class mdiMenuPrincipal
         End With
 
         Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Herramientas > Código > Configurar generador (083)"
+    Private Sub HerCGCConfiguraGenerador_Click(sender As Object, e As EventArgs) Handles HerCGCConfiguraGenerador.Click
+
+        ' The structure window receives the trimmed user. It is shown as an MDI child without
+        ' changing its window state.
+        Dim fGenEst As New frmEstructurasGDC
+        With fGenEst
+            With .UcEstructuras1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Usuario = gUsuario.Trim
+            End With
+
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+#End Region
+
+#Region "Ventas > Reimprimir cotizaciones (037)"
+    Private Sub VenReimprimirCotizaciones_Click(ByVal sender As Object, ByVal e As EventArgs) _
+    Handles VenReimprimirCotizaciones.Click
+        '
+        Dim frmReimprimirCotizaciones As New frmReimprimirCotizaciones
+        '
+        With frmReimprimirCotizaciones
+            '
+            With .UcReimprimirCotizacion1
+                '
+                .Servidor = gServer
+                ' The reprint control gets only connection, data set, warehouse and user values
+                ' before InicializarControl; it needs no printer settings from this menu.
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Usuario = gUsuario
+                '
+            End With
+            '
+            .UcReimprimirCotizacion1.InicializarControl()
+            '
+            .WindowState = FormWindowState.Maximized
+            '
+            .MdiParent = Me
+            ' MdiParent is set before Show, so the reprint window opens maximized inside the main
+            ' menu.
+            .Show()
+            '
+        End With
+        '
     End Sub
 #End Region
 

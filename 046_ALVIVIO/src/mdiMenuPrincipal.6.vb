@@ -167,12 +167,6 @@ Partial Public Class mdiMenuPrincipal
         End If
     End Sub
 
-    Private Sub VenPSReporteDePagoDeServicios_Click(sender As Object, e As EventArgs) Handles VenPSReporteDePagoDeServicios.Click
-        ' Prints the service-payment report for the current server, database and warehouse,
-        ' passing the form's Prefijo as well.
-        Dim PS As New clsRptPagoServicios.clsPagoServicios
-        PS.ImprimirPagoDeServicios(gServer, gBaseDeDatos, gAlmacen, Prefijo)
-    End Sub
 
 #End Region
 
@@ -446,44 +440,6 @@ Partial Public Class mdiMenuPrincipal
 #End Region
 #Region "Nomina"
 
-    Private Sub PerCatPlazas_Click(sender As Object, e As EventArgs) Handles PerCatPlazas.Click
-        ' Positions additionally receive the warehouse and DGyCP, which the groups, employee-type,
-        ' level and schedule catalogs do not get.
-        Dim Pza As New frmPlazas
-        With Pza
-            With .UcPlazas1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .Almacen = gAlmacen
-                .DGyCP = dsDGyCP
-                .MostrarBotones = "1111"
-                .Usuario = gUsuario
-            End With
-
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Maximized
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
-
-    Private Sub PerCatHorarios_Click(sender As Object, e As EventArgs) Handles PerCatHorarios.Click
-        Dim Hrs As New frmHorarios
-        With Hrs
-            With .UcHorarios1
-                .SRV = gServer
-                .BDD = gBaseDeDatos
-                .MostrarBotones = "1111"
-                .Usuario = gUsuario
-            End With
-
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Maximized
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
-
 
     Private Sub PerCatPercepciones_Click(sender As Object, e As EventArgs) Handles PerCatPercepciones.Click
 
@@ -514,26 +470,6 @@ Partial Public Class mdiMenuPrincipal
         End With
     End Sub
 
-    Private Sub PerControlDeIngreso_Click(sender As Object, e As EventArgs) Handles PerControlDeIngreso.Click
-
-        ' The access-control control is initialized with only server and database; no user is
-        ' passed.
-        Dim fAGEU As New frmAutorizaGruposYUsuarios
-        With fAGEU
-            With .UcAutorizaGruposYUsuarios1
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-
-
-                .InicializarControl()
-            End With
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-    End Sub
-
     Private Sub PerBitacoraES_Click(sender As Object, e As EventArgs) Handles PerBitacoraES.Click
 
     End Sub
@@ -542,24 +478,6 @@ Partial Public Class mdiMenuPrincipal
 #End Region
 
 #Region "Herramientas/Generador de Codigo"
-
-    Private Sub HerCGCConfiguraGenerador_Click(sender As Object, e As EventArgs) Handles HerCGCConfiguraGenerador.Click
-
-        ' The structure window receives the trimmed user. It is shown as an MDI child without
-        ' changing its window state.
-        Dim fGenEst As New frmEstructurasGDC
-        With fGenEst
-            With .UcEstructuras1
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Usuario = gUsuario.Trim
-            End With
-
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
 
     Private Sub HerCGCCapturaNivel1_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel1.Click
 

@@ -128,6 +128,7 @@ Public Class PruebaReportes
             Dim f = AbrirReporte(mdi, "VenRepGeneralDeVentas", "frmRptGeneralDeVentas")
             Dim boton = Caja(Of Button)(f, "btnBuscar")
             Assert.True(f.ClientRectangle.Contains(f.PointToClient(boton.PointToScreen(New Point(boton.Width, boton.Height)))))
+            Assert.True(Caja(Of RadioButton)(f, "rbtnFechas").Enabled)
             Caja(Of RadioButton)(f, "rbtnFechas").Checked = True
             Caja(Of DateTimePicker)(f, "dtpFechaInicia").Value = New Date(2031, 3, 1)
             Caja(Of DateTimePicker)(f, "dtpFechaTermina").Value = New Date(2031, 3, 31)
@@ -541,6 +542,106 @@ Public Class PruebaReportes
                 Assert.Equal("uno@cliente.mx", correo)
             Next
             Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ventas > Pagar servicios > Reportes de pago de servicios (014): the services paid at one
+    ''' till between two dates, of the category picked, with their quantities and amounts.
+    ''' </summary>
+    <Fact>
+    Public Sub ReporteDePagoDeServicios()
+        Ejecutar("REPLACE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ');" &
+                 "REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 94, 'CAJA 94');" &
+                 "INSERT IGNORE INTO CategoriasPYS (Categoria, Descripcion) VALUES ('R9LUZ', 'R9 LUZ'), ('R9AGUA', 'R9 AGUA');" &
+                 "INSERT IGNORE INTO SubCategoriasPYS (Categoria, SubCategoria, Descripcion) VALUES ('R9LUZ', 'R9CFE', 'R9 CFE'), ('R9AGUA', 'R9SAC', 'R9 SACMEX');" &
+                 "INSERT IGNORE INTO ProductosYServicios (Codigo, Descripcion, Categoria, SubCategoria) VALUES ('R9L1', 'RECIBO DE LUZ', 'R9LUZ', 'R9CFE'), ('R9A1', 'RECIBO DE AGUA', 'R9AGUA', 'R9SAC');" &
+                 "DELETE d FROM PagosPOSD d JOIN PagosPOSE e ON e.IdPOSE = d.IdPOSE WHERE e.Caja = 94;" &
+                 "DELETE FROM PagosPOSE WHERE Caja = 94")
+        For Each pago In {"2031-03-05 10:00|R9L1:1:350,R9A1:1:120", "2031-03-07 10:00|R9L1:2:200", "2031-03-20 10:00|R9L1:1:999"}
+            Dim partes = pago.Split("|"c)
+            Ejecutar($"INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja) VALUES ('{partes(0)}', 1, 94)")
+            For Each renglon In partes(1).Split(","c)
+                Dim r = renglon.Split(":"c)
+                Ejecutar($"INSERT INTO PagosPOSD (IdPOSE, Codigo, Descripcion, Cantidad, PrecioUnitario, PrecioFinalMN) SELECT MAX(IdPOSE), '{r(0)}', (SELECT Descripcion FROM ProductosYServicios WHERE Codigo = '{r(0)}'), {r(1)}, {r(2)}, {r(1)} * {r(2)} FROM PagosPOSE")
+            Next
+        Next
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "VenPSReporteDePagoDeServicios", "frmPagoServicios")
+            Caja(Of ComboBox)(f, "cmbCaja").SelectedValue = 94
+            Caja(Of CheckBox)(f, "chbUsarC").Checked = True
+            Caja(Of ComboBox)(f, "cmbCategorias").SelectedValue = "R9LUZ"
+            Caja(Of DateTimePicker)(f, "dtpFechaDesde").Value = New Date(2031, 3, 1)
+            Caja(Of DateTimePicker)(f, "dtpFechaHasta").Value = New Date(2031, 3, 10)
+            Caja(Of Button)(f, "btnImprimir").PerformClick()
+            Application.DoEvents()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R9L1|RECIBO DE LUZ|R9LUZ|R9 LUZ|R9CFE|R9 CFE|3|750"}, Mostrado(f, "PYS"))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 107's ticket of a services payment at 48 mm, as 060 asks for it to be shown: the services
+    ''' paid and the till's letterhead.
+    ''' </summary>
+    <Fact>
+    Public Sub TicketDeUnPagoDeServicios()
+        Ejecutar("REPLACE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ');" &
+                 "REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion, MembreteTT) VALUES (1, 95, 'CAJA 95', 903);" &
+                 "REPLACE INTO AVI020MEMD (Membrete, Renglon, Descripcion) VALUES (903, 1, 'PAGO DE SERVICIOS');" &
+                 "INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja) VALUES ('2031-03-05 10:00', 1, 95)")
+        Dim pago = CInt(Ejecutar("SELECT MAX(IdPOSE) FROM PagosPOSE"))
+        Ejecutar($"INSERT INTO PagosPOSD (IdPOSE, Codigo, Descripcion, Cantidad, PrecioUnitario, PrecioFinalMN) VALUES ({pago}, 'R9L1', 'RECIBO DE LUZ', 1, 350, 350)")
+        Using contestador As New ContestadorDeMensajes
+            Dim detalle As String() = Nothing, membrete As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmTicket", Sub(f)
+                                                           Try
+                                                               detalle = Mostrado(f, "Detalle")
+                                                               membrete = Mostrado(f, "rptEncabezadoTkt48.rpt: Membrete")
+                                                           Finally
+                                                               f.Close()
+                                                           End Try
+                                                       End Sub)
+            Call New clsImprimirTicket.clsImprimirTicketPOS().ImprimirTicketPOS("SERVIDOR", Base, pago, True, "", True, False, False, "", False, False, False, 1, "")
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R9L1|RECIBO DE LUZ|1|350|350"}, detalle.Select(Function(r) String.Join("|", r.Split("|"c).Skip(5))).ToArray())
+            Assert.Equal("1|PAGO DE SERVICIOS", membrete.Single().Substring(0, 19))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Compras > Reportes > Productos comprados (125): the lines bought from the supplier picked in
+    ''' the month picked, not another supplier's nor another month's.
+    ''' </summary>
+    <Fact>
+    Public Sub ProductosCompradosAUnProveedor()
+        EscribirVentas()
+        Ejecutar("DELETE d FROM AVI014COMD d JOIN AVI014COM e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.Fecha) = 2031;" &
+                 "DELETE FROM AVI014COM WHERE YEAR(Fecha) = 2031;" &
+                 "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE'), (902, 'PROVEEDOR OTRO');" &
+                 "INSERT INTO AVI014COM (Almacen, Proveedor, Fecha, NFactura) VALUES (1, 901, '2031-02-10', 'F-1'), (1, 902, '2031-02-11', 'F-2'), (1, 901, '2031-03-01', 'F-3')")
+        Dim compra = CInt(Ejecutar("SELECT MIN(IdCompraE) FROM AVI014COM WHERE YEAR(Fecha) = 2031"))
+        Ejecutar($"INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) VALUES ({compra}, 'R1', 'TORNILLO', 10, 5, 50)," &
+                 $" ({compra + 1}, 'R2', 'TUERCA', 3, 20, 60), ({compra + 2}, 'R1', 'TORNILLO', 7, 5, 35)")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "ComRepProductosComprados", "frmReporteCXPRV")
+            Caja(Of ComboBox)(f, "cmbProveedor").SelectedValue = 901
+            Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Mensual"
+            Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 1
+            Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Caja(Of ComboBox)(f, "cmbOrden").Text = "Producto"
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Ascendente"
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({$"901|PROVEEDOR REPORTE|{compra}|2031-02-10|F-1|R1|TORNILLO|10|5|50"}, Mostrado(f, "Compras"))
+            Assert.Equal({"DescripcionPeriodo|Febrero"}, Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
         End Using
     End Sub
 End Class

@@ -28,6 +28,12 @@ Public Class PruebaVentas
         End Using
     End Function
 
+    ''' <summary>The stock of a product in warehouse 1 (the view the stock screens read).</summary>
+    Private Shared Function Existencia(producto As String) As Decimal
+        Dim fila = Consulta("SELECT COALESCE(SUM(PiezasExistencia), 0) FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v", producto)
+        Return CDec(fila(0))
+    End Function
+
     ''' <summary>
     ''' A sale of till caja made now, as the till records it: the header (GrabarVenta), each line
     ''' (ConsecutivoVentaDetalle, then RegrabarVentaDetalle with quantity and price; lineas holds
@@ -98,7 +104,8 @@ Public Class PruebaVentas
     ''' <summary>
     ''' Ventas > Corte de caja: the till list of the warehouse opens from the menu; the cut of the
     ''' chosen till lists the day's sales and totals what was paid by payment form, the change given
-    ''' in cash. A sale cancelled from the cut, with its reason, leaves the sales and the totals.
+    ''' in cash. A sale cancelled from the cut, with its reason, leaves the sales and the totals and
+    ''' its pieces are back in stock.
     ''' The movements report's menu item opens the same list, whose button opens the printout.
     ''' </summary>
     <Fact>
@@ -108,6 +115,7 @@ Public Class PruebaVentas
             Consulta("DELETE FROM VentasD WHERE IdVentaE IN (SELECT IdVentaE FROM VentasE WHERE Almacen = 1 AND Caja = 9)")
             Consulta("DELETE FROM VentasE WHERE Almacen = 1 AND Caja = 9")
             Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 9, 'CAJA 9')")
+            Consulta("INSERT IGNORE INTO AVI015PRO (Producto, Descripcion) VALUES ('P1', 'PRODUCTO P1')")
             Dim A = Venta(9, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
             Dim B = Venta(9, {"P1", 1D, 80D}, {"01", 100D})
 
@@ -137,10 +145,13 @@ Public Class PruebaVentas
                                                                       Prueba046Catalogos.Caja(f, "tbMotivo").Text = "ERROR DE CAPTURA"
                                                                       CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
                                                                   End Sub)
+            Dim antes = Existencia("P1")
             CType(Prueba046Catalogos.Caja(corte, "btnCancelaVenta"), Button).PerformClick()
             Assert.Contains("El ticket número [" & B & "] será cancelado", contestador.Mensajes(0))
             Assert.Contains("Proceso terminado correctamente", contestador.Mensajes.Last())
             Assert.Equal(1L, Convert.ToInt64(Consulta("SELECT OperacionCancelada FROM VentasE WHERE IdVentaE = @v", B)(0)))
+            ' The piece sold in B is back in stock.
+            Assert.Equal(antes + 1D, Existencia("P1"))
             Assert.Equal({A}, ventas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
             Assert.Equal("250.00", Prueba046Catalogos.Caja(corte, "lblVentasRegistradas").Text)
             Assert.Equal("200.00,50.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
@@ -202,6 +213,7 @@ Public Class PruebaVentas
             Assert.Contains("No se encontró el producto [NO-EXISTE]", contestador.Mensajes.Last())
             Assert.Equal("CAM-ROJA,GORRA", Productos())
 
+            Dim Roja = Existencia("CAM-ROJA"), Azul = Existencia("CAM-AZUL")
             contestador.Respuesta = DialogResult.Yes
             Cambiar("CAM-AZUL")
             Assert.Contains("se cambiará por [CAM-AZUL] CAMISA AZUL", contestador.Mensajes(contestador.Mensajes.Count - 2))
@@ -210,8 +222,71 @@ Public Class PruebaVentas
             Dim linea = Consulta("SELECT Descripcion, Cantidad, Precio, Importe FROM VentasD WHERE IdVentaE = @v AND Producto = 'CAM-AZUL'", IdVentaE)
             Assert.Equal({CObj("CAMISA AZUL"), 2D, 100D, 200D}, linea.Select(Function(v) If(TypeOf v Is String, v, CObj(CDec(v)))).ToArray())
             Assert.Null(Consulta("SELECT Producto FROM VentasD WHERE IdVentaE = @v AND Producto = 'CAM-ROJA'", IdVentaE))
+            ' The two pieces given back are in stock again, the two taken are out.
+            Assert.Equal({Roja + 2D, Azul - 2D}, {Existencia("CAM-ROJA"), Existencia("CAM-AZUL")})
             mdi.Dispose()
         End Using
     End Sub
 
+    ''' <summary>A quotation of quoting station 5 as the station records it (header, then each line).</summary>
+    Private Shared Function Cotizacion(fecha As Date, lineas() As Object) As Integer
+        Dim Cotizaciones As New clsAVI7N.clsMantCotizaciones
+        Dim IdCotizacionE As Integer
+        Using dr = Cotizaciones.GrabarCotizacion(Base, Servidor, fecha, 1, 5, "MXN", 1D, "CAJERO1")
+            dr.Read()
+            IdCotizacionE = CInt(dr("IdCotizacionE"))
+        End Using
+        For i As Integer = 0 To lineas.Length - 1 Step 3
+            Dim IdDetalle As Integer
+            Using dr = Cotizaciones.ConsecutivoCotizacionDetalle(Base, Servidor, IdCotizacionE, CStr(lineas(i)))
+                dr.Read()
+                IdDetalle = CInt(dr("IdDetalle"))
+            End Using
+            Cotizaciones.RegrabarCotizacionDetalle(Base, Servidor, IdCotizacionE, IdDetalle, "PRODUCTO " & CStr(lineas(i)), CDec(lineas(i + 1)), "MXN", 1D,
+                                                   CDec(lineas(i + 2)), CDec(lineas(i + 2)), 0D, 1, "", 0, 0).Close()
+        Next
+        Return IdCotizacionE
+    End Function
+
+    ''' <summary>
+    ''' Ventas > Reimprimir cotizaciones: the warehouse's quotations are listed newest first with
+    ''' their amount, the date filter leaves out yesterday's, a customer number that is not a number
+    ''' is refused, and the selected quotation is shown in the quoting station's printout.
+    ''' </summary>
+    <Fact>
+    Public Sub ReimprimeUnaCotizacionDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Dim Ayer = Cotizacion(Now.AddDays(-1), {"P1", 3D, 10D})
+            Dim Hoy = Cotizacion(Now, {"P1", 1D, 100D, "P2", 2D, 25D})
+
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "VenReimprimirCotizaciones")
+            Dim dgv = CType(Prueba046Catalogos.Caja(f, "dgvCotizaciones"), DataGridView)
+            Dim Listadas = Function() dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("IdCotizacionE").Value)).ToList()
+            Assert.Equal({Hoy, Ayer}, Listadas().Take(2).ToArray())
+            Assert.Equal({150D, 30D}, dgv.Rows.Cast(Of DataGridViewRow).Take(2).Select(Function(r) CDec(r.Cells("Importe").Value)).ToArray())
+
+            CType(Prueba046Catalogos.Caja(f, "chbIncluirFechas"), CheckBox).Checked = True
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Assert.Contains(Hoy, Listadas())
+            Assert.DoesNotContain(Ayer, Listadas())
+
+            Prueba046Catalogos.Caja(f, "tbCliente").Text = "X1"
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Assert.Contains("El número de cliente no es válido", contestador.Mensajes.Last())
+            Prueba046Catalogos.Caja(f, "tbCliente").Text = ""
+
+            ' Reimprimir shows the quotation's full page in 078's quotation window.
+            Dim lineas As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmRptCotizaciones", Sub(v)
+                                                                  lineas = PruebaReportes.Mostrado(v, "Cotizacion")
+                                                                  v.Close()
+                                                              End Sub)
+            dgv.CurrentCell = dgv.Rows(Listadas().IndexOf(Hoy)).Cells(0)
+            CType(Prueba046Catalogos.Caja(f, "btnReimprimir"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal({"P1|PRODUCTO P1|1|100|100", "P2|PRODUCTO P2|2|25|50"}, lineas.Select(Function(r) String.Join("|", r.Split("|"c).Skip(11))).ToArray())
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
