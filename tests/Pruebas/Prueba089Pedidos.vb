@@ -51,7 +51,9 @@ Public Class Prueba089Pedidos
     ''' </summary>
     <Fact>
     Public Sub UnPedidoDeDosProductosSeCapturaYGraba()
-        PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion, ClaveProdServ, ClaveUnidad) VALUES ('PD1', 'TORNILLO', '31161500', 'H87'), ('PD2', 'PINTURA', '31211500', 'LTR');" &
+        ' The products as the catalogue keeps them: in the line of their last purchase.
+        PruebaReportes.Ejecutar("DELETE FROM AVI014COMD WHERE Producto IN ('PD1', 'PD2');" &
+                                "INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, ClaveProdServ, ClaveUnidad) VALUES (0, 'PD1', 'TORNILLO', '31161500', 'H87'), (0, 'PD2', 'PINTURA', '31211500', 'LTR');" &
                                 "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (935, 'CLIENTE PEDIDO')")
         Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR CAPTURA'); SELECT LAST_INSERT_ID()"))
         Using contestador As New ContestadorDeMensajes

@@ -1,15 +1,13 @@
--- Un producto por su código con su última compra (IdCompraE, IdCompraD; 0 si no se ha comprado) y sus
--- claves SAT (042 clsMantProductos.DSDatosProductoVenta; 089 ucPedido lo captura en un pedido).
+-- Un producto por su código, con los datos de su última partida de compra (IdCompraE, IdCompraD, claves
+-- SAT de producto y unidad, kit, subproductos), como el catálogo lo muestra (042 clsMantProductos.
+-- DSDatosProductoVenta; 089 ucPedido lo captura en un pedido).
 DROP PROCEDURE IF EXISTS sp_DatosProductoCotizacionOVenta;
 DELIMITER //
 CREATE PROCEDURE sp_DatosProductoCotizacionOVenta(IN pAlmacen INT, IN pProducto VARCHAR(30))
 BEGIN
-    SELECT P.Producto, P.Descripcion, P.ClaveProdServ, P.ClaveUnidad,
-           IFNULL(MAX(D.IdCompraE), 0) AS IdCompraE, IFNULL(MAX(D.IdCompraD), 0) AS IdCompraD,
-           P.KitArmado AS `Kit armado`, P.RequiereSubProducto, P.CantidadSubProductos
-      FROM AVI015PRO P
-      LEFT JOIN AVI014COMD D ON D.Producto = P.Producto
-     WHERE P.Producto = pProducto
-     GROUP BY P.Producto;
+    SELECT D.Producto, D.Descripcion, D.ClaveProdServ, D.ClaveUnidad, D.IdCompraE, D.IdCompraD,
+           D.KitArmado AS `Kit armado`, D.RequiereSP AS RequiereSubProducto, D.CantidadSP AS CantidadSubProductos
+      FROM AVI014COMD D
+     WHERE D.IdCompraD = (SELECT MAX(IdCompraD) FROM AVI014COMD WHERE Producto = pProducto);
 END //
 DELIMITER ;
