@@ -2216,4 +2216,27 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Personal/Catalogos/Empleados"
+    Private Sub PerCatEmpleados_Click(sender As Object, e As EventArgs) Handles PerCatEmpleados.Click
+        ' Employees receive DGyCP and warehouse, and the CYM button is turned off through
+        ' MostrarBotonCYM = False.
+        Dim Emp As New frmEmpleados
+        With Emp
+            With .UcEmpleados1
+                .SRV = gServer
+                .BDD = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .MostrarBotones = "1111"
+                .MostrarBotonCYM = False
+                .NombreDeUsuario = gUsuario
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+    End Sub
+#End Region
+
 End Class

@@ -48,5 +48,5 @@ Partial Class frmPlaza
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcPlaza1 As aviPlazas.ucPlaza
+    Public WithEvents UcPlaza1 As aviPlazas.ucPlaza
 End Class

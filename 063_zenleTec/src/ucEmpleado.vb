@@ -136,8 +136,8 @@ Public Class ucEmpleado
     ''' oMantEmpleados and oMantPlazas for the employee and plaza database calls.
     ''' </summary>
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales()
-    Private oMantEmpleados As New clsMantEmpleados()
-    Private oMantPlazas As New clsMantPlazas()
+    Private oMantEmpleados As New clsALVIVIO.clsMantEmpleados()
+    Private oMantPlazas As New clsAVI7N.clsMantPlazas()
 
     ''' <summary>
     ''' Column indexes of dgvCuentasBancarias. They must follow the order of the Designer's
