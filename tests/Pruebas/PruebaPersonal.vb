@@ -230,6 +230,8 @@ Public Class PruebaPersonal
             Assert.False(Opcion("mnuAlmacenes").Available)
             Assert.False(Opcion("mnuVentas").Available)
             mdi.Dispose()
+            ' The sign-in set the warehouse's report prefix; the other tests' reports start from the program's empty one.
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("Prefijo").SetValue(Nothing, "")
         End Using
     End Sub
     ''' <summary>
