@@ -8,7 +8,7 @@ bash BaseDeDatos/iniciar.sh   # MariaDB, the database stand-in (AVI_MARIADB, AVI
 paquetes=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 # The runner runs from the tests' output folder, as the program runs from its own: the report
 # screens open their report files from Application.StartupPath, the running executable's folder.
-cp -n "$paquetes"/xunit.runner.console/2.9.3/tools/net472/* tests/Pruebas/bin/Debug/
+cp -n "$paquetes"/xunit.runner.console/2.9.3/tools/net472/xunit.* tests/Pruebas/bin/Debug/
 runner="tests/Pruebas/bin/Debug/xunit.console.exe"
 # Mono's libgdiplus now and then aborts on a font freed by the finalizer thread ("double free",
 # Native Crash Reporting) and its crash reporter may then hang: a run is bounded in time, and a run
