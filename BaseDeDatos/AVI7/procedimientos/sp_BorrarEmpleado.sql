@@ -1,0 +1,10 @@
+-- Borra un empleado; responde Resultado = 'OK' o 'NOK' (042 clsMantEmpleados.BorrarEmpleado).
+DROP PROCEDURE IF EXISTS sp_BorrarEmpleado;
+DELIMITER //
+CREATE PROCEDURE sp_BorrarEmpleado(IN pEmpleado INT)
+BEGIN
+    DECLARE EXIT HANDLER FOR SQLEXCEPTION SELECT 'NOK' AS Resultado;
+    DELETE FROM AVI085EMP WHERE Empleado = pEmpleado;
+    SELECT 'OK' AS Resultado;
+END //
+DELIMITER ;
