@@ -25,6 +25,8 @@ Public Class Prueba102AbrirCaja
         CuandoAbra("frmAbrirCaja", Sub(d)
                                        Dim dgv = CType(Caja(d, "dgvCajas"), DataGridView)
                                        Dim fila = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = numero)
+                                       ' Entering the row as a click does, also when it is already the current one (the only till).
+                                       dgv.CurrentCell = Nothing
                                        dgv.CurrentCell = fila.Cells(0)
                                        Application.DoEvents()
                                        If antes IsNot Nothing Then antes(d)
