@@ -12,11 +12,12 @@ cp -n "$paquetes"/xunit.runner.console/2.9.3/tools/net472/xunit.* tests/Pruebas/
 runner="tests/Pruebas/bin/Debug/xunit.console.exe"
 # Mono's libgdiplus now and then aborts on a font freed by the finalizer thread ("double free",
 # Native Crash Reporting) and its crash reporter may then hang: a run is bounded in time, and a run
-# that Mono itself brought down (not a failed test) is made once more.
+# that Mono itself brought down (not a failed test) is made once more. The tests run in the runner's
+# own domain: unloading a separate one runs those finalizers before the summary and may abort it.
 for intento in 1 2; do
     registro=$(mktemp)
     set +e
-    timeout -k 30 1200 xvfb-run -a mono "$runner" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow "$@" 2>&1 | tee "$registro"
+    timeout -k 30 1200 xvfb-run -a mono "$runner" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow -noappdomain "$@" 2>&1 | tee "$registro"
     rc=${PIPESTATUS[0]}
     set -e
     if [ "$rc" -ne 0 ] && [ "$intento" -eq 1 ] && grep -q "Native Crash Reporting" "$registro"; then
