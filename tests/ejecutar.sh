@@ -10,6 +10,11 @@ paquetes=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //'
 # screens open their report files from Application.StartupPath, the running executable's folder.
 cp -n "$paquetes"/xunit.runner.console/2.9.3/tools/net472/xunit.* tests/Pruebas/bin/Debug/
 runner="tests/Pruebas/bin/Debug/xunit.console.exe"
+# A form a test leaves to the garbage collector is disposed on Mono's finalizer thread, where
+# libgdiplus may throw on its freed font, also after the summary: the legacy policy keeps an
+# exception on such a thread from ending the runner (a failed test still fails the run).
+grep -q legacyUnhandledExceptionPolicy "$runner.config" ||
+    sed -i 's|<runtime>|<runtime>\n    <legacyUnhandledExceptionPolicy enabled="1" />|' "$runner.config"
 # Mono's libgdiplus now and then aborts on a font freed by the finalizer thread ("double free",
 # Native Crash Reporting) and its crash reporter may then hang: a run is bounded in time, and a run
 # that Mono itself brought down (not a failed test) is made once more. The tests run in the runner's
