@@ -46,5 +46,5 @@ Partial Class frmGeneradorDeCodigos
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcGeneradorDeCodigos1 As landaLia.ucGeneradorDeCodigos
+    Public WithEvents UcGeneradorDeCodigos1 As landaLia.ucGeneradorDeCodigos
 End Class

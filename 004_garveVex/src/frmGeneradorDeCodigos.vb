@@ -1,8 +1,10 @@
 ''' <summary>
-''' Hides the form when the hosted generator control raises CerrarElControl.
+''' Hides and closes the form when the hosted generator control raises CerrarElControl (Mono gives
+''' input back to the window under a modal dialog only when it closes).
 ''' </summary>
 Public Class frmGeneradorDeCodigos
     Private Sub UcGeneradorDeCodigos1_CerrarElControl() Handles UcGeneradorDeCodigos1.CerrarElControl
         Me.Hide()
+        Me.Close()
     End Sub
 End Class

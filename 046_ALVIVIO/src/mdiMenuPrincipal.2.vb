@@ -2275,4 +2275,77 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Productos > Productos > Catálogo (004)"
+    ''' <summary>
+    ''' Opens the product catalogue as a maximized child. Its control reads from the view
+    ''' vw_ComprasCompleto and receives the full set of web store, folder and FTP settings held in
+    ''' the session globals.
+    ''' </summary>
+    Private Sub ProProCatalogo_Click(sender As Object, e As EventArgs) Handles ProProCatalogo.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmP As New frmCatalogoProductos
+        With frmP.UcProductos1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .DGyCP = dsDGyCP
+            .Tabla = "vw_ComprasCompleto"
+            .UtilizarMargenDeUtilidad = gUtilizarMargenDeUtilidad
+            .PermitirSeleccionarAlmacen = gPermitirSeleccionarAlmacen
+            .MostrarBotones = "0111"
+            ' MostrarBotonCYM is turned off here and in every marcas, presentaciones, SAT units,
+            ' colores and tallas catalogue. The generic catalogues for percentages and taxes leave
+            ' it unset.
+            .MostrarBotonCYM = False
+            .ServicioPaginaWeb = gServicioPaginaWeb
+            .FechaDeInicioWeb = gFechaDeInicioWeb
+            .PuertoTiendaWeb = gPuertoTiendaWeb
+            .ServicioWebSuspendido = gServicioWebSuspendido
+            .MotivoSuspencionWeb = gMotivoSuspencionWeb
+            .FechaSuspencionWeb = gFechaSuspencionWeb
+            .CarpetaImagenesWeb = gCarpetaImagenesWeb
+            .CarpetaInstructivosPDFWeb = gCarpetaInstructivosPDFWeb
+            .CarpetaInformacionTecnicaPDFWeb = gCarpetaInformacionTecnicaPDFWeb
+            .CarpetaDeVideoWeb = gCarpetaDeVideoWeb
+            .PuertoFTPWeb = gPuertoFTPWeb
+            .UsuarioFTPWeb = gUsuarioFTPWeb
+            .PasswordFTPWeb = gPasswordFTPWeb
+            .NombreDeUsuario = gNombre
+            ' GrabarDatos is False and no InicializarControl call is made before Show, so the
+            ' control is shown with only the properties from this block.
+            .GrabarDatos = False
+        End With
+        frmP.MdiParent = Me
+        frmP.WindowState = FormWindowState.Maximized
+        frmP.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProCatalogo_Click
+#End Region
+
+#Region "Herramientas > Generador de códigos (083, in 004's host)"
+    ''' <summary>
+    ''' Opens the code generator as a top-level window centered on screen, not as an MDI child.
+    ''' Because of that, VenCerrarTodo and CerrarVentanas do not close it.
+    ''' </summary>
+    Private Sub HerrGeneradorDeCodigos_Click(sender As Object, e As EventArgs) Handles HerrGeneradorDeCodigos.Click
+
+        Dim vtGDC As New garveVex.frmGeneradorDeCodigos
+
+        'Pasamos las propiedades al control de captura
+        vtGDC.UcGeneradorDeCodigos1.Servidor = gServer
+        vtGDC.UcGeneradorDeCodigos1.BaseDeDatos = gBaseDeDatos
+        vtGDC.UcGeneradorDeCodigos1.DGyCP = dsDGyCP
+        vtGDC.UcGeneradorDeCodigos1.NombreDeUsuario = gUsuario.Trim
+
+        ' InicializarControl must come after the four properties above, since it runs with
+        ' whatever server, database, dataset and user the control holds at that moment.
+        vtGDC.UcGeneradorDeCodigos1.InicializarControl()
+
+        vtGDC.StartPosition = FormStartPosition.CenterScreen
+
+        vtGDC.Show()
+
+    End Sub
+#End Region
+
 End Class

@@ -200,50 +200,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Productos"
 
-    ''' <summary>
-    ''' Opens the product catalogue as a maximized child. Its control reads from the view
-    ''' vw_ComprasCompleto and receives the full set of web store, folder and FTP settings held in
-    ''' the session globals.
-    ''' </summary>
-    Private Sub ProProCatalogo_Click(sender As Object, e As EventArgs) Handles ProProCatalogo.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmP As New frmCatalogoProductos
-        With frmP.UcProductos1
-            .SRV = gServer
-            .BDD = gBaseDeDatos
-            .Almacen = gAlmacen
-            .DGyCP = dsDGyCP
-            .Tabla = "vw_ComprasCompleto"
-            .UtilizarMargenDeUtilidad = gUtilizarMargenDeUtilidad
-            .PermitirSeleccionarAlmacen = gPermitirSeleccionarAlmacen
-            .MostrarBotones = "0111"
-            ' MostrarBotonCYM is turned off here and in every marcas, presentaciones, SAT units,
-            ' colores and tallas catalogue. The generic catalogues for percentages and taxes leave
-            ' it unset.
-            .MostrarBotonCYM = False
-            .ServicioPaginaWeb = gServicioPaginaWeb
-            .FechaDeInicioWeb = gFechaDeInicioWeb
-            .PuertoTiendaWeb = gPuertoTiendaWeb
-            .ServicioWebSuspendido = gServicioWebSuspendido
-            .MotivoSuspencionWeb = gMotivoSuspencionWeb
-            .FechaSuspencionWeb = gFechaSuspencionWeb
-            .CarpetaImagenesWeb = gCarpetaImagenesWeb
-            .CarpetaInstructivosPDFWeb = gCarpetaInstructivosPDFWeb
-            .CarpetaInformacionTecnicaPDFWeb = gCarpetaInformacionTecnicaPDFWeb
-            .CarpetaDeVideoWeb = gCarpetaDeVideoWeb
-            .PuertoFTPWeb = gPuertoFTPWeb
-            .UsuarioFTPWeb = gUsuarioFTPWeb
-            .PasswordFTPWeb = gPasswordFTPWeb
-            .NombreDeUsuario = gNombre
-            ' GrabarDatos is False and no InicializarControl call is made before Show, so the
-            ' control is shown with only the properties from this block.
-            .GrabarDatos = False
-        End With
-        frmP.MdiParent = Me
-        frmP.WindowState = FormWindowState.Maximized
-        frmP.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ProProCatalogo_Click
 
 
 

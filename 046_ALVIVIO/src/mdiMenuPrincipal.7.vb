@@ -125,29 +125,6 @@ Partial Public Class mdiMenuPrincipal
         vtNCN.Show()
     End Sub
 
-    ''' <summary>
-    ''' Opens the code generator as a top-level window centered on screen, not as an MDI child.
-    ''' Because of that, VenCerrarTodo and CerrarVentanas do not close it.
-    ''' </summary>
-    Private Sub HerrGeneradorDeCodigos_Click(sender As Object, e As EventArgs) Handles HerrGeneradorDeCodigos.Click
-
-        Dim vtGDC As New frmGeneradorDeCodigos
-
-        'Pasamos las propiedades al control de captura
-        vtGDC.UcGeneradorDeCodigos1.Servidor = gServer
-        vtGDC.UcGeneradorDeCodigos1.BaseDeDatos = gBaseDeDatos
-        vtGDC.UcGeneradorDeCodigos1.DGyCP = dsDGyCP
-        vtGDC.UcGeneradorDeCodigos1.NombreDeUsuario = gUsuario.Trim
-
-        ' InicializarControl must come after the four properties above, since it runs with
-        ' whatever server, database, dataset and user the control holds at that moment.
-        vtGDC.UcGeneradorDeCodigos1.InicializarControl()
-
-        vtGDC.StartPosition = FormStartPosition.CenterScreen
-
-        vtGDC.Show()
-
-    End Sub
 
 
 

@@ -188,4 +188,54 @@ Public Class Prueba004Productos
             Assert.Empty(contestador.Mensajes)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The editor opened for a new product (as the catalogue's ClickEnBotonNuevo opens it, with the
+    ''' currency its other paths set): its code button opens 083's generator, and the code accepted
+    ''' there becomes the product's code.
+    ''' </summary>
+    <Fact>
+    Public Sub ElGeneradorDeCodigosDaElCodigoDelProductoNuevo()
+        Consulta("INSERT INTO AVI015CNF (Descripcion, Uso, TipoDeCaracteresN1, CantidadDeCaracteresN1, DescripcionN1, UsarTablaN1, UltimoNivelN2, TipoDeCaracteresN2, CantidadDeCaracteresN2, DescripcionN2) " &
+                 "VALUES ('EDITOR', 'P', 'A', 2, 'LINEA', 'AVI015CNFN1', 1, 'N', 4, 'CONSECUTIVO')")
+        Dim id = CInt(Consulta("SELECT MAX(Id) FROM AVI015CNF")(0))
+        Consulta("INSERT INTO AVI015CNFN1 (IdEstructura, Codigo, Descripcion) VALUES (@v0, 'HE', 'HERRAMIENTA')", id)
+        ' The editor's combos start on their first brand, department and place.
+        ProductoComprado("MARTILLO")
+        Consulta("INSERT INTO AVI013MAR (Descripcion, Usuario) VALUES ('TRUPER', 'CAJERO1')")
+        Using contestador As New ContestadorDeMensajes
+            Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
+            Dim f As New garveVex.frmProducto
+            With f.Controls.OfType(Of garveVex.ucProducto)().Single()
+                .ProcesoDeOperacion = 2
+                .SRV = "SERVIDOR"
+                .BDD = "AVI7PRUEBAS"
+                .DGyCP = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos("AVI7PRUEBAS", "SERVIDOR")
+                .AlmacenCompra = 1
+                .FormaDeIngreso = "D"
+                .Moneda = "MXN"
+                .NombreDeUsuario = "CAJERO1"
+                .InicializarControl()
+                .Producto = ""
+            End With
+            Dim codigo As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmProducto",
+                Sub(editor)
+                    Prueba046Catalogos.CuandoAbra("frmGeneradorDeCodigos",
+                        Sub(g)
+                            CType(Caja(g, "cmbEstructura"), ComboBox).SelectedValue = id
+                            CType(Caja(g, "cmbNivel1"), ComboBox).SelectedItem = "HE"
+                            Caja(g, "cmbNivel2").Text = "0042"
+                            CType(Caja(g, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    CType(Caja(editor, "btnProducto"), Button).PerformClick()
+                    codigo = Caja(editor, "tbProducto").Text
+                    editor.Close()
+                End Sub)
+            f.ShowDialog()
+            f.Dispose()
+            Assert.Equal("HE0042", codigo)
+            Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
 End Class

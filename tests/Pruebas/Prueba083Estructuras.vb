@@ -73,4 +73,42 @@ Public Class Prueba083Estructuras
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Herramientas > Generador de códigos (083's ucGeneradorDeCodigos in 004's host): the code is
+    ''' joined from a structure's levels, each a code captured for it; a level of the wrong length
+    ''' is refused with a message and gives no code.
+    ''' </summary>
+    <Fact>
+    Public Sub CodigoGeneradoDeLosNivelesDeUnaEstructura()
+        Dim Sql = Function(texto As String, valor As Object) Prueba096Clientes.Consulta(texto, valor)
+        Sql("INSERT INTO AVI015CNF (Descripcion, Uso, TipoDeCaracteresN1, CantidadDeCaracteresN1, DescripcionN1, UsarTablaN1, UltimoNivelN2, TipoDeCaracteresN2, CantidadDeCaracteresN2, DescripcionN2, UsarTablaN2) " &
+            "VALUES ('GENERADOR', 'P', 'N', 2, 'DEPARTAMENTO', 'AVI015CNFN1', 1, 'A', 3, 'FAMILIA', 'AVI015CNFN2')", Nothing)
+        Dim id = CInt(Sql("SELECT MAX(Id) FROM AVI015CNF", Nothing)(0))
+        Sql("INSERT INTO AVI015CNFN1 (IdEstructura, Codigo, Descripcion) VALUES (@v0, '01', 'FERRETERIA'), (@v0, '02', 'PLOMERIA')", id)
+        Sql("INSERT INTO AVI015CNFN2 (IdEstructura, Codigo, Descripcion) VALUES (@v0, 'TUB', 'TUBERIA')", id)
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = MenuPrincipal()
+            Dim item = CType(mdi.GetType().GetProperty("HerrGeneradorDeCodigos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
+            item.PerformClick()
+            Application.DoEvents()
+            Dim f = CType(Application.OpenForms.Cast(Of Form).First(Function(x) x.Name = "frmGeneradorDeCodigos"), garveVex.frmGeneradorDeCodigos)
+            CType(Caja(f, "cmbEstructura"), ComboBox).SelectedValue = id
+            Dim n1 = CType(Caja(f, "cmbNivel1"), ComboBox)
+            Dim n2 = CType(Caja(f, "cmbNivel2"), ComboBox)
+            Assert.Equal({"01", "02"}, n1.Items.Cast(Of String).ToArray())
+            Assert.False(Caja(f, "cmbNivel3").Visible)
+            n1.SelectedItem = "02"
+            n2.Text = "TU"
+            CType(Caja(f, "btnGenerar"), Button).PerformClick()
+            Assert.Contains("debe tener 3 caracteres", contestador.Mensajes.Single())
+            Assert.Equal("", Caja(f, "tbCodigo").Text)
+            n2.SelectedItem = "TUB"
+            CType(Caja(f, "btnAceptar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal("02TUB", f.UcGeneradorDeCodigos1.Codigo)
+            Assert.False(f.Visible)
+            mdi.Dispose()
+        End Using
+    End Sub
+
 End Class
