@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class frmProducto
     Inherits Form
-    Friend WithEvents UcProducto1 As New ucProducto With {.Dock = DockStyle.Fill}
+    Public WithEvents UcProducto1 As New ucProducto With {.Dock = DockStyle.Fill}
 
     Public Sub New()
         Name = "frmProducto"

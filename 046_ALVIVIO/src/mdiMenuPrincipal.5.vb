@@ -612,69 +612,6 @@ Partial Public Class mdiMenuPrincipal
     End Sub
     '
     '
-    Private Sub VenReimprimirVentas_Click(ByVal sender As Object, ByVal e As EventArgs) _
-    Handles VenReimprimirVentas.Click
-        '
-        Dim frmReimprimirVentas As New frmReimprimirVentas
-        '
-        With frmReimprimirVentas
-            '
-            With .UcReimprimirVenta1
-                '
-                .Servidor = gServer
-                ' Sales reprinting follows the same steps as quotation reprinting: set connection,
-                ' data set, warehouse and user, then call InicializarControl.
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .Usuario = gUsuario
-                '
-            End With
-            '
-            .UcReimprimirVenta1.InicializarControl()
-            '
-            .WindowState = FormWindowState.Maximized
-            '
-            .MdiParent = Me
-            ' The sales reprint window is an MDI child of this menu, so it is shown inside it.
-            .Show()
-            '
-        End With
-        '
-    End Sub
-    '
-    Private Sub VenCancelarVentas_Click(ByVal sender As Object, ByVal e As EventArgs) _
-    Handles VenCancelarVentas.Click
-        '
-        Dim frmCancelarVentas As New frmCancelarVentas
-        '
-        With frmCancelarVentas
-            '
-            With .UcCancelarVentas1
-                '
-                .Servidor = gServer
-                ' Sale cancellation is configured with the same five values as the reprint forms
-                ' before its control is initialized.
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .Usuario = gUsuario
-                '
-            End With
-            '
-            .UcCancelarVentas1.InicializarControl()
-            '
-            .WindowState = FormWindowState.Maximized
-            '
-            .MdiParent = Me
-            ' Like the reprint forms, the cancellation window opens maximized inside the menu, and
-            ' several can be open at once because each click creates a new form.
-            .Show()
-            '
-        End With
-        '
-    End Sub
-    '
     Private Sub VenCerrarCaja_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles VenCerrarCaja.Click
         '
