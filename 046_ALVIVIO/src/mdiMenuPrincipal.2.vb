@@ -2275,4 +2275,31 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Compras/Compras"
+    ''' <summary>
+    ''' Opens the purchases screen as a maximized child. Besides the usual session values, it passes
+    ''' the user group gGrupo, which no other screen in this file receives.
+    ''' </summary>
+    Private Sub ComCompras_Click(sender As Object, e As EventArgs) Handles ComCompras.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmN As New frmCompras
+        With frmN.UcCompras1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            ' Trim strips leading and trailing spaces from the user name. Calling Trim on a
+            ' Nothing gUsuario would raise a NullReferenceException before the form is shown.
+            .Usuario = gUsuario.Trim
+            .Grupo = gGrupo
+        End With
+        frmN.UcCompras1.InicializarControl()
+        frmN.MdiParent = Me
+        frmN.WindowState = FormWindowState.Maximized
+        frmN.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComCompras_Click
+#End Region
+
 End Class

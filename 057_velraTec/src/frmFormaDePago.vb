@@ -117,13 +117,19 @@ Public Class frmFormaDePago
         End Set
     End Property
 
-    Public WriteOnly Property MDP() As String
+    Public Property MDP() As String
+        Get
+            Return pMDP
+        End Get
         Set(ByVal Value As String)
             pMDP = Value
         End Set
     End Property
 
-    Public WriteOnly Property FDP() As String
+    Public Property FDP() As String
+        Get
+            Return pFDP
+        End Get
         Set(ByVal value As String)
             pFDP = value
         End Set
@@ -145,7 +151,10 @@ Public Class frmFormaDePago
         End Set
     End Property
 
-    Public WriteOnly Property Anticipo() As Decimal
+    Public Property Anticipo() As Decimal
+        Get
+            Return pAnticipo
+        End Get
         Set(ByVal value As Decimal)
             pAnticipo = value
         End Set
@@ -157,13 +166,19 @@ Public Class frmFormaDePago
         End Set
     End Property
 
-    Public WriteOnly Property Credito() As Decimal
+    Public Property Credito() As Decimal
+        Get
+            Return pCredito
+        End Get
         Set(ByVal Value As Decimal)
             pCredito = Value
         End Set
     End Property
 
-    Public WriteOnly Property Abonos() As Integer
+    Public Property Abonos() As Integer
+        Get
+            Return pAbonos
+        End Get
         Set(ByVal Value As Integer)
             pAbonos = Value
         End Set
@@ -183,7 +198,10 @@ Public Class frmFormaDePago
     ''' Stored untyped; cmbMetodoDePago_SelectedIndexChanged tests it with IsDate and compares it
     ''' with dtpAPartirDe.MinDate before putting it into the picker.
     ''' </summary>
-    Public WriteOnly Property APartirDe As Date
+    Public Property APartirDe As Date
+        Get
+            Return pAPartirDe
+        End Get
         Set(ByVal Value As Date)
             pAPartirDe = Value
         End Set
@@ -198,6 +216,41 @@ Public Class frmFormaDePago
             ' any other shape raises InvalidCastException.
             pCalendarioDePagos = CType(Value, Object(,))
         End Set
+    End Property
+
+    Public Enum OPERACION
+        NuevoRegistro = 2
+        ModificaRegistro = 3
+        BorrarRegistro = 4
+        ConsultarRegistro = 7
+    End Enum
+
+    Public WriteOnly Property TotalCompra As Decimal
+        Set(ByVal value As Decimal)
+            ImporteCompra = value
+        End Set
+    End Property
+
+    Public Property TotalPagado As Decimal
+    Public Property Saldo As Decimal
+    Public Property APC As Integer
+
+    Public ReadOnly Property MetodoDePago As String
+        Get
+            Return cmbMDP.Text
+        End Get
+    End Property
+
+    Public ReadOnly Property FormaDePago As String
+        Get
+            Return cmbFDP.Text
+        End Get
+    End Property
+
+    Public ReadOnly Property APagarCada As Integer
+        Get
+            Return APC
+        End Get
     End Property
 
     Public WriteOnly Property NombreDeUsuario As Object
@@ -295,9 +348,8 @@ Public Class frmFormaDePago
             End If
 
             'Grabar CXP [GARLERA014CXP] - Cuentas por pagar
-            rsData = oMantCXP.GrabarCuentaPorPagar(pBDD, pSVR, pIdCompraE, _
-                TipoDeCXP, pMDP, pFDP, Anticipo, FDPAnticipo, _
-                Abonos, PDT, APartirDe)
+            rsData = oMantCXP.GrabarCuentaPorPagar(pBDD, pSVR, pIdCompraE, Anticipo, _
+                Abonos, IIf(IsNothing(PDT), 0, PDT), APartirDe, pImporteCompra, pImporteCompraMN, pMoneda, pTipoCambio)
             ' The save returns a reader whose first row carries a Resultado column; a reader with
             ' no rows skips both the error message and the ingress step.
             If rsData.HasRows Then

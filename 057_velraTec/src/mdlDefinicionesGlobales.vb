@@ -214,16 +214,17 @@ Module mdlDefinicionesGlobales
     ''' oMantListasDePrecios are two separate instances of the same class.
     ''' </summary>
     Public oProcGenerales As New clsProcGenerales.clsProcGenerales
-    Public oMantCompras As New clsAVI7N.clsMantCompras
+    Public oMantCompras As New clsALVIVIO.clsMantCompras
     Public oMantProveedores As New clsAVI7N.clsMantProveedores
-    Public oMantGenerales As New clsAVI7N.clsMantGenerales
+    Public oMantGenerales As New clsALVIVIO.clsMantGenerales
     Public oMantAlmacenes As New clsAVI7N.clsMantAlmacenes
     Public oMantProductos As New clsAVI7N.clsMantProductos
     Public oMantExistencias As New clsAVI7N.clsMantExistencias
-    Public oMantCXP As New clsAVI7N.clsMantCXP
+    Public oMantCXP As New clsALVIVIO.clsMantCXP
     Public oMantLDP As New clsAVI7N.clsMantListasDePrecios
     Public oMantImpuestos As New clsAVI7N.clsMantImpuestos
     Public oMantAnaqueles As New clsAVI7N.clsMantAnaqueles
     Public oConsTDM As New clsAVI7N.clsMantTpoDeMoneda
     Public oMantListasDePrecios As New clsAVI7N.clsMantListasDePrecios
+    Public oMantPedidos As New clsAVI7N.clsMantPedidos
 End Module

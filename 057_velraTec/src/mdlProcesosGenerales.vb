@@ -124,7 +124,7 @@ Module mdlProcesosGenerales
 
     Public Sub LLenarComboMonedasYTDC(ByVal BDD As String, ByVal SVR As String, ByVal FechaDeOperacion As Date, ByRef cmbMoneda As ToolStripComboBox)
 
-        Dim oMantHistMon As New clsAVI7N.clsMantHistoricoMonedas
+        Dim oMantHistMon As New clsALVIVIO.clsMantHistoricoMonedas
         Dim dr As OleDb.OleDbDataReader = Nothing
         Dim DsTDC As New DataSet
         Dim str As String = Nothing              'Cadena para el texto del combo
@@ -160,5 +160,26 @@ Module mdlProcesosGenerales
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' The number of lines a purchase holds, which the purchase screens page through.
+    ''' </summary>
+    Public Function ObtenerCantidadDeProductosDeLaCompra(ByVal BDD As String, ByVal SRV As String, ByVal IdCompraE As Integer) As Integer
+        Dim Cantidad As Integer = 0
+        Using rsProductos As OleDb.OleDbDataReader = oMantCompras.ConsultaProductosPorCompra(BDD, SRV, IdCompraE)
+            While rsProductos.Read()
+                Cantidad += 1
+            End While
+        End Using
+        Return Cantidad
+    End Function
+
+    ''' <summary>
+    ''' The product's sale data (price in the currency and list of the operation, stock).
+    ''' </summary>
+    Public Function BuscarElProductoEspecificado(ByVal BDD As String, ByVal SVR As String, ByVal Producto As String,
+                                                 ByVal Moneda As String, ByVal TipoCambio As Decimal, ByVal Almacen As Integer, ByVal Cliente As Integer, ByVal Fecha As Date) As DataSet
+        Return oMantProductos.DSDatosProductoVenta(BDD, SVR, Producto, Moneda, TipoCambio, Almacen, Cliente, Fecha)
+    End Function
 
 End Module

@@ -4,7 +4,7 @@ Partial Public Class ucCompra
     'Este metodo modifica los datos del encabezado de la factura.
     Private Function ModificarCompra(ByVal MDP As String, ByVal FDP As String,
                                      ByVal ANT As Decimal, ByVal TPAG As Decimal,
-                                     ByVal PZO As Integer, ByVal PDT, ByVal APD) As Boolean
+                                     ByVal PZO As Integer, ByVal PDT As Object, ByVal APD As Object) As Boolean
         ' Blank or non-numeric fields are sent as Nothing or 0, and the exchange rate defaults to
         ' 1.
         Dim vRetorno As Boolean = True
@@ -223,7 +223,7 @@ Partial Public Class ucCompra
     'Graba los datos del Registro de Compra. 
     Private Function ActualizarRegistroCompraEncabezado(ByVal MDP As String, ByVal FDP As String,
                                                    ByVal ANT As Decimal, ByVal TPAG As Decimal, ByVal TPAGMN As Decimal,
-                                                   ByVal PZO As Integer, ByVal PDT, ByVal APD) As Boolean
+                                                   ByVal PZO As Integer, ByVal PDT As Object, ByVal APD As Object) As Boolean
         ' This saves the header, then every line for invoices, then the payable entry for "PPD". A
         ' "NOK" header stops both later steps.
         Dim vRetorno As Boolean = True

@@ -194,7 +194,7 @@ Partial Public Class ucCompra
                 ' matched against column 2 of dgvImpuestosR. A matching row is checked, shown and
                 ' copied into WithholdingTaxGrid. An unmatched row is hidden only if it is not
                 ' already checked, so a row matched for an earlier tax stays visible.
-                For io = 0 To UBound(ImporteRet, 2)
+                For io As Integer = 0 To UBound(ImporteRet, 2)
                     For Each Fila As DataGridViewRow In dgvImpuestosR.Rows
                         If Fila.Cells(2).Value = ImporteRet(7, io) Then
                             Fila.Cells(0).Value = True
@@ -227,7 +227,7 @@ Partial Public Class ucCompra
             If Not IsNothing(ImporteTra) Then
                 ' Transferred taxes follow the same matching and copying rules as the withheld
                 ' taxes above.
-                For io = 0 To UBound(ImporteTra, 2)
+                For io As Integer = 0 To UBound(ImporteTra, 2)
                     For Each Fila As DataGridViewRow In dgvImpuestosT.Rows
                         If Fila.Cells(2).Value = ImporteTra(7, io) Then
                             Fila.Cells(0).Value = True

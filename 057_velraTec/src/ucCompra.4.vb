@@ -139,7 +139,7 @@ Partial Public Class ucCompra
 
             If cmbMoneda.Items.Count > 0 Then
 
-                Dim oHistorico As New clsMantHistoricoMonedas
+                Dim oHistorico As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim dr As OleDb.OleDbDataReader = Nothing
                 Dim poFechaDTC, poHoraV As Object
 

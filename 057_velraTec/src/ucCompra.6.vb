@@ -20,7 +20,7 @@ Partial Public Class ucCompra
     ''' valid lines to dsArticulos. It returns False if the dialog is cancelled, the location is not
     ''' found, or any error is listed.
     ''' </summary>
-    Private Function ValidarInventario(ByRef ALM As Integer, ByRef NAV As Integer, ByRef ZNA As Integer, ByRef ANA As Integer, ByRef dsArticulos As DataSet) As Boolean
+    Friend Function ValidarInventario(ByRef ALM As Integer, ByRef NAV As Integer, ByRef ZNA As Integer, ByRef ANA As Integer, ByRef dsArticulos As DataSet) As Boolean
         Dim lRetVal As Boolean = True
         Dim nLineasDeExcel As Integer = 0
 

@@ -59,7 +59,6 @@ Partial Public Class ucCompra
     Const tdc_Cantidad = 1
     Const tdc_PUnitario = 2
 
-    Dim gRenglon As Integer
 
 
     ''' <summary>

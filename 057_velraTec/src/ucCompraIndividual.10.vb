@@ -1,5 +1,6 @@
 Imports System.Data.OleDb
 Imports clsAVI7N
+Imports velraTec.frmFormaDePago
 Partial Public Class ucCompraIndividual
     Inherits UserControl
 
@@ -271,7 +272,7 @@ Partial Public Class ucCompraIndividual
                 If OrdenDeCompra > 0 Then
                     'Mandamos ejecutar el Procedimiento almacenado para conciliar la Compra y venta PSP
                     Dim Resultado As OleDbDataReader = Nothing
-                    Resultado = New clsMantCompras().ConciliarOrdenDeCompraYVentaPSP(pBaseDeDatos, pServidor, pIdCompraE)
+                    Resultado = New clsALVIVIO.clsMantCompras().ConciliarOrdenDeCompraYVentaPSP(pBaseDeDatos, pServidor, pIdCompraE)
 
                     If Resultado.HasRows Then
                         Resultado.Read()

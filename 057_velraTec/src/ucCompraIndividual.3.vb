@@ -323,7 +323,7 @@ Partial Public Class ucCompraIndividual
             ' If the combo has no items, the currency falls back to pMON at rate 1.0 even though
             ' the box is unchecked.
             If cmbMoneda.Items.Count > 0 Then
-                Dim lTdC As New clsMantHistoricoMonedas
+                Dim lTdC As New clsALVIVIO.clsMantHistoricoMonedas
 
                 Dim lReader As OleDbDataReader = Nothing
                 ' TipoDeCambioPorMoneda takes the database before the server, the reverse of the
@@ -383,4 +383,13 @@ Partial Public Class ucCompraIndividual
         End If
     End Sub
 
+    ''' <summary>
+    ''' The layout workbook is read and checked as the purchase capture (ucCompra) does it, with this
+    ''' screen's server, database and catalogues.
+    ''' </summary>
+    Private Function ValidarInventario(ByRef ALM As Integer, ByRef NAV As Integer, ByRef ZNA As Integer, ByRef ANA As Integer, ByRef dsArticulos As DataSet) As Boolean
+        Using oCompra As New ucCompra With {.Servidor = pServidor, .BaseDeDatos = pBaseDeDatos, .DGyCP = pDGyCP}
+            Return oCompra.ValidarInventario(ALM, NAV, ZNA, ANA, dsArticulos)
+        End Using
+    End Function
 End Class

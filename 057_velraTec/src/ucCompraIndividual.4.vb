@@ -1,4 +1,3 @@
-Imports clsAVI7N.mdlDefinicionesGlobales
 Imports clsArchivosXML.mdlDefinicionesGlobales
 
 Partial Public Class ucCompraIndividual

@@ -7,7 +7,7 @@ Partial Public Class ucCompraIndividual
     ''' False. Moneda, FechaDesde and FechaHasta are untyped, so they can carry DBNull for
     ''' open-ended values.
     ''' </summary>
-    Private Function ActualizarListaDePrecioDelProducto(ByVal IdCompraE As Integer, ByVal IdCompraD As Integer, ByVal Lista As Integer, ByVal PrecioDeVenta As Decimal, ByVal Moneda, ByVal TipoCambio As Decimal, ByVal Descuento As Decimal, ByVal HastaAgotarExistencias As Boolean, ByVal FechaDesde, ByVal FechaHasta, ByVal ValorEnPuntos As Decimal, ByVal CantidadInicialDeProductoParaPrecio As Decimal, ByVal CantidadFinalDeProductoParaPrecio As Decimal) As Boolean
+    Private Function ActualizarListaDePrecioDelProducto(ByVal IdCompraE As Integer, ByVal IdCompraD As Integer, ByVal Lista As Integer, ByVal PrecioDeVenta As Decimal, ByVal Moneda As Object, ByVal TipoCambio As Decimal, ByVal Descuento As Decimal, ByVal HastaAgotarExistencias As Boolean, ByVal FechaDesde As Object, ByVal FechaHasta As Object, ByVal ValorEnPuntos As Decimal, ByVal CantidadInicialDeProductoParaPrecio As Decimal, ByVal CantidadFinalDeProductoParaPrecio As Decimal) As Boolean
         Dim Respuesta As Boolean = True
         Dim dr As OleDb.OleDbDataReader = Nothing
 
@@ -131,7 +131,7 @@ Partial Public Class ucCompraIndividual
 
         ' Arguments are positional and must match the procedure's parameter order exactly; the
         ' inventory variant below sends different values in several of the same positions.
-        dr = oMantCompras.ActualizarRegistroCompraDetalle(pBaseDeDatos, pServidor, pIdCompraE, IdProducto, ValorNulo, CostoPedido, Descripcion, ClaveSAT, Costeo, PKGR, DescuentoPorLoteR, IdAlmacenR, IdMedida, Contenido, UnidadDeMedida, Marca, Departamento, Familia, ClvLoteR, ClvLoteRandomR, ClvLoteAjusteR, FCLoteR, IdMoneda, IdTipoCambio, CantidadPedida, CantidadSurtida, CantidadDevuelta, Descuento, ValorNulo, ValorNulo, ValorNulo, ValorNulo, OrdenDeCompraR, SecuenciaDelDetalleR, SecuenciaDeAjusteR, DiasDeCreditoR, ValorNulo, ValorNulo, ValorNulo, ValorNulo, False, ValorNulo, pNombreDeUsuario, Now, NotasDelRenglon, Serie)
+        dr = oMantCompras.ActualizarRegistroCompraDetalle(pBaseDeDatos, pServidor, pIdCompraE, IdProducto, ValorNulo, CostoPedido, Descripcion, ClaveSAT, Costeo, PKGR, DescuentoPorLoteR, IdAlmacenR, IdMedida, Contenido, UnidadDeMedida, Marca, Departamento, Familia, ClvLoteR, ClvLoteRandomR, ClvLoteAjusteR, FCLoteR, IdMoneda, IdTipoCambio, CantidadPedida, CantidadSurtida, CantidadDevuelta, Descuento, ValorNulo, ValorNulo, ValorNulo, ValorNulo, OrdenDeCompraR, SecuenciaDelDetalleR, SecuenciaDeAjusteR, DiasDeCreditoR, ValorNulo, ValorNulo, ValorNulo, pNombreDeUsuario, Now, ValorNulo, ValorNulo)
         ' An empty result is ignored silently; only an explicit "NOK" is reported.
         If dr.HasRows Then
             dr.Read()
@@ -229,7 +229,7 @@ Partial Public Class ucCompraIndividual
         End If
         ' Passes IdCompraD where the grid version passes the product id, and the product code
         ' where that version passes the cost.
-        dr1 = oMantCompras.ActualizarRegistroCompraDetalle(pBaseDeDatos, pServidor, pIdCompraE, IdCompraD, ValorNulo, CodigoDeProducto1, Descripcion1, ClaveSAT1, Esmt, PKGR, DescuentoPorLoteR, DiasDeCreditoR, IdMedida1, Contenido, UnidadMedida1, Marca1, Departamento1, Familia1, ALM, NAV, ZNA, ANA, Moneda1, TipoCambio1, Cantidad, Precio, PrecioH1, Descuento1, PrecioLista1, PrecioLista2, PrecioLista3, PrecioU1, CorrelativoOrigen, CorrelativoProductoNC, SecuenciaDelDetalleR, DiasDeCredito, IdAduana1, PrecioU2, PrecioU3, NCDP, False, IdPedimento, pNombreDeUsuario, Now, NotasDelRenglon, Serie)
+        dr1 = oMantCompras.ActualizarRegistroCompraDetalle(pBaseDeDatos, pServidor, pIdCompraE, IdCompraD, ValorNulo, CodigoDeProducto1, Descripcion1, ClaveSAT1, Esmt, PKGR, DescuentoPorLoteR, DiasDeCreditoR, IdMedida1, Contenido, UnidadMedida1, Marca1, Departamento1, Familia1, ALM, NAV, ZNA, ANA, Moneda1, TipoCambio1, Cantidad, Precio, PrecioH1, Descuento1, PrecioLista1, PrecioLista2, PrecioLista3, PrecioU1, CorrelativoOrigen, CorrelativoProductoNC, SecuenciaDelDetalleR, DiasDeCredito, IdAduana1, PrecioU2, PrecioU3, pNombreDeUsuario, Now, ValorNulo, ValorNulo)
         If dr1.HasRows Then
             dr1.Read()
             If dr1.Item("Resultado") = "NOK" Then
@@ -245,7 +245,7 @@ Partial Public Class ucCompraIndividual
     ''' payable is registered last. Returns False only when the header procedure answers "NOK"; an
     ''' empty answer still returns True without writing lines.
     ''' </summary>
-    Private Function ActualizarRegistroCompraEncabezado(ByVal MDP As String, ByVal FDP As String, ByVal ANT As Decimal, ByVal TPAG As Decimal, ByVal TPAGMN As Decimal, ByVal PZO As Integer, ByVal PDT, ByVal APD) As Boolean
+    Private Function ActualizarRegistroCompraEncabezado(ByVal MDP As String, ByVal FDP As String, ByVal ANT As Decimal, ByVal TPAG As Decimal, ByVal TPAGMN As Decimal, ByVal PZO As Integer, ByVal PDT As Object, ByVal APD As Object) As Boolean
         Dim Resp As Boolean = True
         Dim dr As OleDb.OleDbDataReader = Nothing
 

@@ -14,7 +14,7 @@ Partial Public Class ucCompraIndividual
                                      ByVal ANT As Decimal,
                                      ByVal TPAG As Decimal,
                                        ByVal PZO As Int32,
-                                       ByVal PDT, ByVal APD) As Boolean
+                                       ByVal PDT As Object, ByVal APD As Object) As Boolean
         ' Starts True and turns False only on a "NOK" result from the purchase update.
         Dim RegCapt As Boolean = True
         'declarar las variables necesarias pora ver si se modifica en compra 
@@ -135,7 +135,7 @@ Partial Public Class ucCompraIndividual
                                               FechaPedido,
                                               FechaSurtido,
                                               TotalPedido, TotalSurtido, FechaFactura,
-                                              ImpuestosIncluidosTF, PorcentajeDescuento, Flete, Moneda, TipoDeCambio,
+                                              PorcentajeDescuento, Flete, Moneda, TipoDeCambio,
                                               SolicitudNoIngreso,
                                               MDP, FDP, ANT, TPAG, PZO, PDT, APD, OrigenTotalPedido, TipoDeCodigo,
                                               pNombreDeUsuario, Now)

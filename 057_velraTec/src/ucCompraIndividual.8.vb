@@ -89,7 +89,7 @@ Partial Public Class ucCompraIndividual
 
         ' Now() stamps the registration time, separately from the order, delivery and invoice
         ' dates taken from the pickers.
-        drCompras = oMantCompras.RegistrarCompraEncabezado(pBaseDeDatos, pServidor, pAlmacenCompra, pProveedor, sTipoDeDocumento, ViaXML, Now(), sFacturaSerie, sFacturaFolio, sRemision, sOrdenDeCompra, dFechaPedido, dFechaSurtido, cTotalPedido, cTotalSurtido, dFechaFactura, bIVAIncluido, sUUID)
+        drCompras = oMantCompras.RegistrarCompraEncabezado(pBaseDeDatos, pServidor, pAlmacenCompra, pProveedor, sTipoDeDocumento, ViaXML, Now(), sFacturaSerie, sFacturaFolio, sRemision, sOrdenDeCompra, dFechaPedido, dFechaSurtido, cTotalPedido, cTotalSurtido, dFechaFactura)
 
         If drCompras.HasRows Then
             drCompras.Read()
@@ -171,7 +171,7 @@ Partial Public Class ucCompraIndividual
         End If
 
         ' The same header procedure as in RegistrarCompra is used, with the same argument order.
-        drCompras = oMantCompras.RegistrarCompraEncabezado(pBaseDeDatos, pServidor, pAlmacenCompra, pProveedor, sTipoDeDocumento, ViaXML, Now(), sFacturaSerie, sFacturaFolio, sRemision, sOrdenDeCompra, dFechaPedido, dFechaSurtido, cTotalPedido, cTotalSurtido, dFechaFactura, bIVAIncluido, sUUID)
+        drCompras = oMantCompras.RegistrarCompraEncabezado(pBaseDeDatos, pServidor, pAlmacenCompra, pProveedor, sTipoDeDocumento, ViaXML, Now(), sFacturaSerie, sFacturaFolio, sRemision, sOrdenDeCompra, dFechaPedido, dFechaSurtido, cTotalPedido, cTotalSurtido, dFechaFactura)
 
         If drCompras.HasRows Then
             drCompras.Read()

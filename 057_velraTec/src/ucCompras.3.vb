@@ -81,7 +81,7 @@ Partial Public Class ucCompras
 
         ' The same instance serves the already-paid check and, later, the purchase order and sale
         ' reconciliation.
-        Dim oMCom As clsAVI7N.clsMantCompras = New clsAVI7N.clsMantCompras
+        Dim oMCom As clsALVIVIO.clsMantCompras = New clsALVIVIO.clsMantCompras
 
         '''VERIFICAR SI LA COMPRA SE PROCESO POR SP
         If Not oMCom.ConsultaPagoCompra(pBaseDeDatos, pServidor, Compra) Then
@@ -500,7 +500,7 @@ Partial Public Class ucCompras
                 tbNombreProveedor.Text = BuscarNombreDelProveedor(pBaseDeDatos, pServidor, NumeroProveedor, RFC, RegimenFiscal, PersonaFoM)
             End If
         Else
-            Tecla = NumerosSoloInteger(Tecla)       'Permitir solo capturar numeros o numeros mas un punto
+            Tecla = oProcGenerales.SoloNumeros(Tecla)       'Permitir solo capturar numeros o numeros mas un punto
             If Tecla = 0 Then       '0 cancela la acción de captura del teclado
                 e.Handled = True
             End If

@@ -98,7 +98,7 @@ Partial Public Class ucIngresarCompra
             ' In this mode the purchase is being closed. If ConsultaPagoCompra reports an existing
             ' payment, the payment form is skipped and the code goes straight to reconciliation
             ' and closing.
-            Dim clsMC As New clsMantCompras()
+            Dim clsMC As New clsALVIVIO.clsMantCompras()
             Dim oRegistro2 As OleDbDataReader = Nothing
             'Se revisa si existe un registro de pago para esta compra
             If clsMC.ConsultaPagoCompra(pBaseDeDatos, pServidor, pIdCompraE) Then

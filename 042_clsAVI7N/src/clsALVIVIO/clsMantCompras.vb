@@ -1485,5 +1485,146 @@ Public Class clsMantCompras
     End Function
 
 
+    ''' <summary>
+    ''' One page of a warehouse's purchases (table "Compras") by supplier (0: all), document type,
+    ''' payment and reception state and period (by capture or by receiving date); PageCount returns the
+    ''' number of pages (057 ucCompras).
+    ''' </summary>
+    Public Function PaginarCompras(ByVal SRV As String, ByVal BDD As String, ByVal ALM As Integer, ByVal PRV As Integer, ByVal TDD As Object, _
+                                   ByVal PAGO As Object, ByVal EST As Object, ByVal PorFecha As Boolean, ByVal FD As Object, ByVal FH As Object, _
+                                   ByVal FechaCaptura As Boolean, ByVal FechaSurtido As Boolean, ByVal PageNumber As Integer, ByVal PageSize As Integer, _
+                                   ByRef PageCount As Integer) As DataSet
+        Dim DS As New DataSet
+        Dim oConn As New OleDbConnection
+        gBDD = BDD : gSVR = SRV
+        Call PrepararConexion(oConn)
+        Using CnnDS As New OleDbConnection(oConn.ConnectionString)
+            Dim oDA As New OleDbDataAdapter
+            Dim oCmd As New OleDbCommand
+            oCmd.Connection = CnnDS
+            oCmd.CommandType = CommandType.StoredProcedure
+            oCmd.CommandText = "sp_PaginarCompras"
+            oCmd.Parameters.AddWithValue("@PageSize", PageSize)
+            oCmd.Parameters.AddWithValue("@PageNum", PageNumber)
+            oCmd.Parameters.AddWithValue("@PageCount", PageCount).Direction = ParameterDirection.Output
+            oCmd.Parameters.AddWithValue("@Almacen", ALM)
+            oCmd.Parameters.AddWithValue("@Proveedor", PRV)
+            oCmd.Parameters.AddWithValue("@TipoDeDocumento", IIf(IsNothing(TDD), DBNull.Value, TDD))
+            oCmd.Parameters.AddWithValue("@Pago", IIf(IsNothing(PAGO), DBNull.Value, PAGO))
+            oCmd.Parameters.AddWithValue("@Estado", IIf(IsNothing(EST), DBNull.Value, EST))
+            oCmd.Parameters.AddWithValue("@FechaDesde", IIf(PorFecha, FD, DBNull.Value))
+            oCmd.Parameters.AddWithValue("@FechaHasta", IIf(PorFecha, FH, DBNull.Value))
+            oCmd.Parameters.AddWithValue("@FechaSurtido", FechaSurtido AndAlso Not FechaCaptura)
+            oDA.SelectCommand = oCmd
+            oDA.Fill(DS, "Compras")
+            PageCount = oDA.SelectCommand.Parameters("@PageCount").Value
+        End Using
+        Return DS
+    End Function
+
+    ''' <summary>
+    ''' One page of a purchase's lines (table "Productos"); PageCount returns the number of pages.
+    ''' </summary>
+    Public Function PaginarProductosXCompra(ByVal SRV As String, ByVal BDD As String, ByVal IdCompraE As Integer, ByVal PageSize As Integer, _
+                                            ByVal PageNumber As Integer, ByRef PageCount As Integer) As DataSet
+        Dim DS As New DataSet
+        Dim oConn As New OleDbConnection
+        gBDD = BDD : gSVR = SRV
+        Call PrepararConexion(oConn)
+        Using CnnDS As New OleDbConnection(oConn.ConnectionString)
+            Dim oDA As New OleDbDataAdapter
+            Dim oCmd As New OleDbCommand
+            oCmd.Connection = CnnDS
+            oCmd.CommandType = CommandType.StoredProcedure
+            oCmd.CommandText = "sp_PaginarProductosXCompra"
+            oCmd.Parameters.AddWithValue("@PageSize", PageSize)
+            oCmd.Parameters.AddWithValue("@PageNum", PageNumber)
+            oCmd.Parameters.AddWithValue("@PageCount", PageCount).Direction = ParameterDirection.Output
+            oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
+            oDA.SelectCommand = oCmd
+            oDA.Fill(DS, "Productos")
+            PageCount = oDA.SelectCommand.Parameters("@PageCount").Value
+        End Using
+        Return DS
+    End Function
+
+    ''' <summary>
+    ''' A purchase's header, line taxes, payable and payment calendar, without its lines, which the
+    ''' screens read by pages (PaginarProductosXCompra).
+    ''' </summary>
+    Public Function DSConsultaCompraImpuestosCXPyCalendario(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer) As DataSet
+        Dim DS As New DataSet
+        Dim oConn As New OleDbConnection
+        gBDD = BDD : gSVR = SVR
+        Call PrepararConexion(oConn)
+        Using CnnDS As New OleDbConnection(oConn.ConnectionString)
+            Dim oDA As New OleDbDataAdapter
+            Dim oCmd As New OleDbCommand
+            oCmd.Connection = CnnDS
+            oCmd.CommandType = CommandType.StoredProcedure
+            oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
+            oDA.SelectCommand = oCmd
+            For Each Tabla As String() In {New String() {"sp_ConsultaCompraE", "CompraE"}, New String() {"sp_ConsultaImpuestosPorProductoDeCompra", "ImpuestosRyT"}, _
+                                           New String() {"sp_ConsultaCuentaPorPagar", "CXP"}, New String() {"sp_CalendarioDePagosPorIdCompraE", "Calendario"}}
+                oCmd.CommandText = Tabla(0)
+                oDA.Fill(DS, Tabla(1))
+            Next
+        End Using
+        Return DS
+    End Function
+
+    ''' <summary>
+    ''' True when a payment to the supplier is registered against the purchase.
+    ''' </summary>
+    Public Function ConsultaPagoCompra(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer) As Boolean
+        Dim oConn As New OleDbConnection
+        Dim oCmd As New OleDbCommand
+        oConn = Nothing : oCmd = Nothing
+        gBDD = BDD : gSVR = SVR
+
+        Call PrepararConexion(oConn)
+        Call PrepararComandoPA(oConn, oCmd, "sp_ConsultaPagoCompra")
+        oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
+        Call AbrirConexion(oConn)
+        Using Rs As OleDbDataReader = oCmd.ExecuteReader
+            Return Rs.Read() AndAlso CInt(Rs("Pagos")) > 0
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' How many products ordered for a sale (PSP) the purchase's order holds.
+    ''' </summary>
+    Public Function ExistenProductosSPEnLaVenta(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer) As Integer
+        Dim oConn As New OleDbConnection
+        Dim oCmd As New OleDbCommand
+        oConn = Nothing : oCmd = Nothing
+        gBDD = BDD : gSVR = SVR
+
+        Call PrepararConexion(oConn)
+        Call PrepararComandoPA(oConn, oCmd, "sp_ExistenProductosSPEnLaVenta")
+        oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
+        Call AbrirConexion(oConn)
+        Using Rs As OleDbDataReader = oCmd.ExecuteReader
+            If Rs.Read() Then Return CInt(Rs("Productos"))
+        End Using
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' Marks the sale's ordered products (PSP) of the purchase's order as received by the purchase.
+    ''' </summary>
+    Public Function ConciliarOrdenDeCompraYVentaPSP(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer) As OleDbDataReader
+        Dim oConn As New OleDbConnection
+        Dim oCmd As New OleDbCommand
+        oConn = Nothing : oCmd = Nothing
+        gBDD = BDD : gSVR = SVR
+
+        Call PrepararConexion(oConn)
+        Call PrepararComandoPA(oConn, oCmd, "sp_ConciliarOrdenDeCompraYVentaPSP")
+        oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
+        Call AbrirConexion(oConn)
+        Return oCmd.ExecuteReader
+    End Function
+
 End Class
 End Namespace
