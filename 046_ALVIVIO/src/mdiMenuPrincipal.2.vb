@@ -2275,4 +2275,23 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Almacenes > Configurar > Almacenes (094)"
+    Private Sub AlmConAlmacenes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConAlmacenes.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmAlmacenes
+        With mNvaFrm
+            .Text = "Catálogo de Almacenes"
+            .UcAlmacenes1.SRV = gServer
+            .UcAlmacenes1.BDD = gBaseDeDatos
+            .UcAlmacenes1.DGyCP = dsDGyCP
+            .UcAlmacenes1.MostrarBotones = CStr(1110)
+            .UcAlmacenes1.Usuario = gUsuario.Trim
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

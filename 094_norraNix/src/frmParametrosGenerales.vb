@@ -7,7 +7,7 @@ Public Class frmParametrosGenerales
     Private pBaseDeDatos As String
     Private pNombreDeUsuario As String = ""
 
-    Private oMantGenerales As New clsAVI7N.clsMantGenerales
+    Private oMantGenerales As New clsALVIVIO.clsMantGenerales
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales
 
     Public WriteOnly Property Servidor() As String

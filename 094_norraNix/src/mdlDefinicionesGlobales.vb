@@ -27,5 +27,5 @@ Module mdlDefinicionesGlobales
     Public Const ConsultandoRegistro As Int32 = 7
     Public Const MultiplicandoRegistro As Int32 = 8
 
-    Public oMantPorcentajesBase As New clsGARLERA7N.clsMantPorcentajesBase
+    Public oMantPorcentajesBase As New clsALVIVIO.clsMantPorcentajesBase
 End Module

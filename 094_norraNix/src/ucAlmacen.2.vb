@@ -13,13 +13,13 @@ Partial Public Class ucAlmacen
     Dim pRegistro As Integer = 0
     Dim pProcesoDeOperacion As Integer = 0
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
-    Dim oMantGenerales As New clsAVI7N.clsMantGenerales
+    Dim oMantGenerales As New clsALVIVIO.clsMantGenerales
     Dim oMantAlmacenes As New clsAVI7N.clsMantAlmacenes
-    Dim oMantTiposMov As New clsAVI7N.clsMantTiposDeMovimiento
+    Dim oMantTiposMov As New clsALVIVIO.clsMantTiposDeMovimiento
     Dim oMantTDM As New clsAVI7N.clsMantTpoDeMoneda
     Dim oMantIMP As New clsAVI7N.clsMantImpuestos
     Dim oMantConceptos As New clsAVI7N.clsMantConcDeMovto
-    Dim oMantTipoDocumento As New clsAVI7N.clsMantTpoDeDocto
+    Dim oMantTipoDocumento As New clsALVIVIO.clsMantTpoDeDocto
     Dim oMantListasDePrecios As New clsAVI7N.clsMantListasDePrecios
     Dim oMantClientes As New clsAVI7N.clsMantClientes
     Dim dsTDM As New DataSet

@@ -284,8 +284,7 @@ Partial Public Class ucAlmacen
         End If
     End Function
     ''' <summary>
-    ''' Accept behaves by mode: 0 searches by number, 2 inserts, 3 updates, 7 only closes. Mode 4
-    ''' has no branch here.
+    ''' Accept behaves by mode: 0 searches by number, 2 inserts, 3 updates, 4 deletes, 7 only closes.
     ''' </summary>
     Private Sub btnAceptarClick()
         If pProcesoDeOperacion = 0 Then
@@ -315,6 +314,11 @@ Partial Public Class ucAlmacen
                     RaiseEvent CerrarElControl()
                 End If
             End If
+            Exit Sub
+        End If
+
+        If pProcesoDeOperacion = 4 Then
+            If BorrarRegistro() Then RaiseEvent CerrarElControl()
             Exit Sub
         End If
 

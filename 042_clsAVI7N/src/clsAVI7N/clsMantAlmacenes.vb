@@ -120,12 +120,10 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_BorrarAlmacen")
 
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
+			ocmmMantAlmacenes.Parameters.Add("@RETURN_VALUE", OleDbType.Integer).Direction = ParameterDirection.ReturnValue
 
 			AbrirConexion(ocnnMantAlmacenes)
 			ocmmMantAlmacenes.ExecuteNonQuery()
-			' @RETURN_VALUE is not added in this method, so the command must already hold a
-			' parameter of that name when it comes back from PrepararComandoPA. The name lookup
-			' throws if it is absent, and a DBNull value fails the conversion to Integer.
 			mlEstado = ocmmMantAlmacenes.Parameters("@RETURN_VALUE").Value
 			CerrarConexion(ocnnMantAlmacenes)
 

@@ -1,6 +1,6 @@
 -- Almacenes (sucursales): los datos de la sucursal que encabezan los reportes (sp_EncabezadoDeReportes) y su
 -- logotipo en el ticket (sp_TicketLogotipo); 042 clsMantAlmacenes.RegrabarAlmacenParte1 los graba. Solo las
--- columnas que leen sus llamadores; 046 frmLogin toma su moneda nacional (sp_DatosAlmacen).
+-- columnas que leen sus llamadores; 046 frmLogin toma su moneda nacional (sp_DatosAlmacen), 094 ucAlmacen todas.
 CREATE TABLE IF NOT EXISTS AVI002ALM (
     Almacen      INT NOT NULL PRIMARY KEY,
     Logotipo     LONGBLOB NULL,
@@ -14,5 +14,31 @@ CREATE TABLE IF NOT EXISTS AVI002ALM (
     Estado       VARCHAR(250) NULL,
     CodigoPostal VARCHAR(5) NULL,
     Telefono     VARCHAR(50) NULL,
-    MonedaNacional VARCHAR(3) NULL
+    MonedaNacional VARCHAR(3) NULL,
+    -- El resto de lo que graba y lee el editor de almacenes (094 ucAlmacen, sp_GrabarAlmacenParte1 a 9).
+    RegimenDeCapital VARCHAR(100) NULL, Localidad VARCHAR(250) NULL, Referencia VARCHAR(250) NULL, Pais VARCHAR(3) NULL,
+    TelefonoDos VARCHAR(50) NULL, Fax VARCHAR(50) NULL, Prefijo VARCHAR(10) NULL, Observaciones VARCHAR(500) NULL,
+    Responsable VARCHAR(250) NULL, PaginaWeb VARCHAR(250) NULL, eMail1 VARCHAR(250) NULL, eMail2 VARCHAR(250) NULL,
+    Activo BOOLEAN NOT NULL DEFAULT 1, Emisor BOOLEAN NOT NULL DEFAULT 1, Expedidor BOOLEAN NOT NULL DEFAULT 0, AlmacenExpedidor INT NULL,
+    FechaDeInicio DATETIME NULL, Usuario VARCHAR(30) NULL, FechaDeActualizacion DATETIME NULL,
+    ConsecutivoDeCotizaciones BIGINT NOT NULL DEFAULT 0, ConsecutivoDeVentas BIGINT NOT NULL DEFAULT 0,
+    ConsecutivoDePedidos BIGINT NOT NULL DEFAULT 0, ConsecutivoDeDevolucionesAProveedor BIGINT NOT NULL DEFAULT 0,
+    ConsecutivoDeTraspasos BIGINT NOT NULL DEFAULT 0, ConsecutivoDeFacturas BIGINT NOT NULL DEFAULT 0, LetraDeFacturas VARCHAR(10) NULL,
+    ConsecutivoDeNDC BIGINT NOT NULL DEFAULT 0, LetraDeNDC VARCHAR(10) NULL, ConsecutivoDeCDP BIGINT NOT NULL DEFAULT 0, LetraDeCDP VARCHAR(10) NULL,
+    ConsecutivoDeTraslados BIGINT NOT NULL DEFAULT 0, LetraDeTraslados VARCHAR(10) NULL,
+    ConsecutivoDeRetenciones BIGINT NOT NULL DEFAULT 0, LetraDeRetenciones VARCHAR(10) NULL,
+    GrupoDeUsuariosDeAdministracion INT NULL, GrupoDeUsuariosDeCajas INT NULL, ManejarSistemaDePuntos BOOLEAN NOT NULL DEFAULT 0,
+    UnidadDeSistemaDePuntos DECIMAL(18,2) NULL, EquivalenciaDeSistemaDePuntos DECIMAL(18,2) NULL,
+    UnidadDeSistemaDePuntos1 DECIMAL(18,2) NULL, EquivalenciaDeSistemaDePuntos1 DECIMAL(18,2) NULL,
+    RequiereAutorizacionParaModificacionDePrecio BOOLEAN NOT NULL DEFAULT 0, GrupoQueAutorizaModificacionDePrecio INT NULL,
+    MonedaNacionalNombre VARCHAR(100) NULL, IVADeLaZona DECIMAL(9,2) NULL, ListaDePreciosAsignada INT NULL,
+    DescuentoAplicaSobreOtrasPromociones BOOLEAN NOT NULL DEFAULT 0, DescuentoAplicaTeniendoAdeudo BOOLEAN NOT NULL DEFAULT 0,
+    DescuentoModificableEnLaVenta BOOLEAN NOT NULL DEFAULT 0, VersionFactura VARCHAR(5) NOT NULL DEFAULT '4.0',
+    ContrasenaParaBorradoEnCaja VARCHAR(50) NULL, Facebook VARCHAR(250) NULL, Instagram VARCHAR(250) NULL, Twitter VARCHAR(250) NULL,
+    TikTok VARCHAR(250) NULL, Snapchat VARCHAR(250) NULL, Threads VARCHAR(250) NULL, Youtube VARCHAR(250) NULL,
+    VigenciaDeCotizacionesEnDias INT NOT NULL DEFAULT 0, MetodoDeInventario INT NULL, ImpresoraDeReportes VARCHAR(250) NULL,
+    ImpresoraDeTextoPlano VARCHAR(250) NULL, DecimalesEnPU INT NOT NULL DEFAULT 0, DecimalesEnCapturaDeFacturas INT NOT NULL DEFAULT 0,
+    RutaDeUtilerias VARCHAR(250) NULL, RutaDePDF VARCHAR(250) NULL, RutaDeXML VARCHAR(250) NULL, RutaDeLOGS VARCHAR(250) NULL,
+    NombreKey VARCHAR(250) NULL, ArchivoKey LONGBLOB NULL, NoCertificado VARCHAR(20) NULL, NombreCer VARCHAR(250) NULL, ArchivoCer LONGBLOB NULL,
+    RegimenFiscal VARCHAR(250) NULL, ClaveRegimenFiscal INT NULL, ClienteGenerico INT NULL
 );
