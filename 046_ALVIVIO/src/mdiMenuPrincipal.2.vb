@@ -2294,4 +2294,25 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Terceros > Bancos > Tipos de moneda > Catálogo (072)"
+    Private Sub TerBanTDMCatalogo_Click(sender As Object, e As EventArgs) Handles TerBanTDMCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The currency-type control receives server, database and DGyCP directly; no
+        ' initialization call is made here.
+        Dim fTDM As New frmSATTiposDeMoneda
+        With fTDM
+            .UcSATTiposDeMoneda1.SRV = gServer
+            .UcSATTiposDeMoneda1.BDD = gBaseDeDatos
+            .UcSATTiposDeMoneda1.DGyCP = dsDGyCP
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

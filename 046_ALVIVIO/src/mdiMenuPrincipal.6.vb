@@ -309,24 +309,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Banca"
 
-    Private Sub TerBanTDMCatalogo_Click(sender As Object, e As EventArgs) Handles TerBanTDMCatalogo.Click
-        Cursor = Cursors.WaitCursor
-
-        ' The currency-type control receives server, database and DGyCP directly; no
-        ' initialization call is made here.
-        Dim fTDM As New frmSATTiposDeMoneda
-        With fTDM
-            .UcSATTiposDeMoneda1.SRV = gServer
-            .UcSATTiposDeMoneda1.BDD = gBaseDeDatos
-            .UcSATTiposDeMoneda1.DGyCP = dsDGyCP
-
-            .MdiParent = Me
-            .WindowState = FormWindowState.Maximized
-            .Show()
-        End With
-
-        Cursor = Cursors.Default
-    End Sub
 
     Private Sub TerBanTDMHistorialDeTiposDeCambio_Click(sender As Object, e As EventArgs) Handles TerBanTDMHistorialDeTiposDeCambio.Click
 

@@ -1,4 +1,4 @@
-Imports clsAVI7N.clsMantHistoricoMonedas
+Imports clsALVIVIO.clsMantHistoricoMonedas
 
 Public Class ucHistorialTDC
     Private pServidor As String = Nothing
@@ -29,7 +29,7 @@ Public Class ucHistorialTDC
     Private lPagina As Integer = 1
     Private lTamañoDePagina As Integer = 50
     'para paginar
-    Dim oMantHTM As New clsAVI7N.clsMantHistoricoMonedas
+    Dim oMantHTM As New clsALVIVIO.clsMantHistoricoMonedas
 
     ''' <summary>
     ''' A search always restarts at page 1 with whatever currency and date are selected at the

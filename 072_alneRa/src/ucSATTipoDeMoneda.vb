@@ -1,6 +1,6 @@
 Imports System.Data
 Imports System.Data.OleDb
-Imports clsGARLERA7N
+Imports clsALVIVIO
 Imports clsProcGenerales
 
 ''' <summary>
@@ -347,8 +347,7 @@ Public Class ucSATTipoDeMoneda
         If pProcesoDeOperacion <> 0 Then
             If pProcesoDeOperacion = 2 Then
                 ControlesAgregaModifica()
-                ' The integer is converted to the text "0".
-                tbMoneda.Text = 0
+                tbMoneda.Text = pMON
                 tbDescripcion.Focus()
             ElseIf pProcesoDeOperacion = 3 Then
                 tbMoneda.Text = pMON

@@ -6,5 +6,10 @@ CREATE TABLE IF NOT EXISTS HistoricoMonedas (
     ValorDeCompra DECIMAL(18,6) NOT NULL,
     ValorDeVenta  DECIMAL(18,6) NOT NULL,
     ValorPromedio DECIMAL(18,6) NOT NULL,
+    -- La hora del registro y el valor que se usa (072 ucSATTipoDeMoneda, uno por día).
+    Hora          TIME NULL,
+    UsarVC        BOOLEAN NOT NULL DEFAULT 1,
+    UsarVV        BOOLEAN NOT NULL DEFAULT 0,
+    UsarVP        BOOLEAN NOT NULL DEFAULT 0,
     PRIMARY KEY (Moneda, Fecha)
 );
