@@ -2442,4 +2442,44 @@ Partial Public Class mdiMenuPrincipal
     End Sub 'ComCompras_Click
 #End Region
 
+#Region "Almacenes > Configurar > Almacenes (094)"
+    Private Sub AlmConAlmacenes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConAlmacenes.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmAlmacenes
+        With mNvaFrm
+            .Text = "Catálogo de Almacenes"
+            .UcAlmacenes1.SRV = gServer
+            .UcAlmacenes1.BDD = gBaseDeDatos
+            .UcAlmacenes1.DGyCP = dsDGyCP
+            .UcAlmacenes1.MostrarBotones = CStr(1110)
+            .UcAlmacenes1.Usuario = gUsuario.Trim
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros > Bancos > Tipos de moneda > Catálogo (072)"
+    Private Sub TerBanTDMCatalogo_Click(sender As Object, e As EventArgs) Handles TerBanTDMCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The currency-type control receives server, database and DGyCP directly; no
+        ' initialization call is made here.
+        Dim fTDM As New frmSATTiposDeMoneda
+        With fTDM
+            .UcSATTiposDeMoneda1.SRV = gServer
+            .UcSATTiposDeMoneda1.BDD = gBaseDeDatos
+            .UcSATTiposDeMoneda1.DGyCP = dsDGyCP
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class
