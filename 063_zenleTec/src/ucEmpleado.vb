@@ -132,6 +132,23 @@ Public Class ucEmpleado
         Call btnAgregarCuentasClick()
     End Sub
     ''' <summary>
+    ''' The Borrar cell of an account deletes it from the employee after confirmation (column 0
+    ''' holds its Registro); the row leaves the grid unless the answer is NOK.
+    ''' </summary>
+    Private Sub dgvCuentasBancarias_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvCuentasBancarias.CellClick
+        If e.ColumnIndex = gc_Borrar AndAlso e.RowIndex >= 0 Then
+            If MsgBox("La cuenta bancaria: [" & Me.dgvCuentasBancarias.Item(gc_Cuenta, e.RowIndex).Value & "] será eliminada. Desea continuar?", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "BORRAR CUENTA") = MsgBoxResult.Ok Then
+                Dim RsGeneral As OleDbDataReader = oMantEmpleados.BorrarCuentaFinanciera(pBaseDeDatos, pServidor, CInt(Me.tbEmpleado.Text), CInt(Me.dgvCuentasBancarias.Item(gc_Registro, e.RowIndex).Value))
+                If RsGeneral.Read() AndAlso RsGeneral.Item("Resultado") = "NOK" Then
+                    MsgBox("Ocurrio un error al borrar la cuenta financiera.", MsgBoxStyle.Critical, "ERROR AL BORRAR CUENTA")
+                Else
+                    Me.dgvCuentasBancarias.Rows.RemoveAt(e.RowIndex)
+                End If
+                RsGeneral.Close()
+            End If
+        End If
+    End Sub
+    ''' <summary>
     ''' Helpers used throughout: oProcGenerales for combo binding, key filters and field painting,
     ''' oMantEmpleados and oMantPlazas for the employee and plaza database calls.
     ''' </summary>
@@ -1020,7 +1037,7 @@ Public Class ucEmpleado
     ''' Unlocks the editing fields for add or modify. In add mode (code 2) it also clears and locks
     ''' the termination box and preselects the country value MEX and the first state and
     ''' municipality. Since Cargando is already False, each of those selections cascades into the
-    ''' next combo's refill. Bank accounts stay locked in both modes.
+    ''' next combo's refill. The bank accounts open in modify mode only.
     ''' </summary>
     Private Sub ControlesAgregaModifica()
         If Me.pProcesoDeOperacion = 2 Then
@@ -1073,8 +1090,8 @@ Public Class ucEmpleado
         Me.tbPerfil.Enabled = True
 
         'Cuentas financieras
-        Me.btnAgregarCuentas.Enabled = False
-        Me.dgvCuentasBancarias.Enabled = False
+        Me.btnAgregarCuentas.Enabled = (Me.pProcesoDeOperacion = 3)
+        Me.dgvCuentasBancarias.Enabled = (Me.pProcesoDeOperacion = 3)
 
         Me.btnAceptar.Enabled = True
         Me.btnAceptar.Visible = True
@@ -1209,16 +1226,15 @@ Public Class ucEmpleado
             Me.tbRFC.Focus()
 
         ElseIf pProcesoDeOperacion = 3 Then  'Modificar
-            ' Modify: load through the search branch with the code set to 0, then unlock for
-            ' editing. ControlesAgregaModifica still sees code 0 here, so its add-only defaults
-            ' are skipped and the loaded values stay; code 3 is restored last so the next Aceptar
-            ' saves.
+            ' Modify: load through the search branch with the code set to 0, then restore code 3
+            ' and unlock for editing (the termination box and the bank accounts too); the add-only
+            ' defaults are skipped, so the loaded values stay.
             Me.tbEmpleado.Text = Me.pEmpleado
             Me.pProcesoDeOperacion = 0
             Me.btnAceptarClick()
 
-            Call Me.ControlesAgregaModifica()
             pProcesoDeOperacion = 3
+            Call Me.ControlesAgregaModifica()
 
         ElseIf pProcesoDeOperacion = 8 Then
             'Cargando los datos de la seleccion.
@@ -1292,11 +1308,12 @@ Public Class ucEmpleado
         End If
     End Sub
     ''' <summary>
-    ''' Binds the warehouse list; any resulting selection change reaches
-    ''' cmbAlmacen_SelectedValueChanged, which loads plazas.
+    ''' Binds the warehouse list and loads the plazas of the warehouse it selects (the change of
+    ''' selection that binding raises comes before its ValueMember is set).
     ''' </summary>
     Private Sub LlenarComboAlmacen()
         Call Me.oProcGenerales.LlenarComboDS(Me.cmbAlmacen, pDGyCP.Tables.Item("Almacenes"), "Nombre", "Almacen")
+        Call Me.LlenarComboPlazas()
     End Sub
     ''' <summary>
     ''' Loads plazas for the selected warehouse, or for warehouse 0 when none is selected, into a
@@ -1384,6 +1401,7 @@ Public Class ucEmpleado
             Me.tbMotivoBaja.Text = R("Motivo")
         End If
         Me.tbPerfil.Text = IIf(Len(R("Perfil").ToString().Trim()) = 0, "", R("Perfil").ToString().Trim())
+        Call Me.CargarCuentasFinancieras()
     End Sub
 
 End Class

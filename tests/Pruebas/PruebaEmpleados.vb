@@ -41,4 +41,78 @@ Public Class PruebaEmpleados
             mdi.Close()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Modificar brings the employee found by its number; a blank name is refused; two bank
+    ''' accounts are added from the editor and one is deleted from its grid; the new street and the
+    ''' leave (baja) with its reason are saved. Borrar, confirmed, deletes the employee with its
+    ''' accounts.
+    ''' </summary>
+    <Fact>
+    Public Sub EmpleadoCambiadoConSusCuentasYBorrado()
+        Using contestador As New ContestadorDeMensajes
+            Dim nombre As String = "CAMBIO " & (Now.Ticks Mod 100000000)
+            If PruebaPersonal.Consulta("SELECT Plaza FROM AVI084PLA WHERE Almacen = 1") Is Nothing Then PruebaPersonal.Consulta("INSERT INTO AVI084PLA (Almacen, Descripcion, Grupo, TipoEmpleado) VALUES (1, 'CAJERO', 1, 1)")
+            Dim plaza As String = CStr(PruebaPersonal.Consulta("SELECT MAX(Plaza) FROM AVI084PLA WHERE Almacen = 1")(0))
+            PruebaPersonal.Consulta("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno, Calle, Pais, Estado, Municipio, Almacen, Plaza, FechaIngreso, Activo) VALUES (@v0, 'RUIZ', 'HIDALGO', 'MEX', 'JAL', '039', 1, @v1, '2020-01-15', 1)", nombre, plaza)
+            Dim numero As String = CStr(PruebaPersonal.Consulta("SELECT Empleado FROM AVI085EMP WHERE Nombre = @v0", nombre)(0))
+            Dim mdi = Prueba096Clientes.MenuPrincipal()
+            Dim almacenes = CType(GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").GetValue(Nothing), DataSet).Tables.Add("Almacenes")
+            almacenes.Columns.Add("Almacen", GetType(Integer)) : almacenes.Columns.Add("Nombre")
+            almacenes.Rows.Add(1, "MATRIZ")
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatEmpleados")
+            Dim dgv = CType(Caja(lista, "dgvEmpleados"), DataGridView)
+            Caja(lista, "tbBuscar").Text = numero
+            CType(Caja(lista, "btnBuscar"), Button).PerformClick()
+            dgv.CurrentCell = dgv.Rows(0).Cells(0)
+
+            Dim traido As String = Nothing, cuentas As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmEmpleado", Sub(f)
+                                                             traido = Caja(f, "tbNombre").Text & "|" & Caja(f, "tbCalle").Text & "|" & CType(Caja(f, "cmbMunicipio"), ComboBox).SelectedValue & "|" & CType(Caja(f, "cmbPlaza"), ComboBox).SelectedValue & "|" & CType(Caja(f, "dtpFechaIngreso"), DateTimePicker).Value.ToString("yyyy-MM-dd")
+                                                             Caja(f, "tbNombre").Text = ""
+                                                             CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                                                             Caja(f, "tbNombre").Text = nombre
+                                                             CType(Caja(f, "TabClientes"), TabControl).SelectedTab = CType(Caja(f, "tpPuestoDeTrabajo"), TabPage)
+                                                             For Each cuenta In {"002|111222333", "012|444555666"}
+                                                                 Prueba046Catalogos.CuandoAbra("frmAgregarCuentasFinancieras", Sub(c)
+                                                                                                                                  Caja(c, "tbBanco").Text = cuenta.Split("|"c)(0)
+                                                                                                                                  Caja(c, "tbCuenta").Text = cuenta.Split("|"c)(1)
+                                                                                                                                  CType(Caja(c, "btnAceptar"), Button).PerformClick()
+                                                                                                                              End Sub)
+                                                                 CType(Caja(f, "btnAgregarCuentas"), Button).PerformClick()
+                                                             Next
+                                                             Dim rejilla = CType(Caja(f, "dgvCuentasBancarias"), DataGridView)
+                                                             GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(5, 0)})
+                                                             cuentas = String.Join(",", rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value & "|" & r.Cells(4).Value))
+                                                             Caja(f, "tbCalle").Text = "MORELOS"
+                                                             CType(Caja(f, "chbBaja"), CheckBox).Checked = True
+                                                             Caja(f, "tbMotivoBaja").Text = "RENUNCIA"
+                                                             CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                                                             If f.Visible Then f.Close()
+                                                         End Sub)
+            CType(Caja(lista, "btnModificar"), Button).PerformClick()
+            Assert.Equal(nombre & "|HIDALGO|039|" & plaza & "|2020-01-15", traido)
+            Assert.Contains("Debe especificar un nombre para el empleado", contestador.Mensajes(0))
+            Assert.Contains("111222333", contestador.Mensajes(1))
+            Assert.Equal("012|444555666", cuentas)
+            Assert.Equal({"012", "444555666", "1"}, PruebaPersonal.Consulta("SELECT MAX(Banco), MAX(Cuenta), COUNT(*) FROM AVI085EMPC WHERE Empleado = @v0", numero).Select(Function(c) CStr(c)))
+            Dim fila = PruebaPersonal.Consulta("SELECT Nombre, Calle, Municipio, Plaza, Activo, MotivoBaja FROM AVI085EMP WHERE Empleado = @v0", numero)
+            Assert.Equal({nombre, "MORELOS", "039", plaza, "False", "RENUNCIA"}, fila.Select(Function(c) CStr(c)))
+
+            dgv.CurrentCell = dgv.Rows(0).Cells(0)
+            contestador.Respuesta = DialogResult.Yes
+            Dim borrado As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmEmpleado", Sub(f)
+                                                             borrado = Caja(f, "tbCalle").Text & "|" & Caja(f, "tbMotivoBaja").Text & "|" & CType(Caja(f, "dgvCuentasBancarias"), DataGridView).Rows.Count
+                                                             CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                                                             If f.Visible Then f.Close()
+                                                         End Sub)
+            CType(Caja(lista, "btnBaja"), Button).PerformClick()
+            Assert.Equal("MORELOS|RENUNCIA|1", borrado)
+            Assert.Null(PruebaPersonal.Consulta("SELECT Nombre FROM AVI085EMP WHERE Empleado = @v0", numero))
+            Assert.Null(PruebaPersonal.Consulta("SELECT Cuenta FROM AVI085EMPC WHERE Empleado = @v0", numero))
+            Assert.Equal(0, dgv.Rows.Count)
+            mdi.Close()
+        End Using
+    End Sub
 End Class
