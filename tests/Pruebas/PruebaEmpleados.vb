@@ -43,7 +43,8 @@ Public Class PruebaEmpleados
     End Sub
 
     ''' <summary>
-    ''' Modificar brings the employee found by its number; a blank name is refused; two bank
+    ''' Modificar brings the employee found by its number, whose position opens from it; a blank
+    ''' name is refused; two bank
     ''' accounts are added from the editor and one is deleted from its grid; the new street and the
     ''' leave (baja) with its reason are saved. Borrar, confirmed, deletes the employee with its
     ''' accounts.
@@ -52,8 +53,8 @@ Public Class PruebaEmpleados
     Public Sub EmpleadoCambiadoConSusCuentasYBorrado()
         Using contestador As New ContestadorDeMensajes
             Dim nombre As String = "CAMBIO " & (Now.Ticks Mod 100000000)
-            If PruebaPersonal.Consulta("SELECT Plaza FROM AVI084PLA WHERE Almacen = 1") Is Nothing Then PruebaPersonal.Consulta("INSERT INTO AVI084PLA (Almacen, Descripcion, Grupo, TipoEmpleado) VALUES (1, 'CAJERO', 1, 1)")
-            Dim plaza As String = CStr(PruebaPersonal.Consulta("SELECT MAX(Plaza) FROM AVI084PLA WHERE Almacen = 1")(0))
+            PruebaPersonal.Consulta("INSERT INTO AVI084PLA (Almacen, Descripcion, Grupo, TipoEmpleado, FechaCreacion) VALUES (1, @v0, 1, 1, NOW())", "PUESTO " & nombre)
+            Dim plaza As String = CStr(PruebaPersonal.Consulta("SELECT Plaza FROM AVI084PLA WHERE Descripcion = @v0", "PUESTO " & nombre)(0))
             PruebaPersonal.Consulta("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno, Calle, Pais, Estado, Municipio, Almacen, Plaza, FechaIngreso, Activo) VALUES (@v0, 'RUIZ', 'HIDALGO', 'MEX', 'JAL', '039', 1, @v1, '2020-01-15', 1)", nombre, plaza)
             Dim numero As String = CStr(PruebaPersonal.Consulta("SELECT Empleado FROM AVI085EMP WHERE Nombre = @v0", nombre)(0))
             Dim mdi = Prueba096Clientes.MenuPrincipal()
@@ -73,6 +74,11 @@ Public Class PruebaEmpleados
                                                              CType(Caja(f, "btnAceptar"), Button).PerformClick()
                                                              Caja(f, "tbNombre").Text = nombre
                                                              CType(Caja(f, "TabClientes"), TabControl).SelectedTab = CType(Caja(f, "tpPuestoDeTrabajo"), TabPage)
+                                                             Prueba046Catalogos.CuandoAbra("frmPlaza", Sub(p)
+                                                                                                     traido &= "|" & Caja(p, "tbDescripcion").Text
+                                                                                                     p.Close()
+                                                                                                 End Sub)
+                                                             CType(Caja(f, "btnPlaza"), Button).PerformClick()
                                                              For Each cuenta In {"002|111222333", "012|444555666"}
                                                                  Prueba046Catalogos.CuandoAbra("frmAgregarCuentasFinancieras", Sub(c)
                                                                                                                                   Caja(c, "tbBanco").Text = cuenta.Split("|"c)(0)
@@ -91,7 +97,7 @@ Public Class PruebaEmpleados
                                                              If f.Visible Then f.Close()
                                                          End Sub)
             CType(Caja(lista, "btnModificar"), Button).PerformClick()
-            Assert.Equal(nombre & "|HIDALGO|039|" & plaza & "|2020-01-15", traido)
+            Assert.Equal(nombre & "|HIDALGO|039|" & plaza & "|2020-01-15|PUESTO " & nombre, traido)
             Assert.Contains("Debe especificar un nombre para el empleado", contestador.Mensajes(0))
             Assert.Contains("111222333", contestador.Mensajes(1))
             Assert.Equal("012|444555666", cuentas)
