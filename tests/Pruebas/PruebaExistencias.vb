@@ -120,4 +120,77 @@ Public Class PruebaExistencias
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>A waste of 4 pieces of one purchase line (bought 10) for each product, as the capture saves it; answers its id.</summary>
+    Private Shared Function MermaGuardada(descripcion As String, ParamArray productos() As String) As Integer
+        Prueba046Catalogos.Consulta("INSERT IGNORE INTO AVI018TDM (TipoDeMerma, Descripcion) VALUES ('CD', 'CADUCIDAD')")
+        Prueba046Catalogos.Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES (1, 1, NOW())")
+        Prueba046Catalogos.Consulta("INSERT INTO AVI018MMA (Almacen, Fecha, TipoDeMerma, Descripcion, Motivo, Usuario) VALUES (1, NOW(), 'CD', @v, 'ROTO', 'CAJERO1')", descripcion)
+        For Each producto In productos
+            Prueba046Catalogos.Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, 'YOGUR')", producto)
+            Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), @v, 'YOGUR', 10, 20, 200 FROM AVI014COM", producto)
+            Prueba046Catalogos.Consulta("INSERT INTO AVI018MMAD (IdMermaE, IdCompraE, IdCompraD, Producto, PiezasMerma) SELECT (SELECT MAX(IdMermaE) FROM AVI018MMA), IdCompraE, IdCompraD, Producto, 4 FROM AVI014COMD WHERE Producto = @v", producto)
+        Next
+        Return CInt(Prueba046Catalogos.Consulta("SELECT MAX(IdMermaE) FROM AVI018MMA")(0))
+    End Function
+
+    Private Shared Function Existencia(producto As String) As Decimal
+        Return CDec(Prueba046Catalogos.Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v", producto)(0))
+    End Function
+
+    ''' <summary>Opens Compras > Mermas and makes the row of the waste current, as a click on it does.</summary>
+    Private Shared Function ListaEnLaMerma(mdi As Form, id As Integer) As Form
+        Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ComMermas")
+        Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvRegistros"), DataGridView)
+        Entrar(rejilla, rejilla.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = id).Index, 0)
+        Return lista
+    End Function
+
+    ''' <summary>
+    ''' Compras > Mermas, Modificar: the waste opens with its lines; one line is removed (asked first), the
+    ''' description changed and accepted: the removed pieces are back in stock, the other line stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ModificarUnaMermaDevuelveElRenglonQuitado()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim marca As String = "MM" & (Now.Ticks Mod 100000000)
+            Dim id = MermaGuardada("ROTA " & marca, marca & "A", marca & "B")
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista = ListaEnLaMerma(mdi, id)
+            Prueba046Catalogos.CuandoAbra("frmMermaMBC",
+                Sub(f)
+                    Dim renglones = CType(Prueba046Catalogos.Caja(f, "dgvProductosSEL"), DataGridView)
+                    Dim b = renglones.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("dgvProductoS").Value) = marca & "B").Index
+                    GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(renglones, {New DataGridViewCellEventArgs(renglones.Columns("dgvBorrarS").Index, b)})
+                    Prueba046Catalogos.Caja(f, "tbDescripcion").Text = "ROTA EN BODEGA " & marca
+                    CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(lista, "btnModificar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains(marca & "B", contestador.Mensajes(0))
+            Assert.Contains("Merma actualizada", contestador.Mensajes.Last())
+            Assert.Equal("ROTA EN BODEGA " & marca, CStr(Prueba046Catalogos.Consulta("SELECT Descripcion FROM AVI018MMA WHERE IdMermaE = " & id)(0)))
+            Assert.Equal({6D, 10D}, {Existencia(marca & "A"), Existencia(marca & "B")})
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>Compras > Mermas, Borrar: the waste is deleted once confirmed, and its pieces are back in stock.</summary>
+    <Fact>
+    Public Sub BorrarUnaMermaDevuelveSusPiezas()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim marca As String = "MB" & (Now.Ticks Mod 100000000)
+            Dim id = MermaGuardada("ROTA " & marca, marca)
+            Assert.Equal(6D, Existencia(marca))
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista = ListaEnLaMerma(mdi, id)
+            Prueba046Catalogos.CuandoAbra("frmMermaMBC", Sub(f) CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick())
+            CType(Prueba046Catalogos.Caja(lista, "btnBorrar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("Desea borrar el registro completo de merma", contestador.Mensajes.Single())
+            Assert.Null(Prueba046Catalogos.Consulta("SELECT IdMermaE FROM AVI018MMA WHERE IdMermaE = " & id))
+            Assert.Equal(10D, Existencia(marca))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
