@@ -46,7 +46,7 @@ Public Class frmSeleccionarAnaqueles
     Private pRenglonZ As Integer = 0
     Private pColumnaAN As Integer = 0
     Private pRenglonAN As Integer = 0
-    Private oMantNZA As New clsMantAnaqueles
+    Private oMantNZA As New clsAVI7N.clsMantAnaqueles
 
     Public WriteOnly Property Servidor() As String
         Set(ByVal value As String)

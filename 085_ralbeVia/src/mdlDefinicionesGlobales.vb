@@ -15,8 +15,8 @@ Module mdlDefinicionesGlobales
     Public Const MascaraHoraHMS As String = "HH:mm:ss"
     
     Public oProcGenerales As New clsProcGenerales.clsProcGenerales
-    Public oMantCompras As New clsAVI7N.clsMantCompras
-    Public oMantInventarios As New clsAVI7N.clsMantInventarios
+    Public oMantCompras As New clsALVIVIO.clsMantCompras
+    Public oMantInventarios As New clsALVIVIO.clsMantInventarios
     Public oAccBDD As New clsAVI7N.clsAccesarBdD
     
     ''' <summary>
