@@ -558,7 +558,7 @@ Public Class frmAsignarProveedorParaOC
     ''' It returns 0 on a "not OK" result or when no row comes back. The caller then fills in the
     ''' rest of the line with ActualizarRegistroPedidoDetalle.
     ''' </summary>
-    Private Function RegistrarPedidoD(IdPedidoE As Integer, Producto) As Integer
+    Private Function RegistrarPedidoD(IdPedidoE As Integer, Producto As Object) As Integer
         Dim IdPedidoD As Integer = 0
         Dim Pedidos As New clsMantPedidos
         Dim oResultado As OleDb.OleDbDataReader = Nothing

@@ -128,7 +128,7 @@ Partial Public Class ucOrdenDeCompra
             tbMonedaNacional.Visible = False
             If cmbMoneda.Items.Count > 0 Then
                 '   Obtener el tipo de cambio de la moneda seleccionada p/la venta.
-                Dim objTDC As New clsGARLERA7N.clsMantHistoricoMonedas
+                Dim objTDC As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim objDrTdC As OleDb.OleDbDataReader = Nothing
                 objDrTdC = objTDC.TipoDeCambioPorMoneda(pBaseDeDatos, pServidor, cmbMoneda.SelectedValue)
                 ' Only the first row of the reader is used. When no row comes back, pMonedaVenta

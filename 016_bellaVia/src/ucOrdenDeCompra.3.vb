@@ -12,7 +12,6 @@ Partial Public Class ucOrdenDeCompra
     ''' </summary>
     Private Const gp_ImporteVentaD As Integer = 18
     Private Const gp_ImporteVentaDMN As Integer = 19
-    Private Const gp_CostoAsignado As Integer = 24
     ''' <summary>
     ''' Also compared with key codes in tbCliente_KeyPress, where 27 is the Escape character.
     ''' </summary>
@@ -271,7 +270,7 @@ Partial Public Class ucOrdenDeCompra
                 ' The name is looked up only when the text parses as a positive integer. If no row
                 ' comes back, the previous name stays.
                 If Integer.TryParse(tbCliente.Text, nCliente) AndAlso nCliente > 0 Then
-                    oConsulta = oMantenimiento.ConsultaNombreCliente(pBaseDeDatos, pServidor, tbCliente.Text)
+                    oConsulta = oMantenimiento.ConsultaDatosClientes(pBaseDeDatos, pServidor, tbCliente.Text)
                     If oConsulta.HasRows Then
                         oConsulta.Read()
                         tbClienteNombre.Text = oConsulta.Item("Nombre").ToString.Trim

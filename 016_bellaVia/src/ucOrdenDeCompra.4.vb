@@ -2,11 +2,6 @@ Partial Public Class ucOrdenDeCompra
     Inherits System.Windows.Forms.UserControl
 
     ''' <summary>
-    ''' Cell indexes in dgvArticulosS, used by ValidarCostoAsignado and by the header build.
-    ''' </summary>
-    Const gp_CostoAsignado As Integer = 24, gp_Cliente As Integer = 25
-
-    ''' <summary>
     ''' Returns True unless a failure message was shown. A failure for one supplier or line clears
     ''' the flag but does not stop the loops, so the other suppliers are still recorded and shown.
     ''' </summary>
@@ -249,12 +244,12 @@ Partial Public Class ucOrdenDeCompra
     ''' message. It also returns 0 with no message when the reader has no rows.
     ''' </summary>
     Private Function RegistrarPedidoE(Proveedor As Integer, FechaPedido As Date) As Integer
-        Dim mantPedidos As clsGARLERA7N.clsMantPedidos
+        Dim mantPedidos As clsAVI7N.clsMantPedidos
         Dim rspPedidoE As OleDb.OleDbDataReader
 
         RegistrarPedidoE = 0
 
-        mantPedidos = New clsGARLERA7N.clsMantPedidos
+        mantPedidos = New clsAVI7N.clsMantPedidos
         rspPedidoE = Nothing
 
         rspPedidoE = mantPedidos.RegistrarPedidoEncabezado(pBaseDeDatos, pServidor, pAlmacen, Proveedor, FechaPedido)
@@ -274,14 +269,14 @@ Partial Public Class ucOrdenDeCompra
     ''' product under IdPedidoE, or 0 when the result is not "OK" or when no row comes back.
     ''' </summary>
     Private Function RegistrarPedidoD(IdPedidoE As Integer, Producto As Object) As Integer
-        Dim mantPedidos As clsGARLERA7N.clsMantPedidos
+        Dim mantPedidos As clsAVI7N.clsMantPedidos
         Dim rspPedidoD As OleDb.OleDbDataReader
 
         rspPedidoD = Nothing
 
         RegistrarPedidoD = 0
 
-        mantPedidos = New clsGARLERA7N.clsMantPedidos
+        mantPedidos = New clsAVI7N.clsMantPedidos
 
         rspPedidoD = mantPedidos.RegistrarPedidoDetalle(pBaseDeDatos, pServidor, IdPedidoE, Producto)
 

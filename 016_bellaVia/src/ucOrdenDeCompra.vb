@@ -201,7 +201,6 @@ Partial Public Class ucOrdenDeCompra
     Const gp_ImporteDescuentoDMN As Integer = 15
     Const gp_PrecioFinalD As Integer = 16
     Const gp_PrecioFinalDMN As Integer = 17
-    Const gp_CostoAsignado As Integer = 24
     ''' <summary>
     ''' The last index, gp_Borrar, is 27, plus one gives 28, matching the twenty-eight unprefixed
     ''' column fields.

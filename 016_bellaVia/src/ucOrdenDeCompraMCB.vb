@@ -217,7 +217,7 @@ Public Class ucOrdenDeCompraMCB
             tbMonedaNacional.Visible = False
             '
             If cmbMoneda.Items.Count > 0 Then
-                Dim oMantHistoricoMonedas As New clsAVI7N.clsMantHistoricoMonedas
+                Dim oMantHistoricoMonedas As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim oDatos As OleDbDataReader = Nothing
                 ' Reads the stored rate record for the selected currency; only the first row
                 ' returned is read.
@@ -728,7 +728,7 @@ Public Class ucOrdenDeCompraMCB
     ''' Creates a detail record for the product under IdPedidoE and returns its IdPedidoD, or 0 on
     ''' an empty reader or a result other than "OK"; callers treat 0 as failure.
     ''' </summary>
-    Private Function RegistrarPedidoD(IdPedidoE As Integer, Producto) As Integer
+    Private Function RegistrarPedidoD(IdPedidoE As Integer, Producto As Object) As Integer
         Dim nIdPedidoD As Integer = 0
         Dim oMantPedidos As New clsAVI7N.clsMantPedidos
         Dim oDatos As OleDbDataReader = Nothing

@@ -2275,4 +2275,30 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Compras/Ordenes de compra"
+    ''' <summary>
+    ''' Opens purchase orders as a maximized child. This control takes the prefix through a property
+    ''' spelled PFIJO and also receives the national currency, unlike the plain purchases screen.
+    ''' </summary>
+    Private Sub ComOrdenesDeCompra_Click(sender As Object, e As EventArgs) Handles ComOrdenesDeCompra.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmN As New frmOrdenesDeCompra
+        With frmN.UcOrdenesDeCompra1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario.Trim
+            .PFIJO = Prefijo
+            .MonedaNacional = gMonedaNacional
+        End With
+        frmN.UcOrdenesDeCompra1.InicializarControl()
+        frmN.MdiParent = Me
+        frmN.WindowState = FormWindowState.Maximized
+        frmN.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComOrdenesDeCompra_Click
+#End Region
+
 End Class
