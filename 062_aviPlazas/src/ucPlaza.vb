@@ -162,9 +162,13 @@ Public Class ucPlaza
     Private Sub cmbHorarios_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbHorarios.SelectedValueChanged
         ' Reacts only after loading has finished, so the binding done in InicializarControl does
         ' not trigger a second query; afterwards each selection change re-queries and rebinds the
-        ' schedule list.
+        ' schedule list, keeping the chosen schedule (the rebinding itself does not re-enter).
         If Cargando = False Then
+            Dim Horario As Object = cmbHorarios.SelectedValue
+            Cargando = True
             LlenarComboHorarios()
+            If Horario IsNot Nothing Then cmbHorarios.SelectedValue = Horario
+            Cargando = False
         End If
 
 

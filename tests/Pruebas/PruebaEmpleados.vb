@@ -53,7 +53,8 @@ Public Class PruebaEmpleados
     Public Sub EmpleadoCambiadoConSusCuentasYBorrado()
         Using contestador As New ContestadorDeMensajes
             Dim nombre As String = "CAMBIO " & (Now.Ticks Mod 100000000)
-            PruebaPersonal.Consulta("INSERT INTO AVI084PLA (Almacen, Descripcion, Grupo, TipoEmpleado, FechaCreacion) VALUES (1, @v0, 1, 1, NOW())", "PUESTO " & nombre)
+            PruebaPersonal.Consulta("INSERT INTO AVI082HOR (Descripcion) VALUES (@v0)", "HORARIO " & nombre)
+            PruebaPersonal.Consulta("INSERT INTO AVI084PLA (Almacen, Descripcion, Grupo, TipoEmpleado, FechaCreacion, Horario) VALUES (1, @v0, 1, 1, NOW(), LAST_INSERT_ID())", "PUESTO " & nombre)
             Dim plaza As String = CStr(PruebaPersonal.Consulta("SELECT Plaza FROM AVI084PLA WHERE Descripcion = @v0", "PUESTO " & nombre)(0))
             PruebaPersonal.Consulta("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno, Calle, Pais, Estado, Municipio, Almacen, Plaza, FechaIngreso, Activo) VALUES (@v0, 'RUIZ', 'HIDALGO', 'MEX', 'JAL', '039', 1, @v1, '2020-01-15', 1)", nombre, plaza)
             Dim numero As String = CStr(PruebaPersonal.Consulta("SELECT Empleado FROM AVI085EMP WHERE Nombre = @v0", nombre)(0))

@@ -298,7 +298,7 @@ Public Class PruebaPersonal
     ''' <summary>
     ''' Personal > Catálogos > Plazas: a position of the warehouse with its group, employee type,
     ''' level, schedule, salary and one activity (one with no description is refused); Modificar
-    ''' brings it and saves the new salary; Borrar deletes it with its activities.
+    ''' brings it, shows its schedule and saves the new salary; Borrar deletes it with its activities.
     ''' </summary>
     <Fact>
     Public Sub PlazaConSuActividadDesdeElMenu()
@@ -309,20 +309,21 @@ Public Class PruebaPersonal
             Consulta("INSERT INTO AVI080NIV (Nivel, Descripcion) VALUES (@v0, 'NIVEL DE PLAZA')", "P" & marca)
             Dim grupo As Integer = CInt(Consulta("SELECT Grupo FROM AVI090GRU WHERE Descripcion = @v0", "GRUPO " & marca)(0))
             Dim tipo As Integer = CInt(Consulta("SELECT TipoEmpleado FROM AVI081TEM WHERE Descripcion = @v0", "TIPO " & marca)(0))
-            If Consulta("SELECT IdHorarioE FROM AVI082HOR") Is Nothing Then Consulta("INSERT INTO AVI082HOR (Descripcion) VALUES ('MATUTINO')")
+            Consulta("INSERT INTO AVI082HOR (Descripcion) VALUES (@v0)", "HORARIO " & marca)
+            Dim horario As Integer = CInt(Consulta("SELECT IdHorarioE FROM AVI082HOR WHERE Descripcion = @v0", "HORARIO " & marca)(0))
+            Consulta("INSERT INTO AVI082HORD (IdHorarioE, Dia, HHIngreso1, HHSalida1) VALUES (@v0, 1, 9, 17)", horario)
             Dim descripcion As String = "CAJERO " & marca
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatPlazas")
             Dim dgv = CType(Caja(lista, "dgvRegistros"), DataGridView)
 
-            Dim horario As Object = Nothing
             Prueba046Catalogos.CuandoAbra("frmPlaza", Sub(f)
                                                           Pulsar(f, "btnAceptar")
                                                           Caja(f, "tbDescripcion").Text = descripcion
                                                           CType(Caja(f, "cmbGrupos"), ComboBox).SelectedValue = grupo
                                                           CType(Caja(f, "cmbTiposEmpleado"), ComboBox).SelectedValue = tipo
                                                           CType(Caja(f, "cmbNiveles"), ComboBox).SelectedValue = "P" & marca
-                                                          horario = CType(Caja(f, "cmbHorarios"), ComboBox).SelectedValue
+                                                          CType(Caja(f, "cmbHorarios"), ComboBox).SelectedValue = horario
                                                           Caja(f, "tbSueldo").Text = "1500"
                                                           Caja(f, "tbPorcComision").Text = "2"
                                                           Prueba046Catalogos.CuandoAbra("frmActividad", Sub(a)
@@ -346,12 +347,17 @@ Public Class PruebaPersonal
             Dim traida As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmPlaza", Sub(f)
                                                           traida = Caja(f, "tbDescripcion").Text & "|" & CType(Caja(f, "dgvActividades"), DataGridView).Rows.Count
+                                                          Prueba046Catalogos.CuandoAbra("frmHorario", Sub(h)
+                                                                                                          traida &= "|" & Caja(h, "tbDescripcion").Text
+                                                                                                          h.Close()
+                                                                                                      End Sub)
+                                                          Pulsar(f, "btnHorario")
                                                           Caja(f, "tbSueldo").Text = "1800"
                                                           Pulsar(f, "btnAceptar")
                                                           If f.Visible Then f.Close()
                                                       End Sub)
             Pulsar(lista, "btnModificar")
-            Assert.Equal(descripcion & "|1", traida)
+            Assert.Equal(descripcion & "|1|HORARIO " & marca, traida)
             Assert.Equal(1800D, CDec(Consulta("SELECT Sueldo FROM AVI084PLA WHERE Plaza = @v0", numero)(0)))
             Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM AVI084PLAA WHERE Plaza = @v0", numero)(0)))
 
