@@ -1,4 +1,4 @@
-Module mdlProcesosGenerales
+Public Module mdlProcesosGenerales
 
     Public Function BuscarElProductoEspecificado(ByVal BDD As String, ByVal SVR As String, ByVal Producto As String,
                                                  ByVal Moneda As String, ByVal TipoCambio As Decimal, ByVal Almacen As Integer, ByVal Cliente As Integer, ByVal Fecha As Date) As DataSet

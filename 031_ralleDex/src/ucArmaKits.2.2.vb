@@ -100,7 +100,7 @@ Partial Public Class ucArmaKits
             cmbMoneda.SelectedIndex = 0
             tbMoneda.Visible = False
             If cmbMoneda.Items.Count > 0 Then
-                Dim oMon As New clsAVI7N.clsMantHistoricoMonedas
+                Dim oMon As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim rgMon As OleDb.OleDbDataReader = Nothing
                 'Obtenemos el tipo de cambio mas actualizado (Opcion predeterminada)
                 rgMon = oMon.TipoDeCambioPorMoneda(pBDD, pSVR, cmbMoneda.SelectedValue)

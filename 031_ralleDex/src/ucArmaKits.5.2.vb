@@ -119,7 +119,7 @@ Partial Public Class ucArmaKits
                 vElemento = cmbTalla.SelectedValue
                 oArchivosXML.BorrarArchivoXML("TAL")
                 oArchivosXML.BorrarDataTable(pDGyCP, "TAL")
-                rsKit = New clsAVI7N.clsMantTallas().ConsultaTallasPorNombre(pBDD, pSVR)
+                rsKit = New clsALVIVIO.clsMantTallas().ConsultaTallasPorNombre(pBDD, pSVR)
                 If rsKit.HasRows Then
                     pDGyCP.Tables.Add("TAL")
                     pDGyCP.Tables("TAL").Load(rsKit)
@@ -226,7 +226,7 @@ Partial Public Class ucArmaKits
     ''' record number.
     ''' </summary>
     Private Sub BuscarClaveDeProductoDelSAT(ByRef Clave As String, ByRef Descripcion As String)
-        Dim formBuscarCod As New ralleDex.frmBuscarClaveProductoSAT
+        Dim formBuscarCod As New garveVex.frmBuscarClaveProductoSAT
         With formBuscarCod
             .UcBuscarCodProdSAT1.BaseDeDatos = pBDD
             .UcBuscarCodProdSAT1.Servidor = pSVR

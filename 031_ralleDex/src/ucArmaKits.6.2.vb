@@ -298,51 +298,51 @@ Partial Public Class ucArmaKits
         ' National currency is checked by default, so the exchange rate starts at 1.00.
         tbTipoCambio.Text = "1.00"
 
-        UcCapturarPrecios1.Servidor = mdlDefinicionesGlobales.pSVR
-        UcCapturarPrecios1.BaseDeDatos = mdlDefinicionesGlobales.pBDD
-        UcCapturarPrecios1.ProcesoDeOperacion = mdlDefinicionesGlobales.pProcesoDeOperacion
-        UcCapturarPrecios1.DGyCP = mdlDefinicionesGlobales.pDGyCP
-        UcCapturarPrecios1.Moneda = mdlDefinicionesGlobales.pMoneda
-        UcCapturarPrecios1.TipoCambio = mdlDefinicionesGlobales.pTipoCambio
+        UcCapturarPrecios1.Servidor = pSVR
+        UcCapturarPrecios1.BaseDeDatos = pBDD
+        UcCapturarPrecios1.ProcesoDeOperacion = pProcesoDeOperacion
+        UcCapturarPrecios1.DGyCP = pDGyCP
+        UcCapturarPrecios1.Moneda = pMoneda
+        UcCapturarPrecios1.TipoCambio = pTipoCambio
         UcCapturarPrecios1.FechaDeOperacion = Now
         UcCapturarPrecios1.ListaDePrecios = Nothing
-        UcCapturarPrecios1.FormaDeIngreso = mdlDefinicionesGlobales.pFormaDeIngreso
+        UcCapturarPrecios1.FormaDeIngreso = pFormaDeIngreso
         UcCapturarPrecios1.GrabarDatos = False
         UcCapturarPrecios1.InicializarControl()
 
         Cargando = False
         ' Mode 0, and any value other than 2, 3, 4 or 7, leaves the controls as they are.
-        If mdlDefinicionesGlobales.pProcesoDeOperacion = 0 Then
-        ElseIf mdlDefinicionesGlobales.pProcesoDeOperacion = 2 Then
+        If pProcesoDeOperacion = 0 Then
+        ElseIf pProcesoDeOperacion = 2 Then
             '   Para el proceso de ALTAS 
             ControlesAgrega()
 
             tbProducto.Select()
             tbProducto.Focus()
-        ElseIf mdlDefinicionesGlobales.pProcesoDeOperacion = 3 Then
+        ElseIf pProcesoDeOperacion = 3 Then
             '   Para el proceso de cambios
-            mdlDefinicionesGlobales.pProcesoDeOperacion = 0
+            pProcesoDeOperacion = 0
             ' The mode is forced to 0 only for the duration of ClickEnBotonAceptar and is set back
             ' to 3 afterwards, so code running after initialization still sees the change mode.
             ' ControlesModifica runs after that call, so its settings are the ones left on screen.
             ClickEnBotonAceptar()
             ControlesModifica()
-            mdlDefinicionesGlobales.pProcesoDeOperacion = 3
-        ElseIf mdlDefinicionesGlobales.pProcesoDeOperacion = 7 Then
+            pProcesoDeOperacion = 3
+        ElseIf pProcesoDeOperacion = 7 Then
             '   Para Borrar captura
-            mdlDefinicionesGlobales.pProcesoDeOperacion = 0
+            pProcesoDeOperacion = 0
             ' Same pattern as for changes: mode 0 during ClickEnBotonAceptar, then view-only
             ' controls, then mode 7 is restored.
             ClickEnBotonAceptar()
             ControlesConsulta()
-            mdlDefinicionesGlobales.pProcesoDeOperacion = 7
-        ElseIf mdlDefinicionesGlobales.pProcesoDeOperacion = 4 Then
+            pProcesoDeOperacion = 7
+        ElseIf pProcesoDeOperacion = 4 Then
             '   Para Consultar captura
-            mdlDefinicionesGlobales.pProcesoDeOperacion = 0
+            pProcesoDeOperacion = 0
             ' Same pattern, restoring mode 4 for queries.
             ClickEnBotonAceptar()
             ControlesConsulta()
-            mdlDefinicionesGlobales.pProcesoDeOperacion = 4
+            pProcesoDeOperacion = 4
         End If
 
         Me.Cursor = Cursors.Default
@@ -563,9 +563,9 @@ Partial Public Class ucArmaKits
         ' This must come after tbCosto is filled above, because the unit cost is read from that
         ' text box as already formatted, e.g. "1,234.50".
         MoverCostoUnitarioACaptura()
-        UcCapturarPrecios1.IdCompraE = mdlDefinicionesGlobales.pIdCompraE
-        UcCapturarPrecios1.IdCompraD = mdlDefinicionesGlobales.pIdCompraD
-        UcCapturarPrecios1.Producto = mdlDefinicionesGlobales.pProducto
+        UcCapturarPrecios1.IdCompraE = pIdCompraE
+        UcCapturarPrecios1.IdCompraD = pIdCompraD
+        UcCapturarPrecios1.Producto = pProducto
 
         tbCodigoAlterno.Text = drProducto("Codigo alterno").ToString.Trim
 

@@ -22,7 +22,7 @@ Partial Class ucArmaKits
         Me.tbProducto = New System.Windows.Forms.TextBox()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.tpPrecio = New System.Windows.Forms.TabPage()
-        Me.UcCapturarPrecios1 = New garleraCapturarPrecios.ucCapturarPrecios()
+        Me.UcCapturarPrecios1 = New aviCapturarPrecios.ucCapturarPrecios()
         Me.lblMensaje = New System.Windows.Forms.Label()
         Me.btnListasYPorcentajes = New System.Windows.Forms.Button()
         Me.tpContenidoDelKit = New System.Windows.Forms.TabPage()

@@ -132,7 +132,7 @@ Partial Public Class ucArmaKits
     ''' any events it declares can be handled in this class through Handles clauses, the same way as
     ''' the built-in controls above.
     ''' </summary>
-    Friend WithEvents UcCapturarPrecios1 As garleraCapturarPrecios.ucCapturarPrecios
+    Friend WithEvents UcCapturarPrecios1 As aviCapturarPrecios.ucCapturarPrecios
 
     ''' <summary>
     ''' Only code inside this class can raise this event with RaiseEvent. A host form subscribes
@@ -140,21 +140,7 @@ Partial Public Class ucArmaKits
     ''' </summary>
     Public Event CerrarElControl As CerrarElControlEventHandler
 
-    ''' <summary>
-    ''' A class-level Dim is Private. This reference stays Nothing until it is assigned, so touching
-    ''' its Tables before then throws a NullReferenceException.
-    ''' </summary>
-    Dim dsProducto As DataSet
 
-    ''' <summary>
-    ''' Class-level Booleans start as False. These flags therefore read as not set until code
-    ''' explicitly sets them to True.
-    ''' </summary>
-    Dim PriVez As Boolean
-    Dim PriVezPK As Boolean
-    Dim PriVezPS1 As Boolean
-    Dim PriVezPS2 As Boolean
-    Dim PriVezPS3 As Boolean
     ''' <summary>
     ''' String fields start as Nothing rather than as text. A member call such as Trim or Length on
     ''' one of them before assignment throws.
@@ -165,19 +151,9 @@ Partial Public Class ucArmaKits
     Dim PS2Capturado As String
     Dim PS3Capturado As String
 
-    ''' <summary>
-    ''' These flags also default to False.
-    ''' </summary>
-    Dim ImagenCargada As Boolean
-    Dim Cargando As Boolean
     Dim DescripcionOriginal As String
 
-    ''' <summary>
-    ''' Like the other Booleans, this flag starts False.
-    ''' </summary>
-    Dim pDatosModificados As Boolean
 
-    Dim pCerrarPorEscape As Boolean
     Dim pNumeroDeProductoAnterior As String
 
     ''' <summary>
@@ -206,23 +182,11 @@ Partial Public Class ucArmaKits
     '*-------------------------------------*
     '* Variables de Entrada al Formulario  *
     '.-------------------------------------*
-    Private pColumna As Integer
-    ''' <summary>
-    ''' Integers default to 0. That is also the first valid grid row and column index, so an unset
-    ''' value cannot be told apart from a pointer to the first cell.
-    ''' </summary>
-    Private pRenglon As Integer             '.
     '*-------------------------------------*
 
     '*------------------------------------------*
     '* Variables de Salida del Formulario       *
     '.------------------------------------------*
-    Private pMonSel As String
-    ''' <summary>
-    ''' Decimal stores base-10 digits exactly, so values such as 0.1 add without the binary rounding
-    ''' drift of Double.
-    ''' </summary>
-    Private pTdCSel As Decimal
     Private pSVR As String
     Private pBDD As String
     Private pAlmacen As Integer             '.
@@ -244,18 +208,7 @@ Partial Public Class ucArmaKits
     Private pProcesoDeOperacion As Integer
 
     Private pMoneda As String
-    ''' <summary>
-    ''' A Decimal exchange rate defaults to 0. Multiplying by it before it is set gives 0, and
-    ''' dividing by it throws a DivideByZeroException.
-    ''' </summary>
-    Private pTipoCambio As Decimal
     Private pFormaDeIngreso As String
-    Private pCostoPorUnidad As Decimal
-    ''' <summary>
-    ''' This Decimal also starts at 0. Using it as a multiplier before assignment zeroes the
-    ''' product, and dividing by it throws.
-    ''' </summary>
-    Private pCantidadPorConversion As Decimal
 
     Private pProducto As String
     Private pCantidad As Decimal

@@ -2415,4 +2415,29 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Compras > Kit de productos (031)"
+    ''' <summary>
+    ''' Opens product kits as a maximized child. Its control gets the national currency and is
+    ''' initialized only after all properties are assigned.
+    ''' </summary>
+    Private Sub ComKitDeProductos_Click(sender As Object, e As EventArgs) Handles ComKitDeProductos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmN As New frmKitDeProductos
+        With frmN.UcKits1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .MonedaNacional = gMonedaNacional
+            .Usuario = gUsuario
+        End With
+        frmN.UcKits1.InicializarControl()
+        frmN.MdiParent = Me
+        frmN.WindowState = FormWindowState.Maximized
+        frmN.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComKitDeProductos_Click
+#End Region
+
 End Class

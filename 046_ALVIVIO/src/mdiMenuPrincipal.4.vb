@@ -165,29 +165,6 @@ Partial Public Class mdiMenuPrincipal
 
 
 
-    ''' <summary>
-    ''' Opens product kits as a maximized child. Its control gets the national currency and is
-    ''' initialized only after all properties are assigned.
-    ''' </summary>
-    Private Sub ComKitDeProductos_Click(sender As Object, e As EventArgs) Handles ComKitDeProductos.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmN As New frmKitDeProductos
-        With frmN.UcKits1
-            .Servidor = gServer
-            .BaseDeDatos = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .MonedaNacional = gMonedaNacional
-            .Usuario = gUsuario
-        End With
-        frmN.UcKits1.InicializarControl()
-        frmN.MdiParent = Me
-        frmN.WindowState = FormWindowState.Maximized
-        frmN.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ComKitDeProductos_Click
-
     Private Sub ComReportes_Click(sender As Object, e As EventArgs) Handles ComReportes.Click
     End Sub 'ComReportes_Click
 

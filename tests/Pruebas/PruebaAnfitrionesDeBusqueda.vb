@@ -12,7 +12,7 @@ Public Class PruebaAnfitrionesDeBusqueda
     <Fact>
     Public Sub CadaAnfitrionMuestraSuBusqueda()
         Dim Cotizacion As New lorroTro.frmBuscarCotizacion
-        Dim ClaveSAT As New ralleDex.frmBuscarClaveProductoSAT
+        Dim ClaveSAT As New garveVex.frmBuscarClaveProductoSAT
         Dim NDC As New clsCapturaDePago.frmBuscarNDC
         Dim Impresion As New syroLia.frmSeleccionDeImpresion
         Dim SelCotizacion As New lorroTro.frmSeleccionDeCotizacion

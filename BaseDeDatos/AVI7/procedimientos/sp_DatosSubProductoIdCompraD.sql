@@ -1,0 +1,14 @@
+-- Los productos que integran un kit, con su descripción y el costo de su última compra (042
+-- clsMantCompras.DatosSubProductoIdCompraD; 031 ucArmaKits).
+DROP PROCEDURE IF EXISTS sp_DatosSubProductoIdCompraD;
+DELIMITER //
+CREATE PROCEDURE sp_DatosSubProductoIdCompraD(IN pIdCompraE INT, IN pIdCompraD INT)
+BEGIN
+    SELECT S.IdCompraE, S.IdCompraD, S.IdKitD AS SubProducto, S.Producto, IFNULL(U.Descripcion, '') AS Descripcion,
+           S.Cantidad AS CantidadDeProducto, IFNULL(U.Costo, 0) AS Costo, IFNULL(U.Costo * U.TipoCambio, 0) AS CostoMN
+      FROM AVI014COMDSP S
+      LEFT JOIN AVI014COMD U ON U.IdCompraD = (SELECT MAX(X.IdCompraD) FROM AVI014COMD X WHERE X.Producto = S.Producto AND X.KitArmado = 0)
+     WHERE S.IdCompraE = pIdCompraE AND S.IdCompraD = pIdCompraD
+     ORDER BY S.IdKitD;
+END //
+DELIMITER ;

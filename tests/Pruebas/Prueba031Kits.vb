@@ -1,0 +1,102 @@
+Imports Xunit
+
+''' <summary>
+''' Compras > Kit de productos (031's kit list ucKits and editor ucArmaKits) on the MariaDB of
+''' BaseDeDatos/iniciar.sh: a kit is made of two bought products.
+''' </summary>
+Public Class Prueba031Kits
+    Private Shared Function Consulta(sql As String, ParamArray valores() As Object) As Object()
+        Return Prueba096Clientes.Consulta(sql, valores)
+    End Function
+
+    Private Shared Function Caja(f As Control, nombre As String) As Control
+        Return Prueba046Catalogos.Caja(f, nombre)
+    End Function
+
+    ''' <summary>Types into a box and leaves it, so its Validating runs as when the user tabs out.</summary>
+    Private Shared Sub Teclear(caja As Control, texto As String)
+        caja.Text = texto
+        GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caja, {New ComponentModel.CancelEventArgs()})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Elegir(f As Control, nombre As String)
+        Dim combo = CType(Caja(f, nombre), ComboBox)
+        If combo.Items.Count > 0 Then combo.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' The kit's code, description and place are typed, two bought products are added with their
+    ''' quantities; Aceptar saves the kit's purchase line and its two products, and the list shows it.
+    ''' </summary>
+    <Fact>
+    Public Sub UnKitDeDosProductos()
+        Dim tornillo = Prueba004Productos.ProductoComprado("TORNILLO KIT")
+        Dim tuerca = Prueba004Productos.ProductoComprado("TUERCA KIT")
+        Dim kit As String = "K" & CStr(Now.Ticks Mod 1000000000L)
+        ' The editor's brand combo starts on its first brand.
+        Consulta("INSERT INTO AVI013MAR (Descripcion, Usuario) VALUES ('TRUPER', 'CAJERO1')")
+        Using contestador As New ContestadorDeMensajes
+            ' A new product is priced on the lists offered as price options (list 1 here).
+            Consulta("UPDATE AVI014PLP SET `Mostrar como opcion de precio` = 1 WHERE Lista = 1")
+            Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
+            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos("AVI7PRUEBAS", "SERVIDOR")
+            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
+            Dim lista = Prueba046Catalogos.Abrir(Prueba046Catalogos.MenuPrincipal(), "ComKitDeProductos")
+            Dim mensajes As New List(Of String)
+            Prueba046Catalogos.CuandoAbra("frmArmaKit",
+                Sub(f)
+                    Try
+                        Teclear(Caja(f, "tbProducto"), kit)
+                        Caja(f, "tbDescripcion").Text = "KIT DE TORNILLO Y TUERCA"
+                        Caja(f, "tbCantidad").Text = "1"
+                        Caja(f, "tbClaveSAT").Text = "31161500"
+                        Caja(f, "tbDescripcionSAT").Text = "TORNILLOS"
+                        Caja(f, "tbContenido").Text = "1"
+                        For Each c In {"cmbPresentacion", "cmbUnidadDeMedida", "cmbAlmacen", "cmbNave", "cmbZona", "cmbAnaquel"}
+                            Elegir(f, c)
+                        Next
+                        ' The department with the bought products' family; choosing it fills the families.
+                        CType(Caja(f, "cmbDepartamento"), ComboBox).SelectedValue = CInt(Consulta("SELECT MAX(Departamento) FROM AVI008FAM")(0))
+                        Elegir(f, "cmbFamilia")
+                        ' The products of the kit are on their own tab, brought up first.
+                        Dim pagina As Control = Caja(f, "btnAgregarProducto")
+                        While Not TypeOf pagina Is TabPage
+                            pagina = pagina.Parent
+                        End While
+                        CType(pagina.Parent, TabControl).SelectedTab = CType(pagina, TabPage)
+                        Application.DoEvents()
+                        For Each p In {tornillo, "2", tuerca, "3"}.Select(Function(x, i) New With {x, i}).GroupBy(Function(a) a.i \ 2)
+                            Teclear(Caja(f, "tbProductoKit"), p(0).x)
+                            Caja(f, "tbCantidadKit").Text = p(1).x
+                            CType(Caja(f, "btnAgregarProducto"), Button).PerformClick()
+                        Next
+                        ' The kit's price for list 1 and the transferred tax of the first rate (095's capture).
+                        Dim listas = CType(Caja(f, "dgvListasDePrecios"), DataGridView)
+                        listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = 550D
+                        CType(Caja(f, "dgvImpTra"), DataGridView)(2, 0).Value = True
+                        mensajes.AddRange(contestador.Mensajes)
+                        CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                    Finally
+                        If f.Visible Then f.Close()
+                    End Try
+                End Sub)
+            CType(Caja(lista, "btnAgregar"), Button).PerformClick()
+            Assert.Empty(mensajes)
+            Assert.Empty(contestador.Mensajes)
+            ' The kit's line is written in the background (004's frmGrabaEnSP).
+            Dim LeerLinea = Function() Consulta("SELECT IdCompraE, IdCompraD, Descripcion, KitArmado + 0 FROM AVI014COMD WHERE Producto = @v0", kit)
+            Dim limite = Now.AddSeconds(20)
+            While LeerLinea() IsNot Nothing AndAlso CStr(LeerLinea()(2)) = "" AndAlso Now < limite
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            End While
+            Dim linea = LeerLinea()
+            Assert.Equal("KIT DE TORNILLO Y TUERCA|1", CStr(linea(2)) & "|" & CStr(linea(3)))
+            Assert.Equal(tornillo & " 2.000000|" & tuerca & " 3.000000", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT(Producto, ' ', Cantidad) ORDER BY IdKitD SEPARATOR '|') FROM AVI014COMDSP WHERE IdCompraD = @v0", linea(1))(0)))
+            Assert.Contains(CType(Caja(lista, "dgvKits"), DataGridView).Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("Producto").Value) = kit)
+        End Using
+    End Sub
+End Class
