@@ -29,7 +29,7 @@ Public Class ucCapturaNivel
     ''' every database read and write.
     ''' </summary>
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
-    Dim oMantNiveles As New clsAVI7N.clsMantNivelesCDP
+    Dim oMantNiveles As New clsALVIVIO.clsMantNivelesCDP
     
     ''' <summary>
     ''' Raised after a successful add or update, on Aceptar in view mode, and after a delete the
@@ -132,7 +132,7 @@ Public Class ucCapturaNivel
         End If
         ' Enter and Escape are always swallowed so they never enter the text, even though Enter
         ' skips the filter above.
-        If (e.KeyChar = vbCr) Or (e.KeyChar = vbEscape) Then e.Handled = True
+        If (e.KeyChar = vbCr) Or (e.KeyChar = ChrW(27)) Then e.Handled = True
     End Sub
     ''' <summary>
     ''' Restores the normal background set yellow on focus, for either text box.

@@ -58,7 +58,7 @@ Public Class ucCapturaNiveles
     Private Const gn_Columnas As Integer = 3
 
     Private oProcGenerales As New clsProcGenerales.clsProcGenerales
-    Private oMantNivelesCDP As New clsAVI7N.clsMantNivelesCDP
+    Private oMantNivelesCDP As New clsALVIVIO.clsMantNivelesCDP
     Private oMantConfGDC As New clsAVI7N.clsMantConfGDC
     ''' <summary>
     ''' These write-only settings must be assigned before the control loads, because Load

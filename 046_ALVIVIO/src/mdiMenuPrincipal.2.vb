@@ -2315,4 +2315,163 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Herramientas > Código > Captura nivel 1 a 6 (023)"
+    Private Sub HerCGCCapturaNivel1_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel1.Click
+
+        ' Capture needs a selected code-generation structure; while gEstructuraGDC is 0, a message
+        ' points the user to the configuration option and the handler leaves before any form is
+        ' created.
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine &
+                   "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura." _
+                   , MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+
+        Dim fGenCapNvl As New frmCGCCapturaNivel
+
+        ' The designer title is trimmed and ". Nivel 1" is appended.
+        fGenCapNvl.Text = fGenCapNvl.Text.Trim & ". Nivel 1"
+
+        With fGenCapNvl.UcCapturaNiveles1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+
+            ' gTablaN1 is converted with ToString and trimmed before being used as the level-1
+            ' table. Together with gEstructuraGDC and Nivel = 1, it fixes which structure and
+            ' level are captured.
+            .Tabla = gTablaN1.ToString.Trim
+            .Estructura = gEstructuraGDC
+
+            .Nivel = 1
+            .Usuario = gUsuario.Trim
+        End With
+        fGenCapNvl.MdiParent = Me
+        fGenCapNvl.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Opens a level-2 code capture screen as an MDI child. The handlers for levels 3 to 6 repeat
+    ''' this body and differ only in the title suffix, the gTablaN table and the Nivel value, so a
+    ''' change here usually belongs in all five.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel2_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel2.Click
+        ' Zero in gEstructuraGDC means no code-generator structure has been chosen yet. In that
+        ' case the capture screen is never opened, and the user is sent to the generator
+        ' configuration instead.
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        ' Each click makes a new instance, so several capture windows for the same level can be
+        ' open at once.
+        Dim vtNCN As New frmCGCCapturaNivel
+        ' Appends the level to the designer title. For example, a title "Captura de niveles "
+        ' becomes "Captura de niveles. Nivel 2" because the trailing spaces are trimmed first.
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 2"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        ' All connection and context values are set before Show, so they are already in place when
+        ' the form's Load event runs.
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        ' gTablaN2 goes through ToString before Trim, so it need not be a String itself.
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN2.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 2
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN3 and Nivel 3.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel3_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel3.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 3"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN3.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 3
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN4 and Nivel 4.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel4_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel4.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 4"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN4.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 4
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN5 and Nivel 5.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel5_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel5.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 5"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN5.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 5
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN6 and Nivel 6.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel6_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel6.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 6"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN6.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 6
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+#End Region
+
 End Class

@@ -440,40 +440,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Herramientas/Generador de Codigo"
 
-    Private Sub HerCGCCapturaNivel1_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel1.Click
-
-        ' Capture needs a selected code-generation structure; while gEstructuraGDC is 0, a message
-        ' points the user to the configuration option and the handler leaves before any form is
-        ' created.
-        If gEstructuraGDC = 0 Then
-            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine &
-                   "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura." _
-                   , MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
-            Exit Sub
-        End If
-
-        Dim fGenCapNvl As New frmCGCCapturaNivel
-
-        ' The designer title is trimmed and ". Nivel 1" is appended.
-        fGenCapNvl.Text = fGenCapNvl.Text.Trim & ". Nivel 1"
-
-        With fGenCapNvl.UcCapturaNiveles1
-            .Servidor = gServer
-            .BaseDeDatos = gBaseDeDatos
-            .DGyCP = dsDGyCP
-
-            ' gTablaN1 is converted with ToString and trimmed before being used as the level-1
-            ' table. Together with gEstructuraGDC and Nivel = 1, it fixes which structure and
-            ' level are captured.
-            .Tabla = gTablaN1.ToString.Trim
-            .Estructura = gEstructuraGDC
-
-            .Nivel = 1
-            .Usuario = gUsuario.Trim
-        End With
-        fGenCapNvl.MdiParent = Me
-        fGenCapNvl.Show()
-    End Sub
 
 #End Region
 
