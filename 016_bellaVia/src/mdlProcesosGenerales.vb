@@ -10,7 +10,7 @@ Module mdlProcesosGenerales
     Public Sub LLenarComboDeMonedas(ByRef cmbMoneda As ComboBox)
         ObtenerMonedaPredeterminada()
         Dim DtAMostrar As DataTable = pDGyCP.Tables("TdeMSAT").Clone()
-        For Each moneda As DataRow In pDGyCP.Tables("TdeMSAT").Select("Predeterminado = 'False'")
+        For Each moneda As DataRow In pDGyCP.Tables("TdeMSAT").Select("Predeterminado = 0")
             DtAMostrar.ImportRow(moneda)
         Next
         If DtAMostrar.Rows.Count > 0 Then

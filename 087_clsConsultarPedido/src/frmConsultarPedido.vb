@@ -5,7 +5,7 @@
 Public Class frmConsultarPedido
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents UcConsultarPedido1 As New ucConsultarPedido
+    Public WithEvents UcConsultarPedido1 As New ucConsultarPedido
 
     Public Sub New()
         UcConsultarPedido1.Name = "UcConsultarPedido1"

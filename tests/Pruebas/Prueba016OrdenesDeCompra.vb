@@ -1,0 +1,129 @@
+Imports Xunit
+
+''' <summary>
+''' Compras > Ordenes de compra (016 ucOrdenesDeCompra in 046's frmOrdenesDeCompra): the branch's
+''' purchase orders by supplier, an order viewed (016 ucOrdenDeCompraMCB, and 087's view that 057's
+''' purchases open), printed through 034 and deleted.
+''' </summary>
+Public Class Prueba016OrdenesDeCompra
+
+    ''' <summary>The list of Compras > Ordenes de compra, searched for one supplier.</summary>
+    Private Shared Function Lista(mdi As Form, proveedor As Integer) As Form
+        ' Today's dollar, which the order screens list among the exchange rates.
+        PruebaReportes.Ejecutar("REPLACE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES ('USD', CURDATE(), 17.5, 17.9, 17.7)")
+        Dim f = Prueba046Catalogos.Abrir(mdi, "ComOrdenesDeCompra")
+        Assert.Equal("frmOrdenesDeCompra", f.Name)
+        Prueba046Catalogos.Caja(f, "tbProveedor").Text = CStr(proveedor)
+        CType(Prueba046Catalogos.Caja(f, "btnProcesar"), Button).PerformClick()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function OrdenDeCompraMostrada() As Form
+        Return Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmOrdenDeCompra" AndAlso x.Visible AndAlso x.GetType().Namespace = "clsMostrarOC")
+    End Function
+
+    ''' <summary>
+    ''' An order of two products shows in the list with its quantity and amount; Consultar shows its
+    ''' two lines, and Imprimir there shows its purchase order through 034.
+    ''' </summary>
+    <Fact>
+    Public Sub LaOrdenSeListaSeConsultaYSeImprime()
+        PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES ('OC1', 'CLAVO'), ('OC2', 'BROCA')")
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR ORDENES'); SELECT LAST_INSERT_ID()"))
+        Dim IdPedidoE = Prueba034OrdenDeCompra.Pedido(proveedor, Nothing, "OC1:10:2.5", "OC2:3:40")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim f = Lista(mdi, proveedor)
+            Dim renglon = CType(Prueba046Catalogos.Caja(f, "dgvPedidos"), DataGridView).Rows.Cast(Of DataGridViewRow).Single()
+            Assert.Equal(IdPedidoE, CInt(renglon.Cells(0).Value))
+            Assert.Equal("PROVEEDOR ORDENES", renglon.Cells(2).Value)
+            Assert.Equal("145.00", renglon.Cells(12).Value)
+            Assert.Equal("S", renglon.Cells(14).Value)
+
+            Dim lineas As String() = Nothing
+            Dim oc As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmOrdenDeCompraMCB",
+                Sub(m)
+                    lineas = CType(Prueba046Catalogos.Caja(m, "dgvArticulosS"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(
+                        Function(r) $"{r.Cells(5).Value}|{r.Cells(6).Value}|{r.Cells(7).Value}").ToArray()
+                    CType(Prueba046Catalogos.Caja(m, "btnImprimir"), Button).PerformClick()
+                    Application.DoEvents()
+                    Dim impresa = OrdenDeCompraMostrada()
+                    oc = PruebaReportes.Mostrado(impresa, "ODC")
+                    impresa.Close()
+                    m.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnConsultar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal({"OC1|CLAVO|10.000", "OC2|BROCA|3.000"}, lineas)
+            Assert.Equal(2, oc.Length)
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>Eliminar, confirmed, deletes the order with its lines, and the list no longer shows it.</summary>
+    <Fact>
+    Public Sub LaOrdenSeElimina()
+        PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES ('OC1', 'CLAVO'), ('OC2', 'BROCA')")
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR BORRAR'); SELECT LAST_INSERT_ID()"))
+        Dim IdPedidoE = Prueba034OrdenDeCompra.Pedido(proveedor, Nothing, "OC1:1:2", "OC2:2:3")
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim f = Lista(mdi, proveedor)
+            Prueba046Catalogos.CuandoAbra("frmOrdenDeCompraMCB",
+                Sub(m)
+                    CType(Prueba046Catalogos.Caja(m, "btnEliminar"), Button).PerformClick()
+                    Application.DoEvents()
+                    m.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnEliminar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal(0L, CLng(PruebaReportes.Ejecutar($"SELECT COUNT(*) FROM PedidosE WHERE IdPedidoE = {IdPedidoE}")))
+            Assert.Equal(0L, CLng(PruebaReportes.Ejecutar($"SELECT COUNT(*) FROM PedidosD WHERE IdPedidoE = {IdPedidoE}")))
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("ha sido eliminado correctamente"))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 087's view, opened as 057's purchases list opens it, shows the order's supplier, lines and
+    ''' total, and prints its purchase order through 034.
+    ''' </summary>
+    <Fact>
+    Public Sub ElPedidoSeConsultaEnLaVistaDe087()
+        PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES ('OC1', 'CLAVO'), ('OC2', 'BROCA')")
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR CONSULTA'); SELECT LAST_INSERT_ID()"))
+        PruebaReportes.Ejecutar("REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (935, 'CLIENTE PEDIDO')")
+        Dim IdPedidoE = Prueba034OrdenDeCompra.Pedido(proveedor, 935, "OC1:10:2.5", "OC2:3:40")
+        Using contestador As New ContestadorDeMensajes
+            Dim consultar As New clsConsultarPedido.frmConsultarPedido
+            With consultar.UcConsultarPedido1
+                .Servidor = "SERVIDOR\INSTANCIA,1433"
+                .BaseDeDatos = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
+                .DGyCP = New DataSet
+                .ProcesoDeOperacion = 7
+                .IdPedidoE = IdPedidoE
+            End With
+            consultar.UcConsultarPedido1.InicializarControl()
+            consultar.Show()
+            Application.DoEvents()
+            Assert.Equal("PROVEEDOR CONSULTA", Prueba046Catalogos.Caja(consultar, "tbProveedorNombre").Text)
+            Assert.Equal("CLIENTE PEDIDO", Prueba046Catalogos.Caja(consultar, "tbClienteNombre").Text)
+            Dim lineas = CType(Prueba046Catalogos.Caja(consultar, "dgvPedidos"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(
+                Function(r) $"{r.Cells(4).Value}|{r.Cells(9).Value}|{r.Cells(13).Value}").ToArray()
+            Assert.Equal({"OC1|10.000|25.00", "OC2|3.000|120.00"}, lineas)
+            Assert.Equal("145.00", Prueba046Catalogos.Caja(consultar, "tbTotalMN").Text)
+            CType(Prueba046Catalogos.Caja(consultar, "btnImprimir"), Button).PerformClick()
+            Application.DoEvents()
+            Dim impresa = OrdenDeCompraMostrada()
+            Assert.Equal(2, PruebaReportes.Mostrado(impresa, "ODC").Length)
+            impresa.Close()
+            CType(Prueba046Catalogos.Caja(consultar, "btnAceptar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.False(consultar.Visible)
+            Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
+End Class
