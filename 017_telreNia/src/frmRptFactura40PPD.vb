@@ -1,5 +1,7 @@
 Imports System.IO
 Imports clsGARLERA7N
+Imports clsAVI7N
+Imports clsALVIVIO
 Imports CrystalDecisions.Shared
 
 Public Class frmRptFactura40PPD

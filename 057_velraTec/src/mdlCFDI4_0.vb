@@ -157,6 +157,8 @@ Module mdlCFDI4_0
             Dim Periodicidad, Meses As String
             Dim Año As Integer
         End Structure
+        Class Addenda4_0
+        End Class
 
     End Structure
 #End Region

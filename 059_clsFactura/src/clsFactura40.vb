@@ -81,8 +81,8 @@ Public Class clsFactura40
     Dim oMantAlmacenes As New clsAVI7N.clsMantAlmacenes
     Dim oImporteEnLetra As New clsImporteALetra.clsImporteALetra
     Dim oPGTimbres As New clsProcGenerales.clsTimbres
-    Dim oMantCFDI40 As New clsAVI7N.clsMantCFDI40
-    Dim oRptFact40 As New aviRptFact40.clsRptFact40
+    Dim oMantCFDI40 As New teldeLin.clsMantCFDI40
+    Dim oRptFact40 As New aviRptFact40G.clsRptFact40
     ''' <summary>
     ''' GetThumbnailImage requires an abort delegate. CargarImagen passes this one, and it
     ''' points at MycallBack.
@@ -597,7 +597,7 @@ Public Class clsFactura40
                         End If
                     End If
                     rsInformacion = Nothing
-                    rsInformacion = oMantAlmacenes.IncrementaConsecutivoFacturasXIdVentaE(BaseDeDatos, Servidor, IdVentaE)
+                    rsInformacion = oMantAlmacenes.IncrementaConsecutivoFacturas(BaseDeDatos, Servidor, IdVentaE)
                     If rsInformacion.HasRows Then
                         rsInformacion.Read()
                         ' Only an explicit NOK result raises the counter message. Any other

@@ -89,19 +89,19 @@ Public Class clsFactura40PPD
     Dim oMantVentas As New clsMantOpCaja
     Dim oMantProductos As New clsMantProductos
     Dim oMantAlmacenes As New clsMantAlmacenes
-    Dim oMantPagos As New clsMantPagos
-    Dim oMantCXC As New clsMantCXC
+    Dim oMantPagos As New clsALVIVIO.clsMantPagos
+    Dim oMantCXC As New clsALVIVIO.clsMantCXC
     Dim oImporteEnLetra As New clsImporteALetra.clsImporteALetra
     Dim oConsVentas As New clsMantOpCaja
     Dim oConsTpoDeMoneda As New clsMantTpoDeMoneda
-    Dim oMantCFDI40 As New clsMantCFDI40
+    Dim oMantCFDI40 As New teldeLin.clsMantCFDI40
     Dim oMantCFDI40PPD As New clsMantCFDI40PPD
     ''' <summary>
     ''' Source of the stamp-package credentials and counts, and the object that records each stamp
     ''' actually spent.
     ''' </summary>
     Dim oPGTimbres As New clsProcGenerales.clsTimbres
-    Dim oRptFact40 As New aviRptFact40.clsRptFact40
+    Dim oRptFact40 As New aviRptFact40G.clsRptFact40
     Dim oRptFact40PPD As New telreNia.clsRptFact40PPD
     ''' <summary>
     ''' Used only when stamping fails for comprobante type "P", to undo the records already created

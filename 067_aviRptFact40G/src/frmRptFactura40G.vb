@@ -14,7 +14,7 @@ Public Class frmRptFactura40G
     Dim PuertoSMTP As String = Nothing
     Dim TipoDeDocumento As String = Nothing
     Dim oDSFacura40 As New clsAVI7N.clsDSFactura40
-    Dim oMantCFDI40 As New clsAVI7N.clsMantCFDI40
+    Dim oMantCFDI40 As New teldeLin.clsMantCFDI40
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
 
     Private Sub btnProcesar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcesar.Click
@@ -319,7 +319,7 @@ Public Class frmRptFactura40G
         Dim fs As FileStream
         Dim MsgError As String = Nothing
 
-        Dim oMantCFDI As New clsAVI7N.clsMantCFDI40
+        Dim oMantCFDI As New teldeLin.clsMantCFDI40
         If FacturaPDF.Trim > "" Then
             fs = Nothing
             fs = New FileStream(FacturaPDF.Trim, System.IO.FileMode.OpenOrCreate, FileAccess.Read)

@@ -325,6 +325,25 @@ Namespace clsAVI7N
 			Return ocmmMantAlmacenes.ExecuteReader
 		End Function
 
+		''' <summary>
+		''' The factura increment of the sale that an invoice (IdFacturaE) was made from.
+		''' </summary>
+		Public Function IncrementaConsecutivoFacturasXIdFacturaE(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer) As OleDbDataReader
+			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
+			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
+
+			mdlDefinicionesGlobales.gSVR = SVR
+			mdlDefinicionesGlobales.gBDD = BDD
+
+			PrepararConexion(ocnnMantAlmacenes)
+			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_IncrementaConsecutivoDeFacturasXIdFacturaE")
+
+			ocmmMantAlmacenes.Parameters.AddWithValue("@IdFacturaE", IdFacturaE)
+
+			AbrirConexion(ocnnMantAlmacenes)
+			Return ocmmMantAlmacenes.ExecuteReader
+		End Function
+
 		Public Function IncrementaConsecutivoNotasDeCredito(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As OleDbDataReader
 			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
 			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
