@@ -1,14 +1,15 @@
 -- Las listas de precios de una partida de compra (todas, o pLista si no es -1) con el precio
 -- que tiene su producto en cada una y la utilidad sobre el costo (042
 -- clsMantListasDePrecios.ConsultaListasDePreciosPorProducto; 095 ucCapturarPrecios;
--- clsMantProductos.DSDatosProductoVenta, tabla LDP, lee Producto, Precio, Descuento y su vigencia).
+-- clsMantProductos.DSDatosProductoVenta, tabla LDP, lee Producto, Precio, Descuento y su vigencia;
+-- 022 ucConsultaPrecio muestra el Precio de venta).
 DROP PROCEDURE IF EXISTS sp_ConsultaListasDePreciosPorIdCompraEyD;
 DELIMITER //
 CREATE PROCEDURE sp_ConsultaListasDePreciosPorIdCompraEyD(IN pIdCompraE INT, IN pIdCompraD INT, IN pMonedaVenta VARCHAR(3),
                                                           IN pTipoCambio DECIMAL(18,6), IN pOpcionDePrecio INT,
                                                           IN pLista INT, IN pFecha DATETIME)
 BEGIN
-    SELECT l.Lista, d.Producto, IFNULL(p.Precio, 0) AS Precio, IFNULL(p.Precio, 0) AS PrecioDeVenta, l.Porcentaje,
+    SELECT l.Lista, d.Producto, IFNULL(p.Precio, 0) AS Precio, IFNULL(p.Precio, 0) AS PrecioDeVenta, IFNULL(p.Precio, 0) AS `Precio de venta`, l.Porcentaje,
            IFNULL(p.Precio, 0) - IFNULL(b.Precio, 0) AS `Diferencia en relacion a lista base`,
            CASE WHEN d.Costo > 0 THEN (IFNULL(p.Precio, 0) - d.Costo) / d.Costo * 100 ELSE 0 END AS Utilidad,
            IFNULL(p.Descuento, 0) AS Descuento, p.VigenciaDesde, p.VigenciaHasta, IFNULL(p.Precio, 0) AS PrecioFinal, IFNULL(p.Precio, 0) * d.TipoCambio AS PrecioFinalMN,
