@@ -9,11 +9,14 @@ Public Class Prueba003_clsBuscar
 
     <Fact>
     Public Sub AceptarDevuelveLlaveYDescripcion()
+        ' The dialog repeats the user's last search of the table when one was saved; this test starts without one.
+        SaveSetting("AVI7", "AVI010PRV", "REG", "0")
         Dim Reloj As New Timer With {.Interval = 200}
         AddHandler Reloj.Tick,
             Sub()
+                Dim Forma = Application.OpenForms.OfType(Of clsBuscar.frmBuscar)().FirstOrDefault()
+                If Forma Is Nothing Then Return
                 Reloj.Stop()
-                Dim Forma = Application.OpenForms.OfType(Of clsBuscar.frmBuscar)().First()
                 Dim Grid = CType(Forma.Controls.Find("dgvRegistros", True)(0), DataGridView)
                 Grid.Rows.Add("12", "ACEROS DEL NORTE")
                 Grid.Rows.Add("7", "ACME")
