@@ -47,55 +47,6 @@ Partial Public Class mdiMenuPrincipal
 #Region "Compras"
 
     ''' <summary>
-    ''' Opens the purchases screen as a maximized child. Besides the usual session values, it passes
-    ''' the user group gGrupo, which no other screen in this file receives.
-    ''' </summary>
-    Private Sub ComCompras_Click(sender As Object, e As EventArgs) Handles ComCompras.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmN As New frmCompras
-        With frmN.UcCompras1
-            .Servidor = gServer
-            .BaseDeDatos = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            ' Trim strips leading and trailing spaces from the user name. Calling Trim on a
-            ' Nothing gUsuario would raise a NullReferenceException before the form is shown.
-            .Usuario = gUsuario.Trim
-            .Grupo = gGrupo
-        End With
-        frmN.UcCompras1.InicializarControl()
-        frmN.MdiParent = Me
-        frmN.WindowState = FormWindowState.Maximized
-        frmN.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ComCompras_Click
-
-    ''' <summary>
-    ''' Opens purchase orders as a maximized child. This control takes the prefix through a property
-    ''' spelled PFIJO and also receives the national currency, unlike the plain purchases screen.
-    ''' </summary>
-    Private Sub ComOrdenesDeCompra_Click(sender As Object, e As EventArgs) Handles ComOrdenesDeCompra.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmN As New frmOrdenesDeCompra
-        With frmN.UcOrdenesDeCompra1
-            .Servidor = gServer
-            .BaseDeDatos = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .Usuario = gUsuario.Trim
-            .PFIJO = Prefijo
-            .MonedaNacional = gMonedaNacional
-        End With
-        frmN.UcOrdenesDeCompra1.InicializarControl()
-        frmN.MdiParent = Me
-        frmN.WindowState = FormWindowState.Maximized
-        frmN.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ComOrdenesDeCompra_Click
-
-    ''' <summary>
     ''' Opens the product subdivision screen as a maximized child. It is the only screen here that
     ''' gets both the national currency code and its name.
     ''' </summary>
@@ -165,29 +116,6 @@ Partial Public Class mdiMenuPrincipal
 
 
 
-    ''' <summary>
-    ''' Opens product kits as a maximized child. Its control gets the national currency and is
-    ''' initialized only after all properties are assigned.
-    ''' </summary>
-    Private Sub ComKitDeProductos_Click(sender As Object, e As EventArgs) Handles ComKitDeProductos.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmN As New frmKitDeProductos
-        With frmN.UcKits1
-            .Servidor = gServer
-            .BaseDeDatos = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .MonedaNacional = gMonedaNacional
-            .Usuario = gUsuario
-        End With
-        frmN.UcKits1.InicializarControl()
-        frmN.MdiParent = Me
-        frmN.WindowState = FormWindowState.Maximized
-        frmN.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ComKitDeProductos_Click
-
     Private Sub ComReportes_Click(sender As Object, e As EventArgs) Handles ComReportes.Click
     End Sub 'ComReportes_Click
 
@@ -200,50 +128,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Productos"
 
-    ''' <summary>
-    ''' Opens the product catalogue as a maximized child. Its control reads from the view
-    ''' vw_ComprasCompleto and receives the full set of web store, folder and FTP settings held in
-    ''' the session globals.
-    ''' </summary>
-    Private Sub ProProCatalogo_Click(sender As Object, e As EventArgs) Handles ProProCatalogo.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmP As New frmCatalogoProductos
-        With frmP.UcProductos1
-            .SRV = gServer
-            .BDD = gBaseDeDatos
-            .Almacen = gAlmacen
-            .DGyCP = dsDGyCP
-            .Tabla = "vw_ComprasCompleto"
-            .UtilizarMargenDeUtilidad = gUtilizarMargenDeUtilidad
-            .PermitirSeleccionarAlmacen = gPermitirSeleccionarAlmacen
-            .MostrarBotones = "0111"
-            ' MostrarBotonCYM is turned off here and in every marcas, presentaciones, SAT units,
-            ' colores and tallas catalogue. The generic catalogues for percentages and taxes leave
-            ' it unset.
-            .MostrarBotonCYM = False
-            .ServicioPaginaWeb = gServicioPaginaWeb
-            .FechaDeInicioWeb = gFechaDeInicioWeb
-            .PuertoTiendaWeb = gPuertoTiendaWeb
-            .ServicioWebSuspendido = gServicioWebSuspendido
-            .MotivoSuspencionWeb = gMotivoSuspencionWeb
-            .FechaSuspencionWeb = gFechaSuspencionWeb
-            .CarpetaImagenesWeb = gCarpetaImagenesWeb
-            .CarpetaInstructivosPDFWeb = gCarpetaInstructivosPDFWeb
-            .CarpetaInformacionTecnicaPDFWeb = gCarpetaInformacionTecnicaPDFWeb
-            .CarpetaDeVideoWeb = gCarpetaDeVideoWeb
-            .PuertoFTPWeb = gPuertoFTPWeb
-            .UsuarioFTPWeb = gUsuarioFTPWeb
-            .PasswordFTPWeb = gPasswordFTPWeb
-            .NombreDeUsuario = gNombre
-            ' GrabarDatos is False and no InicializarControl call is made before Show, so the
-            ' control is shown with only the properties from this block.
-            .GrabarDatos = False
-        End With
-        frmP.MdiParent = Me
-        frmP.WindowState = FormWindowState.Maximized
-        frmP.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ProProCatalogo_Click
 
 
 
