@@ -2508,4 +2508,33 @@ Partial Public Class mdiMenuPrincipal
     End Sub 'ComOrdenesDeCompra_Click
 #End Region
 
+#Region "Terceros > Proveedores > Devoluciones a proveedor"
+
+    Private Sub TerProDevolucionesAProveedor_Click(sender As Object, e As EventArgs) Handles TerProDevolucionesAProveedor.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim FDP As New frmDevolucionesAProveedor
+        With FDP
+            With .UcDevolucionesProveedor1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .AlmacenNombre = gAlmacenNombre
+                .Usuario = gUsuario
+            End With
+
+            ' The returns control is initialized only after connection, warehouse and user are
+            ' assigned.
+            .UcDevolucionesProveedor1.InicializarControl()
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

@@ -46,5 +46,5 @@ Partial Class frmProveedores
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcProveedores1 As aviProveedores.ucProveedores
+    Public WithEvents UcProveedores1 As aviProveedores.ucProveedores
 End Class

@@ -8,6 +8,7 @@ Imports System.Data.OleDb
 ''' </summary>
 Module mdlDefinicionesGlobales
 
+    Public Const vbKeyReturn As Short = 13
     Public Const CeroPesos As String = "$0.00"
     ''' <summary>
     ''' The same mask frmPiezasADevolver uses for Piezas, so 1234.5 shows as "1,234.500".
@@ -33,7 +34,7 @@ Module mdlDefinicionesGlobales
 
     'Objetos de componentes *.dll propios
     Public oMantProveedores As New clsAVI7N.clsMantProveedores
-    Public oMantCompras As New clsAVI7N.clsMantCompras
+    Public oMantCompras As New clsALVIVIO.clsMantCompras
     Public oMantDAP As New clsAVI7N.clsMantDevProveedor
     Public oProcGenerales As New clsProcGenerales.clsProcGenerales
 End Module

@@ -45,7 +45,7 @@ Module mdlProcesosGenerales
                                 ByVal DGyCP As DataSet, _
                                 ByVal IdCompraE As Integer, _
                                 ByVal Usuario As String)
-        Dim OCompras As New frmCompra
+        Dim OCompras As New velraTec.frmCompra
         With OCompras
             .UcCompra1.BaseDeDatos = BDD
             .UcCompra1.Servidor = SRV

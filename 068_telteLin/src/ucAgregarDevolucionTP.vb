@@ -115,7 +115,7 @@ Public Class ucAgregarDevolucionTP
     ''' </summary>
     Private Const rc_Columnas As Integer = 43
 
-    Private oAccBDD As New clsAccesarBdD()
+    Private oAccBDD As New clsAVI7N.clsAccesarBdD()
 
     ''' <summary>
     ''' Properties are write-only, so the host must assign them before calling InicializarControl or
@@ -452,7 +452,7 @@ Public Class ucAgregarDevolucionTP
     ''' chosen.
     ''' </summary>
     Private Sub BuscarProveedor(ByRef Llave As Object, ByRef Descripcion As Object)
-        Dim oForma As New frmBuscarProveedor
+        Dim oForma As New clsBuscar.frmBuscar
 
         With oForma
             .UcBuscar1.BaseDeDatos = pBDD

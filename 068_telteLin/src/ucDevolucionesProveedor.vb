@@ -56,7 +56,7 @@ Public Class ucDevolucionesProveedor
     ''' </summary>
     Private Const dgv_Columnas As Integer = 15
 
-    Dim oAccBDD As New clsGARLERA7N.clsAccesarBdD
+    Dim oAccBDD As New clsAVI7N.clsAccesarBdD
 #End Region 'Variables 
 #Region "Propiedades"
     ''' <summary>
@@ -180,7 +180,7 @@ Public Class ucDevolucionesProveedor
                 ' The supplier catalogue gets the same connection data and operation code. Here
                 ' Proveedor is assigned after InicializarControl, while the warehouse form gets
                 ' Almacen before it; each order is kept as written.
-                Dim oFrmProveedores As New garleraProveedores.frmProveedores
+                Dim oFrmProveedores As New frmProveedores
                 oFrmProveedores.Text = "PROVEEDORES"
                 oFrmProveedores.UcProveedores1.Servidor = pSRV
                 oFrmProveedores.UcProveedores1.BaseDeDatos = pBDD
@@ -336,7 +336,7 @@ Public Class ucDevolucionesProveedor
     ''' the description. The results are read after ShowDialog returns and before Dispose.
     ''' </summary>
     Private Sub BuscarProveedor(ByRef Llave As Object, ByRef Descripcion As Object)
-        Dim oFrmBuscarProveedor As New garleraProveedores.frmBuscarProveedor
+        Dim oFrmBuscarProveedor As New clsBuscar.frmBuscar
         With oFrmBuscarProveedor
             .UcBuscar1.BaseDeDatos = pBDD
             .UcBuscar1.Servidor = pSRV
