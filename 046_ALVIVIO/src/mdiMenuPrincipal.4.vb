@@ -4,34 +4,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Almacén"
 
-    ''' <summary>
-    ''' Opens the purchases report as a maximized child. The paired DoEvents calls let the cursor
-    ''' changes paint before and after the form is built.
-    ''' </summary>
-    Private Sub AlmRepComCompras_Click(sender As Object, e As EventArgs) Handles AlmRepComCompras.Click
-        Me.Cursor = Cursors.WaitCursor
-        ' Processes pending window messages so the wait cursor set just above is drawn before the
-        ' slower form construction starts.
-        Application.DoEvents()
-        Dim frmR As New frmReporteCompras
-        With frmR.UcRepAlamacenCompras1
-            .BDD = gBaseDeDatos
-            .SRV = gServer
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            ' NombreDeUsuario receives gNombre here, whereas the offers, general purchases and
-            ' cash-flow screens receive gUsuario in a property of the same name.
-            .NombreDeUsuario = gNombre
-        End With
-        frmR.UcRepAlamacenCompras1.InicializarControl()
-        frmR.MdiParent = Me
-        frmR.WindowState = FormWindowState.Maximized
-        frmR.Show()
-        Me.Cursor = Cursors.Default
-        Application.DoEvents()
-    End Sub 'AlmRepComCompras_Click
-
     Private Sub AlmRepVentas_Click(sender As Object, e As EventArgs) Handles AlmRepVentas.Click
     End Sub 'AlmRepVentas_Click
 

@@ -471,6 +471,36 @@ Public Class PruebaReportes
     End Sub
 
     ''' <summary>
+    ''' Almacenes > Reportes > Compras > Compras (090): the first quarter of 2031 gives each purchase of the
+    ''' branch (not April's) with its pieces, amount, what was paid to the supplier and what is left on credit.
+    ''' </summary>
+    <Fact>
+    Public Sub ComprasDelTrimestre()
+        EscribirVentas()
+        Ejecutar("DELETE d FROM AVI014COMD d JOIN AVI014COM e ON e.IdCompraE = d.IdCompraE WHERE YEAR(e.Fecha) = 2031;" &
+                 "DELETE FROM AVI014COM WHERE YEAR(Fecha) = 2031; DELETE FROM AVI016PAG WHERE YEAR(FechaPago) = 2031;" &
+                 "REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (901, 'PROVEEDOR REPORTE');" &
+                 "INSERT INTO AVI014COM (Almacen, Proveedor, Fecha, NFactura) VALUES (1, 901, '2031-01-10', 'F-1'), (1, 901, '2031-02-11', 'F-2'), (1, 901, '2031-04-01', 'F-3')")
+        Dim compra = CInt(Ejecutar("SELECT MIN(IdCompraE) FROM AVI014COM WHERE YEAR(Fecha) = 2031"))
+        Ejecutar($"INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) VALUES ({compra}, 'R1', 'TORNILLO', 10, 5, 50), ({compra}, 'R2', 'TUERCA', 2, 20, 40), ({compra + 1}, 'R1', 'TORNILLO', 4, 5, 20), ({compra + 2}, 'R2', 'TUERCA', 100, 20, 2000);" &
+                 $"INSERT INTO AVI016PAG (IdCompraE, IdAbonoE, Almacen, FechaPago, FormaDePago, Pagado, PagadoMN) VALUES ({compra}, 1, 1, '2031-01-10 12:00', '03', 30, 30)")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = AbrirReporte(mdi, "AlmRepComCompras", "frmReporteCompras")
+            Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Trimestral"
+            Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 0
+            Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Buscar(f)
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({$"{compra}|PROVEEDOR REPORTE|90|60|30", $"{compra + 1}|PROVEEDOR REPORTE|20|20|0"},
+                         Mostrado(f, "RDC").Select(Function(r) r.Split("|"c)).Select(Function(c) String.Join("|", c(0), c(2), c(6), c(14), c(15))))
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Compras > Reportes > Detalle de movimientos (088): the day's purchases of the branch with
     ''' their amounts, and the day's payments to suppliers.
     ''' </summary>
