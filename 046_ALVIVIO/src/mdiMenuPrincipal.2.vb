@@ -2474,4 +2474,25 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Almacenes > Configurar > Anaqueles (064)"
+    Private Sub AlmConAnaqueles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConAnaqueles.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmAnaqueles
+        With mNvaFrm
+            .UcAnaqueles1.SRV = gServer
+            .UcAnaqueles1.BDD = gBaseDeDatos
+            .UcAnaqueles1.DGyCP = dsDGyCP
+            .UcAnaqueles1.Almacen = gAlmacen
+            .UcAnaqueles1.AlmacenNombre = gAlmacenNombre
+            .UcAnaqueles1.MostrarBotones = CStr(1111)
+            .UcAnaqueles1.NombreDeUsuario = gNombre
+            .UcAnaqueles1.InicializarControl()
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

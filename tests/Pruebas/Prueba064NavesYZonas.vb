@@ -110,4 +110,64 @@ Public Class Prueba064NavesYZonas
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Anaqueles: in the bay and zone picked in the list's combos, a shelf typed with its stock limits and
+    ''' measures is added, one without a description refused, and the shelf modified and deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub AnaquelesDeUnaZonaDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes
+            Consulta("INSERT INTO AVI002NAV (Almacen, IdNave, Descripcion, Activo) SELECT 1, IFNULL(MAX(IdNave), 0) + 1, 'NAVE DE ANAQUELES', 1 FROM AVI002NAV")
+            Dim nave = CInt(Consulta("SELECT MAX(IdNave) FROM AVI002NAV")(0))
+            Consulta("INSERT INTO AVI002ZNA (Almacen, IdNave, IdZona, Descripcion, Activo) SELECT 1, @v, IFNULL(MAX(IdZona), 0) + 1, 'PASILLO 1', 1 FROM AVI002ZNA", nave)
+            Dim zona = CInt(Consulta("SELECT MAX(IdZona) FROM AVI002ZNA")(0))
+            Dim mdi = MenuPrincipal()
+            Dim lista As Form = Abrir(mdi, "AlmConAnaqueles")
+            Dim dgv = CType(Caja(lista, "dgvAnaqueles"), DataGridView)
+            CType(Caja(lista, "cmbNave"), ComboBox).SelectedValue = nave
+            CType(Caja(lista, "cmbZona"), ComboBox).SelectedValue = zona
+            Application.DoEvents()
+
+            Dim rechazo As String = Nothing
+            CuandoAbra("frmAnaquel", Sub(f)
+                                         Aceptar(f)
+                                         rechazo = contestador.Mensajes.LastOrDefault()
+                                         Caja(f, "tbDescripcion").Text = "ANAQUEL A"
+                                         Caja(f, "tbStockMinimo").Text = "5"
+                                         Caja(f, "tbStockMaximo").Text = "40"
+                                         Caja(f, "tbAlto").Text = "2"
+                                         Aceptar(f)
+                                     End Sub)
+            CType(Caja(lista, "btnNuevo"), Button).PerformClick()
+            Assert.Contains("Debe especificar la descripcion", rechazo)
+            Dim anaquel As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
+            Dim Fila = Function() Consulta("SELECT IdNave, IdZona, Descripcion, CONCAT(StockMaximo + 0), CONCAT(Alto + 0), CONCAT(Activo + 0) FROM AVI002ANA WHERE IdAnaquel = @v", anaquel)
+            Assert.Equal({CObj(nave), zona, "ANAQUEL A", "40.000", "2.000", "1"}, Fila())
+            Dim Seleccionar = Sub()
+                                  dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("IdAnaquel").Value) = anaquel).Cells(0)
+                                  Application.DoEvents()
+                              End Sub
+
+            Seleccionar()
+            Dim traida As String = Nothing
+            CuandoAbra("frmAnaquel", Sub(f)
+                                         traida = Caja(f, "tbDescripcion").Text & "|" & Caja(f, "tbStockMinimo").Text
+                                         Caja(f, "tbStockMaximo").Text = "60"
+                                         CType(Caja(f, "chbActivo"), CheckBox).Checked = False
+                                         Aceptar(f)
+                                     End Sub)
+            CType(Caja(lista, "btnModificar"), Button).PerformClick()
+            Assert.Equal("ANAQUEL A|5.000", traida)
+            Assert.Equal({CObj(nave), zona, "ANAQUEL A", "60.000", "2.000", "0"}, Fila())
+
+            Seleccionar()
+            contestador.Respuesta = DialogResult.Yes
+            CuandoAbra("frmAnaquel", Sub(f) Aceptar(f))
+            CType(Caja(lista, "btnBorrar"), Button).PerformClick()
+            Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
+            Assert.Null(Fila())
+            mdi.Dispose()
+        End Using
+    End Sub
+
 End Class
