@@ -3,7 +3,7 @@ Module mdlProcesosGenerales
     ''' Returns the supplier name and fills RFC, RegFis and PersonaFoM from the first row found. If
     ''' nothing is found it returns "", shows a message, and leaves the ByRef arguments unchanged.
     ''' </summary>
-    Public Function BuscarNombreDelProveedor(ByVal BDD As String, ByVal SRV As String, ByVal Proveedor As Integer, ByRef RFC As String, ByRef RegFis As String, ByRef PersonaFoM As String) As String
+    Public Function BuscarNombreDelProveedor(ByVal BDD As String, ByVal SRV As String, ByVal Proveedor As Integer, ByRef RFC As String, ByRef RegFis As Integer, ByRef PersonaFoM As String) As String
         Dim Resultado As String = ""
         Dim dr As OleDb.OleDbDataReader = Nothing
 
@@ -12,7 +12,7 @@ Module mdlProcesosGenerales
             dr.Read()
             Resultado = dr("Nombre").ToString.Trim
             RFC = dr("RFC").ToString.Trim
-            RegFis = dr("RegimenFiscal").ToString.Trim
+            RegFis = Val(dr("RegimenFiscal").ToString)
             PersonaFoM = dr("PersonaFisicaOMoral").ToString.Trim
 
         Else
@@ -89,7 +89,7 @@ Module mdlProcesosGenerales
         Dim dt As DataTable = Nothing
         ' Clone copies only the schema, so the combo lists just the non-default currencies.
         dt = pDGyCP.Tables("TdeMSAT").Clone()
-        Dim dr As DataRow() = pDGyCP.Tables("TdeMSAT").Select("Predeterminado = 'False'")
+        Dim dr As DataRow() = pDGyCP.Tables("TdeMSAT").Select("Predeterminado = 0")
         For Each newrow As DataRow In dr
             dt.ImportRow(newrow)
         Next

@@ -16,5 +16,24 @@ CREATE TABLE IF NOT EXISTS AVI014COM (
     TotalPedido     DECIMAL(18,6) NOT NULL DEFAULT 0,
     TotalSurtido    DECIMAL(18,6) NOT NULL DEFAULT 0,
     FechaFactura    DATETIME NULL,
-    MetodoDePago    VARCHAR(3) NOT NULL DEFAULT 'PPD'
+    MetodoDePago    VARCHAR(3) NOT NULL DEFAULT 'PPD',
+    -- The purchase screens' own (057 ModificarCompra, MarcarCompraIngresada, ucCompras' list):
+    -- C captured, I received into stock.
+    Situacion       VARCHAR(1) NOT NULL DEFAULT 'C',
+    PorcentajeDescuento DECIMAL(18,6) NOT NULL DEFAULT 0,
+    Flete           DECIMAL(18,6) NOT NULL DEFAULT 0,
+    Moneda          VARCHAR(3) NOT NULL DEFAULT 'MXN',
+    TipoCambio      DECIMAL(18,6) NOT NULL DEFAULT 1,
+    UUID            VARCHAR(36) NULL,
+    FormaDePago     VARCHAR(2) NULL,
+    Anticipo        DECIMAL(18,6) NOT NULL DEFAULT 0,
+    TotalPagado     DECIMAL(18,6) NOT NULL DEFAULT 0,
+    Plazo           INT NOT NULL DEFAULT 0,
+    PeriodoDeTiempo INT NULL,
+    APartirDe       DATETIME NULL,
+    PorcentajeGUtilidad DECIMAL(18,6) NOT NULL DEFAULT 0,
+    FechaIngreso    DATETIME NULL,
+    UsuarioIngreso  VARCHAR(30) NULL,
+    Usuario         VARCHAR(30) NULL,
+    `Fecha de actualizacion` DATETIME NULL
 );
