@@ -15,7 +15,6 @@ Public Class frmCapturarProducto
     End Sub
 
     Private Sub UcProducto1_CerrarElControl() Handles UcProducto1.CerrarElControl
-        Me.Hide()
         Me.Close()
     End Sub
 End Class

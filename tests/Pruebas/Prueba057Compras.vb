@@ -14,6 +14,26 @@ Public Class Prueba057Compras
         Return Prueba046Catalogos.Caja(f, nombre)
     End Function
 
+    ''' <summary>A product as the catalogue keeps it, in the line of an earlier purchase; its code.</summary>
+    Private Shared Function ProductoComprado(descripcion As String) As String
+        Dim producto As String = CStr(Now.Ticks Mod 100000000000L)
+        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'MATRIZ')")
+        Consulta("INSERT IGNORE INTO AVI002NAV (Almacen, IdNave, Descripcion) VALUES (1, 1, 'NAVE 1')")
+        Consulta("INSERT IGNORE INTO AVI002ZNA (Almacen, IdNave, IdZona, Descripcion) VALUES (1, 1, 1, 'ZONA 1')")
+        Consulta("INSERT IGNORE INTO AVI002ANA (Almacen, IdNave, IdZona, IdAnaquel, Descripcion) VALUES (1, 1, 1, 1, 'ANAQUEL 1')")
+        ' The editor's catalogues: a brand, a department with its family and a presentation.
+        Consulta("INSERT INTO AVI013MAR (Descripcion) SELECT 'SIN MARCA' FROM DUAL WHERE NOT EXISTS (SELECT * FROM AVI013MAR)")
+        Consulta("REPLACE INTO AVI007DEP (Departamento, Descripcion, Usuario) VALUES (957, 'COMPRAS', 'CAJERO1')")
+        Consulta("REPLACE INTO AVI008FAM (Familia, Departamento, Descripcion, Usuario) VALUES (957, 957, 'TORNILLERIA', 'CAJERO1')")
+        Consulta("INSERT INTO AVI009PRE (Descripcion, Usuario) SELECT 'PIEZA', 'CAJERO1' FROM DUAL WHERE NOT EXISTS (SELECT * FROM AVI009PRE)")
+        Consulta("INSERT INTO AVI014PLP (Lista, Descripcion, `Mostrar como opcion de precio`) VALUES (1, 'LISTA 1', 1) ON DUPLICATE KEY UPDATE `Mostrar como opcion de precio` = 1")
+        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha) VALUES (1, 1, 'F', NOW())")
+        Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, ClaveProdServ, Contenido, ClaveUnidad, Almacen, Nave, Zona, Anaquel, Cantidad, Costo) " &
+                 "VALUES ((SELECT MAX(IdCompraE) FROM AVI014COM), @v0, @v1, '31161500', 1, 'H87', 1, 1, 1, 1, 1, 1)", producto, descripcion)
+        Consulta("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES (@v0, @v1)", producto, descripcion)
+        Return producto
+    End Function
+
     Private Shared Sub Teclear(caja As Control, texto As String)
         caja.Text = texto
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caja, {New KeyPressEventArgs(ChrW(13))})
@@ -27,7 +47,9 @@ Public Class Prueba057Compras
     <Fact>
     Public Sub UnaCompraSinProductosNoSeGraba()
         Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
-        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR SIN PRODUCTOS'); SELECT LAST_INSERT_ID()"))
+        Dim proveedor = 957
+        Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
+        Dim antes = CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0))
         Dim nombre As String = Nothing
         Dim errores As New List(Of String)
         Using contestador As New ContestadorDeMensajes
@@ -53,11 +75,97 @@ Public Class Prueba057Compras
                 End Sub)
             CType(Caja(f, "btnAgregar"), Button).PerformClick()
             Assert.Empty(errores)
-            Assert.Equal("PROVEEDOR SIN PRODUCTOS", nombre)
+            Assert.Equal("PROVEEDOR COMPRAS", nombre)
             Assert.Single(contestador.Mensajes)
             Assert.StartsWith("Debe agregar los productos del documento", contestador.Mensajes(0))
-            Assert.Equal(0L, CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = @v0", proveedor)(0)))
+            Assert.Equal(antes, CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0)))
             mdi.Dispose()
         End Using
+    End Sub
+    ''' <summary>
+    ''' Nuevo: a remission from a supplier with two products captured in 004's editor (code,
+    ''' description, SAT key, presentation, family, quantity, cost, sale price and tax): the purchase
+    ''' is saved with its supplier and remission, its lines with their quantities and costs, the
+    ''' capture lists them, and the branch's stock of each product rises by its quantity.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCompraDeDosProductosSeCaptura()
+        Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
+        Dim proveedor = 957
+        Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
+        ProductoComprado("CLAVO")
+        Dim productoA = "A" & (Now.Ticks Mod 100000000L)
+        Dim productoB = "B" & (Now.Ticks Mod 100000000L)
+        Dim departamento = 957
+        ' The local store the start-up creates, where the editor keeps the products' descriptions.
+        Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
+        Dim errores As New List(Of String)
+        Dim renglones As Integer = 0
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            ' The catalogues the start-up reads (document types, currencies, taxes, price lists).
+            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+            Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
+                Sub(c)
+                    Try
+                        CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
+                        Teclear(Caja(c, "tbProveedor"), CStr(proveedor))
+                        Caja(c, "tbRemision").Text = "R-100"
+                        For Each linea In {New Object() {productoA, 10D, 2.5D, "CLAVO 2"""}, New Object() {productoB, 4D, 12D, "TUERCA 1/4"}}
+                            Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
+                                Sub(p)
+                                    Try
+                                        Dim codigo = Caja(p, "tbProducto")
+                                        Teclear(codigo, CStr(linea(0)))
+                                        ' Leaving the code checks it (a new one).
+                                        GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(codigo, {New System.ComponentModel.CancelEventArgs()})
+                                        Caja(p, "tbDescripcion").Text = CStr(linea(3))
+                                        Caja(p, "tbClaveSAT").Text = "31161500"
+                                        Caja(p, "tbDescripcionSAT").Text = "TORNILLOS"
+                                        CType(Caja(p, "cmbPresentacion"), ComboBox).SelectedIndex = 0
+                                        CType(Caja(p, "cmbDepartamento"), ComboBox).SelectedValue = departamento
+                                        CType(Caja(p, "cmbFamilia"), ComboBox).SelectedIndex = 0
+                                        Caja(p, "tbCantidad").Text = CStr(linea(1))
+                                        Caja(p, "tbCosto").Text = CStr(linea(2))
+                                        ' Its sale price in list 1 (on the prices tab) and the transferred tax of the first rate.
+                                        Dim listas = CType(Caja(p, "dgvListasDePrecios"), DataGridView)
+                                        CType(Caja(p, "tabProductos"), TabControl).SelectedTab = CType(Caja(p, "tpPrecios"), TabPage)
+                                        Application.DoEvents()
+                                        listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = CDec(linea(2)) * 2
+                                        CType(Caja(p, "dgvImpTra"), DataGridView)(2, 0).Value = True
+                                        ' The user clicks Aceptar, which takes the focus from the code.
+                                        p.ActiveControl = Caja(p, "btnAceptar")
+                                        CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                                    Catch ex As Exception
+                                        errores.Add(ex.ToString())
+                                    End Try
+                                    If p.Visible Then p.Close()
+                                End Sub)
+                            CType(Caja(c, "btnAgregarProducto"), Button).PerformClick()
+                        Next
+                        renglones = CType(Caja(c, "dgvProductos"), DataGridView).Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    End Try
+                    If c.Visible Then c.Close()
+                End Sub)
+            CType(Caja(f, "btnAgregar"), Button).PerformClick()
+            Assert.Empty(errores)
+            ' Closing the editor checks again the code it has just registered, and asks whether to use
+            ' its data; the box is answered No.
+            Assert.All(contestador.Mensajes, Sub(m) Assert.StartsWith("Ya existe un producto registrado", m))
+            mdi.Dispose()
+        End Using
+        Assert.Equal(2, renglones)
+        Dim compra = Consulta("SELECT IdCompraE, TipoDeDocumento, Remision, Almacen FROM AVI014COM WHERE Proveedor = @v0 ORDER BY IdCompraE DESC LIMIT 1", proveedor)
+        Assert.Equal({"R", "R-100", "1"}, {CStr(compra(1)), CStr(compra(2)), CStr(compra(3))})
+        For Each linea In {New Object() {productoA, 10D, 2.5D}, New Object() {productoB, 4D, 12D}}
+            Dim renglon = Consulta("SELECT Cantidad, Costo, Descripcion FROM AVI014COMD WHERE IdCompraE = @v0 AND Producto = @v1", compra(0), linea(0))
+            Assert.Equal(CDec(linea(1)), CDec(renglon(0)))
+            Assert.Equal(CDec(linea(2)), CDec(renglon(1)))
+            Assert.Equal(CDec(linea(1)), CDec(Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v0", linea(0))(0)))
+        Next
     End Sub
 End Class

@@ -1,0 +1,12 @@
+-- Abre la partida de un producto en una compra; responde Resultado = 'OK' y su IdCompraD, que el
+-- editor de productos completa después (042 clsMantCompras.RegistrarCompraDetalle y
+-- ActualizarRegistroCompraDetalle; 004 ucProducto).
+DROP PROCEDURE IF EXISTS sp_RegistrarCompraDetalle;
+DELIMITER //
+CREATE PROCEDURE sp_RegistrarCompraDetalle(IN pIdCompraE INT, IN pProducto VARCHAR(30))
+BEGIN
+    DECLARE EXIT HANDLER FOR SQLEXCEPTION SELECT 'NOK' AS Resultado, 0 AS IdCompraD;
+    INSERT INTO AVI014COMD (IdCompraE, Producto) VALUES (pIdCompraE, pProducto);
+    SELECT 'OK' AS Resultado, LAST_INSERT_ID() AS IdCompraD;
+END //
+DELIMITER ;
