@@ -2275,6 +2275,146 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Productos > Productos > Catálogo (004)"
+    ''' <summary>
+    ''' Opens the product catalogue as a maximized child. Its control reads from the view
+    ''' vw_ComprasCompleto and receives the full set of web store, folder and FTP settings held in
+    ''' the session globals.
+    ''' </summary>
+    Private Sub ProProCatalogo_Click(sender As Object, e As EventArgs) Handles ProProCatalogo.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmP As New frmCatalogoProductos
+        With frmP.UcProductos1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .Almacen = gAlmacen
+            .DGyCP = dsDGyCP
+            .Tabla = "vw_ComprasCompleto"
+            .UtilizarMargenDeUtilidad = gUtilizarMargenDeUtilidad
+            .PermitirSeleccionarAlmacen = gPermitirSeleccionarAlmacen
+            .MostrarBotones = "0111"
+            ' MostrarBotonCYM is turned off here and in every marcas, presentaciones, SAT units,
+            ' colores and tallas catalogue. The generic catalogues for percentages and taxes leave
+            ' it unset.
+            .MostrarBotonCYM = False
+            .ServicioPaginaWeb = gServicioPaginaWeb
+            .FechaDeInicioWeb = gFechaDeInicioWeb
+            .PuertoTiendaWeb = gPuertoTiendaWeb
+            .ServicioWebSuspendido = gServicioWebSuspendido
+            .MotivoSuspencionWeb = gMotivoSuspencionWeb
+            .FechaSuspencionWeb = gFechaSuspencionWeb
+            .CarpetaImagenesWeb = gCarpetaImagenesWeb
+            .CarpetaInstructivosPDFWeb = gCarpetaInstructivosPDFWeb
+            .CarpetaInformacionTecnicaPDFWeb = gCarpetaInformacionTecnicaPDFWeb
+            .CarpetaDeVideoWeb = gCarpetaDeVideoWeb
+            .PuertoFTPWeb = gPuertoFTPWeb
+            .UsuarioFTPWeb = gUsuarioFTPWeb
+            .PasswordFTPWeb = gPasswordFTPWeb
+            .NombreDeUsuario = gNombre
+            ' GrabarDatos is False and no InicializarControl call is made before Show, so the
+            ' control is shown with only the properties from this block.
+            .GrabarDatos = False
+        End With
+        frmP.MdiParent = Me
+        frmP.WindowState = FormWindowState.Maximized
+        frmP.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProProCatalogo_Click
+#End Region
+
+#Region "Herramientas > Generador de códigos (083, in 004's host)"
+    ''' <summary>
+    ''' Opens the code generator as a top-level window centered on screen, not as an MDI child.
+    ''' Because of that, VenCerrarTodo and CerrarVentanas do not close it.
+    ''' </summary>
+    Private Sub HerrGeneradorDeCodigos_Click(sender As Object, e As EventArgs) Handles HerrGeneradorDeCodigos.Click
+
+        Dim vtGDC As New garveVex.frmGeneradorDeCodigos
+
+        'Pasamos las propiedades al control de captura
+        vtGDC.UcGeneradorDeCodigos1.Servidor = gServer
+        vtGDC.UcGeneradorDeCodigos1.BaseDeDatos = gBaseDeDatos
+        vtGDC.UcGeneradorDeCodigos1.DGyCP = dsDGyCP
+        vtGDC.UcGeneradorDeCodigos1.NombreDeUsuario = gUsuario.Trim
+
+        ' InicializarControl must come after the four properties above, since it runs with
+        ' whatever server, database, dataset and user the control holds at that moment.
+        vtGDC.UcGeneradorDeCodigos1.InicializarControl()
+
+        vtGDC.StartPosition = FormStartPosition.CenterScreen
+
+        vtGDC.Show()
+
+    End Sub
+#End Region
+
+#Region "Ventas > Reimprimir ventas (103)"
+    Private Sub VenReimprimirVentas_Click(ByVal sender As Object, ByVal e As EventArgs) _
+    Handles VenReimprimirVentas.Click
+        '
+        Dim frmReimprimirVentas As New frmReimprimirVentas
+        '
+        With frmReimprimirVentas
+            '
+            With .UcReimprimirVenta1
+                '
+                .Servidor = gServer
+                ' Sales reprinting follows the same steps as quotation reprinting: set connection,
+                ' data set, warehouse and user, then call InicializarControl.
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Usuario = gUsuario
+                '
+            End With
+            '
+            .UcReimprimirVenta1.InicializarControl()
+            '
+            .WindowState = FormWindowState.Maximized
+            '
+            .MdiParent = Me
+            ' The sales reprint window is an MDI child of this menu, so it is shown inside it.
+            .Show()
+            '
+        End With
+        '
+    End Sub
+#End Region
+
+#Region "Ventas > Cancelar ventas (077)"
+    Private Sub VenCancelarVentas_Click(ByVal sender As Object, ByVal e As EventArgs) _
+    Handles VenCancelarVentas.Click
+        '
+        Dim frmCancelarVentas As New frmCancelarVentas
+        '
+        With frmCancelarVentas
+            '
+            With .UcCancelarVentas1
+                '
+                .Servidor = gServer
+                ' Sale cancellation is configured with the same five values as the reprint forms
+                ' before its control is initialized.
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Usuario = gUsuario
+                '
+            End With
+            '
+            .UcCancelarVentas1.InicializarControl()
+            '
+            .WindowState = FormWindowState.Maximized
+            '
+            .MdiParent = Me
+            ' Like the reprint forms, the cancellation window opens maximized inside the menu, and
+            ' several can be open at once because each click creates a new form.
+            .Show()
+            '
+        End With
+        '
+    End Sub
+#End Region
+
 #Region "Compras/Compras"
     ''' <summary>
     ''' Opens the purchases screen as a maximized child. Besides the usual session values, it passes
@@ -2300,6 +2440,256 @@ Partial Public Class mdiMenuPrincipal
         frmN.Show()
         Me.Cursor = Cursors.Default
     End Sub 'ComCompras_Click
+#End Region
+
+#Region "Almacenes > Configurar > Almacenes (094)"
+    Private Sub AlmConAlmacenes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlmConAlmacenes.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim mNvaFrm As New frmAlmacenes
+        With mNvaFrm
+            .Text = "Catálogo de Almacenes"
+            .UcAlmacenes1.SRV = gServer
+            .UcAlmacenes1.BDD = gBaseDeDatos
+            .UcAlmacenes1.DGyCP = dsDGyCP
+            .UcAlmacenes1.MostrarBotones = CStr(1110)
+            .UcAlmacenes1.Usuario = gUsuario.Trim
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Terceros > Bancos > Tipos de moneda > Catálogo (072)"
+    Private Sub TerBanTDMCatalogo_Click(sender As Object, e As EventArgs) Handles TerBanTDMCatalogo.Click
+        Cursor = Cursors.WaitCursor
+
+        ' The currency-type control receives server, database and DGyCP directly; no
+        ' initialization call is made here.
+        Dim fTDM As New frmSATTiposDeMoneda
+        With fTDM
+            .UcSATTiposDeMoneda1.SRV = gServer
+            .UcSATTiposDeMoneda1.BDD = gBaseDeDatos
+            .UcSATTiposDeMoneda1.DGyCP = dsDGyCP
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
+#Region "Compras/Ordenes de compra"
+    ''' <summary>
+    ''' Opens purchase orders as a maximized child. This control takes the prefix through a property
+    ''' spelled PFIJO and also receives the national currency, unlike the plain purchases screen.
+    ''' </summary>
+    Private Sub ComOrdenesDeCompra_Click(sender As Object, e As EventArgs) Handles ComOrdenesDeCompra.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmN As New frmOrdenesDeCompra
+        With frmN.UcOrdenesDeCompra1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario.Trim
+            .PFIJO = Prefijo
+            .MonedaNacional = gMonedaNacional
+        End With
+        frmN.UcOrdenesDeCompra1.InicializarControl()
+        frmN.MdiParent = Me
+        frmN.WindowState = FormWindowState.Maximized
+        frmN.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComOrdenesDeCompra_Click
+#End Region
+
+#Region "Compras > Kit de productos (031)"
+    ''' <summary>
+    ''' Opens product kits as a maximized child. Its control gets the national currency and is
+    ''' initialized only after all properties are assigned.
+    ''' </summary>
+    Private Sub ComKitDeProductos_Click(sender As Object, e As EventArgs) Handles ComKitDeProductos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmN As New frmKitDeProductos
+        With frmN.UcKits1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .MonedaNacional = gMonedaNacional
+            .Usuario = gUsuario
+        End With
+        frmN.UcKits1.InicializarControl()
+        frmN.MdiParent = Me
+        frmN.WindowState = FormWindowState.Maximized
+        frmN.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComKitDeProductos_Click
+#End Region
+
+#Region "Herramientas > Código > Captura nivel 1 a 6 (023)"
+    Private Sub HerCGCCapturaNivel1_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel1.Click
+
+        ' Capture needs a selected code-generation structure; while gEstructuraGDC is 0, a message
+        ' points the user to the configuration option and the handler leaves before any form is
+        ' created.
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine &
+                   "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura." _
+                   , MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+
+        Dim fGenCapNvl As New frmCGCCapturaNivel
+
+        ' The designer title is trimmed and ". Nivel 1" is appended.
+        fGenCapNvl.Text = fGenCapNvl.Text.Trim & ". Nivel 1"
+
+        With fGenCapNvl.UcCapturaNiveles1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+
+            ' gTablaN1 is converted with ToString and trimmed before being used as the level-1
+            ' table. Together with gEstructuraGDC and Nivel = 1, it fixes which structure and
+            ' level are captured.
+            .Tabla = gTablaN1.ToString.Trim
+            .Estructura = gEstructuraGDC
+
+            .Nivel = 1
+            .Usuario = gUsuario.Trim
+        End With
+        fGenCapNvl.MdiParent = Me
+        fGenCapNvl.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Opens a level-2 code capture screen as an MDI child. The handlers for levels 3 to 6 repeat
+    ''' this body and differ only in the title suffix, the gTablaN table and the Nivel value, so a
+    ''' change here usually belongs in all five.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel2_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel2.Click
+        ' Zero in gEstructuraGDC means no code-generator structure has been chosen yet. In that
+        ' case the capture screen is never opened, and the user is sent to the generator
+        ' configuration instead.
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        ' Each click makes a new instance, so several capture windows for the same level can be
+        ' open at once.
+        Dim vtNCN As New frmCGCCapturaNivel
+        ' Appends the level to the designer title. For example, a title "Captura de niveles "
+        ' becomes "Captura de niveles. Nivel 2" because the trailing spaces are trimmed first.
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 2"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        ' All connection and context values are set before Show, so they are already in place when
+        ' the form's Load event runs.
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        ' gTablaN2 goes through ToString before Trim, so it need not be a String itself.
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN2.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 2
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN3 and Nivel 3.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel3_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel3.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 3"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN3.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 3
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN4 and Nivel 4.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel4_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel4.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 4"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN4.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 4
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN5 and Nivel 5.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel5_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel5.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 5"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN5.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 5
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as level 2, using gTablaN6 and Nivel 6.
+    ''' </summary>
+    Private Sub HerCGCCapturaNivel6_Click(sender As Object, e As EventArgs) Handles HerCGCCapturaNivel6.Click
+        If gEstructuraGDC = 0 Then
+            MsgBox("No ha seleccionado una estructura para el generador de códigos." & vbNewLine & vbNewLine & "Ingrese a la opcion [Configurar Generador], y defina o seleccione una estructura ya existente para utilizar la captura.", MsgBoxStyle.Information, "SELECCIONE UNA ESTRUCTURA DE GENERACION DE CODIGO")
+            Exit Sub
+        End If
+        Dim vtNCN As New frmCGCCapturaNivel
+        vtNCN.Text = vtNCN.Text.Trim() + ". Nivel 6"
+        'Pasamos las propiedades al control de captura
+        vtNCN.UcCapturaNiveles1.Servidor = gServer
+        vtNCN.UcCapturaNiveles1.BaseDeDatos = gBaseDeDatos
+        vtNCN.UcCapturaNiveles1.DGyCP = dsDGyCP
+        vtNCN.UcCapturaNiveles1.Tabla = gTablaN6.ToString.Trim()
+        vtNCN.UcCapturaNiveles1.Estructura = gEstructuraGDC
+        vtNCN.UcCapturaNiveles1.Nivel = 6
+        vtNCN.UcCapturaNiveles1.Usuario = gUsuario.Trim
+        vtNCN.MdiParent = Me
+        vtNCN.Show()
+    End Sub
 #End Region
 
 End Class

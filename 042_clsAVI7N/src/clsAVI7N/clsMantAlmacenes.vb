@@ -120,12 +120,10 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_BorrarAlmacen")
 
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
+			ocmmMantAlmacenes.Parameters.Add("@RETURN_VALUE", OleDbType.Integer).Direction = ParameterDirection.ReturnValue
 
 			AbrirConexion(ocnnMantAlmacenes)
 			ocmmMantAlmacenes.ExecuteNonQuery()
-			' @RETURN_VALUE is not added in this method, so the command must already hold a
-			' parameter of that name when it comes back from PrepararComandoPA. The name lookup
-			' throws if it is absent, and a DBNull value fails the conversion to Integer.
 			mlEstado = ocmmMantAlmacenes.Parameters("@RETURN_VALUE").Value
 			CerrarConexion(ocnnMantAlmacenes)
 
@@ -320,6 +318,25 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_IncrementaConsecutivoDeFacturas")
 
 			ocmmMantAlmacenes.Parameters.AddWithValue("@IdVenta", IdVenta)
+
+			AbrirConexion(ocnnMantAlmacenes)
+			Return ocmmMantAlmacenes.ExecuteReader
+		End Function
+
+		''' <summary>
+		''' The factura increment of the sale that an invoice (IdFacturaE) was made from.
+		''' </summary>
+		Public Function IncrementaConsecutivoFacturasXIdFacturaE(ByVal BDD As String, ByVal SVR As String, ByVal IdFacturaE As Integer) As OleDbDataReader
+			Dim ocnnMantAlmacenes As New System.Data.OleDb.OleDbConnection
+			Dim ocmmMantAlmacenes As New System.Data.OleDb.OleDbCommand
+
+			mdlDefinicionesGlobales.gSVR = SVR
+			mdlDefinicionesGlobales.gBDD = BDD
+
+			PrepararConexion(ocnnMantAlmacenes)
+			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_IncrementaConsecutivoDeFacturasXIdFacturaE")
+
+			ocmmMantAlmacenes.Parameters.AddWithValue("@IdFacturaE", IdFacturaE)
 
 			AbrirConexion(ocnnMantAlmacenes)
 			Return ocmmMantAlmacenes.ExecuteReader

@@ -1,6 +1,6 @@
--- Abre la partida de un producto en una compra; responde Resultado = 'OK' y su IdCompraD, que el
--- editor de productos completa después (042 clsMantCompras.RegistrarCompraDetalle y
--- ActualizarRegistroCompraDetalle; 004 ucProducto).
+-- Abre la partida de un producto en una compra; sus datos los escribe luego
+-- sp_ActualizarRegistroCompraDetalle. Responde Resultado = 'OK' y su IdCompraD (042 clsMantCompras.
+-- RegistrarCompraDetalle; 031 ucArmaKits).
 DROP PROCEDURE IF EXISTS sp_RegistrarCompraDetalle;
 DELIMITER //
 CREATE PROCEDURE sp_RegistrarCompraDetalle(IN pIdCompraE INT, IN pProducto VARCHAR(30))
