@@ -2275,4 +2275,28 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Productos/Inventario/Inventarios"
+    ''' <summary>
+    ''' Opens inventories as a maximized child, with its control initialized after the connection,
+    ''' warehouse and user are assigned.
+    ''' </summary>
+    Private Sub ProInvInventarios_Click(sender As Object, e As EventArgs) Handles ProInvInventarios.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmInventarios
+        With frmC.UcInventarios1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+        End With
+        frmC.UcInventarios1.InicializarControl()
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProInvInventarios_Click
+#End Region
+
 End Class

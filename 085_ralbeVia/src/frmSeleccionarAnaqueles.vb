@@ -339,8 +339,10 @@ Public Class frmSeleccionarAnaqueles
 
         Next
         pAnaqueles = ArrAnaqueles
-        ' Hide leaves the instance alive, so the caller can still read Anaqueles afterwards.
+        ' Hide leaves the instance alive, so the caller can still read Anaqueles afterwards; closed after
+        ' hiding, so Mono ends the dialog (a closed dialog is not disposed).
         Me.Hide()
+        Me.Close()
     End Sub
 
 End Class

@@ -193,4 +193,43 @@ Public Class PruebaExistencias
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Productos > Inventario > Inventarios, Nuevo: an inventory of a type with a description is refused
+    ''' without shelves; the branch's shelves picked in Seleccionar anaqueles are saved with it, and the
+    ''' list shows it.
+    ''' </summary>
+    <Fact>
+    Public Sub UnInventarioSeAbreConSusAnaqueles()
+        Using contestador As New ContestadorDeMensajes
+            Dim almacen As Integer = 800000 + CInt(Now.Ticks Mod 100000)
+            Dim marca As String = "INVENTARIO " & almacen
+            Prueba046Catalogos.Consulta("INSERT IGNORE INTO AVI016TDI (TipoDeInventario, Descripcion) VALUES ('GE', 'GENERAL')")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002NAV (Almacen, IdNave, Descripcion) VALUES ({almacen}, 1, 'NAVE A')")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ZNA (Almacen, IdNave, IdZona, Descripcion) VALUES ({almacen}, 1, 1, 'ZONA FRIA')")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ANA (Almacen, IdNave, IdZona, IdAnaquel, Descripcion) VALUES ({almacen}, 1, 1, 1, 'LACTEOS'), ({almacen}, 1, 1, 2, 'CARNES')")
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvInventarios")
+            Prueba046Catalogos.CuandoAbra("frmInventario",
+                Sub(f)
+                    CType(Prueba046Catalogos.Caja(f, "cmbTipoDeInventario"), ComboBox).SelectedValue = "GE"
+                    Prueba046Catalogos.Caja(f, "tbDescripcion").Text = marca
+                    CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                    Prueba046Catalogos.CuandoAbra("frmSeleccionarAnaqueles", Sub(s) CType(Prueba046Catalogos.Caja(s, "btnAceptar"), Button).PerformClick())
+                    CType(Prueba046Catalogos.Caja(f, "btnSeleccionarAnaqueles"), Button).PerformClick()
+                    CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(lista, "btnNuevo"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("Debe especificar los anaqueles", contestador.Mensajes(0))
+            Dim inventario = Prueba046Catalogos.Consulta("SELECT IdInventarioE, TipoDeInventario, UsuarioDeApertura FROM AVI016INVE WHERE Almacen = " & almacen)
+            Assert.Contains("se grabo con el numero " & CStr(inventario(0)), contestador.Mensajes.Last())
+            Assert.Equal({"GE", "CAJERO1"}, {CStr(inventario(1)), CStr(inventario(2))})
+            Assert.Equal("1,2", CStr(Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(Anaquel ORDER BY Anaquel) FROM AVI016INVA WHERE IdInventarioE = " & CStr(inventario(0)))(0)))
+            Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvInventarios"), DataGridView)
+            Assert.Equal(marca, CStr(rejilla.Rows(0).Cells("Descripcion").Value))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
