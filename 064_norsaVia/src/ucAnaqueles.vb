@@ -64,9 +64,9 @@ Public Class ucAnaqueles
     ''' <summary>Shows the warehouse and loads its bays; the first bay's zones and shelves follow.</summary>
     Public Sub InicializarControl()
         tbAlmacenNombre.Text = pAlmacenNombre
-        cmbNave.DataSource = Cargar(oMantAnaqueles.ConsultaNavesPorAlmacen(pBDD, pSRV, pAlmacen))
         cmbNave.DisplayMember = "Descripcion"
         cmbNave.ValueMember = "IdNave"
+        cmbNave.DataSource = Cargar(oMantAnaqueles.ConsultaNavesPorAlmacen(pBDD, pSRV, pAlmacen))
     End Sub
 
     Private Sub ucAnaqueles_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -84,9 +84,9 @@ Public Class ucAnaqueles
 
     Private Sub cmbNave_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbNave.SelectedValueChanged
         If Not IsNumeric(cmbNave.SelectedValue) Then Exit Sub
-        cmbZona.DataSource = Cargar(oMantAnaqueles.ConsultaZonasPorAlmacenYNave(pBDD, pSRV, pAlmacen, CInt(cmbNave.SelectedValue)))
         cmbZona.DisplayMember = "Descripcion"
         cmbZona.ValueMember = "IdZona"
+        cmbZona.DataSource = Cargar(oMantAnaqueles.ConsultaZonasPorAlmacenYNave(pBDD, pSRV, pAlmacen, CInt(cmbNave.SelectedValue)))
         BuscarInformacion()
     End Sub
 
