@@ -27,7 +27,8 @@ Public Class Prueba031Kits
 
     ''' <summary>
     ''' The kit's code, description and place are typed, two bought products are added with their
-    ''' quantities; Aceptar saves the kit's purchase line and its two products, and the list shows it.
+    ''' quantities; Aceptar saves the kit's purchase line and its two products, the list shows it and
+    ''' Modificar brings it back.
     ''' </summary>
     <Fact>
     Public Sub UnKitDeDosProductos()
@@ -96,7 +97,17 @@ Public Class Prueba031Kits
             Dim linea = LeerLinea()
             Assert.Equal("KIT DE TORNILLO Y TUERCA|1", CStr(linea(2)) & "|" & CStr(linea(3)))
             Assert.Equal(tornillo & " 2.000000|" & tuerca & " 3.000000", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT(Producto, ' ', Cantidad) ORDER BY IdKitD SEPARATOR '|') FROM AVI014COMDSP WHERE IdCompraD = @v0", linea(1))(0)))
-            Assert.Contains(CType(Caja(lista, "dgvKits"), DataGridView).Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("Producto").Value) = kit)
+            ' The list shows the kit; Modificar brings it back with its products.
+            Dim kits = CType(Caja(lista, "dgvKits"), DataGridView)
+            kits.CurrentCell = kits(0, kits.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Producto").Value) = kit).Index)
+            Dim traido As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmArmaKit",
+                Sub(f)
+                    traido = Caja(f, "tbDescripcion").Text & "|" & String.Join("|", CType(Caja(f, "dgvProductos"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value & " " & CInt(r.Cells(4).Value)))
+                    f.Close()
+                End Sub)
+            CType(Caja(lista, "btnModificar"), Button).PerformClick()
+            Assert.Equal("KIT DE TORNILLO Y TUERCA|" & tornillo & " 2|" & tuerca & " 3", traido)
         End Using
     End Sub
 End Class
