@@ -32,8 +32,8 @@ Partial Public Class ucCotizador
     ''' RaiseEvent on an event with no attached handler does nothing, so the control works without a
     ''' host listening; host code must attach a handler to receive these notifications.
     ''' </summary>
-    Public Event tbTotalChange As tbTotalChangeEventHandler
-    Public Event TamañoMediano As TamañoMedianoEventHandler
+    Public Event tbTotalChange()
+    Public Event TamañoMediano()
     ''' <summary>
     ''' Until assigned, Integer and Decimal fields hold 0, Boolean fields hold False, and String and
     ''' Object fields hold Nothing, so code that reads them before they are loaded gets these

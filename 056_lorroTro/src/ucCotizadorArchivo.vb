@@ -297,7 +297,7 @@ Partial Public Class ucCotizador
     ''' Starts the help page address as a process. Under .NET Framework this goes through the shell,
     ''' which opens it in the default browser.
     ''' </summary>
-    Private Sub pbBELTAVEL2_Click(sender As System.Object, e As System.EventArgs) Handles pbBELTAVEL2.Click
+    Private Sub pbBELTAVEL2_Click(sender As System.Object, e As System.EventArgs) Handles pbG3S2.Click
         Dim proceso = New System.Diagnostics.Process
 
         proceso.StartInfo.FileName = "http://www.ayuda-ventas.example/Ayuda/Caja/Cotizacion.php"
