@@ -1469,7 +1469,7 @@ Public Class ucCXCDiaria : Inherits UserControl
     ''' </summary>
     Private Sub RegistrarElPagoDelAbono(Cliente As Integer, PersonaFoM As String, UsoCFDICliente As String, ImprimirTicket As String, Credito As Integer, NumeroDeAbono As Integer, TotalAPagar As Decimal, VersionCFDI As Object, IdVentaE As Integer)
 
-        Dim oConsCatSAT As New clsConsCatSAT
+        Dim oConsCatSAT As New clsGARLERA7N.clsConsCatSAT
         Dim TipoDeRelacionCFDI As String = ""
         Dim UUIDsRelacionados(,) As Object
         Dim IdVentaR As Integer = 0

@@ -2692,4 +2692,39 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Terceros > Clientes > Cobranza diaria"
+
+    ''' <summary>
+    ''' Public like the daily supplier payments handler, so the daily collection screen can also be
+    ''' opened by calling it directly.
+    ''' </summary>
+    Public Sub TerCliCobranzaDiaria_Click(sender As Object, e As EventArgs) Handles TerCliCobranzaDiaria.Click
+        Cursor = Cursors.WaitCursor
+
+        Dim fCXCD As New frmCXCDiaria
+        With fCXCD
+
+            With .UcCXCDiaria1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .NombreDeUsuario = gUsuario
+                .Prefijo = Prefijo
+                ' The gFacturacionDePrueba flag is forwarded so the collection screen can run in
+                ' test-invoicing mode. InicializarControl comes after it and the other settings.
+                .FacturacionDePrueba = gFacturacionDePrueba
+                .MonedaNacional = gMonedaNacional
+                .InicializarControl()
+            End With
+
+            .MdiParent = Me
+            .WindowState = FormWindowState.Maximized
+            .Show()
+        End With
+
+        Cursor = Cursors.Default
+    End Sub
+#End Region
+
 End Class

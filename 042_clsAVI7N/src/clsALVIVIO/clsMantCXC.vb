@@ -488,6 +488,40 @@ Public Class clsMantCXC
         End Using
         Return ds
     End Function
+    ''' <summary>
+    ''' As DSConsultaInformacionBaseXClienteCXC, with "AbonosCXC" holding the one instalment IdAbonoE
+    ''' of the sale (009's daily collections).
+    ''' </summary>
+    Public Function DSConsultaInformacionBaseXClienteCXCVyA(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer,
+                                                  ByVal FechaDeProceso As Date, ByVal IdVentaE As Integer, ByVal IdAbonoE As Integer) As DataSet
+        Dim ds As New DataSet
+        Dim cnDS As New OleDbConnection
+
+        gBDD = BDD
+        gSVR = SVR
+        PrepararConexion(cnDS)
+        Using cnJALRENOR As New OleDbConnection(cnDS.ConnectionString)
+            Dim adp As New OleDbDataAdapter
+            Dim cmd As New OleDbCommand
+
+            cmd.Connection = cnJALRENOR
+            cmd.CommandType = CommandType.StoredProcedure
+            cmd.CommandTimeout = 60
+
+            cmd.CommandText = "sp_InformacionBaseXClienteCXC"
+            cmd.Parameters.AddWithValue("@Cliente", Cliente)
+            adp.SelectCommand = cmd
+            adp.Fill(ds, "BaseCXC")
+
+            cmd.CommandText = "sp_ConsultaAbonosConSaldoXClienteVyA"
+            cmd.Parameters.AddWithValue("@FechaDeProceso", FechaDeProceso)
+            cmd.Parameters.AddWithValue("@IdVentaE", IdVentaE)
+            cmd.Parameters.AddWithValue("@IdAbonoE", IdAbonoE)
+            adp.SelectCommand = cmd
+            adp.Fill(ds, "AbonosCXC")
+        End Using
+        Return ds
+    End Function
     Public Function SaldoEnCreditosPorCliente(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer) As OleDbDataReader
         Dim cnConsultas As New OleDbConnection
         Dim cmdConsultas As New OleDbCommand
