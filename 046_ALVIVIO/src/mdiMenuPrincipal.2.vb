@@ -2831,4 +2831,37 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Ventas > Notas de crédito > Membrete y leyenda (065)"
+
+    Private Sub VenNDCMembrete_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenNDCMembreteYLeyenda.Click
+        '
+        NotasDeCreditoMembreteYLeyenda()
+        '
+    End Sub
+    '
+
+    Private Sub TerCliMembreteYLeyenda_Click(sender As Object, e As EventArgs) Handles TerCliMembreteYLeyenda.Click
+        ' Delegates to NotasDeCreditoMembreteYLeyenda.
+        NotasDeCreditoMembreteYLeyenda()
+    End Sub
+
+    Private Sub NotasDeCreditoMembreteYLeyenda()
+        Dim NMYL As New frmMembreteYLeyendaNDC
+        With NMYL
+            .UcMembreteYLeyenda1.Servidor = gServer
+            .UcMembreteYLeyenda1.BaseDeDatos = gBaseDeDatos
+            .UcMembreteYLeyenda1.Almacen = gAlmacen
+            .UcMembreteYLeyenda1.AlmacenNombre = gAlmacenNombre
+            .UcMembreteYLeyenda1.NombreDeUsuario = gUsuario
+            .UcMembreteYLeyenda1.ProcesoDeOperacion = 3
+            .UcMembreteYLeyenda1.InicializarControl()
+            .WindowState = FormWindowState.Normal
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+
+#End Region
+
 End Class

@@ -625,13 +625,6 @@ Partial Public Class mdiMenuPrincipal
         '
     End Sub
     '
-    Private Sub VenNDCMembrete_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
-    Handles VenNDCMembreteYLeyenda.Click
-        '
-        NotasDeCreditoMembreteYLeyenda()
-        '
-    End Sub
-    '
     Private Sub VenNDCReportesDeNotasDeCredito_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles VenNDCReportesDeNotasDeCredito.Click
         '

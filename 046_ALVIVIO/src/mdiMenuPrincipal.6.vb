@@ -328,11 +328,6 @@ Partial Public Class mdiMenuPrincipal
         CuentasPorCobrar()
     End Sub
 
-    Private Sub TerCliMembreteYLeyenda_Click(sender As Object, e As EventArgs) Handles TerCliMembreteYLeyenda.Click
-        ' Delegates to NotasDeCreditoMembreteYLeyenda.
-        NotasDeCreditoMembreteYLeyenda()
-    End Sub
-
     Private Sub TerCliDevDevolucion_Click(sender As Object, e As EventArgs) Handles TerCliDevDevolucion.Click
         ' Delegates to NotasDeCreditoCliente.
         NotasDeCreditoCliente()

@@ -104,22 +104,6 @@ Partial Public Class mdiMenuPrincipal
 #End Region
 
 #Region "NOTAS DE CREDITO AL CLIENTE"
-    Private Sub NotasDeCreditoMembreteYLeyenda()
-        Dim NMYL As New frmMembreteYLeyendaNDC
-        With NMYL
-            .UcMembreteYLeyenda1.Servidor = gServer
-            .UcMembreteYLeyenda1.BaseDeDatos = gBaseDeDatos
-            .UcMembreteYLeyenda1.Almacen = gAlmacen
-            .UcMembreteYLeyenda1.AlmacenNombre = gAlmacenNombre
-            .UcMembreteYLeyenda1.NombreDeUsuario = gUsuario
-            .UcMembreteYLeyenda1.ProcesoDeOperacion = 3
-            .UcMembreteYLeyenda1.InicializarControl()
-            .WindowState = FormWindowState.Normal
-            .MdiParent = Me
-            .Show()
-        End With
-    End Sub
-
     Private Sub NotasDeCreditoCliente()
         Dim USP As New frmNotasDeCredito
         With USP

@@ -69,7 +69,7 @@ Module mdlDefinicionesGlobales
     Public oMantCajas As New clsAVI7N.clsMantCajas
     Public oMantOpCaja As New clsAVI7N.clsMantOpCaja
     Public oProcGrales As New clsProcGenerales.clsProcGenerales
-    Public oMantNDCC As New clsAVI7N.clsMantNDCCliente
+    Public oMantNDCC As New clsGARLERA7N.clsMantNDCCliente
     Public oLPDFXML As New clsLevantaPDFXML.clsLevantaNDCPDFyXML
 
     ''' <summary>

@@ -79,7 +79,7 @@ Module mdlProcesosGenerales
         ' The table is added by name before Load so the reader's rows land in the "ConfNDC"
         ' table that is read below.
         MySQLDataSet.Tables.Add("ConfNDC")
-        MySQLDataReader = New clsAVI7N.clsMantNDCCliente().ConsultaConfiguracionNDC(BDD, SVR, ALM)
+        MySQLDataReader = New clsGARLERA7N.clsMantNDCCliente().ConsultaConfiguracionNDC(BDD, SVR, ALM)
 
         If MySQLDataReader.HasRows Then
             MySQLDataSet.Tables("ConfNDC").Load(MySQLDataReader)

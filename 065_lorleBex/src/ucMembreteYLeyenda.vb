@@ -142,8 +142,11 @@ Public Class ucMembreteYLeyenda
     ''' One handler serves both combos. The sender's Name picks which grid is refilled with the
     ''' lines of the selected letterhead or legend.
     ''' </summary>
+    ' Mono's drop-down lists raise no TextChanged when an item is picked, so SelectedIndexChanged too.
     Private Sub CombosMyL_TextChanged(sender As Object, e As EventArgs) Handles cboMembreteT.TextChanged,
-                                                                            cboLeyendaT.TextChanged
+                                                                            cboLeyendaT.TextChanged,
+                                                                            cboMembreteT.SelectedIndexChanged,
+                                                                            cboLeyendaT.SelectedIndexChanged
         ' Skipped while Cargando is True, that is while a fill routine binds a DataSource and
         ' before ValueMember is set, when SelectedValue is not yet the numeric key.
         If Not Cargando Then
@@ -415,7 +418,7 @@ Public Class ucMembreteYLeyenda
     ''' <summary>
     ''' Data-access objects created with the control and reused for every query and for the save.
     ''' </summary>
-    Dim oMantNDC As New clsAVI7N.clsMantNDCCliente
+    Dim oMantNDC As New clsGARLERA7N.clsMantNDCCliente
     Dim oMantMembretes As New clsAVI7N.clsMantMembretes
     Dim oMantLeyendas As New clsAVI7N.clsMantLeyendas
     ''' <summary>

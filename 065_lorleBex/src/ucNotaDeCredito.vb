@@ -1079,7 +1079,7 @@ Public Class ucNotaDeCredito
     ''' assigned keep their earlier values.
     ''' </summary>
     Private Sub LlenarInformacionDeImpresoras()
-        Dim oConfigNDC As New clsAVI7N.clsMantNDCCliente()
+        Dim oConfigNDC As New clsGARLERA7N.clsMantNDCCliente()
         Dim rsConfigNDC As System.Data.OleDb.OleDbDataReader = Nothing
 
         Try

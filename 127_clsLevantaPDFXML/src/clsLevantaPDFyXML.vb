@@ -26,9 +26,16 @@ Public Class clsLevantaPDFyXML
         End Set
     End Property
 
+    ''' <summary>The procedure that stores the files (a credit note's go through its own).</summary>
+    Protected Overridable ReadOnly Property Procedimiento As String
+        Get
+            Return "sp_LevantaPDFyXML"
+        End Get
+    End Property
+
     Private Sub Levantar()
         Using cn As New OleDbConnection("Provider=SqlOleDB;Data Source=" & Servidor & ";Initial Catalog=" & BaseDeDatos & ";Integrated Security=SSPI")
-            Dim cmd As New OleDbCommand("sp_LevantaPDFyXML", cn)
+            Dim cmd As New OleDbCommand(Procedimiento, cn)
             cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.AddWithValue("@IdFacturaE", IdFacturaE)
             cmd.Parameters.AddWithValue("@IdAbonoE", IdAbonoE)
