@@ -152,7 +152,9 @@ Public Class clsMantNDCCliente
         ' then called with 0.
         Dim Almacen As Integer = 0 : Dim Cliente As Integer = 0
         Dim DS As New DataSet
-        Dim cnn As New OleDb.OleDbConnection
+        ' SqlClient takes the store's connection without the OleDb provider.
+        gSVR = SVR : gBDD = BDD
+        Dim cnn As New OleDb.OleDbConnection(New clsConexion().ConexionGARLERA.Replace("Provider=SqlOleDB;", ""))
 
         Using cnnSQL As New SqlClient.SqlConnection(cnn.ConnectionString)
             Dim ADP As New SqlClient.SqlDataAdapter
@@ -216,6 +218,7 @@ Public Class clsMantNDCCliente
             cmm.Parameters.AddWithValue("@Almacen", SqlDbType.Int).Value = Almacen : ADP.SelectCommand = cmm
             ADP.Fill(DS, "Almacen")
 
+            cmm.Parameters.Clear()
             cmm.CommandText = "sp_DatosNotaDeCreditoE"
             cmm.Parameters.Add("@IdNDCE", SqlDbType.Int).Value = NDC
 
