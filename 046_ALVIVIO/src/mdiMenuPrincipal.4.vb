@@ -19,30 +19,6 @@ Partial Public Class mdiMenuPrincipal
 #Region "Compras"
 
     ''' <summary>
-    ''' Opens the product subdivision screen as a maximized child. It is the only screen here that
-    ''' gets both the national currency code and its name.
-    ''' </summary>
-    Private Sub ComSubDivisionDeProducto_Click(sender As Object, e As EventArgs) Handles ComSubDivisionDeProducto.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmC As New frmSDProductos
-        With frmC.UcSDProductos1
-            .Servidor = gServer
-            .BaseDeDatos = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .MonedaNacional = gMonedaNacional
-            .MonedaNacionalNombre = gMonedaNacionalNombre
-            .Usuario = gUsuario.Trim
-        End With
-        frmC.UcSDProductos1.InicializarControl()
-        frmC.MdiParent = Me
-        frmC.WindowState = FormWindowState.Maximized
-        frmC.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ComSubDivisionDeProducto_Click
-
-    ''' <summary>
     ''' Opens product transfers as a maximized child. Unlike most screens here, no
     ''' InicializarControl call follows the property block; the form is shown with only SRV, BDD,
     ''' DGyCP, warehouse and trimmed user set.

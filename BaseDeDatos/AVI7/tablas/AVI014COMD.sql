@@ -43,5 +43,7 @@ CREATE TABLE IF NOT EXISTS AVI014COMD (
     Usuario             VARCHAR(30) NULL,
     `Fecha de actualizacion` DATETIME NULL,
     Fotografia          LONGBLOB NULL,
+    -- 104: la partida ya se subdividió (sp_MarcarSubdivisionProcesada).
+    Procesado           BIT NOT NULL DEFAULT 0,
     KEY (Producto)
 );

@@ -1,0 +1,17 @@
+-- La baja del producto subdividido (042 clsMantCompras.GrabarSubdivisionDR, 104): la partida
+-- original, con su cantidad en negativo, en el movimiento de baja pIdCompraER.
+DROP PROCEDURE IF EXISTS sp_GrabarSubdivisionDetalleR;
+DELIMITER //
+CREATE PROCEDURE sp_GrabarSubdivisionDetalleR(IN pIdCompraER INT, IN pIdCompraEO INT, IN pIdCompraDO INT)
+BEGIN
+    DECLARE EXIT HANDLER FOR SQLEXCEPTION SELECT 'NOK' AS Resultado;
+    INSERT INTO AVI014COMD (IdCompraE, NoIdentificacion, Producto, Descripcion, ClaveProdServ, Presentacion,
+                            Contenido, ClaveUnidad, Marca, Departamento, Familia, Almacen, Nave, Zona, Anaquel,
+                            Moneda, TipoCambio, Cantidad, Costo, Importe, Usuario, `Fecha de actualizacion`)
+    SELECT pIdCompraER, NoIdentificacion, Producto, Descripcion, ClaveProdServ, Presentacion, Contenido,
+           ClaveUnidad, Marca, Departamento, Familia, Almacen, Nave, Zona, Anaquel, Moneda, TipoCambio,
+           -Cantidad, Costo, -Importe, Usuario, NOW()
+      FROM AVI014COMD WHERE IdCompraE = pIdCompraEO AND IdCompraD = pIdCompraDO;
+    SELECT IF(ROW_COUNT() = 1, 'OK', 'NOK') AS Resultado;
+END //
+DELIMITER ;

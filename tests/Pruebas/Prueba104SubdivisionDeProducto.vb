@@ -1,0 +1,120 @@
+Imports Xunit
+
+''' <summary>
+''' Compras > Sub división de producto (104's ucSDProductos in 046's frmSDProductos): a purchased
+''' line not yet processed is split, in ucSubDividirProducto, into products captured in 004's
+''' editor (frmCapturarProducto), whose costs must add up to the line's cost.
+''' </summary>
+Public Class Prueba104SubdivisionDeProducto
+    Private Shared Function Consulta(sql As String, ParamArray valores() As Object) As Object()
+        Return Prueba096Clientes.Consulta(sql, valores)
+    End Function
+
+    Private Shared Function Caja(f As Control, nombre As String) As Control
+        Return Prueba046Catalogos.Caja(f, nombre)
+    End Function
+
+    Private Shared Function Existencia(producto As String) As Decimal
+        Dim fila = Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v0", producto)
+        Return If(fila Is Nothing, 0D, CDec(fila(0)))
+    End Function
+
+    ''' <summary>
+    ''' A line of 10 sacks costing 500 is listed among the supplier's unprocessed lines and split:
+    ''' with only 6 kilos captured the costs do not add up and it is refused; with 4 more it is
+    ''' saved: the sack leaves stock, the two products enter it, the line is marked processed and
+    ''' no longer listed as unprocessed.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaPartidaSeSubdivideEnDosProductos()
+        Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (958, 'PROVEEDOR SUBDIVISION')")
+        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'MATRIZ')")
+        Consulta("INSERT INTO AVI013MAR (Descripcion) SELECT 'SIN MARCA' FROM DUAL WHERE NOT EXISTS (SELECT * FROM AVI013MAR)")
+        Consulta("REPLACE INTO AVI007DEP (Departamento, Descripcion, Usuario) VALUES (958, 'GRANOS', 'CAJERO1')")
+        Consulta("REPLACE INTO AVI008FAM (Familia, Departamento, Descripcion, Usuario) VALUES (958, 958, 'FRIJOL', 'CAJERO1')")
+        Consulta("INSERT INTO AVI009PRE (Descripcion, Usuario) SELECT 'PIEZA', 'CAJERO1' FROM DUAL WHERE NOT EXISTS (SELECT * FROM AVI009PRE)")
+        Consulta("INSERT INTO AVI014PLP (Lista, Descripcion, `Mostrar como opcion de precio`) VALUES (1, 'LISTA 1', 1) ON DUPLICATE KEY UPDATE `Mostrar como opcion de precio` = 1")
+        Dim bulto = "S" & (Now.Ticks Mod 100000000L)
+        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha, Remision) VALUES (1, 958, 'R', NOW(), 'R-104')")
+        Dim compra = Consulta("SELECT MAX(IdCompraE) FROM AVI014COM")(0)
+        Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, ClaveProdServ, Contenido, ClaveUnidad, Almacen, Cantidad, Costo) " &
+                 "VALUES (@v0, @v1, 'FRIJOL BULTO', '50221200', 1, 'H87', 1, 10, 50)", compra, bulto)
+        Consulta("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES (@v0, 'FRIJOL BULTO')", bulto)
+        Dim renglon = Consulta("SELECT MAX(IdCompraD) FROM AVI014COMD WHERE IdCompraE = @v0", compra)(0)
+        Dim kiloA = "A" & (Now.Ticks Mod 100000000L)
+        Dim kiloB = "B" & (Now.Ticks Mod 100000000L)
+        Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
+        ' The filters the screen keeps from the last search: none.
+        SaveSetting("AVI7", "SDP", "PRV", "")
+        SaveSetting("AVI7", "SDP", "UF", "0")
+        For Each clave In {"FC", "FS", "TD", "PR"}
+            SaveSetting("AVI7", "SDP", clave, "False")
+        Next
+        SaveSetting("AVI7", "SDP", "NP", "True")
+
+        Dim errores As New List(Of String)
+        Dim listados As Integer
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
+            Dim globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
+            globales.GetField("gMonedaNacionalNombre").SetValue(Nothing, "PESO MEXICANO")
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComSubDivisionDeProducto")
+            Caja(f, "tbProveedor").Text = "958"
+            CType(Caja(f, "btnBuscar"), Button).PerformClick()
+            Dim lista = CType(Caja(f, "dgvRegistros"), DataGridView)
+            Dim fila = lista.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(6).Value) = bulto)
+            lista.CurrentCell = fila.Cells(6)
+            CType(Caja(f, "btnProcesar"), Button).PerformClick()
+            Dim editor = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmSubDividirProducto")
+            Assert.Equal("10.00", Caja(editor, "tbCantidad").Text)
+            For Each linea In {New Object() {kiloA, 6D, "FRIJOL KILO NEGRO"}, New Object() {kiloB, 4D, "FRIJOL KILO BAYO"}}
+                Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
+                    Sub(p)
+                        Try
+                            Dim codigo = Caja(p, "tbProducto")
+                            codigo.Text = CStr(linea(0))
+                            GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(codigo, {New System.ComponentModel.CancelEventArgs()})
+                            Caja(p, "tbDescripcion").Text = CStr(linea(2))
+                            Caja(p, "tbClaveSAT").Text = "50221200"
+                            Caja(p, "tbDescripcionSAT").Text = "LEGUMBRES"
+                            CType(Caja(p, "cmbPresentacion"), ComboBox).SelectedIndex = 0
+                            CType(Caja(p, "cmbDepartamento"), ComboBox).SelectedValue = 958
+                            CType(Caja(p, "cmbFamilia"), ComboBox).SelectedIndex = 0
+                            ' The cost is the line's, prorated by the quantity typed.
+                            Caja(p, "tbCantidad").Text = CStr(linea(1))
+                            Dim listas = CType(Caja(p, "dgvListasDePrecios"), DataGridView)
+                            CType(Caja(p, "tabProductos"), TabControl).SelectedTab = CType(Caja(p, "tpPrecios"), TabPage)
+                            Application.DoEvents()
+                            listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = 80D
+                            CType(Caja(p, "dgvImpTra"), DataGridView)(2, 0).Value = True
+                            p.ActiveControl = Caja(p, "btnAceptar")
+                            CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                        Catch ex As Exception
+                            errores.Add(ex.ToString())
+                        End Try
+                        If p.Visible Then p.Close()
+                    End Sub)
+                CType(Caja(editor, "btnAgregarProducto"), Button).PerformClick()
+                contestador.Mensajes.RemoveAll(Function(m) m.StartsWith("Ya existe un producto registrado"))
+                CType(Caja(editor, "btnAceptar"), Button).PerformClick()
+            Next
+            Assert.Empty(errores)
+            Assert.Equal(2, contestador.Mensajes.Count)
+            Assert.StartsWith("La suma del valor de los productos relacionados", contestador.Mensajes(0))
+            Assert.StartsWith("Subdivision generada.", contestador.Mensajes(1))
+            Assert.False(editor.Visible)
+            CType(Caja(f, "btnBuscar"), Button).PerformClick()
+            listados = lista.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells(6).Value) = bulto)
+            mdi.Dispose()
+        End Using
+        Assert.Equal(0, listados)
+        Assert.Equal(0D, Existencia(bulto))
+        Assert.Equal(6D, Existencia(kiloA))
+        Assert.Equal(4D, Existencia(kiloB))
+        Assert.Equal(50D, CDec(Consulta("SELECT Costo FROM AVI014COMD WHERE Producto = @v0", kiloA)(0)))
+        Assert.True(CBool(Consulta("SELECT Procesado FROM AVI014COMD WHERE IdCompraD = @v0", renglon)(0)))
+    End Sub
+End Class
