@@ -83,19 +83,15 @@ Public Class Prueba057Compras
         End Using
     End Sub
     ''' <summary>
-    ''' Nuevo: a remission from a supplier with two products captured in 004's editor (code,
-    ''' description, SAT key, presentation, family, quantity, cost, sale price and tax): the purchase
-    ''' is saved with its supplier and remission, its lines with their quantities and costs, the
-    ''' capture lists them, and the branch's stock of each product rises by its quantity.
+    ''' Compras > Compras > Nuevo: a remission from supplier 957 with the products given (code,
+    ''' quantity, cost, description) captured in 004's editor with their SAT key, presentation,
+    ''' family, sale price and tax; then aceptar (when given) goes on with the capture. Gives back
+    ''' the grid's rows and adds the messages shown to mensajes.
     ''' </summary>
-    <Fact>
-    Public Sub UnaCompraDeDosProductosSeCaptura()
+    Private Shared Function CapturarCompra(remision As String, lineas As Object()(), mensajes As List(Of String), Optional aceptar As Action(Of Form) = Nothing) As Integer
         Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
-        Dim proveedor = 957
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
         ProductoComprado("CLAVO")
-        Dim productoA = "A" & (Now.Ticks Mod 100000000L)
-        Dim productoB = "B" & (Now.Ticks Mod 100000000L)
         Dim departamento = 957
         ' The local store the start-up creates, where the editor keeps the products' descriptions.
         Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
@@ -111,9 +107,9 @@ Public Class Prueba057Compras
                 Sub(c)
                     Try
                         CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
-                        Teclear(Caja(c, "tbProveedor"), CStr(proveedor))
-                        Caja(c, "tbRemision").Text = "R-100"
-                        For Each linea In {New Object() {productoA, 10D, 2.5D, "CLAVO 2"""}, New Object() {productoB, 4D, 12D, "TUERCA 1/4"}}
+                        Teclear(Caja(c, "tbProveedor"), "957")
+                        Caja(c, "tbRemision").Text = remision
+                        For Each linea In lineas
                             Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
                                 Sub(p)
                                     Try
@@ -146,26 +142,87 @@ Public Class Prueba057Compras
                             CType(Caja(c, "btnAgregarProducto"), Button).PerformClick()
                         Next
                         renglones = CType(Caja(c, "dgvProductos"), DataGridView).Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+                        If aceptar IsNot Nothing Then aceptar(c)
                     Catch ex As Exception
                         errores.Add(ex.ToString())
                     End Try
                     If c.Visible Then c.Close()
                 End Sub)
             CType(Caja(f, "btnAgregar"), Button).PerformClick()
-            Assert.Empty(errores)
-            ' Closing the editor checks again the code it has just registered, and asks whether to use
-            ' its data; the box is answered No.
-            Assert.All(contestador.Mensajes, Sub(m) Assert.StartsWith("Ya existe un producto registrado", m))
+            mensajes.AddRange(contestador.Mensajes)
             mdi.Dispose()
         End Using
-        Assert.Equal(2, renglones)
-        Dim compra = Consulta("SELECT IdCompraE, TipoDeDocumento, Remision, Almacen FROM AVI014COM WHERE Proveedor = @v0 ORDER BY IdCompraE DESC LIMIT 1", proveedor)
+        Assert.Empty(errores)
+        Return renglones
+    End Function
+
+    ''' <summary>The last purchase of supplier 957: IdCompraE, TipoDeDocumento, Remision, Almacen.</summary>
+    Private Shared Function UltimaCompra() As Object()
+        Return Consulta("SELECT IdCompraE, TipoDeDocumento, Remision, Almacen FROM AVI014COM WHERE Proveedor = 957 ORDER BY IdCompraE DESC LIMIT 1")
+    End Function
+
+    ''' <summary>
+    ''' Nuevo: a remission from a supplier with two products: the purchase is saved with its
+    ''' supplier and remission, its lines with their quantities and costs, the capture lists them,
+    ''' and the branch's stock of each product rises by its quantity.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCompraDeDosProductosSeCaptura()
+        Dim lineas = {New Object() {"A" & (Now.Ticks Mod 100000000L), 10D, 2.5D, "CLAVO 2"""}, New Object() {"B" & (Now.Ticks Mod 100000000L), 4D, 12D, "TUERCA 1/4"}}
+        Dim mensajes As New List(Of String)
+        Assert.Equal(2, CapturarCompra("R-100", lineas, mensajes))
+        ' Closing the editor checks again the code it has just registered, and asks whether to use
+        ' its data; the box is answered No.
+        Assert.All(mensajes, Sub(m) Assert.StartsWith("Ya existe un producto registrado", m))
+        Dim compra = UltimaCompra()
         Assert.Equal({"R", "R-100", "1"}, {CStr(compra(1)), CStr(compra(2)), CStr(compra(3))})
-        For Each linea In {New Object() {productoA, 10D, 2.5D}, New Object() {productoB, 4D, 12D}}
+        For Each linea In lineas
             Dim renglon = Consulta("SELECT Cantidad, Costo, Descripcion FROM AVI014COMD WHERE IdCompraE = @v0 AND Producto = @v1", compra(0), linea(0))
             Assert.Equal(CDec(linea(1)), CDec(renglon(0)))
             Assert.Equal(CDec(linea(2)), CDec(renglon(1)))
             Assert.Equal(CDec(linea(1)), CDec(Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v0", linea(0))(0)))
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Aceptar on a purchase of two products opens frmFormaDePago; paid in instalments (PPD), two
+    ''' every fifteen days, it writes the purchase's payable for its total with its two instalments.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCompraACreditoGrabaSuCuentaPorPagar()
+        Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15), (30, 'MENSUAL', 30)")
+        Dim lineas = {New Object() {"C" & (Now.Ticks Mod 100000000L), 10D, 2.5D, "CLAVO 3"""}, New Object() {"D" & (Now.Ticks Mod 100000000L), 4D, 12D, "TUERCA 3/8"}}
+        Dim total As String = Nothing
+        Dim errores As New List(Of String)
+        Dim mensajes As New List(Of String)
+        CapturarCompra("R-300", lineas, mensajes,
+            Sub(c)
+                ' The remission's total, as the supplier's document says.
+                total = Caja(c, "tbTotalCompra").Text
+                Caja(c, "tbTotalSurtido").Text = total
+                Prueba046Catalogos.CuandoAbra("frmFormaDePago",
+                    Sub(p)
+                        Try
+                            ' The form starts on the first method with no credit: the user picks
+                            ' another and then PPD, which opens the credit for the whole total.
+                            CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PUE"
+                            CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PPD"
+                            CType(Caja(p, "nudAbonos"), NumericUpDown).Value = 2
+                            CType(Caja(p, "cmbPeriodoDeTiempo"), ComboBox).SelectedValue = 15
+                            CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                        Catch ex As Exception
+                            errores.Add(ex.ToString())
+                        End Try
+                        If p.Visible Then p.Close()
+                    End Sub)
+                CType(Caja(c, "btnAceptar"), Button).PerformClick()
+            End Sub)
+        Assert.Empty(errores)
+        Dim compra = UltimaCompra()
+        Assert.Equal("R-300", CStr(compra(2)))
+        Assert.All(mensajes, Sub(m) Assert.StartsWith("Ya existe un producto registrado", m))
+        Dim cuenta = Consulta("SELECT TotalAPagar, CantidadDeAbonos, PeriodoDeTiempo, (SELECT COUNT(*) FROM AVI016CPG g WHERE g.IdCompraE = x.IdCompraE) FROM AVI016CXP x WHERE IdCompraE = @v0", compra(0))
+        Assert.Equal(CDec(total), CDec(cuenta(0)))
+        Assert.Equal({2, 15, 2}, {CInt(cuenta(1)), CInt(cuenta(2)), CInt(cuenta(3))})
     End Sub
 End Class
