@@ -225,4 +225,57 @@ Public Class Prueba057Compras
         Assert.Equal(CDec(total), CDec(cuenta(0)))
         Assert.Equal({2, 15, 2}, {CInt(cuenta(1)), CInt(cuenta(2)), CInt(cuenta(3))})
     End Sub
+
+    ''' <summary>
+    ''' Ingresar on a captured purchase in the list opens frmIngresarCompra with its two products;
+    ''' once their information is validated, Aceptar asks for its payment terms (frmFormaDePago), paid
+    ''' in one exhibition and marked as received: the purchase stands received (I) with its payable.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCompraCapturadaSeIngresa()
+        Dim lineas = {New Object() {"E" & (Now.Ticks Mod 100000000L), 6D, 3D, "CLAVO 4"""}, New Object() {"G" & (Now.Ticks Mod 100000000L), 2D, 20D, "TUERCA 1/2"}}
+        CapturarCompra("R-400", lineas, New List(Of String))
+        Dim compra = UltimaCompra()
+        Assert.Equal("R-400", CStr(compra(2)))
+        Dim errores As New List(Of String)
+        Dim productos As Integer = 0
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+            Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
+            compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
+            Application.DoEvents()
+            Prueba046Catalogos.CuandoAbra("frmIngresarCompra",
+                Sub(i)
+                    Try
+                        productos = CType(Caja(i, "dgvProductos"), DataGridView).Rows.Count
+                        CType(Caja(i, "btnValidarInformacion"), Button).PerformClick()
+                        Prueba046Catalogos.CuandoAbra("frmFormaDePago",
+                            Sub(p)
+                                Try
+                                    CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PUE"
+                                    CType(Caja(p, "chbMarcarIngresado"), CheckBox).Checked = True
+                                    CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                                Catch ex As Exception
+                                    errores.Add(ex.ToString())
+                                End Try
+                                If p.Visible Then p.Close()
+                            End Sub)
+                        CType(Caja(i, "btnAceptar"), Button).PerformClick()
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    End Try
+                    If i.Visible Then i.Close()
+                End Sub)
+            CType(Caja(f, "btnIngresarCompra"), Button).PerformClick()
+            Assert.Empty(errores)
+            Assert.Equal(2, contestador.Mensajes.Count)
+            Assert.StartsWith("Productos con información completa.", contestador.Mensajes(0))
+            Assert.StartsWith("Proceso Terminado", contestador.Mensajes(1))
+            mdi.Dispose()
+        End Using
+        Assert.Equal(2, productos)
+        Assert.Equal("I", CStr(Consulta("SELECT Situacion FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)))
+        Assert.Equal(58D, CDec(Consulta("SELECT TotalAPagar FROM AVI016CXP WHERE IdCompraE = @v0", compra(0))(0)))
+    End Sub
 End Class

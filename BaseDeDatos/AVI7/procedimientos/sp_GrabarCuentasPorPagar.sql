@@ -1,6 +1,7 @@
 -- Abre la cuenta por pagar de una compra y su calendario: lo que queda tras el anticipo se reparte
 -- en CantidadDeAbonos abonos iguales (el último lleva el residuo), cada PeriodoDeTiempo días a
--- partir de APartirDe (042 clsMantCXP.GrabarCuentaPorPagar).
+-- partir de APartirDe; un pago en una sola exhibición (sin abonos) no lleva calendario (042
+-- clsMantCXP.GrabarCuentaPorPagar).
 DROP PROCEDURE IF EXISTS sp_GrabarCuentasPorPagar;
 DELIMITER //
 CREATE PROCEDURE sp_GrabarCuentasPorPagar(IN pIdCompraE INT, IN pMoneda VARCHAR(3), IN pTipoCambio DECIMAL(18,6),
@@ -13,7 +14,7 @@ BEGIN
     START TRANSACTION;
     INSERT INTO AVI016CXP (IdCompraE, Moneda, TipoCambio, Anticipo, CantidadDeAbonos, PeriodoDeTiempo, APartirDe, TotalAPagar)
     VALUES (pIdCompraE, pMoneda, pTipoCambio, pAnticipo, pCantidadDeAbonos, pPeriodoDeTiempo, IFNULL(pAPartirDe, NOW()), pTotalAPagar);
-    SET vImporte = ROUND((pTotalAPagar - pAnticipo) / pCantidadDeAbonos, 2);
+    SET vImporte = ROUND((pTotalAPagar - pAnticipo) / NULLIF(pCantidadDeAbonos, 0), 2);
     WHILE vAbono <= pCantidadDeAbonos DO
         INSERT INTO AVI016CPG (IdCompraE, IdAbonoE, FechaProgramada, TotalAPagar)
         VALUES (pIdCompraE, vAbono,
