@@ -387,8 +387,8 @@ Partial Public Class ucCapturaDeAbonos
                     ' Notes in the two currencies are summed and checked against their own totals
                     ' separately.
                     For Each drTmp As DataRow In pNDCVigentes.Tables("NDCV").Rows
-                        ' Each note starts as a row of 13 empty cells; columns 4, 7, 8 and those
-                        ' past 9 are not filled here.
+                        ' Each note starts as a row of 13 empty cells; column 4 and those past 9
+                        ' are not filled here.
                         Dim Valores(0 To 12) As Object
                         dgvNotasDeCredito.Rows.Add(Valores)
                         ' Rows.Count - 1 is the row just added only while the grid has no new-row
@@ -400,6 +400,8 @@ Partial Public Class ucCapturaDeAbonos
                         dgvNotasDeCredito.Item(3, dgvNotasDeCredito.Rows.Count - 1).Value = drTmp.Item("Cliente")
                         dgvNotasDeCredito.Item(5, dgvNotasDeCredito.Rows.Count - 1).Value = Format(drTmp.Item("ImporteDevolucion"), "###,###,###,##0.00")
                         dgvNotasDeCredito.Item(6, dgvNotasDeCredito.Rows.Count - 1).Value = Format(drTmp.Item("ImporteDevolucionMN"), "###,###,###,##0.00")
+                        dgvNotasDeCredito.Item(7, dgvNotasDeCredito.Rows.Count - 1).Value = drTmp.Item("Moneda")
+                        dgvNotasDeCredito.Item(8, dgvNotasDeCredito.Rows.Count - 1).Value = drTmp.Item("TipoCambio")
                         dgvNotasDeCredito.Item(9, dgvNotasDeCredito.Rows.Count - 1).Value = drTmp.Item("Complemento_UUID")
                         '|-->
                         If drTmp.Item("Moneda") = pMonedaNacional Then

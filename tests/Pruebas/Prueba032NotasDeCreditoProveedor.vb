@@ -93,4 +93,39 @@ Public Class Prueba032NotasDeCreditoProveedor
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Terceros > Proveedores > Cuentas por pagar: paying an instalment of a purchase on credit, the
+    ''' capture offers the supplier's credit note saved in 032 (answered Yes) and pays the instalment
+    ''' with it: the supplier's balance drops by the instalment and so does the note's balance.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaNotaDeCreditoBajaElSaldoDelProveedor()
+        Dim nombre As String = "PROVEEDOR NDC CXP " & Now.Ticks
+        Dim compra = Prueba052CuentasPorPagar.CompraACredito(nombre, 1000D, 2)
+        Dim proveedor As Integer = CInt(Prueba046Catalogos.Consulta("SELECT Proveedor FROM AVI014COM WHERE IdCompraE = @v", compra)(0))
+        Dim grabada = New clsGARLERA7N.clsMantNDCProveedor().GrabarNDCProveedor(PruebaVentas.Base, "SERVIDOR", proveedor, "DEVOLUCION DE MERCANCIA", Today, 2, Nothing, Nothing, "MXN", 1D, Nothing, 600D, "CAJERO1")
+        grabada.Read()
+        Dim nota As Integer = CInt(grabada("IdNDCE"))
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "TerProCuentasPorPagar")
+            Caja(f, "tbProveedor").Text = nombre
+            CType(Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim cuentas = CType(Caja(f, "dgvCuentasPorPagar"), DataGridView)
+            Dim Pulsar = Sub(rejilla As DataGridView, metodo As String, columna As Integer, renglon As Integer)
+                             GetType(DataGridView).GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(columna, renglon)})
+                             Application.DoEvents()
+                         End Sub
+            Pulsar(cuentas, "OnCellClick", 2, 0)
+            Prueba046Catalogos.CuandoAbra("frmCapturaDeAbonos", Sub(c) CType(Caja(c, "btnRegistrar"), Button).PerformClick())
+            Pulsar(CType(Caja(f, "dgvPagosCXP"), DataGridView), "OnCellContentClick", 7, 0)
+            Assert.Contains(contestador.Mensajes, Function(m) m.StartsWith("El cliente tiene notas de credito vigentes"))
+            Assert.Equal("500.00", cuentas.Rows(0).Cells(12).Value)
+            mdi.Dispose()
+        End Using
+        Assert.Equal(500D, CDec(Prueba046Catalogos.Consulta("SELECT ImporteDelPago FROM AVI016CPG WHERE IdCompraE = @v AND IdAbonoE = 1", compra)(0)))
+        Assert.Equal(100D, CDec(Prueba046Catalogos.Consulta("SELECT Saldo FROM AVI032NDP WHERE IdNDCE = @v", nota)(0)))
+    End Sub
+
 End Class

@@ -1,5 +1,5 @@
--- Registra lo pagado a un abono de una cuenta por pagar con una forma de pago y lo suma al abono
--- (042 clsMantPagos.GrabarPagoAProveedor).
+-- Registra lo pagado a un abono de una cuenta por pagar con una forma de pago y lo suma al abono;
+-- lo pagado con una nota de crédito del proveedor baja su saldo (042 clsMantPagos.GrabarPagoAProveedor).
 DROP PROCEDURE IF EXISTS sp_GrabarPagoAProveedor;
 DELIMITER //
 CREATE PROCEDURE sp_GrabarPagoAProveedor(IN pIdCompraE INT, IN pIdAbonoE INT, IN pAlmacen INT, IN pFechaPago DATETIME,
@@ -17,6 +17,8 @@ BEGIN
             pMonto, pPagado, pPagadoMN, pNumOperacion);
     UPDATE AVI016CPG SET ImporteDelPago = ImporteDelPago + pPagado, FechaPago = pFechaPago, FormaDePago = pFormaDePago
      WHERE IdCompraE = pIdCompraE AND IdAbonoE = pIdAbonoE;
+    -- Paid with a supplier's credit note (NDC and its IdNDCE as the operation): its balance drops.
+    UPDATE AVI032NDP SET Saldo = Saldo - pPagadoMN / TipoCambio WHERE CONCAT('NDC', IdNDCE) = pNumOperacion;
     COMMIT;
     SELECT 'OK' AS Resultado;
 END //
