@@ -227,6 +227,30 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
+    ''' Paid in instalments (PPD) with no period for them, the payment terms are refused with the
+    ''' form's own message and no payable is written.
+    ''' </summary>
+    <Fact>
+    Public Sub UnCreditoSinPeriodoNoSeGraba()
+        Dim lineas = {New Object() {"H" & (Now.Ticks Mod 100000000L), 3D, 5D, "CLAVO 5"""}, New Object() {"J" & (Now.Ticks Mod 100000000L), 1D, 9D, "TUERCA 5/8"}}
+        Dim mensajes As New List(Of String)
+        CapturarCompra("R-500", lineas, mensajes,
+            Sub(c)
+                Caja(c, "tbTotalSurtido").Text = Caja(c, "tbTotalCompra").Text
+                Prueba046Catalogos.CuandoAbra("frmFormaDePago",
+                    Sub(p)
+                        CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PUE"
+                        CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PPD"
+                        CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                        If p.Visible Then p.Close()
+                    End Sub)
+                CType(Caja(c, "btnAceptar"), Button).PerformClick()
+            End Sub)
+        Assert.StartsWith("No ha establecido el periodo de tiempo a transcurrir para cada pago.", mensajes.Last())
+        Assert.Null(Consulta("SELECT IdCompraE FROM AVI016CXP WHERE IdCompraE = @v0", UltimaCompra()(0)))
+    End Sub
+
+    ''' <summary>
     ''' Ingresar on a captured purchase in the list opens frmIngresarCompra with its two products;
     ''' once their information is validated, Aceptar asks for its payment terms (frmFormaDePago), paid
     ''' in one exhibition and marked as received: the purchase stands received (I) with its payable.
