@@ -318,6 +318,17 @@ Public Class clsProcGenerales
         End If
         Return nuevo_valor
     End Function
+    ''' <summary>
+    ''' A date column: Null and DBNull become "" (DBNull.Value when RetornarNulos is True); any other value
+    ''' is returned as it came (085 ucCapturarInventario).
+    ''' </summary>
+    Public Function ValidaNulosCampoDate(ByVal Valor As Object, Optional ByVal RetornarNulos As Boolean = False) As Object
+        If IsDBNull(Valor) Or IsNothing(Valor) Then
+            If RetornarNulos Then Return DBNull.Value
+            Return ""
+        End If
+        Return Valor
+    End Function
     Public Function ConvierteADouble(ByVal Numero As String) As Double
         Dim retorno As Double = 0
 

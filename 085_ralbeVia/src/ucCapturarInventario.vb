@@ -1,5 +1,6 @@
 Imports System.Data.OleDb
 Imports clsAVI7N
+Imports teldeLin
 Imports clsBuscarP
 Imports clsProcGenerales
 Imports System.Windows.Forms

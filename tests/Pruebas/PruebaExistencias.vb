@@ -232,4 +232,72 @@ Public Class PruebaExistencias
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' An inventory of a new branch over one shelf, opened as Nuevo saves it, with two products bought there;
+    ''' answers the branch.
+    ''' </summary>
+    Friend Shared Function InventarioAbierto(marca As String) As Integer
+        Dim almacen As Integer = 800000 + CInt(Now.Ticks Mod 100000)
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI002NAV (Almacen, IdNave, Descripcion) VALUES ({almacen}, 1, 'NAVE A')")
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI002ZNA (Almacen, IdNave, IdZona, Descripcion) VALUES ({almacen}, 1, 1, 'ZONA FRIA')")
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI002ANA (Almacen, IdNave, IdZona, IdAnaquel, Descripcion) VALUES ({almacen}, 1, 1, 1, 'LACTEOS')")
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI016INVE (Almacen, Fecha, Descripcion, TipoDeInventario, UsuarioDeApertura) VALUES ({almacen}, NOW(), 'ANUAL', 'GE', 'CAJERO1')")
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI016INVA (IdInventarioE, Almacen, Nave, Zona, Anaquel) SELECT MAX(IdInventarioE), {almacen}, 1, 1, 1 FROM AVI016INVE")
+        CompraYVenta(marca & "A", almacen, 10, 0)
+        CompraYVenta(marca & "B", almacen, 2, 0)
+        Return almacen
+    End Function
+
+    ''' <summary>
+    ''' Productos > Inventario > Inventarios, Capturar on the inventory's shelf: a product typed with no quantity
+    ''' is refused, two are counted, a repeated one is refused; Verificar then takes a new count of the first.
+    ''' </summary>
+    <Fact>
+    Public Sub LaCuentaDeUnAnaquelSeCapturaYSeVerifica()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = "IC" & (Now.Ticks Mod 100000000)
+            Dim almacen = InventarioAbierto(marca)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvInventarios")
+            Entrar(CType(Prueba046Catalogos.Caja(lista, "dgvInventarios"), DataGridView), 0, 0)
+            Entrar(CType(Prueba046Catalogos.Caja(lista, "dgvAnaqueles"), DataGridView), 0, 0)
+            Dim enter = Sub(f As Form, caja As String, texto As String)
+                            Prueba046Catalogos.Caja(f, caja).Text = texto
+                            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Prueba046Catalogos.Caja(f, caja), {New KeyPressEventArgs(ChrW(13))})
+                        End Sub
+            Prueba046Catalogos.CuandoAbra("frmCapturarInventario",
+                Sub(f)
+                    enter(f, "tbProducto", marca & "A")
+                    enter(f, "tbCantidad", "7")
+                    Prueba046Catalogos.Caja(f, "tbProducto").Text = marca & "B"
+                    Prueba046Catalogos.Caja(f, "tbCantidad").Text = "3"
+                    CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+                    Prueba046Catalogos.Caja(f, "tbProducto").Text = marca & "A"
+                    Prueba046Catalogos.Caja(f, "tbCantidad").Text = "1"
+                    CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+                    CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(lista, "btnCapturar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal(2, contestador.Mensajes.Count)
+            Assert.Contains("Especifique una cantidad", contestador.Mensajes(0))
+            Assert.Contains("ya se tiene registrado", contestador.Mensajes(1))
+            Prueba046Catalogos.CuandoAbra("frmCapturarInventario",
+                Sub(f)
+                    Dim rejilla = CType(Prueba046Catalogos.Caja(f, "dgvInventarioE"), DataGridView)
+                    Entrar(rejilla, 0, 0)
+                    GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(0, 0)})
+                    Prueba046Catalogos.Caja(f, "tbCantidad").Text = "6"
+                    CType(Prueba046Catalogos.Caja(f, "btnVerificar"), Button).PerformClick()
+                    CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(lista, "btnVerificar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim cuenta = Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(CONCAT_WS(':', Producto, ExistenciaSistema, ExistenciaCaptura, IFNULL(ExistenciaVerificacion, '-'), UsuarioDeCaptura) ORDER BY IdInventarioD) FROM AVI016INVD WHERE Almacen = " & almacen)
+            Assert.Equal($"{marca}A:10.000:7.000:6.000:CAJERO1,{marca}B:2.000:3.000:-:CAJERO1", CStr(cuenta(0)))
+            Assert.Equal(2, contestador.Mensajes.Count)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
