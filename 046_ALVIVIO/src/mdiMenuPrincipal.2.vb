@@ -2831,4 +2831,28 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Productos/Inventario/Aplicar inventario"
+    ''' <summary>
+    ''' Opens the apply-inventory screen as a maximized child, following the same order: properties
+    ''' first, then InicializarControl, then MdiParent and Show.
+    ''' </summary>
+    Private Sub ProInvAplicarInventario_Click(sender As Object, e As EventArgs) Handles ProInvAplicarInventario.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmAplicarInventarios
+        With frmC.UcAplicarInventarios1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+        End With
+        frmC.UcAplicarInventarios1.InicializarControl()
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProInvAplicarInventario_Click
+#End Region
+
 End Class

@@ -130,28 +130,6 @@ Partial Public Class mdiMenuPrincipal
     End Sub 'ProRepExistencias_Click
 
     ''' <summary>
-    ''' Opens the apply-inventory screen as a maximized child, following the same order: properties
-    ''' first, then InicializarControl, then MdiParent and Show.
-    ''' </summary>
-    Private Sub ProInvAplicarInventario_Click(sender As Object, e As EventArgs) Handles ProInvAplicarInventario.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmC As New frmAplicarInventarios
-        With frmC.UcAplicarInventarios1
-            .Servidor = gServer
-            .BaseDeDatos = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .Usuario = gUsuario
-        End With
-        frmC.UcAplicarInventarios1.InicializarControl()
-        frmC.MdiParent = Me
-        frmC.WindowState = FormWindowState.Maximized
-        frmC.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ProInvAplicarInventario_Click
-
-    ''' <summary>
     ''' Opens inventory movements as a maximized child, using the same sequence of property setup,
     ''' InicializarControl, MdiParent and Show.
     ''' </summary>

@@ -5,7 +5,7 @@ Module mdlProcesosGenerales
 
     Public Sub ConsultarCompraOriginal(BDD As String, SRV As String, Almacen As Integer, AlmacenNombre As String, _
                                        DGyCP As DataSet, IdCompraE As Integer, Usuario As String)
-        Dim forma As New frmCompra
+        Dim forma As New velraTec.frmCompra
             
         With forma.UcCompra1
             .BaseDeDatos = BDD

@@ -812,6 +812,7 @@ Public Class ucAplicarInventarios
         frmAplicarInventario.UcAplicarInventario1.DGyCP = pDGyCP
         frmAplicarInventario.UcAplicarInventario1.Almacen = pAlmacen
         frmAplicarInventario.UcAplicarInventario1.AlmacenNombre = pAlmacenNombre
+        frmAplicarInventario.UcAplicarInventario1.Usuario = pUsuario
 
         frmAplicarInventario.UcAplicarInventario1.IdInventarioE = pInventarioE
 

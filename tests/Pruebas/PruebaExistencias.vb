@@ -134,8 +134,8 @@ Public Class PruebaExistencias
         Return CInt(Prueba046Catalogos.Consulta("SELECT MAX(IdMermaE) FROM AVI018MMA")(0))
     End Function
 
-    Private Shared Function Existencia(producto As String) As Decimal
-        Return CDec(Prueba046Catalogos.Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v", producto)(0))
+    Private Shared Function Existencia(producto As String, Optional almacen As Integer = 1) As Decimal
+        Return CDec(Prueba046Catalogos.Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = " & almacen & " AND Producto = @v", producto)(0))
     End Function
 
     ''' <summary>Opens Compras > Mermas and makes the row of the waste current, as a click on it does.</summary>
@@ -297,6 +297,61 @@ Public Class PruebaExistencias
             Dim cuenta = Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(CONCAT_WS(':', Producto, ExistenciaSistema, ExistenciaCaptura, IFNULL(ExistenciaVerificacion, '-'), UsuarioDeCaptura) ORDER BY IdInventarioD) FROM AVI016INVD WHERE Almacen = " & almacen)
             Assert.Equal($"{marca}A:10.000:7.000:6.000:CAJERO1,{marca}B:2.000:3.000:-:CAJERO1", CStr(cuenta(0)))
             Assert.Equal(2, contestador.Mensajes.Count)
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>The counts of the two products of InventarioAbierto, verified (A: 10 in the system, 6 counted; B: 2 and 5).</summary>
+    Friend Shared Sub CuentasVerificadas(marca As String, almacen As Integer)
+        For Each cuenta In {({"A", "10", "6"}), ({"B", "2", "5"})}
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI016INVD (IdInventarioE, Almacen, Nave, Zona, Anaquel, Producto, ExistenciaSistema, PrecioCompra, ExistenciaCaptura, FechaDeCaptura, UsuarioDeCaptura, ExistenciaVerificacion, FechaDeVerificacion, UsuarioDeVerificacion) SELECT MAX(IdInventarioE), {almacen}, 1, 1, 1, @v, {cuenta(1)}, 2, {cuenta(2)}, NOW(), 'CAJERO1', {cuenta(2)}, NOW(), 'CAJERO1' FROM AVI016INVE", marca & cuenta(0))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Productos > Inventario > Aplicar inventario: Buscar lists the branch's inventory, its shelf is applied; each counted
+    ''' product is applied to its purchase line through the adjustment dialog (an exit of what is missing, an entry of
+    ''' what is over), so the stock becomes the count; a product already applied is refused; the inventory is applied.
+    ''' </summary>
+    <Fact>
+    Public Sub AplicarUnInventarioDejaLaExistenciaContada()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = "IA" & (Now.Ticks Mod 100000000)
+            Dim almacen = InventarioAbierto(marca)
+            CuentasVerificadas(marca, almacen)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvAplicarInventario")
+            CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
+            Dim clic = Sub(rejilla As DataGridView, columna As Integer, renglon As Integer)
+                           Entrar(rejilla, renglon, columna)
+                           GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(columna, renglon)})
+                       End Sub
+            clic(CType(Prueba046Catalogos.Caja(lista, "dgvInventariosE"), DataGridView), 2, 0)
+            Entrar(CType(Prueba046Catalogos.Caja(lista, "dgvInventariosA"), DataGridView), 0, 0)
+            Prueba046Catalogos.CuandoAbra("frmAplicarInventario",
+                Sub(f)
+                    Dim productos = CType(Prueba046Catalogos.Caja(f, "dgvProductos"), DataGridView)
+                    Dim compras = CType(Prueba046Catalogos.Caja(f, "dgvCompras"), DataGridView)
+                    For Each producto In {0, 1}
+                        clic(productos, 6, producto)
+                        Prueba046Catalogos.CuandoAbra("frmAplicarPI",
+                            Sub(d)
+                                Prueba046Catalogos.Caja(d, "tbMotivo").Text = "CONTEO ANUAL"
+                                CType(Prueba046Catalogos.Caja(d, "btnAceptar"), Button).PerformClick()
+                            End Sub)
+                        clic(compras, compras.Columns("comPiezasAInventario").Index, 0)
+                    Next
+                    clic(productos, 6, 0)
+                    clic(compras, compras.Columns("comPiezasAInventario").Index, 0)
+                    f.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(lista, "btnAplicarAnaquel"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("ya ha sido aplicado", contestador.Mensajes.Single())
+            Assert.Equal({6D, 5D}, {Existencia(marca & "A", almacen), Existencia(marca & "B", almacen)})
+            Dim movimientos = Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(CONCAT_WS(':', CantidadAgregada, CantidadRestada, CONCAT(MotivoDeAgregar, MotivoDeRestar), Usuario) ORDER BY IdMovimiento) FROM AVI016INVM m JOIN AVI016INVE e ON e.IdInventarioE = m.IdInventarioE WHERE e.Almacen = " & almacen)
+            Assert.Equal("0.000:4.000:CONTEO ANUAL:CAJERO1,3.000:0.000:CONTEO ANUAL:CAJERO1", CStr(movimientos(0)))
+            Assert.Equal({"1", "CAJERO1"}, Prueba046Catalogos.Consulta("SELECT CONCAT(Aplicado + 0), UsuarioDeAplicacion FROM AVI016INVE WHERE Almacen = " & almacen).Select(Function(x) CStr(x)))
             mdi.Dispose()
         End Using
     End Sub

@@ -1,8 +1,11 @@
 -- Existencia de cada renglón de compra: lo surtido (AVI014COMD) menos lo vendido de él en ventas no canceladas
--- (VentasD.IdCompraD) y lo dado por merma (AVI018MMAD); 058 la muestra al capturar una merma.
+-- (VentasD.IdCompraD) y lo dado por merma (AVI018MMAD); 058 la muestra al capturar una merma. Lo que un
+-- inventario físico le agrega o le resta (AVI016INVM) va aparte, en PiezasAInventario y PiezasRInventario.
 CREATE OR REPLACE VIEW vw_ExistenciasPorCompraD AS
 SELECT d.IdCompraE, d.IdCompraD, c.Almacen, d.Producto, d.Cantidad AS PiezasSurtidas,
        IFNULL((SELECT SUM(v.Cantidad) FROM VentasD v JOIN VentasE e ON e.IdVentaE = v.IdVentaE
                 WHERE v.IdCompraD = d.IdCompraD AND NOT e.OperacionCancelada), 0) AS PiezasVendidas,
-       IFNULL((SELECT SUM(m.PiezasMerma) FROM AVI018MMAD m WHERE m.IdCompraD = d.IdCompraD), 0) AS PiezasMerma
+       IFNULL((SELECT SUM(m.PiezasMerma) FROM AVI018MMAD m WHERE m.IdCompraD = d.IdCompraD), 0) AS PiezasMerma,
+       IFNULL((SELECT SUM(i.CantidadAgregada) FROM AVI016INVM i WHERE i.IdCompraD = d.IdCompraD), 0) AS PiezasAInventario,
+       IFNULL((SELECT SUM(i.CantidadRestada) FROM AVI016INVM i WHERE i.IdCompraD = d.IdCompraD), 0) AS PiezasRInventario
   FROM AVI014COMD d JOIN AVI014COM c ON c.IdCompraE = d.IdCompraE;
