@@ -2855,4 +2855,28 @@ Partial Public Class mdiMenuPrincipal
     End Sub 'ProInvAplicarInventario_Click
 #End Region
 
+#Region "Productos/Inventario/Movimientos"
+    ''' <summary>
+    ''' Opens inventory movements as a maximized child, using the same sequence of property setup,
+    ''' InicializarControl, MdiParent and Show.
+    ''' </summary>
+    Private Sub ProInvMovimientos_Click(sender As Object, e As EventArgs) Handles ProInvMovimientos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmMovimientosInventario
+        With frmC.UcMovimientos1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+        End With
+        frmC.UcMovimientos1.InicializarControl()
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProInvMovimientos_Click
+#End Region
+
 End Class

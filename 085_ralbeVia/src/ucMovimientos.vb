@@ -398,7 +398,7 @@ Public Class ucMovimientos
         Campos = "[IdInventarioE],[IdInventarioD],[IdCompraE],[IdCompraD]," &
                  "[Producto],[Descripcion],[ExistenciaSistema],[ExistenciaCaptura]," &
                  "[ExistenciaVerificacion],[Fecha],[CantidadAgregada],[MotivoDeAgregar]," &
-                 "[CantidadRestada],[MotivoDeRestar],[PrecioCompra],[TotalCompra],[PrecioVenta],[TotalVenta],[Almacen]," &
+                 "[CantidadRestada],[MotivoDeRestar],[PrecioCompra],[TotalCompra],[TotalVenta],[PrecioVenta],[Almacen]," &
                  "[Nave],[Zona],[Anaquel]"
 
         If chbUsarFechas.Checked Then

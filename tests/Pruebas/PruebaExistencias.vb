@@ -355,4 +355,35 @@ Public Class PruebaExistencias
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' Productos > Inventario > Movimientos: the movements of an applied inventory, listed by its number; Eliminar on
+    ''' one (asked first) deletes it, and its product's stock is back to what the system had.
+    ''' </summary>
+    <Fact>
+    Public Sub LosMovimientosDeUnInventarioSeListanYSeBorran()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim marca As String = "IM" & (Now.Ticks Mod 100000000)
+            Dim almacen = InventarioAbierto(marca)
+            CuentasVerificadas(marca, almacen)
+            Dim inventario = CInt(Prueba046Catalogos.Consulta("SELECT MAX(IdInventarioE) FROM AVI016INVE")(0))
+            For Each cuenta In {({"A", "0, '', 4, 'FALTANTE'"}), ({"B", "3, 'SOBRANTE', 0, ''"})}
+                Dim l = Prueba046Catalogos.Consulta("SELECT i.IdInventarioD, d.IdCompraE, d.IdCompraD FROM AVI016INVD i JOIN AVI014COMD d ON d.Producto = i.Producto WHERE i.Producto = @v", marca & cuenta(0))
+                Prueba046Catalogos.Consulta($"CALL sp_GrabarMovimientoPorInventario({inventario}, {l(0)}, {l(1)}, {l(2)}, NOW(), {cuenta(1)}, 'CAJERO1')")
+            Next
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvMovimientos")
+            Prueba046Catalogos.Caja(lista, "tbInventarios").Text = $" {inventario}. "
+            CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
+            Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvMovimientos"), DataGridView)
+            Dim filas = rejilla.Rows.Cast(Of DataGridViewRow).OrderBy(Function(r) CStr(r.Cells(4).Value)).ToList()
+            Assert.Equal({marca & "A:0:4:FALTANTE", marca & "B:3:0:SOBRANTE"}, filas.Select(Function(r) $"{r.Cells(4).Value}:{CInt(r.Cells(10).Value)}:{CInt(r.Cells(12).Value)}:{r.Cells(11).Value}{r.Cells(13).Value}"))
+            Assert.Equal({6D, 5D}, {Existencia(marca & "A", almacen), Existencia(marca & "B", almacen)})
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(rejilla.Columns("dgvEliminar").Index, filas(0).Index)})
+            Assert.Contains("será borrado", contestador.Mensajes.Single())
+            Assert.Equal(1, rejilla.Rows.Count)
+            Assert.Equal({10D, 5D}, {Existencia(marca & "A", almacen), Existencia(marca & "B", almacen)})
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
