@@ -310,7 +310,8 @@ Public Class PruebaExistencias
     ''' <summary>
     ''' Productos > Inventario > Aplicar inventario: Buscar lists the branch's inventory, its shelf is applied; each counted
     ''' product is applied to its purchase line through the adjustment dialog (an exit of what is missing, an entry of
-    ''' what is over), so the stock becomes the count; a product already applied is refused; the inventory is applied.
+    ''' what is over), so the stock becomes the count, also what its purchase line offers; a product already applied is
+    ''' refused; the inventory is applied.
     ''' </summary>
     <Fact>
     Public Sub AplicarUnInventarioDejaLaExistenciaContada()
@@ -349,6 +350,8 @@ Public Class PruebaExistencias
             Application.DoEvents()
             Assert.Contains("ya ha sido aplicado", contestador.Mensajes.Single())
             Assert.Equal({6D, 5D}, {Existencia(marca & "A", almacen), Existencia(marca & "B", almacen)})
+            Dim compra = Prueba046Catalogos.Consulta("SELECT IdCompraE FROM AVI014COMD WHERE Producto = @v", marca & "A")(0)
+            Assert.Equal(6D, CDec(Prueba046Catalogos.Consulta($"CALL sp_ConsultaProductosParaTraspaso({compra})")(2)))
             Dim movimientos = Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(CONCAT_WS(':', CantidadAgregada, CantidadRestada, CONCAT(MotivoDeAgregar, MotivoDeRestar), Usuario) ORDER BY IdMovimiento) FROM AVI016INVM m JOIN AVI016INVE e ON e.IdInventarioE = m.IdInventarioE WHERE e.Almacen = " & almacen)
             Assert.Equal("0.000:4.000:CONTEO ANUAL:CAJERO1,3.000:0.000:CONTEO ANUAL:CAJERO1", CStr(movimientos(0)))
             Assert.Equal({"1", "CAJERO1"}, Prueba046Catalogos.Consulta("SELECT CONCAT(Aplicado + 0), UsuarioDeAplicacion FROM AVI016INVE WHERE Almacen = " & almacen).Select(Function(x) CStr(x)))

@@ -16,7 +16,7 @@ BEGIN
            0 AS PiezasRTTraspasadas, 0 AS PiezasATConvertidas, 0 AS PiezasRTConvertidas,
            IFNULL(SUM(e.PiezasVendidas), 0) AS PiezasTVendidas, 0 AS PiezasTDCliente, 0 AS PiezasTAInventario,
            0 AS PiezasTRInventario, IFNULL(SUM(e.PiezasMerma), 0) AS PiezasTMerma,
-           IFNULL(SUM(e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma), 0) AS PiezasTExistencia,
+           IFNULL(SUM(e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma + e.PiezasAInventario - e.PiezasRInventario), 0) AS PiezasTExistencia,
            0 AS PiezasTApartado, 'I' AS Situacion, c.Fecha AS FechaIngreso, '' AS UsuarioIngreso,
            NULL AS IdCompraEO, c.TotalSurtido AS Pagado, NULL AS APartirDe, 0 AS `Equivalencia en dias`
       FROM AVI014COM c

@@ -11,8 +11,8 @@ BEGIN
            c.TotalSurtido AS ACredito, c.TotalSurtido AS TotalPagado, 0 AS PorcentajeDescuento,
            0 AS TotalImporteDescuentoMN, 'MXN' AS Moneda, 1 AS TipoCambio, 0 AS Plazo, '' AS PeriodoDeTiempoDescripcion,
            SUM(e.PiezasSurtidas) AS PiezasTSurtidas, 0 AS PiezasTDProveedor, SUM(e.PiezasVendidas) AS PiezasTVendidas,
-           0 AS PiezasTDCliente, 0 AS PiezasTAInventario, 0 AS PiezasTRInventario,
-           SUM(e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma) AS PiezasTExistencia, 0 AS PiezasTApartado,
+           0 AS PiezasTDCliente, SUM(e.PiezasAInventario) AS PiezasTAInventario, SUM(e.PiezasRInventario) AS PiezasTRInventario,
+           SUM(e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma + e.PiezasAInventario - e.PiezasRInventario) AS PiezasTExistencia, 0 AS PiezasTApartado,
            c.TotalSurtido AS TotalPrecioFinalMN, c.TotalSurtido AS TotalPrecioFinalME, 'I' AS Situacion,
            c.Fecha AS FechaIngreso, '' AS UsuarioIngreso, NULL AS APartirDe, 0 AS `Equivalencia en dias`, NULL AS IdCompraEO
       FROM AVI014COM c
