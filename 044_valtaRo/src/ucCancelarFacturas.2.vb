@@ -1,6 +1,6 @@
 Imports valtaRo.modPrincipal
 Imports clsAVI7N.clsProcGenerales
-Imports clsAVI7N.clsMantHistoricoMonedas
+Imports clsALVIVIO.clsMantHistoricoMonedas
 
 Partial Public Class ucCancelarFacturas
     Inherits UserControl
@@ -76,7 +76,7 @@ Partial Public Class ucCancelarFacturas
 
     Private Sub chbMonedaNacional_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbMonedaNacional.CheckedChanged
 
-        Dim objCMonedas As clsAVI7N.clsMantHistoricoMonedas
+        Dim objCMonedas As clsALVIVIO.clsMantHistoricoMonedas
 
         ' With national currency, pMonSel becomes pMON and the exchange rate pTdCSel is fixed at
         ' 1, so amounts are taken as they are.
@@ -101,7 +101,7 @@ Partial Public Class ucCancelarFacturas
             ' the selection falls back to national currency with rate 1.
             If cmbMoneda.Items.Count > 0 Then
 
-                objCMonedas = New clsAVI7N.clsMantHistoricoMonedas
+                objCMonedas = New clsALVIVIO.clsMantHistoricoMonedas
                 Dim drTdC As OleDb.OleDbDataReader
                 drTdC = Nothing
                 drTdC = objCMonedas.TipoDeCambioPorMoneda(pBaseDeDatos, pServidor, cmbMoneda.SelectedValue)
@@ -283,16 +283,31 @@ Partial Public Class ucCancelarFacturas
 
                                 Dim UUIDRelacionados(,) As Object = frmMot.UUIDRelacionados
 
+                                Dim UUIDRel As Object = ""
                                 If cveCancelacion = "01" Then
-                                    Dim UUIDRel As Object = UUIDRelacionados(2, 0)
+                                    UUIDRel = UUIDRelacionados(2, 0)
                                 Else
 
                                 End If
 
+                                ' The invoice in the gr_ layout the cancellation reads, with the
+                                ' reason and the substitute UUID; the issuer is the sale's branch.
+                                Dim pRsFactura(gr_Elementos, 0) As Object
+                                pRsFactura(gr_IdFacturaE, 0) = IDFacE
+                                pRsFactura(gr_IdAbonoE, 0) = IDAbnE
+                                pRsFactura(gr_UUID, 0) = dgvVentas.Item(gv_UUID, e.RowIndex).Value
+                                pRsFactura(gr_Total, 0) = dgvVentas.Item(gv_ImporteVenta, e.RowIndex).Value
+                                pRsFactura(gr_Serie, 0) = dgvVentas.Item(gv_SerieFactura, e.RowIndex).Value
+                                pRsFactura(gr_Folio, 0) = dgvVentas.Item(gv_NumeroFactura, e.RowIndex).Value
+                                pRsFactura(gr_ClaveCancelacion, 0) = cveCancelacion
+                                pRsFactura(gr_FolioSustitucion, 0) = UUIDRel
+                                pRFCReceptor = CStr(dgvVentas.Item(gv_RFC, e.RowIndex).Value)
+                                pRFCEmisor = pDGyCP.Tables("Almacenes").Select("Almacen = " & dgvVentas.Item(gv_Almacen, e.RowIndex).Value)(0).Item("RFC").ToString.Trim
+
                                 Me.Cursor = Cursors.WaitCursor
                                 ' The cancellation runs first and the grid row is refreshed after
                                 ' it, so the row shows the state left by the cancellation.
-                                GenerarCancelacion40(IDFacE, IDAbnE, UUIDRelacionados)
+                                GenerarCancelacion40(IDFacE, IDAbnE, pRsFactura)
                                 ActualizarInformacionDeLaVenta(e.RowIndex, IDVntE)
                                 Me.Cursor = Cursors.Default
                             End If

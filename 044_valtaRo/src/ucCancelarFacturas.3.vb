@@ -378,7 +378,7 @@ Partial Public Class ucCancelarFacturas
     ''' </summary>
     Private Sub ActualizarInformacionDelAbono(Registro As Integer, IdVentaE As Integer, IdAbonoE As Integer)
         Dim dtrAbono As OleDb.OleDbDataReader = Nothing
-        Dim oMantCXC As New clsAVI7N.clsMantCXC
+        Dim oMantCXC As New clsALVIVIO.clsMantCXC
 
         dtrAbono = oMantCXC.ConsultaAbonoParaFacturar(Me.pBaseDeDatos, Me.pServidor, IdVentaE, IdAbonoE)
         If dtrAbono.HasRows = True Then
@@ -598,7 +598,7 @@ Partial Public Class ucCancelarFacturas
         Dim bResultado As Boolean = False
 
         ' The name and content locals go in empty and are forwarded to EnviarFacturasAlServidor
-        ' only when no error code comes back.
+        ' only when no error code comes back; rows 2 to 7 of ArrRelacionados are the invoice.
         bResultado = oCan0040.GenerarCancelacionCFDI40(Me.pServidor,
                                                        Me.pBaseDeDatos,
                                                        IdFacturaE,
@@ -606,12 +606,12 @@ Partial Public Class ucCancelarFacturas
                                                        Me.pRFCEmisor,
                                                        Me.pRFCReceptor,
                                                        Now,
-                                                       ArrRelacionados(2, 0), 'DescCan - Descripcion de la cancelacion por la que se cancela realmente la factura.
-                                                       ArrRelacionados(3, 0), 'ImporteC - Suma de los importes de los conceptos que se refactura
-                                                       ArrRelacionados(4, 0), 'Moneda
-                                                       ArrRelacionados(5, 0), 'Registro
-                                                       ArrRelacionados(6, 0), 'NombreDOr - Nombre del documento original (un numero de documento original puede tener varios conceptos que se pasan a otro documento por devolucion o descuento, y un documento original varios abonos refacturados).
-                                                       ArrRelacionados(7, 0), 'Unidad - Unidad de medida reliacioda con el abono que se esta refacturando.
+                                                       ArrRelacionados(gr_UUID, 0),
+                                                       ArrRelacionados(gr_Total, 0),
+                                                       ArrRelacionados(gr_Serie, 0),
+                                                       ArrRelacionados(gr_Folio, 0),
+                                                       ArrRelacionados(gr_ClaveCancelacion, 0),
+                                                       ArrRelacionados(gr_FolioSustitucion, 0),
                                                        Me.pVersionDeDemostracion,
                                                        pUUID,
                                                        pNombrePDF,
@@ -622,10 +622,10 @@ Partial Public Class ucCancelarFacturas
                                                        pArchivoCPDF,
                                                        pNombreCXML,
                                                        pArchivoCXML,
+                                                       0,
+                                                       False,
                                                        pCodigoDeError,
-                                                       pMensajeDeError,
-                                                       "",
-                                                       "")
+                                                       pMensajeDeError)
         ' Any non-blank code stops the files from being forwarded. WARNING is shown as an
         ' advisory, and any other code is shown with its message as an error.
         If pCodigoDeError.Trim > "" Then

@@ -2831,4 +2831,28 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Facturas > Cancelar factura"
+    Private Sub FacCancelarFactura_Click(sender As Object, e As EventArgs) Handles FacCancelarFactura.Click
+
+        ' Invoice cancellation follows the same order as ticket invoicing: configure the control,
+        ' initialize it, then attach it to the MDI parent and show it.
+        Dim fCF As New frmCancelarFacturas
+        With fCF
+            With .UcCancelarFacturas1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Usuario = gUsuario
+
+                .InicializarControl()
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+#End Region
+
 End Class

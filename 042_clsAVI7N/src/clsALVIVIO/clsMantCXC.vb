@@ -359,6 +359,19 @@ Public Class clsMantCXC
         AbrirConexion(cnConsultas)
         Return cmdConsultas.ExecuteReader
     End Function
+    ''' <summary>The invoice of one instalment of a credit sale (044 ucCancelarFacturas).</summary>
+    Public Function ConsultaAbonoParaFacturar(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal IdAbonoE As Integer) As OleDbDataReader
+        Dim cnConsultas As New OleDbConnection
+        Dim cmdConsultas As New OleDbCommand
+        gBDD = BDD
+        gSVR = SVR
+        PrepararConexion(cnConsultas)
+        PrepararComandoPA(cnConsultas, cmdConsultas, "sp_ConsultaAbonoParaFacturar")
+        cmdConsultas.Parameters.AddWithValue("@IdVentaE", IdVentaE)
+        cmdConsultas.Parameters.AddWithValue("@IdAbonoE", IdAbonoE)
+        AbrirConexion(cnConsultas)
+        Return cmdConsultas.ExecuteReader
+    End Function
     Public Function ConsultaAbonoXCreditoYNumeroDeAbono(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer) As OleDbDataReader
         Dim cnConsultas As New OleDbConnection
         Dim cmdConsultas As New OleDbCommand

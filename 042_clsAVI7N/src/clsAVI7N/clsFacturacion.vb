@@ -113,6 +113,13 @@ Public Class clsFacturacion
 
         End Using
 
+        ' The sale's customer, whose data the cancellation checks (059 ValidaInformacionDeCliente).
+        Using dbconex As OleDbConnection = New OleDbConnection(mConexion.ConnectionString)
+            Dim cmd As New OleDb.OleDbCommand("sp_DatosCliente", dbconex) With {.CommandType = CommandType.StoredProcedure, .CommandTimeout = 60}
+            cmd.Parameters.AddWithValue("@Cliente", Cliente)
+            Call New OleDb.OleDbDataAdapter(cmd).Fill(DSDatosParaCancelar, "Cliente")
+        End Using
+
         Return DSDatosParaCancelar
 
     End Function

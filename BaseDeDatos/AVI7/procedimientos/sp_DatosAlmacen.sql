@@ -1,5 +1,6 @@
 -- Datos de un almacén por su número (042 clsMantAlmacenes.ConsultaDatosAlmacen): sus columnas, y con los
--- nombres que lee el editor de almacenes (094 ucAlmacen.MoverDatosRSAlFormulario) las que allí se llaman de otro modo.
+-- nombres que lee el editor de almacenes (094 ucAlmacen.MoverDatosRSAlFormulario) las que allí se llaman de otro modo,
+-- y las rutas de facturación con los que leen 059 y 048.
 DROP PROCEDURE IF EXISTS sp_DatosAlmacen;
 DELIMITER //
 CREATE PROCEDURE sp_DatosAlmacen(IN pAlmacen INT)
@@ -20,7 +21,9 @@ BEGIN
            DescuentoAplicaSobreOtrasPromociones AS `Descuento aplica sobre otras promociones`,
            DescuentoAplicaTeniendoAdeudo AS `Descuento aplica teniendo adeudo`, DescuentoModificableEnLaVenta AS `Descuento modificable en la venta`,
            VigenciaDeCotizacionesEnDias AS `Vigencia de cotizaciones en dias`, ContrasenaParaBorradoEnCaja AS `Contraseña para borrado en caja`,
-           IFNULL(MetodoDeInventario, 0) AS `Metodo de inventario`
+           IFNULL(MetodoDeInventario, 0) AS `Metodo de inventario`,
+           RutaDeUtilerias AS `Ruta de utilerias`, RutaDePDF AS `Ruta archivo de facturas PDF`,
+           RutaDeXML AS `Ruta archivo de facturas XML`, RutaDeLOGS AS `Ruta archivos log`
       FROM AVI002ALM a WHERE Almacen = pAlmacen;
 END //
 DELIMITER ;

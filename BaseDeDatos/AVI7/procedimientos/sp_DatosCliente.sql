@@ -1,5 +1,6 @@
 -- Los datos de un cliente como los lee 096 ucCliente (042 clsMantClientes.ConsultaDatosClientes y
--- DSInformacionGeneralCliente, tabla "Cliente"); el régimen fiscal con su descripción del SAT.
+-- DSInformacionGeneralCliente, tabla "Cliente"); el régimen fiscal con su descripción del SAT; la persona
+-- física o moral por el largo del RFC (044 ucCancelarFacturas).
 DROP PROCEDURE IF EXISTS sp_DatosCliente;
 DELIMITER //
 CREATE PROCEDURE sp_DatosCliente(IN pCliente INT)
@@ -10,7 +11,8 @@ BEGIN
            CAST(NULL AS CHAR(200)) AS RegimenFiscalDescripcion, c.NumRegIdTrib, c.RfcEmisorCtaOrd,
            c.NomBancoOrdExt, c.`Limite de credito`, c.`Lista de precios asignada`, c.Activo,
            c.`Enviar factura por correo`, c.`Enviar XML por correo`, c.UsoCFDI, c.Empresa, c.Usuario,
-           c.`Fecha de actualizacion`
+           c.`Fecha de actualizacion`,
+           CASE CHAR_LENGTH(REPLACE(IFNULL(c.RFC, ''), '-', '')) WHEN 12 THEN 'M' WHEN 13 THEN 'F' ELSE '' END AS PersonaFisicaOMoral
       FROM AVI023CLI c
      WHERE c.Cliente = pCliente;
 END //

@@ -1,0 +1,127 @@
+Imports Xunit
+
+''' <summary>
+''' Facturas > Cancelar factura (044 ucCancelarFacturas in 046's frmCancelarFacturas): an invoiced
+''' credit sale is listed for its customer and its invoice cancelled with a reason chosen in
+''' frmMotivo. The screen runs 059's cancellation in its own demonstration mode (its field
+''' pVersionDeDemostracion, which nothing sets), the one path that does not go through 011's
+''' stamp-package check, which refuses here.
+''' </summary>
+Public Class Prueba044CancelarFacturas
+
+    ''' <summary>An RSA key made for these tests (PKCS#1 PEM), the branch's signing key.</summary>
+    Friend Const LlavePEM As String = "-----BEGIN RSA PRIVATE KEY-----
+MIICXwIBAAKBgQDbVuM7z+vQ82/JrvbwEBm15cbqLrcoz7R91Cyd6wNFR0Dnp8Ir
+zTkDNEbcmM4drKhwQYrJZ+SYG+65wGMbv3vgfLTDy2dZ9Z8c6UVCH0ann0iXCzy6
+FdnrXeF9bXiKSycQRq8xyiuGggGSnXc5ytRtNewgWFy4jwbAL0s7fGkUuwIDAQAB
+AoGBAIekfxhRKANrWJmAM0QYoN3FgLL4OtrpQDSEjycF3Fruiqv4KfNOkdBydtQb
+R3RAf1YUolCViF+s/oAvAtt5GpB/PGFTgND+7nJ/Gb6ksnxOz279hm8zj2VfVGg4
+eHNbu05DiS4Z9Puq069Yq0/3WkU8JK1oK6YJgdWyLuj/RknZAkEA8455xg0NdQJQ
+0QVCq01PYUGvwMDp1URHELY97pAaiEQif6gY20ylBEMw72h8WzMtZaCAsn4fyB6Q
+Cm/6bEz1rwJBAOaLq9HIwg2rQl34OBviPs9yPYyByMYMM8gbkSy5/IKJUs9wPlnY
+gofZCTP0xnoeunusnaPnnYniad0cN8UuoLUCQQCs3k9oVxNaHY6nDQjI9VKGQU0x
+jrtpd9DI99D1ZqquVU33NaSO4tOtNtOg2ZSKVsS+ATHXftWoAKlT/y7Ld8RZAkEA
+qYalBrMINsLrH2xJ3f8kzqgjqDE7MJ6CaTAUNX5htp9B/HV989UoTrqCcOkaFWyJ
+Fi4dEQxcpKqPy95XCDC8TQJBAM6N89+L80NiOJ2ijVjjNP4K+QWQECuAMQsHohbY
+ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
+-----END RSA PRIVATE KEY-----
+"
+
+    ''' <summary>
+    ''' Branch 1 as an issuer: RFC and tax regime, its invoicing folders (the utilities one with the
+    ''' original-string stylesheets 059 looks for) and its key and certificate. Returns the folder.
+    ''' </summary>
+    Friend Shared Function Emisor() As String
+        Dim Carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "avi7fact" & Environ("AVI_MARIADB")?.Replace(":", "_")) & "/"
+        IO.Directory.CreateDirectory(Carpeta & "utilerias")
+        For Each Hoja In {"cadenaoriginal_4_0.xslt", "cadenaoriginalG3S_4_0.xslt"}
+            If Not IO.File.Exists(Carpeta & "utilerias/" & Hoja) Then IO.File.WriteAllText(Carpeta & "utilerias/" & Hoja, "")
+        Next
+        PruebaVentas.Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'MATRIZ')")
+        PruebaVentas.Consulta("UPDATE AVI002ALM SET RFC = 'EKU9003173C9', ClaveRegimenFiscal = 601, CodigoPostal = '44100', " &
+                              "NoCertificado = '30001000000500003416', NombreKey = 'llave.pem', NombreCer = 'certificado.txt', " &
+                              "RutaDeUtilerias = CONCAT(@v, 'utilerias/'), RutaDePDF = CONCAT(@v, 'pdf/'), RutaDeXML = CONCAT(@v, 'xml/'), " &
+                              "RutaDeLOGS = CONCAT(@v, 'logs/') WHERE Almacen = 1", Carpeta)
+        PruebaVentas.Consulta("UPDATE AVI002ALM SET ArchivoKey = @v WHERE Almacen = 1", Text.Encoding.ASCII.GetBytes(LlavePEM))
+        PruebaVentas.Consulta("UPDATE AVI002ALM SET ArchivoCer = @v WHERE Almacen = 1", Text.Encoding.ASCII.GetBytes("MIIBCERTIFICADO" & vbLf))
+        Return Carpeta
+    End Function
+
+    ''' <summary>A customer with the tax data an invoice needs. Returns its number.</summary>
+    Friend Shared Function Receptor(nombre As String) As Integer
+        Dim Cliente = CInt(PruebaVentas.Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
+        PruebaVentas.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, CodigoPostal, Pais, ClaveRegimenFiscal, UsoCFDI) " &
+                              "VALUES (@v, '" & nombre & "', 'XIA190128J61', '44100', 'MEX', '601', 'G03')", Cliente)
+        Return Cliente
+    End Function
+
+    ''' <summary>What the start-up leaves in dsDGyCP: the branches with their RFC, the currencies.</summary>
+    Friend Shared Sub DatosGenerales()
+        Dim datos As New DataSet
+        Dim almacenes = datos.Tables.Add("Almacenes")
+        almacenes.Columns.Add("Almacen", GetType(Integer)) : almacenes.Columns.Add("Nombre") : almacenes.Columns.Add("RFC")
+        almacenes.Rows.Add(1, "MATRIZ", "EKU9003173C9")
+        Dim monedas = datos.Tables.Add("TdeMSAT")
+        For Each c In {"Moneda", "Descripcion"} : monedas.Columns.Add(c) : Next
+        For Each c In {"Decimales", "PorcentajeVariacion", "ValorDeCompra", "ValorDeVenta", "ValorPromedio"} : monedas.Columns.Add(c, GetType(Decimal)) : Next
+        monedas.Columns.Add("InicioVigencia", GetType(Date)) : monedas.Columns.Add("FinVigencia", GetType(Date)) : monedas.Columns.Add("Predeterminado", GetType(Boolean))
+        monedas.Rows.Add("MXN", "PESO MEXICANO", 2, 0, 1, 1, 1, Today, Today, True)
+        monedas.Rows.Add("USD", "DOLAR AMERICANO", 2, 0, 17, 18, 17.5, Today, Today, False)
+        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+    End Sub
+
+    ''' <summary>Raises a grid's CellClick on a cell, as a click on it does.</summary>
+    Friend Shared Sub ClicEnCelda(dgv As DataGridView, columna As Integer, renglon As Integer)
+        dgv.CurrentCell = dgv.Rows(renglon).Cells(columna)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(columna, renglon)})
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub CancelaLaFacturaDeUnaVentaConSuMotivoDesdeElMenu()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim Carpeta = Emisor()
+            Dim Cliente = Receptor("FERRETERIA LA TUERCA")
+            ' A credit sale of two products in two instalments, invoiced (A-15) with its stamp.
+            Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {})
+            PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v, MetodoDePago = 'PPD' WHERE IdVentaE = " & IdVentaE, Cliente)
+            PruebaVentas.Consulta("INSERT INTO CalendarioDePagos VALUES (@v, 1, CURDATE(), 125), (@v, 2, CURDATE() + INTERVAL 1 MONTH, 125)", IdVentaE)
+            Dim UUID = Guid.NewGuid.ToString.ToUpper
+            PruebaVentas.Consulta("INSERT INTO Comprobante40 (IdVentaE, Serie, Folio, Fecha, Total, UUID, NombreXML) VALUES (" & IdVentaE & ", 'A', 15, NOW(), 290, @v, 'A15.xml')", UUID)
+            Dim IdFacturaE = CInt(PruebaVentas.Consulta("SELECT MAX(IdFacturaE) FROM Comprobante40")(0))
+            PruebaVentas.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 3, 'CAJA 3')")
+            DatosGenerales()
+
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "FacCancelarFactura")
+            CType(Prueba046Catalogos.Caja(f, "chbSeleccionarCaja"), CheckBox).Checked = False
+            Prueba046Catalogos.Caja(f, "tbCliente").Text = CStr(Cliente)
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim ventas = CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView)
+            Assert.Equal(1, ventas.Rows.Count)
+            Assert.Equal({CStr(IdVentaE), CStr(IdFacturaE), "A", "15", UUID, "False"},
+                         {0, 17, 18, 19, 21, 22}.Select(Function(c) CStr(ventas(c, 0).Value)).ToArray())
+
+            ' Reason 02 (errors, no substitute) with its comment.
+            Prueba046Catalogos.CuandoAbra("frmMotivo", Sub(d)
+                                                           CType(Prueba046Catalogos.Caja(d, "cmbMotivoDeCancelacion"), ComboBox).SelectedValue = "02"
+                                                           Prueba046Catalogos.Caja(d, "tbMotivo").Text = "DATOS DEL RECEPTOR ERRONEOS"
+                                                           CType(Prueba046Catalogos.Caja(d, "btnAceptar"), Button).PerformClick()
+                                                       End Sub)
+            ClicEnCelda(ventas, 23, 0)
+
+            ' The instalments were listed, the request went out with the reason, and the invoice
+            ' keeps its cancellation acknowledgement: no valid invoice is left on the sale's row.
+            Assert.Equal(2, CType(Prueba046Catalogos.Caja(f, "dgvPagos"), DataGridView).Rows.Count)
+            Dim Solicitud = IO.File.ReadAllText(Carpeta & "utilerias/Cancelacion15A.xml")
+            Assert.Contains("UUID=""" & UUID & """", Solicitud)
+            Assert.Contains("motivo=""02""", Solicitud)
+            Assert.Contains("rfcEmisor=""EKU9003173C9""", Solicitud)
+            Assert.Equal("RCancelacionA15.xml", CStr(PruebaVentas.Consulta("SELECT NombreCXML FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE)(0)))
+            Assert.Equal("", CStr(ventas(21, 0).Value))
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("terminado el proceso de Cancelacion"))
+            mdi.Dispose()
+        End Using
+    End Sub
+End Class
