@@ -77,31 +77,42 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' A credit sale of two products in two instalments to a new customer, invoiced (A-folio) with
+    ''' its stamp, listed from Facturas > Cancelar factura by its customer. Returns the screen's
+    ''' window and the sale, invoice and UUID.
+    ''' </summary>
+    Private Shared Function Listar(mdi As Form, folio As Integer, ByRef IdFacturaE As Integer, ByRef UUID As String) As Form
+        Dim Cliente = Receptor("FERRETERIA LA TUERCA")
+        Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {})
+        PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v, MetodoDePago = 'PPD' WHERE IdVentaE = " & IdVentaE, Cliente)
+        PruebaVentas.Consulta("INSERT INTO CalendarioDePagos VALUES (@v, 1, CURDATE(), 125), (@v, 2, CURDATE() + INTERVAL 1 MONTH, 125)", IdVentaE)
+        UUID = Guid.NewGuid.ToString.ToUpper
+        PruebaVentas.Consulta("INSERT INTO Comprobante40 (IdVentaE, Serie, Folio, Fecha, Total, UUID) VALUES (" & IdVentaE & ", 'A', " & folio & ", NOW(), 290, @v)", UUID)
+        IdFacturaE = CInt(PruebaVentas.Consulta("SELECT MAX(IdFacturaE) FROM Comprobante40")(0))
+        PruebaVentas.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 3, 'CAJA 3')")
+        DatosGenerales()
+
+        Dim f = Prueba046Catalogos.Abrir(mdi, "FacCancelarFactura")
+        CType(Prueba046Catalogos.Caja(f, "chbSeleccionarCaja"), CheckBox).Checked = False
+        Prueba046Catalogos.Caja(f, "tbCliente").Text = CStr(Cliente)
+        CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+        Application.DoEvents()
+        Dim ventas = CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView)
+        Assert.Equal(1, ventas.Rows.Count)
+        Assert.Equal({CStr(IdVentaE), CStr(IdFacturaE), "A", CStr(folio), UUID, "False"},
+                     {0, 17, 18, 19, 21, 22}.Select(Function(c) CStr(ventas(c, 0).Value)).ToArray())
+        Return f
+    End Function
+
     <Fact>
     Public Sub CancelaLaFacturaDeUnaVentaConSuMotivoDesdeElMenu()
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
             Dim Carpeta = Emisor()
-            Dim Cliente = Receptor("FERRETERIA LA TUERCA")
-            ' A credit sale of two products in two instalments, invoiced (A-15) with its stamp.
-            Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {})
-            PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v, MetodoDePago = 'PPD' WHERE IdVentaE = " & IdVentaE, Cliente)
-            PruebaVentas.Consulta("INSERT INTO CalendarioDePagos VALUES (@v, 1, CURDATE(), 125), (@v, 2, CURDATE() + INTERVAL 1 MONTH, 125)", IdVentaE)
-            Dim UUID = Guid.NewGuid.ToString.ToUpper
-            PruebaVentas.Consulta("INSERT INTO Comprobante40 (IdVentaE, Serie, Folio, Fecha, Total, UUID, NombreXML) VALUES (" & IdVentaE & ", 'A', 15, NOW(), 290, @v, 'A15.xml')", UUID)
-            Dim IdFacturaE = CInt(PruebaVentas.Consulta("SELECT MAX(IdFacturaE) FROM Comprobante40")(0))
-            PruebaVentas.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 3, 'CAJA 3')")
-            DatosGenerales()
-
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            Dim f = Prueba046Catalogos.Abrir(mdi, "FacCancelarFactura")
-            CType(Prueba046Catalogos.Caja(f, "chbSeleccionarCaja"), CheckBox).Checked = False
-            Prueba046Catalogos.Caja(f, "tbCliente").Text = CStr(Cliente)
-            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
-            Application.DoEvents()
+            Dim IdFacturaE As Integer, UUID As String = ""
+            Dim f = Listar(mdi, 15, IdFacturaE, UUID)
             Dim ventas = CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView)
-            Assert.Equal(1, ventas.Rows.Count)
-            Assert.Equal({CStr(IdVentaE), CStr(IdFacturaE), "A", "15", UUID, "False"},
-                         {0, 17, 18, 19, 21, 22}.Select(Function(c) CStr(ventas(c, 0).Value)).ToArray())
 
             ' Reason 02 (errors, no substitute) with its comment.
             Prueba046Catalogos.CuandoAbra("frmMotivo", Sub(d)
@@ -121,6 +132,24 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
             Assert.Equal("RCancelacionA15.xml", CStr(PruebaVentas.Consulta("SELECT NombreCXML FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE)(0)))
             Assert.Equal("", CStr(ventas(21, 0).Value))
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("terminado el proceso de Cancelacion"))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>Closing the reason dialog without accepting leaves the invoice valid.</summary>
+    <Fact>
+    Public Sub SinMotivoLaFacturaNoSeCancela()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Emisor()
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim IdFacturaE As Integer, UUID As String = ""
+            Dim f = Listar(mdi, 16, IdFacturaE, UUID)
+            Dim ventas = CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView)
+            Prueba046Catalogos.CuandoAbra("frmMotivo", Sub(d) d.Close())
+            ClicEnCelda(ventas, 23, 0)
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Proceso cancelado"))
+            Assert.Equal(DBNull.Value, PruebaVentas.Consulta("SELECT NombreCXML FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE)(0))
+            Assert.Equal(UUID, CStr(ventas(21, 0).Value))
             mdi.Dispose()
         End Using
     End Sub
