@@ -153,4 +153,21 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>Searching with no customer lists nothing and asks for one.</summary>
+    <Fact>
+    Public Sub SinClienteNoSeBuscanFacturas()
+        Using contestador As New ContestadorDeMensajes
+            DatosGenerales()
+            PruebaVentas.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 3, 'CAJA 3')")
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "FacCancelarFactura")
+            Prueba046Catalogos.Caja(f, "tbCliente").Text = ""
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Debe seleccionar un cliente"))
+            Assert.Equal(0, CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView).Rows.Count)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
