@@ -1296,8 +1296,7 @@ Public Class ucCXCDiaria : Inherits UserControl
         Dim LaFechaActual = dtpFechaDeOperacion.Value
         Dim dtAbonos As New DataTable
         Dim MonedaVenta As String = Nothing
-        ' MonedaVenta stays Nothing and TipoDeCambio stays 1 when they are passed to the capture.
-        ' The row's own currency and rate travel inside AbonosAPagar as Moneda and TipoCambio.
+        ' The capture takes the instalment's currency and rate from the row found below.
         Dim TipoDeCambio As Decimal = 1D
         Dim dtAbonosTemporal As New DataTable
 
@@ -1340,6 +1339,8 @@ Public Class ucCXCDiaria : Inherits UserControl
                 drA2("Saldo") = drA1("Saldo")
                 drA2("SaldoMN") = drA1("SaldoMN")
                 drA2("VersionFactura") = drA1("VersionFactura")
+                MonedaVenta = drA1("MonedaVenta")
+                TipoDeCambio = drA1("TipoCambio")
 
                 dtAbonosTemporal.Rows.Add(drA2)
 

@@ -1,41 +1,59 @@
+Imports System.Reflection
 Imports Xunit
 
 ''' <summary>
 ''' Terceros > Clientes > Cobranza diaria (009 ucCXCDiaria in frmCXCDiaria): a customer's credit sale
-''' with its payment calendar shows in the day's matrix with what is owed, and a payment recorded
-''' for it lowers that receivable.
+''' with its payment calendar shows in the day's matrix with what its first unpaid instalment owes;
+''' a click on the instalment's cell pays it through 050's capture, and the matrix and the day's
+''' balances show the payment.
 ''' </summary>
 Public Class Prueba009CobranzaDiaria
 
     <Fact>
-    Public Sub LaMatrizMuestraLoQueDebeElClienteYUnPagoLoBaja()
-        Using contestador As New ContestadorDeMensajes
+    Public Sub UnClicEnLaParcialidadLaCobraDesdeLaPantalla()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
             Dim cliente As Integer = CInt(Prueba096Clientes.Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
             Prueba096Clientes.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v0, 'CLIENTE COBRANZA', 5000, 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
+            Prueba096Clientes.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 1, 'CAJA 1')")
             Dim dia As Date = Today.AddDays(-3).AddHours(10)
             Dim venta = Prueba091EstadoDeCuenta.VentaACredito(cliente, dia, 1000D)
             Prueba096Clientes.Consulta("INSERT INTO CalendarioDePagos (IdVentaE, NumeroDePago, FechaDePago, Importe) VALUES (@v0, 1, @v1, 500), (@v0, 2, @v2, 500)", venta, Today.AddDays(-1), Today.AddDays(15))
             Prueba091EstadoDeCuenta.Abono(venta, 1, dia.AddDays(1), 300D)
 
-            Dim mdi = Prueba096Clientes.MenuPrincipal()
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
             Dim pantalla As Form = Prueba046Catalogos.Abrir(mdi, "TerCliCobranzaDiaria")
             Assert.Equal("frmCXCDiaria", pantalla.Name)
             Dim matriz = CType(Prueba046Catalogos.Caja(pantalla, "dgvMatrizCXC"), DataGridView)
             Dim Renglon = Function() matriz.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(2).Value) = venta)
+            Dim Retrasado = Function() CDec(Prueba046Catalogos.Caja(pantalla, "txtSXCR").Text.Replace("$", ""))
             CType(Prueba046Catalogos.Caja(pantalla, "btnBuscar"), Button).PerformClick()
             Application.DoEvents()
-            Assert.Equal(700D, CDec(Renglon().Cells(13).Value))
             Assert.Equal("CLIENTE COBRANZA", Renglon().Cells(1).Value.ToString.Trim)
-            ' The late instalment shows under its date, coloured as late.
+            Assert.Equal(1, CInt(Renglon().Cells(9).Value))
+            Assert.Equal(200D, CDec(Renglon().Cells(13).Value))
+            Dim retrasadoAntes = Retrasado()
+            ' The late instalment shows under its date.
             Dim tarde = Format(Today.AddDays(-1), "yyyy-MM-dd")
             Dim celda = Renglon().Cells.Cast(Of DataGridViewCell).First(Function(c) matriz.Columns(c.ColumnIndex).HeaderText = tarde)
             Assert.Equal(tarde, celda.Value.ToString)
 
-            Prueba091EstadoDeCuenta.Abono(venta, 2, Now, 200D)
-            CType(Prueba046Catalogos.Caja(pantalla, "btnBuscar"), Button).PerformClick()
+            ' Yes to "pay this instalment", the 200 it owes in cash, no printout.
+            Prueba046Catalogos.CuandoAbra("frmCapturaDePagos",
+                Sub(f)
+                    Prueba046Catalogos.Caja(f, "tbImporteMN").Text = "200"
+                    CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
+                End Sub)
+            Prueba046Catalogos.CuandoAbra("frmSeleccionDeImpresion", Sub(f) f.Close())
+            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(matriz, {New DataGridViewCellEventArgs(celda.ColumnIndex, celda.RowIndex)})
             Application.DoEvents()
+
+            Dim pago = Prueba096Clientes.Consulta("SELECT IdAbonoE, Pagado, FormaDePagoP, DATE(FechaPago) = CURDATE(), Caja FROM Pagos WHERE IdVentaE = @v0 AND IdAbonoE > 0 ORDER BY IdPagoE DESC", venta)
+            Assert.Equal({"1", "200.00", "01", "1", "1"}, pago.Select(Function(v) CStr(v)).ToArray())
+            ' The second instalment is now the one to collect, and the day's late balance fell by 200.
+            Assert.Equal(2, CInt(Renglon().Cells(9).Value))
             Assert.Equal(500D, CDec(Renglon().Cells(13).Value))
-            Assert.Empty(contestador.Mensajes)
+            Assert.Equal(retrasadoAntes - 200D, Retrasado())
+            Assert.DoesNotContain(contestador.Mensajes, Function(m) Not m.Contains("PAGAR ABONO"))
             mdi.Dispose()
         End Using
     End Sub

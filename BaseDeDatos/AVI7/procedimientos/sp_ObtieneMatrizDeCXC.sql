@@ -1,7 +1,9 @@
 -- La matriz de cobranza diaria (042 clsMantCXC.DSInformacionDeCobranza, tabla Matriz; 009
 -- ucCXCDiaria): un renglón por venta a crédito con parcialidades por cobrar, sus columnas fijas en
 -- el orden que lee el control y una columna por fecha de pago ('yyyy-MM-dd') cuya celda lleva la
--- fecha cuando esa parcialidad de la venta aún debe. Lo abonado salda las parcialidades en orden.
+-- fecha cuando esa parcialidad de la venta aún debe. Lo abonado salda las parcialidades en orden;
+-- IdAbonoE es la primera parcialidad que aún debe y TotalACobrar lo que debe de ella (lo que 009
+-- cobra con un clic en la fila).
 DROP PROCEDURE IF EXISTS sp_ObtieneMatrizDeCXC;
 DELIMITER //
 CREATE PROCEDURE sp_ObtieneMatrizDeCXC(IN pFecha DATETIME)
@@ -22,9 +24,9 @@ BEGIN
         'SELECT v.Cliente, c.Nombre, v.IdVentaE AS Credito, p.Monto AS ImporteVenta, p.MontoMN AS ImporteVentaMN, ',
         '0 AS Anticipo, 0 AS AnticipoMN, p.Monto AS ACredito, p.MontoMN AS ACreditoMN, ',
         'MIN(t.NumeroDePago) AS IdAbonoE, '''' AS VFactura, '''' AS LFactura, '''' AS NFactura, ',
-        'SUM(t.Debe) AS TotalACobrar, SUM(t.Debe) * v.TipoCambio AS TotalACobrarMN',
+        'SUM(IF(t.NumeroDePago = t.Primera, t.Debe, 0)) AS TotalACobrar, SUM(IF(t.NumeroDePago = t.Primera, t.Debe, 0)) * v.TipoCambio AS TotalACobrarMN',
         IF(@columnas IS NULL, '', CONCAT(', ', @columnas)),
-        ' FROM tmpCXC t JOIN VentasE v ON v.IdVentaE = t.IdVentaE JOIN AVI023CLI c ON c.Cliente = v.Cliente',
+        ' FROM (SELECT x.*, MIN(x.NumeroDePago) OVER (PARTITION BY x.IdVentaE) AS Primera FROM tmpCXC x) t JOIN VentasE v ON v.IdVentaE = t.IdVentaE JOIN AVI023CLI c ON c.Cliente = v.Cliente',
         ' JOIN Pagos p ON p.IdVentaE = v.IdVentaE AND p.IdAbonoE = 0 AND p.MetodoDePago = ''PPD''',
         ' GROUP BY v.Cliente, c.Nombre, v.IdVentaE, p.Monto, p.MontoMN, v.TipoCambio ORDER BY c.Nombre, v.IdVentaE');
     PREPARE consulta FROM @sql;

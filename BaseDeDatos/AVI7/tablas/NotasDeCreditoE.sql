@@ -1,0 +1,20 @@
+-- Notas de crédito de clientes: su importe y lo ya aplicado a pagos (042
+-- clsMantNotasDeCredito.NDCVigentesPorCliente, que la captura de pagos 050 consulta al cobrar a un
+-- cliente). Solo las columnas que lee sp_NDCVigentesPorCliente.
+CREATE TABLE IF NOT EXISTS NotasDeCreditoE (
+    IdNDCE              INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    NotaDeCredito       INT NOT NULL DEFAULT 0,
+    FechaNDC            DATETIME NOT NULL,
+    Cliente             INT NOT NULL,
+    IdVentaEO           INT NULL,
+    FormaDePago         VARCHAR(2) NULL,
+    Moneda              VARCHAR(3) NOT NULL DEFAULT 'MXN',
+    TipoCambio          DECIMAL(18,6) NOT NULL DEFAULT 1,
+    ImporteDevolucion   DECIMAL(18,6) NOT NULL DEFAULT 0,
+    ImporteDevolucionMN DECIMAL(18,6) NOT NULL DEFAULT 0,
+    Descripcion         VARCHAR(250) NULL,
+    Complemento_UUID    VARCHAR(40) NULL,
+    ValorAplicado       DECIMAL(18,6) NOT NULL DEFAULT 0,
+    ValorAplicadoMN     DECIMAL(18,6) NOT NULL DEFAULT 0,
+    NotaPorSobrante     BOOLEAN NOT NULL DEFAULT 0
+);
