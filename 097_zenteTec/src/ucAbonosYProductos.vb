@@ -842,8 +842,7 @@ Public Class ucAbonosYProductos
 
         Do While rsData.Read()
             With Grid
-                .Rows.Add("",
-                          Format(rsData("Secuencia"), "000"),
+                .Rows.Add(Format(rsData("Secuencia"), "000"),
                           rsData("Producto").ToString.Trim,
                           rsData("Descripcion").ToString.Trim,
                           Format(rsData("Cantidad"), "###,###,###,##0.000"),
@@ -1228,10 +1227,10 @@ Public Class ucAbonosYProductos
     End Sub
 
     Private Sub RegistrarElPagoDelAbono(ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal TotalAPagar As Decimal)
-        Dim frmSeleccionDeImp As frmSeleccionDeImpresion = Nothing
+        Dim frmSeleccionDeImp As syroLia.frmSeleccionDeImpresion = Nothing
         Dim NotaHija As Boolean = False
 
-        frmSeleccionDeImp = New frmSeleccionDeImpresion
+        frmSeleccionDeImp = New syroLia.frmSeleccionDeImpresion
         ' The SAT catalogue is reloaded for every payment, filtered by pPersonaFoM.
         dsSAT = oConsSAT.DSConsUsoCFDIPersFoMyTDRVisibleEnCajas(pBaseDeDatos, pServidor, pPersonaFoM)
         With frmSeleccionDeImp

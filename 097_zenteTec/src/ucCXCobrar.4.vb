@@ -178,7 +178,7 @@ Partial Public Class ucCXCobrar
     End Sub
 
     Private Sub btnBuscarCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuscarCliente.Click
-        Dim frmBuscar As New frmBuscar
+        Dim frmBuscar As New clsBuscar.frmBuscar
         With frmBuscar
             .UcBuscar1.BaseDeDatos = pBDD
             .UcBuscar1.Servidor = pSRV
@@ -209,7 +209,7 @@ Partial Public Class ucCXCobrar
         frmBuscar.Dispose()
     End Sub
 
-    Private Sub tbCliente_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tbCliente_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbCliente.GotFocus
         oProcGenerales.PintaFondoDelObjeto(sender, Color.Yellow)
     End Sub
 
@@ -260,7 +260,7 @@ Partial Public Class ucCXCobrar
 
     End Sub
 
-    Private Sub tbCliente_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tbCliente_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbCliente.LostFocus
         oProcGenerales.PintaFondoDelObjeto(sender, Color.White)
     End Sub
 
