@@ -653,44 +653,44 @@ Partial Class frmSeleccionarImpresora
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents lblCaja As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents cmbImpresoraT1 As System.Windows.Forms.ComboBox
+    Public WithEvents cmbImpresoraT1 As System.Windows.Forms.ComboBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents cmbImpresoraT2 As System.Windows.Forms.ComboBox
+    Public WithEvents cmbImpresoraT2 As System.Windows.Forms.ComboBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents cmbImpresoraD As System.Windows.Forms.ComboBox
+    Public WithEvents cmbImpresoraD As System.Windows.Forms.ComboBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents btnRegistrar As System.Windows.Forms.Button
-    Friend WithEvents rbtnITT48 As System.Windows.Forms.RadioButton
-    Friend WithEvents rbtnITT80 As System.Windows.Forms.RadioButton
-    Friend WithEvents rbtnITT58 As System.Windows.Forms.RadioButton
+    Public WithEvents rbtnITT48 As System.Windows.Forms.RadioButton
+    Public WithEvents rbtnITT80 As System.Windows.Forms.RadioButton
+    Public WithEvents rbtnITT58 As System.Windows.Forms.RadioButton
     Friend WithEvents pnlAnchoTicketTermico As System.Windows.Forms.Panel
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents rbtnIMT48 As System.Windows.Forms.RadioButton
-    Friend WithEvents rbtnIMT58 As System.Windows.Forms.RadioButton
-    Friend WithEvents rbtnIMT80 As System.Windows.Forms.RadioButton
+    Public WithEvents rbtnIMT48 As System.Windows.Forms.RadioButton
+    Public WithEvents rbtnIMT58 As System.Windows.Forms.RadioButton
+    Public WithEvents rbtnIMT80 As System.Windows.Forms.RadioButton
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents Panel4 As System.Windows.Forms.Panel
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents chbAnchoITT As System.Windows.Forms.CheckBox
+    Public WithEvents chbAnchoITT As System.Windows.Forms.CheckBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents chbAnchoIMT As System.Windows.Forms.CheckBox
+    Public WithEvents chbAnchoIMT As System.Windows.Forms.CheckBox
     Friend WithEvents Panel5 As System.Windows.Forms.Panel
     Friend WithEvents pnlParametrosBascula As System.Windows.Forms.Panel
     Friend WithEvents Label11 As System.Windows.Forms.Label
-    Friend WithEvents cmbPuertos As System.Windows.Forms.ComboBox
-    Friend WithEvents chbUsarBascula As System.Windows.Forms.CheckBox
+    Public WithEvents cmbPuertos As System.Windows.Forms.ComboBox
+    Public WithEvents chbUsarBascula As System.Windows.Forms.CheckBox
     Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents cmbHandshake As System.Windows.Forms.ComboBox
+    Public WithEvents cmbHandshake As System.Windows.Forms.ComboBox
     Friend WithEvents Label15 As System.Windows.Forms.Label
-    Friend WithEvents cmbParidad As System.Windows.Forms.ComboBox
+    Public WithEvents cmbParidad As System.Windows.Forms.ComboBox
     Friend WithEvents Label13 As System.Windows.Forms.Label
-    Friend WithEvents cmbDatos As System.Windows.Forms.ComboBox
+    Public WithEvents cmbDatos As System.Windows.Forms.ComboBox
     Friend WithEvents Label12 As System.Windows.Forms.Label
-    Friend WithEvents cmbBaudRate As System.Windows.Forms.ComboBox
+    Public WithEvents cmbBaudRate As System.Windows.Forms.ComboBox
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents Label16 As System.Windows.Forms.Label
-    Friend WithEvents chbImprimirEtiquetasIMT As System.Windows.Forms.CheckBox
+    Public WithEvents chbImprimirEtiquetasIMT As System.Windows.Forms.CheckBox
 End Class
