@@ -9,33 +9,48 @@ Imports Xunit
 ''' </summary>
 Public Class Prueba009CobranzaDiaria
 
+    ''' <summary>
+    ''' A customer's credit sale of 1000 in two instalments of 500, with 300 paid on the first (late
+    ''' since yesterday), and the day's collections open from the menu and searched.
+    ''' </summary>
+    Private Shared Function Abrir(ByRef venta As Integer, ByRef pantalla As Form) As ALVIVIO.mdiMenuPrincipal
+        Dim cliente As Integer = CInt(Prueba096Clientes.Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
+        Prueba096Clientes.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v0, 'CLIENTE COBRANZA', 5000, 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
+        Prueba096Clientes.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 1, 'CAJA 1')")
+        Dim dia As Date = Today.AddDays(-3).AddHours(10)
+        venta = Prueba091EstadoDeCuenta.VentaACredito(cliente, dia, 1000D)
+        Prueba096Clientes.Consulta("INSERT INTO CalendarioDePagos (IdVentaE, NumeroDePago, FechaDePago, Importe) VALUES (@v0, 1, @v1, 500), (@v0, 2, @v2, 500)", venta, Today.AddDays(-1), Today.AddDays(15))
+        Prueba091EstadoDeCuenta.Abono(venta, 1, dia.AddDays(1), 300D)
+        Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+        pantalla = Prueba046Catalogos.Abrir(mdi, "TerCliCobranzaDiaria")
+        CType(Prueba046Catalogos.Caja(pantalla, "btnBuscar"), Button).PerformClick()
+        Application.DoEvents()
+        Return mdi
+    End Function
+
+    ''' <summary>Clicks the matrix cell of the credit's late instalment, as the user does.</summary>
+    Private Shared Sub PulsarLaParcialidadVencida(matriz As DataGridView, venta As Integer)
+        Dim tarde = Format(Today.AddDays(-1), "yyyy-MM-dd")
+        Dim celda = matriz.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(2).Value) = venta).Cells.Cast(Of DataGridViewCell).
+            First(Function(c) matriz.Columns(c.ColumnIndex).HeaderText = tarde)
+        Assert.Equal(tarde, celda.Value.ToString)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(matriz, {New DataGridViewCellEventArgs(celda.ColumnIndex, celda.RowIndex)})
+        Application.DoEvents()
+    End Sub
+
     <Fact>
     Public Sub UnClicEnLaParcialidadLaCobraDesdeLaPantalla()
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
-            Dim cliente As Integer = CInt(Prueba096Clientes.Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
-            Prueba096Clientes.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v0, 'CLIENTE COBRANZA', 5000, 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
-            Prueba096Clientes.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 1, 'CAJA 1')")
-            Dim dia As Date = Today.AddDays(-3).AddHours(10)
-            Dim venta = Prueba091EstadoDeCuenta.VentaACredito(cliente, dia, 1000D)
-            Prueba096Clientes.Consulta("INSERT INTO CalendarioDePagos (IdVentaE, NumeroDePago, FechaDePago, Importe) VALUES (@v0, 1, @v1, 500), (@v0, 2, @v2, 500)", venta, Today.AddDays(-1), Today.AddDays(15))
-            Prueba091EstadoDeCuenta.Abono(venta, 1, dia.AddDays(1), 300D)
-
-            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
-            Dim pantalla As Form = Prueba046Catalogos.Abrir(mdi, "TerCliCobranzaDiaria")
+            Dim venta As Integer, pantalla As Form = Nothing
+            Dim mdi = Abrir(venta, pantalla)
             Assert.Equal("frmCXCDiaria", pantalla.Name)
             Dim matriz = CType(Prueba046Catalogos.Caja(pantalla, "dgvMatrizCXC"), DataGridView)
             Dim Renglon = Function() matriz.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(2).Value) = venta)
             Dim Retrasado = Function() CDec(Prueba046Catalogos.Caja(pantalla, "txtSXCR").Text.Replace("$", ""))
-            CType(Prueba046Catalogos.Caja(pantalla, "btnBuscar"), Button).PerformClick()
-            Application.DoEvents()
             Assert.Equal("CLIENTE COBRANZA", Renglon().Cells(1).Value.ToString.Trim)
             Assert.Equal(1, CInt(Renglon().Cells(9).Value))
             Assert.Equal(200D, CDec(Renglon().Cells(13).Value))
             Dim retrasadoAntes = Retrasado()
-            ' The late instalment shows under its date.
-            Dim tarde = Format(Today.AddDays(-1), "yyyy-MM-dd")
-            Dim celda = Renglon().Cells.Cast(Of DataGridViewCell).First(Function(c) matriz.Columns(c.ColumnIndex).HeaderText = tarde)
-            Assert.Equal(tarde, celda.Value.ToString)
 
             ' Yes to "pay this instalment", the 200 it owes in cash, no printout.
             Prueba046Catalogos.CuandoAbra("frmCapturaDePagos",
@@ -44,8 +59,7 @@ Public Class Prueba009CobranzaDiaria
                     CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
                 End Sub)
             Prueba046Catalogos.CuandoAbra("frmSeleccionDeImpresion", Sub(f) f.Close())
-            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(matriz, {New DataGridViewCellEventArgs(celda.ColumnIndex, celda.RowIndex)})
-            Application.DoEvents()
+            PulsarLaParcialidadVencida(matriz, venta)
 
             Dim pago = Prueba096Clientes.Consulta("SELECT IdAbonoE, Pagado, FormaDePagoP, DATE(FechaPago) = CURDATE(), Caja FROM Pagos WHERE IdVentaE = @v0 AND IdAbonoE > 0 ORDER BY IdPagoE DESC", venta)
             Assert.Equal({"1", "200.00", "01", "1", "1"}, pago.Select(Function(v) CStr(v)).ToArray())
@@ -54,6 +68,31 @@ Public Class Prueba009CobranzaDiaria
             Assert.Equal(500D, CDec(Renglon().Cells(13).Value))
             Assert.Equal(retrasadoAntes - 200D, Retrasado())
             Assert.DoesNotContain(contestador.Mensajes, Function(m) Not m.Contains("PAGAR ABONO"))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Cash short of what the instalment owes is refused by the capture with its message, and
+    ''' nothing is paid.
+    ''' </summary>
+    <Fact>
+    Public Sub UnPagoQueNoCubreLaParcialidadSeRechaza()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim venta As Integer, pantalla As Form = Nothing
+            Dim mdi = Abrir(venta, pantalla)
+            Dim matriz = CType(Prueba046Catalogos.Caja(pantalla, "dgvMatrizCXC"), DataGridView)
+            Prueba046Catalogos.CuandoAbra("frmCapturaDePagos",
+                Sub(f)
+                    Prueba046Catalogos.Caja(f, "tbImporteMN").Text = "150"
+                    CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
+                    Application.DoEvents()
+                    f.Hide()
+                End Sub)
+            PulsarLaParcialidadVencida(matriz, venta)
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("no cubre"))
+            Assert.Equal("300.00", CStr(Prueba096Clientes.Consulta("SELECT SUM(Pagado) FROM Pagos WHERE IdVentaE = @v0 AND IdAbonoE > 0", venta)(0)))
+            Assert.Equal(200D, CDec(matriz.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(2).Value) = venta).Cells(13).Value))
             mdi.Dispose()
         End Using
     End Sub
