@@ -23,6 +23,9 @@ Public Class Prueba097CuentasPorCobrar
             Dim segunda = Prueba091EstadoDeCuenta.VentaACredito(cliente, dia.AddDays(1), 300D)
             Prueba096Clientes.Consulta("INSERT INTO CalendarioDePagos (IdVentaE, NumeroDePago, FechaDePago, Importe) VALUES (@v0, 1, @v1, 300)", segunda, Today.AddDays(5))
 
+            ' No customer or period saved from an earlier search (the control restores them on loading).
+            SaveSetting("AVI7", "CXC", "CLI", "0")
+            SaveSetting("AVI7", "CXC", "IncFec", "False")
             Dim uc As New zenteTec.ucCXCobrar
             uc.Servidor = Servidor
             uc.BaseDeDatos = Base
