@@ -42,15 +42,18 @@ Public Class frmPiezasADevolver
                 Exit Sub
             Else
                 pPiezas = varcan
-                ' "A" marks an accepted quantity. Hiding the form keeps it alive, so Piezas and
-                ' tbSalir can still be read.
+                ' "A" marks an accepted quantity. Hidden and closed (Mono ends a modal dialog only when it
+                ' closes); a dialog shown modally is not disposed on closing, so Piezas and tbSalir can
+                ' still be read.
                 tbSalir.Text = "A"
                 Me.Hide()
+                Me.Close()
             End If
         Else
             pPiezas = varcan
             tbSalir.Text = "A"
             Me.Hide()
+            Me.Close()
         End If
     End Sub
 

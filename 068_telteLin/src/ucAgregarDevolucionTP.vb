@@ -526,7 +526,7 @@ Public Class ucAgregarDevolucionTP
         ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadoPor)
         ' Afterward, the page and page-count values are written back into the two boxes, so the
         ' boxes show whatever those variables hold after the call.
-        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_GARLERA014DEVE", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
+        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_ComprasCompleto", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()
         tbPagina.Text = lPagina
         tbPaginas.Text = lPaginas
@@ -549,8 +549,6 @@ Public Class ucAgregarDevolucionTP
         Dim lOrdenadoPor As Object = Nothing
 
         ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadoPor)
-        ' This routine queries vw_ComprasCompleto, while the other paging routines query
-        ' vw_GARLERA014DEVE.
         oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_ComprasCompleto ", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()
         tbPagina.Text = lPagina
@@ -582,7 +580,7 @@ Public Class ucAgregarDevolucionTP
         End If
 
         ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadoPor)
-        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_GARLERA014DEVE", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
+        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_ComprasCompleto", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()
         tbPagina.Text = lPagina
         tbPaginas.Text = lPaginas
@@ -614,7 +612,7 @@ Public Class ucAgregarDevolucionTP
         End If
 
         ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadoPor)
-        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_GARLERA014DEVE", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
+        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_ComprasCompleto", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()
         tbPagina.Text = lPagina
         tbPaginas.Text = lPaginas
@@ -651,7 +649,7 @@ Public Class ucAgregarDevolucionTP
         End If
 
         ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadoPor)
-        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_GARLERA014DEVE", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
+        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_ComprasCompleto", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()
         tbPagina.Text = lPagina
         tbPaginas.Text = lPaginas

@@ -1,5 +1,5 @@
 -- Las compras de una sucursal, de un proveedor o de todos (pProveedor 0), la más reciente primero, con sus
--- piezas surtidas, vendidas, dadas por merma y en existencia (042 clsALVIVIO.clsMantCompras.ConsultaCompras;
+-- piezas surtidas, vendidas, dadas por merma, devueltas al proveedor y en existencia (042 clsALVIVIO.clsMantCompras.ConsultaCompras;
 -- 058 ucMerma). Los demás filtros no los usa quien llama hoy: van sin efecto.
 DROP PROCEDURE IF EXISTS sp_ConsultaCompras;
 DELIMITER //
@@ -12,11 +12,11 @@ BEGIN
            IFNULL(t.Descripcion, '') AS TipoDeDocumentoDescripcion, c.SFactura, c.NFactura, c.Remision,
            c.OrdenDeCompra, c.FechaSurtido, c.TotalSurtido, 'MXN' AS Moneda, 1 AS TipoCambio,
            0 AS PorcentajeDescuento, c.TotalSurtido AS CostoFinal, c.TotalSurtido AS CostoFinalMN,
-           IFNULL(SUM(e.PiezasSurtidas), 0) AS PiezasTSurtidas, 0 AS PiezasTDProveedor, 0 AS PiezasATTraspasadas,
+           IFNULL(SUM(e.PiezasSurtidas), 0) AS PiezasTSurtidas, IFNULL(SUM(e.PiezasDProveedor), 0) AS PiezasTDProveedor, 0 AS PiezasATTraspasadas,
            0 AS PiezasRTTraspasadas, 0 AS PiezasATConvertidas, 0 AS PiezasRTConvertidas,
            IFNULL(SUM(e.PiezasVendidas), 0) AS PiezasTVendidas, 0 AS PiezasTDCliente, 0 AS PiezasTAInventario,
            0 AS PiezasTRInventario, IFNULL(SUM(e.PiezasMerma), 0) AS PiezasTMerma,
-           IFNULL(SUM(e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma), 0) AS PiezasTExistencia,
+           IFNULL(SUM(e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma - e.PiezasDProveedor), 0) AS PiezasTExistencia,
            0 AS PiezasTApartado, 'I' AS Situacion, c.Fecha AS FechaIngreso, '' AS UsuarioIngreso,
            NULL AS IdCompraEO, c.TotalSurtido AS Pagado, NULL AS APartirDe, 0 AS `Equivalencia en dias`
       FROM AVI014COM c

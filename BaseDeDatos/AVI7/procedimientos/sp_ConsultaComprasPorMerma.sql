@@ -10,9 +10,9 @@ BEGIN
            c.OrdenDeCompra, c.FechaPedido, c.FechaSurtido, c.TotalPedido, c.TotalSurtido, 0 AS Anticipo,
            c.TotalSurtido AS ACredito, c.TotalSurtido AS TotalPagado, 0 AS PorcentajeDescuento,
            0 AS TotalImporteDescuentoMN, 'MXN' AS Moneda, 1 AS TipoCambio, 0 AS Plazo, '' AS PeriodoDeTiempoDescripcion,
-           SUM(e.PiezasSurtidas) AS PiezasTSurtidas, 0 AS PiezasTDProveedor, SUM(e.PiezasVendidas) AS PiezasTVendidas,
+           SUM(e.PiezasSurtidas) AS PiezasTSurtidas, SUM(e.PiezasDProveedor) AS PiezasTDProveedor, SUM(e.PiezasVendidas) AS PiezasTVendidas,
            0 AS PiezasTDCliente, 0 AS PiezasTAInventario, 0 AS PiezasTRInventario,
-           SUM(e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma) AS PiezasTExistencia, 0 AS PiezasTApartado,
+           SUM(e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma - e.PiezasDProveedor) AS PiezasTExistencia, 0 AS PiezasTApartado,
            c.TotalSurtido AS TotalPrecioFinalMN, c.TotalSurtido AS TotalPrecioFinalME, 'I' AS Situacion,
            c.Fecha AS FechaIngreso, '' AS UsuarioIngreso, NULL AS APartirDe, 0 AS `Equivalencia en dias`, NULL AS IdCompraEO
       FROM AVI014COM c

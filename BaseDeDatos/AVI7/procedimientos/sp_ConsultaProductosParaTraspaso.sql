@@ -5,7 +5,7 @@ DROP PROCEDURE IF EXISTS sp_ConsultaProductosParaTraspaso;
 DELIMITER //
 CREATE PROCEDURE sp_ConsultaProductosParaTraspaso(IN pIdCompraE INT)
 BEGIN
-    SELECT d.IdCompraE, d.IdCompraD, e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma AS PiezasExistencia,
+    SELECT d.IdCompraE, d.IdCompraD, e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma - e.PiezasDProveedor AS PiezasExistencia,
            d.Producto, d.Descripcion, '' AS Presentacion, 1 AS ContenidoDeLaPresentacion, 'H87' AS ClaveUnidad,
            'Pieza' AS ClaveUnidadNombre, d.Costo AS DCostoFinal, 0 AS DPorcentajeDescuento, 0 AS DImpRetUnitario,
            0 AS DImpTraUnitario, '' AS ClaveProdServ,

@@ -34,7 +34,7 @@ BEGIN
       LEFT JOIN (SELECT IdCompraE, SUM(Cantidad) AS Piezas, SUM(Cantidad * Costo) AS Importe,
                         SUM(Cantidad * Costo * PorcentajeDescuento / 100) AS Descuento
                    FROM AVI014COMD GROUP BY IdCompraE) d ON d.IdCompraE = c.IdCompraE
-      LEFT JOIN (SELECT IdCompraE, SUM(PiezasSurtidas - PiezasVendidas - PiezasMerma) AS Existencia
+      LEFT JOIN (SELECT IdCompraE, SUM(PiezasSurtidas - PiezasVendidas - PiezasMerma - PiezasDProveedor) AS Existencia
                    FROM vw_ExistenciasPorCompraD GROUP BY IdCompraE) e ON e.IdCompraE = c.IdCompraE
       LEFT JOIN AVI016CXP x ON x.IdCompraE = c.IdCompraE
       LEFT JOIN (SELECT IdCompraE, SUM(ImporteDelPago) AS Pagado FROM AVI016CPG GROUP BY IdCompraE) g ON g.IdCompraE = c.IdCompraE

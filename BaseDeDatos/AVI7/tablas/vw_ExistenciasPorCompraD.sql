@@ -1,8 +1,10 @@
 -- Existencia de cada renglón de compra: lo surtido (AVI014COMD) menos lo vendido de él en ventas no canceladas
--- (VentasD.IdCompraD) y lo dado por merma (AVI018MMAD); 058 la muestra al capturar una merma.
+-- (VentasD.IdCompraD), lo dado por merma (AVI018MMAD) y lo devuelto al proveedor (AVI014DEVD); 058 la muestra
+-- al capturar una merma.
 CREATE OR REPLACE VIEW vw_ExistenciasPorCompraD AS
 SELECT d.IdCompraE, d.IdCompraD, c.Almacen, d.Producto, d.Cantidad AS PiezasSurtidas,
        IFNULL((SELECT SUM(v.Cantidad) FROM VentasD v JOIN VentasE e ON e.IdVentaE = v.IdVentaE
                 WHERE v.IdCompraD = d.IdCompraD AND NOT e.OperacionCancelada), 0) AS PiezasVendidas,
-       IFNULL((SELECT SUM(m.PiezasMerma) FROM AVI018MMAD m WHERE m.IdCompraD = d.IdCompraD), 0) AS PiezasMerma
+       IFNULL((SELECT SUM(m.PiezasMerma) FROM AVI018MMAD m WHERE m.IdCompraD = d.IdCompraD), 0) AS PiezasMerma,
+       IFNULL((SELECT SUM(r.Cantidad) FROM AVI014DEVD r WHERE r.IdCompraDO = d.IdCompraD), 0) AS PiezasDProveedor
   FROM AVI014COMD d JOIN AVI014COM c ON c.IdCompraE = d.IdCompraE;

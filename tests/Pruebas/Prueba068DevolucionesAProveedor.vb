@@ -1,0 +1,109 @@
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>
+''' Terceros > Proveedores > Devoluciones a proveedor (068's ucDevolucionesProveedor in 046's
+''' frmDevolucionesAProveedor): a return of pieces of a saved purchase is made from Agregar and
+''' looked up again from the list.
+''' </summary>
+Public Class Prueba068DevolucionesAProveedor
+    Private Shared Function Consulta(sql As String, ParamArray valores() As Object) As Object()
+        Return Prueba096Clientes.Consulta(sql, valores)
+    End Function
+
+    Private Shared Function Caja(f As Control, nombre As String) As Control
+        Return Prueba046Catalogos.Caja(f, nombre)
+    End Function
+
+    ''' <summary>
+    ''' A purchase of two products by supplier 968 in the branch, as 057 saves it (header and lines);
+    ''' its number and the two products' codes.
+    ''' </summary>
+    Private Shared Function CompraGrabada() As Object()
+        Dim a = "DA" & (Now.Ticks Mod 100000000L)
+        Dim b = "DB" & (Now.Ticks Mod 100000000L)
+        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'MATRIZ')")
+        Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (968, 'PROVEEDOR DEVOLUCIONES')")
+        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha, Remision) VALUES (1, 968, 'R', NOW(), 'R-68')")
+        Dim compra = CInt(Consulta("SELECT MAX(IdCompraE) FROM AVI014COM")(0))
+        For Each linea In {New Object() {a, "CLAVO 68", 10, 2.5D}, New Object() {b, "TUERCA 68", 4, 12D}}
+            Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Almacen, Cantidad, Costo) VALUES (@v0, @v1, @v2, 1, @v3, @v4)",
+                     compra, linea(0), linea(1), linea(2), linea(3))
+            Consulta("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES (@v0, @v1)", linea(0), linea(1))
+        Next
+        Return {compra, a, b}
+    End Function
+
+    Private Shared Function Existencia(producto As Object) As Decimal
+        Return CDec(Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v0", producto)(0))
+    End Function
+
+    ''' <summary>Enters a grid row and clicks its cell in column columna, as the user does.</summary>
+    Private Shared Sub Clic(rejilla As DataGridView, renglon As Integer, columna As Integer)
+        rejilla.CurrentCell = rejilla.Rows(renglon).Cells(columna)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(columna, renglon)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Agregar: the purchase is found by its supplier (also after paging back), opened for a partial
+    ''' return, refused without a motive, then 3 pieces of the first product and 1 of the second are
+    ''' returned: the return and its lines are written with their costs and the branch's stock of
+    ''' each product falls by what went back.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaDevolucionDeDosProductosBajaLaExistencia()
+        Dim datos = CompraGrabada()
+        Dim compra = CInt(datos(0))
+        Dim errores As New List(Of String)
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista = Prueba046Catalogos.Abrir(mdi, "TerProDevolucionesAProveedor")
+            Assert.Equal("frmDevolucionesAProveedor", lista.Name)
+            CType(Caja(lista, "btnAgregar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim agregar = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmAgregarDevolucionTP")
+            Caja(agregar, "tbProveedor").Text = "968"
+            CType(Caja(agregar, "btnBuscar"), Button).PerformClick()
+            CType(Caja(agregar, "btnAtras"), Button).PerformClick()
+            Dim compras = CType(Caja(agregar, "dgvCompras"), DataGridView)
+            Dim fila = compras.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = compra)
+            Assert.Equal("PROVEEDOR DEVOLUCIONES|14", $"{fila.Cells(2).Value}|{CDec(fila.Cells(25).Value):0}")
+            compras.CurrentCell = fila.Cells(0)
+            Application.DoEvents()
+            Prueba046Catalogos.CuandoAbra("frmDevolucionDetalle",
+                Sub(d)
+                    Try
+                        Dim renglones = CType(Caja(d, "dgvCompras"), DataGridView)
+                        CType(Caja(d, "btnRegistrar"), Button).PerformClick()
+                        For Each piezas In {3, 1}
+                            Dim renglon = If(piezas = 3, 0, 1)
+                            Prueba046Catalogos.CuandoAbra("frmPiezasADevolver",
+                                Sub(p)
+                                    Caja(p, "tbCantidad").Text = CStr(piezas)
+                                    CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                                End Sub)
+                            Clic(renglones, renglon, 13)
+                        Next
+                        Caja(d, "tbMotivo").Text = "PIEZAS DAÑADAS"
+                        CType(Caja(d, "btnRegistrar"), Button).PerformClick()
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    End Try
+                    If d.Visible Then d.Close()
+                End Sub)
+            CType(Caja(agregar, "btnDevolucionP"), Button).PerformClick()
+            Assert.Empty(errores)
+            Assert.Single(contestador.Mensajes)
+            Assert.StartsWith("Especifique el motivo de la devolucion.", contestador.Mensajes(0))
+            agregar.Close()
+            mdi.Dispose()
+        End Using
+        Dim devolucion = Consulta("SELECT IdDevolucionE, Motivo, Usuario FROM AVI014DEVE WHERE IdCompraEO = @v0", compra)
+        Assert.Equal("PIEZAS DAÑADAS|CAJERO1", $"{devolucion(1)}|{devolucion(2)}")
+        Assert.Equal("3.00 2.50|1.00 12.00",
+                     CStr(Consulta("SELECT GROUP_CONCAT(FORMAT(Cantidad, 2), ' ', FORMAT(CostoMN, 2) ORDER BY IdDevolucionD SEPARATOR '|') FROM AVI014DEVD WHERE IdDevolucionE = @v0", devolucion(0))(0)))
+        Assert.Equal(7D, Existencia(datos(1)))
+        Assert.Equal(3D, Existencia(datos(2)))
+    End Sub
+End Class
