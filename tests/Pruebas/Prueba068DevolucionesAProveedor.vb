@@ -106,4 +106,41 @@ Public Class Prueba068DevolucionesAProveedor
         Assert.Equal(7D, Existencia(datos(1)))
         Assert.Equal(3D, Existencia(datos(2)))
     End Sub
+
+    ''' <summary>
+    ''' Consultar: a return of 2 and 1 pieces of a purchase, as the capture writes it, is listed by its
+    ''' supplier with its pieces and total, and opens read-only with its motive, its purchase and the
+    ''' pieces returned of each line (sp_BuscarDevolucionProveedor).
+    ''' </summary>
+    <Fact>
+    Public Sub UnaDevolucionSeConsultaDesdeLaLista()
+        Dim datos = CompraGrabada()
+        Dim compra = CInt(datos(0))
+        Dim devolucion = CInt(Consulta("CALL sp_GrabarDAPEncabezado(NOW(), @v0, 'CADUCADO', 'CAJERO1')", compra)(1))
+        For Each linea In {New Object() {datos(1), 2, 2.5D}, New Object() {datos(2), 1, 12D}}
+            Consulta("CALL sp_GrabarDAPDetalle(@v0, @v1, (SELECT IdCompraD FROM AVI014COMD WHERE Producto = @v2), @v3, @v4, 0)",
+                     devolucion, compra, linea(0), linea(1), linea(2))
+        Next
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista = Prueba046Catalogos.Abrir(mdi, "TerProDevolucionesAProveedor")
+            Caja(lista, "tbProveedor").Text = "968"
+            CType(Caja(lista, "btnBuscar"), Button).PerformClick()
+            Dim devoluciones = CType(Caja(lista, "dgvDevoluciones"), DataGridView)
+            Dim fila = devoluciones.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = devolucion)
+            Assert.Equal($"{compra}|CADUCADO|3|17.00", $"{fila.Cells(2).Value}|{fila.Cells(7).Value}|{CDec(fila.Cells(8).Value):0}|{CDec(fila.Cells(12).Value):0.00}")
+            Clic(devoluciones, fila.Index, 1)
+            CType(Caja(lista, "btnConsultar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim detalle = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmDevolucionDetalle")
+            Dim renglones = CType(Caja(detalle, "dgvCompras"), DataGridView)
+            Assert.Equal($"{devolucion}|{compra}|CADUCADO|2|1|17.00|False",
+                         String.Join("|", Caja(detalle, "tbIdDevolucionE").Text, Caja(detalle, "btnIdCompraE").Text, Caja(detalle, "tbMotivo").Text,
+                                     CDec(renglones(13, 0).Value).ToString("0"), CDec(renglones(13, 1).Value).ToString("0"),
+                                     Caja(detalle, "tbTotalD").Text, Caja(detalle, "btnRegistrar").Enabled))
+            Assert.Empty(contestador.Mensajes)
+            detalle.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
