@@ -447,7 +447,7 @@ Public Class ucAgregarDevolucionTP
     End Sub
 
     ''' <summary>
-    ''' Opens the supplier search dialog on table GARLERA010PRV, with key Proveedor and description
+    ''' Opens the supplier search dialog on table AVI010PRV, with key Proveedor and description
     ''' Nombre. Key and description are returned through the ByRef arguments only when a record was
     ''' chosen.
     ''' </summary>
@@ -457,7 +457,7 @@ Public Class ucAgregarDevolucionTP
         With oForma
             .UcBuscar1.BaseDeDatos = pBDD
             .UcBuscar1.Servidor = pSRV
-            .UcBuscar1.TablaOVista = "GARLERA010PRV"
+            .UcBuscar1.TablaOVista = "AVI010PRV"
             .UcBuscar1.CampoLlave = "Proveedor"
             .UcBuscar1.CampoDescripcion = "Nombre"
             .Visible = False

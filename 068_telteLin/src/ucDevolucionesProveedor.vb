@@ -332,7 +332,7 @@ Public Class ucDevolucionesProveedor
     End Sub
 
     ''' <summary>
-    ''' Runs a modal key/description lookup over GARLERA010PRV, keyed by Proveedor with Nombre as
+    ''' Runs a modal key/description lookup over AVI010PRV, keyed by Proveedor with Nombre as
     ''' the description. The results are read after ShowDialog returns and before Dispose.
     ''' </summary>
     Private Sub BuscarProveedor(ByRef Llave As Object, ByRef Descripcion As Object)
@@ -340,7 +340,7 @@ Public Class ucDevolucionesProveedor
         With oFrmBuscarProveedor
             .UcBuscar1.BaseDeDatos = pBDD
             .UcBuscar1.Servidor = pSRV
-            .UcBuscar1.TablaOVista = "GARLERA010PRV"
+            .UcBuscar1.TablaOVista = "AVI010PRV"
             .UcBuscar1.CampoLlave = "Proveedor"
             .UcBuscar1.CampoDescripcion = "Nombre"
             .Visible = False

@@ -46,10 +46,10 @@ Public Class Prueba068DevolucionesAProveedor
     End Sub
 
     ''' <summary>
-    ''' Agregar: the purchase is found by its supplier (also after paging back), opened for a partial
-    ''' return, refused without a motive, then 3 pieces of the first product and 1 of the second are
-    ''' returned: the return and its lines are written with their costs and the branch's stock of
-    ''' each product falls by what went back.
+    ''' Agregar: the purchase is found by its supplier, picked in the search (also after paging back),
+    ''' opened for a partial return, refused without a motive, then 3 pieces of the first product and 1
+    ''' of the second are returned: the return and its lines are written with their costs and the
+    ''' branch's stock of each product falls by what went back.
     ''' </summary>
     <Fact>
     Public Sub UnaDevolucionDeDosProductosBajaLaExistencia()
@@ -63,7 +63,16 @@ Public Class Prueba068DevolucionesAProveedor
             CType(Caja(lista, "btnAgregar"), Button).PerformClick()
             Application.DoEvents()
             Dim agregar = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmAgregarDevolucionTP")
-            Caja(agregar, "tbProveedor").Text = "968"
+            Prueba046Catalogos.CuandoAbra("frmBuscar",
+                Sub(b)
+                    Caja(b, "tbCadena").Text = "PROVEEDOR DEVOLUCIONES"
+                    CType(Caja(b, "btnBuscar"), Button).PerformClick()
+                    Dim proveedores = CType(Caja(b, "dgvRegistros"), DataGridView)
+                    proveedores.CurrentCell = proveedores.Item(0, 0)
+                    CType(Caja(b, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Caja(agregar, "btnBuscarProveedor"), Button).PerformClick()
+            Assert.Equal("968", Caja(agregar, "tbProveedor").Text)
             CType(Caja(agregar, "btnBuscar"), Button).PerformClick()
             CType(Caja(agregar, "btnAtras"), Button).PerformClick()
             Dim compras = CType(Caja(agregar, "dgvCompras"), DataGridView)
