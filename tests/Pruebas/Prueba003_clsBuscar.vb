@@ -11,6 +11,7 @@ Public Class Prueba003_clsBuscar
     Public Sub AceptarDevuelveLlaveYDescripcion()
         ' The dialog repeats the user's last search of the table when one was saved; this test starts without one.
         SaveSetting("AVI7", "AVI010PRV", "REG", "0")
+        SaveSetting("AVI7", "AVI010PRV", "BSQ", "")
         Dim Reloj As New Timer With {.Interval = 200}
         AddHandler Reloj.Tick,
             Sub()
