@@ -152,4 +152,58 @@ Public Class Prueba068DevolucionesAProveedor
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Devolución total after a partial return of 3 and 1 pieces: the purchase shows what went back and
+    ''' what is left, every line is filled with the pieces still in stock (7 and 3), a line cannot be
+    ''' changed on its own, and once registered nothing of the purchase is left in stock.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaDevolucionTotalDevuelveLoQueQuedaEnExistencia()
+        Dim datos = CompraGrabada()
+        Dim compra = CInt(datos(0))
+        Dim anterior = CInt(Consulta("CALL sp_GrabarDAPEncabezado(NOW(), @v0, 'DAÑADAS', 'CAJERO1')", compra)(1))
+        For Each linea In {New Object() {datos(1), 3}, New Object() {datos(2), 1}}
+            Consulta("CALL sp_GrabarDAPDetalle(@v0, @v1, (SELECT IdCompraD FROM AVI014COMD WHERE Producto = @v2), @v3, 1, 0)", anterior, compra, linea(0), linea(1))
+        Next
+        Dim errores As New List(Of String)
+        Dim devolver As String = Nothing
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista = Prueba046Catalogos.Abrir(mdi, "TerProDevolucionesAProveedor")
+            CType(Caja(lista, "btnAgregar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim agregar = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmAgregarDevolucionTP")
+            Caja(agregar, "tbProveedor").Text = "968"
+            CType(Caja(agregar, "btnBuscar"), Button).PerformClick()
+            Dim compras = CType(Caja(agregar, "dgvCompras"), DataGridView)
+            Dim fila = compras.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = compra)
+            Assert.Equal("4|10", $"{CDec(fila.Cells(26).Value):0}|{CDec(fila.Cells(32).Value):0}")
+            compras.CurrentCell = fila.Cells(0)
+            Application.DoEvents()
+            Prueba046Catalogos.CuandoAbra("frmDevolucionDetalle",
+                Sub(d)
+                    Try
+                        Dim renglones = CType(Caja(d, "dgvCompras"), DataGridView)
+                        devolver = $"{CDec(renglones(13, 0).Value):0}|{CDec(renglones(13, 1).Value):0}"
+                        Clic(renglones, 0, 13)
+                        Caja(d, "tbMotivo").Text = "FIN DE TEMPORADA"
+                        CType(Caja(d, "btnRegistrar"), Button).PerformClick()
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    End Try
+                    If d.Visible Then d.Close()
+                End Sub)
+            CType(Caja(agregar, "btnDevolucionT"), Button).PerformClick()
+            Assert.Empty(errores)
+            Assert.Equal("7|3", devolver)
+            Assert.Single(contestador.Mensajes)
+            Assert.StartsWith("En devoluciones totales NO se permite modificar", contestador.Mensajes(0))
+            agregar.Close()
+            mdi.Dispose()
+        End Using
+        Assert.Equal("7.00|3.00", CStr(Consulta("SELECT GROUP_CONCAT(FORMAT(Cantidad, 2) ORDER BY IdDevolucionD SEPARATOR '|') FROM AVI014DEVD WHERE IdCompraEO = @v0 AND IdDevolucionE <> @v1", compra, anterior)(0)))
+        Assert.Equal(0D, Existencia(datos(1)))
+        Assert.Equal(0D, Existencia(datos(2)))
+    End Sub
 End Class
