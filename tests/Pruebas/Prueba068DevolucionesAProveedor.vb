@@ -154,7 +154,8 @@ Public Class Prueba068DevolucionesAProveedor
     End Sub
 
     ''' <summary>
-    ''' Devolución total after a partial return of 3 and 1 pieces: the purchase shows what went back and
+    ''' Devolución total after a partial return of 3 and 1 pieces, of a purchase whose two products were
+    ''' bought again later in another branch: the purchase is still found and shows what went back and
     ''' what is left, every line is filled with the pieces still in stock (7 and 3), a line cannot be
     ''' changed on its own, and once registered nothing of the purchase is left in stock.
     ''' </summary>
@@ -162,9 +163,12 @@ Public Class Prueba068DevolucionesAProveedor
     Public Sub UnaDevolucionTotalDevuelveLoQueQuedaEnExistencia()
         Dim datos = CompraGrabada()
         Dim compra = CInt(datos(0))
+        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha) VALUES (2, 968, 'R', NOW())")
+        Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Almacen, Cantidad, Costo) " &
+                 "SELECT (SELECT MAX(IdCompraE) FROM AVI014COM), Producto, Descripcion, 2, 5, Costo FROM AVI014COMD WHERE IdCompraE = @v0", compra)
         Dim anterior = CInt(Consulta("CALL sp_GrabarDAPEncabezado(NOW(), @v0, 'DAÑADAS', 'CAJERO1')", compra)(1))
         For Each linea In {New Object() {datos(1), 3}, New Object() {datos(2), 1}}
-            Consulta("CALL sp_GrabarDAPDetalle(@v0, @v1, (SELECT IdCompraD FROM AVI014COMD WHERE Producto = @v2), @v3, 1, 0)", anterior, compra, linea(0), linea(1))
+            Consulta("CALL sp_GrabarDAPDetalle(@v0, @v1, (SELECT IdCompraD FROM AVI014COMD WHERE IdCompraE = @v1 AND Producto = @v2), @v3, 1, 0)", anterior, compra, linea(0), linea(1))
         Next
         Dim errores As New List(Of String)
         Dim devolver As String = Nothing

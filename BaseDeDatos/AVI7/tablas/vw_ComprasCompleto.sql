@@ -2,12 +2,14 @@
 -- cada producto, con las columnas en el orden en que la rejilla las lee. Detrás de ellas, los datos
 -- de su compra con sus importes y piezas, que lee la búsqueda de compras de una devolución a
 -- proveedor (068 ucAgregarDevolucionTP, con Distinct: un renglón por compra; su Fecha es el día, que el
--- filtro de fechas de la pantalla compara con sus dos días).
+-- filtro de fechas de la pantalla compara con sus dos días). Una compra sin ninguna última partida
+-- (sus productos se compraron de nuevo después) queda en un renglón sin producto, que el catálogo,
+-- que busca por producto o descripción, no muestra.
 CREATE OR REPLACE VIEW vw_ComprasCompleto AS
 SELECT d.Producto, d.Descripcion, d.CodigoAlterno, d.Marca, m.Descripcion AS DescripcionMarca,
        d.Departamento, p.Descripcion AS DescripcionDepartamento, d.Familia, f.Descripcion AS DescripcionFamilia,
        d.Moneda, d.Moneda AS MonedaDescripcion, d.TipoCambio, d.KitArmado, c.TipoDeDocumento,
-       d.IdCompraE, d.IdCompraD,
+       c.IdCompraE, d.IdCompraD,
        c.Proveedor, IFNULL(v.Nombre, '') AS ProveedorNombre, DATE(c.Fecha) AS Fecha, c.Almacen AS AlmacenCompra,
        IFNULL(a.Nombre, '') AS AlmacenNombreCompra, IFNULL(t.Descripcion, '') AS TipoDeDocumentoDescripcion,
        c.SFactura, c.NFactura, c.Remision, c.OrdenDeCompra, c.FechaPedido, c.FechaSurtido, c.TotalPedido,
@@ -20,8 +22,9 @@ SELECT d.Producto, d.Descripcion, d.CodigoAlterno, d.Marca, m.Descripcion AS Des
        s.PrecioFinalME * c.TipoCambio AS TotalPrecioFinalMN, s.PrecioFinalME AS TotalPrecioFinalME,
        c.Situacion, c.UsuarioIngreso, c.FechaIngreso, c.APartirDe,
        IFNULL(pt.EquivalenciaEnDias, 0) AS `Equivalencia en dias`, NULL AS IdCompraEO, NULL AS IdCompraDO
-  FROM AVI014COMD d
-  JOIN AVI014COM c ON c.IdCompraE = d.IdCompraE
+  FROM AVI014COM c
+  LEFT JOIN AVI014COMD d ON d.IdCompraE = c.IdCompraE
+        AND d.IdCompraD = (SELECT MAX(u.IdCompraD) FROM AVI014COMD u WHERE u.Producto = d.Producto)
   LEFT JOIN AVI013MAR m ON m.Marca = d.Marca
   LEFT JOIN AVI007DEP p ON p.Departamento = d.Departamento
   LEFT JOIN AVI008FAM f ON f.Familia = d.Familia
@@ -37,5 +40,4 @@ SELECT d.Producto, d.Descripcion, d.CodigoAlterno, d.Marca, m.Descripcion AS Des
                             WHERE r.IdCompraD = u.IdCompraD AND NOT e.OperacionCancelada), 0)) AS Vendidas,
                SUM(IFNULL((SELECT SUM(r.PiezasMerma) FROM AVI018MMAD r WHERE r.IdCompraD = u.IdCompraD), 0)) AS Merma,
                SUM(IFNULL((SELECT SUM(r.Cantidad) FROM AVI014DEVD r WHERE r.IdCompraDO = u.IdCompraD), 0)) AS Devueltas
-          FROM AVI014COMD u GROUP BY u.IdCompraE) s ON s.IdCompraE = d.IdCompraE
- WHERE d.IdCompraD = (SELECT MAX(u.IdCompraD) FROM AVI014COMD u WHERE u.Producto = d.Producto);
+          FROM AVI014COMD u GROUP BY u.IdCompraE) s ON s.IdCompraE = c.IdCompraE;
