@@ -134,8 +134,8 @@ Public Class PruebaExistencias
         Return CInt(Prueba046Catalogos.Consulta("SELECT MAX(IdMermaE) FROM AVI018MMA")(0))
     End Function
 
-    Private Shared Function Existencia(producto As String) As Decimal
-        Return CDec(Prueba046Catalogos.Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v", producto)(0))
+    Private Shared Function Existencia(producto As String, Optional almacen As Integer = 1) As Decimal
+        Return CDec(Prueba046Catalogos.Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = " & almacen & " AND Producto = @v", producto)(0))
     End Function
 
     ''' <summary>Opens Compras > Mermas and makes the row of the waste current, as a click on it does.</summary>
@@ -229,6 +229,163 @@ Public Class PruebaExistencias
             Assert.Equal("1,2", CStr(Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(Anaquel ORDER BY Anaquel) FROM AVI016INVA WHERE IdInventarioE = " & CStr(inventario(0)))(0)))
             Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvInventarios"), DataGridView)
             Assert.Equal(marca, CStr(rejilla.Rows(0).Cells("Descripcion").Value))
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
+    ''' An inventory of a new branch over one shelf, opened as Nuevo saves it, with two products bought there;
+    ''' answers the branch.
+    ''' </summary>
+    Friend Shared Function InventarioAbierto(marca As String) As Integer
+        Dim almacen As Integer = 800000 + CInt(Now.Ticks Mod 100000)
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI002NAV (Almacen, IdNave, Descripcion) VALUES ({almacen}, 1, 'NAVE A')")
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI002ZNA (Almacen, IdNave, IdZona, Descripcion) VALUES ({almacen}, 1, 1, 'ZONA FRIA')")
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI002ANA (Almacen, IdNave, IdZona, IdAnaquel, Descripcion) VALUES ({almacen}, 1, 1, 1, 'LACTEOS')")
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI016INVE (Almacen, Fecha, Descripcion, TipoDeInventario, UsuarioDeApertura) VALUES ({almacen}, NOW(), 'ANUAL', 'GE', 'CAJERO1')")
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI016INVA (IdInventarioE, Almacen, Nave, Zona, Anaquel) SELECT MAX(IdInventarioE), {almacen}, 1, 1, 1 FROM AVI016INVE")
+        CompraYVenta(marca & "A", almacen, 10, 0)
+        CompraYVenta(marca & "B", almacen, 2, 0)
+        Return almacen
+    End Function
+
+    ''' <summary>
+    ''' Productos > Inventario > Inventarios, Capturar on the inventory's shelf: a product typed with no quantity
+    ''' is refused, two are counted, a repeated one is refused; Verificar then takes a new count of the first.
+    ''' </summary>
+    <Fact>
+    Public Sub LaCuentaDeUnAnaquelSeCapturaYSeVerifica()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = "IC" & (Now.Ticks Mod 100000000)
+            Dim almacen = InventarioAbierto(marca)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvInventarios")
+            Entrar(CType(Prueba046Catalogos.Caja(lista, "dgvInventarios"), DataGridView), 0, 0)
+            Entrar(CType(Prueba046Catalogos.Caja(lista, "dgvAnaqueles"), DataGridView), 0, 0)
+            Dim enter = Sub(f As Form, caja As String, texto As String)
+                            Prueba046Catalogos.Caja(f, caja).Text = texto
+                            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Prueba046Catalogos.Caja(f, caja), {New KeyPressEventArgs(ChrW(13))})
+                        End Sub
+            Prueba046Catalogos.CuandoAbra("frmCapturarInventario",
+                Sub(f)
+                    enter(f, "tbProducto", marca & "A")
+                    enter(f, "tbCantidad", "7")
+                    Prueba046Catalogos.Caja(f, "tbProducto").Text = marca & "B"
+                    Prueba046Catalogos.Caja(f, "tbCantidad").Text = "3"
+                    CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+                    Prueba046Catalogos.Caja(f, "tbProducto").Text = marca & "A"
+                    Prueba046Catalogos.Caja(f, "tbCantidad").Text = "1"
+                    CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+                    CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(lista, "btnCapturar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal(2, contestador.Mensajes.Count)
+            Assert.Contains("Especifique una cantidad", contestador.Mensajes(0))
+            Assert.Contains("ya se tiene registrado", contestador.Mensajes(1))
+            Prueba046Catalogos.CuandoAbra("frmCapturarInventario",
+                Sub(f)
+                    Dim rejilla = CType(Prueba046Catalogos.Caja(f, "dgvInventarioE"), DataGridView)
+                    Entrar(rejilla, 0, 0)
+                    GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(0, 0)})
+                    Prueba046Catalogos.Caja(f, "tbCantidad").Text = "6"
+                    CType(Prueba046Catalogos.Caja(f, "btnVerificar"), Button).PerformClick()
+                    CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(lista, "btnVerificar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim cuenta = Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(CONCAT_WS(':', Producto, ExistenciaSistema, ExistenciaCaptura, IFNULL(ExistenciaVerificacion, '-'), UsuarioDeCaptura) ORDER BY IdInventarioD) FROM AVI016INVD WHERE Almacen = " & almacen)
+            Assert.Equal($"{marca}A:10.000:7.000:6.000:CAJERO1,{marca}B:2.000:3.000:-:CAJERO1", CStr(cuenta(0)))
+            Assert.Equal(2, contestador.Mensajes.Count)
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>The counts of the two products of InventarioAbierto, verified (A: 10 in the system, 6 counted; B: 2 and 5).</summary>
+    Friend Shared Sub CuentasVerificadas(marca As String, almacen As Integer)
+        For Each cuenta In {({"A", "10", "6"}), ({"B", "2", "5"})}
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI016INVD (IdInventarioE, Almacen, Nave, Zona, Anaquel, Producto, ExistenciaSistema, PrecioCompra, ExistenciaCaptura, FechaDeCaptura, UsuarioDeCaptura, ExistenciaVerificacion, FechaDeVerificacion, UsuarioDeVerificacion) SELECT MAX(IdInventarioE), {almacen}, 1, 1, 1, @v, {cuenta(1)}, 2, {cuenta(2)}, NOW(), 'CAJERO1', {cuenta(2)}, NOW(), 'CAJERO1' FROM AVI016INVE", marca & cuenta(0))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Productos > Inventario > Aplicar inventario: Buscar lists the branch's inventory, its shelf is applied; each counted
+    ''' product is applied to its purchase line through the adjustment dialog (an exit of what is missing, an entry of
+    ''' what is over), so the stock becomes the count, also what its purchase line offers; a product already applied is
+    ''' refused; the inventory is applied.
+    ''' </summary>
+    <Fact>
+    Public Sub AplicarUnInventarioDejaLaExistenciaContada()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = "IA" & (Now.Ticks Mod 100000000)
+            Dim almacen = InventarioAbierto(marca)
+            CuentasVerificadas(marca, almacen)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvAplicarInventario")
+            CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
+            Dim clic = Sub(rejilla As DataGridView, columna As Integer, renglon As Integer)
+                           Entrar(rejilla, renglon, columna)
+                           GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(columna, renglon)})
+                       End Sub
+            clic(CType(Prueba046Catalogos.Caja(lista, "dgvInventariosE"), DataGridView), 2, 0)
+            Entrar(CType(Prueba046Catalogos.Caja(lista, "dgvInventariosA"), DataGridView), 0, 0)
+            Prueba046Catalogos.CuandoAbra("frmAplicarInventario",
+                Sub(f)
+                    Dim productos = CType(Prueba046Catalogos.Caja(f, "dgvProductos"), DataGridView)
+                    Dim compras = CType(Prueba046Catalogos.Caja(f, "dgvCompras"), DataGridView)
+                    For Each producto In {0, 1}
+                        clic(productos, 6, producto)
+                        Prueba046Catalogos.CuandoAbra("frmAplicarPI",
+                            Sub(d)
+                                Prueba046Catalogos.Caja(d, "tbMotivo").Text = "CONTEO ANUAL"
+                                CType(Prueba046Catalogos.Caja(d, "btnAceptar"), Button).PerformClick()
+                            End Sub)
+                        clic(compras, compras.Columns("comPiezasAInventario").Index, 0)
+                    Next
+                    clic(productos, 6, 0)
+                    clic(compras, compras.Columns("comPiezasAInventario").Index, 0)
+                    f.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(lista, "btnAplicarAnaquel"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("ya ha sido aplicado", contestador.Mensajes.Single())
+            Assert.Equal({6D, 5D}, {Existencia(marca & "A", almacen), Existencia(marca & "B", almacen)})
+            Dim compra = Prueba046Catalogos.Consulta("SELECT IdCompraE FROM AVI014COMD WHERE Producto = @v", marca & "A")(0)
+            Assert.Equal(6D, CDec(Prueba046Catalogos.Consulta($"CALL sp_ConsultaProductosParaTraspaso({compra})")(2)))
+            Dim movimientos = Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(CONCAT_WS(':', CantidadAgregada, CantidadRestada, CONCAT(MotivoDeAgregar, MotivoDeRestar), Usuario) ORDER BY IdMovimiento) FROM AVI016INVM m JOIN AVI016INVE e ON e.IdInventarioE = m.IdInventarioE WHERE e.Almacen = " & almacen)
+            Assert.Equal("0.000:4.000:CONTEO ANUAL:CAJERO1,3.000:0.000:CONTEO ANUAL:CAJERO1", CStr(movimientos(0)))
+            Assert.Equal({"1", "CAJERO1"}, Prueba046Catalogos.Consulta("SELECT CONCAT(Aplicado + 0), UsuarioDeAplicacion FROM AVI016INVE WHERE Almacen = " & almacen).Select(Function(x) CStr(x)))
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
+    ''' Productos > Inventario > Movimientos: the movements of an applied inventory, listed by its number; Eliminar on
+    ''' one (asked first) deletes it, and its product's stock is back to what the system had.
+    ''' </summary>
+    <Fact>
+    Public Sub LosMovimientosDeUnInventarioSeListanYSeBorran()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim marca As String = "IM" & (Now.Ticks Mod 100000000)
+            Dim almacen = InventarioAbierto(marca)
+            CuentasVerificadas(marca, almacen)
+            Dim inventario = CInt(Prueba046Catalogos.Consulta("SELECT MAX(IdInventarioE) FROM AVI016INVE")(0))
+            For Each cuenta In {({"A", "0, '', 4, 'FALTANTE'"}), ({"B", "3, 'SOBRANTE', 0, ''"})}
+                Dim l = Prueba046Catalogos.Consulta("SELECT i.IdInventarioD, d.IdCompraE, d.IdCompraD FROM AVI016INVD i JOIN AVI014COMD d ON d.Producto = i.Producto WHERE i.Producto = @v", marca & cuenta(0))
+                Prueba046Catalogos.Consulta($"CALL sp_GrabarMovimientoPorInventario({inventario}, {l(0)}, {l(1)}, {l(2)}, NOW(), {cuenta(1)}, 'CAJERO1')")
+            Next
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvMovimientos")
+            Prueba046Catalogos.Caja(lista, "tbInventarios").Text = $" {inventario}. "
+            CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
+            Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvMovimientos"), DataGridView)
+            Dim filas = rejilla.Rows.Cast(Of DataGridViewRow).OrderBy(Function(r) CStr(r.Cells(4).Value)).ToList()
+            Assert.Equal({marca & "A:0:4:FALTANTE", marca & "B:3:0:SOBRANTE"}, filas.Select(Function(r) $"{r.Cells(4).Value}:{CInt(r.Cells(10).Value)}:{CInt(r.Cells(12).Value)}:{r.Cells(11).Value}{r.Cells(13).Value}"))
+            Assert.Equal({6D, 5D}, {Existencia(marca & "A", almacen), Existencia(marca & "B", almacen)})
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(rejilla.Columns("dgvEliminar").Index, filas(0).Index)})
+            Assert.Contains("será borrado", contestador.Mensajes.Single())
+            Assert.Equal(1, rejilla.Rows.Count)
+            Assert.Equal({10D, 5D}, {Existencia(marca & "A", almacen), Existencia(marca & "B", almacen)})
             mdi.Dispose()
         End Using
     End Sub

@@ -8,7 +8,8 @@ BEGIN
     SELECT c.IdCompraE, c.Proveedor, IFNULL(p.Nombre, '') AS ProveedorNombre, c.Remision, c.SFactura, c.NFactura,
            c.PorcentajeDescuento, c.Moneda, c.TipoCambio, d.IdCompraD, d.Producto, d.Descripcion,
            e.PiezasSurtidas, e.PiezasDProveedor,
-           e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma - e.PiezasDProveedor AS PiezasExistencia,
+           e.PiezasSurtidas - e.PiezasVendidas - e.PiezasMerma + e.PiezasAInventario - e.PiezasRInventario
+           - e.PiezasDProveedor AS PiezasExistencia,
            d.Costo * d.TipoCambio AS DCostoMN, d.PorcentajeDescuento AS DPorcentajeDescuentoMN,
            d.Costo * d.TipoCambio * d.PorcentajeDescuento / 100 AS DImporteDescuentoMN,
            d.Costo * d.TipoCambio * (1 - d.PorcentajeDescuento / 100) AS DPrecioFinalMN,

@@ -17,8 +17,9 @@ SELECT d.Producto, d.Descripcion, d.CodigoAlterno, d.Marca, m.Descripcion AS Des
        c.PorcentajeDescuento, s.DescuentoMN AS TotalImporteDescuentoMN, c.Plazo,
        IFNULL(pt.Descripcion, '') AS PeriodoDeTiempoDescripcion, s.Surtidas AS PiezasTSurtidas,
        s.Devueltas AS PiezasTDProveedor, s.Vendidas AS PiezasTVendidas, 0 AS PiezasTDCliente,
-       0 AS PiezasTAInventario, 0 AS PiezasTRInventario, s.Merma AS PiezasTMerma,
-       s.Surtidas - s.Vendidas - s.Merma - s.Devueltas AS PiezasTExistencia, 0 AS PiezasTApartado,
+       s.AInventario AS PiezasTAInventario, s.RInventario AS PiezasTRInventario, s.Merma AS PiezasTMerma,
+       s.Surtidas - s.Vendidas - s.Merma + s.AInventario - s.RInventario - s.Devueltas AS PiezasTExistencia,
+       0 AS PiezasTApartado,
        s.PrecioFinalME * c.TipoCambio AS TotalPrecioFinalMN, s.PrecioFinalME AS TotalPrecioFinalME,
        c.Situacion, c.UsuarioIngreso, c.FechaIngreso, c.APartirDe,
        IFNULL(pt.EquivalenciaEnDias, 0) AS `Equivalencia en dias`, NULL AS IdCompraEO, NULL AS IdCompraDO
@@ -39,5 +40,7 @@ SELECT d.Producto, d.Descripcion, d.CodigoAlterno, d.Marca, m.Descripcion AS Des
                SUM(IFNULL((SELECT SUM(r.Cantidad) FROM VentasD r JOIN VentasE e ON e.IdVentaE = r.IdVentaE
                             WHERE r.IdCompraD = u.IdCompraD AND NOT e.OperacionCancelada), 0)) AS Vendidas,
                SUM(IFNULL((SELECT SUM(r.PiezasMerma) FROM AVI018MMAD r WHERE r.IdCompraD = u.IdCompraD), 0)) AS Merma,
+               SUM(IFNULL((SELECT SUM(r.CantidadAgregada) FROM AVI016INVM r WHERE r.IdCompraD = u.IdCompraD), 0)) AS AInventario,
+               SUM(IFNULL((SELECT SUM(r.CantidadRestada) FROM AVI016INVM r WHERE r.IdCompraD = u.IdCompraD), 0)) AS RInventario,
                SUM(IFNULL((SELECT SUM(r.Cantidad) FROM AVI014DEVD r WHERE r.IdCompraDO = u.IdCompraD), 0)) AS Devueltas
           FROM AVI014COMD u GROUP BY u.IdCompraE) s ON s.IdCompraE = c.IdCompraE;
