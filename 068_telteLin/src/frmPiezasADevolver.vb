@@ -71,6 +71,7 @@ Public Class frmPiezasADevolver
             Case Keys.Escape
                 tbSalir.Text = "S"
                 Hide()
+                Close()
         End Select
     End Sub
 
@@ -82,6 +83,7 @@ Public Class frmPiezasADevolver
             Case 27
                 ' Unlike the form's Escape handler, this leaves tbSalir as it is.
                 Me.Hide()
+                Me.Close()
             Case 13
                 Call btnAceptar_Click(sender, e)
             Case Else

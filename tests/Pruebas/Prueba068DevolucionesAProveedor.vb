@@ -47,15 +47,16 @@ Public Class Prueba068DevolucionesAProveedor
 
     ''' <summary>
     ''' Agregar: the purchase is found by its supplier, picked in the search (also after paging back),
-    ''' opened for a partial return, refused without a motive, then 3 pieces of the first product and 1
-    ''' of the second are returned: the return and its lines are written with their costs and the
-    ''' branch's stock of each product falls by what went back.
+    ''' opened for a partial return, refused without a motive, a quantity given up with Escape, then 3
+    ''' pieces of the first product and 1 of the second are returned: the return and its lines are
+    ''' written with their costs and the branch's stock of each product falls by what went back.
     ''' </summary>
     <Fact>
     Public Sub UnaDevolucionDeDosProductosBajaLaExistencia()
         Dim datos = CompraGrabada()
         Dim compra = CInt(datos(0))
         Dim errores As New List(Of String)
+        Dim cancelado As String = Nothing
         Using contestador As New ContestadorDeMensajes
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim lista = Prueba046Catalogos.Abrir(mdi, "TerProDevolucionesAProveedor")
@@ -85,6 +86,13 @@ Public Class Prueba068DevolucionesAProveedor
                     Try
                         Dim renglones = CType(Caja(d, "dgvCompras"), DataGridView)
                         CType(Caja(d, "btnRegistrar"), Button).PerformClick()
+                        ' Escape in the quantity box closes it and leaves the line as it was.
+                        Prueba046Catalogos.CuandoAbra("frmPiezasADevolver",
+                            Sub(p)
+                                GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Caja(p, "tbCantidad"), {New KeyPressEventArgs(ChrW(27))})
+                            End Sub)
+                        Clic(renglones, 0, 13)
+                        cancelado = CStr(renglones(13, 0).Value)
                         For Each piezas In {3, 1}
                             Dim renglon = If(piezas = 3, 0, 1)
                             Prueba046Catalogos.CuandoAbra("frmPiezasADevolver",
@@ -103,6 +111,7 @@ Public Class Prueba068DevolucionesAProveedor
                 End Sub)
             CType(Caja(agregar, "btnDevolucionP"), Button).PerformClick()
             Assert.Empty(errores)
+            Assert.Equal("", cancelado)
             Assert.Single(contestador.Mensajes)
             Assert.StartsWith("Especifique el motivo de la devolucion.", contestador.Mensajes(0))
             agregar.Close()
