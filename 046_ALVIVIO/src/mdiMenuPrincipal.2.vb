@@ -2864,4 +2864,103 @@ Partial Public Class mdiMenuPrincipal
 
 #End Region
 
+#Region "Compras > Sub división de producto"
+
+    ''' <summary>
+    ''' Opens the product subdivision screen as a maximized child. It is the only screen here that
+    ''' gets both the national currency code and its name.
+    ''' </summary>
+    Private Sub ComSubDivisionDeProducto_Click(sender As Object, e As EventArgs) Handles ComSubDivisionDeProducto.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmSDProductos
+        With frmC.UcSDProductos1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .MonedaNacional = gMonedaNacional
+            .MonedaNacionalNombre = gMonedaNacionalNombre
+            .Usuario = gUsuario.Trim
+        End With
+        frmC.UcSDProductos1.InicializarControl()
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComSubDivisionDeProducto_Click
+#End Region
+
+#Region "Productos/Inventario/Aplicar inventario"
+    ''' <summary>
+    ''' Opens the apply-inventory screen as a maximized child, following the same order: properties
+    ''' first, then InicializarControl, then MdiParent and Show.
+    ''' </summary>
+    Private Sub ProInvAplicarInventario_Click(sender As Object, e As EventArgs) Handles ProInvAplicarInventario.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmAplicarInventarios
+        With frmC.UcAplicarInventarios1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+        End With
+        frmC.UcAplicarInventarios1.InicializarControl()
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProInvAplicarInventario_Click
+#End Region
+
+#Region "Productos/Inventario/Movimientos"
+    ''' <summary>
+    ''' Opens inventory movements as a maximized child, using the same sequence of property setup,
+    ''' InicializarControl, MdiParent and Show.
+    ''' </summary>
+    Private Sub ProInvMovimientos_Click(sender As Object, e As EventArgs) Handles ProInvMovimientos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmMovimientosInventario
+        With frmC.UcMovimientos1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+        End With
+        frmC.UcMovimientos1.InicializarControl()
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ProInvMovimientos_Click
+#End Region
+
+#Region "Facturas > Cancelar factura"
+    Private Sub FacCancelarFactura_Click(sender As Object, e As EventArgs) Handles FacCancelarFactura.Click
+
+        ' Invoice cancellation follows the same order as ticket invoicing: configure the control,
+        ' initialize it, then attach it to the MDI parent and show it.
+        Dim fCF As New frmCancelarFacturas
+        With fCF
+            With .UcCancelarFacturas1
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Usuario = gUsuario
+
+                .InicializarControl()
+            End With
+
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+#End Region
+
 End Class

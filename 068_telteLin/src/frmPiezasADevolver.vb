@@ -42,15 +42,18 @@ Public Class frmPiezasADevolver
                 Exit Sub
             Else
                 pPiezas = varcan
-                ' "A" marks an accepted quantity. Hiding the form keeps it alive, so Piezas and
-                ' tbSalir can still be read.
+                ' "A" marks an accepted quantity. Hidden and closed (Mono ends a modal dialog only when it
+                ' closes); a dialog shown modally is not disposed on closing, so Piezas and tbSalir can
+                ' still be read.
                 tbSalir.Text = "A"
                 Me.Hide()
+                Me.Close()
             End If
         Else
             pPiezas = varcan
             tbSalir.Text = "A"
             Me.Hide()
+            Me.Close()
         End If
     End Sub
 
@@ -68,6 +71,7 @@ Public Class frmPiezasADevolver
             Case Keys.Escape
                 tbSalir.Text = "S"
                 Hide()
+                Close()
         End Select
     End Sub
 
@@ -79,6 +83,7 @@ Public Class frmPiezasADevolver
             Case 27
                 ' Unlike the form's Escape handler, this leaves tbSalir as it is.
                 Me.Hide()
+                Me.Close()
             Case 13
                 Call btnAceptar_Click(sender, e)
             Case Else

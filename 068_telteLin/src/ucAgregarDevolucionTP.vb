@@ -447,7 +447,7 @@ Public Class ucAgregarDevolucionTP
     End Sub
 
     ''' <summary>
-    ''' Opens the supplier search dialog on table GARLERA010PRV, with key Proveedor and description
+    ''' Opens the supplier search dialog on table AVI010PRV, with key Proveedor and description
     ''' Nombre. Key and description are returned through the ByRef arguments only when a record was
     ''' chosen.
     ''' </summary>
@@ -457,7 +457,7 @@ Public Class ucAgregarDevolucionTP
         With oForma
             .UcBuscar1.BaseDeDatos = pBDD
             .UcBuscar1.Servidor = pSRV
-            .UcBuscar1.TablaOVista = "GARLERA010PRV"
+            .UcBuscar1.TablaOVista = "AVI010PRV"
             .UcBuscar1.CampoLlave = "Proveedor"
             .UcBuscar1.CampoDescripcion = "Nombre"
             .Visible = False
@@ -526,7 +526,7 @@ Public Class ucAgregarDevolucionTP
         ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadoPor)
         ' Afterward, the page and page-count values are written back into the two boxes, so the
         ' boxes show whatever those variables hold after the call.
-        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_GARLERA014DEVE", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
+        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_ComprasCompleto", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()
         tbPagina.Text = lPagina
         tbPaginas.Text = lPaginas
@@ -549,8 +549,6 @@ Public Class ucAgregarDevolucionTP
         Dim lOrdenadoPor As Object = Nothing
 
         ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadoPor)
-        ' This routine queries vw_ComprasCompleto, while the other paging routines query
-        ' vw_GARLERA014DEVE.
         oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_ComprasCompleto ", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()
         tbPagina.Text = lPagina
@@ -582,7 +580,7 @@ Public Class ucAgregarDevolucionTP
         End If
 
         ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadoPor)
-        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_GARLERA014DEVE", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
+        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_ComprasCompleto", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()
         tbPagina.Text = lPagina
         tbPaginas.Text = lPaginas
@@ -614,7 +612,7 @@ Public Class ucAgregarDevolucionTP
         End If
 
         ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadoPor)
-        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_GARLERA014DEVE", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
+        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_ComprasCompleto", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()
         tbPagina.Text = lPagina
         tbPaginas.Text = lPaginas
@@ -651,7 +649,7 @@ Public Class ucAgregarDevolucionTP
         End If
 
         ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadoPor)
-        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_GARLERA014DEVE", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
+        oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_ComprasCompleto", lCampos, lCondiciones, lOrdenadoPor, dgvCompras, rc_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()
         tbPagina.Text = lPagina
         tbPaginas.Text = lPaginas

@@ -20,7 +20,7 @@ Public Class Prueba019NotaDeCredito
             Dim venta = CInt(E("INSERT INTO VentasE (FechaDeVenta, Almacen, Cliente, FormaDePago, LetraDeFactura, NumeroDeFactura) VALUES ('2031-05-02', 1, 965, 1, 'F', 77); SELECT LAST_INSERT_ID()"))
             Dim renglon = CInt(E($"INSERT INTO VentasD (IdVentaE, Producto, Descripcion, Cantidad, Precio, Importe) VALUES ({venta}, 'N1', 'MARTILLO', 4, 100, 400); SELECT LAST_INSERT_ID()"))
             E($"INSERT INTO VentasDImpuestos (IdVentaE, IdVentaD, Impuesto, TipoFactor, TasaOCuota, Importe) VALUES ({venta}, {renglon}, '002', 'Tasa', 0.16, 64)")
-            Dim nota = CInt(E("INSERT INTO NotasDeCreditoE (Descripcion, Fecha, Almacen, Cliente, Moneda, Serie, Folio) VALUES ('DEVOLUCION', '2031-05-03', 1, 965, 'MXN', 'NC', '12'); SELECT LAST_INSERT_ID()"))
+            Dim nota = CInt(E("INSERT INTO NotasDeCreditoE (Descripcion, FechaNDC, Almacen, Cliente, Moneda, Serie, Folio) VALUES ('DEVOLUCION', '2031-05-03', 1, 965, 'MXN', 'NC', '12'); SELECT LAST_INSERT_ID()"))
             E($"INSERT INTO NotasDeCreditoD (IdNDCE, IdVentaE, IdVentaD, CantidadDevuelta) VALUES ({nota}, {venta}, {renglon}, 2)")
 
             Dim NombrePDF As String = Nothing, ArchivoPDF As String = Nothing

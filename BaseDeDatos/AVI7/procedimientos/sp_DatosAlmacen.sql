@@ -1,6 +1,6 @@
 -- Datos de un almacén por su número (042 clsMantAlmacenes.ConsultaDatosAlmacen): sus columnas, y con los
--- nombres que lee el editor de almacenes (094 ucAlmacen.MoverDatosRSAlFormulario) las que allí se llaman de otro modo;
--- las rutas de los archivos, con los de la impresión de notas de crédito (019 frmRptNDC).
+-- nombres que lee el editor de almacenes (094 ucAlmacen.MoverDatosRSAlFormulario) las que allí se llaman de otro modo,
+-- y las rutas de facturación con los que leen 059, 048 y 019 (impresión de notas de crédito).
 DROP PROCEDURE IF EXISTS sp_DatosAlmacen;
 DELIMITER //
 CREATE PROCEDURE sp_DatosAlmacen(IN pAlmacen INT)
@@ -22,7 +22,8 @@ BEGIN
            DescuentoAplicaTeniendoAdeudo AS `Descuento aplica teniendo adeudo`, DescuentoModificableEnLaVenta AS `Descuento modificable en la venta`,
            VigenciaDeCotizacionesEnDias AS `Vigencia de cotizaciones en dias`, ContrasenaParaBorradoEnCaja AS `Contraseña para borrado en caja`,
            IFNULL(MetodoDeInventario, 0) AS `Metodo de inventario`,
-           RutaDePDF AS `Ruta archivo de facturas PDF`, RutaDeXML AS `Ruta archivo de facturas XML`
+           RutaDeUtilerias AS `Ruta de utilerias`, RutaDePDF AS `Ruta archivo de facturas PDF`,
+           RutaDeXML AS `Ruta archivo de facturas XML`, RutaDeLOGS AS `Ruta archivos log`
       FROM AVI002ALM a WHERE Almacen = pAlmacen;
 END //
 DELIMITER ;

@@ -5,7 +5,7 @@ DELIMITER //
 CREATE PROCEDURE sp_DatosNotaDeCreditoE(IN pIdNDCE INT)
 BEGIN
     SELECT n.IdNDCE, n.Descripcion, n.Almacen, n.Serie, n.Folio, n.UUID, n.Moneda, n.TipoCambio,
-           DATE_FORMAT(n.Fecha, '%Y-%m-%d') AS fecha,
+           DATE_FORMAT(n.FechaNDC, '%Y-%m-%d') AS fecha,
            a.RFC AS Emisor_rfc, a.Nombre AS Emisor_nombre,
            n.Cliente AS Receptor_numero, c.RFC AS Receptor_rfc, c.Nombre AS Receptor_nombre,
            (SELECT SUM(v.Importe * d.CantidadDevuelta / v.Cantidad) FROM NotasDeCreditoD d
