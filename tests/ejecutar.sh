@@ -17,15 +17,30 @@ grep -q legacyUnhandledExceptionPolicy "$runner.config" ||
     sed -i 's|<runtime>|<runtime>\n    <legacyUnhandledExceptionPolicy enabled="1" />|' "$runner.config"
 # Mono's libgdiplus now and then aborts on a font freed by the finalizer thread ("double free",
 # Native Crash Reporting) and its crash reporter may then hang: a run is bounded in time, and a run
-# that Mono itself brought down (not a failed test) is made once more. The tests run in the runner's
+# that Mono itself brought down (not a failed test) is made once more. Once the runner has printed
+# its summary, that summary is the result: a runner still alive 30 s later (its crash reporter
+# hanging on the finalizer's abort) is ended with its process group. The tests run in the runner's
 # own domain: unloading a separate one runs those finalizers before the summary and may abort it.
 for intento in 1 2; do
     registro=$(mktemp)
     set +e
-    timeout -k 30 1200 xvfb-run -a mono "$runner" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow -noappdomain "$@" 2>&1 | tee "$registro"
-    rc=${PIPESTATUS[0]}
+    setsid bash -c 'timeout -k 30 1200 xvfb-run -a mono "$0" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow -noappdomain "${@:2}" 2>&1 | tee "$1"; exit "${PIPESTATUS[0]}"' \
+        "$runner" "$registro" "$@" &
+    grupo=$!
+    espera=0
+    while kill -0 "$grupo" 2>/dev/null; do
+        if grep -q "=== TEST EXECUTION SUMMARY ===" "$registro"; then
+            espera=$((espera + 1))
+            [ "$espera" -gt 15 ] && kill -- -"$grupo" 2>/dev/null
+        fi
+        sleep 2
+    done
+    wait "$grupo"
+    rc=$?
     set -e
-    if [ "$rc" -ne 0 ] && [ "$intento" -eq 1 ] && grep -q "Native Crash Reporting" "$registro"; then
+    if grep -q "=== TEST EXECUTION SUMMARY ===" "$registro"; then
+        grep -Eq "Total: [0-9]+, Errors: 0, Failed: 0," "$registro" && rc=0 || rc=1
+    elif [ "$rc" -ne 0 ] && [ "$intento" -eq 1 ] && grep -q "Native Crash Reporting" "$registro"; then
         echo "tests/ejecutar.sh: Mono aborted in native code (not a test failure); running the tests once more" >&2
         rm -f "$registro"; continue
     fi
