@@ -117,6 +117,21 @@ Public Class clsCapturaDePagos
             Return Captura.Cambio
         End Get
     End Property
+    Public ReadOnly Property PagoInicial As Decimal
+        Get
+            Return Captura.PagoInicial
+        End Get
+    End Property
+    Public ReadOnly Property PagoInicialMN As Decimal
+        Get
+            Return Captura.PagoInicialMN
+        End Get
+    End Property
+    Public ReadOnly Property NumeroDePagos As Integer
+        Get
+            Return Captura.NumeroDePagos
+        End Get
+    End Property
     Public ReadOnly Property CodigoDeFin As String
         Get
             Return Captura.CodigoDeFin

@@ -9,6 +9,7 @@ Partial Class ucCaja
     Friend WithEvents btnF7 As System.Windows.Forms.Button
     Friend WithEvents btnF6 As System.Windows.Forms.Button
     Friend WithEvents pbG3S As PictureBox
+    Friend WithEvents pbBELTAVEL As PictureBox
     Friend WithEvents btnF5 As System.Windows.Forms.Button
     Friend WithEvents btnF4 As System.Windows.Forms.Button
     Friend WithEvents btnF3 As System.Windows.Forms.Button

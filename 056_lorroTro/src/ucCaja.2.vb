@@ -358,7 +358,7 @@ Partial Public Class ucCaja
             cmbMoneda.SelectedIndex = 0
             tbMonedaNacional.Visible = False
             If cmbMoneda.Items.Count > 0 Then
-                Dim Hmo As New clsMantHistoricoMonedas
+                Dim Hmo As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim ConsultaCmd As OleDb.OleDbDataReader = Nothing
                 ' Only the first row of the returned reader is read. If it has no rows,
                 ' pMonedaVenta and pTdCSel keep whatever values they held before.

@@ -363,7 +363,7 @@ Partial Class frmDescuento
     Friend WithEvents pnlPVME As Panel
     Friend WithEvents lblPrecioVenta As Label
     Friend WithEvents tbPrecioVenta As TextBox
-    Friend WithEvents tbSalir As TextBox
+    Public WithEvents tbSalir As TextBox
     Friend WithEvents tbPrecioFinal As TextBox
     Friend WithEvents lblImporte As Label
     Friend WithEvents lblPrecioFinal As Label

@@ -14,6 +14,7 @@ Public Class frmDescuento
     ''' these flags and return without recalculating, which stops the handlers from feeding back
     ''' into each other.
     ''' </summary>
+    Private oProcGenerales As New clsProcGenerales.clsProcGenerales
     Private pCalcPD As Boolean = False
     Private pCalcID As Boolean = False
     Private pMN As String = ""          'String 

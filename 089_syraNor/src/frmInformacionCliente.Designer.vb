@@ -50,5 +50,5 @@ Partial Class frmInformacionCliente
 
     End Sub
 
-    Friend WithEvents UcConsultaInformacion1 As aviClientes.ucConsultaInformacion
+    Public WithEvents UcConsultaInformacion1 As aviClientes.ucConsultaInformacion
 End Class
