@@ -2831,4 +2831,384 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Ventas > Operar caja"
+    Private Sub VenOperarCaja_Click(ByVal sender As Object, ByVal e As EventArgs) _
+    Handles VenOperarCaja.Click
+        '
+        Dim FechaDeOperacion As Date = Nothing
+        ' FechaDeOperacion here is a local that hides the class field, so opening a cash register
+        ' never changes the date that quoters use.
+        Dim NumeroDeCaja As Integer = 0
+        ' After VerificaSiHayCajasAbiertas this holds the open cash-register window whose settings
+        ' are reused, and it stays Nothing when none is open.
+        Dim frmCaja As frmCaja = Nothing
+        Dim ImpresoraT1 As Object = Nothing
+        Dim ITT48 As Boolean = Nothing
+        Dim ITT58 As Boolean = Nothing
+        Dim ITT80 As Boolean = Nothing
+        ' The MAC values and the USB VendorId and ProductId exist only in the cash-register path;
+        ' the quoter path has none of them.
+        Dim ITTMAC As Object = Nothing
+        Dim ImpresoraT2 As Object = Nothing
+        Dim IEIMT As Boolean = Nothing
+        Dim IMT48 As Boolean = Nothing
+        Dim IMT58 As Boolean = Nothing
+        Dim IMT80 As Boolean = Nothing
+        Dim IMTMAC As Object = Nothing
+        Dim ImpresoraD As Object = Nothing
+        Dim IDMAC As Object = Nothing
+        Dim UsarBascula As Boolean = Nothing
+        Dim Puerto As Object = Nothing
+        Dim VendorId As Integer = Nothing
+        Dim ProductId As Integer = Nothing
+        Dim Baudrate As Integer = Nothing
+        Dim Datos As Object = Nothing
+        ' StopBits is read as StopBits from the setup control but as NStopBits from an open cash
+        ' register, and it is written back to NStopBits.
+        Dim StopBits As Integer = Nothing
+        Dim Paridad As Object = Nothing
+        Dim Handshake As Object = Nothing
+        ' Ok gates both the opening-float dialog and the creation of the cash-register window.
+        Dim Ok As Boolean = False
+        '
+        If VerificaSiHayCajasAbiertas(NumeroDeCaja, FechaDeOperacion, frmCaja) = 0 Then
+            '
+            'Si no hay cajas abiertas pedimos los parámetros del formulario de punto
+            ' de venta.
+            '
+            gInstanciaDeCaja = -1
+            '
+            Dim frmAbrirCaja As New frmAbrirCaja
+            '
+            With frmAbrirCaja
+                '
+                .Text = "Abrir caja"
+                '
+                ' Cargamos los valores requeridos para el inicio del control.
+                '
+                .UcPuntoDeVentaConfiguracion1.SVR = gServer
+                ' The control is given Now as the operation date, and the date used afterwards is
+                ' read back from it once the dialog closes.
+                .UcPuntoDeVentaConfiguracion1.BDD = gBaseDeDatos
+                .UcPuntoDeVentaConfiguracion1.DGyCP = dsDGyCP
+                .UcPuntoDeVentaConfiguracion1.FechaDeOperacion = Now
+                .UcPuntoDeVentaConfiguracion1.Almacen = gAlmacen
+                .UcPuntoDeVentaConfiguracion1.Programa = "OC"
+                ' As in the quoter path, IniciarControl runs only after every input property is
+                ' assigned.
+                .UcPuntoDeVentaConfiguracion1.Grupo = gGrupo
+                '
+                ' Y ahora sí invocamos el método IniciarControl.
+                '
+                .UcPuntoDeVentaConfiguracion1.IniciarControl()
+                '
+                .StartPosition = FormStartPosition.CenterScreen
+                ' The dialog blocks, so NumeroDeCaja and the device settings are read only after
+                ' the user accepts or cancels.
+                .ShowDialog(Me)
+                '
+                If .UcPuntoDeVentaConfiguracion1.Salir = "A" Then
+                    '
+                    Ok = True
+                    '
+                    FechaDeOperacion = .UcPuntoDeVentaConfiguracion1.FechaDeOperacion
+                    '
+                    NumeroDeCaja = .UcPuntoDeVentaConfiguracion1.CajaSeleccionada
+                    '
+                    Dim Estatus As String = .UcPuntoDeVentaConfiguracion1.Estatus
+                    '
+                    Dim MostrarImpresion As Boolean = .UcPuntoDeVentaConfiguracion1.MostrarImpresion
+                    '
+                    ImpresoraT1 = .UcPuntoDeVentaConfiguracion1.ImpresoraT1
+                    ' Values declared inside this block exist only here and are not passed to the
+                    ' cash-register window below.
+                    Dim TipoDeImpresoraTT As Object = .UcPuntoDeVentaConfiguracion1.TipoDeImpresoraTT
+                    Dim DescripcionTT As Object = .UcPuntoDeVentaConfiguracion1.DescripcionTT
+                    Dim MembreteTT As Object = .UcPuntoDeVentaConfiguracion1.MembreteTT
+                    Dim LeyendaTT As Object = .UcPuntoDeVentaConfiguracion1.LeyendaTT
+                    Dim EAITT As Boolean = .UcPuntoDeVentaConfiguracion1.EAITT
+                    ITT48 = .UcPuntoDeVentaConfiguracion1.ITT48
+                    ITT58 = .UcPuntoDeVentaConfiguracion1.ITT58
+                    ITT80 = .UcPuntoDeVentaConfiguracion1.ITT80
+                    ' ITTMAC, IMTMAC and IDMAC are copied alongside their printers and passed on
+                    ' to the cash-register control.
+                    ITTMAC = .UcPuntoDeVentaConfiguracion1.ITTMAC
+                    '
+                    ImpresoraT2 = .UcPuntoDeVentaConfiguracion1.ImpresoraT2
+                    Dim TipoDeImpresoraMT As Object = .UcPuntoDeVentaConfiguracion1.TipoDeImpresoraMT
+                    Dim DescripcionMT As Object = .UcPuntoDeVentaConfiguracion1.DescripcionMT
+                    Dim MembreteMT As Object = .UcPuntoDeVentaConfiguracion1.MembreteMT
+                    Dim LeyendaMT As Object = .UcPuntoDeVentaConfiguracion1.LeyendaMT
+                    IEIMT = .UcPuntoDeVentaConfiguracion1.IEIMT
+                    Dim EAIMT As Boolean = .UcPuntoDeVentaConfiguracion1.EAIMT
+                    IMT48 = .UcPuntoDeVentaConfiguracion1.IMT48
+                    IMT58 = .UcPuntoDeVentaConfiguracion1.IMT58
+                    IMT80 = .UcPuntoDeVentaConfiguracion1.IMT80
+                    IMTMAC = .UcPuntoDeVentaConfiguracion1.IMTMAC
+                    '
+                    ImpresoraD = .UcPuntoDeVentaConfiguracion1.ImpresoraD
+                    Dim TipoDeImpresoraD As Object = .UcPuntoDeVentaConfiguracion1.TipoDeImpresoraD
+                    IDMAC = .UcPuntoDeVentaConfiguracion1.IDMAC
+                    '
+                    UsarBascula = .UcPuntoDeVentaConfiguracion1.UsarBascula
+                    Puerto = .UcPuntoDeVentaConfiguracion1.Puerto
+                    ' VendorId and ProductId are copied with the serial settings, so the cash
+                    ' register receives both sets of scale parameters.
+                    VendorId = .UcPuntoDeVentaConfiguracion1.VendorId
+                    ProductId = .UcPuntoDeVentaConfiguracion1.ProductId
+                    Baudrate = .UcPuntoDeVentaConfiguracion1.BaudRate
+                    Datos = .UcPuntoDeVentaConfiguracion1.Datos
+                    StopBits = .UcPuntoDeVentaConfiguracion1.StopBits
+                    Paridad = .UcPuntoDeVentaConfiguracion1.Paridad
+                    ' The printer check runs only after all values are copied, and a failure
+                    ' leaves the copied values in place but sets Ok to False.
+                    Handshake = .UcPuntoDeVentaConfiguracion1.Handshake
+                    '
+                    If (String.IsNullOrWhiteSpace(ImpresoraT1) Or ImpresoraT1 Is DBNull.Value) _
+                    And (String.IsNullOrWhiteSpace(ImpresoraT2) Or ImpresoraT2 Is DBNull.Value) _
+                    And (String.IsNullOrWhiteSpace(ImpresoraD) Or ImpresoraD Is DBNull.Value) _
+                    Then
+                        ' The warning appears only when all three printers are empty or DBNull;
+                        ' for example, ImpresoraT1 set and both others blank passes the check.
+                        Call MsgBox("La caja no tiene asignada al menos una impresora de" _
+                        & " Tickets. Asigne una y continue.", MsgBoxStyle.Exclamation, "SIN IMPRESORA")
+                        ' Clearing Ok here also skips the opening-float dialog, since that dialog
+                        ' is shown only when Ok is True.
+                        Ok = False
+                    End If
+                    '
+                Else
+                    '
+                    Ok = False
+                    '
+                End If
+                '
+            End With
+            '
+            frmAbrirCaja.Dispose()
+            '
+            If Ok AndAlso NumeroDeCaja > 0 Then
+                '
+                Dim frmFondoDeCaja As New frmFondoDeCaja
+                ' The opening cash float is asked for only when a cash register is newly set up,
+                ' never when settings are reused from an already open one.
+                With frmFondoDeCaja
+                    '
+                    With .UcFondoDeCaja1
+                        '
+                        .Almacen = gAlmacen
+                        ' The float control receives the same cash register, date, warehouse and
+                        ' connection chosen in the setup dialog.
+                        .Caja = NumeroDeCaja
+                        .FechaDeOperacion = FechaDeOperacion
+                        .Servidor = gServer
+                        .BaseDeDatos = gBaseDeDatos
+                        '
+                    End With
+                    '
+                    .UcFondoDeCaja1.IniciarControl()
+                    '
+                    .StartPosition = FormStartPosition.CenterScreen
+                    ' The dialog blocks, so TotalEfectivo below holds the total entered when it
+                    ' closes.
+                    .ShowDialog(Me)
+                    '
+                    If .UcFondoDeCaja1.TotalEfectivo <= 0 Then
+                        ' A total of zero or less, for example closing the dialog without entering
+                        ' any cash, cancels opening the cash register.
+                        Ok = False
+                    End If
+                    '
+                End With
+                '
+                frmFondoDeCaja.Dispose()
+                '
+            End If
+            '
+        Else
+            '
+            'Si ya hay una caja abierta, obtenemos de ella los valores requeridos.
+            '
+            'Recuperamos los valores que necesitamos de la instancia ya abierta de Caja.
+            '
+            FechaDeOperacion = frmCaja.UcCaja1.FechaDeOperacion
+            '
+            NumeroDeCaja = frmCaja.UcCaja1.Caja
+            '
+            ImpresoraT1 = frmCaja.UcCaja1.ImpresoraT1
+            ' An open cash register supplies the date and cash-register number as well as the
+            ' devices, so additional windows work on the same cash register and date as the first.
+            ITT48 = frmCaja.UcCaja1.ITT48
+            ITT58 = frmCaja.UcCaja1.ITT58
+            ITT80 = frmCaja.UcCaja1.ITT80
+            ITTMAC = frmCaja.UcCaja1.ITTMAC
+            '
+            ImpresoraT2 = frmCaja.UcCaja1.ImpresoraT2
+            IEIMT = frmCaja.UcCaja1.IEIMT
+            IMT48 = frmCaja.UcCaja1.IMT48
+            IMT58 = frmCaja.UcCaja1.IMT58
+            IMT80 = frmCaja.UcCaja1.IMT80
+            IMTMAC = frmCaja.UcCaja1.IMTMAC
+            '
+            ImpresoraD = frmCaja.UcCaja1.ImpresoraD
+            IDMAC = frmCaja.UcCaja1.IDMAC
+            '
+            UsarBascula = frmCaja.UcCaja1.UsarBascula
+            Puerto = frmCaja.UcCaja1.Puerto
+            VendorId = frmCaja.UcCaja1.VendorId
+            ProductId = frmCaja.UcCaja1.ProductId
+            Baudrate = frmCaja.UcCaja1.BaudRate
+            Datos = frmCaja.UcCaja1.Datos
+            StopBits = frmCaja.UcCaja1.NStopBits
+            Paridad = frmCaja.UcCaja1.Paridad
+            ' Like the quoter path, this branch always sets Ok to True without asking for a float
+            ' again.
+            Handshake = frmCaja.UcCaja1.Handshake
+            '
+            Ok = True
+            '
+        End If
+        '
+        If Ok AndAlso NumeroDeCaja > 0 Then
+            '
+            'De aquí en adelante solo tomamos el valor de la variable NumeroDeCaja,
+            ' ya que los demas son los mismos para todos los cajeros.
+            '
+            Dim frmCaja1 As New frmCaja
+            '
+            With frmCaja1
+                '
+                With .UcCaja1
+                    '
+                    .Servidor = gServer
+                    ' The date passed is the one read from the setup control or the open cash
+                    ' register, not the class field used by quoters.
+                    .BaseDeDatos = gBaseDeDatos
+                    .FechaDeOperacion = FechaDeOperacion
+                    .Almacen = gAlmacen
+                    ' AlmacenNombre is trimmed here but passed untrimmed to the quoter and the
+                    ' cash-cut list.
+                    .AlmacenNombre = gAlmacenNombre.Trim
+                    .Caja = NumeroDeCaja
+                    .MonedaNacional = gMonedaNacional
+                    .DGyCP = dsDGyCP
+                    .NombreDeUsuario = gNombre.Trim
+                    .ManejaSistemaDePuntos = ManejaSistemaDePuntos
+                    ' VersionDeDemostracion receives gFacturacionDePrueba, and VersionFactura is
+                    ' passed only to cash-register windows.
+                    .VersionDeDemostracion = gFacturacionDePrueba
+                    .Usuario = gUsuario
+                    .Password = gPassword
+                    .Prefijo = Prefijo
+                    .RutaDeReportes = RutaDeReportes
+                    .VigenciaDeCotizacionesEnDias = VigenciaDeCotizacionesEnDias
+                    .ClienteGenerico = ClienteGenerico
+                    .VersionFactura = VersionFactura
+                    '
+                    .ImpresoraT1 = ImpresoraT1
+                    ' Only the printer names, flags and MAC values are passed; the printer types,
+                    ' descriptions, letterheads and legends read in the setup branch are not.
+                    .ITT48 = ITT48
+                    .ITT58 = ITT58
+                    .ITT80 = ITT80
+                    .ITTMAC = ITTMAC
+                    .ImpresoraT2 = ImpresoraT2
+                    .IEIMT = IEIMT
+                    .IMT48 = IMT48
+                    .IMT58 = IMT58
+                    .IMT80 = IMT80
+                    .IMTMAC = IMTMAC
+                    '
+                    .ImpresoraD = ImpresoraD
+                    .IDMAC = IDMAC
+                    '
+                    .UsarBascula = UsarBascula
+                    .Puerto = Puerto
+                    ' The cash register receives both the USB identifiers and the serial
+                    ' parameters, with StopBits set through NStopBits.
+                    .VendorId = VendorId
+                    .ProductId = ProductId
+                    .BaudRate = Baudrate
+                    .Datos = Datos
+                    .NStopBits = StopBits
+                    .Paridad = Paridad
+                    .Handshake = Handshake
+                    '
+                End With
+                '
+                .UcCaja1.LecturasYAsignacionesIniciales()
+                ' The startup calls run in the same order as for the quoter, after every property
+                ' of UcCaja1 is set.
+                .UcCaja1.ControlesEnInicioDeOperacion()
+                .UcCaja1.CargarPelicula()
+                '
+                gInstanciaDeCaja += 1
+                '
+                Dim Instancia As Object
+                '
+                If gInstanciaDeCaja > 0 Then
+                    ' gInstanciaDeCaja follows the same pattern as the quoter counter: -1 after a
+                    ' reset, 0 for PRINCIPAL, then VIRTUAL 01, VIRTUAL 02 and so on.
+                    Instancia = "VIRTUAL " & Format(gInstanciaDeCaja, "00")
+                Else
+                    ' The title pads the cash-register number to three digits, so cash register 7
+                    ' shows as "CAJA 007".
+                    Instancia = "PRINCIPAL"
+                End If
+                '
+                .Text = ("CAJA " & Format(NumeroDeCaja, "000") & " ") _
+                & Instancia & " " & "USUARIO:[" & gNombre.ToUpper.Trim & "] " _
+                & "FECHA DE OPERACION" & ":" & "[" & Format(FechaDeOperacion, "yyyy-MM-dd") & "]"
+                '
+                .NumeroDeCaja = NumeroDeCaja
+                ' The number and date are also stored on the form itself, apart from its control,
+                ' together with the instance number in Tag.
+                .FechaDeOperacion = FechaDeOperacion
+                .Tag = gInstanciaDeCaja
+                ' As with the quoter, no MdiParent is set, so the cash register opens as its own
+                ' maximized window.
+                .WindowState = FormWindowState.Maximized
+                .Show()
+                '
+            End With
+            '
+        End If
+        '
+        Exit Sub
+        '
+    End Sub
+
+    ''' <summary>
+    ''' Counts open cash-register forms, meaning forms of type frmCaja whose Name is "frmCaja", and
+    ''' returns that count. NumeroDeCaja and FechaDeOperacion get the values of the last match in
+    ''' Application.OpenForms order, and Caja0 gets the last match whose Tag is "0".
+    ''' </summary>
+    Private Function VerificaSiHayCajasAbiertas(ByRef NumeroDeCaja As Integer,
+    ByRef FechaDeOperacion As Date,
+    ByRef Caja0 As frmCaja) As Integer
+        Dim pResultado As Integer = 0
+
+        ' Caja0 is reset first, so a caller never keeps a stale reference. NumeroDeCaja and
+        ' FechaDeOperacion are left unchanged when no form matches, so callers must check the
+        ' returned count.
+        Caja0 = Nothing
+        For Each vtCaja As frmCaja In Windows.Forms.Application.OpenForms().OfType(Of frmCaja)
+            If vtCaja.Name.Trim() = "frmCaja" Then
+                NumeroDeCaja = vtCaja.NumeroDeCaja
+                FechaDeOperacion = vtCaja.FechaDeOperacion
+                ' Example: two open registers, the first tagged "0" and the second "1", return 2.
+                ' Caja0 then points at the first, while NumeroDeCaja and FechaDeOperacion come
+                ' from the second.
+                If vtCaja.Tag = "0" Then
+                    Caja0 = vtCaja
+                End If
+                pResultado = pResultado + 1
+            End If
+        Next
+
+        Return pResultado
+
+    End Function
+#End Region
+
 End Class

@@ -125,7 +125,7 @@ Public Class frmImporteDePago
 
             If cmbMoneda.Items.Count > 0 Then
 
-                Dim oHistTC As New clsAVI7N.clsMantHistoricoMonedas
+                Dim oHistTC As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim dr As OleDb.OleDbDataReader
 
                 dr = Nothing

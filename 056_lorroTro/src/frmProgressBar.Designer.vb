@@ -73,8 +73,8 @@ Partial Public Class frmProgressBar
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents pbrAvance As System.Windows.Forms.ProgressBar
-    Friend WithEvents lblTitulo As System.Windows.Forms.Label
+    Public WithEvents pbrAvance As System.Windows.Forms.ProgressBar
+    Public WithEvents lblTitulo As System.Windows.Forms.Label
     Friend WithEvents pbxAvance As System.Windows.Forms.PictureBox
 
 End Class

@@ -625,4 +625,460 @@ Partial Module mdlProcesosGlobales
     End If
     Return newArray
   End Function
+  ''' <summary>
+  ''' Point-of-sale variant. It resets the line id, product, description, quantity, the unit, final
+  ''' and global prices in the selected currency, the currency and the exchange rate.
+  ''' </summary>
+  Public Sub LimpiarCamposDeCapturaPorProductoPOS(ByRef cIdPOSD As Integer, ByRef cProducto As String, ByRef cDescripcion As String, ByRef cCantidad As Decimal, ByRef cPrecioPorUnidad As Decimal, ByRef cPrecioPorUnidadMN As Decimal, ByRef cPrecioFinal As Decimal, ByRef cPrecioFinalMN As Decimal, ByRef cPrecioGlobal As Decimal, ByRef cPrecioGlobalMN As Decimal, ByRef cMoneda As String, ByRef cTipoCambio As Decimal)
+    cIdPOSD = 0
+    cProducto = ""
+    cDescripcion = ""
+    cCantidad = 0
+    cPrecioPorUnidad = 0
+    cPrecioFinal = 0
+    cPrecioGlobal = 0
+    cMoneda = ""
+    cTipoCambio = 0
+  End Sub
+  ''' <summary>
+  ''' Point-of-sale version: adds the line's global price, quantity already included, to the total
+  ''' and the MN total. Each subtotal is then set equal to its new total, so earlier subtotal text
+  ''' is ignored. Example: total 500 and global 150 leave subtotal and total both at "650.00".
+  ''' </summary>
+  Public Sub AcumulaImportesEnTotalesPOS(Moneda As Object, TipoCambio As Decimal, PrecioPorUnidad As Decimal, PrecioPorUnidadMN As Decimal, PrecioFinal As Decimal, PrecioFinalMN As Decimal, PrecioGlobal As Decimal, PrecioGlobalMN As Decimal, ByRef tbSubTotal As TextBox, ByRef tbTotalAPagar As TextBox, ByRef tbSubTotalMN As TextBox, ByRef tbTotalAPagarMN As TextBox)
+    Dim cSubTotal As Decimal = 0
+    Dim cTotal As Decimal = 0
+    Dim cSubTotalMN As Decimal = 0
+    Dim cTotalMN As Decimal = 0
+    If IsNumeric(tbSubTotal.Text) Then
+      cSubTotal = tbSubTotal.Text
+    End If
+    If IsNumeric(tbTotalAPagar.Text) Then
+      cTotal = tbTotalAPagar.Text
+    End If
+    If IsNumeric(tbSubTotalMN.Text) Then
+      cSubTotalMN = tbSubTotalMN.Text
+    End If
+    If IsNumeric(tbTotalAPagarMN.Text) Then
+      cTotalMN = tbTotalAPagarMN.Text
+    End If
+    cTotal += PrecioGlobal
+    cSubTotal = cTotal
+    cTotalMN += PrecioGlobalMN
+    cSubTotalMN = cTotalMN
+    tbSubTotal.Text = Format(cSubTotal, "###,###,###,##0.00####")
+    tbTotalAPagar.Text = Format(cTotal, "###,###,###,##0.00####")
+    tbSubTotalMN.Text = Format(cSubTotalMN, "###,###,###,##0.00####")
+    tbTotalAPagarMN.Text = Format(cTotalMN, "###,###,###,##0.00####")
+  End Sub
+  ''' <summary>
+  ''' Point-of-sale counterpart: records a payment header for the register and returns its IdPOSE,
+  ''' or 0 when the first row does not report "OK".
+  ''' </summary>
+  Public Function ObtenerConsecutivoDeOperacionDeCajaPOS(pBaseDeDatos As String, pServidor As String, pFechaDePago As Date, pAlmacen As Integer, pCaja As Integer, pMoneda As Object, pTipoCambio As Decimal, pUsuario As String) As Long
+    Dim cResultado As Integer = 0
+    Dim orstPagos As OleDb.OleDbDataReader = Nothing
+    orstPagos = oMantOpCaja.GrabarConsecutivoPOS(pBaseDeDatos, pServidor, pFechaDePago, pAlmacen, pCaja, pMoneda, pTipoCambio, pUsuario)
+    If orstPagos.HasRows Then
+      orstPagos.Read()
+      If orstPagos("Resultado") = "OK" Then
+        cResultado = orstPagos("IdPOSE")
+      End If
+    End If
+    orstPagos.Close()
+
+    Return cResultado
+  End Function
+  ''' <summary>
+  ''' Returns the next payment-detail id for a payment code within a point-of-sale header, or 0 when
+  ''' the result is not "OK".
+  ''' </summary>
+  Public Function ObtenerConsecutivoDetalleDePagoPOS(pBaseDeDatos As String, pServidor As String, pIdPOSE As Integer, pCodigo As String) As Integer
+    Dim cResultado As Long = 0
+
+    Dim orstPagosDetalle As OleDb.OleDbDataReader = Nothing
+    orstPagosDetalle = oMantOpCaja.ConsecutivoPagoDetallePOS(pBaseDeDatos, pServidor, pIdPOSE, pCodigo)
+    If orstPagosDetalle.HasRows Then
+      orstPagosDetalle.Read()
+      If orstPagosDetalle("Resultado") = "OK" Then
+        cResultado = orstPagosDetalle("IdPOSD")
+      End If
+    End If
+    orstPagosDetalle.Close()
+
+    Return cResultado
+  End Function
+  ''' <summary>
+  ''' The abonos table of 009's module of the same purpose, which ucCajaAbonos fills (009's module is
+  ''' Friend there).
+  ''' </summary>
+  Public Sub DefinirTablaAbonos(ByRef dtABO As DataTable)
+        dtABO.Columns.Add("IdVentaE", System.Type.GetType("System.Int32"))
+        dtABO.Columns.Add("IdAbonoE", System.Type.GetType("System.Int32"))
+        ' FechaDeCobro is stored as text, so sorting or comparing it follows string order rather
+        ' than date order.
+        dtABO.Columns.Add("FechaDeCobro", System.Type.GetType("System.String"))
+        dtABO.Columns.Add("TotalACobrar", System.Type.GetType("System.Decimal"))
+        ' Each amount column is paired with a column of the same name ending in MN. Moneda and
+        ' TipoCambio sit alongside these pairs in the same row.
+        dtABO.Columns.Add("TotalACobrarMN", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("Moneda", System.Type.GetType("System.String"))
+        dtABO.Columns.Add("TipoCambio", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("DiasVencidos", System.Type.GetType("System.Int32"))
+        dtABO.Columns.Add("Abono", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("AbonoMN", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("Interes", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("InteresMN", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("InteresMoratorio", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("InteresMoratorioMN", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("GastosCobranza", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("GastosCobranzaMN", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("BonificacionI", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("BonificacionIMN", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("BonificacionIM", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("BonificacionIMMN", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("BonificacionGC", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("BonificacionGCMN", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("Saldo", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("SaldoMN", System.Type.GetType("System.Decimal"))
+        dtABO.Columns.Add("VersionFactura", System.Type.GetType("System.String"))
+    End Sub
+
+  ''' <summary>
+  ''' The till's form of 070's KeyPressEnCboPrecio (ucCaja's call): the price chosen in the combo goes
+  ''' to the row as there, the till's totals add it (the line's price, discount, taxes and points) and
+  ''' the line is registered through RegistrarProducto with the till's header boxes, as ucCaja does
+  ''' for a price taken directly.
+  ''' </summary>
+  Public Sub KeyPressEnCboPrecio(ByVal e As KeyPressEventArgs, ByVal Programa As String, ByVal pBaseDeDatos As String, ByVal pServidor As String,
+                            ByVal MonSel As Object, ByVal TdCSel As Decimal,
+                            ByVal pEtiquetaXP As Boolean, ByVal pImpresoraT2 As String, ByVal pAlmacenNombre As Object,
+                        ByVal pFechaVenta As Date, ByRef pIdEncabezado As Integer, ByVal pFechaDeOperacion As Date,
+                        ByVal pAlmacen As Integer, ByVal pCotizador As Integer, ByVal pCaja As Integer, ByVal pNombreDeUsuario As String, ByRef cIdDetalle As Integer, ByRef cProducto As String, ByRef cClaveProdServ As String,
+                        ByRef cDescripcion As String, ByRef cCantidad As Decimal, ByRef cUnidad As String, ByRef cClaveUnidad As String,
+                        ByRef cNumeroDeSerie As String, ByRef cPrecioPorUnidad As Decimal, ByRef cPrecioPorUnidadMN As Decimal,
+                        ByRef cPorcentajeDescuento As Decimal, ByRef cDescuento As Decimal, ByRef cDescuentoMN As Decimal,
+                        ByRef cPrecioFinal As Decimal, ByRef cPrecioFinalMN As Decimal, ByRef cImpRetenidos As Decimal, ByRef cImpRetenidosMN As Decimal,
+                        ByRef cImpTrasladados As Decimal, ByRef cImpTrasladadosMN As Decimal, ByRef cPrecioGlobal As Decimal,
+                        ByRef cPrecioGlobalMN As Decimal, ByRef cImpRetGlobal As Decimal, ByRef cImpRetGlobalMN As Decimal,
+                        ByRef cImpTraGlobal As Decimal, ByRef cImpTraGlobalMN As Decimal, ByRef cDetImpRet(,,) As Object, ByRef cDetImpTra(,,) As Object,
+                        ByRef cValorSignificativo As Integer, ByRef cListaDePrecios As Integer, ByRef cValorEnPuntos As Decimal,
+                        ByRef cIdCompraE As Object, ByRef cIdCompraD As Object, ByRef cMoneda As String,
+                        ByRef cTipoCambio As Decimal, ByRef cPorcentajeDeDescuento As Decimal, ByRef cPermitirFracciones As Boolean,
+                        ByRef cPermiteFracciones As Boolean, ByRef cPermiteCambiarCantidad As Boolean, ByRef cPermiteCambiarImporte As Boolean,
+                        ByRef cPermiteCambiarDescripcion As Boolean, ByRef cKitArmado As Integer, ByVal cRequiereSP As Integer, ByVal cCantidadSP As Integer,
+                            ByVal cProductoSobrePedido As Boolean, ByVal ArrSubPro(,) As Object,
+                            ByVal chkProcesarManual As CheckBox,
+                            ByRef dgvCaja As DataGridView, ByVal cNumeroDeRenglon As Integer, ByVal cNumeroDeRegistro As Integer, ByVal ElementoCombo As Integer, ByRef ArrPrecios(,) As Object,
+                            ByRef tbCotizacion As TextBox, ByRef tbOperacion As TextBox, ByVal tbCliente As TextBox, ByVal tbVendedor As TextBox, ByVal tbPorcentajeDeComision As TextBox,
+                            ByRef tbProcesoDeCaptura As TextBox, ByRef tbCaptura As TextBox, ByRef cboPrecio As ComboBox,
+                            ByRef tbDescuento As TextBox, ByRef tbImpuestos As TextBox, ByRef tbTotal As TextBox, ByRef tbSubTotal As TextBox,
+                            ByRef tbPuntosPorVenta As TextBox, ByRef tbTotalEnPuntos As TextBox, ByRef tbDescuentoMN As TextBox,
+                            ByRef tbImpuestosMN As TextBox, ByRef tbTotalMN As TextBox, ByRef tbSubTotalMN As TextBox,
+                            ByRef tbPuntosPorVentaMN As TextBox, ByRef tbTotalEnPuntosMN As TextBox)
+      Dim c As Short
+      Dim P1 As Integer
+      Dim P2 As Integer
+      Dim P3 As Integer
+      Dim L2 As Integer
+      Dim L5 As Integer
+      Dim ImporteADescontar As Decimal
+      Dim frmAutorizaCambioDePrecio As New frmAutorizaCambioDePrecio
+
+      ImporteADescontar = 0
+      P1 = 0
+      P2 = 0
+      P3 = 0
+      L2 = 0
+      L5 = 0
+      c = Asc(UCase(e.KeyChar))
+      If c = 27 Then
+          If chkProcesarManual.CheckState = CheckState.Checked Then
+              dgvCaja(6, cNumeroDeRenglon).Value = ""
+              dgvCaja(17, cNumeroDeRenglon).Value = ""
+              tbProcesoDeCaptura.Text = 1
+              tbCaptura.Text = cDescripcion
+          Else
+              dgvCaja.Rows.RemoveAt(dgvCaja.Rows.Count - 1)
+              LimpiarCamposDeCapturaPorProducto(cIdDetalle, cProducto, cClaveProdServ, cDescripcion, cCantidad, cUnidad, cClaveUnidad, cNumeroDeSerie, cPrecioPorUnidad,
+                                                     cPrecioPorUnidadMN, cPorcentajeDescuento, cDescuento, cDescuentoMN, cPrecioFinal, cPrecioFinalMN,
+                                                     cImpRetenidos, cImpRetenidosMN, cImpTrasladados, cImpTrasladadosMN, cPrecioGlobal, cPrecioGlobalMN, cImpRetGlobal, cImpRetGlobalMN, cImpTraGlobal, cImpTraGlobalMN, cDetImpRet, cDetImpTra,
+                                                     cValorSignificativo, cListaDePrecios, cValorEnPuntos, cIdCompraE, cIdCompraD, cMoneda,
+                                                     cTipoCambio, cPermitirFracciones, cPermiteFracciones, cPermiteCambiarCantidad, cPermiteCambiarImporte, cPermiteCambiarDescripcion, cKitArmado, cRequiereSP, cCantidadSP, cProductoSobrePedido, ArrSubPro)
+              tbProcesoDeCaptura.Text = 0
+              tbCaptura.Text = ""
+          End If
+
+          cboPrecio.Visible = False
+          cboPrecio.Enabled = False
+          tbCaptura.Visible = True
+          tbCaptura.Enabled = True
+          tbCaptura.SelectAll()
+      ElseIf c = 13 Then
+          If Len(cboPrecio.Text.Trim) > 0 Then
+              P2 = InStr(1, cboPrecio.Text, "REQUIERE AUTORIZACION")
+              If P2 > 0 Then
+                  frmAutorizaCambioDePrecio.BaseDeDatos = pBaseDeDatos
+                  frmAutorizaCambioDePrecio.Servidor = pServidor
+                  frmAutorizaCambioDePrecio.IdVentaE = pIdEncabezado
+                  frmAutorizaCambioDePrecio.StartPosition = FormStartPosition.CenterScreen
+                  frmAutorizaCambioDePrecio.ShowDialog()
+                  If IsNothing(frmAutorizaCambioDePrecio.Resultado) Or frmAutorizaCambioDePrecio.Resultado = "Denegado" Then
+                      Exit Sub
+                  End If
+                  frmAutorizaCambioDePrecio = Nothing
+              End If
+              P1 = InStr(1, cboPrecio.Text, "[")
+              L2 = InStr(1, cboPrecio.Text, "[")
+              P2 = InStr(P1, cboPrecio.Text, "]")
+              L5 = InStr(P1, cboPrecio.Text, "]")
+              P3 = InStr(1, cboPrecio.Text, "$")
+              Dim L As Integer = InStr(1, cboPrecio.Text, "$")
+              Dim S3 As Decimal = CDec(Trim(Mid(cboPrecio.Text, P1 + 1, P2 - P1 - 1)))
+              Dim S4 As Decimal = CDec(Trim(Mid(cboPrecio.Text, L2 + 1, L5 - L2 - 1)))
+              Dim S5 As Decimal = CDec(Trim(Mid(cboPrecio.Text, P3 + 1, 15)))
+              Dim S6 As Decimal = CDec(Trim(Mid(cboPrecio.Text, L + 1, 15)))
+
+              If S5 > 0 And S5 <= 9999999.99 Then
+                  MuevePrecioPorUnidadAlGrid(ArrPrecios(3, ElementoCombo), cNumeroDeRenglon, dgvCaja, cPrecioPorUnidad)
+                  MuevePrecioPorUnidadMNAlGrid(ArrPrecios(4, ElementoCombo), cNumeroDeRenglon, dgvCaja, cPrecioPorUnidadMN)
+                  MueveDescuentoAlGrid(ArrPrecios(5, ElementoCombo), cNumeroDeRenglon, dgvCaja, cPorcentajeDescuento)
+                  MueveImporteDescontadoAlGrid(ArrPrecios(6, ElementoCombo), cNumeroDeRenglon, dgvCaja, cDescuento)
+                  MueveImporteDescontadoMNAlGrid(ArrPrecios(7, ElementoCombo), cNumeroDeRenglon, dgvCaja, cDescuentoMN)
+                  MuevePrecioFinalAlGrid(ArrPrecios(8, ElementoCombo), cNumeroDeRenglon, dgvCaja, cPrecioFinal)
+                  MuevePrecioFinalMNAlGrid(ArrPrecios(9, ElementoCombo), cNumeroDeRenglon, dgvCaja, cPrecioFinalMN)
+
+                  MueveImpRetAlGrid(ArrPrecios(10, ElementoCombo), cNumeroDeRenglon, dgvCaja, cImpRetenidos)
+                  MueveImpRetMNAlGrid(ArrPrecios(11, ElementoCombo), cNumeroDeRenglon, dgvCaja, cImpRetenidosMN)
+                  MueveImpTraAlGrid(ArrPrecios(12, ElementoCombo), cNumeroDeRenglon, dgvCaja, cImpTrasladados)
+                  MueveImpTraMNAlGrid(ArrPrecios(13, ElementoCombo), cNumeroDeRenglon, dgvCaja, cImpTrasladadosMN)
+                  MuevePrecioGlobalAlGrid(ArrPrecios(14, ElementoCombo), cNumeroDeRenglon, dgvCaja, cPrecioGlobal)
+                  MuevePrecioGlobalMNAlGrid(ArrPrecios(15, ElementoCombo), cNumeroDeRenglon, dgvCaja, cPrecioGlobalMN)
+                  MueveImpRetGlobalAlGrid(ArrPrecios(16, ElementoCombo), cNumeroDeRenglon, dgvCaja, cImpRetGlobal)
+                  MueveImpRetGlobalMNAlGrid(ArrPrecios(17, ElementoCombo), cNumeroDeRenglon, dgvCaja, cImpRetGlobalMN)
+                  MueveImpTraGlobalAlGrid(ArrPrecios(18, ElementoCombo), cNumeroDeRenglon, dgvCaja, cImpTraGlobal)
+                  MueveImpTraGlobalMNAlGrid(ArrPrecios(19, ElementoCombo), cNumeroDeRenglon, dgvCaja, cImpTraGlobalMN)
+                  MueveDetalleImpuestosRetenidosAlArray(ArrPrecios(20, ElementoCombo), cNumeroDeRenglon, cDetImpRet)
+                  MueveDetalleImpuestosTrasladadosAlArray(ArrPrecios(21, ElementoCombo), cNumeroDeRenglon, cDetImpTra)
+                  MueveValorEnPuntosSeleccionadoAlGrid(ArrPrecios(22, ElementoCombo), cNumeroDeRenglon, dgvCaja, cValorEnPuntos)
+
+                  MueveValorSiginificativoAlGrid(ArrPrecios(0, ElementoCombo), cNumeroDeRenglon, dgvCaja, cValorSignificativo)
+                  MueveListaSeleccionadaAlGrid(ArrPrecios(1, ElementoCombo), cNumeroDeRenglon, dgvCaja, cListaDePrecios)
+                  If ArrPrecios(0, ElementoCombo) = 1 Then
+                      AcumulaImportesEnTotales(MonSel, TdCSel, ArrPrecios(3, ElementoCombo), ArrPrecios(4, ElementoCombo), ArrPrecios(5, ElementoCombo),
+                                                  ArrPrecios(6, ElementoCombo), ArrPrecios(7, ElementoCombo), ArrPrecios(8, ElementoCombo), ArrPrecios(9, ElementoCombo),
+                                                  ArrPrecios(14, ElementoCombo), ArrPrecios(15, ElementoCombo), ArrPrecios(16, ElementoCombo), ArrPrecios(17, ElementoCombo),
+                                                  ArrPrecios(18, ElementoCombo), ArrPrecios(19, ElementoCombo), ArrPrecios(22, ElementoCombo),
+                                                  tbSubTotal, tbDescuento, tbImpuestos, tbTotal, tbPuntosPorVenta,
+                                                  tbSubTotalMN, tbDescuentoMN, tbImpuestosMN, tbTotalMN, tbPuntosPorVentaMN)
+                  End If
+                  RegistrarProducto(Programa, pBaseDeDatos, pServidor, MonSel, TdCSel, pFechaDeOperacion, pAlmacen, pCotizador, pCaja, pNombreDeUsuario,
+                                    cNumeroDeRegistro, tbCotizacion, tbOperacion, pIdEncabezado, tbCliente, tbVendedor, tbPorcentajeDeComision,
+                                    cProducto, cClaveProdServ, cDescripcion, cCantidad, cClaveUnidad, cPrecioPorUnidad, cPrecioPorUnidadMN,
+                                    cPorcentajeDescuento, cDescuento, cDescuentoMN, cPrecioFinal, cPrecioFinalMN, cMoneda, cTipoCambio,
+                                    cImpRetenidos, cImpRetenidosMN, cImpTrasladados, cImpTrasladadosMN, cListaDePrecios, cValorSignificativo,
+                                    cNumeroDeSerie, cValorEnPuntos, cIdCompraE, cIdCompraD, cIdDetalle, cKitArmado, cRequiereSP, cCantidadSP,
+                                    cProductoSobrePedido, ArrSubPro)
+                  MueveIdDetalleAlGrid(cIdDetalle, cNumeroDeRenglon, dgvCaja, cIdDetalle)
+                  tbProcesoDeCaptura.Text = 0
+                  cboPrecio.Items.Clear()
+                  cboPrecio.Enabled = False
+                  cboPrecio.Visible = False
+                  tbCaptura.Text = ""
+                  tbCaptura.Enabled = True
+                  tbCaptura.Visible = True
+                  LimpiarCamposDeCapturaPorProducto(cIdDetalle, cProducto, cClaveProdServ, cDescripcion, cCantidad, cUnidad, cClaveUnidad, cNumeroDeSerie, cPrecioPorUnidad,
+                                         cPrecioPorUnidadMN, cPorcentajeDescuento, cDescuento, cDescuentoMN, cPrecioFinal, cPrecioFinalMN,
+                                         cImpRetenidos, cImpRetenidosMN, cImpTrasladados, cImpTrasladadosMN, cPrecioGlobal, cPrecioGlobalMN, cImpRetGlobal, cImpRetGlobalMN, cImpTraGlobal, cImpTraGlobalMN, cDetImpRet, cDetImpTra,
+                                         cValorSignificativo, cListaDePrecios, cValorEnPuntos, cIdCompraE, cIdCompraD, cMoneda,
+                                         cTipoCambio, cPermitirFracciones, cPermiteFracciones, cPermiteCambiarCantidad, cPermiteCambiarImporte, cPermiteCambiarDescripcion, cKitArmado, cRequiereSP, cCantidadSP, cProductoSobrePedido, ArrSubPro)
+                  tbCaptura.Focus()
+              End If
+          End If
+      End If
+  End Sub
+
+  ''' <summary>
+  ''' The till's form of the running totals (ucCaja's calls): the mirror of DisminuyeImportesEnTotales,
+  ''' adding one line's discount, taxes, global price and points to the boxes in both currencies.
+  ''' </summary>
+  Public Sub AcumulaImportesEnTotales(Moneda As Object, TipoCambio As Decimal, PrecioPorUnidad As Decimal, PrecioPorUnidadMN As Decimal, Descuento As Decimal, ImporteDescontado As Decimal, ImporteDescontadoMN As Decimal, PrecioFinal As Decimal, PrecioFinalMN As Decimal, PrecioGlobal As Decimal, PrecioGlobalMN As Decimal, ImpRetGlobal As Decimal, ImpRetGlobalMN As Decimal, ImpTraGlobal As Decimal, ImpTraGlobalMN As Decimal, ValorEnPuntos As Decimal, ByRef tbSubTotal As TextBox, ByRef tbDescuento As TextBox, ByRef tbImpuestos As TextBox, ByRef tbTotalAPagar As TextBox, ByRef tbPuntosXVenta As TextBox, ByRef tbSubTotalMN As TextBox, ByRef tbDescuentoMN As TextBox, ByRef tbImpuestosMN As TextBox, ByRef tbTotalAPagarMN As TextBox, ByRef tbPuntosXVentaMN As TextBox)
+    Dim cDescuento As Decimal = If(IsNumeric(tbDescuento.Text), CDec(tbDescuento.Text), 0)
+    Dim cImpuestos As Decimal = If(IsNumeric(tbImpuestos.Text), CDec(tbImpuestos.Text), 0)
+    Dim cTotal As Decimal = If(IsNumeric(tbTotalAPagar.Text), CDec(tbTotalAPagar.Text), 0)
+    Dim cPuntos As Decimal = If(IsNumeric(tbPuntosXVenta.Text), CDec(tbPuntosXVenta.Text), 0)
+    Dim cDescuentoMN As Decimal = If(IsNumeric(tbDescuentoMN.Text), CDec(tbDescuentoMN.Text), 0)
+    Dim cImpuestosMN As Decimal = If(IsNumeric(tbImpuestosMN.Text), CDec(tbImpuestosMN.Text), 0)
+    Dim cTotalMN As Decimal = If(IsNumeric(tbTotalAPagarMN.Text), CDec(tbTotalAPagarMN.Text), 0)
+
+    cDescuento += ImporteDescontado
+    cImpuestos += (ImpTraGlobal + ImpRetGlobal)
+    cTotal += PrecioGlobal
+    cPuntos += ValorEnPuntos
+    cDescuentoMN += ImporteDescontadoMN
+    cImpuestosMN += (ImpTraGlobalMN + ImpRetGlobalMN)
+    cTotalMN += PrecioGlobalMN
+
+    tbSubTotal.Text = Format(cTotal - cImpuestos, "###,###,###,##0.00####")
+    tbDescuento.Text = Format(cDescuento, "###,###,###,##0.00####")
+    tbImpuestos.Text = Format(cImpuestos, "###,###,###,##0.00####")
+    tbTotalAPagar.Text = Format(cTotal, "###,###,###,##0.00####")
+    tbPuntosXVenta.Text = cPuntos
+    tbSubTotalMN.Text = Format(cTotalMN - cImpuestosMN, "###,###,###,##0.00####")
+    tbDescuentoMN.Text = Format(cDescuentoMN, "###,###,###,##0.00####")
+    tbImpuestosMN.Text = Format(cImpuestosMN, "###,###,###,##0.00####")
+    tbTotalAPagarMN.Text = Format(cTotalMN, "###,###,###,##0.00####")
+    tbPuntosXVentaMN.Text = cPuntos
+  End Sub
+
+  ''' <summary>
+  ''' The till's form (ucCaja's and ucCajaEgresos' calls): takes the row's quantity, discount, taxes,
+  ''' global price and points (the columns of CrearDefinicionGridVentas) off the running totals.
+  ''' </summary>
+  Public Sub ObtenerLosValoresGuardadosYRestarlos(NumeroDeRegistro As Integer, dgvCaja As DataGridView, ByRef tbArticulos As TextBox, ByRef tbSubTotal As TextBox, ByRef tbSubTotalMN As TextBox, ByRef tbDescuento As TextBox, ByRef tbDescuentoMN As TextBox, ByRef tbImpuestos As TextBox, ByRef tbImpuestosMN As TextBox, ByRef tbTotal As TextBox, ByRef tbTotalMN As TextBox, ByRef tbTotalEnPuntos As TextBox, ArrSubPro(,) As Object)
+    Dim Valor = Function(Columna As Integer) As Decimal
+                  Return If(IsNumeric(dgvCaja(Columna, NumeroDeRegistro).Value), CDec(dgvCaja(Columna, NumeroDeRegistro).Value), 0)
+                End Function
+    Dim Caja = Function(tb As TextBox) As Decimal
+                 Return If(IsNumeric(tb.Text), CDec(tb.Text), 0)
+               End Function
+    Dim cImpuestos As Decimal = Caja(tbImpuestos) - (Valor(19) + Valor(21))
+    Dim cImpuestosMN As Decimal = Caja(tbImpuestosMN) - (Valor(20) + Valor(22))
+    If cImpuestos < 0 Then cImpuestos = 0
+    If cImpuestosMN < 0 Then cImpuestosMN = 0
+    Dim cTotal As Decimal = Caja(tbTotal) - Valor(17)
+    Dim cTotalMN As Decimal = Caja(tbTotalMN) - Valor(18)
+
+    tbArticulos.Text = Format(Caja(tbArticulos) - Valor(4), "###,###,###,##0.000")
+    tbDescuento.Text = Format(Caja(tbDescuento) - Valor(9), "###,###,###,##0.00####")
+    tbDescuentoMN.Text = Format(Caja(tbDescuentoMN) - Valor(10), "###,###,###,##0.00####")
+    tbImpuestos.Text = Format(cImpuestos, "###,###,###,##0.00####")
+    tbImpuestosMN.Text = Format(cImpuestosMN, "###,###,###,##0.00####")
+    tbTotal.Text = Format(cTotal, "###,###,###,##0.00####")
+    tbTotalMN.Text = Format(cTotalMN, "###,###,###,##0.00####")
+    tbSubTotal.Text = Format(cTotal - cImpuestos, "###,###,###,##0.00####")
+    tbSubTotalMN.Text = Format(cTotalMN - cImpuestosMN, "###,###,###,##0.00####")
+    tbTotalEnPuntos.Text = Caja(tbTotalEnPuntos) - Valor(26)
+  End Sub
+
+  ''' <summary>
+  ''' Registers one service or product line of a POS payment (ucCajaEgresos' calls): the payment
+  ''' header is numbered when it has none, the line gets its number, and clsRegistrarPOSSP writes
+  ''' its values.
+  ''' </summary>
+  Public Sub RegistrarProductoOServicio(pBaseDeDatos As String, pServidor As String, pFechaDeOperacion As Date, pAlmacen As Integer, pCaja As Integer, pUsuario As String, Secuencia As Integer, ByRef pIdPOSE As Integer, cProducto As String, cDescripcion As String, cCantidad As Decimal, cPrecioPorUnidad As Decimal, cPrecioPorUnidadMN As Decimal, cPrecioFinal As Decimal, cPrecioFinalMN As Decimal, cMoneda As String, cTipoCambio As Decimal, ByRef cIdPOSD As Integer)
+    If pIdPOSE = 0 Then
+      pIdPOSE = ObtenerConsecutivoDeOperacionDeCajaPOS(pBaseDeDatos, pServidor, pFechaDeOperacion, pAlmacen, pCaja, cMoneda, cTipoCambio, pUsuario)
+    End If
+    cIdPOSD = ObtenerConsecutivoDetalleDePagoPOS(pBaseDeDatos, pServidor, pIdPOSE, cProducto)
+    Dim oRegistrarPOS As New clsRegistrarPOSSP
+    With oRegistrarPOS
+      .BaseDeDatos = pBaseDeDatos
+      .Servidor = pServidor
+      .IdPOSE = pIdPOSE
+      .IdPOSD = cIdPOSD
+      .Codigo = cProducto
+      .Descripcion = cDescripcion
+      .Cantidad = cCantidad
+      .Moneda = cMoneda
+      .TipoCambio = cTipoCambio
+      .PrecioPorUnidad = cPrecioPorUnidad
+      .PrecioPorUnidadMN = cPrecioPorUnidadMN
+      .PrecioFinal = cPrecioFinal
+      .PrecioFinalMN = cPrecioFinalMN
+      .Usuario = pUsuario
+      .ProcesarPago = True
+    End With
+  End Sub
+
+
+  ''' <summary>
+  ''' [F8] Convertidor (the till's and the service payments' calls): opens 056's unit converter.
+  ''' </summary>
+  Public Sub ClicEnBtnF8(ByRef tbProcesoDeCaptura As TextBox, ByRef tbCaptura As TextBox, Dueño As Control)
+    Using fConvertidor As New frmConvertidor
+      fConvertidor.StartPosition = FormStartPosition.CenterScreen
+      fConvertidor.ShowDialog(Dueño)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' [F9] Abonos (the till's call): opens the credit payments of 056's ucCajaAbonos on the till's
+  ''' server, date, warehouse, till, currency and user.
+  ''' </summary>
+  Public Sub ClicEnBtnF9(pServidor As String, pBaseDeDatos As String, pFechaDeOperacion As Date, pAlmacen As Integer, pCaja As Integer, pMonedaNacional As String, pUsuario As String)
+    Dim fAbonos As New frmCajaAbonos
+    With fAbonos.UcCajaAbonos1
+      .Servidor = pServidor
+      .BaseDeDatos = pBaseDeDatos
+      .FechaDeOperacion = pFechaDeOperacion
+      .Almacen = pAlmacen
+      .Caja = pCaja
+      .MonedaNacional = pMonedaNacional
+      .Usuario = pUsuario
+      .DGyCP = pDGyCP
+      .LecturasYAsignacionesIniciales()
+    End With
+    fAbonos.ShowDialog()
+    fAbonos.Dispose()
+  End Sub
+
+  ''' <summary>
+  ''' [F10] Servicios (the till's call): opens the service payments of 056's ucCajaEgresos on the
+  ''' till's server, date, warehouse, till, currency and user.
+  ''' </summary>
+  Public Sub ClicEnBtnF10(pServidor As String, pBaseDeDatos As String, pFechaDeOperacion As Date, pAlmacen As Integer, pCaja As Integer, pMonedaNacional As String, pUsuario As String)
+    Dim fEgresos As New frmCajaEgresos
+    With fEgresos.UcCajaEgresos1
+      .Servidor = pServidor
+      .BaseDeDatos = pBaseDeDatos
+      .FechaDeOperacion = pFechaDeOperacion
+      .Almacen = pAlmacen
+      .Caja = pCaja
+      .MonedaNacional = pMonedaNacional
+      .Usuario = pUsuario
+      .DGyCP = pDGyCP
+      .LecturasYAsignacionesIniciales()
+    End With
+    fEgresos.ShowDialog()
+    fEgresos.Dispose()
+  End Sub
+
+  ''' <summary>
+  ''' [F5] Verificar precio (the till's and the quoter's calls): 022's price check for the warehouse,
+  ''' in a dialog over the screen that asks.
+  ''' </summary>
+  Public Sub ConsultarPrecio(pAlmacen As Integer, pBaseDeDatos As String, pServidor As String, pUsuario As String, pPassword As String, pWSLocal As Object, Dueño As Control)
+    Using fPrecio As New Form
+      Dim uc As New syleRix.ucConsultaPrecio With {.Dock = DockStyle.Fill}
+      fPrecio.Text = "VERIFICAR PRECIO"
+      fPrecio.StartPosition = FormStartPosition.CenterScreen
+      fPrecio.ClientSize = uc.Size
+      fPrecio.Controls.Add(uc)
+      uc.Servidor = pServidor
+      uc.BaseDeDatos = pBaseDeDatos
+      uc.Almacen = pAlmacen
+      uc.InicializarControl()
+      fPrecio.ShowDialog(Dueño)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' A click on the customer's debt alarm (the till's and the quoter's calls) shows what
+  ''' clsProcedimientosComunes.ClickEnAlarma says of it.
+  ''' </summary>
+  Public Sub ClicEnlblAlarma(ByRef lblAlarma As Label)
+    Dim Mensaje As String = New clsProcedimientosComunes().ClickEnAlarma(lblAlarma.Text)
+    If Mensaje > "" Then MsgBox(Mensaje, MsgBoxStyle.Information, "ADEUDO DEL CLIENTE")
+  End Sub
+
+
+  ''' <summary>
+  ''' Sends a stamped voucher's data to the corporate server (the till's, credit payments' and
+  ''' service payments' calls, each with its own twelve values). That server is the central one,
+  ''' whose connection data are hidden in this build (README), so nothing is sent.
+  ''' </summary>
+  Public Sub EnviarFacturasAlServidor(pBaseDeDatos As String, pServidor As String, V1 As Object, V2 As Object, V3 As Object, V4 As Object, V5 As Object, V6 As Object, V7 As Object, V8 As Object, V9 As Object, V10 As Object)
+  End Sub
+
 End Module

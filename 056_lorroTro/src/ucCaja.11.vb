@@ -68,6 +68,7 @@ Partial Public Class ucCaja
         Try
             Dim str As String
             str = serialPort.ReadLine()
+            pDatoDeLaBascula = str
             If Not IsNothing(str) Then Invoke(New Action(AddressOf LeerDatoDeLaBascula))
         Catch ex As Exception
             MsgBox("Error: Serial Port read timed out. " & ex.Message)

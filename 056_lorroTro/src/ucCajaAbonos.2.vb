@@ -206,7 +206,7 @@ Partial Public Class ucCajaAbonos
 
             'Buscamos el tipo de cambio de la primera moneda que se muestra en el ComboBox
             If cmbMoneda.Items.Count > 0 Then
-                Dim conMoneda As New clsAVI7N.clsMantHistoricoMonedas
+                Dim conMoneda As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim drMoneda As OleDb.OleDbDataReader = Nothing
 
                 ' Only the first row of the reader is consulted, and the combo's SelectedValue is

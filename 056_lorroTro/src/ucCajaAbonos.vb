@@ -121,6 +121,16 @@ Partial Public Class ucCajaAbonos
     Private Const tdp_PagoVencido = 1
     Private Const tdp_PagoSelectivo = 2
     Private Const tdp_PagoAutomatico = 3
+    Private Enum TipoDePago
+        Nada = tdp_Ninguno
+        PagoVencido = tdp_PagoVencido
+        PagoSelectivo = tdp_PagoSelectivo
+        PagoAutomatico = tdp_PagoAutomatico
+    End Enum
+
+    Private oImpTicket As clsImprimirTicket.clsImprimirTicket
+    Private oImpNota As clsImprimirNota.clsImprimirNota
+    Private oFactura40PPD As clsFactura.clsFactura40PPD
 
     ''' <summary>
     ''' Se aplica para los abonos en el pago selectivo

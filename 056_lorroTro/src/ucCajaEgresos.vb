@@ -108,6 +108,10 @@ Public Class ucCajaEgresos
     Private uv_MCProducto As Boolean
 
     Private oCapturarPago As clsCapturaDePago.clsCapturaDePagosPOS
+    Private oImpNota As clsImprimirNota.clsImprimirNota
+    Private oFactura40PPD As clsFactura.clsFactura40PPD
+    Private oImpTicketPOS As clsImprimirTicket.clsImprimirTicketPOS
+    Private oImpCompP As clsImprimirComprobantePago.clsImprimirComprobantePago
 
 #End Region
 
@@ -349,8 +353,8 @@ Public Class ucCajaEgresos
             'Proceso para obtener los valores del tipo de cambio
             '************************************************************************************
             If cmbMoneda.Items.Count > 0 Then
-                Dim oData As clsAVI7N.clsMantHistoricoMonedas
-                oData = New clsAVI7N.clsMantHistoricoMonedas
+                Dim oData As clsALVIVIO.clsMantHistoricoMonedas
+                oData = New clsALVIVIO.clsMantHistoricoMonedas
                 Dim rdRegistro As OleDb.OleDbDataReader = Nothing
                 ' Queried for the selected currency; only the first row of the reader is used.
                 rdRegistro = oData.TipoDeCambioPorMoneda(pBaseDeDatos, pServidor, cmbMoneda.SelectedValue)
@@ -1783,7 +1787,7 @@ Public Class ucCajaEgresos
     ''' </summary>
     Public Sub LecturasYAsignacionesIniciales()
         Dim rdRegistro As OleDb.OleDbDataReader = Nothing
-        Call CrearDefinicionGridEgresos(dgvCaja)
+        Call CrearDefinicionGridVentas(dgvCaja)
         tbFechaOperacion.Text = Format(pFechaDeOperacion, "yyyy-MM-dd")
         INFDemostracion = False
         rdRegistro = mdlDefinicionesGlobales.oMantCajas.ConsultaDatosCaja(pBaseDeDatos, pServidor, pAlmacen, pCaja)
