@@ -228,7 +228,7 @@ Public Class frmGrabaEnSP
         MensRegIngresoVendedor = ActualizarVendedorCotizacion(BaseDeDatos, Servidor, IdEncabezado, Vendedor, PorcentajeDeComision)
         'PRODUCTO
         'Grabar el detalle de la cotizacion
-        drEsteProducto = oMantCotizaciones.RegrabarCotizacionDetalle(BaseDeDatos, Servidor, IdEncabezado, IdDetalle, cDescripcion, cCantidad, cMoneda, cTipoCambio, cPrecioPorUnidad, cPrecioPorUnidadMN, cPorcentajeDeDescuento, cListaDePrecios, cNumeroDeSerie, cProductoSP, cIdCompraE, cIdCompraD)
+        drEsteProducto = oMantCotizaciones.RegrabarCotizacionDetalle(BaseDeDatos, Servidor, IdEncabezado, IdDetalle, cDescripcion, cCantidad, cMoneda, cTipoCambio, cPrecioPorUnidad, cPrecioPorUnidadMN, cPorcentajeDeDescuento, cListaDePrecios, cNumeroDeSerie, cIdCompraE, cIdCompraD)
         ' When the detail call returns no rows, neither taxes nor an error message follow, and
         ' control goes straight to the sub-product step.
         If drEsteProducto.HasRows = True Then

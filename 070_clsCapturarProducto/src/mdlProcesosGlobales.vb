@@ -1090,6 +1090,42 @@ Module mdlProcesosGlobales
         tbCotizacion.Text = Cotizador
         tbOperacion.Text = Caja
 
+        ' The line's values are written in the background by clsRegistrarProductoSP, as 089's
+        ' module of the same name hands on its order lines.
+        Dim oRegistrarProducto As New clsRegistrarProductoSP
+        With oRegistrarProducto
+            .BaseDeDatos = pBaseDeDatos
+            .Servidor = pServidor
+            .IdEncabezado = pIdEncabezado
+            .IdDetalle = IdDetalle
+            .Cliente = IIf(IsNumeric(tbCliente.Text), tbCliente.Text, 0)
+            .Vendedor = IIf(IsNumeric(tbVendedor.Text), tbVendedor.Text, 0)
+            .PorcentajeDeComision = IIf(IsNumeric(tbPorcentajeDeComision.Text), tbPorcentajeDeComision.Text, 0)
+            .Descripcion = cDescripcion
+            .Cantidad = cCantidad
+            .Moneda = cMoneda
+            .TipoCambio = cTipoCambio
+            .PrecioPorUnidad = cPrecioPorUnidad
+            .PrecioPorUnidadMN = cPrecioPorUnidadMN
+            .PorcentajeDeDescuento = cPorcentajeDescuento
+            .PrecioFinal = cPrecioFinal
+            .PrecioFinalMN = cPrecioFinalMN
+            .ListaDePrecios = cListaDePrecios
+            .NumeroDeSerie = cNumeroDeSerie
+            .IdCompraE = cIdCompraE
+            .IdCompraD = cIdCompraD
+            .ImpRet = ImpRet
+            .ImpTra = ImpTra
+            .KitArmado = cKitArmado
+            .RequiereSP = cRequiereSP
+            .ProductoSP = cProductoSobrePedido
+            .ArrSubPro = ArrSubPro
+            If Programa = "C" Then
+                .ProcesarCotizacion = True
+            ElseIf Programa = "O" Then
+                .ProcesarVenta = True
+            End If
+        End With
     End Sub
 
     ''' <summary>
@@ -1573,6 +1609,7 @@ Module mdlProcesosGlobales
             ' With no tax rows at all, the line total is final price times quantity, and the
             ' breakdown is one entry of empty text and zeros.
             PrecioUnitario = PrecioUnitario + Math.Round(PrecioFinalU * CantidadDeProducto, 6)
+            PrecioUnitarioMN = PrecioUnitarioMN + Math.Round(PrecioFinalM * CantidadDeProducto, 6)
             GDetImpTra(0, 0) = ""
             GDetImpTra(1, 0) = 0
             GDetImpTra(2, 0) = 0

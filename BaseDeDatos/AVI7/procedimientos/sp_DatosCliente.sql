@@ -10,8 +10,15 @@ BEGIN
            CAST(NULL AS CHAR(200)) AS RegimenFiscalDescripcion, c.NumRegIdTrib, c.RfcEmisorCtaOrd,
            c.NomBancoOrdExt, c.`Limite de credito`, c.`Lista de precios asignada`, c.Activo,
            c.`Enviar factura por correo`, c.`Enviar XML por correo`, c.UsoCFDI, c.Empresa, c.Usuario,
-           c.`Fecha de actualizacion`
+           c.`Fecha de actualizacion`,
+           c.Localidad AS NombreLocalidad, m.Descripcion AS NombreMunicipio, e.Nombre AS NombreEstado,
+           p.Descripcion AS NombrePais, g.Nombre AS NombreEmpresa,
+           IF(CHAR_LENGTH(c.RFC) = 12, 'M', 'F') AS PersonaFisicaOMoral, 0 AS `Puntos acumulados`
       FROM AVI023CLI c
+      LEFT JOIN SAT.SATPais p ON p.Pais = c.Pais
+      LEFT JOIN SAT.SATEstado e ON e.Pais = c.Pais AND e.Estado = c.Estado
+      LEFT JOIN SAT.SATMunicipio m ON m.Pais = c.Pais AND m.Estado = c.Estado AND m.Municipio = c.Municipio
+      LEFT JOIN AVI023CLI g ON g.Cliente = c.Empresa
      WHERE c.Cliente = pCliente;
 END //
 DELIMITER ;

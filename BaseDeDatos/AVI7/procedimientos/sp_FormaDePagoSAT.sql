@@ -3,6 +3,6 @@ DROP PROCEDURE IF EXISTS sp_FormaDePagoSAT;
 DELIMITER //
 CREATE PROCEDURE sp_FormaDePagoSAT()
 BEGIN
-    SELECT FormaDePago, Descripcion, InicioVigencia, FinVigencia FROM SAT.SATFormaDePago ORDER BY FormaDePago;
+    SELECT FormaDePago, Descripcion, InicioVigencia, FinVigencia, Seleccionable FROM SAT.SATFormaDePago ORDER BY FormaDePago;
 END //
 DELIMITER ;

@@ -3,5 +3,7 @@
 CREATE TABLE IF NOT EXISTS AVI014COMDSeries (
     IdCompraE    INT NOT NULL,
     IdCompraD    INT NOT NULL,
-    NumeroDeSerie VARCHAR(60) NOT NULL
+    NumeroDeSerie VARCHAR(60) NOT NULL,
+    -- Vendido en una venta registrada en la caja (sp_ActualizaEstadoNDSxIdVenta).
+    Vendido      BOOLEAN NOT NULL DEFAULT 0
 );

@@ -1,5 +1,5 @@
 -- Ventas, encabezado (042 clsMantOpCaja.GrabarVenta: fecha, almacén, caja, operación, moneda,
--- usuario; la caja le graba cliente y vendedor, 042 clsMantPagos.GrabarPago el método y la forma
+-- usuario; la caja le graba cliente, vendedor, comisión y observaciones, 042 clsMantPagos.GrabarPago el método y la forma
 -- de pago). Lo leen los reportes de ventas, el visor de ventas 051, 077, 103, 010 y el corte 060.
 CREATE TABLE IF NOT EXISTS VentasE (
     IdVentaE                 INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -14,6 +14,8 @@ CREATE TABLE IF NOT EXISTS VentasE (
     Moneda                   VARCHAR(3) NOT NULL DEFAULT 'MXN',
     TipoCambio               DECIMAL(18,6) NOT NULL DEFAULT 1,
     Vendedor                 INT NULL,
+    PorcentajeDeComision     DECIMAL(18,6) NOT NULL DEFAULT 0,
+    Observaciones            VARCHAR(500) NULL,
     IdCotizacion             INT NULL,
     OrdenDeCompra            VARCHAR(30) NULL,
     OperacionCancelada       BOOLEAN NOT NULL DEFAULT FALSE,

@@ -3,7 +3,9 @@ CREATE TABLE IF NOT EXISTS SATFormaDePago (
     FormaDePago VARCHAR(2) NOT NULL PRIMARY KEY,
     Descripcion VARCHAR(100) NOT NULL,
     InicioVigencia DATETIME NULL,
-    FinVigencia DATETIME NULL
+    FinVigencia DATETIME NULL,
+    -- Si la forma se ofrece al capturar un pago (050 ucCapturaDePagos, FdePSAT de la sesión).
+    Seleccionable BOOLEAN NOT NULL DEFAULT 1
 );
 INSERT IGNORE INTO SATFormaDePago (FormaDePago, Descripcion) VALUES
     ('01', 'Efectivo'),
