@@ -1,5 +1,6 @@
 -- Los datos de un cliente como los lee 096 ucCliente (042 clsMantClientes.ConsultaDatosClientes y
--- DSInformacionGeneralCliente, tabla "Cliente"); el régimen fiscal con su descripción del SAT.
+-- DSInformacionGeneralCliente, tabla "Cliente"); el régimen fiscal con su descripción del SAT; la persona
+-- física o moral por el largo del RFC (044 ucCancelarFacturas).
 DROP PROCEDURE IF EXISTS sp_DatosCliente;
 DELIMITER //
 CREATE PROCEDURE sp_DatosCliente(IN pCliente INT)
@@ -11,9 +12,9 @@ BEGIN
            c.NomBancoOrdExt, c.`Limite de credito`, c.`Lista de precios asignada`, c.Activo,
            c.`Enviar factura por correo`, c.`Enviar XML por correo`, c.UsoCFDI, c.Empresa, c.Usuario,
            c.`Fecha de actualizacion`,
+           CASE CHAR_LENGTH(REPLACE(IFNULL(c.RFC, ''), '-', '')) WHEN 12 THEN 'M' WHEN 13 THEN 'F' ELSE '' END AS PersonaFisicaOMoral,
            c.Localidad AS NombreLocalidad, m.Descripcion AS NombreMunicipio, e.Nombre AS NombreEstado,
-           p.Descripcion AS NombrePais, g.Nombre AS NombreEmpresa,
-           IF(CHAR_LENGTH(c.RFC) = 12, 'M', 'F') AS PersonaFisicaOMoral, 0 AS `Puntos acumulados`
+           p.Descripcion AS NombrePais, g.Nombre AS NombreEmpresa, 0 AS `Puntos acumulados`
       FROM AVI023CLI c
       LEFT JOIN SAT.SATPais p ON p.Pais = c.Pais
       LEFT JOIN SAT.SATEstado e ON e.Pais = c.Pais AND e.Estado = c.Estado
