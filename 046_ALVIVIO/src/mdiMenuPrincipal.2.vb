@@ -2831,4 +2831,28 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Compras > Transferencia de producto"
+    ''' <summary>
+    ''' Opens product transfers as a maximized child. Unlike most screens here, no
+    ''' InicializarControl call follows the property block; the form is shown with only SRV, BDD,
+    ''' DGyCP, warehouse and trimmed user set.
+    ''' </summary>
+    Private Sub ComTransferenciaDeProducto_Click(sender As Object, e As EventArgs) Handles ComTransferenciaDeProducto.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmTransferencias
+        With frmC.UcTransferencias1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario.Trim
+        End With
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComTransferenciaDeProducto_Click
+#End Region
+
 End Class

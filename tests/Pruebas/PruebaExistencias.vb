@@ -232,4 +232,57 @@ Public Class PruebaExistencias
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Compras > Transferencia de producto, Nuevo: a purchase of two products in one warehouse; the
+    ''' transfer is refused without a receiving warehouse, then 4 and 2 pieces are sent to the other:
+    ''' the sender's stock goes down by them, the receiver's up, and the list shows the shipment.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaTransferenciaMueveLaExistenciaEntreAlmacenes()
+        Using contestador As New ContestadorDeMensajes
+            Dim origen As Integer = 820000 + CInt(Now.Ticks Mod 50000) * 2
+            Dim destino As Integer = origen + 1
+            Dim marca As String = "TR" & origen
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({origen}, 'ORIGEN'), ({destino}, 'DESTINO')")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES ({origen}, 1, NOW())")
+            For Each producto In {marca & "A", marca & "B"}
+                Prueba046Catalogos.Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, 'CLAVO')", producto)
+                Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), @v, 'CLAVO', 10, 3, 30 FROM AVI014COM", producto)
+            Next
+            Dim almacenes As New DataTable("Almacenes")
+            almacenes.Columns.Add("Almacen", GetType(Integer))
+            almacenes.Columns.Add("Nombre")
+            almacenes.Rows.Add(origen, "ORIGEN")
+            almacenes.Rows.Add(destino, "DESTINO")
+            Dim datos As New DataSet
+            datos.Tables.Add(almacenes)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Globales.GetField("gAlmacen").SetValue(Nothing, origen)
+            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ComTransferenciaDeProducto")
+            CType(Prueba046Catalogos.Caja(lista, "btnNuevo"), Button).PerformClick()
+            Application.DoEvents()
+            Dim f = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmTransferencia")
+            Entrar(CType(Prueba046Catalogos.Caja(f, "dgvCompras"), DataGridView), 0, 0)
+            Dim productos = CType(Prueba046Catalogos.Caja(f, "dgvProductosPE"), DataGridView)
+            For Each renglon In {0, 1}
+                CapturarCantidad(CStr(4 - renglon * 2))
+                GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(productos, {New DataGridViewCellEventArgs(productos.Columns("dgvCantidad").Index, renglon)})
+            Next
+            CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+            CType(Prueba046Catalogos.Caja(f, "cmbAlmacenDestino"), ComboBox).SelectedValue = destino
+            CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("Debe seleccionar el almacen receptor", contestador.Mensajes(0))
+            Assert.Contains("Traspaso generado", contestador.Mensajes.Last())
+            Dim existencia = Function(almacen As Integer, producto As String) CDec(Prueba046Catalogos.Consulta($"SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = {almacen} AND Producto = @v", producto)(0))
+            Assert.Equal({6D, 8D, 4D, 2D}, {existencia(origen, marca & "A"), existencia(origen, marca & "B"), existencia(destino, marca & "A"), existencia(destino, marca & "B")})
+            CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
+            Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvRegistros"), DataGridView)
+            Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(1).Value) = "TR" AndAlso CInt(r.Cells(3).Value) = destino AndAlso CInt(r.Cells(5).Value) = origen)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class

@@ -35,5 +35,7 @@ CREATE TABLE IF NOT EXISTS AVI014COM (
     FechaIngreso    DATETIME NULL,
     UsuarioIngreso  VARCHAR(30) NULL,
     Usuario         VARCHAR(30) NULL,
-    `Fecha de actualizacion` DATETIME NULL
+    `Fecha de actualizacion` DATETIME NULL,
+    -- A transfer's entry (TA) names the shipment (TR) it comes from (093 sp_GrabarTraspasoEncabezado).
+    IdCompraEO      INT NULL
 );

@@ -43,5 +43,7 @@ CREATE TABLE IF NOT EXISTS AVI014COMD (
     Usuario             VARCHAR(30) NULL,
     `Fecha de actualizacion` DATETIME NULL,
     Fotografia          LONGBLOB NULL,
+    -- A transfer's lines name the purchase line the pieces were taken from (093 sp_GrabarTraspasoDetalle).
+    IdCompraDO          INT NULL,
     KEY (Producto)
 );
