@@ -505,7 +505,8 @@ Public Class ucFiltroGeneral
     ''' </summary>
     Private Function ValidarParametros() As Boolean
         ValidarParametros = True
-        If pTDS = 0 Then
+        ' A host that disables the time selection (055's stock by warehouse) asks for no period.
+        If pHabilitarTipoDeSeleccion AndAlso pTDS = 0 Then
             MsgBox("Defina el tipo de seleccion de tiempo e intente de nuevo.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "ERROR TIPO DE SELECCION")
             Return False
         End If

@@ -2855,4 +2855,43 @@ Partial Public Class mdiMenuPrincipal
     End Sub 'ComTransferenciaDeProducto_Click
 #End Region
 
+#Region "Productos > Reportes > Existencias"
+    Private Sub ProRepExistencias_Click(sender As Object, e As EventArgs) Handles ProRepExistencias.Click
+        ' Opens stock by warehouse as a top-level window, centered and in normal size. This
+        ' handler sets no MdiParent and does not change the cursor, unlike most handlers in this
+        ' file.
+        Dim frm As New frmConsultaExistenciasPorAlmacen
+        With frm.UcExistenciasPorAlmacen1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+            .Prefijo = Prefijo
+        End With
+        frm.StartPosition = FormStartPosition.CenterScreen
+        frm.WindowState = FormWindowState.Normal
+        frm.Show()
+    End Sub 'ProRepExistencias_Click
+#End Region
+
+#Region "Compras > Reportes > Existencias por producto"
+    Private Sub ComRepExistenciasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorProducto.Click
+        Dim ECMP As New frmConsultaExistenciasPorAlmacen
+        With ECMP
+            .UcExistenciasPorAlmacen1.Servidor = gServer
+            .UcExistenciasPorAlmacen1.BaseDeDatos = gBaseDeDatos
+            .UcExistenciasPorAlmacen1.DGyCP = dsDGyCP
+            .UcExistenciasPorAlmacen1.Almacen = gAlmacen
+            .UcExistenciasPorAlmacen1.AlmacenNombre = gAlmacenNombre
+            .UcExistenciasPorAlmacen1.Usuario = gUsuario
+            .UcExistenciasPorAlmacen1.Prefijo = Prefijo
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+#End Region
+
 End Class

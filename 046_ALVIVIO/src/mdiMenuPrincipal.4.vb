@@ -89,24 +89,6 @@ Partial Public Class mdiMenuPrincipal
     Private Sub ProRepKardex_Click(sender As Object, e As EventArgs) Handles ProRepKardex.Click
     End Sub 'ProRepKardex_Click
 
-    Private Sub ProRepExistencias_Click(sender As Object, e As EventArgs) Handles ProRepExistencias.Click
-        ' Opens stock by warehouse as a top-level window, centered and in normal size. This
-        ' handler sets no MdiParent and does not change the cursor, unlike most handlers in this
-        ' file.
-        Dim frm As New frmConsultaExistenciasPorAlmacen
-        With frm.UcExistenciasPorAlmacen1
-            .Servidor = gServer
-            .BaseDeDatos = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .Usuario = gUsuario
-            .Prefijo = Prefijo
-        End With
-        frm.StartPosition = FormStartPosition.CenterScreen
-        frm.WindowState = FormWindowState.Normal
-        frm.Show()
-    End Sub 'ProRepExistencias_Click
 
     ''' <summary>
     ''' Opens the apply-inventory screen as a maximized child, following the same order: properties

@@ -172,21 +172,6 @@ Partial Public Class mdiMenuPrincipal
         End With
     End Sub
 
-    Private Sub ComRepExistenciasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorProducto.Click
-        Dim ECMP As New frmConsultaExistenciasPorAlmacen
-        With ECMP
-            .UcExistenciasPorAlmacen1.Servidor = gServer
-            .UcExistenciasPorAlmacen1.BaseDeDatos = gBaseDeDatos
-            .UcExistenciasPorAlmacen1.DGyCP = dsDGyCP
-            .UcExistenciasPorAlmacen1.Almacen = gAlmacen
-            .UcExistenciasPorAlmacen1.AlmacenNombre = gAlmacenNombre
-            .UcExistenciasPorAlmacen1.Usuario = gUsuario
-            .UcExistenciasPorAlmacen1.Prefijo = Prefijo
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Normal
-            .Show()
-        End With
-    End Sub
 
 #End Region
 

@@ -258,7 +258,7 @@ Public Class ucExistenciasPorAlmacen
         Dim RSEx As OleDbDataReader
         Dim dsConsulta As DataSet = New DataSet()
         Dim RSEncabezado As OleDbDataReader
-        Dim olEnca As clsAVI7N.clsConsEncabezados = New clsAVI7N.clsConsEncabezados
+        Dim olEnca As clsGARLERA7N.clsConsEncabezados = New clsGARLERA7N.clsConsEncabezados
 
         If liAlmacen > 0 Then
             RSEncabezado = olEnca.RSEncabezadoDeReportes(pBDD, pSVR, liAlmacen)
@@ -332,7 +332,7 @@ Public Class ucExistenciasPorAlmacen
     ''' </summary>
     Private Sub ConsultarAlmacen(ByVal ALM As Integer)
         If ALM > 0 Then
-            Dim f As New frmAlmacen
+            Dim f As New norraNix.frmAlmacen
             With f
                 .Text = "ALMACENES"
                 .UcAlmacen1.Almacen = ALM
@@ -375,7 +375,7 @@ Public Class ucExistenciasPorAlmacen
     ''' values.
     ''' </summary>
     Private Sub BuscarProveedor(ByRef Llave, ByRef Descripcion)
-        Dim VentanaBuscar As New frmBuscarProveedor
+        Dim VentanaBuscar As New clsBuscar.frmBuscar
         With VentanaBuscar
             .UcBuscar1.BaseDeDatos = pBDD
             .UcBuscar1.Servidor = pSVR

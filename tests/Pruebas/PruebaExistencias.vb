@@ -260,6 +260,7 @@ Public Class PruebaExistencias
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
             Globales.GetField("gAlmacen").SetValue(Nothing, origen)
+            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
             Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ComTransferenciaDeProducto")
             CType(Prueba046Catalogos.Caja(lista, "btnNuevo"), Button).PerformClick()
@@ -283,6 +284,55 @@ Public Class PruebaExistencias
             Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvRegistros"), DataGridView)
             Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(1).Value) = "TR" AndAlso CInt(r.Cells(3).Value) = destino AndAlso CInt(r.Cells(5).Value) = origen)
             mdi.Dispose()
+            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Productos > Reportes > Existencias: a warehouse's products bought, sold, wasted and sent by
+    ''' transfer are found by their name; the grid and the report show what is left of each.
+    ''' </summary>
+    <Fact>
+    Public Sub LasExistenciasPorAlmacenMuestranLoQueQueda()
+        Using contestador As New ContestadorDeMensajes
+            Dim almacen As Integer = 830000 + CInt(Now.Ticks Mod 100000)
+            Dim marca As String = "EA" & almacen
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({almacen}, 'BODEGA')")
+            CompraYVenta(marca & "A", almacen, 10, 3)
+            CompraYVenta(marca & "B", almacen, 5, 0)
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI018MMA (Almacen, Fecha, TipoDeMerma, Descripcion) VALUES ({almacen}, NOW(), 'CD', 'ROTO')")
+            Prueba046Catalogos.Consulta("INSERT INTO AVI018MMAD (IdMermaE, IdCompraE, IdCompraD, Producto, PiezasMerma) SELECT (SELECT MAX(IdMermaE) FROM AVI018MMA), IdCompraE, IdCompraD, Producto, 1 FROM AVI014COMD WHERE Producto = @v", marca & "B")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha) VALUES ({almacen}, 1, 'TR', NOW())")
+            Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Cantidad) SELECT MAX(IdCompraE), @v, -2 FROM AVI014COM", marca & "A")
+            Dim almacenes As New DataTable("Almacenes")
+            almacenes.Columns.Add("Almacen", GetType(Integer))
+            almacenes.Columns.Add("Nombre")
+            almacenes.Rows.Add(almacen, "BODEGA")
+            Dim datos As New DataSet
+            datos.Tables.Add(almacenes)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
+            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim f = PruebaReportes.AbrirReporte(mdi, "ProRepExistencias", "frmConsultaExistenciasPorAlmacen")
+            Dim filtro = Prueba046Catalogos.Caja(f, "UcFiltroGeneral1")
+            CType(Prueba046Catalogos.Caja(filtro, "cmbOrden"), ComboBox).SelectedIndex = 0
+            CType(Prueba046Catalogos.Caja(filtro, "cmbDireccion"), ComboBox).SelectedIndex = 0
+            Prueba046Catalogos.Caja(filtro, "tbBuscar").Text = marca
+            CType(Prueba046Catalogos.Caja(filtro, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim filas = CType(Prueba046Catalogos.Caja(f, "dgvAlmacenes"), DataGridView).Rows.Cast(Of DataGridViewRow).ToList()
+            Assert.Equal({marca & "A", marca & "B"}, filas.Select(Function(r) CStr(r.Cells(2).Value)))
+            Assert.Equal({"5", "4"}, filas.Select(Function(r) CDec(r.Cells(15).Value).ToString("0")))
+            Dim pestanas = CType(Prueba046Catalogos.Caja(f, "TabControl1"), TabControl)
+            pestanas.SelectedTab = CType(Prueba046Catalogos.Caja(f, "tpReporte"), TabPage)
+            Application.DoEvents()
+            Assert.Equal(2, PruebaReportes.Mostrado(f, "Productos").Length)
+            Assert.Empty(contestador.Mensajes)
+            f.Close()
+            mdi.Dispose()
+            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
         End Using
     End Sub
 End Class

@@ -110,7 +110,11 @@ Public Class clsMantExistencias
 
     End Function
 
-    Public Function ConsultaExistenciasXA(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal ConExistencia As Integer) As OleDb.OleDbDataReader
+    Public Function ConsultaExistenciasXA(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Departamento As Object, ByVal Familia As Object,
+                                          ByVal Marca As Object, ByVal Medida As Object, ByVal Color As Object, ByVal Modelo As Object, ByVal TipoDeRegistros As Integer,
+                                          ByVal TipoDePeriodo As Object, ByVal Periodo As Object, ByVal Ano As Object, ByVal FechaDeInicio As Object, ByVal FechaDeTermino As Object,
+                                          ByVal CompararPeriodo As Object, ByVal PeriodoAComparar As Object, ByVal AnoAComparar As Object, ByVal SoloLosPrimeros As Object,
+                                          ByVal Primeros As Object, ByVal Orden As Object, ByVal Direccion As Object, ByVal Producto As Object, ByVal ConExistencia As Integer) As OleDb.OleDbDataReader
 
         Dim ConexionBDD As New OleDb.OleDbConnection
         Dim ComandoBDD As New OleDb.OleDbCommand
@@ -125,6 +129,10 @@ Public Class clsMantExistencias
         PrepararComandoPA(ConexionBDD, ComandoBDD, "sp_ConsultaExistenciasXA")
 
         ComandoBDD.Parameters.AddWithValue("@Almacen", Almacen)
+        ComandoBDD.Parameters.AddWithValue("@Departamento", Departamento)
+        ComandoBDD.Parameters.AddWithValue("@Familia", Familia)
+        ComandoBDD.Parameters.AddWithValue("@Marca", Marca)
+        ComandoBDD.Parameters.AddWithValue("@Producto", Producto)
         ' ConExistencia is an Integer, so it goes to the procedure as a 32-bit integer.
         ComandoBDD.Parameters.AddWithValue("@ConExistencia", ConExistencia)
 
