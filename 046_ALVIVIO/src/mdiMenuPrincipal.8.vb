@@ -140,21 +140,6 @@ Partial Public Class mdiMenuPrincipal
 
 
 #Region "VISTAS PARA REPORTES DE COMPRAS"
-    Private Sub ComRepConsultaExistenciasPorCompra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorCompra.Click
-        Dim ECMP As New frmConsultaExistenciasPorCompra
-        With ECMP
-            .UcExistenciasPorCompra1.Servidor = gServer
-            .UcExistenciasPorCompra1.BaseDeDatos = gBaseDeDatos
-            .UcExistenciasPorCompra1.DGyCP = dsDGyCP
-            .UcExistenciasPorCompra1.Almacen = gAlmacen
-            .UcExistenciasPorCompra1.AlmacenNombre = gAlmacenNombre
-            .UcExistenciasPorCompra1.Usuario = gUsuario
-            .UcExistenciasPorCompra1.Prefijo = Prefijo
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Normal
-            .Show()
-        End With
-    End Sub
 
     Private Sub ComRepExistenciasPorVenta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorVenta.Click
         Dim ECMP As New frmConsultaExistenciasPorVenta

@@ -451,7 +451,7 @@ Public Class ucExistenciasPorCompra
         If IdCompraE > 0 Then
             ' The purchase form is shown non-modally and maximized, so several purchases can be
             ' open at once alongside this screen.
-            Dim oFormaF8 As New frmCompra
+            Dim oFormaF8 As New velraTec.frmCompra
             With oFormaF8
                 .UcCompra1.BaseDeDatos = pBDD 'VARIABLE LOCAL CON LA BASE DE DATOS ACTUAL
                 .UcCompra1.Servidor = pSVR 'VARIABLE LOCAL CON LA INSTANCIA ACTUAL
@@ -475,7 +475,7 @@ Public Class ucExistenciasPorCompra
     ''' data, and passes this control's Tag along.
     ''' </summary>
     Private Sub ConsultarProveedor(ByVal Proveedor As Integer)
-        Dim oFormaF8 As New frmProveedor
+        Dim oFormaF8 As New aviProveedores.frmProveedor
         With oFormaF8
             .Text = "PROVEEDORES"
             .UcProveedores1.Servidor = pSVR
@@ -497,7 +497,7 @@ Public Class ucExistenciasPorCompra
     ''' description. Llave and Descripcion are filled through ByRef only when a record was chosen.
     ''' </summary>
     Private Sub BuscarProveedor(ByRef Llave As Object, ByRef Descripcion As Object)
-        Dim oFA15 As New frmBuscarProveedor
+        Dim oFA15 As New clsBuscar.frmBuscar
         With oFA15
             .UcBuscar1.BaseDeDatos = pBDD
             .UcBuscar1.Servidor = pSVR

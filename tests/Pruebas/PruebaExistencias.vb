@@ -335,4 +335,64 @@ Public Class PruebaExistencias
             Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Compras > Reportes > Existencias por compra: a supplier's purchase of two products in this
+    ''' warehouse, one partly sold and the other partly wasted; a date range that ends before it
+    ''' begins is refused, then the purchase is listed over its lines with what is left of each, and
+    ''' the report gets its lines.
+    ''' </summary>
+    <Fact>
+    Public Sub LasExistenciasPorCompraMuestranLoQueQuedaDeCadaRenglon()
+        Using contestador As New ContestadorDeMensajes
+            Dim almacen As Integer = 840000 + CInt(Now.Ticks Mod 100000)
+            Dim marca As String = "EC" & almacen
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({almacen}, 'BODEGA')")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI010PRV (Proveedor, Nombre) VALUES ({almacen}, 'MAYORISTA')")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES ({almacen}, {almacen}, NOW())")
+            For Each producto In {marca & "A", marca & "B"}
+                Prueba046Catalogos.Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, 'BROCHA')", producto)
+                Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), @v, 'BROCHA', 10, 4, 40 FROM AVI014COM", producto)
+            Next
+            Prueba046Catalogos.Consulta($"INSERT INTO VentasE (FechaDeVenta, Almacen) VALUES (NOW(), {almacen})")
+            Prueba046Catalogos.Consulta("INSERT INTO VentasD (IdVentaE, IdCompraD, Producto, Descripcion, Cantidad, Precio, Importe) SELECT (SELECT MAX(IdVentaE) FROM VentasE), IdCompraD, Producto, 'BROCHA', 3, 9, 27 FROM AVI014COMD WHERE Producto = @v", marca & "A")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI018MMA (Almacen, Fecha, TipoDeMerma, Descripcion) VALUES ({almacen}, NOW(), 'CD', 'ROTA')")
+            Prueba046Catalogos.Consulta("INSERT INTO AVI018MMAD (IdMermaE, IdCompraE, IdCompraD, Producto, PiezasMerma) SELECT (SELECT MAX(IdMermaE) FROM AVI018MMA), IdCompraE, IdCompraD, Producto, 1 FROM AVI014COMD WHERE Producto = @v", marca & "B")
+            Dim almacenes As New DataTable("Almacenes")
+            almacenes.Columns.Add("Almacen", GetType(Integer))
+            almacenes.Columns.Add("Nombre")
+            almacenes.Rows.Add(almacen, "BODEGA")
+            Dim datos As New DataSet
+            datos.Tables.Add(almacenes)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
+            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim f = PruebaReportes.AbrirReporte(mdi, "ComRepExistenciasPorCompra", "frmConsultaExistenciasPorCompra")
+            CType(Prueba046Catalogos.Caja(f, "rbtnTodos"), RadioButton).Checked = True
+            CType(Prueba046Catalogos.Caja(f, "rbtnLocal"), RadioButton).Checked = True
+            Prueba046Catalogos.Caja(f, "tbProveedor").Text = CStr(almacen)
+            CType(Prueba046Catalogos.Caja(f, "chbUsarFechas"), CheckBox).Checked = True
+            CType(Prueba046Catalogos.Caja(f, "dtpFechaDesde"), DateTimePicker).Value = Today.AddDays(1)
+            CType(Prueba046Catalogos.Caja(f, "dtpFechaHasta"), DateTimePicker).Value = Today
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("La fecha de inicio debe ser menor", contestador.Mensajes.Single())
+            CType(Prueba046Catalogos.Caja(f, "dtpFechaDesde"), DateTimePicker).Value = Today
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim filas = CType(Prueba046Catalogos.Caja(f, "dgvCompras"), DataGridView).Rows.Cast(Of DataGridViewRow).ToList()
+            Assert.Equal({"20", "10", "10"}, filas.Select(Function(r) CDec(r.Cells(14).Value).ToString("0")))
+            Assert.Equal({"16", "7", "9"}, filas.Select(Function(r) CDec(r.Cells(25).Value).ToString("0")))
+            Dim pestanas = CType(Prueba046Catalogos.Caja(f, "TabControl1"), TabControl)
+            pestanas.SelectedTab = CType(Prueba046Catalogos.Caja(f, "tpReporte"), TabPage)
+            Application.DoEvents()
+            Assert.Equal(2, CType(Prueba046Catalogos.Caja(Prueba046Catalogos.Caja(f, "CrystalReportViewer1"), "dgvCompras"), DataGridView).Rows.Count)
+            Assert.Single(contestador.Mensajes)
+            f.Close()
+            mdi.Dispose()
+            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
+        End Using
+    End Sub
 End Class
