@@ -2912,4 +2912,22 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Compras > Reportes > Existencias por venta"
+    Private Sub ComRepExistenciasPorVenta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorVenta.Click
+        Dim ECMP As New frmConsultaExistenciasPorVenta
+        With ECMP
+            .UcExistenciasPorVenta1.Servidor = gServer
+            .UcExistenciasPorVenta1.BaseDeDatos = gBaseDeDatos
+            .UcExistenciasPorVenta1.DGyCP = dsDGyCP
+            .UcExistenciasPorVenta1.Almacen = gAlmacen
+            .UcExistenciasPorVenta1.AlmacenNombre = gAlmacenNombre
+            .UcExistenciasPorVenta1.Usuario = gUsuario
+            .UcExistenciasPorVenta1.Prefijo = Prefijo
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+#End Region
+
 End Class

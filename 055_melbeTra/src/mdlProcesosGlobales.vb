@@ -45,6 +45,27 @@ Module mdlProcesosGlobales
         dgv.Columns(4).Visible = TSinProveedor
     End Sub
 
+    ''' <summary>
+    ''' Stock by sale: a sale's header (id, warehouse, date, time, amounts, payment) over its lines
+    ''' (product, description, amounts), with the product's pieces by movement. The warehouse
+    ''' columns show only for every warehouse; Historico keeps the time of the sale.
+    ''' </summary>
+    Sub CrearDefinicionGridVentas(ByVal dgv As DataGridView, ByVal Todos As Boolean, ByVal Historico As Boolean)
+        dgv.Columns.Add(New DataGridViewLinkColumn With {.Name = "dgvIdVentaE", .HeaderText = "Venta"})
+        dgv.Columns.Add("dgvAlmacen", "Almacen")
+        dgv.Columns.Add("dgvAlmacenNombre", "Nombre")
+        dgv.Columns.Add(New DataGridViewLinkColumn With {.Name = "dgvProducto", .HeaderText = "Producto"})
+        For Each Columna As String In {"Descripcion", "Fecha", "Hora", "", "Importe", "Importe MN", "Moneda", "Tipo de cambio",
+                                       "Metodo de pago", "Forma de pago", "Surtidas", "Dev. proveedor", "Traspasos recibidos", "Traspasos enviados",
+                                       "Conversiones recibidas", "Conversiones enviadas", "Vendidas", "Dev. cliente", "Merma",
+                                       "Inventario agregadas", "Inventario restadas", "Existencia", "Apartado"}
+            dgv.Columns.Add("dgv" & Columna.Replace(" ", "").Replace(".", ""), Columna)
+        Next
+        dgv.Columns(1).Visible = Todos
+        dgv.Columns(2).Visible = Todos
+        dgv.Columns(6).Visible = Historico
+    End Sub
+
     ''' <summary>The supplier's name, with its RFC, tax regime and person type through the arguments.</summary>
     Function BuscarNombreDelProveedor(ByVal BDD As String, ByVal SRV As String, ByVal Proveedor As Integer,
                                       ByRef RFC As Object, ByRef RegFis As Object, ByRef PersonaFoM As Object) As String

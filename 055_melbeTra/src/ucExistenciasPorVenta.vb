@@ -294,7 +294,7 @@ Public Class ucExistenciasPorVenta
             pIdCompraE = dgvVentas.Item(0, pRenglonC).Value
         End If
         If pIdCompraE > 0 Then
-            With New frmCompra
+            With New velraTec.frmCompra
                 .UcCompra1.BaseDeDatos = pBDD
                 .UcCompra1.Servidor = pSVR
                 .UcCompra1.AlmacenCompra = pAlmacen

@@ -395,4 +395,47 @@ Public Class PruebaExistencias
             Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Compras > Reportes > Existencias por venta: today's sales of two products in this warehouse are
+    ''' listed over their lines, each with the product's stock left in the warehouse; the report gets them.
+    ''' </summary>
+    <Fact>
+    Public Sub LasExistenciasPorVentaMuestranLoQueQuedaDeCadaProducto()
+        Using contestador As New ContestadorDeMensajes
+            Dim almacen As Integer = 860000 + CInt(Now.Ticks Mod 100000)
+            Dim marca As String = "EV" & almacen
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({almacen}, 'BODEGA')")
+            CompraYVenta(marca & "A", almacen, 10, 3)
+            CompraYVenta(marca & "B", almacen, 5, 1)
+            Dim almacenes As New DataTable("Almacenes")
+            almacenes.Columns.Add("Almacen", GetType(Integer))
+            almacenes.Columns.Add("Nombre")
+            almacenes.Rows.Add(almacen, "BODEGA")
+            Dim datos As New DataSet
+            datos.Tables.Add(almacenes)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
+            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim f = PruebaReportes.AbrirReporte(mdi, "ComRepExistenciasPorVenta", "frmConsultaExistenciasPorVenta")
+            CType(Prueba046Catalogos.Caja(f, "rbtnTodos"), RadioButton).Checked = True
+            CType(Prueba046Catalogos.Caja(f, "rbtnLocal"), RadioButton).Checked = True
+            CType(Prueba046Catalogos.Caja(f, "dtpFechaVenta"), DateTimePicker).Value = Now
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim lineas = CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView).Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(3).Value) <> "").ToList()
+            Assert.Equal({marca & "A", marca & "B"}, lineas.Select(Function(r) CStr(r.Cells(3).Value)))
+            Assert.Equal({"7", "4"}, lineas.Select(Function(r) CDec(r.Cells(25).Value).ToString("0")))
+            Dim pestanas = CType(Prueba046Catalogos.Caja(f, "TabControl1"), TabControl)
+            pestanas.SelectedTab = CType(Prueba046Catalogos.Caja(f, "tpReporte"), TabPage)
+            Application.DoEvents()
+            Assert.Equal(2, CType(Prueba046Catalogos.Caja(Prueba046Catalogos.Caja(f, "CrystalReportViewer1"), "dgvVentas"), DataGridView).Rows.Count)
+            Assert.Empty(contestador.Mensajes)
+            f.Close()
+            mdi.Dispose()
+            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
+        End Using
+    End Sub
 End Class
