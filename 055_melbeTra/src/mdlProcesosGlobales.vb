@@ -75,7 +75,7 @@ Module mdlProcesosGlobales
             TbProveedores.Read()
             Nombre = TbProveedores.Item("Nombre").ToString.Trim
             RFC = TbProveedores.Item("RFC").ToString.Trim
-            RegFis = TbProveedores.Item("RegimenFiscal").ToString.Trim
+            RegFis = Val(TbProveedores.Item("RegimenFiscal").ToString)
             PersonaFoM = TbProveedores.Item("PersonaFisicaOMoral").ToString.Trim
         Else
             MsgBox("No se ha encontrado el registro del proveedor especificado.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "PROVEEDOR")
