@@ -3343,4 +3343,103 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Compras > Transferencia de producto"
+    ''' <summary>
+    ''' Opens product transfers as a maximized child. Unlike most screens here, no
+    ''' InicializarControl call follows the property block; the form is shown with only SRV, BDD,
+    ''' DGyCP, warehouse and trimmed user set.
+    ''' </summary>
+    Private Sub ComTransferenciaDeProducto_Click(sender As Object, e As EventArgs) Handles ComTransferenciaDeProducto.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmTransferencias
+        With frmC.UcTransferencias1
+            .SRV = gServer
+            .BDD = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario.Trim
+        End With
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComTransferenciaDeProducto_Click
+#End Region
+
+#Region "Productos > Reportes > Existencias"
+    Private Sub ProRepExistencias_Click(sender As Object, e As EventArgs) Handles ProRepExistencias.Click
+        ' Opens stock by warehouse as a top-level window, centered and in normal size. This
+        ' handler sets no MdiParent and does not change the cursor, unlike most handlers in this
+        ' file.
+        Dim frm As New frmConsultaExistenciasPorAlmacen
+        With frm.UcExistenciasPorAlmacen1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario
+            .Prefijo = Prefijo
+        End With
+        frm.StartPosition = FormStartPosition.CenterScreen
+        frm.WindowState = FormWindowState.Normal
+        frm.Show()
+    End Sub 'ProRepExistencias_Click
+#End Region
+
+#Region "Compras > Reportes > Existencias por producto"
+    Private Sub ComRepExistenciasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorProducto.Click
+        Dim ECMP As New frmConsultaExistenciasPorAlmacen
+        With ECMP
+            .UcExistenciasPorAlmacen1.Servidor = gServer
+            .UcExistenciasPorAlmacen1.BaseDeDatos = gBaseDeDatos
+            .UcExistenciasPorAlmacen1.DGyCP = dsDGyCP
+            .UcExistenciasPorAlmacen1.Almacen = gAlmacen
+            .UcExistenciasPorAlmacen1.AlmacenNombre = gAlmacenNombre
+            .UcExistenciasPorAlmacen1.Usuario = gUsuario
+            .UcExistenciasPorAlmacen1.Prefijo = Prefijo
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+#End Region
+
+#Region "Compras > Reportes > Existencias por compra"
+    Private Sub ComRepConsultaExistenciasPorCompra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorCompra.Click
+        Dim ECMP As New frmConsultaExistenciasPorCompra
+        With ECMP
+            .UcExistenciasPorCompra1.Servidor = gServer
+            .UcExistenciasPorCompra1.BaseDeDatos = gBaseDeDatos
+            .UcExistenciasPorCompra1.DGyCP = dsDGyCP
+            .UcExistenciasPorCompra1.Almacen = gAlmacen
+            .UcExistenciasPorCompra1.AlmacenNombre = gAlmacenNombre
+            .UcExistenciasPorCompra1.Usuario = gUsuario
+            .UcExistenciasPorCompra1.Prefijo = Prefijo
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+#End Region
+
+#Region "Compras > Reportes > Existencias por venta"
+    Private Sub ComRepExistenciasPorVenta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorVenta.Click
+        Dim ECMP As New frmConsultaExistenciasPorVenta
+        With ECMP
+            .UcExistenciasPorVenta1.Servidor = gServer
+            .UcExistenciasPorVenta1.BaseDeDatos = gBaseDeDatos
+            .UcExistenciasPorVenta1.DGyCP = dsDGyCP
+            .UcExistenciasPorVenta1.Almacen = gAlmacen
+            .UcExistenciasPorVenta1.AlmacenNombre = gAlmacenNombre
+            .UcExistenciasPorVenta1.Usuario = gUsuario
+            .UcExistenciasPorVenta1.Prefijo = Prefijo
+            .StartPosition = FormStartPosition.CenterScreen
+            .WindowState = FormWindowState.Normal
+            .Show()
+        End With
+    End Sub
+#End Region
+
 End Class

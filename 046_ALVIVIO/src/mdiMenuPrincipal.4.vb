@@ -18,28 +18,6 @@ Partial Public Class mdiMenuPrincipal
 
 #Region "Compras"
 
-    ''' <summary>
-    ''' Opens product transfers as a maximized child. Unlike most screens here, no
-    ''' InicializarControl call follows the property block; the form is shown with only SRV, BDD,
-    ''' DGyCP, warehouse and trimmed user set.
-    ''' </summary>
-    Private Sub ComTransferenciaDeProducto_Click(sender As Object, e As EventArgs) Handles ComTransferenciaDeProducto.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmC As New frmTransferencias
-        With frmC.UcTransferencias1
-            .SRV = gServer
-            .BDD = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .Usuario = gUsuario.Trim
-        End With
-        frmC.MdiParent = Me
-        frmC.WindowState = FormWindowState.Maximized
-        frmC.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ComTransferenciaDeProducto_Click
-
 
     ''' <summary>
     ''' Opens unit-of-measure conversions as a maximized child. As with transfers, the form is shown
@@ -85,25 +63,6 @@ Partial Public Class mdiMenuPrincipal
 
     Private Sub ProRepKardex_Click(sender As Object, e As EventArgs) Handles ProRepKardex.Click
     End Sub 'ProRepKardex_Click
-
-    Private Sub ProRepExistencias_Click(sender As Object, e As EventArgs) Handles ProRepExistencias.Click
-        ' Opens stock by warehouse as a top-level window, centered and in normal size. This
-        ' handler sets no MdiParent and does not change the cursor, unlike most handlers in this
-        ' file.
-        Dim frm As New frmConsultaExistenciasPorAlmacen
-        With frm.UcExistenciasPorAlmacen1
-            .Servidor = gServer
-            .BaseDeDatos = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .Usuario = gUsuario
-            .Prefijo = Prefijo
-        End With
-        frm.StartPosition = FormStartPosition.CenterScreen
-        frm.WindowState = FormWindowState.Normal
-        frm.Show()
-    End Sub 'ProRepExistencias_Click
 
     Private Sub ProInvResultado_Click(sender As Object, e As EventArgs) Handles ProInvResultado.Click
     End Sub 'ProInvResultado_Click

@@ -124,53 +124,8 @@ Partial Public Class mdiMenuPrincipal
 
 
 #Region "VISTAS PARA REPORTES DE COMPRAS"
-    Private Sub ComRepConsultaExistenciasPorCompra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorCompra.Click
-        Dim ECMP As New frmConsultaExistenciasPorCompra
-        With ECMP
-            .UcExistenciasPorCompra1.Servidor = gServer
-            .UcExistenciasPorCompra1.BaseDeDatos = gBaseDeDatos
-            .UcExistenciasPorCompra1.DGyCP = dsDGyCP
-            .UcExistenciasPorCompra1.Almacen = gAlmacen
-            .UcExistenciasPorCompra1.AlmacenNombre = gAlmacenNombre
-            .UcExistenciasPorCompra1.Usuario = gUsuario
-            .UcExistenciasPorCompra1.Prefijo = Prefijo
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Normal
-            .Show()
-        End With
-    End Sub
 
-    Private Sub ComRepExistenciasPorVenta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorVenta.Click
-        Dim ECMP As New frmConsultaExistenciasPorVenta
-        With ECMP
-            .UcExistenciasPorVenta1.Servidor = gServer
-            .UcExistenciasPorVenta1.BaseDeDatos = gBaseDeDatos
-            .UcExistenciasPorVenta1.DGyCP = dsDGyCP
-            .UcExistenciasPorVenta1.Almacen = gAlmacen
-            .UcExistenciasPorVenta1.AlmacenNombre = gAlmacenNombre
-            .UcExistenciasPorVenta1.Usuario = gUsuario
-            .UcExistenciasPorVenta1.Prefijo = Prefijo
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Normal
-            .Show()
-        End With
-    End Sub
 
-    Private Sub ComRepExistenciasPorProducto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComRepExistenciasPorProducto.Click
-        Dim ECMP As New frmConsultaExistenciasPorAlmacen
-        With ECMP
-            .UcExistenciasPorAlmacen1.Servidor = gServer
-            .UcExistenciasPorAlmacen1.BaseDeDatos = gBaseDeDatos
-            .UcExistenciasPorAlmacen1.DGyCP = dsDGyCP
-            .UcExistenciasPorAlmacen1.Almacen = gAlmacen
-            .UcExistenciasPorAlmacen1.AlmacenNombre = gAlmacenNombre
-            .UcExistenciasPorAlmacen1.Usuario = gUsuario
-            .UcExistenciasPorAlmacen1.Prefijo = Prefijo
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Normal
-            .Show()
-        End With
-    End Sub
 
 #End Region
 

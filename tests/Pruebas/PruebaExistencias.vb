@@ -389,4 +389,210 @@ Public Class PruebaExistencias
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Compras > Transferencia de producto, Nuevo: a purchase of two products in one warehouse; the
+    ''' transfer is refused without a receiving warehouse, then 4 and 2 pieces are sent to the other:
+    ''' the sender's stock goes down by them, the receiver's up, and the list shows the shipment.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaTransferenciaMueveLaExistenciaEntreAlmacenes()
+        Using contestador As New ContestadorDeMensajes
+            Dim origen As Integer = 820000 + CInt(Now.Ticks Mod 50000) * 2
+            Dim destino As Integer = origen + 1
+            Dim marca As String = "TR" & origen
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({origen}, 'ORIGEN'), ({destino}, 'DESTINO')")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES ({origen}, 1, NOW())")
+            For Each producto In {marca & "A", marca & "B"}
+                Prueba046Catalogos.Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, 'CLAVO')", producto)
+                Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), @v, 'CLAVO', 10, 3, 30 FROM AVI014COM", producto)
+            Next
+            Dim almacenes As New DataTable("Almacenes")
+            almacenes.Columns.Add("Almacen", GetType(Integer))
+            almacenes.Columns.Add("Nombre")
+            almacenes.Rows.Add(origen, "ORIGEN")
+            almacenes.Rows.Add(destino, "DESTINO")
+            Dim datos As New DataSet
+            datos.Tables.Add(almacenes)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Globales.GetField("gAlmacen").SetValue(Nothing, origen)
+            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
+            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ComTransferenciaDeProducto")
+            CType(Prueba046Catalogos.Caja(lista, "btnNuevo"), Button).PerformClick()
+            Application.DoEvents()
+            Dim f = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmTransferencia")
+            Entrar(CType(Prueba046Catalogos.Caja(f, "dgvCompras"), DataGridView), 0, 0)
+            Dim productos = CType(Prueba046Catalogos.Caja(f, "dgvProductosPE"), DataGridView)
+            For Each renglon In {0, 1}
+                CapturarCantidad(CStr(4 - renglon * 2))
+                GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(productos, {New DataGridViewCellEventArgs(productos.Columns("dgvCantidad").Index, renglon)})
+            Next
+            CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+            CType(Prueba046Catalogos.Caja(f, "cmbAlmacenDestino"), ComboBox).SelectedValue = destino
+            CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("Debe seleccionar el almacen receptor", contestador.Mensajes(0))
+            Assert.Contains("Traspaso generado", contestador.Mensajes.Last())
+            Dim existencia = Function(almacen As Integer, producto As String) CDec(Prueba046Catalogos.Consulta($"SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = {almacen} AND Producto = @v", producto)(0))
+            Assert.Equal({6D, 8D, 4D, 2D}, {existencia(origen, marca & "A"), existencia(origen, marca & "B"), existencia(destino, marca & "A"), existencia(destino, marca & "B")})
+            CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
+            Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvRegistros"), DataGridView)
+            Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(1).Value) = "TR" AndAlso CInt(r.Cells(3).Value) = destino AndAlso CInt(r.Cells(5).Value) = origen)
+            mdi.Dispose()
+            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Productos > Reportes > Existencias: a warehouse's products bought, sold, wasted and sent by
+    ''' transfer are found by their name; the grid and the report show what is left of each.
+    ''' </summary>
+    <Fact>
+    Public Sub LasExistenciasPorAlmacenMuestranLoQueQueda()
+        Using contestador As New ContestadorDeMensajes
+            Dim almacen As Integer = 830000 + CInt(Now.Ticks Mod 100000)
+            Dim marca As String = "EA" & almacen
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({almacen}, 'BODEGA')")
+            CompraYVenta(marca & "A", almacen, 10, 3)
+            CompraYVenta(marca & "B", almacen, 5, 0)
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI018MMA (Almacen, Fecha, TipoDeMerma, Descripcion) VALUES ({almacen}, NOW(), 'CD', 'ROTO')")
+            Prueba046Catalogos.Consulta("INSERT INTO AVI018MMAD (IdMermaE, IdCompraE, IdCompraD, Producto, PiezasMerma) SELECT (SELECT MAX(IdMermaE) FROM AVI018MMA), IdCompraE, IdCompraD, Producto, 1 FROM AVI014COMD WHERE Producto = @v", marca & "B")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha) VALUES ({almacen}, 1, 'TR', NOW())")
+            Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Cantidad) SELECT MAX(IdCompraE), @v, -2 FROM AVI014COM", marca & "A")
+            Dim almacenes As New DataTable("Almacenes")
+            almacenes.Columns.Add("Almacen", GetType(Integer))
+            almacenes.Columns.Add("Nombre")
+            almacenes.Rows.Add(almacen, "BODEGA")
+            Dim datos As New DataSet
+            datos.Tables.Add(almacenes)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
+            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim f = PruebaReportes.AbrirReporte(mdi, "ProRepExistencias", "frmConsultaExistenciasPorAlmacen")
+            Dim filtro = Prueba046Catalogos.Caja(f, "UcFiltroGeneral1")
+            CType(Prueba046Catalogos.Caja(filtro, "cmbOrden"), ComboBox).SelectedIndex = 0
+            CType(Prueba046Catalogos.Caja(filtro, "cmbDireccion"), ComboBox).SelectedIndex = 0
+            Prueba046Catalogos.Caja(filtro, "tbBuscar").Text = marca
+            CType(Prueba046Catalogos.Caja(filtro, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim filas = CType(Prueba046Catalogos.Caja(f, "dgvAlmacenes"), DataGridView).Rows.Cast(Of DataGridViewRow).ToList()
+            Assert.Equal({marca & "A", marca & "B"}, filas.Select(Function(r) CStr(r.Cells(2).Value)))
+            Assert.Equal({"5", "4"}, filas.Select(Function(r) CDec(r.Cells(15).Value).ToString("0")))
+            Dim pestanas = CType(Prueba046Catalogos.Caja(f, "TabControl1"), TabControl)
+            pestanas.SelectedTab = CType(Prueba046Catalogos.Caja(f, "tpReporte"), TabPage)
+            Application.DoEvents()
+            Assert.Equal(2, PruebaReportes.Mostrado(f, "Productos").Length)
+            Assert.Empty(contestador.Mensajes)
+            f.Close()
+            mdi.Dispose()
+            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Compras > Reportes > Existencias por compra: a supplier's purchase of two products in this
+    ''' warehouse, one partly sold and the other partly wasted; a date range that ends before it
+    ''' begins is refused, then the purchase is listed over its lines with what is left of each, and
+    ''' the report gets its lines.
+    ''' </summary>
+    <Fact>
+    Public Sub LasExistenciasPorCompraMuestranLoQueQuedaDeCadaRenglon()
+        Using contestador As New ContestadorDeMensajes
+            Dim almacen As Integer = 840000 + CInt(Now.Ticks Mod 100000)
+            Dim marca As String = "EC" & almacen
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({almacen}, 'BODEGA')")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI010PRV (Proveedor, Nombre) VALUES ({almacen}, 'MAYORISTA')")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES ({almacen}, {almacen}, NOW())")
+            For Each producto In {marca & "A", marca & "B"}
+                Prueba046Catalogos.Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, 'BROCHA')", producto)
+                Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), @v, 'BROCHA', 10, 4, 40 FROM AVI014COM", producto)
+            Next
+            Prueba046Catalogos.Consulta($"INSERT INTO VentasE (FechaDeVenta, Almacen) VALUES (NOW(), {almacen})")
+            Prueba046Catalogos.Consulta("INSERT INTO VentasD (IdVentaE, IdCompraD, Producto, Descripcion, Cantidad, Precio, Importe) SELECT (SELECT MAX(IdVentaE) FROM VentasE), IdCompraD, Producto, 'BROCHA', 3, 9, 27 FROM AVI014COMD WHERE Producto = @v", marca & "A")
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI018MMA (Almacen, Fecha, TipoDeMerma, Descripcion) VALUES ({almacen}, NOW(), 'CD', 'ROTA')")
+            Prueba046Catalogos.Consulta("INSERT INTO AVI018MMAD (IdMermaE, IdCompraE, IdCompraD, Producto, PiezasMerma) SELECT (SELECT MAX(IdMermaE) FROM AVI018MMA), IdCompraE, IdCompraD, Producto, 1 FROM AVI014COMD WHERE Producto = @v", marca & "B")
+            Dim almacenes As New DataTable("Almacenes")
+            almacenes.Columns.Add("Almacen", GetType(Integer))
+            almacenes.Columns.Add("Nombre")
+            almacenes.Rows.Add(almacen, "BODEGA")
+            Dim datos As New DataSet
+            datos.Tables.Add(almacenes)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
+            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim f = PruebaReportes.AbrirReporte(mdi, "ComRepExistenciasPorCompra", "frmConsultaExistenciasPorCompra")
+            CType(Prueba046Catalogos.Caja(f, "rbtnTodos"), RadioButton).Checked = True
+            CType(Prueba046Catalogos.Caja(f, "rbtnLocal"), RadioButton).Checked = True
+            Prueba046Catalogos.Caja(f, "tbProveedor").Text = CStr(almacen)
+            CType(Prueba046Catalogos.Caja(f, "chbUsarFechas"), CheckBox).Checked = True
+            CType(Prueba046Catalogos.Caja(f, "dtpFechaDesde"), DateTimePicker).Value = Today.AddDays(1)
+            CType(Prueba046Catalogos.Caja(f, "dtpFechaHasta"), DateTimePicker).Value = Today
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("La fecha de inicio debe ser menor", contestador.Mensajes.Single())
+            CType(Prueba046Catalogos.Caja(f, "dtpFechaDesde"), DateTimePicker).Value = Today
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim filas = CType(Prueba046Catalogos.Caja(f, "dgvCompras"), DataGridView).Rows.Cast(Of DataGridViewRow).ToList()
+            Assert.Equal({"20", "10", "10"}, filas.Select(Function(r) CDec(r.Cells(14).Value).ToString("0")))
+            Assert.Equal({"16", "7", "9"}, filas.Select(Function(r) CDec(r.Cells(25).Value).ToString("0")))
+            Dim pestanas = CType(Prueba046Catalogos.Caja(f, "TabControl1"), TabControl)
+            pestanas.SelectedTab = CType(Prueba046Catalogos.Caja(f, "tpReporte"), TabPage)
+            Application.DoEvents()
+            Assert.Equal(2, CType(Prueba046Catalogos.Caja(Prueba046Catalogos.Caja(f, "CrystalReportViewer1"), "dgvCompras"), DataGridView).Rows.Count)
+            Assert.Single(contestador.Mensajes)
+            f.Close()
+            mdi.Dispose()
+            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Compras > Reportes > Existencias por venta: today's sales of two products in this warehouse are
+    ''' listed over their lines, each with the product's stock left in the warehouse; the report gets them.
+    ''' </summary>
+    <Fact>
+    Public Sub LasExistenciasPorVentaMuestranLoQueQuedaDeCadaProducto()
+        Using contestador As New ContestadorDeMensajes
+            Dim almacen As Integer = 860000 + CInt(Now.Ticks Mod 100000)
+            Dim marca As String = "EV" & almacen
+            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({almacen}, 'BODEGA')")
+            CompraYVenta(marca & "A", almacen, 10, 3)
+            CompraYVenta(marca & "B", almacen, 5, 1)
+            Dim almacenes As New DataTable("Almacenes")
+            almacenes.Columns.Add("Almacen", GetType(Integer))
+            almacenes.Columns.Add("Nombre")
+            almacenes.Rows.Add(almacen, "BODEGA")
+            Dim datos As New DataSet
+            datos.Tables.Add(almacenes)
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+            Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
+            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
+            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim f = PruebaReportes.AbrirReporte(mdi, "ComRepExistenciasPorVenta", "frmConsultaExistenciasPorVenta")
+            CType(Prueba046Catalogos.Caja(f, "rbtnTodos"), RadioButton).Checked = True
+            CType(Prueba046Catalogos.Caja(f, "rbtnLocal"), RadioButton).Checked = True
+            CType(Prueba046Catalogos.Caja(f, "dtpFechaVenta"), DateTimePicker).Value = Now
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim lineas = CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView).Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(3).Value) <> "").ToList()
+            Assert.Equal({marca & "A", marca & "B"}, lineas.Select(Function(r) CStr(r.Cells(3).Value)))
+            Assert.Equal({"7", "4"}, lineas.Select(Function(r) CDec(r.Cells(25).Value).ToString("0")))
+            Dim pestanas = CType(Prueba046Catalogos.Caja(f, "TabControl1"), TabControl)
+            pestanas.SelectedTab = CType(Prueba046Catalogos.Caja(f, "tpReporte"), TabPage)
+            Application.DoEvents()
+            Assert.Equal(2, CType(Prueba046Catalogos.Caja(Prueba046Catalogos.Caja(f, "CrystalReportViewer1"), "dgvVentas"), DataGridView).Rows.Count)
+            Assert.Empty(contestador.Mensajes)
+            f.Close()
+            mdi.Dispose()
+            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
+        End Using
+    End Sub
 End Class

@@ -45,5 +45,7 @@ CREATE TABLE IF NOT EXISTS AVI014COMD (
     Fotografia          LONGBLOB NULL,
     -- 104: la partida ya se subdividió (sp_MarcarSubdivisionProcesada).
     Procesado           BIT NOT NULL DEFAULT 0,
+    -- A transfer's lines name the purchase line the pieces were taken from (093 sp_GrabarTraspasoDetalle).
+    IdCompraDO          INT NULL,
     KEY (Producto)
 );

@@ -4,7 +4,8 @@
 -- proveedor (068 ucAgregarDevolucionTP, con Distinct: un renglón por compra; su Fecha es el día, que el
 -- filtro de fechas de la pantalla compara con sus dos días). Una compra sin ninguna última partida
 -- (sus productos se compraron de nuevo después) queda en un renglón sin producto, que el catálogo,
--- que busca por producto o descripción, no muestra.
+-- que busca por producto o descripción, no muestra. Sus piezas surtidas son las de sus renglones,
+-- menos lo enviado de ellos por traspaso o subdivisión (como en vw_ExistenciasPorCompraD).
 CREATE OR REPLACE VIEW vw_ComprasCompleto AS
 SELECT d.Producto, d.Descripcion, d.CodigoAlterno, d.Marca, m.Descripcion AS DescripcionMarca,
        d.Departamento, p.Descripcion AS DescripcionDepartamento, d.Familia, f.Descripcion AS DescripcionFamilia,
@@ -34,7 +35,9 @@ SELECT d.Producto, d.Descripcion, d.CodigoAlterno, d.Marca, m.Descripcion AS Des
   LEFT JOIN AVI003TDD t ON t.TipoDeDocumento = c.TipoDeDocumento
   LEFT JOIN AVI016CXP x ON x.IdCompraE = c.IdCompraE
   LEFT JOIN PeriodosDeTiempo pt ON pt.Periodo = c.PeriodoDeTiempo
-  JOIN (SELECT u.IdCompraE, SUM(u.Cantidad) AS Surtidas,
+  JOIN (SELECT u.IdCompraE,
+               SUM(IF(u.Cantidad >= 0, u.Cantidad + IFNULL((SELECT SUM(t.Cantidad) FROM AVI014COMD t
+                                       WHERE t.IdCompraDO = u.IdCompraD AND t.Cantidad < 0), 0), 0)) AS Surtidas,
                SUM(u.Cantidad * u.Costo * u.PorcentajeDescuento / 100 * u.TipoCambio) AS DescuentoMN,
                SUM(u.Cantidad * u.Costo * (1 - u.PorcentajeDescuento / 100)) AS PrecioFinalME,
                SUM(IFNULL((SELECT SUM(r.Cantidad) FROM VentasD r JOIN VentasE e ON e.IdVentaE = r.IdVentaE
