@@ -526,6 +526,8 @@ Public Class PruebaExistencias
             Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
             Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
             Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            ' The screen looks up the supplier its last search saved (machine-wide): none.
+            SaveSetting("AVI7", "CEXC", "PRO", "0")
             Dim f = PruebaReportes.AbrirReporte(mdi, "ComRepExistenciasPorCompra", "frmConsultaExistenciasPorCompra")
             CType(Prueba046Catalogos.Caja(f, "rbtnTodos"), RadioButton).Checked = True
             CType(Prueba046Catalogos.Caja(f, "rbtnLocal"), RadioButton).Checked = True
