@@ -173,7 +173,7 @@ Public Class ucConversiones
                 If dgvRegistros(5, e.RowIndex).Value = "CR" Or dgvRegistros(5, e.RowIndex).Value = "CA" Then
                     ' The form is modal and is disposed once ShowDialog returns. The grid is not
                     ' reloaded afterwards.
-                    With New frmCompras
+                    With New velraTec.frmCompra
                         With .UcCompra1
                             .BaseDeDatos = pBDD
                             .Servidor = pSRV
@@ -201,7 +201,7 @@ Public Class ucConversiones
                     Folio = dgvRegistros(dgr_IdCompraEO, e.RowIndex).Value
                 End If
 
-                With New frmCompras
+                With New velraTec.frmCompra
                     With .UcCompra1
                         .BaseDeDatos = pBDD
                         .Servidor = pSRV

@@ -112,9 +112,10 @@ Partial Public Class ucConvertirProducto
     End Function
 
     ''' <summary>
-    ''' Writes the header (store, date, amounts to convert and converted, currency and exchange
-    ''' rate of the purchase row) and then one detail per selected line with its source purchase
-    ''' and line and the quantity taken. True when the header was written ("Resultado" = "OK").
+    ''' Writes the two documents (store, date, amounts to convert and converted, currency and
+    ''' exchange rate of the purchase row): the CR takes out of each selected line the quantity
+    ''' taken (ps_Cantidad), the CA puts in the pieces it gives (ps_CantidadConvertida). True when
+    ''' the header was written ("Resultado" = "OK").
     ''' </summary>
     Private Function GrabarConversion() As Boolean
         Dim NImporteConvertir As Decimal = 0D
@@ -131,9 +132,12 @@ Partial Public Class ucConvertirProducto
         dr.Read()
         If dr("Resultado") <> "OK" Then Return False
         Dim NIdCompraE As Integer = dr("IdCompraE")
+        Dim NIdCompraEA As Integer = dr("IdCompraEA")
         For Each Seleccionado As DataGridViewRow In dgvProductosSEL.Rows
             dr = oMantCompras.GrabarConversionD(pBaseDeDatos, pServidor, NIdCompraE, Seleccionado.Cells(ps_IdCompraEO).Value,
                                                 Seleccionado.Cells(ps_IdCompraDO).Value, Seleccionado.Cells(ps_Cantidad).Value)
+            dr = oMantCompras.GrabarConversionD(pBaseDeDatos, pServidor, NIdCompraEA, Seleccionado.Cells(ps_IdCompraEO).Value,
+                                                Seleccionado.Cells(ps_IdCompraDO).Value, Seleccionado.Cells(ps_CantidadConvertida).Value)
         Next
         MsgBox("Conversión generada.", MsgBoxStyle.Information, "CONVERSION")
         Return True

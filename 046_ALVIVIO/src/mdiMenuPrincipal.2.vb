@@ -2930,4 +2930,27 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Compras > Conversión de unidad de medida"
+    ''' <summary>
+    ''' Opens unit-of-measure conversions as a maximized child. As with transfers, the form is shown
+    ''' without an InicializarControl call.
+    ''' </summary>
+    Private Sub ComConversionUDM_Click(sender As Object, e As EventArgs) Handles ComConversionUDM.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim frmC As New frmConversiones
+        With frmC.UcConversiones1
+            .Servidor = gServer
+            .BaseDeDatos = gBaseDeDatos
+            .DGyCP = dsDGyCP
+            .Almacen = gAlmacen
+            .AlmacenNombre = gAlmacenNombre
+            .Usuario = gUsuario.Trim
+        End With
+        frmC.MdiParent = Me
+        frmC.WindowState = FormWindowState.Maximized
+        frmC.Show()
+        Me.Cursor = Cursors.Default
+    End Sub 'ComConversionUDM_Click
+#End Region
+
 End Class

@@ -41,26 +41,6 @@ Partial Public Class mdiMenuPrincipal
     End Sub 'ComTransferenciaDeProducto_Click
 
 
-    ''' <summary>
-    ''' Opens unit-of-measure conversions as a maximized child. As with transfers, the form is shown
-    ''' without an InicializarControl call.
-    ''' </summary>
-    Private Sub ComConversionUDM_Click(sender As Object, e As EventArgs) Handles ComConversionUDM.Click
-        Me.Cursor = Cursors.WaitCursor
-        Dim frmC As New frmConversiones
-        With frmC.UcConversiones1
-            .Servidor = gServer
-            .BaseDeDatos = gBaseDeDatos
-            .DGyCP = dsDGyCP
-            .Almacen = gAlmacen
-            .AlmacenNombre = gAlmacenNombre
-            .Usuario = gUsuario.Trim
-        End With
-        frmC.MdiParent = Me
-        frmC.WindowState = FormWindowState.Maximized
-        frmC.Show()
-        Me.Cursor = Cursors.Default
-    End Sub 'ComConversionUDM_Click
 
 
 

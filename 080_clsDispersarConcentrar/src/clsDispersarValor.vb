@@ -58,7 +58,9 @@ Public Class clsDispersarValor
     End Sub
 
     Private Sub UcDispersarValor1_SalirDelControl() Handles UcDispersarValor1.SalirDelControl
+        ' Closed after hiding, so Mono gives input back to the screen that asked.
         frmDispersar.Hide()
+        frmDispersar.Close()
     End Sub
 
     Public Sub Finalizar()

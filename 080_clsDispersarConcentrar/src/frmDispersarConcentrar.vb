@@ -26,13 +26,16 @@ Public Class frmDispersarConcentrar
         Me.Controls.Add(btnConcentrar)
     End Sub
 
+    ' Closed after hiding, so Mono gives input back to the screen that asked (029's capture).
     Private Sub btnDispersar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDispersar.Click
         pDispersarConcentrar = "D"
         Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub btnConcentrar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnConcentrar.Click
         pDispersarConcentrar = "C"
         Me.Hide()
+        Me.Close()
     End Sub
 End Class

@@ -12,6 +12,7 @@ BEGIN
            IFNULL(t.Descripcion, '') AS TipoDeDocumentoDescripcion, c.SFactura, c.NFactura, c.Remision,
            c.OrdenDeCompra, c.FechaSurtido, c.TotalSurtido, 'MXN' AS Moneda, 1 AS TipoCambio,
            0 AS PorcentajeDescuento, c.TotalSurtido AS CostoFinal, c.TotalSurtido AS CostoFinalMN,
+           c.TotalSurtido AS TotalCostoFinal, c.TotalSurtido AS TotalCostoFinalMN, c.TotalSurtido AS TotalPagado,
            IFNULL(SUM(e.PiezasSurtidas), 0) AS PiezasTSurtidas, 0 AS PiezasTDProveedor, 0 AS PiezasATTraspasadas,
            0 AS PiezasRTTraspasadas, 0 AS PiezasATConvertidas, 0 AS PiezasRTConvertidas,
            IFNULL(SUM(e.PiezasVendidas), 0) AS PiezasTVendidas, 0 AS PiezasTDCliente, 0 AS PiezasTAInventario,

@@ -10,7 +10,7 @@ BEGIN
            'Pieza' AS ClaveUnidadNombre, d.Costo AS DCostoFinal, 0 AS DPorcentajeDescuento, 0 AS DImpRetUnitario,
            0 AS DImpTraUnitario, '' AS ClaveProdServ,
            d.Costo AS DCostoMN, 0 AS DPorcentajeDescuentoMN, 0 AS DImpRetUnitarioMN, 0 AS DImpTraUnitarioMN,
-           d.Costo AS DTotalFinalMN
+           d.Costo AS DTotalFinalMN, e.PiezasSurtidas, d.Costo AS DCostoFinalMN
       FROM AVI014COMD d JOIN vw_ExistenciasPorCompraD e ON e.IdCompraD = d.IdCompraD
      WHERE d.IdCompraE = pIdCompraE
      ORDER BY d.IdCompraD;

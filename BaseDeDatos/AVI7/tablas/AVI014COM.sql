@@ -34,6 +34,8 @@ CREATE TABLE IF NOT EXISTS AVI014COM (
     PorcentajeGUtilidad DECIMAL(18,6) NOT NULL DEFAULT 0,
     FechaIngreso    DATETIME NULL,
     UsuarioIngreso  VARCHAR(30) NULL,
+    -- 029, conversiones: de un CR la compra de la que sale, de un CA su CR (sp_GrabarConversion*).
+    IdCompraEO      INT NULL,
     Usuario         VARCHAR(30) NULL,
     `Fecha de actualizacion` DATETIME NULL
 );

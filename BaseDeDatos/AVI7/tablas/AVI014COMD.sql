@@ -45,5 +45,7 @@ CREATE TABLE IF NOT EXISTS AVI014COMD (
     Fotografia          LONGBLOB NULL,
     -- 104: la partida ya se subdividió (sp_MarcarSubdivisionProcesada).
     Procesado           BIT NOT NULL DEFAULT 0,
+    -- 029: la partida de compra de la que sale un renglón de conversión (CR/CA).
+    IdCompraDO          INT NULL,
     KEY (Producto)
 );
