@@ -122,4 +122,26 @@ Public Class Prueba029Conversiones
         Assert.Equal(54D, CDec(existencia(0)))
         Assert.Equal(5D, CDec(Consulta("SELECT Costo FROM AVI014COMD WHERE IdCompraE = @v0", entrada)(0)))
     End Sub
+
+    ''' <summary>
+    ''' Aceptar with no line split is refused with its message and writes no document.
+    ''' </summary>
+    <Fact>
+    Public Sub SinProductosNoSeGraba()
+        Dim antes = Consulta("SELECT COUNT(*) FROM AVI014COM WHERE TipoDeDocumento IN ('CR', 'CA')")(0)
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComConversionUDM")
+            Prueba046Catalogos.CuandoAbra("frmConvertirProducto",
+                Sub(p)
+                    CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                    p.Close()
+                End Sub)
+            CType(Caja(f, "btnNuevo"), Button).PerformClick()
+            mdi.Dispose()
+            Assert.Equal(1, contestador.Mensajes.Count)
+            Assert.StartsWith("Debe seleccionar productos para la conversión.", contestador.Mensajes(0))
+        End Using
+        Assert.Equal(CLng(antes), CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE TipoDeDocumento IN ('CR', 'CA')")(0)))
+    End Sub
 End Class
