@@ -36,6 +36,7 @@ CREATE TABLE IF NOT EXISTS AVI014COM (
     UsuarioIngreso  VARCHAR(30) NULL,
     Usuario         VARCHAR(30) NULL,
     `Fecha de actualizacion` DATETIME NULL,
-    -- A transfer's entry (TA) names the shipment (TR) it comes from (093 sp_GrabarTraspasoEncabezado).
+    -- A transfer's entry (TA) names the shipment (TR) it comes from (093 sp_GrabarTraspasoEncabezado);
+    -- 029, conversiones: de un CR la compra de la que sale, de un CA su CR (sp_GrabarConversion*).
     IdCompraEO      INT NULL
 );

@@ -45,7 +45,8 @@ CREATE TABLE IF NOT EXISTS AVI014COMD (
     Fotografia          LONGBLOB NULL,
     -- 104: la partida ya se subdividió (sp_MarcarSubdivisionProcesada).
     Procesado           BIT NOT NULL DEFAULT 0,
-    -- A transfer's lines name the purchase line the pieces were taken from (093 sp_GrabarTraspasoDetalle).
+    -- The purchase line a transfer's (093 sp_GrabarTraspasoDetalle) or a conversion's (029, CR/CA) line
+    -- takes its pieces from.
     IdCompraDO          INT NULL,
     KEY (Producto)
 );
