@@ -126,4 +126,41 @@ Public Class Prueba016OrdenesDeCompra
             Assert.Empty(contestador.Mensajes)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Nuevo offers the lines of a sale sold on order (VentasD.ProductoSobrePedido,
+    ''' sp_DatosVentaDetallePSP) with the sale's customer; two of them moved to the lines to order
+    ''' and Registrar pressed with no supplier is refused, and no order is written.
+    ''' </summary>
+    <Fact>
+    Public Sub NuevoOfreceLoVendidoSobrePedidoYNoRegistraSinProveedor()
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR SOBRE PEDIDO'); SELECT LAST_INSERT_ID()"))
+        PruebaReportes.Ejecutar("REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (936, 'CLIENTE SOBRE PEDIDO')")
+        Dim venta = PruebaVentas.Venta(1, {"OC1", 4, 30, "OC2", 2, 150}, {})
+        PruebaReportes.Ejecutar($"UPDATE VentasE SET Cliente = 936 WHERE IdVentaE = {venta}; UPDATE VentasD SET ProductoSobrePedido = TRUE WHERE IdVentaE = {venta}")
+        Dim pedidos = CLng(PruebaReportes.Ejecutar("SELECT COUNT(*) FROM PedidosE"))
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim f = Lista(mdi, proveedor)
+            Dim lineas As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmOrdenDeCompra",
+                Sub(o)
+                    CType(Prueba046Catalogos.Caja(o, "btnBuscar"), Button).PerformClick()
+                    Dim vendidos = CType(Prueba046Catalogos.Caja(o, "dgvArticulosD"), DataGridView)
+                    For Each r In vendidos.Rows.Cast(Of DataGridViewRow).Where(Function(x) CInt(x.Cells(0).Value) = venta).ToList()
+                        Prueba044CancelarFacturas.ClicEnCelda(vendidos, 1, r.Index)
+                    Next
+                    lineas = CType(Prueba046Catalogos.Caja(o, "dgvArticulosS"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(
+                        Function(r) $"{r.Cells(5).Value}|{r.Cells(7).Value}|{r.Cells(19).Value}|{r.Cells(26).Value}").ToArray()
+                    CType(Prueba046Catalogos.Caja(o, "btnRegistrar"), Button).PerformClick()
+                    o.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal({"OC1|4|120.00|CLIENTE SOBRE PEDIDO", "OC2|2|300.00|CLIENTE SOBRE PEDIDO"}, lineas)
+            Assert.Contains("no tienen asignado un proveedor", Assert.Single(contestador.Mensajes))
+            Assert.Equal(pedidos, CLng(PruebaReportes.Ejecutar("SELECT COUNT(*) FROM PedidosE")))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class

@@ -1,6 +1,7 @@
 -- Ventas, renglones (042 clsMantOpCaja: sp_ConsecutivoVentaDetalle agrega el producto a la venta,
 -- sp_RegrabarVentaDetalle le graba cantidad y precio; Importe es cantidad por precio con su
 -- descuento; Costo el de lo vendido). Lo leen los reportes de ventas, el visor 051 y 077, 103 y 010.
+-- ProductoSobrePedido: vendido sobre pedido, lo que 016 pide al proveedor (sp_DatosVentaDetallePSP).
 CREATE TABLE IF NOT EXISTS VentasD (
     IdVentaD              INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
     IdVentaE              INT NOT NULL,
@@ -18,5 +19,6 @@ CREATE TABLE IF NOT EXISTS VentasD (
     NumeroDeSerie         VARCHAR(60) NULL,
     IdCompraE             INT NULL,
     IdCompraD             INT NULL,
-    Costo                 DECIMAL(18,4) NULL
+    Costo                 DECIMAL(18,4) NULL,
+    ProductoSobrePedido   BOOLEAN NOT NULL DEFAULT FALSE
 );
