@@ -2,7 +2,7 @@
 ''' The members of ucConvertirProducto that its own handlers and its caller (ucConversiones) use
 ''' and no piece holds, written from those callers and from the sibling screens that share its
 ''' grids and modes (058 ucMerma, 093 ucTransferenciaMBC): start-up by mode, loading the
-''' purchases and their products, the supplier search, the check and the save of a conversion
+''' purchases and their products, the supplier search and the supplier box's Enter, the check and the save of a conversion
 ''' through clsMantCompras.GrabarConversionE/D.
 ''' </summary>
 Partial Public Class ucConvertirProducto
@@ -86,6 +86,30 @@ Partial Public Class ucConvertirProducto
             DSDatos.Tables.Add("Compras")
             DSDatos.Tables("Compras").Load(odrDatos)
             MoverInformacionAPantalla(DSDatos)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Enter looks up the supplier typed: its name, RFC, tax regime and person type, as the supplier
+    ''' boxes of the sibling screens (058 ucMerma) do; any other key that is not a digit is refused.
+    ''' </summary>
+    Private Sub tbProveedor_KeyPress(sender As Object, e As KeyPressEventArgs) Handles tbProveedor.KeyPress
+        Dim KeyAscii As Short = Asc(UCase(e.KeyChar))
+        If KeyAscii = 13 Then
+            If IsNumeric(tbProveedor.Text) AndAlso CInt(tbProveedor.Text) > 0 Then
+                Dim DR As OleDb.OleDbDataReader = New clsAVI7N.clsMantProveedores().ConsultaDatosProveedores(pBaseDeDatos, pServidor, CInt(tbProveedor.Text))
+                If DR.Read() Then
+                    tbNombreProveedor.Text = DR("Nombre").ToString.Trim
+                    RFC = DR("RFC").ToString.Trim
+                    RegimenFiscal = Val(DR("RegimenFiscal").ToString)
+                    PersonaFoM = DR("PersonaFisicaOMoral").ToString.Trim
+                Else
+                    MsgBox("No se ha encontrado el registro del proveedor especificado.", MsgBoxStyle.Exclamation, "PROVEEDOR")
+                End If
+                DR.Close()
+            End If
+        ElseIf oProcGenerales.SoloNumeros(KeyAscii) = 0 Then
+            e.Handled = True
         End If
     End Sub
 

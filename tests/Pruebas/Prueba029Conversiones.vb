@@ -64,7 +64,15 @@ Public Class Prueba029Conversiones
             Prueba046Catalogos.CuandoAbra("frmConvertirProducto",
                 Sub(p)
                     Try
-                        Caja(p, "tbProveedor").Text = "929"
+                        ' The supplier typed and Enter: its name shows; a letter is refused.
+                        Dim proveedor = Caja(p, "tbProveedor")
+                        Dim Tecla = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                        Dim letra As New KeyPressEventArgs("A"c)
+                        Tecla.Invoke(proveedor, {letra})
+                        Assert.True(letra.Handled)
+                        proveedor.Text = "929"
+                        Tecla.Invoke(proveedor, {New KeyPressEventArgs(ChrW(13))})
+                        Assert.Equal("PROVEEDOR CONVERSION", Caja(p, "tbNombreProveedor").Text)
                         CType(Caja(p, "btnProcesar"), Button).PerformClick()
                         Dim compras = CType(Caja(p, "dgvCompras"), DataGridView)
                         Assert.Equal(CInt(compra), CInt(compras(0, 0).Value))
