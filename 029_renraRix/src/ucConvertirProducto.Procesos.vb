@@ -2,8 +2,8 @@
 ''' The members of ucConvertirProducto that its own handlers and its caller (ucConversiones) use
 ''' and no piece holds, written from those callers and from the sibling screens that share its
 ''' grids and modes (058 ucMerma, 093 ucTransferenciaMBC): start-up by mode, loading the
-''' purchases and their products, the supplier search and the supplier box's Enter, the check and the save of a conversion
-''' through clsMantCompras.GrabarConversionE/D.
+''' purchases and their products, the supplier search and the supplier box's Enter, the check
+''' and the save of a conversion through clsMantCompras.GrabarConversionE/D.
 ''' </summary>
 Partial Public Class ucConvertirProducto
 
