@@ -195,28 +195,6 @@ Partial Public Class mdiMenuPrincipal
 
     End Sub
 
-    Private Sub VenRepExistenciasPorVenta_Click(sender As Object, e As EventArgs) Handles VenRepExistenciasPorVenta.Click
-
-
-        ' The control receives its settings but no initialization call is made from here; the
-        ' window opens centered at normal size, outside the MDI container.
-        Dim fEAV As New frmConsultaExistenciasPorVenta
-        With fEAV
-            With .UcExistenciasPorVenta1
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .AlmacenNombre = gAlmacenNombre
-                .Usuario = gUsuario
-                .Prefijo = Prefijo
-            End With
-            .StartPosition = FormStartPosition.CenterScreen
-            .WindowState = FormWindowState.Normal
-            .Show()
-        End With
-    End Sub
-
 #End Region
 
 

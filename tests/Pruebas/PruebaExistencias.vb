@@ -556,11 +556,14 @@ Public Class PruebaExistencias
     End Sub
 
     ''' <summary>
-    ''' Compras > Reportes > Existencias por venta: today's sales of two products in this warehouse are
-    ''' listed over their lines, each with the product's stock left in the warehouse; the report gets them.
+    ''' Compras > Reportes > Existencias por venta, and its twin under Ventas > Reportes: today's sales of
+    ''' two products in this warehouse are listed over their lines, each with the product's stock left in
+    ''' the warehouse; the report gets them.
     ''' </summary>
-    <Fact>
-    Public Sub LasExistenciasPorVentaMuestranLoQueQuedaDeCadaProducto()
+    <Theory>
+    <InlineData("ComRepExistenciasPorVenta")>
+    <InlineData("VenRepExistenciasPorVenta")>
+    Public Sub LasExistenciasPorVentaMuestranLoQueQuedaDeCadaProducto(opcion As String)
         Using contestador As New ContestadorDeMensajes
             Dim almacen As Integer = 860000 + CInt(Now.Ticks Mod 100000)
             Dim marca As String = "EV" & almacen
@@ -578,7 +581,7 @@ Public Class PruebaExistencias
             Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
             Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
             Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
-            Dim f = PruebaReportes.AbrirReporte(mdi, "ComRepExistenciasPorVenta", "frmConsultaExistenciasPorVenta")
+            Dim f = PruebaReportes.AbrirReporte(mdi, opcion, "frmConsultaExistenciasPorVenta")
             CType(Prueba046Catalogos.Caja(f, "rbtnTodos"), RadioButton).Checked = True
             CType(Prueba046Catalogos.Caja(f, "rbtnLocal"), RadioButton).Checked = True
             CType(Prueba046Catalogos.Caja(f, "dtpFechaVenta"), DateTimePicker).Value = Now
