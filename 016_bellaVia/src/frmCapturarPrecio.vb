@@ -80,7 +80,8 @@ Public Class frmCapturarPrecio
     End Sub
 
     ''' <summary>
-    ''' Empty or non-numeric text yields 0; hiding keeps the form alive so Precio stays readable.
+    ''' Empty or non-numeric text yields 0; the dialog hides and closes (Mono re-enables its owner only
+    ''' when a modal dialog closes), and Precio stays readable, as closing a dialog does not dispose it.
     ''' </summary>
     Private Sub btnAceptarClick()
         Dim Precio As Decimal = 0
@@ -89,5 +90,6 @@ Public Class frmCapturarPrecio
         pPrecio = Precio
 
         Me.Hide()
+        Me.Close()
     End Sub
 End Class

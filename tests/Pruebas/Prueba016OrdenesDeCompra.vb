@@ -163,4 +163,83 @@ Public Class Prueba016OrdenesDeCompra
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' Nuevo: two lines sold on order are moved to the lines to order, a supplier searched for the
+    ''' first is copied to both, the first line's quantity and the second's cost are changed, and
+    ''' Registrar writes one order of the two lines, each tied to its sale line, and shows its
+    ''' purchase order; the list then shows the order, and Consultar reads its lines back.
+    ''' </summary>
+    <Fact>
+    Public Sub LaOrdenSeRegistraDeLoVendidoYSeConsulta()
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("DELETE FROM AVI010PRV WHERE Nombre = 'PROVEEDOR NUEVA ORDEN'; INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR NUEVA ORDEN'); SELECT LAST_INSERT_ID()"))
+        PruebaReportes.Ejecutar("REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (937, 'CLIENTE NUEVA ORDEN')")
+        Dim venta = PruebaVentas.Venta(1, {"OC1", 4, 30, "OC2", 2, 150}, {})
+        PruebaReportes.Ejecutar($"UPDATE VentasE SET Cliente = 937 WHERE IdVentaE = {venta}; UPDATE VentasD SET ProductoSobrePedido = TRUE WHERE IdVentaE = {venta}")
+        ' The supplier search restores its last search (Mono registry): this supplier's.
+        SaveSetting("AVI7", "AVI010PRV", "BSQ", "PROVEEDOR NUEVA ORDEN")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim f = Lista(mdi, proveedor)
+            Dim impresa As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmOrdenDeCompra",
+                Sub(o)
+                    CType(Prueba046Catalogos.Caja(o, "btnBuscar"), Button).PerformClick()
+                    Dim vendidos = CType(Prueba046Catalogos.Caja(o, "dgvArticulosD"), DataGridView)
+                    For Each r In vendidos.Rows.Cast(Of DataGridViewRow).Where(Function(x) CInt(x.Cells(0).Value) = venta).ToList()
+                        Prueba044CancelarFacturas.ClicEnCelda(vendidos, 1, r.Index)
+                    Next
+                    Dim pedir = CType(Prueba046Catalogos.Caja(o, "dgvArticulosS"), DataGridView)
+                    Prueba046Catalogos.CuandoAbra("frmBuscar",
+                        Sub(b)
+                            Prueba046Catalogos.Caja(b, "tbCadena").Text = "PROVEEDOR NUEVA ORDEN"
+                            CType(Prueba046Catalogos.Caja(b, "btnBuscar"), Button).PerformClick()
+                            Dim lista = CType(Prueba046Catalogos.Caja(b, "dgvRegistros"), DataGridView)
+                            lista.CurrentCell = lista.Item(0, 0)
+                            CType(Prueba046Catalogos.Caja(b, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 2, 0)
+                    CType(Prueba046Catalogos.Caja(o, "chbMismoProveedor"), CheckBox).Checked = True
+                    Prueba046Catalogos.CuandoAbra("frmCapturarCantidad",
+                        Sub(c)
+                            Prueba046Catalogos.Caja(c, "tbCantidad").Text = "5"
+                            CType(Prueba046Catalogos.Caja(c, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 7, 0)
+                    Prueba046Catalogos.CuandoAbra("frmCapturarPrecio",
+                        Sub(c)
+                            Prueba046Catalogos.Caja(c, "tbPrecio").Text = "140"
+                            CType(Prueba046Catalogos.Caja(c, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 17, 1)
+                    CType(Prueba046Catalogos.Caja(o, "btnRegistrar"), Button).PerformClick()
+                    Application.DoEvents()
+                    Dim oc = OrdenDeCompraMostrada()
+                    impresa = PruebaReportes.Mostrado(oc, "ODC")
+                    oc.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal(2, impresa.Length)
+            Dim IdPedidoE = CInt(PruebaReportes.Ejecutar($"SELECT IdPedidoE FROM PedidosE WHERE Proveedor = {proveedor}"))
+            Assert.Equal("937|S", CStr(PruebaReportes.Ejecutar($"SELECT CONCAT(Cliente, '|', Estatus) FROM PedidosE WHERE IdPedidoE = {IdPedidoE}")))
+            Dim renglon = CType(Prueba046Catalogos.Caja(f, "dgvPedidos"), DataGridView).Rows.Cast(Of DataGridViewRow).Single()
+            Assert.Equal(IdPedidoE, CInt(renglon.Cells(0).Value))
+            Assert.Equal("430.00", renglon.Cells(12).Value)
+
+            Dim lineas As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmOrdenDeCompraMCB",
+                Sub(m)
+                    lineas = CType(Prueba046Catalogos.Caja(m, "dgvArticulosS"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(
+                        Function(r) $"{r.Cells(5).Value}|{r.Cells(7).Value}|{r.Cells(11).Value}|{r.Cells(15).Value}|{r.Cells(16).Value}|{r.Cells(19).Value}").ToArray()
+                    m.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnConsultar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim vendidas = CStr(PruebaReportes.Ejecutar($"SELECT GROUP_CONCAT(IdVentaD ORDER BY IdVentaD) FROM VentasD WHERE IdVentaE = {venta}")).Split(","c)
+            Assert.Equal({$"OC1|5.000|30.00|{venta}|{vendidas(0)}|CLIENTE NUEVA ORDEN", $"OC2|2.000|140.00|{venta}|{vendidas(1)}|CLIENTE NUEVA ORDEN"}, lineas)
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
