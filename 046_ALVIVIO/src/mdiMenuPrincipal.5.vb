@@ -285,12 +285,6 @@ Partial Public Class mdiMenuPrincipal
         '
     End Sub
     '
-    Private Sub VenAACAbonarCredito_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
-    Handles VenAACAbonarCredito.Click
-        '
-        CuentasPorCobrar()
-        '
-    End Sub
     '
 
     ''' <summary>

@@ -280,7 +280,7 @@ Partial Public Class ucCapturaDeAbonos
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub pbBELTAVEL_Click(sender As System.Object, e As System.EventArgs) Handles pbBELTAVEL.Click
+    Private Sub pbBELTAVEL_Click(sender As System.Object, e As System.EventArgs) Handles pbBELTAVEL.Click, pbG3S.Click
         Dim ObjTmp As New System.Diagnostics.Process
 
         With ObjTmp

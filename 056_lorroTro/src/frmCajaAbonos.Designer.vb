@@ -46,5 +46,5 @@ Partial Class frmCajaAbonos
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcCajaAbonos1 As ucCajaAbonos
+    Public WithEvents UcCajaAbonos1 As ucCajaAbonos
 End Class

@@ -1797,7 +1797,7 @@ Public Class ucCajaEgresos
             ' NotaMatriz becomes 1 whenever the register record exists, and
             ' MostrarCodigoDeProducto is read from that record.
             NotaMatriz = 1
-            MostrarCodigoDeProducto = rdRegistro.Item("Mostrar codigo de producto")
+            MostrarCodigoDeProducto = rdRegistro.Item("MostrarCodigoDeProducto")
         Else
             MsgBox("Ocurrio un error al consultar el registro de caja. Notifique al encargado del sistema.", MsgBoxStyle.Critical, "ERROR AL CONSULTAR DATOS CAJA")
         End If

@@ -1,0 +1,220 @@
+Imports Xunit
+Imports Pruebas.Prueba046Catalogos
+
+''' <summary>
+''' Ventas > Abonar a crédito (and its twin Terceros > Clientes > Cuentas por cobrar), 056's
+''' ucCajaAbonos in frmCajaAbonos, and Ventas > Pago de servicios, 056's ucCajaEgresos in 046's
+''' frmCajaEgresos: each opens behind 102's till and float dialogs, on the MariaDB of
+''' BaseDeDatos/iniciar.sh.
+''' </summary>
+Public Class Prueba056AbonosYServicios
+
+    Private Shared Sub Teclear(caja As Control, texto As String, Optional tecla As Char = ChrW(13))
+        If texto IsNot Nothing Then caja.Text = texto
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caja, {New KeyPressEventArgs(tecla)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' The main window with the session's general data, and a new till of warehouse 1 with a ticket
+    ''' printer that the menu item opens with a float of 500; returns the window the item shows.
+    ''' </summary>
+    Private Shared Function AbrirDesdeElMenu(opcion As String, ventana As String, ByRef mdi As Form) As Form
+        Dim numero As Integer = CInt(Now.Ticks Mod 800) + 100
+        Consulta("DELETE FROM AVI022CAJ WHERE Almacen = 1 AND Caja = @v", numero)
+        Consulta("DELETE FROM AperturasDeCaja WHERE Almacen = 1 AND Caja = @v", numero)
+        Consulta("INSERT INTO AVI022CAJ (Almacen, Caja, Descripcion, ImpresoraTickets1, ITT58) VALUES (1, @v, 'CAJA DE PRUEBA', 'TICKETS', 1)", numero)
+        ' The day's exchange rate, which both screens list.
+        Consulta("INSERT IGNORE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES ('USD', CURDATE(), 17.5, 18, 17.75)")
+        SaveSetting("AVI7", "AJUSTES", "CFGPRT", Format(Now, "yyyy-MM-dd"))
+        mdi = MenuPrincipal()
+        Dim Globales = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+        Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
+        Globales.GetField("dsDGyCP").SetValue(Nothing, New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(
+            If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS")), "SERVIDOR\INSTANCIA,1433"))
+        CuandoAbra("frmAbrirCaja", Sub(d)
+                                       Dim dgv = CType(Caja(d, "dgvCajas"), DataGridView)
+                                       dgv.CurrentCell = Nothing
+                                       dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = numero).Cells(0)
+                                       Application.DoEvents()
+                                       CuandoAbra("frmFondoDeCaja", Sub(g)
+                                                                        Caja(g, "tbEfectivoAlIniciarElDia").Text = "500.00"
+                                                                        Application.DoEvents()
+                                                                        CType(Caja(g, "btnAbrir"), Button).PerformClick()
+                                                                        Application.DoEvents()
+                                                                        If g.Visible Then g.Close()
+                                                                    End Sub)
+                                       CType(Caja(d, "btnAbrirCaja"), Button).PerformClick()
+                                   End Sub)
+        CType(mdi.GetType().GetProperty(opcion, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = ventana)
+    End Function
+
+    Private Shared Sub Cerrar(mdi As Form, ventana As String)
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = ventana).ToList()
+            f.Dispose()
+        Next
+        mdi.Close()
+        mdi.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' A customer's credit sale of 1000 in two instalments of 500, the first due yesterday, shown
+    ''' in the credit payments screen opened from the menu item, with the customer typed.
+    ''' </summary>
+    Private Shared Function AbonosDeUnCliente(opcion As String, ByRef venta As Integer, ByRef mdi As Form) As Control
+        Dim cliente As Integer = CInt(Prueba096Clientes.Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
+        Prueba096Clientes.Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v0, 'CLIENTE ABONOS', 5000, 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
+        venta = Prueba091EstadoDeCuenta.VentaACredito(cliente, Today.AddDays(-3).AddHours(10), 1000D)
+        Prueba096Clientes.Consulta("INSERT INTO CalendarioDePagos (IdVentaE, NumeroDePago, FechaDePago, Importe) VALUES (@v0, 1, @v1, 500), (@v0, 2, @v2, 500)", venta, Today.AddDays(-1), Today.AddDays(15))
+        Dim uc = Caja(AbrirDesdeElMenu(opcion, "frmCajaAbonos", mdi), "UcCajaAbonos1")
+        Teclear(Caja(uc, "tbCliente"), CStr(cliente))
+        Return uc
+    End Function
+
+    ''' <summary>
+    ''' The late instalment paid in cash from Ventas > Abonar a crédito: the payment is written to
+    ''' the sale's first instalment, the screen shows only the second one left, and the customer's
+    ''' credit left rises by what was paid.
+    ''' </summary>
+    <Fact>
+    Public Sub UnAbonoALaParcialidadVencidaBajaElSaldo()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim venta As Integer, mdi As Form = Nothing
+            Dim uc = AbonosDeUnCliente("VenAACAbonarCredito", venta, mdi)
+            Try
+                ' From here on, only the till's opening has spoken.
+                contestador.Mensajes.Clear()
+                Dim abonos = CType(Caja(uc, "dgvAbonos"), DataGridView)
+                Assert.Equal("CLIENTE ABONOS", Caja(uc, "tbClienteNombre").Text)
+                Assert.Equal({"1 500.00", "2 500.00"}, abonos.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(1).Value} {r.Cells(23).Value}"))
+                Assert.Equal("4,000.00", Caja(uc, "tbDisponible").Text)
+
+                CType(Caja(uc, "btnPagoTotalVencido"), Button).PerformClick()
+                Assert.Equal("500.00", Caja(uc, "tbTotalAPagarMN").Text)
+                CuandoAbra("frmCapturaDePagos", Sub(f)
+                                                    Caja(f, "tbImporteMN").Text = "500"
+                                                    CType(Caja(f, "btnRegistrar"), Button).PerformClick()
+                                                End Sub)
+                CuandoAbra("frmSeleccionDeImpresion", Sub(f) f.Close())
+                CType(Caja(uc, "btnRegistrar"), Button).PerformClick()
+                Application.DoEvents()
+
+                Dim pago = Prueba096Clientes.Consulta("SELECT IdAbonoE, Pagado, FormaDePagoP FROM Pagos WHERE IdVentaE = @v0 AND IdAbonoE > 0", venta)
+                Assert.Equal({"1", "500.00", "01"}, pago.Select(Function(v) CStr(v)).ToArray())
+                Assert.Equal({"2 500.00"}, abonos.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(1).Value} {r.Cells(23).Value}"))
+                Assert.Equal("4,500.00", Caja(uc, "tbDisponible").Text)
+                Assert.Empty(contestador.Mensajes)
+            Finally
+                Cerrar(mdi, "frmCajaAbonos")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Terceros > Clientes > Cuentas por cobrar opens the same screen; a selective payment of the
+    ''' second instalment while the first is unpaid is refused with its message, and nothing is paid.
+    ''' </summary>
+    <Fact>
+    Public Sub UnAbonoQueSeSaltaUnaParcialidadSeRechaza()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim venta As Integer, mdi As Form = Nothing
+            Dim uc = AbonosDeUnCliente("TerCliCuentasPorCobrar", venta, mdi)
+            Try
+                contestador.Mensajes.Clear()
+                Dim abonos = CType(Caja(uc, "dgvAbonos"), DataGridView)
+                CType(Caja(uc, "chbPagoSelectivo"), CheckBox).Checked = True
+                GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(abonos, {New DataGridViewCellEventArgs(1, 1)})
+                Assert.Equal("500.00", Caja(uc, "tbTotalAPagarMN").Text)
+                CType(Caja(uc, "btnRegistrar"), Button).PerformClick()
+                Application.DoEvents()
+                Assert.Contains("SELECCION INCORRECTA", contestador.Mensajes.Single())
+                Assert.Equal(0L, CLng(Prueba096Clientes.Consulta("SELECT COUNT(*) FROM Pagos WHERE IdVentaE = @v0 AND IdAbonoE > 0", venta)(0)))
+                Assert.Equal(2, abonos.Rows.Count)
+            Finally
+                Cerrar(mdi, "frmCajaAbonos")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ventas > Pago de servicios with two services of the catalogue captured by code, quantity and
+    ''' price; returns the screen's control and the payment's number once its lines are written.
+    ''' </summary>
+    Private Shared Function DosServicios(ByRef mdi As Form, ByRef pago As Integer) As Control
+        Consulta("INSERT IGNORE INTO ProductosYServicios (Codigo, Descripcion, Categoria, SubCategoria) VALUES ('S6LUZ', 'RECIBO DE LUZ', 'LUZ', 'CFE'), ('S6AGUA', 'RECIBO DE AGUA', 'AGUA', 'SAC')")
+        Dim uc = Caja(AbrirDesdeElMenu("VenPSPagoDeServicios", "frmCajaEgresos", mdi), "UcCajaEgresos1")
+        Dim captura = Caja(uc, "tbCaptura")
+        For Each servicio In {"S6LUZ|2|150", "S6AGUA|1|350"}
+            For Each dato In servicio.Split("|"c)
+                Teclear(captura, dato)
+            Next
+        Next
+        Assert.Equal("650.00", Caja(uc, "tbTotal").Text)
+        ' The lines are written in the background (clsRegistrarPOSSP).
+        pago = CInt(Caja(uc, "tbIdPOSE").Text)
+        Dim limite = Now.AddSeconds(20)
+        While Now < limite AndAlso CInt(Consulta("SELECT COUNT(*) FROM PagosPOSD WHERE IdPOSE = @v AND Cantidad > 0", pago)(0)) < 2
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Return uc
+    End Function
+
+    ''' <summary>
+    ''' Two services paid in cash: the payment's lines hold each service with its quantity, price
+    ''' and amount, and the payment its two concepts and total, as the till's cut reads it.
+    ''' </summary>
+    <Fact>
+    Public Sub UnPagoDeServiciosQuedaRegistrado()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi As Form = Nothing, pago As Integer
+            Try
+                Dim uc = DosServicios(mdi, pago)
+                contestador.Mensajes.Clear()
+                CuandoAbra("frmCapturaDePagosPOS", Sub(f)
+                                                       Caja(f, "tbImporteMN").Text = "650"
+                                                       CType(Caja(f, "btnRegistrar"), Button).PerformClick()
+                                                   End Sub)
+                CuandoAbra("frmSeleccionDeImpresion", Sub(f) f.Close())
+                Teclear(Caja(uc, "tbCaptura"), "")
+                Dim lineas = Consulta("SELECT GROUP_CONCAT(CONCAT_WS('|', Codigo, Descripcion, Cantidad * 1E0, PrecioUnitario * 1E0, PrecioFinalMN * 1E0) ORDER BY IdPOSD SEPARATOR ',') FROM PagosPOSD WHERE IdPOSE = @v", pago)(0).ToString.Split(","c)
+                Assert.Equal({"S6LUZ|RECIBO DE LUZ|2|150|300", "S6AGUA|RECIBO DE AGUA|1|350|350"}, lineas)
+                Assert.Equal({"2", "650.00"}, Consulta("SELECT Conceptos, ValorTotalMN FROM PagosPOSE WHERE IdPOSE = @v", pago).Select(Function(v) CStr(v)))
+                Assert.Equal("0.00", Caja(uc, "tbTotal").Text)
+                Assert.Empty(contestador.Mensajes)
+            Finally
+                Cerrar(mdi, "frmCajaEgresos")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Cash that differs from the services' total is refused by the capture with its message; the
+    ''' cashier leaves it with Escape and the payment stays uncollected on the screen.
+    ''' </summary>
+    <Fact>
+    Public Sub UnImporteDistintoDelTotalNoSeCobra()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi As Form = Nothing, pago As Integer
+            Try
+                Dim uc = DosServicios(mdi, pago)
+                contestador.Mensajes.Clear()
+                CuandoAbra("frmCapturaDePagosPOS", Sub(f)
+                                                       Dim captura = Caja(f, "UcCapturaDePagosPOS1")
+                                                       Caja(f, "tbImporteMN").Text = "600"
+                                                       CType(Caja(f, "btnRegistrar"), Button).PerformClick()
+                                                       Application.DoEvents()
+                                                       Teclear(captura, Nothing, ChrW(27))
+                                                   End Sub)
+                Teclear(Caja(uc, "tbCaptura"), "")
+                Assert.Contains("IMPORTES DIFERENTES", contestador.Mensajes.Single())
+                Assert.Equal("0.00", CStr(Consulta("SELECT ValorTotalMN FROM PagosPOSE WHERE IdPOSE = @v", pago)(0)))
+                Assert.Equal("650.00", Caja(uc, "tbTotal").Text)
+            Finally
+                Cerrar(mdi, "frmCajaEgresos")
+            End Try
+        End Using
+    End Sub
+End Class
