@@ -243,6 +243,7 @@ Public Class ucPedido
                         ' Step 5 is re-entry of a product code for an existing row.
                         ' ProcesaLaCapturaDelProducto then takes the row and its number from
                         ' PMRenglon and does not add a row.
+                        PMRenglon = cNumeroDeRenglon
                         tbProcesoDeCaptura.Text = 5
                         ' Column 4 is the product code. Preloading it lets a bare Enter accept the
                         ' same product again.
@@ -1375,15 +1376,15 @@ Public Class ucPedido
         If Cantidad > 0 And Cantidad <= 9999999.99 Then
             PrecioFinal = (PrecioDeVenta * Cantidad)
             PrecioFinalMN = (PrecioDeVenta * Cantidad)
-            ' These four writes target the grid's last row rather than cNumeroDeRenglon.
-            MuevePrecioPorUnidadAlGrid(PrecioDeVentaMN, dgvPedidos.Rows.Count - 1, dgvPedidos, cPrecioPorUnidad)
-            MuevePrecioPorUnidadMNAlGrid(PrecioDeVentaMN, dgvPedidos.Rows.Count - 1, dgvPedidos, cPrecioPorUnidadMN)
-            MuevePrecioFinalAlGrid(PrecioFinal, dgvPedidos.Rows.Count - 1, dgvPedidos, cImportePedido)
-            MuevePrecioFinalMNAlGrid(PrecioFinalMN, dgvPedidos.Rows.Count - 1, dgvPedidos, cImportePedidoMN)
+            MuevePrecioPorUnidadAlGrid(PrecioDeVentaMN, cNumeroDeRenglon, dgvPedidos, cPrecioPorUnidad)
+            MuevePrecioPorUnidadMNAlGrid(PrecioDeVentaMN, cNumeroDeRenglon, dgvPedidos, cPrecioPorUnidadMN)
+            MuevePrecioFinalAlGrid(PrecioFinal, cNumeroDeRenglon, dgvPedidos, cImportePedido)
+            MuevePrecioFinalMNAlGrid(PrecioFinalMN, cNumeroDeRenglon, dgvPedidos, cImportePedidoMN)
             AcumulaImportesEnTotales(pMonedaPedido, pTipoCambio, PrecioFinal, PrecioFinalMN, tbTotal, tbTotalMN)
             ' RegistrarProducto receives the connection data, the order id and its box, the three
-            ' code boxes and every captured field of the line. Its result is kept in xRegistro.
-            Dim xRegistro As Integer = RegistrarProducto(pBaseDeDatos, pServidor, pMonedaPedido, pTipoCambio, pFechaDeOperacion, pAlmacen, pUsuario, cNumeroDeRegistro, tbIdPedidoE, pIdPedidoE, tbProveedor,
+            ' code boxes and every captured field of the line. Its result, the line's detail id,
+            ' goes into column 0 below, the key a later change or delete of the line uses.
+            cIdDetalle = RegistrarProducto(pBaseDeDatos, pServidor, pMonedaPedido, pTipoCambio, pFechaDeOperacion, pAlmacen, pUsuario, cNumeroDeRegistro, tbIdPedidoE, pIdPedidoE, tbProveedor,
                                                          tbCliente, tbVendedor, cProducto, cClaveProdServ, cDescripcion, cCantidad, cClaveUnidad, cPrecioPorUnidad, cPrecioPorUnidadMN, cImportePedido, cImportePedidoMN)
             ' tbIdPedidoE is refreshed from pIdPedidoE after each saved line.
             tbIdPedidoE.Text = pIdPedidoE

@@ -105,6 +105,74 @@ Public Class Prueba089Pedidos
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Modificar on a saved order of two products: its first line, its second and its first again are
+    ''' changed from the grid's Modificar button (code, description, quantity, price, each with Enter;
+    ''' the line is deleted and saved again, on its own row), the total follows, and Enter on the empty
+    ''' capture saves the order; the list shows the new quantity and a click on its number shows the
+    ''' changed lines.
+    ''' </summary>
+    <Fact>
+    Public Sub UnPedidoSeModificaYSeConsulta()
+        PruebaReportes.Ejecutar("DELETE FROM AVI014COMD WHERE Producto IN ('PM1', 'PM2');" &
+                                "INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, ClaveProdServ, ClaveUnidad) VALUES (0, 'PM1', 'CLAVO', '31161500', 'H87'), (0, 'PM2', 'BROCA', '27112700', 'H87');" &
+                                "REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES ('PM1', 'CLAVO'), ('PM2', 'BROCA');" &
+                                "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (935, 'CLIENTE PEDIDO')")
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR CAMBIO'); SELECT LAST_INSERT_ID()"))
+        Dim IdPedidoE = Prueba034OrdenDeCompra.Pedido(proveedor, 935, "PM1:10:2.5", "PM2:3:40")
+        Dim Guardadas = Function() CStr(PruebaReportes.Ejecutar($"SELECT GROUP_CONCAT(CONCAT_WS('|', Producto, Descripcion, Cantidad) ORDER BY Producto SEPARATOR ';') FROM PedidosD WHERE IdPedidoE = {IdPedidoE}"))
+        Dim Clic = Sub(rejilla As DataGridView, columna As Integer, renglon As Integer)
+                       GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(columna, renglon)})
+                       Application.DoEvents()
+                   End Sub
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            mdi.GetType().GetField("FechaDeOperacion", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(mdi, Now)
+            Dim f = Prueba046Catalogos.Abrir(mdi, "TerProPedidos")
+            Dim errores As New List(Of String)
+            Prueba046Catalogos.CuandoAbra("frmPedido",
+                Sub(p)
+                    Try
+                        Dim renglones = CType(Prueba046Catalogos.Caja(p, "dgvPedidos"), DataGridView)
+                        Dim captura = Prueba046Catalogos.Caja(p, "tbCaptura")
+                        For Each cambio In {"PM1|CLAVO 2|12|2.5|PM2|BROCA|3", "PM2|BROCA 2|4|40|PM1|CLAVO 2|12", "PM1|CLAVO 3|20|2.5|PM2|BROCA 2|4"}
+                            Dim v = cambio.Split("|"c)
+                            Clic(renglones, renglones.Columns("dgvModificar").Index, renglones.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(4).Value) = v(0)).Index)
+                            Assert.Equal(v(0), captura.Text)
+                            For Each valor In {v(0), v(1), v(2), v(3)}
+                                Teclear(captura, valor)
+                            Next
+                            Dim esperado = String.Join(";", {$"{v(0)}|{v(1)}|{v(2)}.000", $"{v(4)}|{v(5)}|{v(6)}.000"}.OrderBy(Function(x) x))
+                            Dim limite = Now.AddSeconds(10)
+                            Do While Now < limite AndAlso Guardadas() <> esperado
+                                Application.DoEvents()
+                            Loop
+                            Assert.Equal(esperado, Guardadas())
+                        Next
+                        Assert.Equal("210.00", Prueba046Catalogos.Caja(p, "tbTotalMN").Text)
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    End Try
+                    Teclear(Prueba046Catalogos.Caja(p, "tbCaptura"), "")
+                    If p.Visible Then p.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnModificar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.True(errores.Count = 0, String.Join(vbLf, errores))
+            Assert.StartsWith("El registro [" & IdPedidoE & "] se actualizo correctamente.", contestador.Mensajes.Single())
+            Dim lista = CType(Prueba046Catalogos.Caja(f, "dgvPedidos"), DataGridView)
+            Assert.Equal(IdPedidoE, CInt(lista.Rows(0).Cells(0).Value))
+            Assert.Equal("24.000", lista.Rows(0).Cells(11).Value)
+            Clic(lista, 0, 0)
+            Dim consulta = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmPedido" AndAlso x.Visible)
+            Dim mostradas = CType(Prueba046Catalogos.Caja(consulta, "dgvPedidos"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(
+                Function(r) $"{r.Cells(4).Value}|{r.Cells(5).Value}|{r.Cells(9).Value}").ToArray()
+            Assert.Equal({"PM2|BROCA 2|4.000", "PM1|CLAVO 3|20.000"}, mostradas)
+            consulta.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
     ''' <summary>An order accepted with no products is refused with the code's message and nothing is saved.</summary>
     <Fact>
     Public Sub UnPedidoSinProductosNoSeGraba()
