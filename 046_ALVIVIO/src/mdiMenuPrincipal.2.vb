@@ -3489,4 +3489,34 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Ventas > Notas de crédito > Devolución y Terceros > Clientes > Devoluciones > Devolución"
+    Private Sub VenNDCNotasDeCredito_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenNDCDevolucion.Click
+        '
+        NotasDeCreditoCliente()
+        '
+    End Sub
+
+    Private Sub TerCliDevDevolucion_Click(sender As Object, e As EventArgs) Handles TerCliDevDevolucion.Click
+        ' Delegates to NotasDeCreditoCliente.
+        NotasDeCreditoCliente()
+    End Sub
+    Private Sub NotasDeCreditoCliente()
+        Dim USP As New frmNotasDeCredito
+        With USP
+            .UcNotasDeCredito1.SRV = gServer
+            .UcNotasDeCredito1.BDD = gBaseDeDatos
+            .UcNotasDeCredito1.MostrarBotones = "1111"
+            .UcNotasDeCredito1.DGyCP = dsDGyCP
+            .UcNotasDeCredito1.Almacen = gAlmacen
+            .UcNotasDeCredito1.NombreDeUsuario = gUsuario
+            .UcNotasDeCredito1.VersionFactura = VersionFactura
+            .UcNotasDeCredito1.MonedaNacional = gMonedaNacional
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+#End Region
+
 End Class

@@ -273,12 +273,7 @@ Partial Public Class mdiMenuPrincipal
     End Sub
     '
     '
-    Private Sub VenNDCNotasDeCredito_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
-    Handles VenNDCDevolucion.Click
-        '
-        NotasDeCreditoCliente()
-        '
-    End Sub
+
     '
     Private Sub VenNDCReportesDeNotasDeCredito_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles VenNDCReportesDeNotasDeCredito.Click

@@ -284,10 +284,7 @@ Partial Public Class mdiMenuPrincipal
         CuentasPorCobrar()
     End Sub
 
-    Private Sub TerCliDevDevolucion_Click(sender As Object, e As EventArgs) Handles TerCliDevDevolucion.Click
-        ' Delegates to NotasDeCreditoCliente.
-        NotasDeCreditoCliente()
-    End Sub
+
 
 
     Private Sub TerCliDevReporteDeNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerCliDevReporteDeNotasDeCredito.Click

@@ -312,6 +312,7 @@ Public Class ucNotaDeCredito
     End Sub
 
     Private Sub btnNDCTimbrada_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNDCTimbrada.Click
+        btnGenerarNDCTimbrada()
     End Sub
 
     ''' <summary>
@@ -599,6 +600,7 @@ Public Class ucNotaDeCredito
                 rsDocumento.Read()
                 If rsDocumento("Resultado") = "OK" Then
                     iNDC = rsDocumento("NotaDeCredito")
+                    tbNDC.Text = iNDC
                 Else
                     'error al grabar documento
                     Habilitar = False
@@ -642,10 +644,16 @@ Public Class ucNotaDeCredito
 
     Private Function GenerarNDCTimbrada() As String
         Dim iNDC                            As Integer = 0
-        Dim sResultado                      As String = ""
+        Dim sResultado                      As String = "0"
         'validar el numero de venta
         If IsNumeric(tbNDC.Text) Then iNDC = tbNDC.Text
-
+        ' A new note is written (and printed) as the simple one is, then its CFDI is stamped; a note
+        ' the stamping reversed is gone, and "0" keeps the control open.
+        If iNDC = 0 AndAlso GenerarNDCSimple().Length = 0 AndAlso IsNumeric(tbNDC.Text) Then iNDC = tbNDC.Text
+        If iNDC > 0 Then
+            GenerarNotaDeCredito()
+            If oMantNDC.DatosNotaDeCredito(pBDD, pSRV, iNDC).Tables.Contains("NDCE") Then sResultado = iNDC
+        End If
         Return sResultado
     End Function
 
@@ -967,6 +975,7 @@ Public Class ucNotaDeCredito
         Dim sNombreAmbiente As String = Nothing
         Dim sBDD As String = Nothing
         Dim EnviarDocsAlServidorWE As Boolean = False
+        Dim sNombrePDF As String = "", sArchivoPDF As String = "", sNombreXML As String = "", sArchivoXML As String = ""
 
         Select Case pVersionFactura
             Case "3.2"
@@ -979,7 +988,7 @@ Public Class ucNotaDeCredito
                 With oNotaDeCredito40
                     ' The rest of this block runs only when the call returns 0; the error code,
                     ' error text, environment name and Addenda are read after it.
-                    If .GenerarCFDI_NDC4_0(pSRV, pBDD, pAlmacen, tbNDC.Text, "E", pVersionDemostracion, Addenda, Nothing, Nothing, Nothing, Nothing, bGenerarPDF, _
+                    If .GenerarCFDI_NDC4_0(pSRV, pBDD, pAlmacen, tbNDC.Text, "E", pVersionDemostracion, Addenda, sNombrePDF, sArchivoPDF, sNombreXML, sArchivoXML, bGenerarPDF, _
                         bVisualizarFacturaEnPDF, Nothing, Habilitar, CodigoError, sTextoError, sNombreAmbiente, sMoneda, EnviarDocsAlServidorWE) = 0 Then
 
                         ' A string compared with "" is greater for any non-empty code. WARNING
@@ -1008,15 +1017,15 @@ Public Class ucNotaDeCredito
                         End If
 
 
-                        ' The reference, date and hour strings are set to empty before being
-                        ' passed to EnviarNDCAlServidor.
+                        ' The stamped note's PDF and XML are stored with it through
+                        ' EnviarNDCAlServidor.
                         If CodigoError.Trim = "" Or CodigoError.Trim = "WARNING" Then
                             sDesdeReferencia = ""
                             sHastaReferencia = ""
                             sFechaDOC = ""
                             sHoraDOC = ""
 
-                            EnviarNDCAlServidor(pBDD, pSRV, pAlmacen, "NDCE", CodigoError, sTextoError, NDCE, NDCD, sNombreAmbiente, sBDD, sDesdeReferencia, sHastaReferencia, sFechaDOC, sHoraDOC)
+                            EnviarNDCAlServidor(pBDD, pSRV, tbNDC.Text, 0, sNombrePDF, sArchivoPDF, sNombreXML, sArchivoXML, "", "", "", "")
                         End If
 
                     End If
