@@ -94,10 +94,7 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 
 
-    Private Sub TerCliDevDevolucion_Click(sender As Object, e As EventArgs) Handles TerCliDevDevolucion.Click
-        ' Delegates to NotasDeCreditoCliente.
-        NotasDeCreditoCliente()
-    End Sub
+
 
 
     Private Sub TerCliDevReporteDeNotasDeCredito_Click(sender As Object, e As EventArgs) Handles TerCliDevReporteDeNotasDeCredito.Click
