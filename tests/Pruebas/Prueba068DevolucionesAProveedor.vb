@@ -24,7 +24,7 @@ Public Class Prueba068DevolucionesAProveedor
         Dim b = "DB" & (Now.Ticks Mod 100000000L)
         Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'MATRIZ')")
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (968, 'PROVEEDOR DEVOLUCIONES')")
-        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha, Remision) VALUES (1, 968, 'R', NOW(), 'R-68')")
+        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha, Remision, FechaFactura) VALUES (1, 968, 'R', NOW(), 'R-68', NOW())")
         Dim compra = CInt(Consulta("SELECT MAX(IdCompraE) FROM AVI014COM")(0))
         For Each linea In {New Object() {a, "CLAVO 68", 10, 2.5D}, New Object() {b, "TUERCA 68", 4, 12D}}
             Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Almacen, Cantidad, Costo) VALUES (@v0, @v1, @v2, 1, @v3, @v4)",
@@ -49,12 +49,15 @@ Public Class Prueba068DevolucionesAProveedor
     ''' Agregar: the purchase is found by its supplier, picked in the search (also after paging back),
     ''' opened for a partial return, refused without a motive, a quantity given up with Escape, then 3
     ''' pieces of the first product and 1 of the second are returned: the return and its lines are
-    ''' written with their costs and the branch's stock of each product falls by what went back.
+    ''' written with their costs, the branch's stock of each product falls by what went back, and so
+    ''' does what is owed for the purchase (bought on credit in two instalments): Cuentas por pagar
+    ''' shows its balance lowered by the return's 19.50, taken from its last instalment.
     ''' </summary>
     <Fact>
-    Public Sub UnaDevolucionDeDosProductosBajaLaExistencia()
+    Public Sub UnaDevolucionDeDosProductosBajaLaExistenciaYElSaldo()
         Dim datos = CompraGrabada()
         Dim compra = CInt(datos(0))
+        Assert.Equal("OK", Consulta("CALL sp_GrabarCuentasPorPagar(@v0, 'MXN', 1, 0, 2, 15, NOW(), 73)", compra)(0))
         Dim errores As New List(Of String)
         Dim cancelado As String = Nothing
         Using contestador As New ContestadorDeMensajes
@@ -123,6 +126,18 @@ Public Class Prueba068DevolucionesAProveedor
                      CStr(Consulta("SELECT GROUP_CONCAT(FORMAT(Cantidad, 2), ' ', FORMAT(CostoMN, 2) ORDER BY IdDevolucionD SEPARATOR '|') FROM AVI014DEVD WHERE IdDevolucionE = @v0", devolucion(0))(0)))
         Assert.Equal(7D, Existencia(datos(1)))
         Assert.Equal(3D, Existencia(datos(2)))
+        Assert.Equal("36.50|17.00", CStr(Consulta("SELECT GROUP_CONCAT(FORMAT(TotalAPagar, 2) ORDER BY IdAbonoE SEPARATOR '|') FROM AVI016CPG WHERE IdCompraE = @v0", compra)(0)))
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim cuentas = Prueba046Catalogos.Abrir(mdi, "TerProCuentasPorPagar")
+            Caja(cuentas, "tbProveedor").Text = "968"
+            CType(Caja(cuentas, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim cuenta = CType(Caja(cuentas, "dgvCuentasPorPagar"), DataGridView).Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = CStr(compra))
+            Assert.Equal("53.50", cuenta.Cells(12).Value)
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
     End Sub
 
     ''' <summary>
