@@ -8,6 +8,8 @@ Public Class frmBuscarCotizacion
     ''' </summary>
     Private Sub UcBuscarCotizacion1_SeleccionTerminada() Handles UcBuscarCotizacion1.SeleccionTerminada
         Me.Hide()
+        ' Closed after hiding, so Mono gives input back to the screen that asked.
+        Me.Close()
     End Sub
 
     Private Sub frmBuscarCotizacion_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress

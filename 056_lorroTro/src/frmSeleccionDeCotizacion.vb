@@ -16,6 +16,8 @@ Partial Public Class frmSeleccionDeCotizacion
     ''' </summary>
     Private Sub UcSeleccionDeCotizacion1_SalirDeSeleccionDeImpresion() Handles UcSeleccionDeCotizacion1.SalirDeSeleccionDeImpresion
         Me.Hide()
+        ' Closed after hiding, so Mono gives input back to the screen that asked.
+        Me.Close()
 
     End Sub
     Private Sub frmSeleccionDeCotizacion_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress

@@ -307,7 +307,7 @@ Partial Public Class ucCotizador
 
             ' The line is saved with the current currency and exchange rate. A reply other than OK
             ' only shows a warning, and the loop goes on with the next row.
-            Dim ConsPrecios As OleDbDataReader = oMantCotizaciones.RegrabarCotizacionDetalle(pBaseDeDatos, pServidor, par1, par2, par3, par4, pMonedaCotizacion, pTdCSel, par5, par6, par7, par18, par19, par20, par21, par22)
+            Dim ConsPrecios As OleDbDataReader = oMantCotizaciones.RegrabarCotizacionDetalle(pBaseDeDatos, pServidor, par1, par2, par3, par4, pMonedaCotizacion, pTdCSel, par5, par6, par7, par18, par19, par21, par22)
             If ConsPrecios.HasRows = True Then
                 ConsPrecios.Read()
                 If Not ConsPrecios("Resultado") = "OK" Then

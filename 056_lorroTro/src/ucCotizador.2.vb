@@ -6,8 +6,8 @@ Imports System.Drawing.Printing
 Partial Public Class ucCotizador
     Inherits System.Windows.Forms.UserControl
 
-    Private WithEvents serialPort As System.IO.Ports.SerialPort
-    Private WithEvents timer As System.Windows.Forms.Timer
+    Private WithEvents serialPort As New System.IO.Ports.SerialPort
+    Private WithEvents timer As New System.Windows.Forms.Timer
 
 #Region "PARAMETROS Y PROPIEDADES"
 
@@ -353,7 +353,7 @@ Partial Public Class ucCotizador
 
             If cmbMoneda.Items.Count > 0 Then
 
-                Dim TC As New clsMantHistoricoMonedas
+                Dim TC As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim drDS As OleDb.OleDbDataReader
 
                 drDS = Nothing

@@ -290,7 +290,7 @@ Partial Public Class ucCotizador
                         ' Re-saves the detail line with the new discount. The first row's
                         ' Resultado column must be "OK"; any other value shows an error, and a
                         ' reply with no rows shows nothing. The grid is still updated either way.
-                        RsCotizaciones = oMantCotizaciones.RegrabarCotizacionDetalle(pBaseDeDatos, pServidor, xIdPedido, xIdRenglon, xDesc, xCant, pMonedaCotizacion, pTdCSel, xPrVenta, xPrVentaMN, xRenDesc, xIdMoneda, xTipoDeCambio, xAfectaCantidad, xIdServicio, xIdServicioDetalle)
+                        RsCotizaciones = oMantCotizaciones.RegrabarCotizacionDetalle(pBaseDeDatos, pServidor, xIdPedido, xIdRenglon, xDesc, xCant, pMonedaCotizacion, pTdCSel, xPrVenta, xPrVentaMN, xRenDesc, xIdMoneda, xTipoDeCambio, xIdServicio, xIdServicioDetalle)
                         If RsCotizaciones.HasRows Then
                             RsCotizaciones.Read()
                             Select Case RsCotizaciones("Resultado")

@@ -1,6 +1,5 @@
 Imports System.Data.OleDb
 Imports System.Drawing.Printing
-Imports clsFactura = clsFacturar.clsFactura
 
 Partial Public Class ucCotizador
     Inherits System.Windows.Forms.UserControl

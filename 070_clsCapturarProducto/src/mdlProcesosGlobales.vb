@@ -13,16 +13,16 @@ Imports clsProcGenerales.modGlobales
 Module mdlProcesosGlobales
 
     ''' <summary>
-    ''' Adds the 36 columns in a fixed order, and the Case value becomes each column's index. The
+    ''' Adds the 37 columns in a fixed order, and the Case value becomes each column's index. The
     ''' rest of the module reaches cells only by these numbers: index 6 is the unit price, 17 the
     ''' line total, 24 the flag and 25 the list. Moving or inserting a case therefore breaks every
     ''' Mueve* helper. Calling this on a grid that already has columns appends a second set, and the
     ''' numeric indexes keep pointing at the first set.
     ''' </summary>
     Public Sub CrearDefinicionGridVentas(ByRef dgvCaja As DataGridView)
-        ' One pass per column index from 0 to 35, and the Select Case picks the column type and
+        ' One pass per column index from 0 to 36, and the Select Case picks the column type and
         ' settings for that index.
-        For GC As Integer = 0 To 35
+        For GC As Integer = 0 To 36
             Dim aux As DataGridViewColumn
             Select Case GC
                 Case 0
@@ -415,6 +415,17 @@ Module mdlProcesosGlobales
                         .HeaderText = "Reimprimir"
                         .Name = "dgvReimprimir"
                         .ReadOnly = False
+                    End With
+                    dgvCaja.Columns.Add(aux)
+                Case 36
+                    ' The labels to print per line, which the till and the quoter show when
+                    ' labels are printed per product (chbEtiquetaPorProducto).
+                    aux = New DataGridViewTextBoxColumn
+                    With aux
+                        .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                        .HeaderText = "Etiquetas"
+                        .Name = "dgvEtiquetas"
+                        .Visible = False
                     End With
                     dgvCaja.Columns.Add(aux)
             End Select

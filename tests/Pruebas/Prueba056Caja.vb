@@ -8,7 +8,7 @@ Imports Pruebas.Prueba046Catalogos
 Public Class Prueba056Caja
 
     ''' <summary>Types a text in a box and presses a key on it, as the cashier does.</summary>
-    Private Shared Sub Teclear(caja As Control, texto As String, Optional tecla As Char = ChrW(13))
+    Friend Shared Sub Teclear(caja As Control, texto As String, Optional tecla As Char = ChrW(13))
         If texto IsNot Nothing Then caja.Text = texto
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caja, {New KeyPressEventArgs(tecla)})
         Application.DoEvents()
@@ -24,7 +24,7 @@ Public Class Prueba056Caja
     End Function
 
     ''' <summary>A product bought (ten pieces at 2.00, a presentation whose quantity the till asks) with its price in every list.</summary>
-    Private Shared Sub NuevoProducto(producto As String, precio As Decimal)
+    Friend Shared Sub NuevoProducto(producto As String, precio As Decimal)
         Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, CONCAT('PRODUCTO ', @v))", producto)
         Consulta("INSERT INTO AVI009PRE (Descripcion, `Permitir cambiar cantidad de producto`, Usuario) VALUES ('PIEZA', 1, 'CAJERO1')")
         Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES (1, 1, NOW())")

@@ -1,0 +1,142 @@
+Imports Xunit
+Imports Pruebas.Prueba046Catalogos
+Imports Pruebas.Prueba056Caja
+
+''' <summary>
+''' The quoting station (056 ucCotizador in 046's frmCotizador), opened from Ventas > Cotizar with
+''' 081's frmAbrirCotizador, on the MariaDB of BaseDeDatos/iniciar.sh.
+''' </summary>
+Public Class Prueba056Cotizador
+
+    ''' <summary>Ventas > Cotizar: the station picked in 081's dialog, then frmCotizador.</summary>
+    Private Shared Function AbrirCotizador(mdi As Form) As Form
+        Dim numero As Integer = CInt(Now.Ticks Mod 800) + 100
+        Consulta("DELETE FROM AVI024COT WHERE Almacen = 1 AND Cotizador = @v", numero)
+        Consulta("INSERT INTO AVI024COT (Almacen, Cotizador, Descripcion, ImpresoraTickets1, ITT58, UsarBascula) VALUES (1, @v, 'COTIZADOR DE PRUEBA', 'TICKETS', 1, 0)", numero)
+        SaveSetting("GARLERA7", "AJUSTES", "CFGPRT", Format(Now, "yyyy-MM-dd"))
+        CuandoAbra("frmAbrirCotizador", Sub(d)
+                                            Dim dgv = CType(Caja(d, "dgvCotizadores"), DataGridView)
+                                            dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = numero).Cells(1)
+                                            Application.DoEvents()
+                                            CType(Caja(d, "btnAbrirCotizador"), Button).PerformClick()
+                                        End Sub)
+        Dim item = CType(mdi.GetType().GetProperty("VenCotizar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
+        item.PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmCotizador")
+    End Function
+
+    ''' <summary>The session as the start-up leaves it, with the generic customer the quoter starts with.</summary>
+    Private Shared Function Sesion() As Form
+        Dim mdi = MenuPrincipal()
+        Dim Globales = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+        Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
+        Dim generico As Integer = CInt(Now.Ticks Mod 90000) + 10000
+        Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
+        Globales.GetField("ClienteGenerico").SetValue(Nothing, generico)
+        Globales.GetField("dsDGyCP").SetValue(Nothing, New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(
+            If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS")), "SERVIDOR\INSTANCIA,1433"))
+        Consulta("INSERT IGNORE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES ('USD', CURDATE(), 17.5, 18, 17.75)")
+        Return mdi
+    End Function
+
+    Private Shared Sub Cerrar(mdi As Form)
+        For Each ventana In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCotizador").ToList()
+            ventana.Dispose()
+        Next
+        mdi.Close()
+        mdi.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' A quotation of two products captured by code with their quantities and list prices is
+    ''' totalled and written with its two lines; registered, its printout shows them; looked up
+    ''' again through the quotation search, it comes back on screen with its lines and total.
+    ''' </summary>
+    <Fact>
+    Public Sub DosProductosSeCotizanYLaCotizacionSeRecupera()
+        Dim a As String = "QA" & (Now.Ticks Mod 100000000)
+        Dim b As String = "QB" & (Now.Ticks Mod 100000000)
+        NuevoProducto(a, 15D)
+        NuevoProducto(b, 40D)
+        Using contestador As New ContestadorDeMensajes
+            contestador.Respuesta = DialogResult.Yes
+            Dim mdi = Sesion()
+            Try
+                Dim uc = Caja(AbrirCotizador(mdi), "UcCotizador1")
+                Dim captura = Caja(uc, "tbCaptura")
+                Dim precio = Caja(uc, "cboPrecio")
+                CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
+                Teclear(captura, a)
+                Teclear(captura, "2")
+                Teclear(precio, Nothing)
+                Teclear(captura, b)
+                Teclear(captura, "3")
+                Teclear(precio, Nothing)
+                Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
+
+                ' The lines are written in the background (clsRegistrarProductoSP).
+                Dim IdCotizacionE = CInt(Caja(uc, "tbIdCotizacion").Text)
+                Dim limite = Now.AddSeconds(20)
+                While Now < limite AndAlso CInt(Consulta("SELECT COUNT(*) FROM CotizacionesD WHERE IdCotizacionE = @v AND Cantidad > 0", IdCotizacionE)(0)) < 2
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                End While
+                Assert.Equal({CObj(2D), CObj(15D)}, Consulta($"SELECT Cantidad, Precio FROM CotizacionesD WHERE IdCotizacionE = {IdCotizacionE} AND Producto = @v", a).Select(Function(x) CObj(CDec(x))).ToArray())
+                Assert.Equal({CObj(3D), CObj(40D)}, Consulta($"SELECT Cantidad, Precio FROM CotizacionesD WHERE IdCotizacionE = {IdCotizacionE} AND Producto = @v", b).Select(Function(x) CObj(CDec(x))).ToArray())
+
+                ' Registered (Enter on the empty capture box) as a full-page printout (078).
+                Dim lineas As String() = Nothing
+                CuandoAbra("frmSeleccionDeCotizacion", Sub(d) CType(Caja(d, "btnHoja"), Button).PerformClick())
+                CuandoAbra("frmRptCotizaciones", Sub(f)
+                                                     lineas = PruebaReportes.Mostrado(f, "Cotizacion")
+                                                     f.Close()
+                                                 End Sub)
+                Teclear(captura, "")
+                Assert.Equal(2, lineas.Length)
+                Assert.Equal(0, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Count)
+
+                ' Recalled through the quotation search, newest first.
+                CuandoAbra("frmBuscarCotizacion", Sub(d)
+                                                      CType(Caja(d, "rbtnFechas"), RadioButton).Checked = True
+                                                      CType(Caja(d, "btnBuscar"), Button).PerformClick()
+                                                      Application.DoEvents()
+                                                      CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                                                  End Sub)
+                CType(Caja(uc, "btnCotizacion"), Button).PerformClick()
+                Application.DoEvents()
+                Dim rejilla = CType(Caja(uc, "dgvCaja"), DataGridView)
+                Assert.Equal({a, b}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+                Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
+                Assert.Equal(CStr(IdCotizacionE), Caja(uc, "tbCotizacionRegistrada").Text)
+            Finally
+                Cerrar(mdi)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A product whose purchase line has no SAT product key is refused with its message: no line
+    ''' goes to the grid and no quotation is written.
+    ''' </summary>
+    <Fact>
+    Public Sub UnProductoSinClaveSATNoSeCotiza()
+        Dim a As String = "QS" & (Now.Ticks Mod 100000000)
+        NuevoProducto(a, 15D)
+        Consulta("UPDATE AVI014COMD SET ClaveProdServ = NULL WHERE Producto = @v", a)
+        Dim antes = CInt(Consulta("SELECT COUNT(*) FROM CotizacionesE")(0))
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Sesion()
+            Try
+                Dim uc = Caja(AbrirCotizador(mdi), "UcCotizador1")
+                CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
+                Teclear(Caja(uc, "tbCaptura"), a)
+                Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Clave de Producto o Servicio"))
+                Assert.Equal(0, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Count)
+                Assert.Equal(antes, CInt(Consulta("SELECT COUNT(*) FROM CotizacionesE")(0)))
+            Finally
+                Cerrar(mdi)
+            End Try
+        End Using
+    End Sub
+End Class
