@@ -459,7 +459,7 @@ Partial Public Class ucCapturaDePagos
     ''' Opens the online help page for payment capture in the default browser. Starting a process
     ''' with a web address opens it through the shell.
     ''' </summary>
-    Private Sub pbBELTAVEL_Click(sender As Object, e As EventArgs) Handles pbBELTAVEL.Click
+    Private Sub pbBELTAVEL_Click(sender As Object, e As EventArgs) Handles pbBELTAVEL.Click, pbG3S.Click
         Dim proc As New System.Diagnostics.Process
         With proc
             .StartInfo.FileName = "http://www.ayuda-soporte.example/Ayuda/CxC/CapturaDePago.php"

@@ -117,18 +117,18 @@ Partial Public Class ucCapturaDePagos
         End If
 
         ' From here on the TextChanged handlers and cmbMetodoDePago_SelectedValueChanged
-        ' recalculate. Setting cmbMetodoDePago.Text just below can therefore rebuild the payment
-        ' tabs.
+        ' recalculate. Selecting PUE by its value just below (the combo shows the descriptions) can
+        ' therefore rebuild the payment tabs.
         Cargando = False                    'evita que el cod en cmbMetodoDePago_SelectedValueChanged no genere excepciones
         dgvNotasDeCredito.AutoResizeColumns()
 
         ' Any document type other than "I" or "P" leaves the payment-method combo as it was, both
         ' in value and in enabled state.
         If pTipoDeDocumento = "I" Then              'si es factura
-            cmbMetodoDePago.Text = "PUE"            ' automaticamente sera un metodo de pago de una sola exhibición.
+            cmbMetodoDePago.SelectedValue = "PUE"   ' automaticamente sera un metodo de pago de una sola exhibición.
             cmbMetodoDePago.Enabled = True
         ElseIf pTipoDeDocumento = "P" Then          ' si es complemento de pago
-            cmbMetodoDePago.Text = "PUE"
+            cmbMetodoDePago.SelectedValue = "PUE"
             cmbMetodoDePago.Enabled = False
         End If
 

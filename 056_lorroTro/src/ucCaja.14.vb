@@ -357,7 +357,7 @@ Partial Public Class ucCaja
         oImpEtiq.ImprimirEtiqueta50x25(pImpresoraT2, pAlmacenNombre, Producto, Descripcion, Cantidad, PrecioUnitario, pFechaDeOperacion)
     End Sub
 
-    Private Sub pbBELTAVEL_Click(sender As Object, e As EventArgs) Handles pbBELTAVEL.Click
+    Private Sub pbBELTAVEL_Click(sender As Object, e As EventArgs) Handles pbBELTAVEL.Click, pbG3S.Click
         ' Starting a Process with a web address makes the .NET Framework hand it to the shell,
         ' which opens the default browser on the help page.
         Dim miproceso = New Process()

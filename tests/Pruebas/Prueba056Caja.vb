@@ -62,62 +62,140 @@ Public Class Prueba056Caja
     End Function
 
     ''' <summary>
-    ''' A sale of two products captured by code, each with its quantity and the price chosen in the
-    ''' till's list: the till totals them, the sale is written with its two lines (quantity and
-    ''' price) and each product's stock goes down by what is sold.
+    ''' Ventas > Operar caja with two products captured by code, each with its quantity and the
+    ''' price chosen in the till's list (2 at 15.00 and 3 at 40.00); prueba gets the till, the sale
+    ''' and both products once the lines are written (in the background, clsRegistrarProductoSP);
+    ''' antes, if given, gets the first product before it is captured.
     ''' </summary>
-    <Fact>
-    Public Sub DosProductosCapturadosQuedanEnLaVentaYBajanLaExistencia()
+    Private Shared Sub ConDosProductosCapturados(contestador As ContestadorDeMensajes, prueba As Action(Of Control, Integer, String, String), Optional antes As Action(Of String) = Nothing)
         Dim a As String = "VA" & (Now.Ticks Mod 100000000)
         Dim b As String = "VB" & (Now.Ticks Mod 100000000)
         NuevoProducto(a, 15D)
         NuevoProducto(b, 40D)
+        If antes IsNot Nothing Then antes(a)
         ' The day's exchange rate, which the till lists.
         Consulta("INSERT IGNORE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES ('USD', CURDATE(), 17.5, 18, 17.75)")
-        Using contestador As New ContestadorDeMensajes
-            contestador.Respuesta = DialogResult.Yes
-            Dim mdi = MenuPrincipal()
-            Dim Globales = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-            Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
-            ' The till starts each sale with the configured generic customer.
-            Dim generico As Integer = CInt(Now.Ticks Mod 90000) + 10000
-            Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
-            Globales.GetField("ClienteGenerico").SetValue(Nothing, generico)
-            ' The session's general data and catalogues, as the start-up leaves them (mdlArchivosXML).
-            Globales.GetField("dsDGyCP").SetValue(Nothing, New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(
-                If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS")), "SERVIDOR\INSTANCIA,1433"))
-            Try
-                Dim f = AbrirCaja(mdi, NuevaCaja())
-                Dim uc = Caja(f, "UcCaja1")
-                Dim captura = Caja(uc, "tbCaptura")
-                Dim precio = Caja(uc, "cboPrecio")
-                Teclear(captura, a)
-                Teclear(captura, "2")
-                Teclear(precio, Nothing)
-                Teclear(captura, b)
-                Teclear(captura, "3")
-                Teclear(precio, Nothing)
-                Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
-                Assert.Equal(2, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Count)
+        contestador.Respuesta = DialogResult.Yes
+        Dim mdi = MenuPrincipal()
+        Dim Globales = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
+        Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
+        ' The branch's invoice version, as the start-up reads it from its warehouse.
+        Globales.GetField("VersionFactura").SetValue(Nothing, "4.0")
+        ' The till starts each sale with the configured generic customer.
+        Dim generico As Integer = CInt(Now.Ticks Mod 90000) + 10000
+        Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
+        Globales.GetField("ClienteGenerico").SetValue(Nothing, generico)
+        ' The session's general data and catalogues, as the start-up leaves them (mdlArchivosXML).
+        Globales.GetField("dsDGyCP").SetValue(Nothing, New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(
+            If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS")), "SERVIDOR\INSTANCIA,1433"))
+        Try
+            Dim f = AbrirCaja(mdi, NuevaCaja())
+            Dim uc = Caja(f, "UcCaja1")
+            Dim captura = Caja(uc, "tbCaptura")
+            Dim precio = Caja(uc, "cboPrecio")
+            Teclear(captura, a)
+            Teclear(captura, "2")
+            Teclear(precio, Nothing)
+            Teclear(captura, b)
+            Teclear(captura, "3")
+            Teclear(precio, Nothing)
+            Dim IdVentaE = CInt(Caja(uc, "tbIdVentaE").Text)
+            Dim limite = Now.AddSeconds(20)
+            While Now < limite AndAlso CInt(Consulta("SELECT COUNT(*) FROM VentasD WHERE IdVentaE = @v AND Cantidad > 0", IdVentaE)(0)) < 2
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            End While
+            prueba(uc, IdVentaE, a, b)
+        Finally
+            For Each ventana In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCaja").ToList()
+                ventana.Dispose()
+            Next
+            mdi.Close()
+            mdi.Dispose()
+        End Try
+    End Sub
 
-                ' The lines are written in the background (clsRegistrarProductoSP).
-                Dim IdVentaE = CInt(Caja(uc, "tbIdVentaE").Text)
-                Dim limite = Now.AddSeconds(20)
-                While Now < limite AndAlso CInt(Consulta("SELECT COUNT(*) FROM VentasD WHERE IdVentaE = @v AND Cantidad > 0", IdVentaE)(0)) < 2
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(50)
-                End While
-                Assert.Equal({CObj(2D), CObj(15D)}, Consulta($"SELECT Cantidad, Precio FROM VentasD WHERE IdVentaE = {IdVentaE} AND Producto = @v", a).Select(Function(x) CObj(CDec(x))).ToArray())
-                Assert.Equal({CObj(3D), CObj(40D)}, Consulta($"SELECT Cantidad, Precio FROM VentasD WHERE IdVentaE = {IdVentaE} AND Producto = @v", b).Select(Function(x) CObj(CDec(x))).ToArray())
-                Assert.Equal(8D, Existencia(a))
-                Assert.Equal(7D, Existencia(b))
-            Finally
-                For Each ventana In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCaja").ToList()
-                    ventana.Dispose()
-                Next
-                mdi.Close()
-                mdi.Dispose()
-            End Try
+    ''' <summary>
+    ''' The till totals the two products, the sale is written with its two lines (quantity and
+    ''' price, the first marked sold on order as its product is) and each product's stock goes
+    ''' down by what is sold.
+    ''' </summary>
+    <Fact>
+    Public Sub DosProductosCapturadosQuedanEnLaVentaYBajanLaExistencia()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, IdVentaE, a, b)
+                    Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
+                    Assert.Equal(2, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Count)
+                    Assert.Equal({CObj(2D), CObj(15D)}, Consulta($"SELECT Cantidad, Precio FROM VentasD WHERE IdVentaE = {IdVentaE} AND Producto = @v", a).Select(Function(x) CObj(CDec(x))).ToArray())
+                    Assert.Equal({CObj(3D), CObj(40D)}, Consulta($"SELECT Cantidad, Precio FROM VentasD WHERE IdVentaE = {IdVentaE} AND Producto = @v", b).Select(Function(x) CObj(CDec(x))).ToArray())
+                    Assert.Equal("1,0", CStr(Consulta("SELECT GROUP_CONCAT(ProductoSobrePedido + 0 ORDER BY IdVentaD) FROM VentasD WHERE IdVentaE = @v", IdVentaE)(0)))
+                    Assert.Equal(8D, Existencia(a))
+                    Assert.Equal(7D, Existencia(b))
+                End Sub,
+                Sub(a) Consulta("UPDATE AVI014COMD SET ProductoPP = 1 WHERE Producto = @v", a))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Enter on the empty capture closes the sale: 200.00 in cash for 150.00 is taken through
+    ''' 050's payment capture, the payment is written (PUE, cash) with the change of 50.00 shown,
+    ''' the sale is drawn from its products' purchases in its own branch (sp_VentaACompra: the first
+    ''' product's last purchase is another branch's) and its ticket goes to the till's printer; the
+    ''' till is ready for the next sale.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaVentaPagadaEnEfectivoQuedaPagadaYDaCambio()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, IdVentaE, a, b)
+                    Dim mensajes = contestador.Mensajes.Count
+                    Dim cambio As String = Nothing
+                    CuandoAbra("frmCapturaDePagos", Sub(p)
+                                                        Caja(p, "tbImporteMN").Text = "200"
+                                                        CuandoAbra("frmSeleccionDeImpresion", Sub(i)
+                                                                                                  cambio = Caja(uc, "tbCambioAEntregar").Text
+                                                                                                  CType(Caja(i, "btnTicket"), Button).PerformClick()
+                                                                                              End Sub)
+                                                        CType(Caja(p, "btnRegistrar"), Button).PerformClick()
+                                                        If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
+                                                    End Sub)
+                    Teclear(Caja(uc, "tbCaptura"), "")
+                    Assert.Equal("50.00", cambio)
+                    Assert.Equal({"PUE", "1"}, Consulta("SELECT MetodoDePago, FormaDePago FROM VentasE WHERE IdVentaE = @v", IdVentaE).Select(Function(x) CStr(x)).ToArray())
+                    Assert.Equal(150D, CDec(Consulta("SELECT SUM(Pagado) FROM Pagos WHERE IdVentaE = @v", IdVentaE)(0)))
+                    Assert.Equal("1,1", CStr(Consulta("SELECT GROUP_CONCAT(c.Almacen) FROM VentasD d JOIN AVI014COMD x ON x.IdCompraD = d.IdCompraD JOIN AVI014COM c ON c.IdCompraE = x.IdCompraE WHERE d.IdVentaE = @v", IdVentaE)(0)))
+                    Assert.Equal("", Caja(uc, "tbIdVentaE").Text)
+                    Assert.Equal(mensajes, contestador.Mensajes.Count)
+                End Sub,
+                Sub(a)
+                    Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES (2, 1, NOW())")
+                    Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, ClaveProdServ, ClaveUnidad, Presentacion, Cantidad, Costo, Importe) " &
+                             "SELECT MAX(IdCompraE), Producto, Descripcion, ClaveProdServ, ClaveUnidad, Presentacion, 10, 2, 20 FROM AVI014COMD WHERE Producto = @v", a)
+                End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Cash short of the sale's total is refused with the capture's message; Escape gives the
+    ''' payment up and the sale stays open, unpaid, on the till.
+    ''' </summary>
+    <Fact>
+    Public Sub UnImporteQueNoCubreLaVentaSeRechaza()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, IdVentaE, a, b)
+                    CuandoAbra("frmCapturaDePagos", Sub(p)
+                                                        Caja(p, "tbImporteMN").Text = "100"
+                                                        CType(Caja(p, "btnRegistrar"), Button).PerformClick()
+                                                        Application.DoEvents()
+                                                        Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
+                                                    End Sub)
+                    Teclear(Caja(uc, "tbCaptura"), "")
+                    Assert.Contains(contestador.Mensajes, Function(m) m.Contains("no cubre"))
+                    Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM Pagos WHERE IdVentaE = @v", IdVentaE)(0)))
+                    Assert.Equal(CStr(IdVentaE), Caja(uc, "tbIdVentaE").Text)
+                End Sub)
         End Using
     End Sub
 End Class

@@ -1346,7 +1346,8 @@ Public Class clsMantOpCaja
 
     ''' <summary>
     ''' Rewrites one sale line. NumeroDeSerie goes through ValidaNulosCampoA; IdCompraE and
-    ''' IdCompraD are untyped and sent as given.
+    ''' IdCompraD are untyped and sent as given. The line goes as not sold on order (this version
+    ''' takes no ProductoSobrePedido; clsAVI7N's, the till's, does).
     ''' </summary>
     Public Function RegrabarVentaDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal IdVentaD As Integer, ByVal Descripcion As Object, ByVal Cantidad As Decimal, ByVal Moneda As String, ByVal TipoCambio As Decimal, ByVal PrecioUnitario As Decimal, ByVal PrecioUnitarioMN As Decimal, ByVal PorcentajeDeDescuento As Decimal, ByVal ListaDePrecios As Integer, NumeroDeSerie As Object, IdCompraE As Object, IdCompraD As Object) As OleDb.OleDbDataReader
         Dim cnnConexionBD As New OleDbConnection
@@ -1370,6 +1371,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@PorcentajeDescuento", PorcentajeDeDescuento)
         cmdConsulta.Parameters.AddWithValue("@ListaDePrecios", ListaDePrecios)
         cmdConsulta.Parameters.AddWithValue("@NumeroDeSerie", oProcGenerales.ValidaNulosCampoA(NumeroDeSerie, True))
+        cmdConsulta.Parameters.AddWithValue("@ProductoSobrePedido", False)
         cmdConsulta.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         cmdConsulta.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         AbrirConexion(cnnConexionBD)
