@@ -52,4 +52,68 @@ Public Class Prueba059FacturarTicket
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' GenerarCFDI40 in its own demonstration mode (its VersionDeDemostracion parameter) on a paid
+    ''' ticket of two products to a customer: the CFDI is built from the sale, its original chain
+    ''' (059's stylesheet) sealed with the branch's key, the stamped XML kept in the branch's XML
+    ''' folder and the invoice written with its lines; the printout is shown.
+    ''' </summary>
+    <Fact>
+    Public Sub EnModoDeDemostracionLaVentaSeFacturaSellaYGuarda()
+        Using contestador As New ContestadorDeMensajes
+            Dim Carpeta = Prueba044CancelarFacturas.Emisor()
+            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "cadenaoriginal_4_0.xslt"), Carpeta & "utilerias/cadenaoriginal_4_0.xslt", True)
+            For Each Archivo In IO.Directory.GetFiles(Carpeta, "*F41.xml", IO.SearchOption.AllDirectories)
+                IO.File.Delete(Archivo)
+            Next
+            PruebaVentas.Consulta("UPDATE AVI002ALM SET Nombre = 'MATRIZ', LetraDeFacturas = 'F', ConsecutivoDeFacturas = 40, MonedaNacional = 'MXN' WHERE Almacen = 1")
+            Dim Cliente = Prueba044CancelarFacturas.Receptor("TORNILLOS DEL NORTE")
+            Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 250D})
+            PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & IdVentaE, Cliente)
+            PruebaVentas.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, ClaveProdServ, ClaveUnidad) VALUES (0, 'P1', '31161500', 'H87')")
+            PruebaVentas.Consulta("UPDATE VentasD SET IdCompraD = (SELECT MAX(IdCompraD) FROM AVI014COMD) WHERE Producto = 'P1' AND IdVentaE = @v", IdVentaE)
+
+            Dim IdFacturaE As Integer = 0, Codigo As String = "", Mensaje As String = "", Serie As String = "", Folio As String = ""
+            Dim NombrePDF As String = "", ArchivoPDF As String = "", NombreXML As String = "", ArchivoXML As String = ""
+            Dim Generada = New clsFactura.clsFactura40().GenerarCFDI40("SERVIDOR\INSTANCIA,1433", PruebaVentas.Base, IdVentaE, "I", True, "",
+                                                                      IdFacturaE, NombrePDF, ArchivoPDF, NombreXML, ArchivoXML, "", "", "", "",
+                                                                      False, False, False, Codigo, Mensaje, Serie, Folio)
+            Assert.True(Generada, Codigo & " " & Mensaje)
+            Assert.Equal({"F", "41"}, {Serie, Folio})
+
+            ' The stamped XML: issuer, receiver, both lines with their SAT keys, the totals, the
+            ' seal over the chain and the stamp.
+            Dim Xml As New Xml.XmlDocument
+            Xml.Load(ArchivoXML)
+            Dim ns As New Xml.XmlNamespaceManager(Xml.NameTable)
+            ns.AddNamespace("cfdi", "http://www.sat.gob.mx/cfd/4")
+            ns.AddNamespace("tfd", "http://www.sat.gob.mx/TimbreFiscalDigital")
+            Dim c = Xml.DocumentElement
+            Assert.Equal({"250.0000", "250.0000", "F", "41", "01"}, {"SubTotal", "Total", "Serie", "Folio", "FormaPago"}.Select(Function(a) c.GetAttribute(a)).ToArray())
+            Assert.Equal("EKU9003173C9", c.SelectSingleNode("cfdi:Emisor/@Rfc", ns).Value)
+            Assert.Equal({"XIA190128J61", "601", "G03"}, {"Rfc", "RegimenFiscalReceptor", "UsoCFDI"}.Select(Function(a) c.SelectSingleNode("cfdi:Receptor/@" & a, ns).Value).ToArray())
+            Dim Conceptos = c.SelectNodes("cfdi:Conceptos/cfdi:Concepto", ns).Cast(Of Xml.XmlElement).ToList()
+            Assert.Equal({"P1|31161500|2.000000|100.0000", "P2||1.000000|150.0000"},
+                         Conceptos.Select(Function(n) String.Join("|", {"NoIdentificacion", "ClaveProdServ", "Cantidad", "Importe"}.Select(Function(a) n.GetAttribute(a)))).ToArray())
+            Dim Cadena = "||4.0|F|41|" & c.GetAttribute("Fecha") & "|01|30001000000500003416|250.0000|MXN|250.0000|I|01|PUE|44100|EKU9003173C9|MATRIZ|601|XIA190128J61|"
+            Using Rsa As New Security.Cryptography.RSACryptoServiceProvider
+                Rsa.FromXmlString(New G3SOpenSSLKey.G3SOpenSSL().DecodePEMKey(Prueba044CancelarFacturas.LlavePEM))
+                Dim Firma = Convert.FromBase64String(c.GetAttribute("Sello"))
+                Dim Hoja As New Xml.Xsl.XslCompiledTransform
+                Hoja.Load(Carpeta & "utilerias/cadenaoriginal_4_0.xslt")
+                Dim Salida As New IO.StringWriter
+                Hoja.Transform(Xml, Nothing, Salida)
+                Dim Texto = Salida.ToString()
+                Assert.StartsWith(Cadena, Texto)
+                Assert.True(Rsa.VerifyData(Text.Encoding.UTF8.GetBytes(Texto), "SHA256", Firma))
+            End Using
+            Assert.Equal("SINVALOR-7FF6-43EC-A705-3EE2DE7A3048", c.SelectSingleNode("cfdi:Complemento/tfd:TimbreFiscalDigital/@UUID", ns).Value)
+
+            ' The invoice rows: header with its receiver and stamp, one concept per line.
+            Assert.Equal({CObj(IdVentaE), "F", 41, 250D, "XIA190128J61", "SINVALOR-7FF6-43EC-A705-3EE2DE7A3048"},
+                         PruebaVentas.Consulta("SELECT IdVentaE, Serie, Folio, CAST(Total AS DECIMAL(18,2)), Receptor_rfc, UUID FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE))
+            Assert.Equal(2L, CLng(PruebaVentas.Consulta("SELECT COUNT(*) FROM Comprobante40D WHERE IdFacturaE = @v", IdFacturaE)(0)))
+            Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) f.Name = "frmRptFactura40G" AndAlso f.Visible)
+        End Using
+    End Sub
 End Class

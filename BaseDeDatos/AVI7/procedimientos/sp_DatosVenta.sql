@@ -1,7 +1,9 @@
 -- Una venta, un renglón por producto con los datos del encabezado repetidos: cliente, totales de la
 -- venta e impuestos (los de VentasDImpuestos son trasladados) (042 clsMantOpCaja.DatosVenta y
 -- DSDatosVentaYVentaDetalle, tabla VentaE; 051 frmConsultaVenta lee el encabezado, 091 ucVenta
--- los renglones). No hay catálogo de vendedores aún: VendedorNombre sale vacío.
+-- los renglones). No hay catálogo de vendedores aún: VendedorNombre sale vacío. La factura (059, por 042
+-- clsAVI7N.clsFacturacion.DSDatosParaFacturar40) lee además impuestos, descuento y clave de exportación;
+-- una venta no guarda condiciones de pago ni datos de factura global.
 DROP PROCEDURE IF EXISTS sp_DatosVenta;
 DELIMITER //
 CREATE PROCEDURE sp_DatosVenta(IN pIdVentaE INT)
@@ -20,7 +22,11 @@ BEGIN
            d.Cantidad * d.Precio - d.Importe AS `Importe de descuento`, d.NumeroDeSerie AS `Numero de serie`,
            0 AS `Impuestos retenidos`, COALESCE(i.Importe, 0) AS `Impuestos trasladados`,
            0 AS `Importe de aportacion excenta`, 1 AS `Valor significativo`, d.ListaDePrecios AS `Lista de precios`,
-           0 AS `Puntos por venta`
+           0 AS `Puntos por venta`,
+           t.TotalImpuestosTrasladados AS ImpuestosTrasladados, t.TotalImpuestosTrasladados * v.TipoCambio AS ImpuestosTrasladadosMN,
+           0 AS ImpuestosRetenidos, 0 AS ImpuestosRetenidosMN, t.ImporteDescuentoMN / v.TipoCambio AS ImporteDescuento,
+           CAST(NULL AS CHAR(100)) AS `Condiciones de pago`, v.Exportacion,
+           CAST(NULL AS CHAR(2)) AS Periodicidad, CAST(NULL AS CHAR(2)) AS Meses, CAST(NULL AS CHAR(4)) AS `Año`
       FROM VentasE v
       LEFT JOIN VentasD d ON d.IdVentaE = v.IdVentaE
       LEFT JOIN AVI023CLI c ON c.Cliente = v.Cliente

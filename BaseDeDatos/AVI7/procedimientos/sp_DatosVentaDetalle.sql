@@ -1,17 +1,23 @@
 -- Los renglones de una venta (042 clsMantOpCaja.DatosVentaDetalle y DSDatosVentaYVentaDetalle;
 -- 010, 065, 077, 097; 097 lee la secuencia del renglón y los nombres de precio e importe que usa).
--- Las piezas devueltas por el cliente no se registran aún: PiezasDCliente es 0.
+-- Las piezas devueltas por el cliente no se registran aún: PiezasDCliente es 0. Las claves del SAT del
+-- producto y de su unidad son las del renglón de compra del que salió (la factura de 059 las lleva), y el
+-- descuento de cada pieza el que el importe deja del precio.
 DROP PROCEDURE IF EXISTS sp_DatosVentaDetalle;
 DELIMITER //
 CREATE PROCEDURE sp_DatosVentaDetalle(IN pIdVenta INT)
 BEGIN
-    SELECT IdVentaE, IdVentaD, NULL AS ClaveProdServ, Producto, Descripcion, Cantidad, 0 AS PiezasDCliente, Moneda, TipoCambio,
-           Precio AS PrecioFinal, PrecioMN AS PrecioFinalMN, PorcentajeDeDescuento,
-           Importe AS ImporteVenta, ImporteMN AS ImporteVentaMN, ListaDePrecios AS `Lista de precios`,
-           NumeroDeSerie, IdCompraE, IdCompraD, ROW_NUMBER() OVER (ORDER BY IdVentaD) AS Secuencia,
-           Precio AS `Precio unitario`, 0 AS `Importe de aportacion excenta`, Importe AS `Importe de venta`
-      FROM VentasD
-     WHERE IdVentaE = pIdVenta
-     ORDER BY IdVentaD;
+    SELECT d.IdVentaE, d.IdVentaD, c.ClaveProdServ, d.Producto, d.Descripcion, d.Cantidad, 0 AS PiezasDCliente, d.Moneda, d.TipoCambio,
+           d.Precio AS PrecioFinal, d.PrecioMN AS PrecioFinalMN, d.PorcentajeDeDescuento,
+           d.Importe AS ImporteVenta, d.ImporteMN AS ImporteVentaMN, d.ListaDePrecios AS `Lista de precios`,
+           d.NumeroDeSerie, d.IdCompraE, d.IdCompraD, ROW_NUMBER() OVER (ORDER BY d.IdVentaD) AS Secuencia,
+           d.Precio AS `Precio unitario`, 0 AS `Importe de aportacion excenta`, d.Importe AS `Importe de venta`,
+           c.ClaveUnidad, d.Precio AS PrecioUnitario, d.PrecioMN AS PrecioUnitarioMN,
+           IF(d.Cantidad = 0, 0, (d.Cantidad * d.Precio - d.Importe) / d.Cantidad) AS ImporteDescuento,
+           IF(d.Cantidad = 0, 0, (d.Cantidad * d.PrecioMN - d.ImporteMN) / d.Cantidad) AS ImporteDescuentoMN
+      FROM VentasD d
+      LEFT JOIN AVI014COMD c ON c.IdCompraD = d.IdCompraD
+     WHERE d.IdVentaE = pIdVenta
+     ORDER BY d.IdVentaD;
 END //
 DELIMITER ;

@@ -40,5 +40,7 @@ CREATE TABLE IF NOT EXISTS AVI002ALM (
     ImpresoraDeTextoPlano VARCHAR(250) NULL, DecimalesEnPU INT NOT NULL DEFAULT 0, DecimalesEnCapturaDeFacturas INT NOT NULL DEFAULT 0,
     RutaDeUtilerias VARCHAR(250) NULL, RutaDePDF VARCHAR(250) NULL, RutaDeXML VARCHAR(250) NULL, RutaDeLOGS VARCHAR(250) NULL,
     NombreKey VARCHAR(250) NULL, ArchivoKey LONGBLOB NULL, NoCertificado VARCHAR(20) NULL, NombreCer VARCHAR(250) NULL, ArchivoCer LONGBLOB NULL,
-    RegimenFiscal VARCHAR(250) NULL, ClaveRegimenFiscal INT NULL, ClienteGenerico INT NULL
+    RegimenFiscal VARCHAR(250) NULL, ClaveRegimenFiscal INT NULL, ClienteGenerico INT NULL,
+    -- Si las facturas del almacén llevan addenda (059 ArmarYRegistrarLaFactura40).
+    SATCapturarAddendas BOOLEAN NOT NULL DEFAULT 0
 );

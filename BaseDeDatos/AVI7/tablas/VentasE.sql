@@ -21,5 +21,7 @@ CREATE TABLE IF NOT EXISTS VentasE (
     OperacionCancelada       BOOLEAN NOT NULL DEFAULT FALSE,
     LetraDeFactura           VARCHAR(10) NULL,
     NumeroDeFactura          INT NULL,
+    -- Clave de exportación del SAT que lleva su factura (059; 01: no aplica).
+    Exportacion              VARCHAR(2) NOT NULL DEFAULT '01',
     `Fecha de actualizacion` DATETIME NULL
 );
