@@ -113,7 +113,12 @@ Public Class Prueba059FacturarTicket
             Assert.Equal({CObj(IdVentaE), "F", 41, 250D, "XIA190128J61", "SINVALOR-7FF6-43EC-A705-3EE2DE7A3048"},
                          PruebaVentas.Consulta("SELECT IdVentaE, Serie, Folio, CAST(Total AS DECIMAL(18,2)), Receptor_rfc, UUID FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE))
             Assert.Equal(2L, CLng(PruebaVentas.Consulta("SELECT COUNT(*) FROM Comprobante40D WHERE IdFacturaE = @v", IdFacturaE)(0)))
-            Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) f.Name = "frmRptFactura40G" AndAlso f.Visible)
+            ' The printout (067) hands the viewer the invoice with its issuer and receiver.
+            Dim Impreso = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmRptFactura40G" AndAlso f.Visible)
+            Dim Factura = PruebaReportes.Mostrado(Impreso, "Factura")
+            Assert.Single(Factura)
+            Assert.Contains("|EKU9003173C9|MATRIZ|" & Cliente & "|XIA190128J61|TORNILLOS DEL NORTE|4.0|F|41|", Factura(0))
+            Impreso.Close()
         End Using
     End Sub
 End Class
