@@ -121,4 +121,23 @@ Public Class Prueba059FacturarTicket
             Impreso.Close()
         End Using
     End Sub
+
+    ''' <summary>A customer with no RFC on record cannot be invoiced: nothing is written.</summary>
+    <Fact>
+    Public Sub SinRFCDelClienteLaVentaNoSeFactura()
+        Using contestador As New ContestadorDeMensajes
+            Prueba044CancelarFacturas.Emisor()
+            Dim Cliente = Prueba044CancelarFacturas.Receptor("CLIENTE SIN RFC")
+            PruebaVentas.Consulta("UPDATE AVI023CLI SET RFC = NULL WHERE Cliente = @v", Cliente)
+            Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 1D, 80D, "P2", 1D, 20D}, {"01", 100D})
+            PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & IdVentaE, Cliente)
+            Dim IdFacturaE As Integer = 0, Codigo As String = "", Mensaje As String = ""
+            Dim Generada = New clsFactura.clsFactura40().GenerarCFDI40("SERVIDOR\INSTANCIA,1433", PruebaVentas.Base, IdVentaE, "I", True, "",
+                                                                      IdFacturaE, "", "", "", "", "", "", "", "",
+                                                                      False, False, False, Codigo, Mensaje)
+            Assert.False(Generada)
+            Assert.Equal("ERR.CLI.RFC", Codigo)
+            Assert.Equal(0L, CLng(PruebaVentas.Consulta("SELECT COUNT(*) FROM Comprobante40 WHERE IdVentaE = @v", IdVentaE)(0)))
+        End Using
+    End Sub
 End Class
