@@ -80,6 +80,9 @@ Public Class Prueba059FacturarTicket
                                                                       False, False, False, Codigo, Mensaje, Serie, Folio)
             Assert.True(Generada, Codigo & " " & Mensaje)
             Assert.Equal({"F", "41"}, {Serie, Folio})
+            ' The XML kept in the branch's folder and the printout's PDF carry the CFDI's date in their names.
+            Assert.Equal("EKU9003173C9_factura_" & Today.ToString("yyyyMMdd") & "_F41.xml", NombreXML)
+            Assert.Equal(IO.Path.ChangeExtension(NombreXML, ".pdf"), NombrePDF)
 
             ' The stamped XML: issuer, receiver, both lines with their SAT keys, the totals, the
             ' seal over the chain and the stamp.
