@@ -143,4 +143,42 @@ Public Class Prueba059FacturarTicket
             Assert.Equal(0L, CLng(PruebaVentas.Consulta("SELECT COUNT(*) FROM Comprobante40 WHERE IdVentaE = @v", IdVentaE)(0)))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A ticket whose lines carry VAT: each concept is an object of tax with its transfer (SAT key,
+    ''' rate, amount), the voucher sums them, and the taxes are written with the invoice's lines.
+    ''' </summary>
+    <Fact>
+    Public Sub LosImpuestosDeCadaRenglonVanEnSuConceptoYEnElTotal()
+        Using contestador As New ContestadorDeMensajes
+            Dim Carpeta = Prueba044CancelarFacturas.Emisor()
+            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "cadenaoriginal_4_0.xslt"), Carpeta & "utilerias/cadenaoriginal_4_0.xslt", True)
+            PruebaVentas.Consulta("UPDATE AVI002ALM SET Nombre = 'MATRIZ', LetraDeFacturas = 'T', ConsecutivoDeFacturas = 7, MonedaNacional = 'MXN' WHERE Almacen = 1")
+            For Each Archivo In IO.Directory.GetFiles(Carpeta, "*T8.xml", IO.SearchOption.AllDirectories)
+                IO.File.Delete(Archivo)
+            Next
+            Dim Cliente = Prueba044CancelarFacturas.Receptor("TORNILLOS DEL SUR")
+            Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 290D})
+            PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & IdVentaE, Cliente)
+            PruebaVentas.Consulta("INSERT INTO VentasDImpuestos (IdVentaE, IdVentaD, Impuesto, TipoFactor, TasaOCuota, Importe) " &
+                                  "SELECT IdVentaE, IdVentaD, '002', 'Tasa', 0.16, Importe * 0.16 FROM VentasD WHERE IdVentaE = @v", IdVentaE)
+            Dim IdFacturaE As Integer = 0, Codigo As String = "", Mensaje As String = "", ArchivoXML As String = ""
+            Assert.True(New clsFactura.clsFactura40().GenerarCFDI40("SERVIDOR\INSTANCIA,1433", PruebaVentas.Base, IdVentaE, "I", True, "",
+                                                                  IdFacturaE, "", "", "", ArchivoXML, "", "", "", "",
+                                                                  False, False, False, Codigo, Mensaje), Codigo & " " & Mensaje)
+            Dim Xml As New Xml.XmlDocument
+            Xml.Load(ArchivoXML)
+            Dim ns As New Xml.XmlNamespaceManager(Xml.NameTable)
+            ns.AddNamespace("cfdi", "http://www.sat.gob.mx/cfd/4")
+            Assert.Equal({"02|100.0000|002|0.160000|16.0000", "02|150.0000|002|0.160000|24.0000"},
+                         Xml.SelectNodes("//cfdi:Concepto", ns).Cast(Of Xml.XmlElement).Select(
+                             Function(n) n.GetAttribute("ObjetoImp") & "|" & String.Join("|", {"Base", "Impuesto", "TasaOCuota", "Importe"}.Select(
+                                 Function(a) CType(n.SelectSingleNode("cfdi:Impuestos/cfdi:Traslados/cfdi:Traslado", ns), Xml.XmlElement).GetAttribute(a)))).ToArray())
+            Dim Resumen = CType(Xml.SelectSingleNode("/cfdi:Comprobante/cfdi:Impuestos", ns), Xml.XmlElement)
+            Assert.Equal("40.0000", Resumen.GetAttribute("TotalImpuestosTrasladados"))
+            Assert.Equal("002", CType(Resumen.SelectSingleNode("cfdi:Traslados/cfdi:Traslado", ns), Xml.XmlElement).GetAttribute("Impuesto"))
+            Assert.Equal(40D, CDec(PruebaVentas.Consulta("SELECT SUM(Importe) FROM Comprobante40DImpuestos WHERE IdFacturaE = @v AND TipoDeImpuesto = 'T'", IdFacturaE)(0)))
+            Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmRptFactura40G" AndAlso f.Visible).Close()
+        End Using
+    End Sub
 End Class
