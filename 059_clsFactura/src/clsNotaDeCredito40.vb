@@ -157,9 +157,10 @@ Public Class clsNotaDeCredito40
         '5. TIMBRADO
         Dim Timbre As XmlElement = Doc.CreateElement("tfd", "TimbreFiscalDigital", NS_TFD)
         If VersionDeDemostracion Then
-            For Each Par In {"Version", "1.1", "UUID", "SINVALOR-7FF6-43EC-A705-3EE2DE7A3048", "FechaTimbrado", "2018-01-01T12:22:22",
-                             "RfcProvCertif", "XXXX010101XXX", "SelloCFD", Comprobante.GetAttribute("Sello"), "NoCertificadoSAT", ALM("NombreCer").ToString.Trim, "SelloSAT", "===SELLO_SAT==="}
-                Timbre.SetAttribute(Par(0), Par(1))
+            Dim Fijos() As String = {"Version", "1.1", "UUID", "SINVALOR-7FF6-43EC-A705-3EE2DE7A3048", "FechaTimbrado", "2018-01-01T12:22:22",
+                "RfcProvCertif", "XXXX010101XXX", "SelloCFD", Comprobante.GetAttribute("Sello"), "NoCertificadoSAT", ALM("NombreCer").ToString.Trim, "SelloSAT", "===SELLO_SAT==="}
+            For i = 0 To Fijos.Length - 1 Step 2
+                Timbre.SetAttribute(Fijos(i), Fijos(i + 1))
             Next
         Else
             Dim Respuesta As XmlNode = New TimbradoFEProduccion.wsTimbrado().obtenerTimbrado(Doc.OuterXml, FechaDesde, FechaHasta)

@@ -156,4 +156,89 @@ Public Class Prueba065NotasDeCredito
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' A stamped credit note (Generar nota timbrada): from the screen the note is written, and the
+    ''' stamping goes to 011's stamp-package check, which refuses here: the error is shown, the note
+    ''' undone and the editor stays open. Behind the check, in the code's demonstration mode,
+    ''' clsNotaDeCredito40 builds the egreso CFDI of such a note, related to the invoice of the sale,
+    ''' seals it with the branch's key, stamps it and keeps its series, folio and UUID.
+    ''' </summary>
+    <Fact>
+    Public Sub LaNotaTimbradaPasaPorElPaqueteDeTimbresYSeArmaSellaYTimbra()
+        Using contestador As New ContestadorDeMensajes
+            Dim Carpeta = Prueba044CancelarFacturas.Emisor()
+            If New IO.FileInfo(Carpeta & "utilerias/cadenaoriginal_4_0.xslt").Length = 0 Then
+                IO.File.WriteAllText(Carpeta & "utilerias/cadenaoriginal_4_0.xslt",
+                    "<xsl:stylesheet version=""1.0"" xmlns:xsl=""http://www.w3.org/1999/XSL/Transform""><xsl:output method=""text""/>" &
+                    "<xsl:template match=""/"">||<xsl:for-each select=""//@*[name()!='Sello' and name()!='Certificado']""><xsl:value-of select="".""/>|</xsl:for-each>|</xsl:template></xsl:stylesheet>")
+            End If
+            PruebaVentas.Consulta("UPDATE AVI002ALM SET LetraDeNDC = 'NC', ConsecutivoDeNDC = 40, Nombre = 'MATRIZ' WHERE Almacen = 1")
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("VersionFactura").SetValue(Nothing, "4.0")
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Cliente As Integer, IdVentaE As Integer
+            Dim Abierto As Boolean
+            Devolver(mdi, "VenNDCDevolucion", Cliente, IdVentaE,
+                Sub(d)
+                    Prueba046Catalogos.CuandoAbra("frmReporteNotaDeCredito", Sub(v) v.Close())
+                    CType(Caja(d, "btnNDCTimbrada"), Button).PerformClick()
+                    Abierto = d.Visible
+                    d.Close()
+                End Sub)
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("[ERR.PAQUETE]"))
+            Assert.True(Abierto)
+            Assert.Equal(0, CInt(Prueba046Catalogos.Consulta("SELECT COUNT(*) FROM NotasDeCreditoE WHERE Cliente = @v", Cliente)(0)))
+            mdi.Dispose()
+
+            ' The same note behind the check: the sale's line has its VAT and the sale its invoice.
+            Dim IdVentaD = CInt(PruebaVentas.Consulta("SELECT MIN(IdVentaD) FROM VentasD WHERE IdVentaE = @v", IdVentaE)(0))
+            PruebaVentas.Consulta("INSERT INTO VentasDImpuestos (IdVentaE, IdVentaD, Impuesto, TipoFactor, TasaOCuota, Importe) VALUES (" & IdVentaE & ", @v, '002', 'Tasa', 0.16, 16)", IdVentaD)
+            Dim UUIDFactura = Guid.NewGuid.ToString.ToUpper
+            PruebaVentas.Consulta("INSERT INTO Comprobante40 (IdVentaE, Serie, Folio, Fecha, Total, UUID) VALUES (" & IdVentaE & ", 'A', 90, NOW(), 290, @v)", UUIDFactura)
+            Dim Notas As New clsAVI7N.clsMantNotasDeCredito
+            Dim IdNDCE As Integer
+            Using dr = Notas.GrabarNotaDeCredito(PruebaVentas.Base, "SERVIDOR", "DEVOLUCION TIMBRADA", Today, Now, 1, Cliente, "MXN", 1D, "CAJERO1")
+                dr.Read()
+                IdNDCE = CInt(dr("NotaDeCredito"))
+            End Using
+            Notas.GrabarNotaDeCreditoDetalle(PruebaVentas.Base, "SERVIDOR", IdNDCE, IdVentaE, IdVentaD, 1D, "CAJERO1", Now).Close()
+            Dim Habilitar As Boolean, CodError As String = "", MsgError As String = "", Moneda As String = "", Ambiente As String = ""
+            Dim NombrePDF As String = "", ArchivoPDF As String = "", NombreXML As String = "", ArchivoXML As String = ""
+            Assert.Equal(0, New clsFactura.clsNotaDeCredito40().GenerarCFDI_NDC4_0("SERVIDOR", PruebaVentas.Base, 1, IdNDCE, "E", True, "", NombrePDF, ArchivoPDF,
+                NombreXML, ArchivoXML, True, False, Nothing, Habilitar, CodError, MsgError, Ambiente, Moneda, False))
+            Assert.Equal("", CodError & MsgError)
+            Assert.True(Habilitar)
+            Dim Xml As New Xml.XmlDocument
+            Xml.Load(ArchivoXML)
+            Dim Ns As New Xml.XmlNamespaceManager(Xml.NameTable)
+            Ns.AddNamespace("cfdi", "http://www.sat.gob.mx/cfd/4") : Ns.AddNamespace("tfd", "http://www.sat.gob.mx/TimbreFiscalDigital")
+            Dim C = Xml.DocumentElement
+            Assert.Equal({"E", "NC", "41", "50.00", "58.00", "EKU9003173C9", "XIA190128J61", UUIDFactura, "PRODUCTO P1|1|50.00|8.00"},
+                {C.GetAttribute("TipoDeComprobante"), C.GetAttribute("Serie"), C.GetAttribute("Folio"), C.GetAttribute("SubTotal"), C.GetAttribute("Total"),
+                 C.SelectSingleNode("cfdi:Emisor/@Rfc", Ns).Value, C.SelectSingleNode("cfdi:Receptor/@Rfc", Ns).Value,
+                 C.SelectSingleNode("cfdi:CfdiRelacionados[@TipoRelacion='03']/cfdi:CfdiRelacionado/@UUID", Ns).Value,
+                 String.Join("|", C.SelectNodes("cfdi:Conceptos/cfdi:Concepto", Ns).Cast(Of Xml.XmlElement).Select(Function(k) k.GetAttribute("Descripcion") & "|" & k.GetAttribute("Cantidad") & "|" & k.GetAttribute("Importe") & "|" & k.SelectSingleNode(".//cfdi:Traslado/@Importe", Ns).Value))})
+            ' The seal is the branch key's signature of the original chain.
+            Dim Llave As New Security.Cryptography.RSACryptoServiceProvider
+            Llave.FromXmlString(New G3SOpenSSLKey.G3SOpenSSL().DecodePEMKey(Prueba044CancelarFacturas.LlavePEM))
+            Dim Transformacion As New Xml.Xsl.XslCompiledTransform
+            Transformacion.Load(Carpeta & "utilerias/cadenaoriginal_4_0.xslt")
+            Dim Copia As New Xml.XmlDocument
+            Copia.LoadXml(Xml.OuterXml)
+            Copia.DocumentElement.RemoveChild(Copia.DocumentElement.SelectSingleNode("cfdi:Complemento", Ns))
+            Dim Cadena As New IO.StringWriter
+            Transformacion.Transform(Copia, Nothing, Cadena)
+            Assert.True(Llave.VerifyData(Text.Encoding.UTF8.GetBytes(Cadena.ToString), "SHA256", Convert.FromBase64String(C.GetAttribute("Sello"))))
+            Dim UUID = C.SelectSingleNode("cfdi:Complemento/tfd:TimbreFiscalDigital/@UUID", Ns).Value
+            Assert.Equal({"NC", "41", UUID}, Prueba046Catalogos.Consulta("SELECT Serie, Folio, UUID FROM NotasDeCreditoE WHERE IdNDCE = @v", IdNDCE).Select(Function(x) CStr(x)).ToArray())
+            Assert.StartsWith("EKU9003173C9_NDC_", NombrePDF)
+            For Each g In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmRptNDC").ToList()
+                g.Close()
+            Next
+
+            ' A note already stamped is not stamped again.
+            Call New clsFactura.clsNotaDeCredito40().GenerarCFDI_NDC4_0("SERVIDOR", PruebaVentas.Base, 1, IdNDCE, "E", True, "", NombrePDF, ArchivoPDF,
+                NombreXML, ArchivoXML, False, False, Nothing, Habilitar, CodError, MsgError, Ambiente, Moneda, False)
+            Assert.Equal("ERR.NDC.TIMBRADA", CodError)
+        End Using
+    End Sub
 End Class

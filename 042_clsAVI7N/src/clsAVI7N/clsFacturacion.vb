@@ -742,7 +742,7 @@ Public Class clsFacturacion
 
         ' SqlCommand passes parameters by name, so the names used here must match the procedures'
         ' parameter names.
-        Using dbconex As SqlConnection = New SqlConnection(cnAdmin.ConnectionString)
+        Using dbconex As SqlConnection = New SqlConnection(cnAdmin.ConnectionString.Replace("Provider=SqlOleDB;", ""))
 
             Dim da As New SqlDataAdapter
             Dim cmd As New SqlCommand
@@ -784,7 +784,7 @@ Public Class clsFacturacion
         ' With no credit note row, Almacen stays 0 and no Almacen table is created, rather than
         ' querying with 0 as the sale methods do.
         If Almacen > 0 Then
-            Using dbconex As SqlConnection = New SqlConnection(cnAdmin.ConnectionString)
+            Using dbconex As SqlConnection = New SqlConnection(cnAdmin.ConnectionString.Replace("Provider=SqlOleDB;", ""))
 
                 Dim da As New SqlDataAdapter
                 Dim cmd As New SqlCommand
@@ -804,7 +804,7 @@ Public Class clsFacturacion
         ' customer id was found.
         If Cliente > 0 Then
 
-            Using dbconex As SqlConnection = New SqlConnection(cnAdmin.ConnectionString)
+            Using dbconex As SqlConnection = New SqlConnection(cnAdmin.ConnectionString.Replace("Provider=SqlOleDB;", ""))
 
                 Dim da As New SqlDataAdapter
                 Dim cmd As New SqlCommand
@@ -843,7 +843,7 @@ Public Class clsFacturacion
         PrepararConexion(cnAdmin)
         PrepararConexionSAT(cnSAT)
 
-        Using dbconex As SqlConnection = New SqlConnection(cnAdmin.ConnectionString)
+        Using dbconex As SqlConnection = New SqlConnection(cnAdmin.ConnectionString.Replace("Provider=SqlOleDB;", ""))
 
             Dim da As New SqlDataAdapter
             Dim cmd As New SqlCommand
