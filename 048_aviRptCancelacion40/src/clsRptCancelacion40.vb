@@ -18,7 +18,7 @@ Public Class clsRptCancelacion40
         Dim rptCancelacion As New ReportDocument
         rptCancelacion.Load(NombreFisicoRpt)
         rptCancelacion.SetDataSource(dsReporte.Tables("Factura"))
-        NombrePDF = Factura("Emisor_rfc").ToString.Trim & "_cancelacion_" & Replace(Mid(Factura("fecha").ToString.Trim, 1, 10), "-", "") & "_" & Factura("Serie").ToString.Trim & Factura("Folio").ToString.Trim & ".pdf"
+        NombrePDF = Factura("Emisor_rfc").ToString.Trim & "_cancelacion_" & Format(CDate(Factura("fecha")), "yyyyMMdd") & "_" & Factura("Serie").ToString.Trim & Factura("Folio").ToString.Trim & ".pdf"
         ArchivoPDF = Path.Combine(dsReporte.Tables("Almacen").Rows(0).Item("Ruta archivo de facturas PDF").ToString.Trim, NombrePDF)
         rptCancelacion.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, ArchivoPDF)
         mdlDefinicionesGlobales.NombrePDF = NombrePDF

@@ -130,6 +130,9 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
             Assert.Contains("motivo=""02""", Solicitud)
             Assert.Contains("rfcEmisor=""EKU9003173C9""", Solicitud)
             Assert.Equal("RCancelacionA15.xml", CStr(PruebaVentas.Consulta("SELECT NombreCXML FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE)(0)))
+            ' 048's printout of the acknowledgement is named after the issuer, the invoice's date, series and folio.
+            Assert.Equal({"EKU9003173C9_cancelacion_" & Format(Today, "yyyyMMdd") & "_A15.pdf", Carpeta & "pdf/EKU9003173C9_cancelacion_" & Format(Today, "yyyyMMdd") & "_A15.pdf"},
+                         PruebaVentas.Consulta("SELECT NombreCPDF, ArchivoCPDF FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE).Select(Function(x) CStr(x)).ToArray())
             Assert.Equal("", CStr(ventas(21, 0).Value))
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("terminado el proceso de Cancelacion"))
             mdi.Dispose()
