@@ -241,4 +241,48 @@ Public Class Prueba065NotasDeCredito
             Assert.Equal("ERR.NDC.TIMBRADA", CodError)
         End Using
     End Sub
+    ''' <summary>
+    ''' A note from the list: Consultar opens it read-only with its line and value; Cancelar takes a
+    ''' reason and cancels it, so it is no longer the customer's credit; a cancelled note cannot be
+    ''' cancelled again.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaNotaSeConsultaYSeCancelaDesdeSuLista()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Cliente As Integer, IdVentaE As Integer
+            Dim f = Devolver(mdi, "VenNDCDevolucion", Cliente, IdVentaE,
+                Sub(d)
+                    Prueba046Catalogos.CuandoAbra("frmReporteNotaDeCredito", Sub(v) v.Close())
+                    CType(Caja(d, "btnNDCSimple"), Button).PerformClick()
+                End Sub)
+            Dim IdNDCE = CInt(Prueba046Catalogos.Consulta("SELECT IdNDCE FROM NotasDeCreditoE WHERE Cliente = @v", Cliente)(0))
+            Dim Visto As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmNotaDeCredito",
+                Sub(d)
+                    Dim renglones = CType(Caja(d, "dgvProductos"), DataGridView)
+                    Visto = {Caja(d, "tbNDCDescripcion").Text, Caja(d, "tbClienteNombre").Text, Caja(d, "tbImporteDeLaNotaMN").Text,
+                             CStr(renglones(4, 0).Value), CStr(renglones(7, 0).Value), Caja(d, "btnAgregarProducto").Enabled.ToString}
+                    d.Close()
+                End Sub)
+            CType(Caja(f, "btnConsultar"), Button).PerformClick()
+            Assert.Equal({"DEVOLUCION DE UN P1", "ABARROTES LA DEVOLUCION", "50.00", "P1", "1.000", "False"}, Visto)
+
+            Prueba046Catalogos.CuandoAbra("frmCancelarNDC",
+                Sub(d)
+                    Caja(d, "tbMotivo").Text = "PRODUCTO CAMBIADO"
+                    CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Caja(f, "btnCancelar"), Button).PerformClick()
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Nota de crédito cancelada correctamente"))
+            Assert.Equal({"1", "PRODUCTO CAMBIADO"}, Prueba046Catalogos.Consulta("SELECT Cancelada + 0, MotivoCancelacion FROM NotasDeCreditoE WHERE IdNDCE = @v", IdNDCE).Select(Function(x) CStr(x)).ToArray())
+            Using dr = New clsAVI7N.clsMantNotasDeCredito().NDCVigentesPorCliente(PruebaVentas.Base, "SERVIDOR", Cliente)
+                Assert.False(dr.HasRows)
+            End Using
+            CType(Caja(f, "btnBuscar"), Button).PerformClick()
+            CType(Caja(f, "btnCancelar"), Button).PerformClick()
+            Assert.Contains("No se permite cancelar", contestador.Mensajes.Last())
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class

@@ -12,7 +12,8 @@ BEGIN
     SELECT n.IdNDCE, n.NotaDeCredito, n.Descripcion, n.FechaNDC, IFNULL(n.Hora, n.FechaNDC) AS HoraNDC, n.Cliente, c.Nombre,
            CASE WHEN n.ValorAplicado = 0 THEN '' WHEN n.ValorAplicado >= n.ImporteDevolucion THEN 'T' ELSE 'P' END AS NotaAplicada,
            '' AS IdVentaAplicada, n.Moneda, n.TipoCambio, n.ImporteDevolucion, n.ImporteDevolucionMN,
-           n.Cancelada AS NotaCancelada, NULL AS FechaCancelacion, NULL AS HoraCancelacion, NULL AS MotivoCancelacion, n.Usuario
+           n.Cancelada AS NotaCancelada, DATE(n.FechaCancelacion) AS FechaCancelacion, DATE_FORMAT(n.FechaCancelacion, '%H:%i:%s') AS HoraCancelacion,
+           n.MotivoCancelacion, n.Usuario
       FROM NotasDeCreditoE n
       JOIN AVI023CLI c ON c.Cliente = n.Cliente
      WHERE (IFNULL(pCliente, 0) = 0 OR n.Cliente = pCliente)

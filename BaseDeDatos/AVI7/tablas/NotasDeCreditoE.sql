@@ -3,7 +3,7 @@
 -- cliente). Solo las columnas que lee sp_NDCVigentesPorCliente; y las de 065 ucNotaDeCredito
 -- (042 clsMantNotasDeCredito.GrabarNotaDeCredito: hora, almacén, usuario); Serie, Folio y UUID los deja el
 -- timbrado de la nota y los lee su impresión (019 frmRptNDC por sp_DatosNotaDeCreditoE); los nombres y rutas del PDF
--- y el XML de la nota timbrada, sp_LevantaNDCPDFyXML.
+-- y el XML de la nota timbrada, sp_LevantaNDCPDFyXML; el motivo y la fecha de su cancelación, sp_CancelarNotaDeCredito.
 CREATE TABLE IF NOT EXISTS NotasDeCreditoE (
     IdNDCE              INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
     NotaDeCredito       INT NOT NULL DEFAULT 0,
@@ -26,6 +26,8 @@ CREATE TABLE IF NOT EXISTS NotasDeCreditoE (
     Folio                VARCHAR(20) NULL,
     UUID                 VARCHAR(36) NULL,
     Cancelada            BOOLEAN NOT NULL DEFAULT 0,
+    MotivoCancelacion    VARCHAR(250) NULL,
+    FechaCancelacion     DATETIME NULL,
     NombrePDF            VARCHAR(255) NULL,
     ArchivoPDF           VARCHAR(255) NULL,
     NombreXML            VARCHAR(255) NULL,
