@@ -58,11 +58,14 @@ Public Class Prueba065NotasDeCredito
     ''' opened from menu item opcion with the customer typed, its Nuevo editor, and in that the
     ''' products picker with the sale's lines, where one piece of the first line (P1 at 50) is
     ''' chosen; enEditor then acts on the editor, which holds the picker's lines. Returns the list.
+    ''' A sale already made (IdVentaE given, with its Cliente) is returned again.
     ''' </summary>
     Friend Shared Function Devolver(mdi As Form, opcion As String, ByRef Cliente As Integer, ByRef IdVentaE As Integer, enEditor As Action(Of Form)) As Form
-        Cliente = Prueba044CancelarFacturas.Receptor("ABARROTES LA DEVOLUCION")
-        IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 250D})
-        PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & IdVentaE, Cliente)
+        If IdVentaE = 0 Then
+            Cliente = Prueba044CancelarFacturas.Receptor("ABARROTES LA DEVOLUCION")
+            IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 250D})
+            PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & IdVentaE, Cliente)
+        End If
         Prueba044CancelarFacturas.DatosGenerales()
         Dim f = Prueba046Catalogos.Abrir(mdi, opcion)
         Caja(f, "tbCliente").Text = CStr(Cliente)
@@ -282,6 +285,50 @@ Public Class Prueba065NotasDeCredito
             CType(Caja(f, "btnBuscar"), Button).PerformClick()
             CType(Caja(f, "btnCancelar"), Button).PerformClick()
             Assert.Contains("No se permite cancelar", contestador.Mensajes.Last())
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
+    ''' The pieces already returned count: the last P1 of the sale is returned in a second note,
+    ''' which keeps that one piece and its value; the sale then shows as partly returned (2 of its 3
+    ''' pieces) and its P1 line as wholly returned, whose pieces the picker no longer lets be chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub LasPiezasYaDevueltasSeCuentanYNoSeDevuelvenDosVeces()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Cliente As Integer, IdVentaE As Integer
+            Dim Generar As Action(Of Form) = Sub(d)
+                                                  Prueba046Catalogos.CuandoAbra("frmReporteNotaDeCredito", Sub(v) v.Close())
+                                                  CType(Caja(d, "btnNDCSimple"), Button).PerformClick()
+                                              End Sub
+            Devolver(mdi, "VenNDCDevolucion", Cliente, IdVentaE, Generar).Close()
+            Devolver(mdi, "VenNDCDevolucion", Cliente, IdVentaE, Generar).Close()
+            Assert.Equal({"50|1", "50|1"}, Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(CONCAT(ROUND(e.ImporteDevolucion), '|', ROUND(d.CantidadDevuelta)) ORDER BY e.IdNDCE) FROM NotasDeCreditoE e JOIN NotasDeCreditoD d ON d.IdNDCE = e.IdNDCE WHERE e.Cliente = @v", Cliente)(0).ToString.Split(","c))
+
+            Dim Visto As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmSeleccionarProductos",
+                Sub(p)
+                    CType(Caja(p, "btnLimpiarCaja"), Button).PerformClick()
+                    CType(Caja(p, "btnBuscar"), Button).PerformClick()
+                    Dim ventas = CType(Caja(p, "dgvVentas"), DataGridView)
+                    Dim fila = ventas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = IdVentaE).Index
+                    Prueba044CancelarFacturas.ClicEnCelda(ventas, 0, fila)
+                    Dim productos = CType(Caja(p, "dgvProductos"), DataGridView)
+                    Visto = {CDec(ventas(24, fila).Value).ToString("0"), CStr(ventas(27, fila).Value), CDec(productos(6, 0).Value).ToString("0"), (productos.Rows(0).DefaultCellStyle.BackColor = Color.OrangeRed).ToString}
+                    Prueba044CancelarFacturas.ClicEnCelda(productos, 6, 0)
+                    p.Close()
+                End Sub)
+            Dim f = Prueba046Catalogos.Abrir(mdi, "TerCliDevDevolucion")
+            Caja(f, "tbCliente").Text = CStr(Cliente)
+            Prueba046Catalogos.CuandoAbra("frmNotaDeCredito",
+                Sub(d)
+                    CType(Caja(d, "btnAgregarProducto"), Button).PerformClick()
+                    d.Close()
+                End Sub)
+            CType(Caja(f, "btnNuevo"), Button).PerformClick()
+            Assert.Equal({"2", "P", "2", "True"}, Visto)
+            Assert.Contains("No se permite modificar la cantidad a devolver", contestador.Mensajes.Last())
             mdi.Dispose()
         End Using
     End Sub

@@ -1,11 +1,12 @@
 -- Los renglones de una venta (042 clsMantOpCaja.DatosVentaDetalle y DSDatosVentaYVentaDetalle;
 -- 010, 065, 077, 097; 097 lee la secuencia del renglón y los nombres de precio e importe que usa).
--- PiezasDCliente: las piezas del renglón ya devueltas en notas de crédito (065 ucSeleccionarProductos).
+-- PiezasDCliente: las piezas del renglón ya devueltas en notas de crédito no canceladas (065 ucSeleccionarProductos).
 DROP PROCEDURE IF EXISTS sp_DatosVentaDetalle;
 DELIMITER //
 CREATE PROCEDURE sp_DatosVentaDetalle(IN pIdVenta INT)
 BEGIN
-    SELECT IdVentaE, IdVentaD, NULL AS ClaveProdServ, Producto, Descripcion, Cantidad, (SELECT IFNULL(SUM(n.CantidadDevuelta), 0) FROM NotasDeCreditoD n WHERE n.IdVentaD = VentasD.IdVentaD) AS PiezasDCliente, Moneda, TipoCambio,
+    SELECT IdVentaE, IdVentaD, NULL AS ClaveProdServ, Producto, Descripcion, Cantidad, (SELECT IFNULL(SUM(n.CantidadDevuelta), 0) FROM NotasDeCreditoD n JOIN NotasDeCreditoE e ON e.IdNDCE = n.IdNDCE
+             WHERE n.IdVentaD = VentasD.IdVentaD AND NOT e.Cancelada) AS PiezasDCliente, Moneda, TipoCambio,
            Precio AS PrecioFinal, PrecioMN AS PrecioFinalMN, PorcentajeDeDescuento,
            Importe AS ImporteVenta, ImporteMN AS ImporteVentaMN, ListaDePrecios AS `Lista de precios`,
            NumeroDeSerie, IdCompraE, IdCompraD, ROW_NUMBER() OVER (ORDER BY IdVentaD) AS Secuencia,

@@ -1,6 +1,6 @@
 -- Las ventas de un almacén (y caja; 0: todas) de un día (D), un periodo (R) o el mes de una fecha (M), por método de
 -- pago (TDO todos, PUE, PPD), facturadas o no (T, S, N) y cliente (0: todos), con lo pagado y las piezas vendidas y
--- devueltas en notas de crédito (042 clsMantOpCaja.VentasParaNotaDeCredito; 065 ucSeleccionarProductos).
+-- devueltas en notas de crédito no canceladas (042 clsMantOpCaja.VentasParaNotaDeCredito; 065 ucSeleccionarProductos).
 DROP PROCEDURE IF EXISTS sp_VentasParaNotaDeCredito;
 DELIMITER //
 CREATE PROCEDURE sp_VentasParaNotaDeCredito(IN pAlmacen INT, IN pCaja INT, IN pSeleccionarPor VARCHAR(1),
@@ -18,7 +18,8 @@ BEGIN
            v.Vendedor, NULL AS VendedorNombre, a.VersionFactura AS VersionDeFactura,
            v.LetraDeFactura AS `Letra de factura`, v.NumeroDeFactura AS `Numero de factura`, NULL AS `Fecha de factura`,
            (SELECT IFNULL(SUM(d.Cantidad), 0) FROM VentasD d WHERE d.IdVentaE = v.IdVentaE) AS PiezasVendidas,
-           (SELECT IFNULL(SUM(n.CantidadDevuelta), 0) FROM NotasDeCreditoD n WHERE n.IdVentaE = v.IdVentaE) AS PiezasDevueltas,
+           (SELECT IFNULL(SUM(n.CantidadDevuelta), 0) FROM NotasDeCreditoD n JOIN NotasDeCreditoE e ON e.IdNDCE = n.IdNDCE
+             WHERE n.IdVentaE = v.IdVentaE AND NOT e.Cancelada) AS PiezasDevueltas,
            v.Usuario
       FROM VentasE v
       LEFT JOIN AVI023CLI c ON c.Cliente = v.Cliente
