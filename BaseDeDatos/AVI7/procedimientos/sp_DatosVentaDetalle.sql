@@ -1,6 +1,6 @@
 -- Los renglones de una venta (042 clsMantOpCaja.DatosVentaDetalle y DSDatosVentaYVentaDetalle;
 -- 010, 065, 077, 097; 097 lee la secuencia del renglón y los nombres de precio e importe que usa).
--- PiezasDCliente: las piezas del renglón ya devueltas en notas de crédito (065 ucSeleccionarProductos).
+-- PiezasDCliente: las piezas del renglón ya devueltas en notas de crédito no canceladas (065 ucSeleccionarProductos).
 -- Las claves del SAT del producto y de su unidad son las del renglón de compra del que salió (la
 -- factura de 059 las lleva), y el descuento de cada pieza el que el importe deja del precio.
 DROP PROCEDURE IF EXISTS sp_DatosVentaDetalle;
@@ -8,7 +8,8 @@ DELIMITER //
 CREATE PROCEDURE sp_DatosVentaDetalle(IN pIdVenta INT)
 BEGIN
     SELECT d.IdVentaE, d.IdVentaD, c.ClaveProdServ, d.Producto, d.Descripcion, d.Cantidad,
-           (SELECT IFNULL(SUM(n.CantidadDevuelta), 0) FROM NotasDeCreditoD n WHERE n.IdVentaD = d.IdVentaD) AS PiezasDCliente,
+           (SELECT IFNULL(SUM(n.CantidadDevuelta), 0) FROM NotasDeCreditoD n JOIN NotasDeCreditoE e ON e.IdNDCE = n.IdNDCE
+             WHERE n.IdVentaD = d.IdVentaD AND NOT e.Cancelada) AS PiezasDCliente,
            d.Moneda, d.TipoCambio,
            d.Precio AS PrecioFinal, d.PrecioMN AS PrecioFinalMN, d.PorcentajeDeDescuento,
            d.Importe AS ImporteVenta, d.ImporteMN AS ImporteVentaMN, d.ListaDePrecios AS `Lista de precios`,
