@@ -7,7 +7,8 @@ Imports System.Data
 ''' Holds one target record and saves or deletes its delivery address through the business layer.
 ''' Whichever of IdVentaE or IdPedidoE is positive picks the sales-note path (oMantOpCaja) or the
 ''' order path (oMantPedidos). The caller must set Servidor, BaseDeDatos and one id before showing
-''' the form. Both paths end with Hide rather than Close, so the caller keeps the instance.
+''' the form. Both paths end by hiding and closing the dialog (Mono re-enables its owner only when a
+''' modal dialog closes); closing a dialog does not dispose it, so the caller keeps the instance.
 ''' </summary>
 Public Class frmDomicilioEntrega
 
@@ -329,6 +330,7 @@ Public Class frmDomicilioEntrega
 
         ' Hides the form even after an "NOK" result, so the user leaves the dialog either way.
         Me.Hide()
+        Me.Close()
     End Sub
     ' ************************************************************************************************************************
     Private Sub RegistrarDomicilioDeEntregaPED()
@@ -418,6 +420,7 @@ Public Class frmDomicilioEntrega
         End If
 
         Me.Hide()
+        Me.Close()
     End Sub
 
     ' ************************************************************************************************************************
@@ -447,6 +450,7 @@ Public Class frmDomicilioEntrega
 
         ' Runs whether the user answered Yes or No, so declining also closes the dialog.
         Me.Hide()
+        Me.Close()
     End Sub
     ' ************************************************************************************************************************
     Private Sub BorrarDomicilioDeEntregaPED()
@@ -468,6 +472,7 @@ Public Class frmDomicilioEntrega
 
         ' As with the sales note, the form is hidden after either answer and after any result.
         Me.Hide()
+        Me.Close()
     End Sub
 
 #End Region

@@ -242,4 +242,60 @@ Public Class Prueba016OrdenesDeCompra
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' Consultar > Imprimir > Cambiar domicilio (034) changes the order's delivery address: with no
+    ''' colony it is refused and nothing is written; with street and colony it is written and the
+    ''' purchase order shows it in place of the customer's; opened again the dialog reads it back,
+    ''' and Eliminar, confirmed, takes it away, so the customer's shows again.
+    ''' </summary>
+    <Fact>
+    Public Sub ElDomicilioDeEntregaDeLaOrdenSeCambia()
+        PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES ('OC1', 'CLAVO'), ('OC2', 'BROCA');" &
+                                "REPLACE INTO AVI023CLI (Cliente, Nombre, Calle, NoExterior, Colonia) VALUES (938, 'CLIENTE DOMICILIO', 'JUAREZ', '8', 'CENTRO')")
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR DOMICILIO'); SELECT LAST_INSERT_ID()"))
+        Dim IdPedidoE = Prueba034OrdenDeCompra.Pedido(proveedor, 938, "OC1:1:2", "OC2:2:3")
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim f = Lista(mdi, proveedor)
+            Dim domicilios As New List(Of String)
+            Dim rechazo As String = Nothing, guardados As Long = -1, leido As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmOrdenDeCompraMCB",
+                Sub(m)
+                    CType(Prueba046Catalogos.Caja(m, "btnImprimir"), Button).PerformClick()
+                    Application.DoEvents()
+                    Dim oc = OrdenDeCompraMostrada()
+                    Prueba046Catalogos.CuandoAbra("frmDomicilioEntrega",
+                        Sub(d)
+                            Prueba046Catalogos.Caja(d, "tbDomicilio").Text = "ARTEAGA 120"
+                            Prueba046Catalogos.Caja(d, "tbRecibe").Text = "ALMACENISTA"
+                            CType(Prueba046Catalogos.Caja(d, "btnRegistrar"), Button).PerformClick()
+                            rechazo = contestador.Mensajes.Single()
+                            guardados = CLng(PruebaReportes.Ejecutar($"SELECT COUNT(*) FROM DomiciliosDeEntregaPED WHERE IdPedidoE = {IdPedidoE}"))
+                            Prueba046Catalogos.Caja(d, "tbColonia").Text = "OBRERA"
+                            CType(Prueba046Catalogos.Caja(d, "btnRegistrar"), Button).PerformClick()
+                        End Sub)
+                    CType(Prueba046Catalogos.Caja(oc, "btnCambiarDomicilio"), Button).PerformClick()
+                    Application.DoEvents()
+                    domicilios.Add(PruebaReportes.Mostrado(oc, "siDomicilioEntrega: DDE").Single())
+                    Prueba046Catalogos.CuandoAbra("frmDomicilioEntrega",
+                        Sub(d)
+                            leido = $"{Prueba046Catalogos.Caja(d, "tbDomicilio").Text}|{Prueba046Catalogos.Caja(d, "tbColonia").Text}|{Prueba046Catalogos.Caja(d, "tbRecibe").Text}"
+                            CType(Prueba046Catalogos.Caja(d, "btnEliminar"), Button).PerformClick()
+                        End Sub)
+                    CType(Prueba046Catalogos.Caja(oc, "btnCambiarDomicilio"), Button).PerformClick()
+                    Application.DoEvents()
+                    domicilios.Add(PruebaReportes.Mostrado(oc, "siDomicilioEntrega: DDE").Single())
+                    oc.Close()
+                    m.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnConsultar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("Debe especificar la colonia de entrega", rechazo)
+            Assert.Equal(0L, guardados)
+            Assert.Equal({$"{IdPedidoE}|ARTEAGA 120||OBRERA||||||ALMACENISTA|", $"{IdPedidoE}|JUAREZ 8 ||CENTRO|||||||"}, domicilios)
+            Assert.Equal("ARTEAGA 120|OBRERA|ALMACENISTA", leido)
+            Assert.Equal(0L, CLng(PruebaReportes.Ejecutar($"SELECT COUNT(*) FROM DomiciliosDeEntregaPED WHERE IdPedidoE = {IdPedidoE}")))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
