@@ -63,7 +63,10 @@ Public Class Prueba016OrdenesDeCompra
         End Using
     End Sub
 
-    ''' <summary>Eliminar, confirmed, deletes the order with its lines, and the list no longer shows it.</summary>
+    ''' <summary>
+    ''' Modificar is refused (an order is deleted and made anew); Eliminar, confirmed, deletes the
+    ''' order with its lines, and the list no longer shows it.
+    ''' </summary>
     <Fact>
     Public Sub LaOrdenSeElimina()
         PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES ('OC1', 'CLAVO'), ('OC2', 'BROCA')")
@@ -72,6 +75,8 @@ Public Class Prueba016OrdenesDeCompra
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
             Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
             Dim f = Lista(mdi, proveedor)
+            CType(Prueba046Catalogos.Caja(f, "btnModificar"), Button).PerformClick()
+            Assert.Contains("No se permite modificar el contenido de una orden de compra", Assert.Single(contestador.Mensajes))
             Prueba046Catalogos.CuandoAbra("frmOrdenDeCompraMCB",
                 Sub(m)
                     CType(Prueba046Catalogos.Caja(m, "btnEliminar"), Button).PerformClick()
@@ -129,12 +134,14 @@ Public Class Prueba016OrdenesDeCompra
 
     ''' <summary>
     ''' Nuevo offers the lines of a sale sold on order (VentasD.ProductoSobrePedido,
-    ''' sp_DatosVentaDetallePSP) with the sale's customer; two of them moved to the lines to order
-    ''' and Registrar pressed with no supplier is refused, and no order is written.
+    ''' sp_DatosVentaDetallePSP) with the sale's customer. Registrar is refused with no line to
+    ''' order, then with two lines moved but no supplier, then with a supplier but no cost; no order
+    ''' is written.
     ''' </summary>
     <Fact>
-    Public Sub NuevoOfreceLoVendidoSobrePedidoYNoRegistraSinProveedor()
-        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR SOBRE PEDIDO'); SELECT LAST_INSERT_ID()"))
+    Public Sub NuevoOfreceLoVendidoSobrePedidoYNoRegistraSinProveedorNiCosto()
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("DELETE FROM AVI010PRV WHERE Nombre = 'PROVEEDOR SOBRE PEDIDO'; INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR SOBRE PEDIDO'); SELECT LAST_INSERT_ID()"))
+        SaveSetting("AVI7", "AVI010PRV", "BSQ", "PROVEEDOR SOBRE PEDIDO")
         PruebaReportes.Ejecutar("REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (936, 'CLIENTE SOBRE PEDIDO')")
         Dim venta = PruebaVentas.Venta(1, {"OC1", 4, 30, "OC2", 2, 150}, {})
         PruebaReportes.Ejecutar($"UPDATE VentasE SET Cliente = 936 WHERE IdVentaE = {venta}; UPDATE VentasD SET ProductoSobrePedido = TRUE WHERE IdVentaE = {venta}")
@@ -145,20 +152,35 @@ Public Class Prueba016OrdenesDeCompra
             Dim lineas As String() = Nothing
             Prueba046Catalogos.CuandoAbra("frmOrdenDeCompra",
                 Sub(o)
+                    Dim registrar = CType(Prueba046Catalogos.Caja(o, "btnRegistrar"), Button)
                     CType(Prueba046Catalogos.Caja(o, "btnBuscar"), Button).PerformClick()
+                    registrar.PerformClick()
                     Dim vendidos = CType(Prueba046Catalogos.Caja(o, "dgvArticulosD"), DataGridView)
                     For Each r In vendidos.Rows.Cast(Of DataGridViewRow).Where(Function(x) CInt(x.Cells(0).Value) = venta).ToList()
                         Prueba044CancelarFacturas.ClicEnCelda(vendidos, 1, r.Index)
                     Next
-                    lineas = CType(Prueba046Catalogos.Caja(o, "dgvArticulosS"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(
+                    Dim pedir = CType(Prueba046Catalogos.Caja(o, "dgvArticulosS"), DataGridView)
+                    lineas = pedir.Rows.Cast(Of DataGridViewRow).Select(
                         Function(r) $"{r.Cells(5).Value}|{r.Cells(7).Value}|{r.Cells(19).Value}|{r.Cells(26).Value}").ToArray()
-                    CType(Prueba046Catalogos.Caja(o, "btnRegistrar"), Button).PerformClick()
+                    registrar.PerformClick()
+                    Prueba046Catalogos.CuandoAbra("frmBuscar",
+                        Sub(b)
+                            Dim lista = CType(Prueba046Catalogos.Caja(b, "dgvRegistros"), DataGridView)
+                            lista.CurrentCell = lista.Item(0, 0)
+                            CType(Prueba046Catalogos.Caja(b, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 2, 0)
+                    CType(Prueba046Catalogos.Caja(o, "chbMismoProveedor"), CheckBox).Checked = True
+                    registrar.PerformClick()
                     o.Close()
                 End Sub)
             CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
             Application.DoEvents()
             Assert.Equal({"OC1|4|120.00|CLIENTE SOBRE PEDIDO", "OC2|2|300.00|CLIENTE SOBRE PEDIDO"}, lineas)
-            Assert.Contains("no tienen asignado un proveedor", Assert.Single(contestador.Mensajes))
+            Assert.Equal(3, contestador.Mensajes.Count)
+            Assert.Contains("No existen registros seleccionados", contestador.Mensajes(0))
+            Assert.Contains("no tienen asignado un proveedor", contestador.Mensajes(1))
+            Assert.Contains("no tienen asignado el valor de costo", contestador.Mensajes(2))
             Assert.Equal(pedidos, CLng(PruebaReportes.Ejecutar("SELECT COUNT(*) FROM PedidosE")))
             mdi.Dispose()
         End Using
@@ -238,6 +260,18 @@ Public Class Prueba016OrdenesDeCompra
             Application.DoEvents()
             Dim vendidas = CStr(PruebaReportes.Ejecutar($"SELECT GROUP_CONCAT(IdVentaD ORDER BY IdVentaD) FROM VentasD WHERE IdVentaE = {venta}")).Split(","c)
             Assert.Equal({$"OC1|5.000|30.00|{venta}|{vendidas(0)}|CLIENTE NUEVA ORDEN", $"OC2|2.000|140.00|{venta}|{vendidas(1)}|CLIENTE NUEVA ORDEN"}, lineas)
+
+            ' The lines now on an order are no longer offered by Nuevo.
+            Dim ofrecidas = -1
+            Prueba046Catalogos.CuandoAbra("frmOrdenDeCompra",
+                Sub(o)
+                    CType(Prueba046Catalogos.Caja(o, "btnBuscar"), Button).PerformClick()
+                    ofrecidas = CType(Prueba046Catalogos.Caja(o, "dgvArticulosD"), DataGridView).Rows.Cast(Of DataGridViewRow).Count(Function(x) CInt(x.Cells(0).Value) = venta)
+                    o.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal(0, ofrecidas)
             Assert.Empty(contestador.Mensajes)
             mdi.Dispose()
         End Using
