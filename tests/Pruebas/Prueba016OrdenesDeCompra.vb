@@ -64,8 +64,8 @@ Public Class Prueba016OrdenesDeCompra
     End Sub
 
     ''' <summary>
-    ''' Modificar is refused (an order is deleted and made anew); Eliminar, confirmed, deletes the
-    ''' order with its lines, and the list no longer shows it.
+    ''' Eliminar, confirmed, deletes the order with its lines and closes the view, and the list no
+    ''' longer shows it; Modificar is refused there (an order is deleted and made anew).
     ''' </summary>
     <Fact>
     Public Sub LaOrdenSeElimina()
@@ -75,16 +75,15 @@ Public Class Prueba016OrdenesDeCompra
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
             Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
             Dim f = Lista(mdi, proveedor)
-            CType(Prueba046Catalogos.Caja(f, "btnModificar"), Button).PerformClick()
-            Assert.Contains("No se permite modificar el contenido de una orden de compra", Assert.Single(contestador.Mensajes))
             Prueba046Catalogos.CuandoAbra("frmOrdenDeCompraMCB",
                 Sub(m)
                     CType(Prueba046Catalogos.Caja(m, "btnEliminar"), Button).PerformClick()
                     Application.DoEvents()
-                    m.Close()
                 End Sub)
             CType(Prueba046Catalogos.Caja(f, "btnEliminar"), Button).PerformClick()
             Application.DoEvents()
+            CType(Prueba046Catalogos.Caja(f, "btnModificar"), Button).PerformClick()
+            Assert.Contains("No se permite modificar el contenido de una orden de compra", contestador.Mensajes.Last())
             Assert.Equal(0L, CLng(PruebaReportes.Ejecutar($"SELECT COUNT(*) FROM PedidosE WHERE IdPedidoE = {IdPedidoE}")))
             Assert.Equal(0L, CLng(PruebaReportes.Ejecutar($"SELECT COUNT(*) FROM PedidosD WHERE IdPedidoE = {IdPedidoE}")))
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("ha sido eliminado correctamente"))
