@@ -63,7 +63,10 @@ Public Class Prueba016OrdenesDeCompra
         End Using
     End Sub
 
-    ''' <summary>Eliminar, confirmed, deletes the order with its lines, and the list no longer shows it.</summary>
+    ''' <summary>
+    ''' Eliminar, confirmed, deletes the order with its lines and closes the view, and the list no
+    ''' longer shows it; Modificar is refused there (an order is deleted and made anew).
+    ''' </summary>
     <Fact>
     Public Sub LaOrdenSeElimina()
         PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES ('OC1', 'CLAVO'), ('OC2', 'BROCA')")
@@ -76,10 +79,11 @@ Public Class Prueba016OrdenesDeCompra
                 Sub(m)
                     CType(Prueba046Catalogos.Caja(m, "btnEliminar"), Button).PerformClick()
                     Application.DoEvents()
-                    m.Close()
                 End Sub)
             CType(Prueba046Catalogos.Caja(f, "btnEliminar"), Button).PerformClick()
             Application.DoEvents()
+            CType(Prueba046Catalogos.Caja(f, "btnModificar"), Button).PerformClick()
+            Assert.Contains("No se permite modificar el contenido de una orden de compra", contestador.Mensajes.Last())
             Assert.Equal(0L, CLng(PruebaReportes.Ejecutar($"SELECT COUNT(*) FROM PedidosE WHERE IdPedidoE = {IdPedidoE}")))
             Assert.Equal(0L, CLng(PruebaReportes.Ejecutar($"SELECT COUNT(*) FROM PedidosD WHERE IdPedidoE = {IdPedidoE}")))
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("ha sido eliminado correctamente"))
@@ -129,12 +133,14 @@ Public Class Prueba016OrdenesDeCompra
 
     ''' <summary>
     ''' Nuevo offers the lines of a sale sold on order (VentasD.ProductoSobrePedido,
-    ''' sp_DatosVentaDetallePSP) with the sale's customer; two of them moved to the lines to order
-    ''' and Registrar pressed with no supplier is refused, and no order is written.
+    ''' sp_DatosVentaDetallePSP) with the sale's customer. Registrar is refused with no line to
+    ''' order, then with two lines moved but no supplier, then with a supplier but no cost; no order
+    ''' is written.
     ''' </summary>
     <Fact>
-    Public Sub NuevoOfreceLoVendidoSobrePedidoYNoRegistraSinProveedor()
-        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR SOBRE PEDIDO'); SELECT LAST_INSERT_ID()"))
+    Public Sub NuevoOfreceLoVendidoSobrePedidoYNoRegistraSinProveedorNiCosto()
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("DELETE FROM AVI010PRV WHERE Nombre = 'PROVEEDOR SOBRE PEDIDO'; INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR SOBRE PEDIDO'); SELECT LAST_INSERT_ID()"))
+        SaveSetting("AVI7", "AVI010PRV", "BSQ", "PROVEEDOR SOBRE PEDIDO")
         PruebaReportes.Ejecutar("REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (936, 'CLIENTE SOBRE PEDIDO')")
         Dim venta = PruebaVentas.Venta(1, {"OC1", 4, 30, "OC2", 2, 150}, {})
         PruebaReportes.Ejecutar($"UPDATE VentasE SET Cliente = 936 WHERE IdVentaE = {venta}; UPDATE VentasD SET ProductoSobrePedido = TRUE WHERE IdVentaE = {venta}")
@@ -145,20 +151,35 @@ Public Class Prueba016OrdenesDeCompra
             Dim lineas As String() = Nothing
             Prueba046Catalogos.CuandoAbra("frmOrdenDeCompra",
                 Sub(o)
+                    Dim registrar = CType(Prueba046Catalogos.Caja(o, "btnRegistrar"), Button)
                     CType(Prueba046Catalogos.Caja(o, "btnBuscar"), Button).PerformClick()
+                    registrar.PerformClick()
                     Dim vendidos = CType(Prueba046Catalogos.Caja(o, "dgvArticulosD"), DataGridView)
                     For Each r In vendidos.Rows.Cast(Of DataGridViewRow).Where(Function(x) CInt(x.Cells(0).Value) = venta).ToList()
                         Prueba044CancelarFacturas.ClicEnCelda(vendidos, 1, r.Index)
                     Next
-                    lineas = CType(Prueba046Catalogos.Caja(o, "dgvArticulosS"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(
+                    Dim pedir = CType(Prueba046Catalogos.Caja(o, "dgvArticulosS"), DataGridView)
+                    lineas = pedir.Rows.Cast(Of DataGridViewRow).Select(
                         Function(r) $"{r.Cells(5).Value}|{r.Cells(7).Value}|{r.Cells(19).Value}|{r.Cells(26).Value}").ToArray()
-                    CType(Prueba046Catalogos.Caja(o, "btnRegistrar"), Button).PerformClick()
+                    registrar.PerformClick()
+                    Prueba046Catalogos.CuandoAbra("frmBuscar",
+                        Sub(b)
+                            Dim lista = CType(Prueba046Catalogos.Caja(b, "dgvRegistros"), DataGridView)
+                            lista.CurrentCell = lista.Item(0, 0)
+                            CType(Prueba046Catalogos.Caja(b, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 2, 0)
+                    CType(Prueba046Catalogos.Caja(o, "chbMismoProveedor"), CheckBox).Checked = True
+                    registrar.PerformClick()
                     o.Close()
                 End Sub)
             CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
             Application.DoEvents()
             Assert.Equal({"OC1|4|120.00|CLIENTE SOBRE PEDIDO", "OC2|2|300.00|CLIENTE SOBRE PEDIDO"}, lineas)
-            Assert.Contains("no tienen asignado un proveedor", Assert.Single(contestador.Mensajes))
+            Assert.Equal(3, contestador.Mensajes.Count)
+            Assert.Contains("No existen registros seleccionados", contestador.Mensajes(0))
+            Assert.Contains("no tienen asignado un proveedor", contestador.Mensajes(1))
+            Assert.Contains("no tienen asignado el valor de costo", contestador.Mensajes(2))
             Assert.Equal(pedidos, CLng(PruebaReportes.Ejecutar("SELECT COUNT(*) FROM PedidosE")))
             mdi.Dispose()
         End Using
@@ -238,7 +259,75 @@ Public Class Prueba016OrdenesDeCompra
             Application.DoEvents()
             Dim vendidas = CStr(PruebaReportes.Ejecutar($"SELECT GROUP_CONCAT(IdVentaD ORDER BY IdVentaD) FROM VentasD WHERE IdVentaE = {venta}")).Split(","c)
             Assert.Equal({$"OC1|5.000|30.00|{venta}|{vendidas(0)}|CLIENTE NUEVA ORDEN", $"OC2|2.000|140.00|{venta}|{vendidas(1)}|CLIENTE NUEVA ORDEN"}, lineas)
+
+            ' The lines now on an order are no longer offered by Nuevo.
+            Dim ofrecidas = -1
+            Prueba046Catalogos.CuandoAbra("frmOrdenDeCompra",
+                Sub(o)
+                    CType(Prueba046Catalogos.Caja(o, "btnBuscar"), Button).PerformClick()
+                    ofrecidas = CType(Prueba046Catalogos.Caja(o, "dgvArticulosD"), DataGridView).Rows.Cast(Of DataGridViewRow).Count(Function(x) CInt(x.Cells(0).Value) = venta)
+                    o.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal(0, ofrecidas)
             Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
+    ''' Consultar > Imprimir > Cambiar domicilio (034) changes the order's delivery address: with no
+    ''' colony it is refused and nothing is written; with street and colony it is written and the
+    ''' purchase order shows it in place of the customer's; opened again the dialog reads it back,
+    ''' and Eliminar, confirmed, takes it away, so the customer's shows again.
+    ''' </summary>
+    <Fact>
+    Public Sub ElDomicilioDeEntregaDeLaOrdenSeCambia()
+        PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES ('OC1', 'CLAVO'), ('OC2', 'BROCA');" &
+                                "REPLACE INTO AVI023CLI (Cliente, Nombre, Calle, NoExterior, Colonia) VALUES (938, 'CLIENTE DOMICILIO', 'JUAREZ', '8', 'CENTRO')")
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR DOMICILIO'); SELECT LAST_INSERT_ID()"))
+        Dim IdPedidoE = Prueba034OrdenDeCompra.Pedido(proveedor, 938, "OC1:1:2", "OC2:2:3")
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim f = Lista(mdi, proveedor)
+            Dim domicilios As New List(Of String)
+            Dim rechazo As String = Nothing, guardados As Long = -1, leido As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmOrdenDeCompraMCB",
+                Sub(m)
+                    CType(Prueba046Catalogos.Caja(m, "btnImprimir"), Button).PerformClick()
+                    Application.DoEvents()
+                    Dim oc = OrdenDeCompraMostrada()
+                    Prueba046Catalogos.CuandoAbra("frmDomicilioEntrega",
+                        Sub(d)
+                            Prueba046Catalogos.Caja(d, "tbDomicilio").Text = "ARTEAGA 120"
+                            Prueba046Catalogos.Caja(d, "tbRecibe").Text = "ALMACENISTA"
+                            CType(Prueba046Catalogos.Caja(d, "btnRegistrar"), Button).PerformClick()
+                            rechazo = contestador.Mensajes.Single()
+                            guardados = CLng(PruebaReportes.Ejecutar($"SELECT COUNT(*) FROM DomiciliosDeEntregaPED WHERE IdPedidoE = {IdPedidoE}"))
+                            Prueba046Catalogos.Caja(d, "tbColonia").Text = "OBRERA"
+                            CType(Prueba046Catalogos.Caja(d, "btnRegistrar"), Button).PerformClick()
+                        End Sub)
+                    CType(Prueba046Catalogos.Caja(oc, "btnCambiarDomicilio"), Button).PerformClick()
+                    Application.DoEvents()
+                    domicilios.Add(PruebaReportes.Mostrado(oc, "siDomicilioEntrega: DDE").Single())
+                    Prueba046Catalogos.CuandoAbra("frmDomicilioEntrega",
+                        Sub(d)
+                            leido = $"{Prueba046Catalogos.Caja(d, "tbDomicilio").Text}|{Prueba046Catalogos.Caja(d, "tbColonia").Text}|{Prueba046Catalogos.Caja(d, "tbRecibe").Text}"
+                            CType(Prueba046Catalogos.Caja(d, "btnEliminar"), Button).PerformClick()
+                        End Sub)
+                    CType(Prueba046Catalogos.Caja(oc, "btnCambiarDomicilio"), Button).PerformClick()
+                    Application.DoEvents()
+                    domicilios.Add(PruebaReportes.Mostrado(oc, "siDomicilioEntrega: DDE").Single())
+                    oc.Close()
+                    m.Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnConsultar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Contains("Debe especificar la colonia de entrega", rechazo)
+            Assert.Equal(0L, guardados)
+            Assert.Equal({$"{IdPedidoE}|ARTEAGA 120||OBRERA||||||ALMACENISTA|", $"{IdPedidoE}|JUAREZ 8 ||CENTRO|||||||"}, domicilios)
+            Assert.Equal("ARTEAGA 120|OBRERA|ALMACENISTA", leido)
+            Assert.Equal(0L, CLng(PruebaReportes.Ejecutar($"SELECT COUNT(*) FROM DomiciliosDeEntregaPED WHERE IdPedidoE = {IdPedidoE}")))
             mdi.Dispose()
         End Using
     End Sub
