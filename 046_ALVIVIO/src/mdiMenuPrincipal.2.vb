@@ -3489,6 +3489,281 @@ Partial Public Class mdiMenuPrincipal
     End Sub
 #End Region
 
+#Region "Ventas > Pago de servicios"
+    ''' <summary>
+    ''' Opens a cash-register window for service payments. If the check finds no open register, the
+    ''' user first picks a register and its printers in a modal dialog, then records the opening
+    ''' cash fund in a second modal dialog. Only after that does a maximized, non-modal register
+    ''' window open, titled with a principal/virtual instance label.
+    ''' </summary>
+    Private Sub VenPDCPagoDeServicios_Click(sender As Object, e As EventArgs) Handles VenPSPagoDeServicios.Click
+
+        ' Passed to VerificaSiHayCajasAbiertas together with cXCaja and the operating date; this
+        ' method never reads it afterwards.
+        Dim fCaja As Object = Nothing
+        ' Register number; zero means no register was chosen. The fund dialog and the register
+        ' window each open only when it is greater than zero.
+        Dim cXCaja As Integer = 0
+        ' The printer objects and the 48/58/80 flags keep these defaults (Nothing/False) unless
+        ' the opening dialog closes with "A". They are then passed unchanged to the register
+        ' window.
+        Dim ImpresoraT1 As Object = Nothing
+        Dim ITT48 As Boolean = False
+        Dim ITT58 As Boolean = False
+        Dim ITT80 As Boolean = False
+        Dim ImpresoraT2 As Object = Nothing
+        Dim IMT48 As Boolean = False
+        Dim IMT58 As Boolean = False
+        Dim IMT80 As Boolean = False
+        Dim ImpresoraD As Object = Nothing
+        Dim InstanciaDeCaja As Object = 0
+
+        If IsNothing(FechaDeOperacion) Then : FechaDeOperacion = Now : End If
+
+        Dim Abierto As Integer = VerificaSiHayCajasAbiertas(cXCaja, FechaDeOperacion, fCaja)
+
+        ' When no register is open, the instance counter restarts at -1. The increment before the
+        ' title is built then yields 0, which labels the first window PRINCIPAL.
+        If Abierto = 0 Then : gInstanciaDeCaja = -1 : End If
+
+        If Abierto = 0 Then
+            Dim FrmFCaja1 As New frmAbrirCaja
+            With FrmFCaja1
+                .UcPuntoDeVentaConfiguracion1.SVR = gServer
+                .UcPuntoDeVentaConfiguracion1.BDD = gBaseDeDatos
+                .UcPuntoDeVentaConfiguracion1.DGyCP = dsDGyCP
+                .UcPuntoDeVentaConfiguracion1.FechaDeOperacion = Now
+                .UcPuntoDeVentaConfiguracion1.Almacen = gAlmacen
+                .UcPuntoDeVentaConfiguracion1.Programa = "PS"
+
+                ' IniciarControl is called only after server, database, DGyCP, date, warehouse and
+                ' program code are set, so the control starts with all of them available.
+                .UcPuntoDeVentaConfiguracion1.IniciarControl()
+
+                .StartPosition = FormStartPosition.CenterScreen
+
+                ' Modal: execution waits here until the user closes the dialog, so the values read
+                ' below reflect the user's final choices.
+                .ShowDialog(Me)
+
+                ' Only the "A" exit result copies the selected register, date, status and printer
+                ' settings. Any other exit leaves cXCaja as it was, and with the initial 0 no fund
+                ' dialog or register window follows.
+                If .UcPuntoDeVentaConfiguracion1.Salir = "A" Then
+                    FechaDeOperacion = .UcPuntoDeVentaConfiguracion1.FechaDeOperacion
+                    cXCaja = .UcPuntoDeVentaConfiguracion1.CajaSeleccionada
+                    Dim Estatus As String = .UcPuntoDeVentaConfiguracion1.Estatus
+                    Dim Imprimir As Boolean = .UcPuntoDeVentaConfiguracion1.MostrarImpresion
+                    ImpresoraT1 = .UcPuntoDeVentaConfiguracion1.ImpresoraT1
+                    ITT48 = .UcPuntoDeVentaConfiguracion1.ITT48
+                    ITT58 = .UcPuntoDeVentaConfiguracion1.ITT58
+                    ITT80 = .UcPuntoDeVentaConfiguracion1.ITT80
+                    ImpresoraT2 = .UcPuntoDeVentaConfiguracion1.ImpresoraT2
+                    IMT48 = .UcPuntoDeVentaConfiguracion1.IMT48
+                    IMT58 = .UcPuntoDeVentaConfiguracion1.IMT58
+                    IMT80 = .UcPuntoDeVentaConfiguracion1.IMT80
+                    ImpresoraD = .UcPuntoDeVentaConfiguracion1.ImpresoraD
+                End If
+            End With
+
+            ' Disposed only after all needed values have been copied out. A form shown with
+            ' ShowDialog is not disposed automatically when it closes.
+            FrmFCaja1.Dispose()
+
+            ' The opening cash fund is captured modally for the chosen register and date before
+            ' the register window is created. A fresh session therefore always passes through this
+            ' dialog first.
+            If cXCaja > 0 Then
+                Dim frmf As New frmFondoDeCaja
+                With frmf
+                    .UcFondoDeCaja1.Almacen = gAlmacen
+                    .UcFondoDeCaja1.Caja = cXCaja
+                    .UcFondoDeCaja1.FechaDeOperacion = FechaDeOperacion
+                    .UcFondoDeCaja1.Servidor = gServer
+                    .UcFondoDeCaja1.BaseDeDatos = gBaseDeDatos
+                    .UcFondoDeCaja1.IniciarControl()
+
+                    .StartPosition = FormStartPosition.CenterScreen
+                    .ShowDialog(Me)
+                    ' Disposed inside the With block right after the modal dialog returns; nothing
+                    ' is read back from the fund control.
+                    .Dispose()
+
+                End With
+            End If
+        End If
+
+        If cXCaja > 0 Then
+            Dim frmCE As New frmCajaEgresos
+
+            ' Every property, including all printer settings, is assigned before
+            ' LecturasYAsignacionesIniciales runs. That call comes last so the initial reads see
+            ' the full configuration.
+            With frmCE.UcCajaEgresos1
+                .FechaDeOperacion = FechaDeOperacion
+                .Servidor = gServer
+                .BaseDeDatos = gBaseDeDatos
+                .DGyCP = dsDGyCP
+                .Almacen = gAlmacen
+                .Caja = cXCaja
+                .MonedaNacional = gMonedaNacional
+                .Usuario = gNombre
+                .ImpresoraT1 = ImpresoraT1
+                .ITT48 = ITT48
+                .ITT58 = ITT58
+                .ITT80 = ITT80
+                .ImpresoraT2 = ImpresoraT2
+                .IMT48 = IMT48
+                .IMT58 = IMT58
+                .IMT80 = IMT80
+                .ImpresoraD = ImpresoraD
+                .LecturasYAsignacionesIniciales()
+            End With
+
+
+            frmCE.WindowState = FormWindowState.Maximized
+
+            ' Each new register window increments the global counter. Example: the first session
+            ' after a reset goes from -1 to 0 (PRINCIPAL). A later click while a register is
+            ' already open goes from 0 to 1 and gives "VIRTUAL 01".
+            gInstanciaDeCaja = gInstanciaDeCaja + 1
+
+            ' Only counter values above zero get the VIRTUAL label, padded to two digits by the
+            ' "00" format (3 becomes "03").
+            If gInstanciaDeCaja > 0 Then
+                InstanciaDeCaja = "VIRTUAL " & Format(gInstanciaDeCaja, "00")
+            Else : InstanciaDeCaja = "PRINCIPAL"
+            End If
+
+            ' Builds the title from the register number padded to three digits (7 becomes "007"),
+            ' the instance label, the upper-cased trimmed user name and the operating date as
+            ' yyyy-MM-dd.
+            frmCE.Text = "CAJA " & Format(cXCaja, "000") & " " & InstanciaDeCaja & " USUARIO:[" & gNombre.ToUpper.Trim & "] FECHA DE OPERACION:[" & Format(FechaDeOperacion, "yyyy-MM-dd") & "]"
+            ' The window keeps its instance number in Tag, so each open register window can be
+            ' told apart by it.
+            frmCE.Tag = gInstanciaDeCaja
+
+            frmCE.WindowState = FormWindowState.Maximized
+            ' Shown non-modally and without MdiParent, so the register runs as its own top-level
+            ' window and the menu stays usable for further sessions.
+            frmCE.Show()
+        End If
+    End Sub
+#End Region
+
+#Region "Ventas > Abonar a crédito"
+    Private Sub VenAACAbonarCredito_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles VenAACAbonarCredito.Click
+        '
+        CuentasPorCobrar()
+        '
+    End Sub
+#End Region
+
+#Region "Terceros > Clientes > Cuentas por cobrar"
+    Private Sub TerCliCuentasPorCobrar_Click(sender As Object, e As EventArgs) Handles TerCliCuentasPorCobrar.Click
+        ' Delegates the work to CuentasPorCobrar.
+        CuentasPorCobrar()
+    End Sub
+
+    Private Sub CuentasPorCobrar()
+        Dim Caja As Object = Nothing
+        Dim NumeroDeCaja As Integer = 0
+        Dim ImpresoraT1 As Object = Nothing
+        Dim ITT48 As Boolean = False
+        Dim ITT58 As Boolean = False
+        Dim ITT80 As Boolean = False
+        Dim ImpresoraT2 As Object = Nothing
+        Dim IMT48 As Boolean = False
+        Dim IMT58 As Boolean = False
+        Dim IMT80 As Boolean = False
+        Dim ImpresoraD As Object = Nothing
+        Dim InstanciaDeCaja As Object = 0
+        If IsNothing(FechaDeOperacion) = True Then FechaDeOperacion = Now
+        Dim CajasAbiertas As Integer = VerificaSiHayCajasAbiertas(NumeroDeCaja, FechaDeOperacion, Caja)
+        If CajasAbiertas = 0 Then gInstanciaDeCaja = -1
+        If CajasAbiertas = 0 Then
+            Dim AbrirCaja As New frmAbrirCaja
+            With AbrirCaja
+                .UcPuntoDeVentaConfiguracion1.SVR = gServer
+                .UcPuntoDeVentaConfiguracion1.BDD = gBaseDeDatos
+                .UcPuntoDeVentaConfiguracion1.DGyCP = dsDGyCP
+                .UcPuntoDeVentaConfiguracion1.FechaDeOperacion = Now
+                .UcPuntoDeVentaConfiguracion1.Almacen = gAlmacen
+                .UcPuntoDeVentaConfiguracion1.Programa = "CXC"
+                .UcPuntoDeVentaConfiguracion1.IniciarControl()
+                .StartPosition = FormStartPosition.CenterScreen
+                .ShowDialog(Me)
+                If .UcPuntoDeVentaConfiguracion1.Salir = "A" Then
+                    FechaDeOperacion = .UcPuntoDeVentaConfiguracion1.FechaDeOperacion
+                    NumeroDeCaja = .UcPuntoDeVentaConfiguracion1.CajaSeleccionada
+                    Dim Est As Object = .UcPuntoDeVentaConfiguracion1.Estatus
+                    Dim Imp As Object = .UcPuntoDeVentaConfiguracion1.MostrarImpresion
+                    ImpresoraT1 = .UcPuntoDeVentaConfiguracion1.ImpresoraT1
+                    ITT48 = .UcPuntoDeVentaConfiguracion1.ITT48
+                    ITT58 = .UcPuntoDeVentaConfiguracion1.ITT58
+                    ITT80 = .UcPuntoDeVentaConfiguracion1.ITT80
+                    ImpresoraT2 = .UcPuntoDeVentaConfiguracion1.ImpresoraT2
+                    IMT48 = .UcPuntoDeVentaConfiguracion1.IMT48
+                    IMT58 = .UcPuntoDeVentaConfiguracion1.IMT58
+                    IMT80 = .UcPuntoDeVentaConfiguracion1.IMT80
+                    ImpresoraD = .UcPuntoDeVentaConfiguracion1.ImpresoraD
+                End If
+            End With
+            AbrirCaja.Dispose()
+            If NumeroDeCaja > 0 Then
+                Dim NFC As New frmFondoDeCaja
+                With NFC
+                    .UcFondoDeCaja1.Almacen = gAlmacen
+                    .UcFondoDeCaja1.Caja = NumeroDeCaja
+                    .UcFondoDeCaja1.FechaDeOperacion = FechaDeOperacion
+                    .UcFondoDeCaja1.Servidor = gServer
+                    .UcFondoDeCaja1.BaseDeDatos = gBaseDeDatos
+                    .UcFondoDeCaja1.IniciarControl()
+                    .StartPosition = FormStartPosition.CenterScreen
+                    .ShowDialog(Me)
+                    If .UcFondoDeCaja1.TotalEfectivo <= 0 Then NumeroDeCaja = 0
+                End With
+                NFC.Dispose()
+            End If
+        End If
+        If NumeroDeCaja > 0 Then
+            Dim NCCxC As New frmCajaAbonos
+            With NCCxC
+                .UcCajaAbonos1.FechaDeOperacion = FechaDeOperacion
+                .UcCajaAbonos1.Servidor = gServer
+                .UcCajaAbonos1.BaseDeDatos = gBaseDeDatos
+                .UcCajaAbonos1.DGyCP = dsDGyCP
+                .UcCajaAbonos1.Almacen = gAlmacen
+                .UcCajaAbonos1.Caja = NumeroDeCaja
+                .UcCajaAbonos1.MonedaNacional = gMonedaNacional
+                .UcCajaAbonos1.Usuario = gNombre
+                .UcCajaAbonos1.ImpresoraT1 = ImpresoraT1
+                .UcCajaAbonos1.ITT48 = ITT48
+                .UcCajaAbonos1.ITT58 = ITT58
+                .UcCajaAbonos1.ITT80 = ITT80
+                .UcCajaAbonos1.ImpresoraT2 = ImpresoraT2
+                .UcCajaAbonos1.IMT48 = IMT48
+                .UcCajaAbonos1.IMT58 = IMT58
+                .UcCajaAbonos1.IMT80 = IMT80
+                .UcCajaAbonos1.ImpresoraD = ImpresoraD
+                .UcCajaAbonos1.LecturasYAsignacionesIniciales()
+                .WindowState = FormWindowState.Maximized
+                gInstanciaDeCaja = gInstanciaDeCaja + 1
+                If gInstanciaDeCaja > 0 Then
+                    InstanciaDeCaja = "VIRTUAL " & Format(gInstanciaDeCaja, "00")
+                Else
+                    InstanciaDeCaja = "PRINCIPAL"
+                End If
+                .Text = "CAJA " & Format(NumeroDeCaja, "000") & " " & InstanciaDeCaja & " USUARIO:[" & gNombre.ToUpper.Trim & "] FECHA DE OPERACION:[" & Format(FechaDeOperacion, "yyyy-MM-dd") & "]"
+                .Tag = gInstanciaDeCaja
+                .WindowState = FormWindowState.Maximized
+                .Show()
+            End With
+        End If
+    End Sub
+#End Region
+
 #Region "Facturas > Facturar ticket"
     Private Sub FacFacturarTicket_Click(sender As Object, e As EventArgs) Handles FacFacturarTicket.Click
 
@@ -3511,6 +3786,316 @@ Partial Public Class mdiMenuPrincipal
         End With
 
     End Sub
+#End Region
+
+#Region "Ventas > Notas de crédito > Devolución y Terceros > Clientes > Devoluciones > Devolución"
+    Private Sub VenNDCNotasDeCredito_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenNDCDevolucion.Click
+        '
+        NotasDeCreditoCliente()
+        '
+    End Sub
+
+    Private Sub TerCliDevDevolucion_Click(sender As Object, e As EventArgs) Handles TerCliDevDevolucion.Click
+        ' Delegates to NotasDeCreditoCliente.
+        NotasDeCreditoCliente()
+    End Sub
+    Private Sub NotasDeCreditoCliente()
+        Dim USP As New frmNotasDeCredito
+        With USP
+            .UcNotasDeCredito1.SRV = gServer
+            .UcNotasDeCredito1.BDD = gBaseDeDatos
+            .UcNotasDeCredito1.MostrarBotones = "1111"
+            .UcNotasDeCredito1.DGyCP = dsDGyCP
+            .UcNotasDeCredito1.Almacen = gAlmacen
+            .UcNotasDeCredito1.NombreDeUsuario = gUsuario
+            .UcNotasDeCredito1.VersionFactura = VersionFactura
+            .UcNotasDeCredito1.MonedaNacional = gMonedaNacional
+            .WindowState = FormWindowState.Maximized
+            .MdiParent = Me
+            .Show()
+        End With
+    End Sub
+#End Region
+
+#Region "Ventas > Cotizar"
+    Private Sub VenCotizar_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles VenCotizar.Click
+        '
+        Dim Cotizador As Integer = 0
+        ' Typed as the quoter window; after VerificaSiHayCotizadoresAbiertos it is the open quoter
+        ' whose settings are copied when at least one quoter already exists, and it stays Nothing
+        ' otherwise.
+        Dim frmCotizador As frmCotizador = Nothing
+        ' These locals carry one set of printer and scale settings from whichever source the
+        ' branch below uses, the setup dialog or an already open quoter, into the new quoter
+        ' window, so both branches fill the same list.
+        Dim ImpresoraT1 As Object = Nothing
+        Dim TipoDeImpresoraTT As Object = Nothing
+        ' A Boolean assigned Nothing holds False, so every flag starts off until one of the
+        ' branches sets it.
+        Dim ITT48 As Boolean = Nothing
+        Dim ITT58 As Boolean = Nothing
+        Dim ITT80 As Boolean = Nothing
+        Dim ImpresoraT2 As Object = Nothing
+        Dim TipoDeImpresoraMT As Object = Nothing
+        Dim IEIMT As Boolean = Nothing
+        Dim IMT48 As Boolean = Nothing
+        Dim IMT58 As Boolean = Nothing
+        Dim IMT80 As Boolean = Nothing
+        Dim ImpresoraD As Object = Nothing
+        Dim TipoDeImpresoraD As Object = Nothing
+        Dim UsarBascula As Boolean = Nothing
+        ' Puerto, Datos, Paridad and Handshake are Object, so whatever the source control returns
+        ' is passed on to the new quoter unchanged.
+        Dim Puerto As Object = Nothing
+        Dim Baudrate As Integer = Nothing
+        Dim Datos As Object = Nothing
+        Dim Paridad As Object = Nothing
+        Dim Handshake As Object = Nothing
+        ' Ok starts False and, together with Cotizador > 0, decides whether a new quoter window is
+        ' built at the end; a cancelled dialog leaves it False.
+        Dim Ok As Boolean = False
+        '
+        FechaDeOperacion = Now
+        '
+        If VerificaSiHayCotizadoresAbiertos(Cotizador, frmCotizador) = 0 Then
+            '
+            'Si no hay cotizadores abiertos pedimos los parámetros del formulario de punto
+            ' de venta.
+            '
+            gInstanciaDeCotizador = -1
+            '
+            Dim frmAbrirCotizador As New frmAbrirCotizador
+            '
+            With frmAbrirCotizador
+                '
+                .Text = "Abrir cotizador"
+                '
+                ' Cargamos los valores requeridos para el inicio del control.
+                '
+                .UcCotizacionConfiguracion1.SVR = gServer
+                ' The configuration control needs the server, database, shared DGyCP data set,
+                ' warehouse and group before IniciarControl runs, which is why these assignments
+                ' come first.
+                .UcCotizacionConfiguracion1.BDD = gBaseDeDatos
+                .UcCotizacionConfiguracion1.DGyCP = dsDGyCP
+                .UcCotizacionConfiguracion1.Almacen = gAlmacen
+                ' The same program code "OC" is passed to the cash-register setup control below.
+                .UcCotizacionConfiguracion1.Programa = "OC"
+                .UcCotizacionConfiguracion1.Grupo = gGrupo
+                '
+                ' Y ahora sí invocamos el método IniciarControl.
+                '
+                .UcCotizacionConfiguracion1.IniciarControl()
+                '
+                .StartPosition = FormStartPosition.CenterScreen
+                ' ShowDialog blocks until the dialog closes, so the Salir check below reads the
+                ' control's state at close, and the form is disposed only after all values have
+                ' been copied out.
+                .ShowDialog(Me)
+                '
+                If .UcCotizacionConfiguracion1.Salir = "A" Then
+                    '
+                    Ok = True
+                    '
+                    Cotizador = .UcCotizacionConfiguracion1.CotizadorSeleccionado
+                    '
+                    Dim Estatus As String = .UcCotizacionConfiguracion1.Estatus
+                    '
+                    ImpresoraT1 = .UcCotizacionConfiguracion1.ImpresoraT1
+                    ' Every value is read from the dialog's control while the dialog still exists,
+                    ' because frmAbrirCotizador.Dispose runs right after this With block.
+                    TipoDeImpresoraTT = .UcCotizacionConfiguracion1.TipoDeImpresoraTT
+                    ITT48 = .UcCotizacionConfiguracion1.ITT48
+                    ITT58 = .UcCotizacionConfiguracion1.ITT58
+                    ITT80 = .UcCotizacionConfiguracion1.ITT80
+                    ImpresoraT2 = .UcCotizacionConfiguracion1.ImpresoraT2
+                    TipoDeImpresoraMT = .UcCotizacionConfiguracion1.TipoDeImpresoraMT
+                    IEIMT = .UcCotizacionConfiguracion1.IEIMT
+                    IMT48 = .UcCotizacionConfiguracion1.IMT48
+                    IMT58 = .UcCotizacionConfiguracion1.IMT58
+                    IMT80 = .UcCotizacionConfiguracion1.IMT80
+                    ImpresoraD = .UcCotizacionConfiguracion1.ImpresoraD
+                    TipoDeImpresoraD = .UcCotizacionConfiguracion1.TipoDeImpresoraD
+                    ' The scale flag and the serial settings below it are copied together, so the
+                    ' new quoter gets the scale configuration chosen in the dialog even when
+                    ' UsarBascula is False.
+                    UsarBascula = .UcCotizacionConfiguracion1.UsarBascula
+                    Puerto = .UcCotizacionConfiguracion1.Puerto
+                    Baudrate = .UcCotizacionConfiguracion1.BaudRate
+                    Datos = .UcCotizacionConfiguracion1.Datos
+                    Paridad = .UcCotizacionConfiguracion1.Paridad
+                    Handshake = .UcCotizacionConfiguracion1.Handshake
+                    '
+                Else
+                    '
+                    Ok = False
+                    '
+                End If
+                '
+            End With
+            '
+            frmAbrirCotizador.Dispose()
+            '
+        Else
+            '
+            'Si ya hay un cotizador abierto, obtenemos de él los valores requeridos.
+            '
+            'Recuperamos los valores que necesitamos de la instancia ya abierta del cotizador.
+            '
+            Cotizador = frmCotizador.UcCotizador1.Cotizador
+            '
+            ImpresoraT1 = frmCotizador.UcCotizador1.ImpresoraT1
+            ' Reusing the open quoter's settings means a second quoter opens with the same quoter
+            ' number and devices as the first, with no setup dialog shown.
+            TipoDeImpresoraTT = frmCotizador.UcCotizador1.TipoDeImpresoraTT
+            ITT48 = frmCotizador.UcCotizador1.ITT48
+            ITT58 = frmCotizador.UcCotizador1.ITT58
+            ITT80 = frmCotizador.UcCotizador1.ITT80
+            ImpresoraT2 = frmCotizador.UcCotizador1.ImpresoraT2
+            TipoDeImpresoraMT = frmCotizador.UcCotizador1.TipoDeImpresoraMT
+            IEIMT = frmCotizador.UcCotizador1.IEIMT
+            IMT48 = frmCotizador.UcCotizador1.IMT48
+            IMT58 = frmCotizador.UcCotizador1.IMT58
+            IMT80 = frmCotizador.UcCotizador1.IMT80
+            ImpresoraD = frmCotizador.UcCotizador1.ImpresoraD
+            TipoDeImpresoraD = frmCotizador.UcCotizador1.TipoDeImpresoraD
+            UsarBascula = frmCotizador.UcCotizador1.UsarBascula
+            Puerto = frmCotizador.UcCotizador1.Puerto
+            Baudrate = frmCotizador.UcCotizador1.BaudRate
+            Datos = frmCotizador.UcCotizador1.Datos
+            Paridad = frmCotizador.UcCotizador1.Paridad
+            ' This branch always sets Ok to True, so only a Cotizador value of zero or less can
+            ' still stop the new window from opening.
+            Handshake = frmCotizador.UcCotizador1.Handshake
+            '
+            Ok = True
+            '
+        End If
+        '
+        If Ok AndAlso Cotizador > 0 Then
+            '
+            Dim frmCotizador1 As New frmCotizador
+            ' A new quoter form is created on every successful click, even when one is already
+            ' open; the open one only supplies the settings.
+            With frmCotizador1
+                '
+                With .UcCotizador1
+                    '
+                    .Servidor = gServer
+                    ' Connection, warehouse, user and business settings come from the
+                    ' application's globals, while FechaDeOperacion is the class field stamped
+                    ' with Now at the start of this click.
+                    .BaseDeDatos = gBaseDeDatos
+                    .FechaDeOperacion = FechaDeOperacion
+                    .Almacen = gAlmacen
+                    .AlmacenNombre = gAlmacenNombre
+                    .Cotizador = Cotizador
+                    .MonedaNacional = gMonedaNacional
+                    .DGyCP = dsDGyCP
+                    ' The user name is trimmed here and again in the title, so padding from the
+                    ' stored name never reaches the control or the caption.
+                    .NombreDeUsuario = gNombre.Trim
+                    .ManejaSistemaDePuntos = ManejaSistemaDePuntos
+                    .Usuario = gUsuario
+                    .Password = gPassword
+                    .Prefijo = Prefijo
+                    .RutaDeReportes = RutaDeReportes
+                    .VigenciaDeCotizacionesEnDias = VigenciaDeCotizacionesEnDias
+                    ' The generic customer, quote validity days, report path and prefix are shared
+                    ' values, so every quoter window receives the same ones.
+                    .ClienteGenerico = ClienteGenerico
+                    '
+                    .ImpresoraT1 = ImpresoraT1
+                    ' Printer and scale settings follow, taken from the locals filled by whichever
+                    ' branch ran above.
+                    .TipoDeImpresoraTT = TipoDeImpresoraTT
+                    .ITT48 = ITT48
+                    .ITT58 = ITT58
+                    .ITT80 = ITT80
+                    .ImpresoraT2 = ImpresoraT2
+                    .TipoDeImpresoraMT = TipoDeImpresoraMT
+                    .IEIMT = IEIMT
+                    .IMT48 = IMT48
+                    .IMT58 = IMT58
+                    .IMT80 = IMT80
+                    .ImpresoraD = ImpresoraD
+                    .TipoDeImpresoraD = TipoDeImpresoraD
+                    .UsarBascula = UsarBascula
+                    .Puerto = Puerto
+                    .BaudRate = Baudrate
+                    .Datos = Datos
+                    .Paridad = Paridad
+                    .Handshake = Handshake
+                    '
+                End With
+                '
+                .UcCotizador1.LecturasYAsignacionesIniciales()
+                ' All properties are assigned before these three startup calls, and they run in
+                ' this fixed order after the configuration is complete.
+                .UcCotizador1.ControlesEnInicioDeOperacion()
+                .UcCotizador1.CargarPelicula()
+                '
+                gInstanciaDeCotizador += 1
+                '
+                Dim Instancia As Object
+                '
+                If gInstanciaDeCotizador > 0 Then
+                    ' gInstanciaDeCotizador is reset to -1 when no quoter was open, so the first
+                    ' window gets 0 and is PRINCIPAL; a second click while it is open raises it to
+                    ' 1 and Format(1, "00") gives "VIRTUAL 01".
+                    Instancia = "VIRTUAL " & Format(gInstanciaDeCotizador, "00")
+                Else
+                    ' Only the first window after a reset is labelled PRINCIPAL.
+                    Instancia = "PRINCIPAL"
+                End If
+                '
+                .Text = ("COTIZADOR " & Instancia) _
+                & " " & "USUARIO:[" & gNombre.ToUpper.Trim & "] " _
+                & "FECHA DE OPERACION." & "[" & Format(FechaDeOperacion, "yyyy-MM-dd") & "]"
+                '
+                .Tag = gInstanciaDeCotizador
+                ' The instance number is stored in Tag for later identification. The quoter form
+                ' gets no MdiParent, so it opens as a separate maximized window rather than inside
+                ' this menu.
+                .WindowState = FormWindowState.Maximized
+                ' gCotizadorAbierto is set only after Show, so it is raised only when a quoter
+                ' window was actually created.
+                .Show()
+                '
+                gCotizadorAbierto = True
+                '
+            End With
+            '
+        End If
+        '
+        Exit Sub
+        '
+    End Sub
+
+    ''' <summary>
+    ''' Same counting rule as VerificaSiHayCajasAbiertas, applied to frmCotizador forms: the number
+    ''' comes from the last match, and Cotizador0 is the last match tagged "0".
+    ''' </summary>
+    Private Function VerificaSiHayCotizadoresAbiertos(ByRef NumeroDeCotizador As Integer,
+    ByRef Cotizador0 As frmCotizador) As Integer
+        Dim pResultado As Integer = 0
+
+        Cotizador0 = Nothing
+        For Each vtCotizador As frmCotizador In Windows.Forms.Application.OpenForms().OfType(Of frmCotizador)
+            If vtCotizador.Name.Trim() = "frmCotizador" Then
+                NumeroDeCotizador = vtCotizador.NumeroDeCotizador
+                If vtCotizador.Tag = "0" Then
+                    Cotizador0 = vtCotizador
+                End If
+                pResultado = pResultado + 1
+            End If
+        Next
+
+        Return pResultado
+
+    End Function
 #End Region
 
 End Class
