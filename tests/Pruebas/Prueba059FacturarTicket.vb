@@ -81,7 +81,8 @@ Public Class Prueba059FacturarTicket
             Assert.True(Generada, Codigo & " " & Mensaje)
             Assert.Equal({"F", "41"}, {Serie, Folio})
             ' The XML kept in the branch's folder and the printout's PDF carry the CFDI's date in their names.
-            Assert.Equal("EKU9003173C9_factura_" & Today.ToString("yyyyMMdd") & "_F41.xml", NombreXML)
+            Dim Fecha = CDate(PruebaVentas.Consulta("SELECT Fecha FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE)(0))
+            Assert.Equal("EKU9003173C9_factura_" & Fecha.ToString("yyyyMMdd") & "_F41.xml", NombreXML)
             Assert.Equal(IO.Path.ChangeExtension(NombreXML, ".pdf"), NombrePDF)
 
             ' The stamped XML: issuer, receiver, both lines with their SAT keys, the totals, the
