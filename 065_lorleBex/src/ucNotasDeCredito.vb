@@ -252,6 +252,22 @@ Public Class ucNotasDeCredito
         btnBuscarClick()
     End Sub
 
+    Private Sub btnInicio_Click(sender As Object, e As EventArgs) Handles btnInicio.Click
+        AccionTeclaInicio()
+    End Sub
+
+    Private Sub btnAtras_Click(sender As Object, e As EventArgs) Handles btnAtras.Click
+        AccionFlechaIzquierda()
+    End Sub
+
+    Private Sub btnAdelante_Click(sender As Object, e As EventArgs) Handles btnAdelante.Click
+        AccionFlechaDerecha()
+    End Sub
+
+    Private Sub btnFinal_Click(sender As Object, e As EventArgs) Handles btnFinal.Click
+        AccionTeclaFin()
+    End Sub
+
     ''' <summary>
     ''' Opens the note form in operation 2, the same value as AgregandoRegistro, with IdNDC 0 and
     ''' the customer taken from the filter boxes. InicializarControl is called only after every

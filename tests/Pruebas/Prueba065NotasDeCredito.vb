@@ -332,4 +332,27 @@ Public Class Prueba065NotasDeCredito
             mdi.Dispose()
         End Using
     End Sub
+    ''' <summary>
+    ''' The list pages 50 notes at a time: a customer's 51 notes fill page 1 of 2, and the last,
+    ''' previous and next buttons move between the pages.
+    ''' </summary>
+    <Fact>
+    Public Sub LasNotasSeListanPorPaginas()
+        Dim Cliente = Prueba044CancelarFacturas.Receptor("CLIENTE CON MUCHAS NOTAS")
+        PruebaVentas.Consulta("INSERT INTO NotasDeCreditoE (FechaNDC, Almacen, Cliente, Descripcion, ImporteDevolucion) " &
+                              "SELECT CURDATE() - INTERVAL seq DAY, 1, @v, CONCAT('NOTA ', seq), seq FROM seq_1_to_51", Cliente)
+        Dim mdi = Prueba046Catalogos.MenuPrincipal()
+        Dim f = Prueba046Catalogos.Abrir(mdi, "VenNDCDevolucion")
+        CType(Caja(f, "chbUsarFechas"), CheckBox).Checked = False
+        CType(Caja(f, "rbtnTodas"), RadioButton).Checked = True
+        Caja(f, "tbCliente").Text = CStr(Cliente)
+        Dim notas = CType(Caja(f, "dgvNotasDeCredito"), DataGridView)
+        Dim Pagina = Function(boton As String)
+                         CType(Caja(f, boton), Button).PerformClick()
+                         Return $"{Caja(f, "tbPagina").Text}/{Caja(f, "tbPaginas").Text}:{notas.Rows.Count}:{notas(2, 0).Value}"
+                     End Function
+        Assert.Equal({"1/2:50:NOTA 1", "2/2:1:NOTA 51", "1/2:50:NOTA 1", "2/2:1:NOTA 51", "1/2:50:NOTA 1"},
+                     {"btnBuscar", "btnFinal", "btnAtras", "btnAdelante", "btnInicio"}.Select(Pagina).ToArray())
+        mdi.Dispose()
+    End Sub
 End Class
