@@ -4098,28 +4098,4 @@ Partial Public Class mdiMenuPrincipal
     End Function
 #End Region
 
-#Region "Facturas > Facturar ticket"
-    Private Sub FacFacturarTicket_Click(sender As Object, e As EventArgs) Handles FacFacturarTicket.Click
-
-        ' Ticket invoicing is initialized with connection, data set, warehouse and user before it
-        ' becomes an MDI child, then opens maximized.
-        Dim fFV As New frmFacturarTicket
-        With fFV
-            With .UcFacturarVenta1
-                .Servidor = gServer
-                .BaseDeDatos = gBaseDeDatos
-                .DGyCP = dsDGyCP
-                .Almacen = gAlmacen
-                .Usuario = gUsuario
-
-                .InicializarControl()
-            End With
-            .WindowState = FormWindowState.Maximized
-            .MdiParent = Me
-            .Show()
-        End With
-
-    End Sub
-#End Region
-
 End Class
