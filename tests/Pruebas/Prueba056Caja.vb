@@ -26,10 +26,11 @@ Public Class Prueba056Caja
     ''' <summary>A product bought (ten pieces at 2.00, a presentation whose quantity the till asks) with its price in every list.</summary>
     Private Shared Sub NuevoProducto(producto As String, precio As Decimal)
         Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, CONCAT('PRODUCTO ', @v))", producto)
-        Consulta("INSERT INTO AVI009PRE (Descripcion, `Permitir cambiar cantidad de producto`, Usuario) VALUES ('PIEZA', 1, 'CAJERO1')")
+        Consulta("INSERT INTO AVI009PRE (Descripcion, `Permitir cambiar cantidad de producto`, Usuario) SELECT 'PIEZA', 1, 'CAJERO1' FROM DUAL " &
+                 "WHERE NOT EXISTS (SELECT 1 FROM AVI009PRE WHERE Descripcion = 'PIEZA' AND `Permitir cambiar cantidad de producto`)")
         Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES (1, 1, NOW())")
         Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, ClaveProdServ, ClaveUnidad, Presentacion, Cantidad, Costo, Importe) " &
-                 "SELECT MAX(IdCompraE), @v, CONCAT('PRODUCTO ', @v), '31161500', 'H87', (SELECT MAX(Presentacion) FROM AVI009PRE), 10, 2, 20 FROM AVI014COM", producto)
+                 "SELECT MAX(IdCompraE), @v, CONCAT('PRODUCTO ', @v), '31161500', 'H87', (SELECT MAX(Presentacion) FROM AVI009PRE WHERE Descripcion = 'PIEZA' AND `Permitir cambiar cantidad de producto`), 10, 2, 20 FROM AVI014COM", producto)
         Consulta($"INSERT INTO AVI015PLP (Producto, Lista, Precio) SELECT @v, Lista, {precio} FROM AVI014PLP", producto)
     End Sub
 
@@ -195,6 +196,36 @@ Public Class Prueba056Caja
                     Assert.Contains(contestador.Mensajes, Function(m) m.Contains("no cubre"))
                     Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM Pagos WHERE IdVentaE = @v", IdVentaE)(0)))
                     Assert.Equal(CStr(IdVentaE), Caja(uc, "tbIdVentaE").Text)
+                End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The same sale paid by credit card: the card's payment (form 04, with its authorisation
+    ''' number) is entered among the other forms of payment and covers the total; the sale is paid
+    ''' by card with no change, and nothing is printed.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaVentaPagadaConTarjetaQuedaPagada()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, IdVentaE, a, b)
+                    Dim mensajes = contestador.Mensajes.Count
+                    CuandoAbra("frmCapturaDePagos", Sub(p)
+                                                        Dim pestañas = CType(Caja(p, "tcFormasDePago"), TabControl)
+                                                        pestañas.SelectedTab = pestañas.TabPages("tpOtrasFormasDePago")
+                                                        CType(Caja(p, "cmbFormaDePago"), ComboBox).SelectedValue = "04"
+                                                        Caja(p, "tbNumeroDeDocumento").Text = "AUT123"
+                                                        Caja(p, "tbValor").Text = "150"
+                                                        CType(Caja(p, "btnIngresarDocumento"), Button).PerformClick()
+                                                        CuandoAbra("frmSeleccionDeImpresion", Sub(i) CType(Caja(i, "btnNada"), Button).PerformClick())
+                                                        CType(Caja(p, "btnRegistrar"), Button).PerformClick()
+                                                        If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
+                                                    End Sub)
+                    Teclear(Caja(uc, "tbCaptura"), "")
+                    Assert.Equal("", String.Join(" | ", contestador.Mensajes.Skip(mensajes)))
+                    Assert.Equal({"04", "150.00", "AUT123"}, Consulta("SELECT FormaDePagoP, Pagado, NumOperacion FROM Pagos WHERE IdVentaE = @v", IdVentaE).Select(Function(x) CStr(x)).ToArray())
+                    Assert.Equal("4", CStr(Consulta("SELECT FormaDePago FROM VentasE WHERE IdVentaE = @v", IdVentaE)(0)))
                 End Sub)
         End Using
     End Sub

@@ -3,6 +3,7 @@ DROP PROCEDURE IF EXISTS sp_FormaDePagoSAT;
 DELIMITER //
 CREATE PROCEDURE sp_FormaDePagoSAT()
 BEGIN
-    SELECT FormaDePago, Descripcion, InicioVigencia, FinVigencia, Seleccionable FROM SAT.SATFormaDePago ORDER BY FormaDePago;
+    SELECT FormaDePago, Descripcion, InicioVigencia, FinVigencia, Seleccionable, Bancarizado,
+           PatronCuentaOrdenante, PatronCuentaBeneficiaria FROM SAT.SATFormaDePago ORDER BY FormaDePago;
 END //
 DELIMITER ;

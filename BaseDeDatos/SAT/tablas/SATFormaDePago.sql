@@ -5,7 +5,12 @@ CREATE TABLE IF NOT EXISTS SATFormaDePago (
     InicioVigencia DATETIME NULL,
     FinVigencia DATETIME NULL,
     -- Si la forma se ofrece al capturar un pago (050 ucCapturaDePagos, FdePSAT de la sesión).
-    Seleccionable BOOLEAN NOT NULL DEFAULT 1
+    Seleccionable BOOLEAN NOT NULL DEFAULT 1,
+    -- Si el pago pasa por un banco, y los patrones de sus cuentas (050 ucCapturaDePagos, al elegir
+    -- la forma de pago).
+    Bancarizado INT NOT NULL DEFAULT 0,
+    PatronCuentaOrdenante VARCHAR(100) NOT NULL DEFAULT 'No',
+    PatronCuentaBeneficiaria VARCHAR(100) NOT NULL DEFAULT 'No'
 );
 INSERT IGNORE INTO SATFormaDePago (FormaDePago, Descripcion) VALUES
     ('01', 'Efectivo'),
@@ -30,3 +35,11 @@ INSERT IGNORE INTO SATFormaDePago (FormaDePago, Descripcion) VALUES
     ('30', 'Aplicación de anticipos'),
     ('31', 'Intermediario pagos'),
     ('99', 'Por definir');
+UPDATE SATFormaDePago SET Bancarizado = 1, PatronCuentaOrdenante = '[0-9]{11}|[0-9]{18}', PatronCuentaBeneficiaria = '[0-9]{10,11}|[0-9]{15,16}|[0-9]{18}|[A-Z0-9_]{10,50}' WHERE FormaDePago = '02';
+UPDATE SATFormaDePago SET Bancarizado = 1, PatronCuentaOrdenante = '[0-9]{10}|[0-9]{16}|[0-9]{18}', PatronCuentaBeneficiaria = '[0-9]{10}|[0-9]{18}' WHERE FormaDePago = '03';
+UPDATE SATFormaDePago SET Bancarizado = 1, PatronCuentaOrdenante = '[0-9]{16}', PatronCuentaBeneficiaria = '[0-9]{10,11}|[0-9]{15,16}|[0-9]{18}|[A-Z0-9_]{10,50}' WHERE FormaDePago = '04';
+UPDATE SATFormaDePago SET Bancarizado = 1, PatronCuentaOrdenante = '[0-9]{10,11}|[0-9]{15,16}|[0-9]{18}|[A-Z0-9_]{10,50}', PatronCuentaBeneficiaria = '[0-9]{10,11}|[0-9]{15,16}|[0-9]{18}|[A-Z0-9_]{10,50}' WHERE FormaDePago = '05';
+UPDATE SATFormaDePago SET Bancarizado = 1, PatronCuentaOrdenante = '[0-9]{10}', PatronCuentaBeneficiaria = 'No' WHERE FormaDePago = '06';
+UPDATE SATFormaDePago SET Bancarizado = 1, PatronCuentaOrdenante = '[0-9]{16}', PatronCuentaBeneficiaria = '[0-9]{10,11}|[0-9]{15,16}|[0-9]{18}|[A-Z0-9_]{10,50}' WHERE FormaDePago = '28';
+UPDATE SATFormaDePago SET Bancarizado = 1, PatronCuentaOrdenante = '[0-9]{15,16}', PatronCuentaBeneficiaria = '[0-9]{10,11}|[0-9]{15,16}|[0-9]{18}|[A-Z0-9_]{10,50}' WHERE FormaDePago = '29';
+UPDATE SATFormaDePago SET PatronCuentaOrdenante = 'Opcional', PatronCuentaBeneficiaria = 'Opcional' WHERE FormaDePago = '99';
