@@ -1,11 +1,13 @@
 Public Class frmSeleccionDeImpresion
 
     ''' <summary>
-    ''' Hiding the form instead of closing it keeps the form and its selection control alive, and a
-    ''' modal ShowDialog call returns once the form is hidden.
+    ''' Hiding the form keeps the form and its selection control alive; a dialog shown modally is not
+    ''' disposed when it closes, so Close after it only ends ShowDialog, which Mono needs to give the
+    ''' owner input back.
     ''' </summary>
     Private Sub UcSeleccionDeImpresion1_SalirDeSeleccionDeImpresion() Handles UcSeleccionDeImpresion1.SalirDeSeleccionDeImpresion
         Me.Hide()
+        Me.Close()
     End Sub
 
     ''' <summary>

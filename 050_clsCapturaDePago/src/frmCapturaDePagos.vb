@@ -1,10 +1,12 @@
 Public Class frmCapturaDePagos
 
     ''' <summary>
-    ''' Hide rather than Close keeps this instance for reuse.
+    ''' Hide keeps this instance for reuse; a dialog shown modally is not disposed when it closes, so
+    ''' Close after it only ends the modal loop, which Mono needs to give its owner input back.
     ''' </summary>
     Private Sub UcCapturaDePagos1_SalirDePagos() Handles UcCapturaDePagos1.SalirDePagos
         Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub frmCapturaDePagos_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -13,6 +15,7 @@ Public Class frmCapturaDePagos
         ' Keys.Escape is 27, the Escape character's code, so they compare directly.
         If asciicode = Windows.Forms.Keys.Escape Then
             Me.Hide()
+            Me.Close()
         End If
     End Sub
 End Class

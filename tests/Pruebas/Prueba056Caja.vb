@@ -167,6 +167,7 @@ Public Class Prueba056Caja
                     Assert.Equal(150D, CDec(Consulta("SELECT SUM(Pagado) FROM Pagos WHERE IdVentaE = @v", IdVentaE)(0)))
                     Assert.Equal("1,1", CStr(Consulta("SELECT GROUP_CONCAT(c.Almacen) FROM VentasD d JOIN AVI014COMD x ON x.IdCompraD = d.IdCompraD JOIN AVI014COM c ON c.IdCompraE = x.IdCompraE WHERE d.IdVentaE = @v", IdVentaE)(0)))
                     Assert.Equal("", Caja(uc, "tbIdVentaE").Text)
+                    Assert.True(uc.FindForm().Enabled)
                     Assert.Equal(mensajes, contestador.Mensajes.Count)
                 End Sub,
                 Sub(a)
@@ -196,6 +197,7 @@ Public Class Prueba056Caja
                     Assert.Contains(contestador.Mensajes, Function(m) m.Contains("no cubre"))
                     Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM Pagos WHERE IdVentaE = @v", IdVentaE)(0)))
                     Assert.Equal(CStr(IdVentaE), Caja(uc, "tbIdVentaE").Text)
+                    Assert.True(uc.FindForm().Enabled)
                 End Sub)
         End Using
     End Sub
