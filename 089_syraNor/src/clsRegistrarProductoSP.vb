@@ -6,8 +6,6 @@
 ''' </summary>
 Public Class clsRegistrarProductoSP
     Private frmGESP As New frmGrabaEnSP
-    Private _PrecioPorUnidad As Decimal = 0
-    Private _PrecioPorUnidadMN As Decimal = 0
 
     Public WriteOnly Property BaseDeDatos() As String
         Set(ByVal value As String)
@@ -81,12 +79,12 @@ Public Class clsRegistrarProductoSP
     End Property
     Public WriteOnly Property PrecioPorUnidad() As Decimal
         Set(ByVal value As Decimal)
-            _PrecioPorUnidad = value
+            frmGESP.PrecioPorUnidad = value
         End Set
     End Property
     Public WriteOnly Property PrecioPorUnidadMN() As Decimal
         Set(ByVal value As Decimal)
-            _PrecioPorUnidadMN = value
+            frmGESP.PrecioPorUnidadMN = value
         End Set
     End Property
     Public WriteOnly Property ImportePedido() As Decimal

@@ -125,6 +125,18 @@ Public Class frmGrabaEnSP
         End Set
     End Property
 
+    Public WriteOnly Property PrecioPorUnidad() As Decimal
+        Set(ByVal value As Decimal)
+            pPrecioPorUnidad = value
+        End Set
+    End Property
+
+    Public WriteOnly Property PrecioPorUnidadMN() As Decimal
+        Set(ByVal value As Decimal)
+            pPrecioPorUnidadMN = value
+        End Set
+    End Property
+
     Public WriteOnly Property ImportePedido() As Decimal
         Set(ByVal value As Decimal)
             pImportePedido = value
@@ -161,7 +173,7 @@ Public Class frmGrabaEnSP
         Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
         ' Any exception thrown by the header or detail updates ends DoWork early, and
         ' BackgroundWorker hands it to RunWorkerCompleted in e.Error.
-        e.Result = RegistrarProductoPedidoSP(pBaseDeDatos, pServidor, pIdEncabezado, pIdDetalle, pProveedor, pCliente, pVendedor, pCLaveProdServ, pProducto, pDescripcion, pCantidad, pClaveUnidad, pMoneda, pTipoCambio, pImportePedido, pImportePedidoMN, pIdVentaE, pIdVentaD, worker, e)
+        e.Result = RegistrarProductoPedidoSP(pBaseDeDatos, pServidor, pIdEncabezado, pIdDetalle, pProveedor, pCliente, pVendedor, pCLaveProdServ, pProducto, pDescripcion, pCantidad, pClaveUnidad, pMoneda, pTipoCambio, pPrecioPorUnidad, pPrecioPorUnidadMN, pIdVentaE, pIdVentaD, worker, e)
         ' The Object result is converted back to Integer; the field keeps its value because the
         ' detail id comes back unchanged.
         pIdDetalle = e.Result
@@ -178,7 +190,7 @@ Public Class frmGrabaEnSP
     ''' Rewrites the order header's supplier, customer and salesperson first, then the detail line,
     ''' in that order; each header step is skipped when its id is zero or negative.
     ''' </summary>
-    Private Function RegistrarProductoPedidoSP(ByVal BaseDeDatos As String, ByVal Servidor As String, ByVal IdEncabezado As Integer, ByVal IdDetalle As Integer, ByVal Proveedor As Integer, ByVal Cliente As Integer, ByVal Vendedor As Integer, ByVal cClaveProdServ As Object, ByVal cProducto As Object, ByVal cDescripcion As Object, ByVal cCantidad As Decimal, ByVal cClaveUnidad As Object, ByVal cMoneda As String, ByVal cTipoCambio As Decimal, ByVal cImportePedido As Decimal, ByVal cImportePedidoMN As Decimal, ByVal cIdVentaE As Object, ByVal cIdVentaD As Object, ByVal worker As BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs) As Integer
+    Private Function RegistrarProductoPedidoSP(ByVal BaseDeDatos As String, ByVal Servidor As String, ByVal IdEncabezado As Integer, ByVal IdDetalle As Integer, ByVal Proveedor As Integer, ByVal Cliente As Integer, ByVal Vendedor As Integer, ByVal cClaveProdServ As Object, ByVal cProducto As Object, ByVal cDescripcion As Object, ByVal cCantidad As Decimal, ByVal cClaveUnidad As Object, ByVal cMoneda As String, ByVal cTipoCambio As Decimal, ByVal cPrecioPorUnidad As Decimal, ByVal cPrecioPorUnidadMN As Decimal, ByVal cIdVentaE As Object, ByVal cIdVentaD As Object, ByVal worker As BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs) As Integer
         Dim rsDatos As OleDb.OleDbDataReader = Nothing
         Dim abrio As Boolean = False
 
@@ -187,7 +199,7 @@ Public Class frmGrabaEnSP
         ActualizarVendedorVenta(BaseDeDatos, Servidor, IdEncabezado, Vendedor)
 
         ' The detail call is expected to return a reader whose first row holds a Resultado column.
-        rsDatos = oMantPedidos.ActualizarRegistroPedidoDetalle(BaseDeDatos, Servidor, IdEncabezado, IdDetalle, cClaveProdServ, cProducto, cDescripcion, cCantidad, cClaveUnidad, cMoneda, cTipoCambio, cImportePedido, cImportePedidoMN, abrio, cIdVentaE, cIdVentaD)
+        rsDatos = oMantPedidos.ActualizarRegistroPedidoDetalle(BaseDeDatos, Servidor, IdEncabezado, IdDetalle, cClaveProdServ, cProducto, cDescripcion, cCantidad, cClaveUnidad, cMoneda, cTipoCambio, cPrecioPorUnidad, cPrecioPorUnidadMN, abrio, cIdVentaE, cIdVentaD)
         ' No rows means no check at all: the function goes on silently as if it had succeeded.
         If rsDatos.HasRows Then
             rsDatos.Read()

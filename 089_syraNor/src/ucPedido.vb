@@ -1376,8 +1376,9 @@ Public Class ucPedido
         If Cantidad > 0 And Cantidad <= 9999999.99 Then
             PrecioFinal = (PrecioDeVenta * Cantidad)
             PrecioFinalMN = (PrecioDeVenta * Cantidad)
-            MuevePrecioPorUnidadAlGrid(PrecioDeVentaMN, cNumeroDeRenglon, dgvPedidos, cPrecioPorUnidad)
-            MuevePrecioPorUnidadMNAlGrid(PrecioDeVentaMN, cNumeroDeRenglon, dgvPedidos, cPrecioPorUnidadMN)
+            ' The unit price saved with the line is the number typed (held in Cantidad here).
+            MuevePrecioPorUnidadAlGrid(Cantidad, cNumeroDeRenglon, dgvPedidos, cPrecioPorUnidad)
+            MuevePrecioPorUnidadMNAlGrid(Cantidad, cNumeroDeRenglon, dgvPedidos, cPrecioPorUnidadMN)
             MuevePrecioFinalAlGrid(PrecioFinal, cNumeroDeRenglon, dgvPedidos, cImportePedido)
             MuevePrecioFinalMNAlGrid(PrecioFinalMN, cNumeroDeRenglon, dgvPedidos, cImportePedidoMN)
             AcumulaImportesEnTotales(pMonedaPedido, pTipoCambio, PrecioFinal, PrecioFinalMN, tbTotal, tbTotalMN)

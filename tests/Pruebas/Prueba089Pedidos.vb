@@ -46,8 +46,8 @@ Public Class Prueba089Pedidos
     ''' <summary>
     ''' Agregar: the supplier and two products typed in the order window (code, description, quantity,
     ''' price, each with Enter), the customer, then Enter on the empty capture saves the order, which
-    ''' shows its purchase order and closes; the list shows it with its quantity, and a click on
-    ''' its number shows it again with its lines.
+    ''' shows its purchase order and closes; the list shows it with its quantity and amount, and a
+    ''' click on its number shows it again with its lines, their unit prices and amounts.
     ''' </summary>
     <Fact>
     Public Sub UnPedidoDeDosProductosSeCapturaYGraba()
@@ -90,6 +90,7 @@ Public Class Prueba089Pedidos
             Dim renglon = CType(Prueba046Catalogos.Caja(f, "dgvPedidos"), DataGridView).Rows(0)
             Assert.Equal(IdPedidoE, CInt(renglon.Cells(0).Value))
             Assert.Equal("13.000", renglon.Cells(11).Value)
+            Assert.Equal("145.00", renglon.Cells(12).Value)
             ' A click on its number shows the saved order again with its two lines.
             GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(renglon.DataGridView, {New DataGridViewCellEventArgs(0, 0)})
             Application.DoEvents()
@@ -97,8 +98,8 @@ Public Class Prueba089Pedidos
             Assert.Equal("PROVEEDOR CAPTURA", Prueba046Catalogos.Caja(consulta, "tbProveedorNombre").Text)
             Assert.Equal("CLIENTE PEDIDO", Prueba046Catalogos.Caja(consulta, "tbClienteNombre").Text)
             Dim lineas = CType(Prueba046Catalogos.Caja(consulta, "dgvPedidos"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(
-                Function(r) $"{r.Cells(4).Value}|{r.Cells(5).Value}|{r.Cells(9).Value}").ToArray()
-            Assert.Equal({"PD1|TORNILLO 1/4|10.000", "PD2|PINTURA|3.000"}, lineas)
+                Function(r) $"{r.Cells(4).Value}|{r.Cells(5).Value}|{r.Cells(9).Value}|{r.Cells(10).Value}|{r.Cells(12).Value}").ToArray()
+            Assert.Equal({"PD1|TORNILLO 1/4|10.000|2.50|25.00", "PD2|PINTURA|3.000|40.00|120.00"}, lineas)
             consulta.Close()
             Assert.StartsWith("El registro se grabo con el numero " & IdPedidoE & " ", contestador.Mensajes.Single())
             mdi.Dispose()
