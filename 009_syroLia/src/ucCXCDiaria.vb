@@ -958,7 +958,7 @@ Public Class ucCXCDiaria : Inherits UserControl
                 ' The PDF, XML and CXML paths, the CFDI file name and the error and warning texts
                 ' come back through the ByRef arguments. "P" is the same document type the capture
                 ' uses as TipoDeDocumento.
-                oManejadorFactura40.GenerarCFDI40PPD(pServidor, pBaseDeDatos, Credito, NumeroDeAbono, "P", VersionDeDemostracion, RutaDelArchivoPDF, RutaDelArchivoXML, RutaDelArchivoCXML, NombreDelArchivoCFDI, 0, 0, pMensajeDeError, pMensajeDeAdvertencia, "")
+                oManejadorFactura40.GenerarCFDI40PPD(pServidor, pBaseDeDatos, Credito, NumeroDeAbono, "P", VersionDeDemostracion, RutaDelArchivoPDF, RutaDelArchivoXML, RutaDelArchivoCXML, NombreDelArchivoCFDI, 0, 0, False, pMensajeDeError, pMensajeDeAdvertencia)
                 'Se ha generado un error?
                 If pMensajeDeError.Trim > "" Then
                     If pMensajeDeError = "WARNING" Then

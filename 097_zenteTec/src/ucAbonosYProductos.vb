@@ -1127,7 +1127,7 @@ Public Class ucAbonosYProductos
                 ' DEL CLIENTE
                 '
                 oFactura40PPD.GenerarCFDI40PPD(pServidor, pBaseDeDatos, pCredito, NumeroDeAbono, "P",
-                                VersionDeDemostracion, pArchivoPDF, pArchivoXML, pArchivoPDFCliente, pArchivoXMLCliente, 0, False, arrErrores(0),
+                                VersionDeDemostracion, pArchivoPDF, pArchivoXML, pArchivoPDFCliente, pArchivoXMLCliente, 0, 0, False, arrErrores(0),
                                 arrErrores(1))
 
                 ' Si el Error es diferente de Null quiere decir que ocurrio un error
