@@ -93,4 +93,26 @@ Public Class Prueba059ComplementoDePago
             Impreso.Close()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' An instalment of a credit sale that was never invoiced has no document to relate: the
+    ''' complement is refused with its message and nothing is written.
+    ''' </summary>
+    <Fact>
+    Public Sub SinFacturaDeLaVentaLaParcialidadNoLlevaComplemento()
+        Using contestador As New ContestadorDeMensajes
+            Prueba044CancelarFacturas.Emisor()
+            Dim Cliente = Prueba044CancelarFacturas.Receptor("FERRETERA SIN FACTURA")
+            Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 1D, 80D, "P2", 1D, 20D}, {})
+            PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v, NumeroDeFactura = NULL WHERE IdVentaE = " & IdVentaE, Cliente)
+            PruebaVentas.Consulta("INSERT INTO Pagos (IdVentaE, IdAbonoE, Almacen, Caja, FechaPago, MetodoDePago, FormaDePagoP, MonedaP, TipoCambioP, Monto, MontoMN, Pagado, PagadoMN) " &
+                                  "VALUES (@v, 1, 1, 3, NOW(), 'PUE', '01', 'MXN', 1, 50, 50, 50, 50)", IdVentaE)
+            Dim IdFacturaE As Integer = 0, Codigo As String = "", Mensaje As String = ""
+            Assert.False(New clsFactura.clsFactura40PPD().GenerarCFDI40PPD("SERVIDOR\INSTANCIA,1433", PruebaVentas.Base, IdVentaE, 1, "P", True,
+                                                                          "", "", "", "", IdFacturaE, 0, False, Codigo, Mensaje))
+            Assert.Equal("ERR:FACTURA.OK", Codigo)
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("No se ha generado la factura BASE"))
+            Assert.Equal(0L, CLng(PruebaVentas.Consulta("SELECT COUNT(*) FROM Comprobante40 WHERE IdVentaE = @v", IdVentaE)(0)))
+        End Using
+    End Sub
 End Class
