@@ -3,7 +3,9 @@
 ' the report renderer the program's report screens use. It renders nothing: a report renderer is not
 ' rebuilt. It declares only the members the program calls, and keeps what it is given (the report file,
 ' the data of the report and of each subreport, the parameters, the viewer's report) so the report code
-' runs as written, and its viewer shows them in plain grids. Printing and exporting produce nothing.
+' runs as written, and its viewer shows them in plain grids. Printing produces nothing; an export writes
+' the file it is asked for with what the report was handed (its tables and its subreports' tables), as
+' plain tab-separated text: no layout, whatever the format asked for.
 
 Namespace CrystalDecisions.Shared
 
@@ -147,8 +149,22 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Sub PrintToPrinter(ByVal copias As Integer, ByVal intercalar As Boolean, ByVal paginaInicial As Integer, ByVal paginaFinal As Integer)
         End Sub
 
-        ''' <summary>Writes nothing: there is no renderer.</summary>
+        ''' <summary>
+        ''' Writes the file asked for: no layout (there is no renderer), the report's tables and its
+        ''' subreports' tables as its viewer shows them, one block each, as tab-separated text.
+        ''' </summary>
         Public Sub ExportToDisk(ByVal formato As CrystalDecisions.Shared.ExportFormatType, ByVal archivo As String)
+            Dim texto As New System.Text.StringBuilder
+            Dim bloques = Tablas.Select(Function(t) New KeyValuePair(Of String, DataTable)(t.TableName, t)).Concat(
+                Subreports.SelectMany(Function(s) s.Value.Tablas.Select(Function(t) New KeyValuePair(Of String, DataTable)(s.Key & ": " & t.TableName, t))))
+            For Each t In bloques
+                texto.AppendLine("[" & t.Key & "]")
+                texto.AppendLine(String.Join(vbTab, t.Value.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName)))
+                For Each r As DataRow In t.Value.Rows
+                    texto.AppendLine(String.Join(vbTab, r.ItemArray))
+                Next
+            Next
+            System.IO.File.WriteAllText(archivo, texto.ToString())
         End Sub
 
         Public Sub Close()
