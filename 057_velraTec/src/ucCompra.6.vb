@@ -652,6 +652,7 @@ Partial Public Class ucCompra
                                                                          vlstrSgtFila(1),
                                                                          vlstrSgtFila(2),
                                                                          vlstrSgtFila(3),
+                                                                         vlstrSgtFila(4),
                                                                          vlstrSgtFila(6),
                                                                          vlstrSgtFila(gp_Descuento),
                                                                          vlstrSgtFila(gp_ImpuestoR),
@@ -737,7 +738,7 @@ Partial Public Class ucCompra
             ' Only rows that passed validation are in the table, so a duplicate code on a rejected
             ' row is not counted here.
             Dim xdis1 = From item In dsArticulos.Tables("Articulos").AsEnumerable()
-                        Group By codigo = item.Field(Of String)("txt_Codigo") Into Group
+                        Group By codigo = item.Field(Of String)("Producto") Into Group
                         Where Group.Count > 1
                         Select Producto = codigo, Cantidad = Group.Count()
 
@@ -751,9 +752,9 @@ Partial Public Class ucCompra
             ' Empty alternate codes and "0" are excluded, so many products may share them without
             ' being reported.
             Dim xdis3 = From artcodalt In dsArticulos.Tables("Articulos").AsEnumerable()
-                        Let codAlterno As String = artcodalt.Field(Of String)("txt_CodAlterno")
-                        Where Not String.IsNullOrEmpty(artcodalt.Field(Of String)("txt_CodAlterno")) AndAlso
-                              Not artcodalt.Field(Of String)("txt_CodAlterno").Equals("0")
+                        Let codAlterno As String = artcodalt.Field(Of String)("CodigoAlterno")
+                        Where Not String.IsNullOrEmpty(artcodalt.Field(Of String)("CodigoAlterno")) AndAlso
+                              Not artcodalt.Field(Of String)("CodigoAlterno").Equals("0")
                         Group artcodalt By codAlterno Into GrupoCodigo = Group
                         Where GrupoCodigo.Count > 1 AndAlso codAlterno IsNot Nothing
                         Select CodigoAlterno = codAlterno, Cantidad = GrupoCodigo.Count

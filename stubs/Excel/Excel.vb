@@ -1,7 +1,7 @@
 ' Stand-in for Microsoft.Office.Interop.Excel: there is no COM and no Excel on this machine. It
-' declares only the members the program calls (004 ucProducto's layout import) and hands the
-' reading of the workbook on to ClosedXML. Application carries ProgId("Excel.Application") so that
-' CreateObject finds it as well.
+' declares only the members the program calls (004 ucProducto's and 057 ucCompra's layout imports)
+' and hands the reading of the workbook on to ClosedXML. Application carries
+' ProgId("Excel.Application") so that CreateObject finds it as well.
 Imports System.Runtime.InteropServices
 Imports ClosedXML.Excel
 

@@ -302,4 +302,132 @@ Public Class Prueba057Compras
         Assert.Equal("I", CStr(Consulta("SELECT Situacion FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)))
         Assert.Equal(58D, CDec(Consulta("SELECT TotalAPagar FROM AVI016CXP WHERE IdCompraE = @v0", compra(0))(0)))
     End Sub
+
+    ''' <summary>
+    ''' A workbook with the LAYOUT sheet that Leer XL reads: the place of the stock (warehouse, bay,
+    ''' zone and shelf by name in C1, C3, C4, C5) and from row 7 one row per line (code, quantity, cost,
+    ''' description), in the given department, with the catalogues' names, four sale prices and 16% VAT.
+    ''' </summary>
+    Private Shared Function LibroDeInventario(departamento As String, lineas As Object()()) As String
+        Dim libro As String = IO.Path.Combine(IO.Path.GetTempPath(), "inventario" & Now.Ticks & ".xlsx")
+        Using xl As New ClosedXML.Excel.XLWorkbook()
+            Dim hoja = xl.AddWorksheet("LAYOUT")
+            hoja.Cell(1, 3).Value = "MATRIZ" : hoja.Cell(3, 3).Value = "NAVE 1" : hoja.Cell(4, 3).Value = "ZONA 1" : hoja.Cell(5, 3).Value = "ANAQUEL 1"
+            For i = 0 To lineas.Length - 1
+                Dim l = lineas(i)
+                Dim valores() As Object = {i + 1, l(1), l(0), "X" & CStr(l(0)), "31161500", l(3), l(2), "MARCA XL", departamento, "TORNILLERIA", "PIEZA", 1, "H87", l(2) * 2, l(2) * 1.8D, l(2) * 1.6D, l(2) * 1.4D, 16}
+                For c = 0 To valores.Length - 1
+                    hoja.Cell(7 + i, c + 1).Value = ClosedXML.Excel.XLCellValue.FromObject(valores(c))
+                Next
+            Next
+            xl.SaveAs(libro)
+        End Using
+        Return libro
+    End Function
+
+    ''' <summary>Answers the next file dialog with the file given, as the user types its name and accepts.</summary>
+    Private Shared Sub ElegirArchivo(archivo As String)
+        Dim reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler reloj.Tick,
+            Sub()
+                Dim dialogo = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                If dialogo Is Nothing Then Exit Sub
+                Dim controles As New List(Of Control) From {dialogo}
+                Dim i As Integer = 0
+                While i < controles.Count
+                    controles.AddRange(controles(i).Controls.Cast(Of Control))
+                    i += 1
+                End While
+                ' The name box (the dialog's plain drop-down) and its accept button, once both stand.
+                Dim nombre = controles.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox))
+                If nombre Is Nothing OrElse dialogo.AcceptButton Is Nothing Then Exit Sub
+                reloj.Stop()
+                reloj.Dispose()
+                nombre.Text = archivo
+                CType(dialogo.AcceptButton, Button).PerformClick()
+            End Sub
+        reloj.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Compras > Compras > Nuevo, an inventory document (I) of supplier 957: Leer XL reads the workbook
+    ''' picked. Gives back the capture's rows (code, quantity, cost) and adds the messages shown and
+    ''' the error list's text, when one opens, to mensajes.
+    ''' </summary>
+    Private Shared Function ImportarInventario(libro As String, mensajes As List(Of String)) As String()
+        Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('I', 'INVENTARIO', 1, 1)")
+        Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
+        ProductoComprado("CLAVO")
+        Consulta("INSERT INTO AVI013MAR (Descripcion) SELECT 'MARCA XL' FROM DUAL WHERE NOT EXISTS (SELECT * FROM AVI013MAR WHERE Descripcion = 'MARCA XL')")
+        Consulta("INSERT INTO AVI009PRE (Descripcion) SELECT 'PIEZA' FROM DUAL WHERE NOT EXISTS (SELECT * FROM AVI009PRE WHERE Descripcion = 'PIEZA')")
+        Dim errores As New List(Of String)
+        Dim renglones As New List(Of String)
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+            Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
+                Sub(c)
+                    Try
+                        CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "I"
+                        Teclear(Caja(c, "tbProveedor"), "957")
+                        ElegirArchivo(libro)
+                        CType(Caja(c, "btnLeerXL"), Button).PerformClick()
+                        For Each r As DataGridViewRow In CType(Caja(c, "dgvProductos"), DataGridView).Rows
+                            If Not r.IsNewRow Then renglones.Add(r.Cells(3).Value & "|" & CDec(r.Cells(2).Value) & "|" & CDec(r.Cells(10).Value))
+                        Next
+                        Dim lista = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Name = "frmListaDeErrores")
+                        If lista IsNot Nothing Then mensajes.Add(Caja(lista, "rtbListaDeErrores").Text) : lista.Close()
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    End Try
+                    If c.Visible Then c.Close()
+                End Sub)
+            CType(Caja(f, "btnAgregar"), Button).PerformClick()
+            mensajes.AddRange(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+        Assert.Empty(errores)
+        Return renglones.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Leer XL on an inventory document: the two lines of the workbook are saved as one purchase of
+    ''' supplier 957 at the place the sheet names, each with its quantity, cost, department, sale price
+    ''' of list 1 and its VAT drawn out of the cost; the capture lists them and the stock rises.
+    ''' </summary>
+    <Fact>
+    Public Sub UnInventarioSeImportaDeExcel()
+        Dim lineas = {New Object() {"K" & (Now.Ticks Mod 100000000L), 5D, 11.6D, "BROCA 1/4"}, New Object() {"L" & (Now.Ticks Mod 100000000L), 2D, 58D, "BROCA 1/2"}}
+        Dim mensajes As New List(Of String)
+        Dim renglones = ImportarInventario(LibroDeInventario("COMPRAS", lineas), mensajes)
+        Assert.Empty(mensajes)
+        Assert.Equal(lineas.Select(Function(l) l(0) & "|" & l(1) & "|" & Format(l(2), "0.00")), renglones)
+        Dim compra = Consulta("SELECT IdCompraE, TipoDeDocumento FROM AVI014COM WHERE Proveedor = 957 ORDER BY IdCompraE DESC LIMIT 1")
+        Assert.Equal("I", CStr(compra(1)))
+        For Each l In lineas
+            Dim r = Consulta("SELECT d.Cantidad, d.Costo, d.Departamento, CONCAT(d.Almacen, d.Nave, d.Zona, d.Anaquel), p.Precio, i.Importe FROM AVI014COMD d " &
+                             "JOIN AVI015PLP p ON p.Producto = d.Producto AND p.Lista = 1 JOIN AVI014COMDIMP i ON i.IdCompraD = d.IdCompraD AND i.Impuesto = '002' " &
+                             "WHERE d.IdCompraE = @v0 AND d.Producto = @v1", compra(0), l(0))
+            Assert.Equal({CDec(l(1)), CDec(l(2)), 957D, 1111D, CDec(l(2)) * 1.8D, Math.Round(l(1) * l(2) * 0.16D / 1.16D, 4)},
+                         {CDec(r(0)), CDec(r(1)), CDec(r(2)), CDec(r(3)), CDec(r(4)), Math.Round(CDec(r(5)), 4)})
+            Assert.Equal(CDec(l(1)), CDec(Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v0", l(0))(0)))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A workbook whose department is not in the catalogue: the import lists the error of each line and
+    ''' saves no purchase.
+    ''' </summary>
+    <Fact>
+    Public Sub UnInventarioConDepartamentoDesconocidoNoSeImporta()
+        Dim antes = CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0))
+        Dim lineas = {New Object() {"M" & (Now.Ticks Mod 100000000L), 1D, 3D, "LIJA"}, New Object() {"N" & (Now.Ticks Mod 100000000L), 4D, 7D, "LIMA"}}
+        Dim mensajes As New List(Of String)
+        Assert.Empty(ImportarInventario(LibroDeInventario("JARDINERIA", lineas), mensajes))
+        Assert.Single(mensajes)
+        Assert.Equal(2, Split(mensajes(0), "No se encontró el departamento [JARDINERIA]").Length - 1)
+        Assert.Equal(antes, CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0)))
+    End Sub
 End Class
