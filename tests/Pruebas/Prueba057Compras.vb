@@ -430,4 +430,49 @@ Public Class Prueba057Compras
         Assert.Equal(2, Split(mensajes(0), "No se encontró el departamento [JARDINERIA]").Length - 1)
         Assert.Equal(antes, CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0)))
     End Sub
+
+    ''' <summary>
+    ''' Eliminar on a purchase already received (I) asks for an authorization; a supervisor's token used
+    ''' in 047's frmUsarTKN lets it go on to the purchase opened for deletion, whose Aceptar deletes it
+    ''' with its lines. The token stands used for that purchase.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCompraIngresadaSeEliminaConToken()
+        ProductoComprado("CLAVO")
+        Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
+        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Situacion, Fecha, Remision) VALUES (1, 957, 'R', 'I', NOW(), 'R-600')")
+        Dim compra = UltimaCompra()
+        Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo) VALUES (@v0, 'P600', 'PIJA', 3, 4)", compra(0))
+        Consulta("UPDATE Tokens SET `Fecha de uso` = NOW() WHERE `Fecha de uso` IS NULL")
+        Consulta("INSERT INTO Tokens (Cuenta, Fecha) VALUES (0, NOW())")
+        Dim token = Consulta("SELECT MAX(Token) FROM Tokens")(0)
+        Dim errores As New List(Of String)
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
+            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+            Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
+            compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
+            Application.DoEvents()
+            Prueba046Catalogos.CuandoAbra("frmUsarTKN", Sub(t) CType(Caja(t, "btnUsarToken"), Button).PerformClick())
+            Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
+                Sub(c)
+                    Try
+                        CType(Caja(c, "btnAceptar"), Button).PerformClick()
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    End Try
+                    If c.Visible Then c.Close()
+                End Sub)
+            CType(Caja(f, "btnEliminar"), Button).PerformClick()
+            Assert.Empty(errores)
+            Assert.Equal(3, contestador.Mensajes.Count)
+            Assert.StartsWith("El documento ya ha sido ingresado a existencia.", contestador.Mensajes(0))
+            Assert.StartsWith("El registro ha sido eliminado correctamente.", contestador.Mensajes(2))
+            mdi.Dispose()
+        End Using
+        Assert.Equal(0L, CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)) + CLng(Consulta("SELECT COUNT(*) FROM AVI014COMD WHERE IdCompraE = @v0", compra(0))(0)))
+        Assert.Equal(CInt(compra(0)), CInt(Consulta("SELECT `Cuenta de uso` FROM Tokens WHERE Token = @v0", token)(0)))
+    End Sub
 End Class
