@@ -88,7 +88,7 @@ Public Class Prueba057Compras
     ''' family, sale price and tax; then aceptar (when given) goes on with the capture. Gives back
     ''' the grid's rows and adds the messages shown to mensajes.
     ''' </summary>
-    Private Shared Function CapturarCompra(remision As String, lineas As Object()(), mensajes As List(Of String), Optional aceptar As Action(Of Form) = Nothing) As Integer
+    Private Shared Function CapturarCompra(remision As String, lineas As Object()(), mensajes As List(Of String), Optional aceptar As Action(Of Form) = Nothing, Optional antes As Action(Of Form) = Nothing) As Integer
         Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
         ProductoComprado("CLAVO")
@@ -109,6 +109,7 @@ Public Class Prueba057Compras
                         CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
                         Teclear(Caja(c, "tbProveedor"), "957")
                         Caja(c, "tbRemision").Text = remision
+                        If antes IsNot Nothing Then antes(c)
                         For Each linea In lineas
                             Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
                                 Sub(p)
@@ -227,6 +228,37 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
+    ''' A purchase in dollars: with the national currency unticked, dollars picked and their rate typed,
+    ''' the capture shows its total in national currency at that rate, and its lines are saved in
+    ''' dollars at that rate.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCompraEnDolaresGrabaSuMonedaYTipoDeCambio()
+        Dim lineas = {New Object() {"Q" & (Now.Ticks Mod 100000000L), 10D, 2.5D, "CLAVO 6"}, New Object() {"S" & (Now.Ticks Mod 100000000L), 4D, 12D, "TUERCA 3/4"}}
+        Dim total As String = Nothing, totalMN As String = Nothing
+        Dim mensajes As New List(Of String)
+        CapturarCompra("R-700", lineas, mensajes,
+            Sub(c)
+                total = Caja(c, "tbTotalCompra").Text
+                totalMN = Caja(c, "tbTotalCompraMN").Text
+            End Sub,
+            Sub(c)
+                ' The user unticks the national currency, picks dollars and types their rate.
+                CType(Caja(c, "chbMonedaNacional"), CheckBox).Checked = False
+                CType(Caja(c, "cmbMoneda"), ComboBox).SelectedValue = "USD"
+                Caja(c, "tbTipoCambio").Text = "17.50"
+            End Sub)
+        Assert.StartsWith("Verifique el tipo de cambio", mensajes(0))
+        Assert.Equal(73D, CDec(total))
+        Assert.Equal(73D * 17.5D, CDec(totalMN))
+        Dim compra = UltimaCompra()(0)
+        For Each linea In lineas
+            Dim renglon = Consulta("SELECT Moneda, TipoCambio FROM AVI014COMD WHERE IdCompraE = @v0 AND Producto = @v1", compra, linea(0))
+            Assert.Equal("USD 17.5", renglon(0) & " " & CDec(renglon(1)).ToString("0.##"))
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Paid in instalments (PPD) with no period for them, the payment terms are refused with the
     ''' form's own message and no payable is written.
     ''' </summary>
@@ -310,9 +342,13 @@ Public Class Prueba057Compras
     ''' </summary>
     Private Shared Function LibroDeInventario(departamento As String, lineas As Object()()) As String
         Dim libro As String = IO.Path.Combine(IO.Path.GetTempPath(), "inventario" & Now.Ticks & ".xlsx")
+        ProductoComprado("CLAVO")
         Using xl As New ClosedXML.Excel.XLWorkbook()
             Dim hoja = xl.AddWorksheet("LAYOUT")
-            hoja.Cell(1, 3).Value = "MATRIZ" : hoja.Cell(3, 3).Value = "NAVE 1" : hoja.Cell(4, 3).Value = "ZONA 1" : hoja.Cell(5, 3).Value = "ANAQUEL 1"
+            ' Warehouse 1 and its first bay, zone and shelf, under the names they hold now.
+            Dim lugar = Consulta("SELECT a.Nombre, n.Descripcion, z.Descripcion, s.Descripcion FROM AVI002ALM a JOIN AVI002NAV n ON n.Almacen = 1 AND n.IdNave = 1 " &
+                                 "JOIN AVI002ZNA z ON z.Almacen = 1 AND z.IdNave = 1 AND z.IdZona = 1 JOIN AVI002ANA s ON s.Almacen = 1 AND s.IdNave = 1 AND s.IdZona = 1 AND s.IdAnaquel = 1 WHERE a.Almacen = 1")
+            hoja.Cell(1, 3).Value = CStr(lugar(0)) : hoja.Cell(3, 3).Value = CStr(lugar(1)) : hoja.Cell(4, 3).Value = CStr(lugar(2)) : hoja.Cell(5, 3).Value = CStr(lugar(3))
             For i = 0 To lineas.Length - 1
                 Dim l = lineas(i)
                 Dim valores() As Object = {i + 1, l(1), l(0), "X" & CStr(l(0)), "31161500", l(3), l(2), "MARCA XL", departamento, "TORNILLERIA", "PIEZA", 1, "H87", l(2) * 2, l(2) * 1.8D, l(2) * 1.6D, l(2) * 1.4D, 16}
@@ -357,7 +393,6 @@ Public Class Prueba057Compras
     Private Shared Function ImportarInventario(libro As String, mensajes As List(Of String)) As String()
         Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('I', 'INVENTARIO', 1, 1)")
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
-        ProductoComprado("CLAVO")
         Consulta("INSERT INTO AVI013MAR (Descripcion) SELECT 'MARCA XL' FROM DUAL WHERE NOT EXISTS (SELECT * FROM AVI013MAR WHERE Descripcion = 'MARCA XL')")
         Consulta("INSERT INTO AVI009PRE (Descripcion) SELECT 'PIEZA' FROM DUAL WHERE NOT EXISTS (SELECT * FROM AVI009PRE WHERE Descripcion = 'PIEZA')")
         Dim errores As New List(Of String)
