@@ -437,6 +437,8 @@ Partial Public Class ucCompraIndividual
 
         If (Cargando = False) Then
             If (cmbMoneda.SelectedIndex >= 0) Then
+                ' The currency picked is the one the payment terms receive (pMonSel).
+                pMonSel = cmbMoneda.SelectedValue
                 If cmbMoneda.SelectedValue = "MXN" Then
                     tbTipoCambio.Enabled = False
                     tbTipoCambio.Text = "1.00"
@@ -604,6 +606,9 @@ Partial Public Class ucCompraIndividual
                 If (pProcesoDeOperacion = 2) Then
                     VerificaSiActivaLeerXL()
                 End If
+            Case "tbTipoCambio"
+                ' The rate shown or typed is the one the payment terms receive (pTdCSel).
+                If IsNumeric(tbTipoCambio.Text) Then pTdCSel = CDec(tbTipoCambio.Text)
             Case "tbTotalSurtido"
                 If Cargando = False Then
                     Dim tc, ts, tsMN As Decimal

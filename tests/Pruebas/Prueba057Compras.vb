@@ -229,11 +229,12 @@ Public Class Prueba057Compras
 
     ''' <summary>
     ''' A purchase in dollars: with the national currency unticked, dollars picked and their rate typed,
-    ''' the capture shows its total in national currency at that rate, and its lines are saved in
-    ''' dollars at that rate.
+    ''' the capture shows its total in national currency at that rate, and its lines and its payable
+    ''' (paid in instalments) are saved in dollars at that rate.
     ''' </summary>
     <Fact>
     Public Sub UnaCompraEnDolaresGrabaSuMonedaYTipoDeCambio()
+        Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15), (30, 'MENSUAL', 30)")
         Dim lineas = {New Object() {"Q" & (Now.Ticks Mod 100000000L), 10D, 2.5D, "CLAVO 6"}, New Object() {"S" & (Now.Ticks Mod 100000000L), 4D, 12D, "TUERCA 3/4"}}
         Dim total As String = Nothing, totalMN As String = Nothing
         Dim mensajes As New List(Of String)
@@ -241,6 +242,17 @@ Public Class Prueba057Compras
             Sub(c)
                 total = Caja(c, "tbTotalCompra").Text
                 totalMN = Caja(c, "tbTotalCompraMN").Text
+                Caja(c, "tbTotalSurtido").Text = total
+                Prueba046Catalogos.CuandoAbra("frmFormaDePago",
+                    Sub(p)
+                        CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PUE"
+                        CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PPD"
+                        CType(Caja(p, "nudAbonos"), NumericUpDown).Value = 2
+                        CType(Caja(p, "cmbPeriodoDeTiempo"), ComboBox).SelectedValue = 15
+                        CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                        If p.Visible Then p.Close()
+                    End Sub)
+                CType(Caja(c, "btnAceptar"), Button).PerformClick()
             End Sub,
             Sub(c)
                 ' The user unticks the national currency, picks dollars and types their rate.
@@ -256,6 +268,8 @@ Public Class Prueba057Compras
             Dim renglon = Consulta("SELECT Moneda, TipoCambio FROM AVI014COMD WHERE IdCompraE = @v0 AND Producto = @v1", compra, linea(0))
             Assert.Equal("USD 17.5", renglon(0) & " " & CDec(renglon(1)).ToString("0.##"))
         Next
+        Dim cuenta = Consulta("SELECT Moneda, TipoCambio, TotalAPagar FROM AVI016CXP WHERE IdCompraE = @v0", compra)
+        Assert.Equal("USD 17.5 73", cuenta(0) & " " & CDec(cuenta(1)).ToString("0.##") & " " & CDec(cuenta(2)).ToString("0.##"))
     End Sub
 
     ''' <summary>
