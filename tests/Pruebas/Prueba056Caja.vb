@@ -179,6 +179,42 @@ Public Class Prueba056Caja
     End Sub
 
     ''' <summary>
+    ''' A customer with credit typed at the till takes the sale on credit: the payment method PPD,
+    ''' two fortnightly instalments; the sale is written as a credit sale with its calendar, and the
+    ''' customer's instalments owing and credit used rise by its total.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaVentaACreditoSubeElSaldoDelCliente()
+        Using contestador As New ContestadorDeMensajes
+            Dim cliente As Integer = CInt(Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
+            Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'CLIENTE A CREDITO', 5000, 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
+            Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15), (30, 'MENSUAL', 30)")
+            ConDosProductosCapturados(contestador,
+                Sub(uc, IdVentaE, a, b)
+                    Teclear(Caja(uc, "tbCliente"), CStr(cliente))
+                    Assert.Equal("CLIENTE A CREDITO", Caja(uc, "tbClienteNombre").Text)
+                    Dim mensajes = contestador.Mensajes.Count
+                    CuandoAbra("frmCapturaDePagos", Sub(p)
+                                                        CType(Caja(p, "cmbMetodoDePago"), ComboBox).SelectedValue = "PPD"
+                                                        CType(Caja(p, "cmbPeriodosDeTiempo"), ComboBox).SelectedValue = 15
+                                                        CType(Caja(p, "nudNumeroDePagos"), NumericUpDown).Value = 2
+                                                        CuandoAbra("frmSeleccionDeImpresion", Sub(i) CType(Caja(i, "btnNada"), Button).PerformClick())
+                                                        CType(Caja(p, "btnRegistrar"), Button).PerformClick()
+                                                        If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
+                                                    End Sub)
+                    Teclear(Caja(uc, "tbCaptura"), "")
+                    Assert.Equal("", String.Join(" | ", contestador.Mensajes.Skip(mensajes)))
+                    Assert.Equal({"PPD", "99", CStr(cliente)}, Consulta("SELECT MetodoDePago, FormaDePago, Cliente FROM VentasE WHERE IdVentaE = @v", IdVentaE).Select(Function(x) CStr(x)).ToArray())
+                    Dim quincena = Today.AddDays(15).ToString("yyyy-MM-dd"), dos = Today.AddDays(30).ToString("yyyy-MM-dd")
+                    Assert.Equal($"1 {quincena} 75.00,2 {dos} 75.00", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT_WS(' ', NumeroDePago, FechaDePago, Importe) ORDER BY NumeroDePago) FROM CalendarioDePagos WHERE IdVentaE = @v", IdVentaE)(0)))
+                    Dim saldo = New clsAVI7N.clsMantClientes().DSInformacionGeneralCliente(PruebaVentas.Base, "SERVIDOR\INSTANCIA,1433", cliente, Now)
+                    Assert.Equal({"1 75.00", "2 75.00"}, saldo.Tables("Saldos").Rows.Cast(Of DataRow).Select(Function(r) $"{r("IdAbonoE")} {r("Saldo")}"))
+                    Assert.Equal(4850D, CDec(saldo.Tables("Disponible").Rows(0)("Disponible")))
+                End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Cash short of the sale's total is refused with the capture's message; Escape gives the
     ''' payment up and the sale stays open, unpaid, on the till.
     ''' </summary>
