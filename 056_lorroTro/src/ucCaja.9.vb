@@ -58,8 +58,9 @@ Partial Public Class ucCaja
                 MoverDatosImpuestosPorProducto(miDataSet)
                 MoverDatosSubProductoPorProducto(miDataSet)
                 ' Item entry is locked only when the dataset has at least one table; otherwise the
-                ' screen stays editable.
+                ' screen stays editable. The sale is left ready to register, with its grid and buttons.
                 Me.tbCaptura.Enabled = False
+                HabilitaBotonesYGrid(True)
                 Me.btnRegistrar.Select()
 
 

@@ -66,9 +66,10 @@ Public Class Prueba056Caja
     ''' Ventas > Operar caja with two products captured by code, each with its quantity and the
     ''' price chosen in the till's list (2 at 15.00 and 3 at 40.00); prueba gets the till, the sale
     ''' and both products once the lines are written (in the background, clsRegistrarProductoSP);
-    ''' antes, if given, gets the first product before it is captured.
+    ''' antes, if given, gets the first product before it is captured; with capturar False the
+    ''' products are bought but not captured, and prueba gets the empty till and sale 0.
     ''' </summary>
-    Private Shared Sub ConDosProductosCapturados(contestador As ContestadorDeMensajes, prueba As Action(Of Control, Integer, String, String), Optional antes As Action(Of String) = Nothing)
+    Private Shared Sub ConDosProductosCapturados(contestador As ContestadorDeMensajes, prueba As Action(Of Control, Integer, String, String), Optional antes As Action(Of String) = Nothing, Optional capturar As Boolean = True)
         Dim a As String = "VA" & (Now.Ticks Mod 100000000)
         Dim b As String = "VB" & (Now.Ticks Mod 100000000)
         NuevoProducto(a, 15D)
@@ -94,6 +95,10 @@ Public Class Prueba056Caja
             Dim uc = Caja(f, "UcCaja1")
             Dim captura = Caja(uc, "tbCaptura")
             Dim precio = Caja(uc, "cboPrecio")
+            If Not capturar Then
+                prueba(uc, 0, a, b)
+                Return
+            End If
             Teclear(captura, a)
             Teclear(captura, "2")
             Teclear(precio, Nothing)
@@ -211,6 +216,53 @@ Public Class Prueba056Caja
                     Assert.Equal({"1 75.00", "2 75.00"}, saldo.Tables("Saldos").Rows.Cast(Of DataRow).Select(Function(r) $"{r("IdAbonoE")} {r("Saldo")}"))
                     Assert.Equal(4850D, CDec(saldo.Tables("Disponible").Rows(0)("Disponible")))
                 End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A written quotation of the two products (2 at 15.00 and 3 at 40.00) for the till's generic
+    ''' customer, looked up from the till's own quotation button, comes into a new sale of the till
+    ''' with its two lines and total, and is paid in cash: the sale keeps its quotation and lines
+    ''' and is paid by its total.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCotizacionSeRecuperaEnLaCajaYSePagaEnEfectivo()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    Consulta("INSERT INTO CotizacionesE (FechaDeCotizacion, Almacen, Cotizador, Cotizacion, Moneda, TipoCambio, Cliente, Usuario) VALUES (NOW(), 1, 1, 1, 'MXN', 1, @v, 'CAJERO1')", CInt(Caja(uc, "tbCliente").Text))
+                    Dim cotizacion = CInt(Consulta("SELECT MAX(IdCotizacionE) FROM CotizacionesE")(0))
+                    For Each renglon In {$"{a}|2|15", $"{b}|3|40"}
+                        Dim dato = renglon.Split("|"c)
+                        Consulta($"INSERT INTO CotizacionesD (IdCotizacionE, Producto, Descripcion, Cantidad, Moneda, Precio, PrecioMN, Importe, ImporteMN, ListaDePrecios, IdCompraE, IdCompraD) " &
+                                 $"SELECT {cotizacion}, Producto, Descripcion, {dato(1)}, 'MXN', {dato(2)}, {dato(2)}, {dato(1)} * {dato(2)}, {dato(1)} * {dato(2)}, (SELECT MIN(Lista) FROM AVI014PLP), IdCompraE, IdCompraD FROM AVI014COMD WHERE Producto = @v", dato(0))
+                    Next
+                    Dim mensajes = contestador.Mensajes.Count
+                    CuandoAbra("frmBuscarCotizacion", Sub(d)
+                                                          CType(Caja(d, "rbtnFechas"), RadioButton).Checked = True
+                                                          CType(Caja(d, "btnBuscar"), Button).PerformClick()
+                                                          Application.DoEvents()
+                                                          CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                                                      End Sub)
+                    CType(Caja(uc, "btnCotizacion"), Button).PerformClick()
+                    Application.DoEvents()
+                    Assert.Equal({a, b}, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+                    Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
+                    Assert.Equal(CStr(cotizacion), Caja(uc, "tbCotizacionRegistrada").Text)
+                    Dim IdVentaE = CInt(Caja(uc, "tbIdVentaE").Text)
+                    CuandoAbra("frmCapturaDePagos", Sub(p)
+                                                        Caja(p, "tbImporteMN").Text = "150"
+                                                        CuandoAbra("frmSeleccionDeImpresion", Sub(i) CType(Caja(i, "btnNada"), Button).PerformClick())
+                                                        CType(Caja(p, "btnRegistrar"), Button).PerformClick()
+                                                        If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
+                                                    End Sub)
+                    CType(Caja(uc, "btnRegistrar"), Button).PerformClick()
+                    Assert.Equal("", String.Join(" | ", contestador.Mensajes.Skip(mensajes)))
+                    Assert.Equal({"PUE", CStr(cotizacion)}, Consulta("SELECT MetodoDePago, IdCotizacion FROM VentasE WHERE IdVentaE = @v", IdVentaE).Select(Function(x) CStr(x)).ToArray())
+                    Assert.Equal($"{a} 2 15,{b} 3 40", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT_WS(' ', Producto, Cantidad * 1E0, Precio * 1E0) ORDER BY IdVentaD) FROM VentasD WHERE IdVentaE = @v", IdVentaE)(0)))
+                    Assert.Equal(150D, CDec(Consulta("SELECT SUM(Pagado) FROM Pagos WHERE IdVentaE = @v", IdVentaE)(0)))
+                    Assert.Equal("", Caja(uc, "tbIdVentaE").Text)
+                End Sub, capturar:=False)
         End Using
     End Sub
 

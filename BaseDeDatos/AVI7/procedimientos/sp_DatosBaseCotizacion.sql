@@ -10,7 +10,7 @@ BEGIN
            e.Cliente, c.Nombre, e.Vendedor, NULL AS `Nombre del vendedor`, e.PorcentajeDeComision AS `Porcentaje de comision`,
            COALESCE((SELECT SUM(d.Importe) FROM CotizacionesD d WHERE d.IdCotizacionE = e.IdCotizacionE), 0) AS ImporteCotizacion,
            COALESCE((SELECT SUM(d.ImporteMN) FROM CotizacionesD d WHERE d.IdCotizacionE = e.IdCotizacionE), 0) AS ImporteCotizacionMN,
-           0 AS IdVentaE, FALSE AS `Operacion cancelada`, e.Observaciones
+           0 AS IdVentaE, FALSE AS `Operacion cancelada`, e.Observaciones, e.Moneda, e.TipoCambio
       FROM CotizacionesE e
       LEFT JOIN AVI023CLI c ON c.Cliente = e.Cliente
      WHERE e.IdCotizacionE = pIdCotizacionE;

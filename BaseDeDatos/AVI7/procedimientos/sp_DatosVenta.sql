@@ -26,7 +26,8 @@ BEGIN
            t.TotalImpuestosTrasladados AS ImpuestosTrasladados, t.TotalImpuestosTrasladados * v.TipoCambio AS ImpuestosTrasladadosMN,
            0 AS ImpuestosRetenidos, 0 AS ImpuestosRetenidosMN, t.ImporteDescuentoMN / v.TipoCambio AS ImporteDescuento,
            CAST(NULL AS CHAR(100)) AS `Condiciones de pago`, v.Exportacion,
-           CAST(NULL AS CHAR(2)) AS Periodicidad, CAST(NULL AS CHAR(2)) AS Meses, CAST(NULL AS CHAR(4)) AS `Año`
+           CAST(NULL AS CHAR(2)) AS Periodicidad, CAST(NULL AS CHAR(2)) AS Meses, CAST(NULL AS CHAR(4)) AS `Año`,
+           v.PorcentajeDeComision AS `Porcentaje de comision`
       FROM VentasE v
       LEFT JOIN VentasD d ON d.IdVentaE = v.IdVentaE
       LEFT JOIN AVI023CLI c ON c.Cliente = v.Cliente
