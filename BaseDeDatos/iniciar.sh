@@ -31,7 +31,7 @@ if ! cliente -e "SELECT 1" >/dev/null 2>&1; then
             --bind-address="$HOST" --port="$PUERTO" --pid-file="$DATOS/mariadb.pid" \
             --log-error="$DATOS/mariadb.err" --lower-case-table-names=1 \
             --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci \
-            --skip-name-resolve --max-connections=2000 </dev/null >/dev/null 2>&1 &
+            --skip-name-resolve --max-connections=2000 --tmpdir="$DATOS" </dev/null >/dev/null 2>&1 &
         for _ in $(seq 1 60); do
             raiz -e "SELECT 1" >/dev/null 2>&1 && break
             sleep 1
@@ -48,9 +48,14 @@ for base in SAT SATCP Addendas master; do
 done
 
 # BaseDeDatos/<base>/tablas/*.sql, then procedimientos/*.sql; the folder AVI7 is the store database.
-for carpeta in "$RAIZ"/BaseDeDatos/*/; do
+# master comes first: the store database is created by its sp_CreaNuevaBaseDeDatosAVI7, as 036's
+# new-store set-up does, and after its schema its administrator by sp_GrabarUsuarioAdministrador
+# (group 1, the profile named after the database without AVI7; frmLogin asks for its password at
+# the first login).
+for carpeta in "$RAIZ"/BaseDeDatos/master/ $(ls -d "$RAIZ"/BaseDeDatos/*/ | grep -v '/master/$'); do
     base="$(basename "$carpeta")"
-    [ "$base" = "AVI7" ] && base="$TIENDA"
+    [ "$base" = "AVI7" ] && base="$TIENDA" &&
+        cliente --database=master -e "CALL sp_CreaNuevaBaseDeDatosAVI7('$TIENDA')" >/dev/null
     cliente -e "CREATE DATABASE IF NOT EXISTS \`$base\`"
     for parte in tablas procedimientos; do
         for archivo in "$carpeta$parte"/*.sql; do
@@ -59,4 +64,5 @@ for carpeta in "$RAIZ"/BaseDeDatos/*/; do
         done
     done
 done
+cliente --database="$TIENDA" -e "CALL sp_GrabarUsuarioAdministrador(1, '${TIENDA#AVI7}', 'Administrador Local del Sistema AVI', 'Direccion General')" >/dev/null
 echo "MariaDB en $HOST:$PUERTO, base de la tienda $TIENDA"
