@@ -1,4 +1,4 @@
-Imports clsAVI7N
+﻿Imports clsAVI7N
 Imports System.IO
 
 ''' <summary>
@@ -71,8 +71,9 @@ Public Class ucFlujoDeEfectivo
         Catch ex As Exception
         End Try
         ' Each resize step has its own Try so that a failure sizing the filter does not stop the
-        ' viewer from being resized.
+        ' viewer from being resized; the viewer lies 5 pixels below the filter, as designed.
         Try
+            CrystalReportViewer1.Top = UcFiltroPeriodos1.Bottom + 5
             CrystalReportViewer1.Width = Me.Width - 5
             CrystalReportViewer1.Height = Me.Height - (163 + 45)
         Catch ex As Exception

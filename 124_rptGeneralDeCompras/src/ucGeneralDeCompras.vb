@@ -56,7 +56,10 @@ Public Class ucGeneralDeCompras
     End Property
 
     Private Sub ucGeneralDeCompras_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        UcFiltroPeriodos1.Width = Me.Width - 5
+        ' As 054: the filter's own Resize lays its panels out 533 pixels narrower than itself, and the
+        ' viewer lies below it.
+        UcFiltroPeriodos1.Width = Me.Width + 525
+        CrystalReportViewer1.Top = UcFiltroPeriodos1.Bottom + 5
         CrystalReportViewer1.Width = Me.Width - 5
         CrystalReportViewer1.Height = Me.Height - (163 + 45)
     End Sub

@@ -38,8 +38,8 @@ Public Class frmReporteCXPRV
     Friend BDD As String
     Friend Almacen As Integer
     Friend WithEvents cmbProveedor As New ComboBox With {.Name = "cmbProveedor", .DropDownStyle = ComboBoxStyle.DropDownList, .Dock = DockStyle.Top}
-    Friend WithEvents UcFiltroPeriodos1 As New clsUIFiltros.ucFiltroPeriodos With {.Name = "UcFiltroPeriodos1", .Dock = DockStyle.Top}
-    Friend CrystalReportViewer1 As New CrystalDecisions.Windows.Forms.CrystalReportViewer With {.Name = "CrystalReportViewer1", .Dock = DockStyle.Fill}
+    Friend WithEvents UcFiltroPeriodos1 As New clsUIFiltros.ucFiltroPeriodos With {.Name = "UcFiltroPeriodos1"}
+    Friend CrystalReportViewer1 As New CrystalDecisions.Windows.Forms.CrystalReportViewer With {.Name = "CrystalReportViewer1"}
 
     Public Sub New()
         Name = "frmReporteCXPRV"
@@ -48,6 +48,15 @@ Public Class frmReporteCXPRV
         Controls.Add(CrystalReportViewer1)
         Controls.Add(UcFiltroPeriodos1)
         Controls.Add(cmbProveedor)
+    End Sub
+
+    ''' <summary>
+    ''' The filter is sized as 054 sizes it (its own Resize lays its panels out 533 pixels narrower
+    ''' than itself) below the supplier list, and the viewer fills the rest below it.
+    ''' </summary>
+    Private Sub frmReporteCXPRV_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+        UcFiltroPeriodos1.SetBounds(0, cmbProveedor.Bottom, ClientSize.Width + 525, UcFiltroPeriodos1.Height)
+        CrystalReportViewer1.SetBounds(0, UcFiltroPeriodos1.Bottom + 5, ClientSize.Width, ClientSize.Height - UcFiltroPeriodos1.Bottom - 5)
     End Sub
 
     Private Sub frmReporteCXPRV_Load(sender As Object, e As EventArgs) Handles MyBase.Load

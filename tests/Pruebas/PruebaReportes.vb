@@ -24,13 +24,15 @@ Public Class PruebaReportes
     End Function
 
     ''' <summary>
-    ''' Branch 1 with its header data, and the sales of 2031 (the year only these tests use): each
-    ''' sale is (date, customer, payment form, lines "product:quantity:price[:cost]").
+    ''' Branch 1 with its header data (its report files unprefixed, as shipped), and the sales of
+    ''' 2031 (the year only these tests use): each sale is (date, customer, payment form, lines
+    ''' "product:quantity:price[:cost]").
     ''' </summary>
     Friend Shared Sub EscribirVentas(ParamArray ventas As String())
         Ejecutar("DELETE d FROM VentasD d JOIN VentasE e ON e.IdVentaE = d.IdVentaE WHERE YEAR(e.FechaDeVenta) = 2031;" &
                  "DELETE FROM VentasE WHERE YEAR(FechaDeVenta) = 2031;" &
-                 "REPLACE INTO AVI002ALM (Almacen, Nombre, RFC) VALUES (1, 'SUCURSAL MATRIZ', 'XAXX010101000');" &
+                 "INSERT INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, Prefijo) VALUES (1, 'SUCURSAL MATRIZ', 'XAXX010101000', 601, 'MXN', '') " &
+                 "ON DUPLICATE KEY UPDATE Nombre = VALUES(Nombre), RFC = VALUES(RFC), ClaveRegimenFiscal = COALESCE(ClaveRegimenFiscal, 601), MonedaNacional = COALESCE(MonedaNacional, 'MXN'), Prefijo = '';" &
                  "REPLACE INTO FormasDePago (FormaDePago, Descripcion) VALUES (1, 'EFECTIVO'), (4, 'TARJETA DE CREDITO');" &
                  "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (901, 'CLIENTE REPORTE UNO'), (902, 'CLIENTE REPORTE DOS');" &
                  "REPLACE INTO AVI015PRO (Producto, Descripcion, Departamento) VALUES ('R1', 'TORNILLO', 901), ('R2', 'TUERCA', 901), ('R3', 'PINTURA', 902)")
@@ -72,17 +74,47 @@ Public Class PruebaReportes
     End Sub
 
     ''' <summary>
+    ''' Whether the user reaches the control: its first ancho pixels (all of it when ancho is 0)
+    ''' lie within the client area of each of its containers.
+    ''' </summary>
+    Friend Shared Function ALaVista(c As Control, Optional ancho As Integer = 0) As Boolean
+        Dim area = c.RectangleToScreen(New Rectangle(0, 0, If(ancho > 0, ancho, c.Width), c.Height))
+        Dim contenedor = c.Parent
+        Do While contenedor IsNot Nothing
+            If Not contenedor.RectangleToScreen(contenedor.ClientRectangle).Contains(area) Then Return False
+            contenedor = contenedor.Parent
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' 025's period filter as the user meets it: the order direction and the period lists start within
+    ''' their panels (the period not under the year box), the search button shows whole, and the
+    ''' viewer's tabs lie below the filter.
+    ''' </summary>
+    Private Shared Sub FiltroDePeriodosALaVista(f As Form)
+        Assert.True(ALaVista(Caja(Of ComboBox)(f, "cmbDireccion"), 60))
+        Assert.True(ALaVista(Caja(Of ComboBox)(f, "cmbPeriodo"), 60))
+        Assert.True(Caja(Of ComboBox)(f, "cmbPeriodo").Left + 60 < Caja(Of Label)(f, "lblAño").Left)
+        Assert.True(ALaVista(Caja(Of Button)(f, "btnBuscar")))
+        Dim filtro = Caja(Of Control)(f, "UcFiltroPeriodos1")
+        Assert.True(Caja(Of Control)(f, "tcDatos").RectangleToScreen(New Rectangle(0, 0, 1, 1)).Top >= filtro.RectangleToScreen(filtro.ClientRectangle).Bottom)
+    End Sub
+
+    ''' <summary>
     ''' Almacenes > Reportes > Generales > Flujo de efectivo: the second bimester of 2031, concentrated,
     ''' gives the branch's income by payment form (sales of March and April, not of July), with the
-    ''' branch header and the bimester's name as the caption.
+    ''' branch header and the bimester's name as the caption, in the order picked (by amount, the
+    ''' smallest or the largest first). The filter shows whole and the viewer lies below it.
     ''' </summary>
     <Fact>
     Public Sub FlujoDeEfectivoDelBimestre()
         EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:5", "2031-04-20 12:00|902|1|R3:1:10",
                        "2031-04-21 12:00|902|4|R3:3:100", "2031-07-01 09:00|901|1|R1:9:10")
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim mdi = Sesion.Iniciar()
             Dim f = AbrirReporte(mdi, "AlmRepGenFlujoDeEfectivo", "frmRptFlujoEfectivo")
+            FiltroDePeriodosALaVista(f)
             Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
             Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Bimestral"
             Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 1
@@ -95,6 +127,9 @@ Public Class PruebaReportes
             Assert.Equal({"INGRESOS||EFECTIVO|2|35", "INGRESOS||TARJETA DE CREDITO|1|300"}, Mostrado(f, "IYE"))
             Assert.StartsWith("1|SUCURSAL MATRIZ|XAXX010101000|", Mostrado(f, "rptEncabezadoGV.rpt: Encabezado").Single())
             Assert.Equal({"DescripcionPeriodo|Marzo_Abril"}, Mostrado(f, "Parametros"))
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Descendente"
+            Buscar(f)
+            Assert.Equal({"INGRESOS||TARJETA DE CREDITO|1|300", "INGRESOS||EFECTIVO|2|35"}, Mostrado(f, "IYE"))
             f.Close()
             mdi.Dispose()
         End Using
@@ -436,6 +471,7 @@ Public Class PruebaReportes
     ''' <summary>
     ''' Almacenes > Reportes > Compras > General de compras: the first quarter of 2031,
     ''' concentrated, gives each product bought in the branch (not in April), the most bought first.
+    ''' The filter shows whole (its order direction within its panel) and the viewer lies below it.
     ''' </summary>
     <Fact>
     Public Sub GeneralDeComprasDelTrimestre()
@@ -452,8 +488,9 @@ Public Class PruebaReportes
             Next
         Next
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim mdi = Sesion.Iniciar()
             Dim f = AbrirReporte(mdi, "AlmRepComGeneralDeCompras", "frmRptGeneralDeCompras")
+            FiltroDePeriodosALaVista(f)
             Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
             Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Trimestral"
             Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 0
@@ -581,7 +618,7 @@ Public Class PruebaReportes
     ''' </summary>
     <Fact>
     Public Sub ReporteDePagoDeServicios()
-        Ejecutar("REPLACE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ');" &
+        Ejecutar("INSERT INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ') ON DUPLICATE KEY UPDATE Nombre = VALUES(Nombre);" &
                  "REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 94, 'CAJA 94');" &
                  "INSERT IGNORE INTO CategoriasPYS (Categoria, Descripcion) VALUES ('R9LUZ', 'R9 LUZ'), ('R9AGUA', 'R9 AGUA');" &
                  "INSERT IGNORE INTO SubCategoriasPYS (Categoria, SubCategoria, Descripcion) VALUES ('R9LUZ', 'R9CFE', 'R9 CFE'), ('R9AGUA', 'R9SAC', 'R9 SACMEX');" &
@@ -619,7 +656,7 @@ Public Class PruebaReportes
     ''' </summary>
     <Fact>
     Public Sub TicketDeUnPagoDeServicios()
-        Ejecutar("REPLACE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ');" &
+        Ejecutar("INSERT INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ') ON DUPLICATE KEY UPDATE Nombre = VALUES(Nombre);" &
                  "REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion, MembreteTT) VALUES (1, 95, 'CAJA 95', 903);" &
                  "REPLACE INTO AVI020MEMD (Membrete, Renglon, Descripcion) VALUES (903, 1, 'PAGO DE SERVICIOS');" &
                  "INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja) VALUES ('2031-03-05 10:00', 1, 95)")
@@ -644,7 +681,8 @@ Public Class PruebaReportes
 
     ''' <summary>
     ''' Compras > Reportes > Productos comprados (125): the lines bought from the supplier picked in
-    ''' the month picked, not another supplier's nor another month's.
+    ''' the month picked, not another supplier's nor another month's. The filter shows whole and the
+    ''' viewer lies below it.
     ''' </summary>
     <Fact>
     Public Sub ProductosCompradosAUnProveedor()
@@ -657,8 +695,9 @@ Public Class PruebaReportes
         Ejecutar($"INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) VALUES ({compra}, 'R1', 'TORNILLO', 10, 5, 50)," &
                  $" ({compra + 1}, 'R2', 'TUERCA', 3, 20, 60), ({compra + 2}, 'R1', 'TORNILLO', 7, 5, 35)")
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim mdi = Sesion.Iniciar()
             Dim f = AbrirReporte(mdi, "ComRepProductosComprados", "frmReporteCXPRV")
+            FiltroDePeriodosALaVista(f)
             Caja(Of ComboBox)(f, "cmbProveedor").SelectedValue = 901
             Caja(Of RadioButton)(f, "rbtnPeriodos").Checked = True
             Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Mensual"
