@@ -218,7 +218,7 @@ Partial Public Class ucCapturaDePagos
         ' background reset to white.
         If TypeOf (sender) Is TextBox Then
             Dim ObjName As Object = sender.name
-            If Not ObjName = "tbImporteMN" And Not ObjName = "tbImporteEnVales" And Not ObjName = "tbImporteME" Then
+            If Not ObjName = "tbImporteMN" And Not ObjName = "tbImporteEnVales" And Not ObjName = "tbImporteME" And Not ObjName = "tbNumeroDeDocumento" Then
                 oProcGenerales.AplicaFormatoDeMoneda(sender, sender.text)
             End If
         End If

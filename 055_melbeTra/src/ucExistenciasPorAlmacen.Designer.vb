@@ -152,7 +152,7 @@ Partial Class ucExistenciasPorAlmacen
         Me.UcFiltroGeneral1.Location = New System.Drawing.Point(3, 31)
         Me.UcFiltroGeneral1.Margin = New System.Windows.Forms.Padding(2)
         Me.UcFiltroGeneral1.Name = "UcFiltroGeneral1"
-        Me.UcFiltroGeneral1.Size = New System.Drawing.Size(898, 209)
+        Me.UcFiltroGeneral1.Size = New System.Drawing.Size(898, 219)
         Me.UcFiltroGeneral1.TabIndex = 80
         '
         'Label3

@@ -28,9 +28,7 @@ Partial Class frmPedido
         '
         'UcPedido1
         '
-        Me.UcPedido1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
-            Or System.Windows.Forms.AnchorStyles.Left) _
-            Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.UcPedido1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.UcPedido1.FechaDeOperacion = New Date(CType(0, Long))
         Me.UcPedido1.Location = New System.Drawing.Point(0, 0)
         Me.UcPedido1.Name = "UcPedido1"

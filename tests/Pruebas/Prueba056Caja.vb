@@ -292,8 +292,8 @@ Public Class Prueba056Caja
 
     ''' <summary>
     ''' The same sale paid by credit card: the card's payment (form 04, with its authorisation
-    ''' number) is entered among the other forms of payment and covers the total; the sale is paid
-    ''' by card with no change, and nothing is printed.
+    ''' number typed and left) is entered among the other forms of payment and covers the total; the
+    ''' sale is paid by card with no change, its operation number as typed, and nothing is printed.
     ''' </summary>
     <Fact>
     Public Sub UnaVentaPagadaConTarjetaQuedaPagada()
@@ -305,8 +305,10 @@ Public Class Prueba056Caja
                                                         Dim pestañas = CType(Caja(p, "tcFormasDePago"), TabControl)
                                                         pestañas.SelectedTab = pestañas.TabPages("tpOtrasFormasDePago")
                                                         CType(Caja(p, "cmbFormaDePago"), ComboBox).SelectedValue = "04"
-                                                        Caja(p, "tbNumeroDeDocumento").Text = "AUT123"
-                                                        Caja(p, "tbValor").Text = "150"
+                                                        Sesion.Escribir(Caja(p, "tbNumeroDeDocumento"), "AUT123")
+                                                        Sesion.Salir(Caja(p, "tbNumeroDeDocumento"))
+                                                        Sesion.Escribir(Caja(p, "tbValor"), "150")
+                                                        Sesion.Salir(Caja(p, "tbValor"))
                                                         CType(Caja(p, "btnIngresarDocumento"), Button).PerformClick()
                                                         CuandoAbra("frmSeleccionDeImpresion", Sub(i) CType(Caja(i, "btnNada"), Button).PerformClick())
                                                         CType(Caja(p, "btnRegistrar"), Button).PerformClick()

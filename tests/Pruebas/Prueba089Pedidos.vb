@@ -47,7 +47,8 @@ Public Class Prueba089Pedidos
     ''' Agregar: the supplier and two products typed in the order window (code, description, quantity,
     ''' price, each with Enter), the customer, then Enter on the empty capture saves the order, which
     ''' shows its purchase order and closes; the list shows it with its quantity and amount, and a
-    ''' click on its number shows it again with its lines, their unit prices and amounts.
+    ''' click on its number shows it again with its lines, their unit prices and amounts. The order
+    ''' window shows its Aceptar button within its edge.
     ''' </summary>
     <Fact>
     Public Sub UnPedidoDeDosProductosSeCapturaYGraba()
@@ -57,13 +58,12 @@ Public Class Prueba089Pedidos
                                 "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (935, 'CLIENTE PEDIDO')")
         Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR CAPTURA'); SELECT LAST_INSERT_ID()"))
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            ' The day the start-up sets (mdiMenuPrincipal_Load), which the orders take as their date.
-            mdi.GetType().GetField("FechaDeOperacion", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(mdi, Now)
+            Dim mdi = Sesion.Iniciar()
             Dim f = Prueba046Catalogos.Abrir(mdi, "TerProPedidos")
             Dim oc As String() = Nothing
             Prueba046Catalogos.CuandoAbra("frmPedido",
                 Sub(p)
+                    Assert.True(PruebaReportes.ALaVista(Prueba046Catalogos.Caja(p, "btnAceptar"), 40))
                     Teclear(Prueba046Catalogos.Caja(p, "tbProveedor"), CStr(proveedor))
                     Assert.Equal("PROVEEDOR CAPTURA", Prueba046Catalogos.Caja(p, "tbProveedorNombre").Text)
                     Dim captura = Prueba046Catalogos.Caja(p, "tbCaptura")

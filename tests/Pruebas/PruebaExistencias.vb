@@ -447,7 +447,8 @@ Public Class PruebaExistencias
 
     ''' <summary>
     ''' Productos > Reportes > Existencias: a warehouse's products bought, sold, wasted and sent by
-    ''' transfer are found by their name; the grid and the report show what is left of each.
+    ''' transfer are found by their name (the search button shows whole); the grid and the report
+    ''' show what is left of each.
     ''' </summary>
     <Fact>
     Public Sub LasExistenciasPorAlmacenMuestranLoQueQueda()
@@ -474,6 +475,7 @@ Public Class PruebaExistencias
             Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
             Dim f = PruebaReportes.AbrirReporte(mdi, "ProRepExistencias", "frmConsultaExistenciasPorAlmacen")
             Dim filtro = Prueba046Catalogos.Caja(f, "UcFiltroGeneral1")
+            Assert.True(PruebaReportes.ALaVista(Prueba046Catalogos.Caja(filtro, "btnBuscar")))
             CType(Prueba046Catalogos.Caja(filtro, "cmbOrden"), ComboBox).SelectedIndex = 0
             CType(Prueba046Catalogos.Caja(filtro, "cmbDireccion"), ComboBox).SelectedIndex = 0
             Prueba046Catalogos.Caja(filtro, "tbBuscar").Text = marca
