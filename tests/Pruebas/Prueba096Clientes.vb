@@ -67,14 +67,15 @@ Public Class Prueba096Clientes
 
     ''' <summary>
     ''' Catálogo: Nuevo opens the editor; a customer without a name is refused, then it is saved
-    ''' with its credit limit and price list; Modificar brings it back, adds a bank account and saves
-    ''' a new limit; Borrar,
-    ''' confirmed, deletes it.
+    ''' with its RFC as typed (the editor puts in its dashes on leaving the box) and its regime, its
+    ''' credit limit and price list; Modificar brings it back with its RFC, adds a bank account and
+    ''' saves a new limit (the RFC passes the editor's check); Borrar, confirmed, deletes it.
     ''' </summary>
     <Fact>
     Public Sub ClienteConLimiteYListaDesdeElMenu()
         Using contestador As New ContestadorDeMensajes
             Dim nombre As String = "CLIENTE " & Now.Ticks
+            Dim rfc As String = "GOMA" & Format(Now.Ticks Mod 1000000, "000000") & "AB1"
             Dim mdi = MenuPrincipal()
             Dim rejilla As Form = Prueba046Catalogos.Abrir(mdi, "TerCliCatalogo")
             Assert.Equal("frmClientes", rejilla.Name)
@@ -83,6 +84,9 @@ Public Class Prueba096Clientes
             Prueba046Catalogos.CuandoAbra("frmCliente", Sub(f)
                                                             Aceptar(f)
                                                             Caja(f, "tbNombre").Text = nombre
+                                                            Sesion.Escribir(Caja(f, "tbRFC"), rfc)
+                                                            Sesion.Salir(Caja(f, "tbRFC"))
+                                                            Caja(f, "tbRegimenFiscal").Text = "612"
                                                             Caja(f, "tbLimiteDeCredito").Text = "15000"
                                                             CType(Caja(f, "clbListasDePrecios"), CheckedListBox).SetItemChecked(2, True)
                                                             Aceptar(f)
@@ -90,14 +94,14 @@ Public Class Prueba096Clientes
             CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
             Assert.Contains("Debe especificar un nombre para el cliente", contestador.Mensajes(0))
             Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
-            Dim fila = Consulta("SELECT Nombre, `Limite de credito`, `Lista de precios asignada`, Usuario, Pais, Estado, Municipio FROM AVI023CLI WHERE Cliente = @v0", numero)
-            Assert.Equal(New Object() {nombre, 15000D, 2, "CAJERO1", "MEX", "JAL", "039"}, fila)
+            Dim fila = Consulta("SELECT Nombre, RFC, `Limite de credito`, `Lista de precios asignada`, Usuario, Pais, Estado, Municipio FROM AVI023CLI WHERE Cliente = @v0", numero)
+            Assert.Equal(New Object() {nombre, rfc.Insert(10, "-").Insert(4, "-"), 15000D, 2, "CAJERO1", "MEX", "JAL", "039"}, fila)
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = nombre)
 
             Seleccionar(dgv, numero)
             Dim traido As String = Nothing, cuenta As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmCliente", Sub(f)
-                                                            traido = Caja(f, "tbNombre").Text & "|" & Caja(f, "tbLimiteDeCredito").Text & "|" & Caja(f, "tbListaAsignada").Text
+                                                            traido = Caja(f, "tbNombre").Text & "|" & Caja(f, "tbRFC").Text & "|" & Caja(f, "tbLimiteDeCredito").Text & "|" & Caja(f, "tbListaAsignada").Text
                                                             ' A bank account added from the editor shows in its grid.
                                                             Prueba046Catalogos.CuandoAbra("frmAgregarCuentasFinancieras", Sub(c)
                                                                                                                              Caja(c, "tbBanco").Text = "002"
@@ -111,7 +115,8 @@ Public Class Prueba096Clientes
                                                             Aceptar(f)
                                                         End Sub)
             CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
-            Assert.Equal(nombre & "|15,000.00|2", traido)
+            Assert.Equal(nombre & "|" & rfc.Insert(10, "-").Insert(4, "-") & "|15,000.00|2", traido)
+            Assert.DoesNotContain(contestador.Mensajes, Function(m) m.Contains("FORMATO INCORRECTO"))
             Assert.Equal("1|002|012180001234567897", cuenta)
             Assert.Equal(20000D, CDec(Consulta("SELECT `Limite de credito` FROM AVI023CLI WHERE Cliente = @v0", numero)(0)))
 

@@ -18,7 +18,7 @@ BEGIN
         `Limite de credito`, `Lista de precios asignada`, Activo, `Enviar factura por correo`,
         `Enviar XML por correo`, NumRegIdTrib, RfcEmisorCtaOrd, NomBancoOrdExt, ClaveRegimenFiscal, Usuario,
         `Fecha de actualizacion`)
-    VALUES (vCliente, REPLACE(pRFC, '-', ''), pNombre, pRegimenDeCapital, pCalle, pNoExterior, pNoInterior, pColonia,
+    VALUES (vCliente, pRFC, pNombre, pRegimenDeCapital, pCalle, pNoExterior, pNoInterior, pColonia,
         pLocalidad, pReferencia, pMunicipio, pEstado, pPais, pCodigoPostal, pTelefono, pCelular, pemail1, pemail2,
         COALESCE(pLimiteDeCredito, 0), pListaDePreciosAsignada, COALESCE(pActivo, 1), COALESCE(pEnviarPDF, 1),
         COALESCE(pEnviarXML, 1), pNumRegIdTrib, pRfcEmisorCtaOrd, pNomBancoOrdExt, pRegimenFiscal, pUsuario,

@@ -12,7 +12,7 @@ CREATE PROCEDURE sp_RegrabarCliente(IN pCliente INT, IN pRFC VARCHAR(20), IN pNo
     IN pFechaDeActualizacion DATETIME)
 BEGIN
     UPDATE AVI023CLI
-       SET RFC = REPLACE(pRFC, '-', ''), Nombre = pNombre, RegimenDeCapital = pRegimenDeCapital, Calle = pCalle,
+       SET RFC = pRFC, Nombre = pNombre, RegimenDeCapital = pRegimenDeCapital, Calle = pCalle,
            NoExterior = pNoExterior, NoInterior = pNoInterior, Colonia = pColonia, Localidad = pLocalidad,
            Referencia = pReferencia, Municipio = pMunicipio, Estado = pEstado, Pais = pPais,
            CodigoPostal = pCodigoPostal, Telefono = pTelefono, Movil = pCelular, `e-mail1` = pemail1,
