@@ -710,4 +710,24 @@ Public Class ucEstadoDeCuenta
         If IsNumeric(tbCliente.Text) Then pCliente = tbCliente.Text
         ProcesoCliente()
     End Sub
+
+    ''' <summary>
+    ''' Prints the statement of the customer shown: its rows (the "EDC" table the grid is filled
+    ''' from) on rptEstadoDeCuenta.rpt, in a report viewer window, as the other report classes do.
+    ''' </summary>
+    Private Sub btnImprimir_Click(sender As Object, e As EventArgs) Handles btnImprimir.Click
+        Dim RPTPth As String = IO.Path.Combine(Application.StartupPath, "rptEstadoDeCuenta.rpt")
+        If Not IO.File.Exists(RPTPth) Then
+            MsgBox("No se encuentra el archivo " & RPTPth & " necesario para generar el reporte.", MsgBoxStyle.Critical, "ARCHIVO NO ENCONTRADO")
+            Exit Sub
+        End If
+        Dim Reporte As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Reporte.Load(RPTPth)
+        Reporte.SetDataSource(oEDC.DSEstadoDeCuentaPorCliente(pBaseDeDatos, pServidor, pCliente).Tables("EDC"))
+        Using Visor As New Form With {.Name = "frmRptEstadoDeCuenta", .Text = "Estado de cuenta " & tbClienteNombre.Text.Trim, .Width = 900, .Height = 600,
+                                      .StartPosition = FormStartPosition.CenterScreen}
+            Visor.Controls.Add(New CrystalDecisions.Windows.Forms.CrystalReportViewer With {.Dock = DockStyle.Fill, .Name = "CrystalReportViewer1", .ReportSource = Reporte})
+            Visor.ShowDialog()
+        End Using
+    End Sub
 End Class

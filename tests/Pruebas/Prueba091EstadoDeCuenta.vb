@@ -70,6 +70,16 @@ Public Class Prueba091EstadoDeCuenta
                                                       End Sub)
             GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(rejilla.Columns("dgvArticulos").Index, 0)})
             Assert.Equal("CLIENTE A CREDITO|$1,000.00|1|TALADRO", venta)
+
+            ' Imprimir shows the statement's rows in the report viewer.
+            Dim impreso As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmRptEstadoDeCuenta", Sub(v)
+                                                                     impreso = PruebaReportes.Mostrado(v, "EDC")
+                                                                     v.Close()
+                                                                 End Sub)
+            CType(Prueba046Catalogos.Caja(pantalla, "btnImprimir"), Button).PerformClick()
+            Assert.Equal(5, impreso.Length)
+            Assert.StartsWith($"A|{primera}|", impreso(0))
             Assert.Empty(contestador.Mensajes)
 
             ' A customer with sales is kept: the catalogue's Borrar is refused with its message.
