@@ -394,6 +394,8 @@ Public Class ucAutorizaGruposYUsuarios
 
         LlenarListasDeGrupos()
         lbGrupos.SelectedIndex = 0
+        ' The user selected here is the one the password buttons take, so its id is copied.
+        Cargando = False
         lbUsuarios.SelectedIndex = 0
         btnAplicarCambios.Enabled = False
 

@@ -5,7 +5,7 @@ Namespace Global.clsArchivosXML
     ''' <summary>
     ''' Local cache of the catalogues (mdlArchivosXML): each table of the data set is written to
     ''' StartupPath\KEY.xml as one element per row with a column per attribute, the form
-    ''' LeerXMLyLlenarDataSet reads back. Null values are left out; dates go in ISO form.
+    ''' LeerXMLyLlenarDataSet reads back. Null values are left out; dates go in ISO form, bits as True or False.
     ''' </summary>
     Public Class clsProcesarArchivosXML
 
@@ -35,6 +35,9 @@ Namespace Global.clsArchivosXML
                         If Not IsDBNull(Registro(Columna)) Then
                             If TypeOf Registro(Columna) Is Date Then
                                 Escritor.WriteAttributeString(Columna.ColumnName, CDate(Registro(Columna)).ToString("s"))
+                            ElseIf TypeOf Registro(Columna) Is UInt64 OrElse TypeOf Registro(Columna) Is UInt32 Then
+                                ' A bit column (unsigned in the database stand-in) as the Boolean the reader takes.
+                                Escritor.WriteAttributeString(Columna.ColumnName, CBool(Registro(Columna)).ToString)
                             Else
                                 Escritor.WriteAttributeString(Columna.ColumnName, Registro(Columna).ToString)
                             End If

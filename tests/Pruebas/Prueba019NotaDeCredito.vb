@@ -15,7 +15,7 @@ Public Class Prueba019NotaDeCredito
     Public Sub LaNotaDeCreditoSeImprimeConSuVentaYSusImpuestos()
         Using contestador As New ContestadorDeMensajes
             Dim E = Function(sql As String) PruebaReportes.Ejecutar(sql)
-            E("REPLACE INTO AVI002ALM (Almacen, Nombre, RFC, Prefijo) VALUES (1, 'SUCURSAL MATRIZ', 'XAXX010101000', 'M');" &
+            E("INSERT INTO AVI002ALM (Almacen, Nombre, RFC) VALUES (1, 'SUCURSAL MATRIZ', 'XAXX010101000') ON DUPLICATE KEY UPDATE Nombre = 'SUCURSAL MATRIZ', RFC = 'XAXX010101000';" &
               "REPLACE INTO AVI023CLI (Cliente, Nombre, RFC) VALUES (965, 'CLIENTE NDC', 'XEXX010101000')")
             Dim venta = CInt(E("INSERT INTO VentasE (FechaDeVenta, Almacen, Cliente, FormaDePago, LetraDeFactura, NumeroDeFactura) VALUES ('2031-05-02', 1, 965, 1, 'F', 77); SELECT LAST_INSERT_ID()"))
             Dim renglon = CInt(E($"INSERT INTO VentasD (IdVentaE, Producto, Descripcion, Cantidad, Precio, Importe) VALUES ({venta}, 'N1', 'MARTILLO', 4, 100, 400); SELECT LAST_INSERT_ID()"))

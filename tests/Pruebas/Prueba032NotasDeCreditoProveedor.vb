@@ -55,7 +55,7 @@ Public Class Prueba032NotasDeCreditoProveedor
             Assert.Contains("Debe especificar una descripcion", contestador.Mensajes(0))
             Dim nota As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero \[(\d+)\]").Groups(1).Value)
             Dim fila = Prueba046Catalogos.Consulta("SELECT Proveedor, Descripcion, TipoDeDocumento, Moneda, ImporteDevolucion, Saldo, Usuario FROM AVI032NDP WHERE IdNDCE = @v", nota)
-            Assert.Equal($"{proveedor}|DEVOLUCION DE MERCANCIA|2|MXN|150.50|150.50|CAJERO1", String.Join("|", fila.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v))))
+            Assert.Equal($"{proveedor}|DEVOLUCION DE MERCANCIA|2|MXN|150.50|150.50|{Sesion.Usuario}", String.Join("|", fila.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v))))
             Dim rejilla = CType(Caja(lista, "dgvNotasDeCredito"), DataGridView)
             Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(2).Value) = nota AndAlso CStr(r.Cells(1).Value) = nombre)
 

@@ -46,7 +46,7 @@ Public Class Prueba039ProductosYServicios
             CType(Caja(lista, "btnAgregar"), Button).PerformClick()
             Assert.Contains("Debe especificar una descripcion", contestador.Mensajes(0))
             Assert.Contains("El registro se grabo con el codigo " & cat, contestador.Mensajes.Last())
-            Assert.Equal({CObj("REPARACIONES"), "CAJERO1"}, Consulta("SELECT Descripcion, Usuario FROM CategoriasPYS WHERE Categoria = @v", cat))
+            Assert.Equal({CObj("REPARACIONES"), Sesion.Usuario}, Consulta("SELECT Descripcion, Usuario FROM CategoriasPYS WHERE Categoria = @v", cat))
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = cat)
 
             Seleccionar(dgv, 0, cat)
@@ -93,7 +93,7 @@ Public Class Prueba039ProductosYServicios
                                               Aceptar(f)
                                           End Sub)
             CType(Caja(lista, "btnNuevo"), Button).PerformClick()
-            Assert.Equal({CObj("PLOMERIA"), "CAJERO1"}, Fila())
+            Assert.Equal({CObj("PLOMERIA"), Sesion.Usuario}, Fila())
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(1).Value) = sub1)
 
             Seleccionar(dgv, 1, sub1)
@@ -105,7 +105,7 @@ Public Class Prueba039ProductosYServicios
                                           End Sub)
             CType(Caja(lista, "btnModificar"), Button).PerformClick()
             Assert.Equal("PLOMERIA", traida)
-            Assert.Equal({CObj("PLOMERIA Y GAS"), "CAJERO1"}, Fila())
+            Assert.Equal({CObj("PLOMERIA Y GAS"), Sesion.Usuario}, Fila())
 
             Seleccionar(dgv, 1, sub1)
             contestador.Respuesta = DialogResult.Yes
@@ -143,7 +143,7 @@ Public Class Prueba039ProductosYServicios
                                                    Aceptar(f)
                                                End Sub)
             CType(Caja(lista, "btnNuevo"), Button).PerformClick()
-            Assert.Equal({CObj("RECARGA 100"), cat, "S1", "CAJERO1"}, Fila())
+            Assert.Equal({CObj("RECARGA 100"), cat, "S1", Sesion.Usuario}, Fila())
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = codigo)
 
             Seleccionar(dgv, 0, codigo)
@@ -155,7 +155,7 @@ Public Class Prueba039ProductosYServicios
                                                End Sub)
             CType(Caja(lista, "btnModificar"), Button).PerformClick()
             Assert.Equal("RECARGA 100", traida)
-            Assert.Equal({CObj("RECARGA 200"), cat, "S1", "CAJERO1"}, Fila())
+            Assert.Equal({CObj("RECARGA 200"), cat, "S1", Sesion.Usuario}, Fila())
 
             Seleccionar(dgv, 0, codigo)
             contestador.Respuesta = DialogResult.Yes

@@ -50,7 +50,7 @@ Public Class Prueba046CajasYCotizadores
                                End Sub)
             CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
             Assert.Contains("El registro se grabo con el numero [" & numero & "]", contestador.Mensajes.Last())
-            Assert.Equal({CObj($"{titulo} 001-{numero:000}"), membrete, leyenda, "1", "CAJERO1"}, Fila())
+            Assert.Equal({CObj($"{titulo} 001-{numero:000}"), membrete, leyenda, "1", Sesion.Usuario}, Fila())
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(1).Value) = numero)
 
             Seleccionar(dgv, numero)
@@ -62,7 +62,7 @@ Public Class Prueba046CajasYCotizadores
                                End Sub)
             CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
             Assert.Equal("True " & leyenda, traido)
-            Assert.Equal({CObj($"{titulo} 001-{numero:000}"), membrete, leyenda, "0", "CAJERO1"}, Fila())
+            Assert.Equal({CObj($"{titulo} 001-{numero:000}"), membrete, leyenda, "0", Sesion.Usuario}, Fila())
 
             Seleccionar(dgv, numero)
             contestador.Respuesta = DialogResult.Yes

@@ -4,9 +4,8 @@ Imports MySqlConnector
 
 ''' <summary>
 ''' The catalogue menus of the main window (046 mdiMenuPrincipal) on the MariaDB of
-''' BaseDeDatos/iniciar.sh. The window is created with the globals its start-up sets after the
-''' licence gate, and is not shown (showing it runs that start-up); its menu items are clicked as
-''' the user clicks them, the grid they open is read, and its record buttons open the editors.
+''' BaseDeDatos/iniciar.sh. The window comes from the program's start-up behind the licence gate
+''' (Sesion.Iniciar); its menu items are clicked as the user clicks them, the grid they open is read, and its record buttons open the editors.
 ''' </summary>
 Public Class Prueba046Catalogos
     Private Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
@@ -29,24 +28,9 @@ Public Class Prueba046Catalogos
         End Using
     End Function
 
-    ''' <summary>
-    ''' The main window, shown, with the session globals the start-up leaves behind the gate. Its
-    ''' Load handler (the start-up itself: licence gate, login) is taken off before it is shown.
-    ''' </summary>
+    ''' <summary>The main window after the program's start-up behind the licence gate (Sesion.Iniciar).</summary>
     Friend Shared Function MenuPrincipal() As ALVIVIO.mdiMenuPrincipal
-        Dim Globales As Type = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-        Globales.GetField("gServer").SetValue(Nothing, "SERVIDOR\INSTANCIA,1433")
-        Globales.GetField("gBaseDeDatos").SetValue(Nothing, Base)
-        Globales.GetField("gUsuario").SetValue(Nothing, "CAJERO1")
-        Globales.GetField("gNombre").SetValue(Nothing, "CAJERO UNO")
-        Globales.GetField("gAlmacen").SetValue(Nothing, 1)
-        Globales.GetField("gAlmacenNombre").SetValue(Nothing, "MATRIZ")
-        Dim mdi As New ALVIVIO.mdiMenuPrincipal
-        Dim Arranque = [Delegate].CreateDelegate(GetType(EventHandler), mdi, "mdiMenuPrincipal_Load")
-        GetType(Form).GetEvent("Load").RemoveEventHandler(mdi, Arranque)
-        mdi.Show()
-        Application.DoEvents()
-        Return mdi
+        Return Sesion.Iniciar()
     End Function
 
     ''' <summary>Clicks a menu item of the main window and returns the child window it opened.</summary>
@@ -169,7 +153,7 @@ Public Class Prueba046Catalogos
             Dim fila = Consulta($"SELECT {columnas} FROM {tabla} WHERE {llave} = @v", numero)
             Assert.Equal(descripcion, fila(0))
             Assert.Equal(otro, fila(1))
-            Assert.Equal("CAJERO1", fila(2))
+            Assert.Equal(Sesion.Usuario, fila(2))
             Assert.Equal(Today, CDate(fila(3)).Date)
             ' The grid reloads its page when the editor closes: the new record is on it.
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = descripcion)
@@ -269,7 +253,7 @@ Public Class Prueba046Catalogos
             CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
             Dim familia As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "número \[(\d+)\]").Groups(1).Value)
             Dim fila = Consulta("SELECT Departamento, Descripcion, Observaciones, Usuario FROM AVI008FAM WHERE Familia = @v", familia)
-            Assert.Equal({CObj(clave), "LACTEOS", "REFRIGERADOS", "CAJERO1"}, fila)
+            Assert.Equal({CObj(clave), "LACTEOS", "REFRIGERADOS", Sesion.Usuario}, fila)
             Assert.Equal(1, dgv.Rows.Count)
             Assert.Equal("LACTEOS", CStr(dgv.Rows(0).Cells(1).Value))
 
@@ -325,7 +309,7 @@ Public Class Prueba046Catalogos
             Dim fila = Consulta("SELECT Porcentaje, `Requiere autorizacion` + 0, Usuario FROM AVI014PLP WHERE Lista = @v", 2)
             Assert.Equal(CDec(-porcentaje), CDec(fila(0)))
             Assert.Equal(1L, Convert.ToInt64(fila(1)))
-            Assert.Equal("CAJERO1", fila(2))
+            Assert.Equal(Sesion.Usuario, fila(2))
             Assert.Equal(CDec(-porcentaje), CDec(dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 2).Cells(1).Value))
             mdi.Dispose()
         End Using
@@ -361,7 +345,7 @@ Public Class Prueba046Catalogos
                                End Sub)
             CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
             Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero: (\d+)").Groups(1).Value)
-            Assert.Equal({CObj(descripcion), "P", 80, "CAJERO1"}, Consulta($"SELECT Descripcion, TipoDeImpresora, AnchoDePapel, Usuario FROM {tabla} WHERE {llave} = @v", numero))
+            Assert.Equal({CObj(descripcion), "P", 80, Sesion.Usuario}, Consulta($"SELECT Descripcion, TipoDeImpresora, AnchoDePapel, Usuario FROM {tabla} WHERE {llave} = @v", numero))
             Assert.Equal("1:MI TIENDA:10|2:GRACIAS POR SU COMPRA:00", Renglones(numero))
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
 

@@ -44,7 +44,7 @@ Public Class Prueba065NotasDeCredito
             CType(Caja(f, "btnAceptar"), Button).PerformClick()
             Application.DoEvents()
             Assert.Contains("se actualizo correctamente", contestador.Mensajes.Last())
-            Assert.Equal({CObj(membrete), leyenda, "CAJERO1"}, Prueba046Catalogos.Consulta("SELECT IdMembreteNDC, IdLeyendaNDC, Usuario FROM ConfiguracionNDC WHERE Almacen = 1"))
+            Assert.Equal({CObj(membrete), leyenda, Sesion.Usuario}, Prueba046Catalogos.Consulta("SELECT IdMembreteNDC, IdLeyendaNDC, Usuario FROM ConfiguracionNDC WHERE Almacen = 1"))
             Assert.False(f.Visible)
 
             Dim g As Form = Prueba046Catalogos.Abrir(mdi, "TerCliMembreteYLeyenda")
@@ -130,7 +130,7 @@ Public Class Prueba065NotasDeCredito
                     CType(Caja(d, "btnNDCSimple"), Button).PerformClick()
                 End Sub)
             Dim Nota = Prueba046Catalogos.Consulta("SELECT IdNDCE, Descripcion, ImporteDevolucion, Usuario FROM NotasDeCreditoE WHERE Cliente = @v", Cliente)
-            Assert.Equal({"DEVOLUCION DE UN P1", "50", "CAJERO1"}, {CStr(Nota(1)), CDec(Nota(2)).ToString("0.##"), CStr(Nota(3))})
+            Assert.Equal({"DEVOLUCION DE UN P1", "50", Sesion.Usuario}, {CStr(Nota(1)), CDec(Nota(2)).ToString("0.##"), CStr(Nota(3))})
             Assert.Equal({CStr(IdVentaE), "1"}, Prueba046Catalogos.Consulta("SELECT IdVentaE, CantidadDevuelta + 0 FROM NotasDeCreditoD WHERE IdNDCE = @v", Nota(0)).Select(Function(x) CDec(x).ToString("0.##")).ToArray())
             Assert.Single(Impreso)
             Assert.StartsWith($"{Nota(0)}|DEVOLUCION DE UN P1|", Impreso(0))

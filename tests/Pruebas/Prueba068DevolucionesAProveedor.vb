@@ -121,7 +121,7 @@ Public Class Prueba068DevolucionesAProveedor
             mdi.Dispose()
         End Using
         Dim devolucion = Consulta("SELECT IdDevolucionE, Motivo, Usuario FROM AVI014DEVE WHERE IdCompraEO = @v0", compra)
-        Assert.Equal("PIEZAS DAÑADAS|CAJERO1", $"{devolucion(1)}|{devolucion(2)}")
+        Assert.Equal("PIEZAS DAÑADAS|" & Sesion.Usuario, $"{devolucion(1)}|{devolucion(2)}")
         Assert.Equal("3.00 2.50|1.00 12.00",
                      CStr(Consulta("SELECT GROUP_CONCAT(FORMAT(Cantidad, 2), ' ', FORMAT(CostoMN, 2) ORDER BY IdDevolucionD SEPARATOR '|') FROM AVI014DEVD WHERE IdDevolucionE = @v0", devolucion(0))(0)))
         Assert.Equal(7D, Existencia(datos(1)))

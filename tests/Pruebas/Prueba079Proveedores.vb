@@ -55,7 +55,7 @@ Public Class Prueba079Proveedores
             Assert.Contains("Debe especificar al menos un numero de celular o telefono", contestador.Mensajes(0))
             Dim fila = Prueba046Catalogos.Consulta("SELECT Proveedor, RFC, RegimenFiscal, Movil, Activo + 0, Usuario FROM AVI010PRV WHERE Nombre = @v", nombre)
             Dim numero As Integer = CInt(fila(0))
-            Assert.Equal("XAXX010101000|626|5512345678|1|CAJERO1", String.Join("|", fila.Skip(1)))
+            Assert.Equal("XAXX010101000|626|5512345678|1|" & Sesion.Usuario, String.Join("|", fila.Skip(1)))
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
 
             Seleccionar(dgv, numero)

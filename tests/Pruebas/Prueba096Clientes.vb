@@ -91,7 +91,7 @@ Public Class Prueba096Clientes
             Assert.Contains("Debe especificar un nombre para el cliente", contestador.Mensajes(0))
             Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
             Dim fila = Consulta("SELECT Nombre, `Limite de credito`, `Lista de precios asignada`, Usuario, Pais, Estado, Municipio FROM AVI023CLI WHERE Cliente = @v0", numero)
-            Assert.Equal(New Object() {nombre, 15000D, 2, "CAJERO1", "MEX", "JAL", "039"}, fila)
+            Assert.Equal(New Object() {nombre, 15000D, 2, Sesion.Usuario, "MEX", "JAL", "039"}, fila)
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = nombre)
 
             Seleccionar(dgv, numero)

@@ -113,7 +113,7 @@ Public Class PruebaExistencias
             Assert.Contains("Debe seleccionar productos", contestador.Mensajes(0))
             Assert.Contains("Merma generada", contestador.Mensajes.Last())
             Dim merma = Prueba046Catalogos.Consulta("SELECT e.TipoDeMerma, e.Almacen, e.Usuario, d.PiezasMerma FROM AVI018MMA e JOIN AVI018MMAD d ON d.IdMermaE = e.IdMermaE WHERE e.Descripcion = @v", "CADUCADA " & marca)
-            Assert.Equal({"CD", "1", "CAJERO1", "4"}, {CStr(merma(0)), CStr(merma(1)), CStr(merma(2)), CStr(CInt(merma(3)))})
+            Assert.Equal({"CD", "1", Sesion.Usuario, "4"}, {CStr(merma(0)), CStr(merma(1)), CStr(merma(2)), CStr(CInt(merma(3)))})
             Assert.Equal(6D, CDec(Prueba046Catalogos.Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v", marca)(0)))
             Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvRegistros"), DataGridView)
             Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("Descripcion").Value) = "CADUCADA " & marca)
@@ -225,7 +225,7 @@ Public Class PruebaExistencias
             Assert.Contains("Debe especificar los anaqueles", contestador.Mensajes(0))
             Dim inventario = Prueba046Catalogos.Consulta("SELECT IdInventarioE, TipoDeInventario, UsuarioDeApertura FROM AVI016INVE WHERE Almacen = " & almacen)
             Assert.Contains("se grabo con el numero " & CStr(inventario(0)), contestador.Mensajes.Last())
-            Assert.Equal({"GE", "CAJERO1"}, {CStr(inventario(1)), CStr(inventario(2))})
+            Assert.Equal({"GE", Sesion.Usuario}, {CStr(inventario(1)), CStr(inventario(2))})
             Assert.Equal("1,2", CStr(Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(Anaquel ORDER BY Anaquel) FROM AVI016INVA WHERE IdInventarioE = " & CStr(inventario(0)))(0)))
             Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvInventarios"), DataGridView)
             Assert.Equal(marca, CStr(rejilla.Rows(0).Cells("Descripcion").Value))
@@ -295,7 +295,7 @@ Public Class PruebaExistencias
             CType(Prueba046Catalogos.Caja(lista, "btnVerificar"), Button).PerformClick()
             Application.DoEvents()
             Dim cuenta = Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(CONCAT_WS(':', Producto, ExistenciaSistema, ExistenciaCaptura, IFNULL(ExistenciaVerificacion, '-'), UsuarioDeCaptura) ORDER BY IdInventarioD) FROM AVI016INVD WHERE Almacen = " & almacen)
-            Assert.Equal($"{marca}A:10.000:7.000:6.000:CAJERO1,{marca}B:2.000:3.000:-:CAJERO1", CStr(cuenta(0)))
+            Assert.Equal($"{marca}A:10.000:7.000:6.000:{Sesion.Usuario},{marca}B:2.000:3.000:-:{Sesion.Usuario}", CStr(cuenta(0)))
             Assert.Equal(2, contestador.Mensajes.Count)
             mdi.Dispose()
         End Using
@@ -353,8 +353,8 @@ Public Class PruebaExistencias
             Dim compra = Prueba046Catalogos.Consulta("SELECT IdCompraE FROM AVI014COMD WHERE Producto = @v", marca & "A")(0)
             Assert.Equal(6D, CDec(Prueba046Catalogos.Consulta($"CALL sp_ConsultaProductosParaTraspaso({compra})")(2)))
             Dim movimientos = Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(CONCAT_WS(':', CantidadAgregada, CantidadRestada, CONCAT(MotivoDeAgregar, MotivoDeRestar), Usuario) ORDER BY IdMovimiento) FROM AVI016INVM m JOIN AVI016INVE e ON e.IdInventarioE = m.IdInventarioE WHERE e.Almacen = " & almacen)
-            Assert.Equal("0.000:4.000:CONTEO ANUAL:CAJERO1,3.000:0.000:CONTEO ANUAL:CAJERO1", CStr(movimientos(0)))
-            Assert.Equal({"1", "CAJERO1"}, Prueba046Catalogos.Consulta("SELECT CONCAT(Aplicado + 0), UsuarioDeAplicacion FROM AVI016INVE WHERE Almacen = " & almacen).Select(Function(x) CStr(x)))
+            Assert.Equal($"0.000:4.000:CONTEO ANUAL:{Sesion.Usuario},3.000:0.000:CONTEO ANUAL:{Sesion.Usuario}", CStr(movimientos(0)))
+            Assert.Equal({"1", Sesion.Usuario}, Prueba046Catalogos.Consulta("SELECT CONCAT(Aplicado + 0), UsuarioDeAplicacion FROM AVI016INVE WHERE Almacen = " & almacen).Select(Function(x) CStr(x)))
             mdi.Dispose()
         End Using
     End Sub

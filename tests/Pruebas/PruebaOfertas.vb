@@ -57,7 +57,7 @@ Public Class PruebaOfertas
             Assert.Equal({1, 1}, {CInt(oferta(1)), CInt(oferta(2))})
             Assert.Equal(15D, CDec(oferta(3)))
             Assert.Equal({inicio, inicio.AddDays(2)}, {CDate(oferta(4)).Date, CDate(oferta(5)).Date})
-            Assert.Equal("CAJERO1", oferta(6))
+            Assert.Equal(Sesion.Usuario, oferta(6))
             Assert.Equal(2L, CLng(Prueba046Catalogos.Consulta("SELECT COUNT(*) FROM OfertasD WHERE IdOfertaE = @v", numero)(0)))
             Dim precio = Prueba046Catalogos.Consulta("SELECT Descuento, VigenciaHasta FROM AVI015PLP WHERE Producto = @v", productos(1))
             Assert.Equal({15D, inicio.AddDays(2)}, {CDec(precio(0)), CDate(precio(1)).Date})

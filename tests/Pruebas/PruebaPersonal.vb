@@ -73,7 +73,7 @@ Public Class PruebaPersonal
             Dim numero As String = Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\w+)").Groups(1).Value
             If claveCaja <> "" Then Assert.Equal(clave, numero)
             Dim fila = Consulta($"SELECT Descripcion, Usuario, `Fecha de actualizacion` FROM {tabla} WHERE {llave} = @v0", numero)
-            Assert.Equal({descripcion, "CAJERO1"}, fila.Take(2).Select(Function(c) CStr(c)))
+            Assert.Equal({descripcion, Sesion.Usuario}, fila.Take(2).Select(Function(c) CStr(c)))
             Assert.Equal(Today, CDate(fila(2)).Date)
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = descripcion)
 
@@ -338,7 +338,7 @@ Public Class PruebaPersonal
             Assert.Contains("Debe especificar una descripcion para la plaza", contestador.Mensajes(0))
             Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
             Dim fila = Consulta("SELECT Almacen, Descripcion, Grupo, TipoEmpleado, Nivel, Sueldo, PorcentajeComision, Horario, Usuario FROM AVI084PLA WHERE Plaza = @v0", numero)
-            Assert.Equal({"1", descripcion, CStr(grupo), CStr(tipo), "P" & marca, "1500", "2", CStr(horario), "CAJERO1"},
+            Assert.Equal({"1", descripcion, CStr(grupo), CStr(tipo), "P" & marca, "1500", "2", CStr(horario), Sesion.Usuario},
                          fila.Select(Function(c) If(TypeOf c Is Decimal, CStr(CInt(c)), CStr(c))))
             Assert.Equal("ATENDER LA CAJA", Consulta("SELECT Descripcion FROM AVI084PLAA WHERE Plaza = @v0", numero)(0))
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)

@@ -30,7 +30,7 @@ Public Class PruebaReportes
     Friend Shared Sub EscribirVentas(ParamArray ventas As String())
         Ejecutar("DELETE d FROM VentasD d JOIN VentasE e ON e.IdVentaE = d.IdVentaE WHERE YEAR(e.FechaDeVenta) = 2031;" &
                  "DELETE FROM VentasE WHERE YEAR(FechaDeVenta) = 2031;" &
-                 "REPLACE INTO AVI002ALM (Almacen, Nombre, RFC) VALUES (1, 'SUCURSAL MATRIZ', 'XAXX010101000');" &
+                 "INSERT INTO AVI002ALM (Almacen, Nombre, RFC) VALUES (1, 'SUCURSAL MATRIZ', 'XAXX010101000') ON DUPLICATE KEY UPDATE Nombre = 'SUCURSAL MATRIZ', RFC = 'XAXX010101000';" &
                  "REPLACE INTO FormasDePago (FormaDePago, Descripcion) VALUES (1, 'EFECTIVO'), (4, 'TARJETA DE CREDITO');" &
                  "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (901, 'CLIENTE REPORTE UNO'), (902, 'CLIENTE REPORTE DOS');" &
                  "REPLACE INTO AVI015PRO (Producto, Descripcion, Departamento) VALUES ('R1', 'TORNILLO', 901), ('R2', 'TUERCA', 901), ('R3', 'PINTURA', 902)")
@@ -581,7 +581,7 @@ Public Class PruebaReportes
     ''' </summary>
     <Fact>
     Public Sub ReporteDePagoDeServicios()
-        Ejecutar("REPLACE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ');" &
+        Ejecutar("INSERT INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ') ON DUPLICATE KEY UPDATE Nombre = 'SUCURSAL MATRIZ';" &
                  "REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 94, 'CAJA 94');" &
                  "INSERT IGNORE INTO CategoriasPYS (Categoria, Descripcion) VALUES ('R9LUZ', 'R9 LUZ'), ('R9AGUA', 'R9 AGUA');" &
                  "INSERT IGNORE INTO SubCategoriasPYS (Categoria, SubCategoria, Descripcion) VALUES ('R9LUZ', 'R9CFE', 'R9 CFE'), ('R9AGUA', 'R9SAC', 'R9 SACMEX');" &
@@ -619,7 +619,7 @@ Public Class PruebaReportes
     ''' </summary>
     <Fact>
     Public Sub TicketDeUnPagoDeServicios()
-        Ejecutar("REPLACE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ');" &
+        Ejecutar("INSERT INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'SUCURSAL MATRIZ') ON DUPLICATE KEY UPDATE Nombre = 'SUCURSAL MATRIZ';" &
                  "REPLACE INTO AVI022CAJ (Almacen, Caja, Descripcion, MembreteTT) VALUES (1, 95, 'CAJA 95', 903);" &
                  "REPLACE INTO AVI020MEMD (Membrete, Renglon, Descripcion) VALUES (903, 1, 'PAGO DE SERVICIOS');" &
                  "INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja) VALUES ('2031-03-05 10:00', 1, 95)")

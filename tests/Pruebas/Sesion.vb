@@ -31,8 +31,8 @@ Public Class Sesion
     ''' MATRIZ with its RFC and fiscal regime, is recorded as test data when the store has none).
     ''' </summary>
     Friend Shared Function Iniciar(Optional almacen As Integer = 1) As ALVIVIO.mdiMenuPrincipal
-        Prueba046Catalogos.Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, Prefijo) " &
-                                    "VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'M')")
+        Prueba046Catalogos.Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, MonedaNacionalNombre) " &
+                                    "VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'Peso Mexicano')")
         Dim Globales As Type = Modulo("mdlDefinicionesGlobales")
         ' What Inicio leaves behind the gate: the configured server (not dialled: the database
         ' stand-in's setting points at the local MariaDB) and the store database.
@@ -65,14 +65,11 @@ Public Class Sesion
             Assert.Equal(0, CInt(Invocar(mdi, "Main2")))
         End Using
         Dim Archivos As Type = Modulo("mdlArchivosXML")
-        Dim Hoy As String = Format(Now, "yyyy-MM-dd")
+        ' Each test starts as the day's first start: the cache is written from the database (a
+        ' start on a day already begun reads it back instead: Prueba046Ingreso).
         Dim Cache As Object() = {Globales.GetField("dsDGyCP").GetValue(Nothing)}
-        If GetSetting("AVI7", "CNFG", "FDO", "") = Hoy AndAlso IO.File.Exists(IO.Path.Combine(Application.StartupPath, "TdeMSAT.xml")) Then
-            Archivos.GetMethod("LeerXMLyLlenarDataSet").Invoke(Nothing, Cache)
-        Else
-            Archivos.GetMethod("CrearTablasYArchivosXML").Invoke(Nothing, Cache)
-            SaveSetting("AVI7", "CNFG", "FDO", Hoy)
-        End If
+        Archivos.GetMethod("CrearTablasYArchivosXML").Invoke(Nothing, Cache)
+        SaveSetting("AVI7", "CNFG", "FDO", Format(Now, "yyyy-MM-dd"))
         Globales.GetField("dsDGyCP").SetValue(Nothing, Cache(0))
         mdi.GetType().GetField("FechaDeOperacion", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(mdi, Now)
         mdi.Enabled = True

@@ -8,3 +8,4 @@ CREATE TABLE IF NOT EXISTS SATMunicipio (
     FinVigencia DATETIME NULL,
     PRIMARY KEY (Pais, Estado, Municipio)
 );
+INSERT IGNORE INTO SATMunicipio (Pais, Estado, Municipio, Descripcion) VALUES ('MEX', 'AGU', '001', 'Aguascalientes'), ('MEX', 'JAL', '039', 'Guadalajara');
