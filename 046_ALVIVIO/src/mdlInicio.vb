@@ -101,7 +101,7 @@ Module mdlInicio
 
     ''' <summary>
     ''' Makes the warehouse chosen at sign-in the working one and takes its national currency into
-    ''' gMonedaNacional.
+    ''' gMonedaNacional, and its name into gMonedaNacionalNombre.
     ''' </summary>
     Public Sub ObtenerInformacionDelAlmacenSeleccionado(ByVal Almacen As Integer)
         Dim Datos As OleDb.OleDbDataReader = oMantAlmacenes.ConsultaDatosAlmacen(gBaseDeDatos, gServer, Almacen)
@@ -109,6 +109,7 @@ Module mdlInicio
         If Datos.HasRows Then
             Datos.Read()
             gMonedaNacional = Datos("MonedaNacional").ToString.Trim
+            gMonedaNacionalNombre = Datos("MonedaNacionalNombre").ToString.Trim
         End If
         Datos.Close()
     End Sub

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The adjustment of one purchase line to a counted product, which ucAplicarInventario opens through the
-''' default instance: it shows the document, the quantity counted and the line's stock, and proposes their
-''' difference as an entry (E, counted above stock) or an exit (S); Aceptar hands back the movement type, the
+''' default instance: it shows the document, the quantity counted and the product's stock in the warehouse
+''' that the count was taken against, and proposes their difference as an entry (E, counted above stock) or
+''' an exit (S); Aceptar hands back the movement type, the
 ''' quantity and the reason, and Cancelar no movement. Written from that call.
 ''' </summary>
 Public Class frmAplicarPI

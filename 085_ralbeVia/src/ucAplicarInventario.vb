@@ -202,7 +202,7 @@ Public Class ucAplicarInventario
                         Dim sMotivo As String = ""
                         ' Abrir cuadro de dialogo
                         frmAplicarPI.CantidadInventario = dgvProductos.Item(pro_ExistenciaVerificacion, pRenglonP).Value
-                        frmAplicarPI.CantidadExistencia = dgvCompras.Item(com_PiezasExistencia, pRenglonC).Value
+                        frmAplicarPI.CantidadExistencia = dgvProductos.Item(pro_ExistenciaSistema, pRenglonP).Value
                         ' When Remision has text, the document is shown as "R.I.C.T." with that
                         ' number. Otherwise it is a Factura numbered serie-numero, e.g. SFactura
                         ' "A" and NFactura "123" give "A-123". DBNull converts to "" through

@@ -949,6 +949,7 @@ Public Class ucTransferencias
         frmIngresoTransferencia.UcIngresarCompra1.BaseDeDatos = pBDD
         frmIngresoTransferencia.UcIngresarCompra1.Servidor = pSRV
         frmIngresoTransferencia.UcIngresarCompra1.AlmacenCompra = pAlmacen
+        frmIngresoTransferencia.UcIngresarCompra1.AlmacenNombre = pAlmacenNombre
         frmIngresoTransferencia.UcIngresarCompra1.DGyCP = pDGyCP
         frmIngresoTransferencia.UcIngresarCompra1.ProcesoDeOperacion = 6
         frmIngresoTransferencia.UcIngresarCompra1.IdCompraE() = IdCompraE
