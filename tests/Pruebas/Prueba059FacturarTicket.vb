@@ -56,7 +56,9 @@ Public Class Prueba059FacturarTicket
     ''' GenerarCFDI40 in its own demonstration mode (its VersionDeDemostracion parameter) on a paid
     ''' ticket of two products to a customer: the CFDI is built from the sale, its original chain
     ''' (059's stylesheet) sealed with the branch's key, the stamped XML kept in the branch's XML
-    ''' folder and the invoice written with its lines; the printout is shown.
+    ''' folder and the invoice written with its lines; the printout is shown. The sale substitutes an
+    ''' earlier invoice (relation 04, recorded as the till records the relation chosen with its print
+    ''' choice): the CFDI and the invoice's rows carry it, and the printout shows it.
     ''' </summary>
     <Fact>
     Public Sub EnModoDeDemostracionLaVentaSeFacturaSellaYGuarda()
@@ -72,6 +74,8 @@ Public Class Prueba059FacturarTicket
             PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & IdVentaE, Cliente)
             PruebaVentas.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, ClaveProdServ, ClaveUnidad) VALUES (0, 'P1', '31161500', 'H87')")
             PruebaVentas.Consulta("UPDATE VentasD SET IdCompraD = (SELECT MAX(IdCompraD) FROM AVI014COMD) WHERE Producto = 'P1' AND IdVentaE = @v", IdVentaE)
+            Const UUIDSustituido = "0E0D9C5B-1A2B-4C3D-8E9F-A0B1C2D3E4F5"
+            Call New clsALVIVIO.clsMantOpCaja().UUIDsRelacionados(PruebaVentas.Base, "SERVIDOR\INSTANCIA,1433", IdVentaE, 0, "04", 7, UUIDSustituido).Close()
 
             Dim IdFacturaE As Integer = 0, Codigo As String = "", Mensaje As String = "", Serie As String = "", Folio As String = ""
             Dim NombrePDF As String = "", ArchivoPDF As String = "", NombreXML As String = "", ArchivoXML As String = ""
@@ -99,7 +103,8 @@ Public Class Prueba059FacturarTicket
             Dim Conceptos = c.SelectNodes("cfdi:Conceptos/cfdi:Concepto", ns).Cast(Of Xml.XmlElement).ToList()
             Assert.Equal({"P1|31161500|2.000000|100.0000", "P2||1.000000|150.0000"},
                          Conceptos.Select(Function(n) String.Join("|", {"NoIdentificacion", "ClaveProdServ", "Cantidad", "Importe"}.Select(Function(a) n.GetAttribute(a)))).ToArray())
-            Dim Cadena = "||4.0|F|41|" & c.GetAttribute("Fecha") & "|01|30001000000500003416|250.0000|MXN|250.0000|I|01|PUE|44100|EKU9003173C9|MATRIZ|601|XIA190128J61|"
+            Assert.Equal({"04", UUIDSustituido}, {c.SelectSingleNode("cfdi:CfdiRelacionados/@TipoRelacion", ns).Value, c.SelectSingleNode("cfdi:CfdiRelacionados/cfdi:CfdiRelacionado/@UUID", ns).Value})
+            Dim Cadena = "||4.0|F|41|" & c.GetAttribute("Fecha") & "|01|30001000000500003416|250.0000|MXN|250.0000|I|01|PUE|44100|04|" & UUIDSustituido & "|EKU9003173C9|MATRIZ|601|XIA190128J61|"
             Using Rsa As New Security.Cryptography.RSACryptoServiceProvider
                 Rsa.FromXmlString(New G3SOpenSSLKey.G3SOpenSSL().DecodePEMKey(Prueba044CancelarFacturas.LlavePEM))
                 Dim Firma = Convert.FromBase64String(c.GetAttribute("Sello"))
@@ -117,11 +122,13 @@ Public Class Prueba059FacturarTicket
             Assert.Equal({CObj(IdVentaE), "F", 41, 250D, "XIA190128J61", "SINVALOR-7FF6-43EC-A705-3EE2DE7A3048"},
                          PruebaVentas.Consulta("SELECT IdVentaE, Serie, Folio, CAST(Total AS DECIMAL(18,2)), Receptor_rfc, UUID FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE))
             Assert.Equal(2L, CLng(PruebaVentas.Consulta("SELECT COUNT(*) FROM Comprobante40D WHERE IdFacturaE = @v", IdFacturaE)(0)))
+            Assert.Equal({CObj("04"), UUIDSustituido}, PruebaVentas.Consulta("SELECT TipoDeRelacion, UUID FROM Comprobante40UUIDRelacionados WHERE IdFacturaE = @v", IdFacturaE))
             ' The printout (067) hands the viewer the invoice with its issuer and receiver.
             Dim Impreso = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmRptFactura40G" AndAlso f.Visible)
             Dim Factura = PruebaReportes.Mostrado(Impreso, "Factura")
             Assert.Single(Factura)
             Assert.Contains("|EKU9003173C9|MATRIZ|" & Cliente & "|XIA190128J61|TORNILLOS DEL NORTE|4.0|F|41|", Factura(0))
+            Assert.Equal({IdFacturaE & "|04|" & UUIDSustituido}, PruebaReportes.Mostrado(Impreso, "rptUUIDRelacionados: Relacionados"))
             Impreso.Close()
         End Using
     End Sub
