@@ -31,9 +31,10 @@ Public Class Prueba029Conversiones
     <Fact>
     Public Sub CuatroCajasSeConviertenEnPiezas()
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (929, 'PROVEEDOR CONVERSION')")
-        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'MATRIZ')")
         Dim jabon = "K" & (Now.Ticks Mod 100000000L)
-        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha, Remision, TotalSurtido) VALUES (1, 929, 'R', NOW(), 'R-029', 600)")
+        Dim almacen As Integer = 880000 + CInt(Now.Ticks Mod 100000)
+        PruebaExistencias.Sucursal(almacen, "SUCURSAL ABARROTES")
+        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha, Remision, TotalSurtido) VALUES (@v0, 929, 'R', NOW(), 'R-029', 600)", almacen)
         Dim compra = Consulta("SELECT MAX(IdCompraE) FROM AVI014COM")(0)
         Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Contenido, ClaveUnidad, Almacen, Cantidad, Costo, Importe) " &
                  "VALUES (@v0, @v1, 'JABON CAJA', 1, 'H87', 1, 10, 60, 600)", compra, jabon)
@@ -59,7 +60,7 @@ Public Class Prueba029Conversiones
         Dim consultados As New List(Of Object)
         Dim entrada As Object
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim mdi = Sesion.Iniciar(almacen)
             Dim f = Prueba046Catalogos.Abrir(mdi, "ComConversionUDM")
             Prueba046Catalogos.CuandoAbra("frmConvertirProducto",
                 Sub(p)
@@ -70,8 +71,7 @@ Public Class Prueba029Conversiones
                         Dim letra As New KeyPressEventArgs("A"c)
                         Tecla.Invoke(proveedor, {letra})
                         Assert.True(letra.Handled)
-                        proveedor.Text = "929"
-                        Tecla.Invoke(proveedor, {New KeyPressEventArgs(ChrW(13))})
+                        Sesion.Escribir(proveedor, "929", ChrW(13))
                         Assert.Equal("PROVEEDOR CONVERSION", Caja(p, "tbNombreProveedor").Text)
                         CType(Caja(p, "btnProcesar"), Button).PerformClick()
                         Dim compras = CType(Caja(p, "dgvCompras"), DataGridView)
@@ -121,12 +121,25 @@ Public Class Prueba029Conversiones
                 End Sub)
             Entrar(lista, 0, 1)
             CType(Caja(f, "btnConsultar"), Button).PerformClick()
+
+            ' Compras > Reportes > Existencias por compra, for the supplier: the boxes converted are
+            ' under the conversions sent, not the transfers, and 6 are left.
+            Dim existencias = PruebaReportes.AbrirReporte(mdi, "ComRepExistenciasPorCompra", "frmConsultaExistenciasPorCompra")
+            CType(Caja(existencias, "rbtnTodos"), RadioButton).PerformClick()
+            CType(Caja(existencias, "rbtnLocal"), RadioButton).PerformClick()
+            CType(Caja(existencias, "chbUsarFechas"), CheckBox).Checked = False
+            Sesion.Escribir(Caja(existencias, "tbProveedor"), "929", ChrW(13))
+            CType(Caja(existencias, "btnBuscar"), Button).PerformClick()
+            Dim renglon = CType(Caja(existencias, "dgvCompras"), DataGridView).Rows.Cast(Of DataGridViewRow).
+                Single(Function(r) CStr(r.Cells(0).Value) = "" AndAlso CInt(r.Cells(3).Value) = CInt(Consulta("SELECT IdCompraD FROM AVI014COMD WHERE IdCompraE = @v0", compra)(0)))
+            Assert.Equal({10D, 0D, 4D, 6D}, {CDec(renglon.Cells(14).Value), CDec(renglon.Cells(17).Value), CDec(renglon.Cells(19).Value), CDec(renglon.Cells(25).Value)})
+            existencias.Close()
             mdi.Dispose()
         End Using
         Assert.Empty(errores)
         Assert.Equal(New Object() {CInt(entrada), 1, 48D, jabon, False},
                      {CInt(consultados(0)), consultados(1), CDec(consultados(2)), consultados(3), consultados(4)})
-        Dim existencia = Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v0", jabon)
+        Dim existencia = Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = @v0 AND Producto = @v1", almacen, jabon)
         Assert.Equal(54D, CDec(existencia(0)))
         Assert.Equal(5D, CDec(Consulta("SELECT Costo FROM AVI014COMD WHERE IdCompraE = @v0", entrada)(0)))
     End Sub

@@ -14,6 +14,21 @@ Public Class PruebaExistencias
         Prueba046Catalogos.Consulta($"INSERT INTO VentasD (IdVentaE, Producto, Descripcion, Cantidad, Precio, Importe) SELECT MAX(IdVentaE), @v, 'TORNILLO', {vendido}, 5, {vendido * 5} FROM VentasE", producto)
     End Sub
 
+    ''' <summary>A branch a test logs in to, with the fiscal regime and the currency (code and name) the login reads.</summary>
+    Friend Shared Sub Sucursal(almacen As Integer, nombre As String)
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, MonedaNacionalNombre) VALUES ({almacen}, @v, 'EKU9003173C9', 601, 'MXN', 'PESO MEXICANO')", nombre)
+    End Sub
+
+    ''' <summary>
+    ''' The program started and logged in to a branch, with Herramientas > Actualizar XMLs pressed so
+    ''' that its screens list the branches and products just recorded.
+    ''' </summary>
+    Friend Shared Function SesionEn(almacen As Integer) As ALVIVIO.mdiMenuPrincipal
+        Dim mdi = Sesion.Iniciar(almacen)
+        CType(mdi.GetType().GetProperty("HerrActualizarXMLs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+        Return mdi
+    End Function
+
     ''' <summary>
     ''' The quick stock lookup, opened as 089's order screens open it (ClicEnBtnF4): the text typed
     ''' finds the branch's products with what was bought less what was sold; one sold out is in red.
@@ -300,27 +315,30 @@ Public Class PruebaExistencias
             mdi.Dispose()
         End Using
     End Sub
-    ''' <summary>The counts of the two products of InventarioAbierto, verified (A: 10 in the system, 6 counted; B: 2 and 5).</summary>
-    Friend Shared Sub CuentasVerificadas(marca As String, almacen As Integer)
-        For Each cuenta In {({"A", "10", "6"}), ({"B", "2", "5"})}
+    ''' <summary>The counts of the two products of InventarioAbierto, verified (A: sistemaA in the system, 6 counted; B: 2 and 5).</summary>
+    Friend Shared Sub CuentasVerificadas(marca As String, almacen As Integer, Optional sistemaA As Integer = 10)
+        For Each cuenta In {({"A", CStr(sistemaA), "6"}), ({"B", "2", "5"})}
             Prueba046Catalogos.Consulta($"INSERT INTO AVI016INVD (IdInventarioE, Almacen, Nave, Zona, Anaquel, Producto, ExistenciaSistema, PrecioCompra, ExistenciaCaptura, FechaDeCaptura, UsuarioDeCaptura, ExistenciaVerificacion, FechaDeVerificacion, UsuarioDeVerificacion) SELECT MAX(IdInventarioE), {almacen}, 1, 1, 1, @v, {cuenta(1)}, 2, {cuenta(2)}, NOW(), 'CAJERO1', {cuenta(2)}, NOW(), 'CAJERO1' FROM AVI016INVE", marca & cuenta(0))
         Next
     End Sub
 
     ''' <summary>
     ''' Productos > Inventario > Aplicar inventario: Buscar lists the branch's inventory, its shelf is applied; each counted
-    ''' product is applied to its purchase line through the adjustment dialog (an exit of what is missing, an entry of
-    ''' what is over), so the stock becomes the count, also what its purchase line offers; a product already applied is
-    ''' refused; the inventory is applied.
+    ''' product is applied to its first purchase line through the adjustment dialog, which proposes the difference to the
+    ''' stock the count was taken against (A, bought twice, 15: an exit of 9; B: an entry of 3), so the stock becomes the
+    ''' count; a product already applied is refused; the inventory is applied. The stock inquiries (Productos > Reportes >
+    ''' Existencias, Compras > Reportes > Existencias por compra, Ventas > Reportes > Existencias por venta) show what the
+    ''' inventory subtracted and added, and the stock it left.
     ''' </summary>
     <Fact>
     Public Sub AplicarUnInventarioDejaLaExistenciaContada()
         Using contestador As New ContestadorDeMensajes
             Dim marca As String = "IA" & (Now.Ticks Mod 100000000)
             Dim almacen = InventarioAbierto(marca)
-            CuentasVerificadas(marca, almacen)
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            CompraYVenta(marca & "A", almacen, 5, 0)
+            CuentasVerificadas(marca, almacen, 15)
+            Sucursal(almacen, "BODEGA")
+            Dim mdi = SesionEn(almacen)
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvAplicarInventario")
             CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
             Dim clic = Sub(rejilla As DataGridView, columna As Integer, renglon As Integer)
@@ -329,6 +347,7 @@ Public Class PruebaExistencias
                        End Sub
             clic(CType(Prueba046Catalogos.Caja(lista, "dgvInventariosE"), DataGridView), 2, 0)
             Entrar(CType(Prueba046Catalogos.Caja(lista, "dgvInventariosA"), DataGridView), 0, 0)
+            Dim propuestas As New List(Of String)
             Prueba046Catalogos.CuandoAbra("frmAplicarInventario",
                 Sub(f)
                     Dim productos = CType(Prueba046Catalogos.Caja(f, "dgvProductos"), DataGridView)
@@ -337,7 +356,8 @@ Public Class PruebaExistencias
                         clic(productos, 6, producto)
                         Prueba046Catalogos.CuandoAbra("frmAplicarPI",
                             Sub(d)
-                                Prueba046Catalogos.Caja(d, "tbMotivo").Text = "CONTEO ANUAL"
+                                propuestas.Add(If(CType(Prueba046Catalogos.Caja(d, "rbSalida"), RadioButton).Checked, "Salida ", "Entrada ") & CDec(Prueba046Catalogos.Caja(d, "tbCantidadAjuste").Text).ToString("0"))
+                                Sesion.Escribir(Prueba046Catalogos.Caja(d, "tbMotivo"), "CONTEO ANUAL")
                                 CType(Prueba046Catalogos.Caja(d, "btnAceptar"), Button).PerformClick()
                             End Sub)
                         clic(compras, compras.Columns("comPiezasAInventario").Index, 0)
@@ -349,12 +369,49 @@ Public Class PruebaExistencias
             CType(Prueba046Catalogos.Caja(lista, "btnAplicarAnaquel"), Button).PerformClick()
             Application.DoEvents()
             Assert.Contains("ya ha sido aplicado", contestador.Mensajes.Single())
+            Assert.Equal({"Salida 9", "Entrada 3"}, propuestas)
             Assert.Equal({6D, 5D}, {Existencia(marca & "A", almacen), Existencia(marca & "B", almacen)})
-            Dim compra = Prueba046Catalogos.Consulta("SELECT IdCompraE FROM AVI014COMD WHERE Producto = @v", marca & "A")(0)
-            Assert.Equal(6D, CDec(Prueba046Catalogos.Consulta($"CALL sp_ConsultaProductosParaTraspaso({compra})")(2)))
+            Dim compra = Prueba046Catalogos.Consulta("SELECT MIN(IdCompraE) FROM AVI014COMD WHERE Producto = @v", marca & "A")(0)
+            Assert.Equal(1D, CDec(Prueba046Catalogos.Consulta($"CALL sp_ConsultaProductosParaTraspaso({compra})")(2)))
             Dim movimientos = Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(CONCAT_WS(':', CantidadAgregada, CantidadRestada, CONCAT(MotivoDeAgregar, MotivoDeRestar), Usuario) ORDER BY IdMovimiento) FROM AVI016INVM m JOIN AVI016INVE e ON e.IdInventarioE = m.IdInventarioE WHERE e.Almacen = " & almacen)
-            Assert.Equal("0.000:4.000:CONTEO ANUAL:CAJERO1,3.000:0.000:CONTEO ANUAL:CAJERO1", CStr(movimientos(0)))
-            Assert.Equal({"1", "CAJERO1"}, Prueba046Catalogos.Consulta("SELECT CONCAT(Aplicado + 0), UsuarioDeAplicacion FROM AVI016INVE WHERE Almacen = " & almacen).Select(Function(x) CStr(x)))
+            Assert.Equal($"0.000:9.000:CONTEO ANUAL:{Sesion.Usuario},3.000:0.000:CONTEO ANUAL:{Sesion.Usuario}", CStr(movimientos(0)))
+            Assert.Equal({"1", Sesion.Usuario}, Prueba046Catalogos.Consulta("SELECT CONCAT(Aplicado + 0), UsuarioDeAplicacion FROM AVI016INVE WHERE Almacen = " & almacen).Select(Function(x) CStr(x)))
+
+            ' Inventory added, subtracted and stock: by branch, of each product.
+            Dim f1 = PruebaReportes.AbrirReporte(mdi, "ProRepExistencias", "frmConsultaExistenciasPorAlmacen")
+            Dim filtro = Prueba046Catalogos.Caja(f1, "UcFiltroGeneral1")
+            CType(Prueba046Catalogos.Caja(filtro, "cmbOrden"), ComboBox).SelectedIndex = 0
+            CType(Prueba046Catalogos.Caja(filtro, "cmbDireccion"), ComboBox).SelectedIndex = 0
+            Sesion.Escribir(Prueba046Catalogos.Caja(filtro, "tbBuscar"), marca)
+            CType(Prueba046Catalogos.Caja(filtro, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim filas = CType(Prueba046Catalogos.Caja(f1, "dgvAlmacenes"), DataGridView).Rows.Cast(Of DataGridViewRow)
+            Assert.Equal({"A:0:9:6", "B:3:0:5"}, filas.Select(Function(r) $"{CStr(r.Cells(2).Value).Substring(marca.Length)}:{CDec(r.Cells(13).Value):0}:{CDec(r.Cells(14).Value):0}:{CDec(r.Cells(15).Value):0}"))
+            f1.Close()
+            ' By purchase: the first line of A, the line of B.
+            ' The screen looks up the supplier its last search saved (machine-wide): none.
+            SaveSetting("AVI7", "CEXC", "PRO", "0")
+            Dim f2 = PruebaReportes.AbrirReporte(mdi, "ComRepExistenciasPorCompra", "frmConsultaExistenciasPorCompra")
+            CType(Prueba046Catalogos.Caja(f2, "rbtnTodos"), RadioButton).PerformClick()
+            CType(Prueba046Catalogos.Caja(f2, "rbtnLocal"), RadioButton).PerformClick()
+            CType(Prueba046Catalogos.Caja(f2, "chbUsarFechas"), CheckBox).Checked = False
+            CType(Prueba046Catalogos.Caja(f2, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim lineas = CType(Prueba046Catalogos.Caja(f2, "dgvCompras"), DataGridView).Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells(0).Value Is Nothing OrElse CStr(r.Cells(0).Value) = "").ToList()
+            Dim renglones = {marca & "A", marca & "B"}.Select(Function(p) CInt(Prueba046Catalogos.Consulta("SELECT MIN(IdCompraD) FROM AVI014COMD WHERE Producto = @v", p)(0)))
+            Assert.Equal({"0:9:1", "3:0:5"}, renglones.Select(Function(id) lineas.Where(Function(r) CInt(r.Cells(3).Value) = id).Select(Function(r) $"{CDec(r.Cells(23).Value):0}:{CDec(r.Cells(24).Value):0}:{CDec(r.Cells(25).Value):0}").Single()))
+            f2.Close()
+            ' By sale: today's sales of the branch, with each product's inventory and stock.
+            Dim f3 = PruebaReportes.AbrirReporte(mdi, "VenRepExistenciasPorVenta", "frmConsultaExistenciasPorVenta")
+            CType(Prueba046Catalogos.Caja(f3, "rbtnTodos"), RadioButton).PerformClick()
+            CType(Prueba046Catalogos.Caja(f3, "rbtnLocal"), RadioButton).PerformClick()
+            CType(Prueba046Catalogos.Caja(f3, "dtpFechaVenta"), DateTimePicker).Value = Now
+            CType(Prueba046Catalogos.Caja(f3, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim vendidos = CType(Prueba046Catalogos.Caja(f3, "dgvVentas"), DataGridView).Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(3).Value) <> "")
+            Assert.Equal({"A:0:9:6", "B:3:0:5", "A:0:9:6"}, vendidos.Select(Function(r) $"{CStr(r.Cells(3).Value).Substring(marca.Length)}:{CDec(r.Cells(23).Value):0}:{CDec(r.Cells(24).Value):0}:{CDec(r.Cells(25).Value):0}"))
+            f3.Close()
+            Assert.Single(contestador.Mensajes)
             mdi.Dispose()
         End Using
     End Sub
@@ -391,9 +448,11 @@ Public Class PruebaExistencias
     End Sub
 
     ''' <summary>
-    ''' Compras > Transferencia de producto, Nuevo: a purchase of two products in one warehouse; the
-    ''' transfer is refused without a receiving warehouse, then 4 and 2 pieces are sent to the other:
-    ''' the sender's stock goes down by them, the receiver's up, and the list shows the shipment.
+    ''' Compras > Transferencia de producto, Nuevo: a purchase of two products in the branch logged in
+    ''' to; the transfer is refused without a receiving warehouse, then 4 and 2 pieces are sent to the
+    ''' other: the sender's stock goes down by them, the receiver's up, and the list shows the shipment.
+    ''' Logged in at the receiving branch, Ingresar on the shipment's entry opens the receiving screen
+    ''' with the branch's name.
     ''' </summary>
     <Fact>
     Public Sub UnaTransferenciaMueveLaExistenciaEntreAlmacenes()
@@ -401,25 +460,16 @@ Public Class PruebaExistencias
             Dim origen As Integer = 820000 + CInt(Now.Ticks Mod 50000) * 2
             Dim destino As Integer = origen + 1
             Dim marca As String = "TR" & origen
-            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({origen}, 'ORIGEN'), ({destino}, 'DESTINO')")
+            Sucursal(origen, "ORIGEN")
+            Sucursal(destino, "DESTINO " & destino)
             Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES ({origen}, 1, NOW())")
             For Each producto In {marca & "A", marca & "B"}
                 Prueba046Catalogos.Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, 'CLAVO')", producto)
                 Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), @v, 'CLAVO', 10, 3, 30 FROM AVI014COM", producto)
             Next
-            Dim almacenes As New DataTable("Almacenes")
-            almacenes.Columns.Add("Almacen", GetType(Integer))
-            almacenes.Columns.Add("Nombre")
-            almacenes.Rows.Add(origen, "ORIGEN")
-            almacenes.Rows.Add(destino, "DESTINO")
-            Dim datos As New DataSet
-            datos.Tables.Add(almacenes)
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-            Globales.GetField("gAlmacen").SetValue(Nothing, origen)
-            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
-            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = SesionEn(origen)
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ComTransferenciaDeProducto")
+            CType(Prueba046Catalogos.Caja(lista, "rbtnTodo"), RadioButton).PerformClick()
             CType(Prueba046Catalogos.Caja(lista, "btnNuevo"), Button).PerformClick()
             Application.DoEvents()
             Dim f = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmTransferencia")
@@ -441,7 +491,24 @@ Public Class PruebaExistencias
             Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvRegistros"), DataGridView)
             Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(1).Value) = "TR" AndAlso CInt(r.Cells(3).Value) = destino AndAlso CInt(r.Cells(5).Value) = origen)
             mdi.Dispose()
-            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
+
+            mdi = SesionEn(destino)
+            lista = Prueba046Catalogos.Abrir(mdi, "ComTransferenciaDeProducto")
+            CType(Prueba046Catalogos.Caja(lista, "rbtnRecibidos"), RadioButton).PerformClick()
+            CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
+            rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvRegistros"), DataGridView)
+            Dim entrada = rejilla.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = "TA" AndAlso CInt(r.Cells(3).Value) = destino)
+            Dim recibe As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmIngresarTransferencia",
+                Sub(i)
+                    recibe = Prueba046Catalogos.Caja(i, "tbAlmacenNombre").Text
+                    i.Close()
+                End Sub)
+            Entrar(rejilla, entrada.Index, 1)
+            CType(Prueba046Catalogos.Caja(lista, "btnIngresarTransferencia"), Button).PerformClick()
+            Assert.Equal("DESTINO " & destino, recibe)
+            Assert.Equal(2, contestador.Mensajes.Count)
+            mdi.Dispose()
         End Using
     End Sub
 

@@ -308,24 +308,34 @@ Public Class PruebaReportes
     End Sub
 
     ''' <summary>
-    ''' 084's movements printout of a till and a day, as 060's till list opens it: the cover by
-    ''' payment form (sales and instalments), the day's sales, instalments and service payments, and
+    ''' Ventas > Reportes > Detalle de movimientos, logged in to a branch: the till chosen in the list
+    ''' opens 084's movements printout of a day: the cover by payment form (sales and instalments,
+    ''' not the payment of a sale cancelled), the day's sales, instalments and service payments, and
     ''' the instalments due that day.
     ''' </summary>
     <Fact>
     Public Sub MovimientosDeUnaCajaEnUnDia()
-        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-05 12:00|902|4|R3:1:10", "2031-03-06 12:00|902|1|R3:5:10")
+        Dim almacen As Integer = 870000 + CInt(Now.Ticks Mod 100000)
+        PruebaExistencias.Sucursal(almacen, "SUCURSAL CAJAS")
+        EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-05 12:00|902|4|R3:1:10", "2031-03-06 12:00|902|1|R3:5:10", "2031-03-05 12:30|901|1|R1:8:10")
         Dim primera = CInt(Ejecutar("SELECT MIN(IdVentaE) FROM VentasE WHERE YEAR(FechaDeVenta) = 2031"))
-        Ejecutar("UPDATE VentasE SET Caja = 92 WHERE YEAR(FechaDeVenta) = 2031;" &
+        Ejecutar($"UPDATE VentasE SET Almacen = {almacen}, Caja = 92 WHERE YEAR(FechaDeVenta) = 2031;" &
+                 $"UPDATE VentasE SET OperacionCancelada = TRUE WHERE IdVentaE = {primera + 3};" &
+                 $"INSERT INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES ({almacen}, 92, 'CAJA 92');" &
                  "DELETE FROM Pagos WHERE YEAR(FechaPago) = 2031; DELETE FROM PagosPOSE WHERE YEAR(FechaDePago) = 2031;" &
                  "INSERT INTO Pagos (IdVentaE, IdAbonoE, Almacen, Caja, FechaPago, FormaDePagoP, MonedaP, Monto, MontoMN, Pagado, PagadoMN) VALUES" &
-                 $" ({primera}, 0, 1, 92, '2031-03-05 10:01', '01', 'MXN', 70, 70, 70, 70), ({primera + 1}, 0, 1, 92, '2031-03-05 12:01', '04', 'MXN', 10, 10, 10, 10)," &
-                 $" ({primera + 1}, 1, 1, 92, '2031-03-05 13:00', '01', 'MXN', 15, 15, 15, 15), ({primera + 2}, 0, 1, 92, '2031-03-06 12:01', '01', 'MXN', 50, 50, 50, 50);" &
-                 "INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja, Conceptos, ValorTotal, ValorTotalMN) VALUES ('2031-03-05 11:00', 1, 92, 2, 120, 120);" &
+                 $" ({primera}, 0, {almacen}, 92, '2031-03-05 10:01', '01', 'MXN', 70, 70, 70, 70), ({primera + 1}, 0, {almacen}, 92, '2031-03-05 12:01', '04', 'MXN', 10, 10, 10, 10)," &
+                 $" ({primera + 1}, 1, {almacen}, 92, '2031-03-05 13:00', '01', 'MXN', 15, 15, 15, 15), ({primera + 2}, 0, {almacen}, 92, '2031-03-06 12:01', '01', 'MXN', 50, 50, 50, 50)," &
+                 $" ({primera + 3}, 0, {almacen}, 92, '2031-03-05 12:31', '01', 'MXN', 80, 80, 80, 80);" &
+                 $"INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja, Conceptos, ValorTotal, ValorTotalMN) VALUES ('2031-03-05 11:00', {almacen}, 92, 2, 120, 120);" &
                  $"INSERT INTO CalendarioDePagos VALUES ({primera + 2}, 1, '2031-03-05', 25)")
         Using contestador As New ContestadorDeMensajes
             Dim caratula As String() = Nothing, ventas As String() = Nothing, abonos As String() = Nothing
             Dim servicios As String() = Nothing, porRecibir As String() = Nothing
+            Dim mdi = Sesion.Iniciar(almacen)
+            Dim lista = Prueba046Catalogos.Abrir(mdi, "VenRepDetalleDeMovimientos")
+            Dim cajas = Caja(Of DataGridView)(lista, "dgvCajas")
+            cajas.CurrentCell = cajas.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(1).Value) = 92).Cells(0)
             Prueba046Catalogos.CuandoAbra("frmDetalleDeMovimientos",
                 Sub(f)
                     Try
@@ -340,11 +350,12 @@ Public Class PruebaReportes
                         f.Close()
                     End Try
                 End Sub)
-            Call New clsImprimirDetalleMovimientos.clsImprimirDetalleMovimientos().ImprimirDetalleDeMovimientos("SERVIDOR", Base, 1, "MATRIZ", 92, True, "", 1, "")
+            Caja(Of Button)(lista, "btnMovimientosDeCaja").PerformClick()
+            mdi.Dispose()
             Assert.Empty(contestador.Mensajes)
             Assert.Equal({"01|EFECTIVO|70|15|85", "04|TARJETA DE CREDITO|10|0|10"}, caratula)
-            Assert.Equal({$"{primera}|10:00:00|901|CLIENTE REPORTE UNO||70|70|False", $"{primera + 1}|12:00:00|902|CLIENTE REPORTE DOS||10|10|False"},
-                         ventas)
+            Assert.Equal({$"{primera}|10:00:00|901|CLIENTE REPORTE UNO||70|70|False", $"{primera + 1}|12:00:00|902|CLIENTE REPORTE DOS||10|10|False",
+                          $"{primera + 3}|12:30:00|901|CLIENTE REPORTE UNO||80|80|True"}, ventas)
             Assert.Equal({$"{primera + 1}|1|13:00:00|01|15"}, abonos)
             Assert.Equal({"2|120"}, servicios.Select(Function(r) String.Join("|", r.Split("|"c).Skip(2).Take(2))).ToArray())
             Assert.Equal({$"{primera + 2}|902|CLIENTE REPORTE DOS|1|2031-03-05|25"}, porRecibir)
