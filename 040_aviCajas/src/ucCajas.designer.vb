@@ -73,6 +73,7 @@ Partial Class ucCajas
         Me.dgvImpresoraTermicaTickets = New System.Windows.Forms.DataGridViewButtonColumn()
         Me.dgvImpresoraMatrizTickets = New System.Windows.Forms.DataGridViewButtonColumn()
         Me.dgvImpresoraDocumentos = New System.Windows.Forms.DataGridViewButtonColumn()
+        Me.dgvQuitarImpresora = New System.Windows.Forms.DataGridViewButtonColumn()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.tbCaja = New System.Windows.Forms.TextBox()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -531,7 +532,7 @@ Partial Class ucCajas
         Me.dgvImpresoras.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle6
         Me.dgvImpresoras.ColumnHeadersHeight = 29
         Me.dgvImpresoras.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.dgvImpresoras.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgvAlmacen, Me.dgvCaja, Me.dgvImpresoraTermicaTickets, Me.dgvImpresoraMatrizTickets, Me.dgvImpresoraDocumentos})
+        Me.dgvImpresoras.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgvAlmacen, Me.dgvCaja, Me.dgvImpresoraTermicaTickets, Me.dgvImpresoraMatrizTickets, Me.dgvImpresoraDocumentos, Me.dgvQuitarImpresora})
         DataGridViewCellStyle11.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle11.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle11.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -592,6 +593,13 @@ Partial Class ucCajas
         Me.dgvImpresoraDocumentos.MinimumWidth = 6
         Me.dgvImpresoraDocumentos.Name = "dgvImpresoraDocumentos"
         Me.dgvImpresoraDocumentos.Width = 125
+        '
+        'dgvQuitarImpresora
+        '
+        Me.dgvQuitarImpresora.HeaderText = "Quitar"
+        Me.dgvQuitarImpresora.Name = "dgvQuitarImpresora"
+        Me.dgvQuitarImpresora.Text = "Quitar"
+        Me.dgvQuitarImpresora.UseColumnTextForButtonValue = True
         '
         'Label2
         '
@@ -1060,6 +1068,7 @@ Partial Class ucCajas
     Friend WithEvents dgvImpresoraTermicaTickets As DataGridViewButtonColumn
     Friend WithEvents dgvImpresoraMatrizTickets As DataGridViewButtonColumn
     Friend WithEvents dgvImpresoraDocumentos As DataGridViewButtonColumn
+    Friend WithEvents dgvQuitarImpresora As DataGridViewButtonColumn
     Friend WithEvents pbVideoTutorial As System.Windows.Forms.PictureBox
     Friend WithEvents tpPoliticas As System.Windows.Forms.TabPage
     Friend WithEvents gbPoliticas As System.Windows.Forms.GroupBox

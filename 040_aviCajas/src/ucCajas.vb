@@ -1274,6 +1274,8 @@ Fin_InicializarControl:
                 dgvImpresoras.Item(2, Impresora).Value = ""
                 dgvImpresoras.Item(3, Impresora).Value = ""
                 dgvImpresoras.Item(4, Impresora).Value = ""
+                ' Saving the register afterwards sends no printer back.
+                ImpresoraTermicaTickets = Nothing : ImpresoraMatrizTickets = Nothing : ImpresoraDocumentos = Nothing
             End If
         End If
 

@@ -97,4 +97,41 @@ Public Class Prueba046CajasYCotizadores
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Modificar on a till with its printers: the printers tab lists them; Quitar, confirmed,
+    ''' empties the row and the till's record, and Aceptar saves the till with no printer.
+    ''' </summary>
+    <Fact>
+    Public Sub QuitarLasImpresorasDeUnaCaja()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Consulta("INSERT INTO AVI020MEM (Descripcion) VALUES ('TICKET')")
+            Consulta("INSERT INTO AVI021LEY (Descripcion) VALUES ('GRACIAS')")
+            Dim numero As Integer = CInt(Now.Ticks Mod 900) + 100
+            Consulta("DELETE FROM AVI022CAJ WHERE Almacen = 1 AND Caja = @v", numero)
+            Consulta("INSERT INTO AVI022CAJ (Almacen, Caja, Descripcion, MembreteTT, LeyendaTT, ImpresoraTickets1, ImpresoraTickets2, ImpresoraDocumentos) " &
+                     "SELECT 1, @v, 'CAJA', MAX(Membrete), (SELECT MAX(Leyenda) FROM AVI021LEY), 'TERMICA', 'MATRIZ', 'LASER' FROM AVI020MEM", numero)
+            Dim Impresoras = Function() String.Join("|", Consulta("SELECT ImpresoraTickets1, ImpresoraTickets2, ImpresoraDocumentos FROM AVI022CAJ WHERE Almacen = 1 AND Caja = @v", numero).Select(Function(v) If(IsDBNull(v), "-", CStr(v))))
+            Dim mdi = MenuPrincipal()
+            Dim rejilla As Form = Abrir(mdi, "AlmCajCajas")
+            Seleccionar(CType(Caja(rejilla, "dgvRegistros"), DataGridView), numero)
+            Dim listadas As String = Nothing, quitadas As String = Nothing, enLaBase As String = Nothing
+            CuandoAbra("frmCajas", Sub(f)
+                                       Dim dgv = CType(Caja(f, "dgvImpresoras"), DataGridView)
+                                       Dim Fila = Function() String.Join("|", Enumerable.Range(2, 3).Select(Function(c) CStr(dgv(c, 0).Value)))
+                                       listadas = Fila()
+                                       Prueba044CancelarFacturas.ClicEnCelda(dgv, dgv.Columns("dgvQuitarImpresora").Index, 0)
+                                       quitadas = Fila()
+                                       enLaBase = Impresoras()
+                                       Aceptar(f)
+                                   End Sub)
+            CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
+            Assert.Equal("TERMICA|MATRIZ|LASER", listadas)
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Se quitarán las impresoras asignadas"))
+            Assert.Equal("||", quitadas)
+            Assert.Equal("-|-|-", enLaBase)
+            Assert.Equal("-|-|-", Impresoras())
+            mdi.Dispose()
+        End Using
+    End Sub
+
 End Class

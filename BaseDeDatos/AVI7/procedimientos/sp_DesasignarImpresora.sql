@@ -1,0 +1,13 @@
+-- Quita las impresoras asignadas a una caja (042 clsMantImpresoras.DesasignarImpresora; 040 ucCajas,
+-- columna Quitar de la rejilla de impresoras); Resultado = 'OK' o 'NOK'.
+DROP PROCEDURE IF EXISTS sp_DesasignarImpresora;
+DELIMITER //
+CREATE PROCEDURE sp_DesasignarImpresora(IN pAlmacen INT, IN pCaja INT)
+BEGIN
+    DECLARE EXIT HANDLER FOR SQLEXCEPTION SELECT 'NOK' AS Resultado;
+    UPDATE AVI022CAJ
+       SET ImpresoraTickets1 = NULL, ImpresoraTickets2 = NULL, ImpresoraDocumentos = NULL
+     WHERE Almacen = pAlmacen AND Caja = pCaja;
+    SELECT 'OK' AS Resultado;
+END //
+DELIMITER ;
