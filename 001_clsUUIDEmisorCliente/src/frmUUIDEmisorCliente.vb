@@ -205,8 +205,9 @@ Public Class frmUUIDEmisorCliente
         pArrIAE = wArrIAE
         pArrUUID = wArrUUID
 
-        ' The form is hidden, not closed, so the outputs stay readable from this instance.
-        Hide()
+        ' The form is hidden, not closed, so the outputs stay readable from this instance; the
+        ' dialog result ends ShowDialog (under Mono, Hide alone leaves the caller's window disabled).
+        DialogResult = DialogResult.OK
     End Sub
 
     ''' <summary>
@@ -393,15 +394,15 @@ Public Class frmUUIDEmisorCliente
             wDs = oFacturacion.DSFacturasEmitidasPorReceptorC(pBaseDeDatos, pServidor, PageSize, PageNumber, wPaginas, pCliente)
         End If
 
-        ' Expects a table named "UUIDs" with Fecha, Serie, Folio, Complemento_UUID and Total
-        ' columns.
+        ' Expects a table named "UUIDs" with IdFacturaE, IdAbonoE, Fecha, Serie, Folio,
+        ' Complemento_UUID and Total columns.
         If wDs.Tables("UUIDs").Rows.Count > 0 Then
             For wCont As Integer = 0 To wDs.Tables("UUIDs").Rows.Count - 1
                 dgvUUIDRelacionados.Rows.Add()
                 ' Rows.Count - 1 is the row just added, because the grid allows no user-added rows
                 ' and so has no placeholder row at the end.
-                dgvUUIDRelacionados(dgv_IdFacturaE, dgvUUIDRelacionados.Rows.Count - 1).Value = ""
-                dgvUUIDRelacionados(dgv_IdAbonoE, dgvUUIDRelacionados.Rows.Count - 1).Value = ""
+                dgvUUIDRelacionados(dgv_IdFacturaE, dgvUUIDRelacionados.Rows.Count - 1).Value = wDs.Tables("UUIDs").Rows(wCont).Item("IdFacturaE")
+                dgvUUIDRelacionados(dgv_IdAbonoE, dgvUUIDRelacionados.Rows.Count - 1).Value = wDs.Tables("UUIDs").Rows(wCont).Item("IdAbonoE")
                 ' Every "T" in the text of Fecha becomes a space, so a date and time joined by T
                 ' shows as two separate parts.
                 dgvUUIDRelacionados(dgv_FechaYHora, dgvUUIDRelacionados.Rows.Count - 1).Value = Replace(CStr(wDs.Tables("UUIDs").Rows(wCont).Item("Fecha")), "T", " ")

@@ -139,6 +139,62 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Reason 01 (replaced by another invoice): Agregar UUID opens 001's picker with the customer's
+    ''' valid invoices (the one being cancelled among them), the replacement is picked by a click on
+    ''' its row and accepted, and the request goes out with it as the substitute folio.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelaLaFacturaSustituidaPorOtraDelCliente()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim Carpeta = Emisor()
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim IdFacturaE As Integer, UUID As String = ""
+            Dim f = Listar(mdi, 17, IdFacturaE, UUID)
+            Dim Cliente = PruebaVentas.Consulta("SELECT v.Cliente FROM VentasE v JOIN Comprobante40 c ON c.IdVentaE = v.IdVentaE WHERE c.IdFacturaE = @v", IdFacturaE)(0)
+            Dim Otra = PruebaVentas.Venta(3, {"P1", 1D, 290D}, {})
+            PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & Otra, Cliente)
+            Dim Sustituta = Guid.NewGuid.ToString.ToUpper
+            PruebaVentas.Consulta("INSERT INTO Comprobante40 (IdVentaE, Serie, Folio, Fecha, Total, UUID) VALUES (" & Otra & ", 'A', 18, NOW() + INTERVAL 1 MINUTE, 290, @v)", Sustituta)
+            Dim ofrecidas As String = Nothing, relacionada As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmMotivo",
+                Sub(d)
+                    CType(Prueba046Catalogos.Caja(d, "cmbMotivoDeCancelacion"), ComboBox).SelectedValue = "01"
+                    Prueba046Catalogos.Caja(d, "tbMotivo").Text = "SE SUSTITUYE POR LA FACTURA A18"
+                    Prueba046Catalogos.CuandoAbra("frmUUIDEmisorCliente",
+                        Sub(u)
+                            Dim dgv = CType(Prueba046Catalogos.Caja(u, "dgvUUIDRelacionados"), DataGridView)
+                            ofrecidas = String.Join(",", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(4).Value & ":" & r.Cells(5).Value))
+                            ClicEnCelda(dgv, 0, 0)
+                            CType(Prueba046Catalogos.Caja(u, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    ' Back from the picker with its row, the dialog is enabled again on a later tick.
+                    Dim Reloj As New System.Windows.Forms.Timer With {.Interval = 100}, Vueltas As Integer = 0
+                    AddHandler Reloj.Tick,
+                        Sub()
+                            Dim Relacionados = CType(Prueba046Catalogos.Caja(d, "dgvUUIDRelacionados"), DataGridView)
+                            Vueltas += 1
+                            If Vueltas > 100 Then Reloj.Stop() : d.Close() : Exit Sub
+                            If Relacionados.Rows.Count = 0 OrElse Not Prueba046Catalogos.Caja(d, "btnAceptar").CanSelect Then Exit Sub
+                            Reloj.Stop()
+                            relacionada = CStr(Relacionados(2, 0).Value)
+                            CType(Prueba046Catalogos.Caja(d, "btnAceptar"), Button).PerformClick()
+                        End Sub
+                    Reloj.Start()
+                    CType(Prueba046Catalogos.Caja(d, "btnAgregarUUID"), Button).PerformClick()
+                End Sub)
+            ClicEnCelda(CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView), 23, 0)
+
+            Assert.Equal("18:" & Sustituta & ",17:" & UUID, ofrecidas)
+            Assert.Equal(Sustituta, relacionada)
+            Dim Solicitud = IO.File.ReadAllText(Carpeta & "utilerias/Cancelacion17A.xml")
+            Assert.Contains("motivo=""01""", Solicitud)
+            Assert.Contains("folioSustitucion=""" & Sustituta & """", Solicitud)
+            Assert.Equal("RCancelacionA17.xml", CStr(PruebaVentas.Consulta("SELECT NombreCXML FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE)(0)))
+            mdi.Dispose()
+        End Using
+    End Sub
+
     ''' <summary>Closing the reason dialog without accepting leaves the invoice valid.</summary>
     <Fact>
     Public Sub SinMotivoLaFacturaNoSeCancela()
