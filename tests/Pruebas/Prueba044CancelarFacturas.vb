@@ -82,7 +82,7 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
     ''' its stamp, listed from Facturas > Cancelar factura by its customer. Returns the screen's
     ''' window and the sale, invoice and UUID.
     ''' </summary>
-    Private Shared Function Listar(mdi As Form, folio As Integer, ByRef IdFacturaE As Integer, ByRef UUID As String) As Form
+    Private Shared Function Listar(mdi As Form, folio As Integer, ByRef IdFacturaE As Integer, ByRef UUID As String, Optional TrasElInicio As Boolean = False) As Form
         Dim Cliente = Receptor("FERRETERIA LA TUERCA")
         Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {})
         PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v, MetodoDePago = 'PPD' WHERE IdVentaE = " & IdVentaE, Cliente)
@@ -91,7 +91,7 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
         PruebaVentas.Consulta("INSERT INTO Comprobante40 (IdVentaE, Serie, Folio, Fecha, Total, UUID) VALUES (" & IdVentaE & ", 'A', " & folio & ", NOW(), 290, @v)", UUID)
         IdFacturaE = CInt(PruebaVentas.Consulta("SELECT MAX(IdFacturaE) FROM Comprobante40")(0))
         PruebaVentas.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 3, 'CAJA 3')")
-        DatosGenerales()
+        If Not TrasElInicio Then DatosGenerales()
 
         Dim f = Prueba046Catalogos.Abrir(mdi, "FacCancelarFactura")
         CType(Prueba046Catalogos.Caja(f, "chbSeleccionarCaja"), CheckBox).Checked = False
@@ -148,9 +148,9 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
     Public Sub CancelaLaFacturaSustituidaPorOtraDelCliente()
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
             Dim Carpeta = Emisor()
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim mdi = Sesion.Iniciar()
             Dim IdFacturaE As Integer, UUID As String = ""
-            Dim f = Listar(mdi, 17, IdFacturaE, UUID)
+            Dim f = Listar(mdi, 17, IdFacturaE, UUID, True)
             Dim Cliente = PruebaVentas.Consulta("SELECT v.Cliente FROM VentasE v JOIN Comprobante40 c ON c.IdVentaE = v.IdVentaE WHERE c.IdFacturaE = @v", IdFacturaE)(0)
             Dim Otra = PruebaVentas.Venta(3, {"P1", 1D, 290D}, {})
             PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & Otra, Cliente)

@@ -111,7 +111,7 @@ Public Class Prueba046CajasYCotizadores
             Consulta("INSERT INTO AVI022CAJ (Almacen, Caja, Descripcion, MembreteTT, LeyendaTT, ImpresoraTickets1, ImpresoraTickets2, ImpresoraDocumentos) " &
                      "SELECT 1, @v, 'CAJA', MAX(Membrete), (SELECT MAX(Leyenda) FROM AVI021LEY), 'TERMICA', 'MATRIZ', 'LASER' FROM AVI020MEM", numero)
             Dim Impresoras = Function() String.Join("|", Consulta("SELECT ImpresoraTickets1, ImpresoraTickets2, ImpresoraDocumentos FROM AVI022CAJ WHERE Almacen = 1 AND Caja = @v", numero).Select(Function(v) If(IsDBNull(v), "-", CStr(v))))
-            Dim mdi = MenuPrincipal()
+            Dim mdi = Sesion.Iniciar()
             Dim rejilla As Form = Abrir(mdi, "AlmCajCajas")
             Seleccionar(CType(Caja(rejilla, "dgvRegistros"), DataGridView), numero)
             Dim listadas As String = Nothing, quitadas As String = Nothing, enLaBase As String = Nothing
