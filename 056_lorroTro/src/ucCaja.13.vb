@@ -244,7 +244,7 @@ Partial Public Class ucCaja
             ' with Fila equal to 0.
             For Fila As Integer = 0 To UBound(UUIDsRelacionados, 2)
                 pIdSolicitudE = UUIDsRelacionados(0, Fila)
-                pUUID = UUIDsRelacionados(1, Fila)
+                pUUID = UUIDsRelacionados(2, Fila)
 
                 ' Fila is passed as well, giving each related UUID its position within the sale.
                 rwUU = oMantOpCaja.UUIDsRelacionados(pBaseDeDatos, pServidor, pIdVentaE, Fila, TipoDeRelacionCFDI, pIdSolicitudE, pUUID)

@@ -78,6 +78,23 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
     End Sub
 
     ''' <summary>
+    ''' Runs accion on a later tick once dialog d is enabled again and listo holds (a dialog that
+    ''' opened another one is usable only when that one is gone); closes d after ten seconds.
+    ''' </summary>
+    Friend Shared Sub CuandoPueda(d As Form, listo As Func(Of Boolean), accion As Action)
+        Dim Reloj As New System.Windows.Forms.Timer With {.Interval = 100}, Vueltas As Integer = 0
+        AddHandler Reloj.Tick,
+            Sub()
+                Vueltas += 1
+                If Vueltas > 100 Then Reloj.Stop() : d.Close() : Exit Sub
+                If Not d.Enabled OrElse Not listo() Then Exit Sub
+                Reloj.Stop()
+                accion()
+            End Sub
+        Reloj.Start()
+    End Sub
+
+    ''' <summary>
     ''' A credit sale of two products in two instalments to a new customer, invoiced (A-folio) with
     ''' its stamp, listed from Facturas > Cancelar factura by its customer. Returns the screen's
     ''' window and the sale, invoice and UUID.
@@ -169,18 +186,11 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
                             CType(Prueba046Catalogos.Caja(u, "btnAceptar"), Button).PerformClick()
                         End Sub)
                     ' Back from the picker with its row, the dialog is enabled again on a later tick.
-                    Dim Reloj As New System.Windows.Forms.Timer With {.Interval = 100}, Vueltas As Integer = 0
-                    AddHandler Reloj.Tick,
+                    CuandoPueda(d, Function() CType(Prueba046Catalogos.Caja(d, "dgvUUIDRelacionados"), DataGridView).Rows.Count > 0,
                         Sub()
-                            Dim Relacionados = CType(Prueba046Catalogos.Caja(d, "dgvUUIDRelacionados"), DataGridView)
-                            Vueltas += 1
-                            If Vueltas > 100 Then Reloj.Stop() : d.Close() : Exit Sub
-                            If Relacionados.Rows.Count = 0 OrElse Not Prueba046Catalogos.Caja(d, "btnAceptar").CanSelect Then Exit Sub
-                            Reloj.Stop()
-                            relacionada = CStr(Relacionados(2, 0).Value)
+                            relacionada = CStr(CType(Prueba046Catalogos.Caja(d, "dgvUUIDRelacionados"), DataGridView)(2, 0).Value)
                             CType(Prueba046Catalogos.Caja(d, "btnAceptar"), Button).PerformClick()
-                        End Sub
-                    Reloj.Start()
+                        End Sub)
                     CType(Prueba046Catalogos.Caja(d, "btnAgregarUUID"), Button).PerformClick()
                 End Sub)
             ClicEnCelda(CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView), 23, 0)
