@@ -2,7 +2,7 @@
 -- clsMantProveedores.NDCVigentesPorProveedor, que la captura de abonos consulta; 032
 -- ucNDCProveedor y ucNotaDeCreditoP las capturan, listan, cambian y borran con
 -- sp_GrabarNDCProveedor, sp_PaginarNDCProveedor, sp_DatosNDCProveedor, sp_RegrabarNDCProveedor y
--- sp_BorrarNDCProveedor).
+-- sp_BorrarNDCProveedor); el PDF y el XML que se le adjuntan, sp_GrabarNDCProveedorPDF_XML.
 CREATE TABLE IF NOT EXISTS AVI032NDP (
     IdNDCE              INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
     NotaDeCredito       INT NOT NULL,
@@ -20,6 +20,9 @@ CREATE TABLE IF NOT EXISTS AVI032NDP (
     TipoCambio          DECIMAL(18,6) NOT NULL DEFAULT 1,
     IdCompraE           INT NULL,
     NombrePDF           VARCHAR(250) NULL,
+    ArchivoPDF          LONGBLOB NULL,
+    NombreXML           VARCHAR(250) NULL,
+    ArchivoXML          LONGBLOB NULL,
     Usuario             VARCHAR(30) NULL,
     FechaActualizacion  DATETIME NULL
 );
