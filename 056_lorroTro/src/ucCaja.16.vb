@@ -181,7 +181,7 @@ Partial Public Class ucCaja
             Impuesto_TrasladoMN = Impuesto_TrasladoMN_Final
             ' The line is saved with the discount rounded to three decimals, while the grid shows
             ' it with two to four.
-            rs = mdlDefinicionesGlobales.oMantOpCaja.RegrabarVentaDetalle(pBaseDeDatos, pServidor, IdVentaE, NumeroDeRenglon, CodigoDeProducto, Cantidad, pMonedaVenta, pTdCSel, Precio, _
+            rs = syraNor.mdlDefinicionesGlobales.oMantOpCaja.RegrabarVentaDetalle(pBaseDeDatos, pServidor, IdVentaE, NumeroDeRenglon, CodigoDeProducto, Cantidad, pMonedaVenta, pTdCSel, Precio, _
                                                                           PrecioMN, Math.Round(DescuentoRenglon, 3), IdUsuarioVendedor, NumeroDeSerie, SeVende, PrecioP1, PrecioP2)
             ' Only the first result row is checked. On a result other than OK a message is shown,
             ' but the grid row and totals are still updated and the loop goes on.

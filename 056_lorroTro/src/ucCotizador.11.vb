@@ -406,7 +406,7 @@ Partial Public Class ucCotizador
                 cboPrecio.Visible = False
                 cboPrecio.Enabled = False
 
-                mdlDefinicionesGlobales.oProcGenerales.SeleccionaElTexto(tbCaptura)
+                syraNor.mdlDefinicionesGlobales.oProcGenerales.SeleccionaElTexto(tbCaptura)
                 tbCaptura.Select()
                 tbCaptura.Focus()
 

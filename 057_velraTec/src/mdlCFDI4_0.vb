@@ -2,7 +2,7 @@
 ''' Data shapes for version 4.0 invoices, stamps, cancellations and the payment and withholding
 ''' complements; the module holds no logic.
 ''' </summary>
-Module mdlCFDI4_0
+Public Module mdlCFDI4_0
 #Region "Propiedades Comprobante 4.0"
     ''' <summary>
     ''' Declared without As, so its type is Object; it is not linked to Comprobante4_0.Version.

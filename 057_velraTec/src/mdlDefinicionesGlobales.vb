@@ -1,4 +1,4 @@
-Module mdlDefinicionesGlobales
+Public Module mdlDefinicionesGlobales
     ''' <summary>
     ''' Shared by the helpers below, which read the tables "TdeMSAT", "ImpRetSAT" and "ImpTraSAT"
     ''' from it. The currency helpers throw if "TdeMSAT" is absent.

@@ -1,4 +1,4 @@
-Module mdlProcesosGenerales
+Public Module mdlProcesosGenerales
     ''' <summary>
     ''' Returns the supplier name and fills RFC, RegFis and PersonaFoM from the first row found. If
     ''' nothing is found it returns "", shows a message, and leaves the ByRef arguments unchanged.

@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
 
-Module mdlDefinicionesGlobales
+Public Module mdlDefinicionesGlobales
     ''' <summary>
     ''' Single module-level DataSet that every form in the namespace reads and fills, so its tables
     ''' persist for the life of the application.

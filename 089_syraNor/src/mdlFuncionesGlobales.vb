@@ -7,7 +7,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' the result into ByRef outputs, grid rows or combo items, so callers read most results from their
 ''' own variables rather than from the return value.
 ''' </summary>
-Module mdlFuncionesGlobales
+Public Module mdlFuncionesGlobales
 
 #Region "Buscar informacion"
 

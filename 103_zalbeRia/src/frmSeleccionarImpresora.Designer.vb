@@ -143,10 +143,10 @@ Partial Class frmSeleccionarImpresora
     End Sub
 
     Friend WithEvents pnlAnchoTicketTermico As Panel
-    Friend WithEvents rbtnITT48 As RadioButton
-    Friend WithEvents rbtnITT58 As RadioButton
-    Friend WithEvents rbtnITT80 As RadioButton
+    Public WithEvents rbtnITT48 As RadioButton
+    Public WithEvents rbtnITT58 As RadioButton
+    Public WithEvents rbtnITT80 As RadioButton
     Friend WithEvents btnAceptar As Button
     Friend WithEvents Label8 As Label
-    Friend WithEvents tbSalir As TextBox
+    Public WithEvents tbSalir As TextBox
 End Class
