@@ -182,6 +182,12 @@ Public Class clsRegistrarProductoSP
             _Costo = Value
         End Set
     End Property
+    Private _CostoMN As Decimal = Nothing
+    Public WriteOnly Property CostoMN() As Decimal
+        Set(ByVal Value As Decimal)
+            _CostoMN = Value
+        End Set
+    End Property
     Private _PorcentajeDescuento As Decimal = Nothing
     Public WriteOnly Property PorcentajeDescuento() As Decimal
         Set(ByVal Value As Decimal)
@@ -258,6 +264,18 @@ Public Class clsRegistrarProductoSP
     Public WriteOnly Property ProductoS3() As Object
         Set(ByVal Value As Object)
             _ProductoS3 = Value
+        End Set
+    End Property
+    Private _ProductoSP As Boolean = False
+    Public WriteOnly Property ProductoSP() As Boolean
+        Set(ByVal Value As Boolean)
+            _ProductoSP = Value
+        End Set
+    End Property
+    Private _IdPedidoD As Object = Nothing
+    Public WriteOnly Property IdPedidoD() As Object
+        Set(ByVal Value As Object)
+            _IdPedidoD = Value
         End Set
     End Property
     Private _Fotografia As Object = Nothing
@@ -356,6 +374,7 @@ Public Class clsRegistrarProductoSP
             .Moneda = _Moneda
             .TipoCambio = _TipoCambio
             .Costo = _Costo
+            .CostoMN = _CostoMN
             .PorcentajeDescuento = _PorcentajeDescuento
             .CodigoAlterno = _CodigoAlterno
             .Modelo = _Modelo
@@ -369,6 +388,8 @@ Public Class clsRegistrarProductoSP
             .ProductoS1 = _ProductoS1
             .ProductoS2 = _ProductoS2
             .ProductoS3 = _ProductoS3
+            .ProductoSP = _ProductoSP
+            .IdPedidoD = _IdPedidoD
             .Fotografia = _Fotografia
             .Usuario = _Usuario
             .Fecha = _Fecha
