@@ -136,7 +136,9 @@ Partial Public Class ucCompraIndividual
     ''' consult branch does nothing while pIdCompraE is 0 or less.
     ''' </summary>
     Private Sub btnAceptarClick()
-        If pProcesoDeOperacion = OPERACION.ConsultarRegistro Then
+        ' The load (ucCompra_Load) runs this with the mode set to 0 to bring the purchase to the
+        ' screen; frmFormaDePago's OPERACION.ConsultarRegistro is 7, the view mode it restores after.
+        If pProcesoDeOperacion = 0 Then
             If pIdCompraE > 0 Then
 
                 Dim oDSCompra As New DataSet

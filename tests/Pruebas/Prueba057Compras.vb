@@ -40,15 +40,27 @@ Public Class Prueba057Compras
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Types texto in caja as a user does and goes on to siguiente, so caja's Leave and LostFocus run.</summary>
+    Private Shared Sub Dejar(caja As Control, texto As String, siguiente As Control)
+        caja.Focus()
+        Application.DoEvents()
+        caja.Text = texto
+        siguiente.Focus()
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>
-    ''' Nuevo: a remission from a supplier accepted with no products is refused with the capture's
-    ''' own message, and no purchase of that supplier is saved.
+    ''' Nuevo: leaving the remission box with a remission the supplier already has warns that the
+    ''' document exists (sp_ValidarDocumentoDeCompra); accepted with no products it is refused with the
+    ''' capture's own message, and no purchase of that supplier is saved.
     ''' </summary>
     <Fact>
     Public Sub UnaCompraSinProductosNoSeGraba()
         Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
         Dim proveedor = 957
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
+        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha, Remision) SELECT 1, 957, 'R', NOW(), 'R-200' FROM DUAL " &
+                 "WHERE NOT EXISTS (SELECT * FROM AVI014COM WHERE Proveedor = 957 AND TipoDeDocumento = 'R' AND Remision = 'R-200')")
         Dim antes = CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0))
         Dim nombre As String = Nothing
         Dim errores As New List(Of String)
@@ -65,7 +77,7 @@ Public Class Prueba057Compras
                         CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
                         Teclear(Caja(c, "tbProveedor"), CStr(proveedor))
                         nombre = Caja(c, "tbNombreProveedor").Text
-                        Caja(c, "tbRemision").Text = "R-200"
+                        Dejar(Caja(c, "tbRemision"), "R-200", Caja(c, "tbTotalSurtido"))
                         Caja(c, "tbTotalSurtido").Text = "73.00"
                         CType(Caja(c, "btnAceptar"), Button).PerformClick()
                     Catch ex As Exception
@@ -76,8 +88,9 @@ Public Class Prueba057Compras
             CType(Caja(f, "btnAgregar"), Button).PerformClick()
             Assert.Empty(errores)
             Assert.Equal("PROVEEDOR COMPRAS", nombre)
-            Assert.Single(contestador.Mensajes)
-            Assert.StartsWith("Debe agregar los productos del documento", contestador.Mensajes(0))
+            Assert.Equal(2, contestador.Mensajes.Count)
+            Assert.StartsWith("El documento que intenta ingresar ya existe en la base de datos.", contestador.Mensajes(0))
+            Assert.StartsWith("Debe agregar los productos del documento", contestador.Mensajes(1))
             Assert.Equal(antes, CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0)))
             mdi.Dispose()
         End Using
@@ -92,6 +105,8 @@ Public Class Prueba057Compras
         Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
         ProductoComprado("CLAVO")
+        ' Earlier runs' purchases of this remission, which leaving the box would report as repeated.
+        Consulta("UPDATE AVI014COM SET Remision = NULL WHERE Proveedor = 957 AND Remision = @v0", remision)
         Dim departamento = 957
         ' The local store the start-up creates, where the editor keeps the products' descriptions.
         Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
@@ -108,7 +123,7 @@ Public Class Prueba057Compras
                     Try
                         CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
                         Teclear(Caja(c, "tbProveedor"), "957")
-                        Caja(c, "tbRemision").Text = remision
+                        Dejar(Caja(c, "tbRemision"), remision, Caja(c, "tbTotalSurtido"))
                         If antes IsNot Nothing Then antes(c)
                         For Each linea In lineas
                             Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
@@ -225,6 +240,85 @@ Public Class Prueba057Compras
         Dim cuenta = Consulta("SELECT TotalAPagar, CantidadDeAbonos, PeriodoDeTiempo, (SELECT COUNT(*) FROM AVI016CPG g WHERE g.IdCompraE = x.IdCompraE) FROM AVI016CXP x WHERE IdCompraE = @v0", compra(0))
         Assert.Equal(CDec(total), CDec(cuenta(0)))
         Assert.Equal({2, 15, 2}, {CInt(cuenta(1)), CInt(cuenta(2)), CInt(cuenta(3))})
+    End Sub
+
+    ''' <summary>
+    ''' Modificar on a captured purchase of two products bought in two instalments: the remission is
+    ''' typed anew, the second product deleted from the grid (sp_BorrarProductoDeCompra), the
+    ''' remission's total typed again, and Aceptar saves the header (sp_ActualizarCompraEncabezado) and
+    ''' its payable for the new total in two instalments (sp_ModificarCuentaPorPagar); opened again,
+    ''' Borrar todo deletes the line left (sp_BorrarProductosDeCompra).
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCompraSeModificaYSeBorranSusProductos()
+        Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15), (30, 'MENSUAL', 30)")
+        Dim lineas = {New Object() {"T" & (Now.Ticks Mod 100000000L), 10D, 2.5D, "CLAVO 7"}, New Object() {"U" & (Now.Ticks Mod 100000000L), 4D, 12D, "TUERCA 7/8"}}
+        CapturarCompra("R-800", lineas, New List(Of String),
+            Sub(c)
+                Caja(c, "tbTotalSurtido").Text = Caja(c, "tbTotalCompra").Text
+                Prueba046Catalogos.CuandoAbra("frmFormaDePago",
+                    Sub(p)
+                        CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PUE"
+                        CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PPD"
+                        CType(Caja(p, "nudAbonos"), NumericUpDown).Value = 2
+                        CType(Caja(p, "cmbPeriodoDeTiempo"), ComboBox).SelectedValue = 15
+                        CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                        If p.Visible Then p.Close()
+                    End Sub)
+                CType(Caja(c, "btnAceptar"), Button).PerformClick()
+            End Sub)
+        Dim compra = UltimaCompra()
+        Assert.Equal("R-800", CStr(compra(2)))
+        Consulta("UPDATE AVI014COM SET Remision = NULL WHERE Proveedor = 957 AND Remision = 'R-801'")
+        Dim errores As New List(Of String)
+        Dim mensajes As New List(Of String)
+        Dim Modificar =
+            Sub(accion As Action(Of Form))
+                Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+                    Dim mdi = Prueba046Catalogos.MenuPrincipal()
+                    Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
+                    GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+                    Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+                    Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
+                    compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
+                    Application.DoEvents()
+                    Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
+                        Sub(c)
+                            Try
+                                accion(c)
+                            Catch ex As Exception
+                                errores.Add(ex.ToString())
+                            End Try
+                            If c.Visible Then c.Close()
+                        End Sub)
+                    CType(Caja(f, "btnModificar"), Button).PerformClick()
+                    mensajes.AddRange(contestador.Mensajes)
+                    mdi.Dispose()
+                End Using
+            End Sub
+        Modificar(
+            Sub(c)
+                Dejar(Caja(c, "tbRemision"), "R-801", Caja(c, "tbTotalSurtido"))
+                Dim productos = CType(Caja(c, "dgvProductos"), DataGridView)
+                Dim renglon = productos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(3).Value) = CStr(lineas(1)(0))).Index
+                GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(productos, {New DataGridViewCellEventArgs(productos.Columns("dgvBorrar").Index, renglon)})
+                Application.DoEvents()
+                Dejar(Caja(c, "tbTotalSurtido"), "25.00", Caja(c, "tbRemision"))
+                CType(Caja(c, "btnAceptar"), Button).PerformClick()
+            End Sub)
+        Assert.True(errores.Count = 0, String.Join(vbLf, errores))
+        Assert.Equal(2, mensajes.Count)
+        Assert.StartsWith("Desea borrar el registro del producto [" & CStr(lineas(1)(0)) & "]", mensajes(0))
+        Assert.StartsWith("El registro ha sido actualizado correctamente.", mensajes(1))
+        Assert.Equal("R-801 25", CStr(Consulta("SELECT CONCAT(Remision, ' ', TotalSurtido * 1e0) FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)))
+        Assert.Equal(CStr(lineas(0)(0)), CStr(Consulta("SELECT GROUP_CONCAT(Producto) FROM AVI014COMD WHERE IdCompraE = @v0", compra(0))(0)))
+        Assert.Equal("25 2 12.5 12.5", CStr(Consulta("SELECT CONCAT(x.TotalAPagar * 1e0, ' ', x.CantidadDeAbonos, ' ', GROUP_CONCAT(g.TotalAPagar * 1e0 ORDER BY g.IdAbonoE SEPARATOR ' ')) " &
+                                                     "FROM AVI016CXP x JOIN AVI016CPG g ON g.IdCompraE = x.IdCompraE WHERE x.IdCompraE = @v0 GROUP BY x.IdCompraE", compra(0))(0)))
+        mensajes.Clear()
+        Modificar(Sub(c) CType(Caja(c, "btnBorraTodo"), Button).PerformClick())
+        Assert.True(errores.Count = 0, String.Join(vbLf, errores))
+        Assert.StartsWith("Desea borrar todos los productos", mensajes.Single())
+        Assert.Equal(0L, CLng(Consulta("SELECT COUNT(*) FROM AVI014COMD WHERE IdCompraE = @v0", compra(0))(0)))
     End Sub
 
     ''' <summary>
