@@ -14,6 +14,21 @@ Public Class Prueba057Compras
         Return Prueba046Catalogos.Caja(f, nombre)
     End Function
 
+    ''' <summary>
+    ''' The program after its start-up (Sesion.Iniciar), with the catalogue rows the test recorded
+    ''' (document types, supplier, brand, department) brought to its combos by Herramientas >
+    ''' Actualizar XMLs.
+    ''' </summary>
+    Private Shared Function Iniciar() As ALVIVIO.mdiMenuPrincipal
+        ' Warehouse 1 as Sesion records it, when a test recorded it earlier with its name alone.
+        Consulta("UPDATE AVI002ALM SET RFC = IFNULL(RFC, 'EKU9003173C9'), ClaveRegimenFiscal = IFNULL(ClaveRegimenFiscal, 601), " &
+                 "MonedaNacional = IFNULL(MonedaNacional, 'MXN'), Prefijo = IFNULL(Prefijo, 'M') WHERE Almacen = 1")
+        Dim mdi = Sesion.Iniciar()
+        CType(mdi.GetType().GetProperty("HerrActualizarXMLs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+        Application.DoEvents()
+        Return mdi
+    End Function
+
     ''' <summary>A product as the catalogue keeps it, in the line of an earlier purchase; its code.</summary>
     Private Shared Function ProductoComprado(descripcion As String) As String
         Dim producto As String = CStr(Now.Ticks Mod 100000000000L)
@@ -40,15 +55,6 @@ Public Class Prueba057Compras
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Types texto in caja as a user does and goes on to siguiente, so caja's Leave and LostFocus run.</summary>
-    Private Shared Sub Dejar(caja As Control, texto As String, siguiente As Control)
-        caja.Focus()
-        Application.DoEvents()
-        caja.Text = texto
-        siguiente.Focus()
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>
     ''' Nuevo: leaving the remission box with a remission the supplier already has warns that the
     ''' document exists (sp_ValidarDocumentoDeCompra); accepted with no products it is refused with the
@@ -65,10 +71,7 @@ Public Class Prueba057Compras
         Dim nombre As String = Nothing
         Dim errores As New List(Of String)
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            ' The catalogues the start-up reads (document types, currencies, taxes).
-            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Iniciar()
             Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
             Assert.Equal("frmCompras", f.Name)
             Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
@@ -77,7 +80,7 @@ Public Class Prueba057Compras
                         CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
                         Teclear(Caja(c, "tbProveedor"), CStr(proveedor))
                         nombre = Caja(c, "tbNombreProveedor").Text
-                        Dejar(Caja(c, "tbRemision"), "R-200", Caja(c, "tbTotalSurtido"))
+                        Sesion.Escribir(Caja(c, "tbRemision"), "R-200") : Sesion.Salir(Caja(c, "tbRemision"))
                         Caja(c, "tbTotalSurtido").Text = "73.00"
                         CType(Caja(c, "btnAceptar"), Button).PerformClick()
                     Catch ex As Exception
@@ -113,17 +116,14 @@ Public Class Prueba057Compras
         Dim errores As New List(Of String)
         Dim renglones As Integer = 0
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            ' The catalogues the start-up reads (document types, currencies, taxes, price lists).
-            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Iniciar()
             Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
             Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
                 Sub(c)
                     Try
                         CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
                         Teclear(Caja(c, "tbProveedor"), "957")
-                        Dejar(Caja(c, "tbRemision"), remision, Caja(c, "tbTotalSurtido"))
+                        Sesion.Escribir(Caja(c, "tbRemision"), remision) : Sesion.Salir(Caja(c, "tbRemision"))
                         If antes IsNot Nothing Then antes(c)
                         For Each linea In lineas
                             Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
@@ -275,9 +275,7 @@ Public Class Prueba057Compras
         Dim Modificar =
             Sub(accion As Action(Of Form))
                 Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
-                    Dim mdi = Prueba046Catalogos.MenuPrincipal()
-                    Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
-                    GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+                    Dim mdi = Iniciar()
                     Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
                     Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
                     compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
@@ -298,12 +296,12 @@ Public Class Prueba057Compras
             End Sub
         Modificar(
             Sub(c)
-                Dejar(Caja(c, "tbRemision"), "R-801", Caja(c, "tbTotalSurtido"))
+                Sesion.Escribir(Caja(c, "tbRemision"), "R-801") : Sesion.Salir(Caja(c, "tbRemision"))
                 Dim productos = CType(Caja(c, "dgvProductos"), DataGridView)
                 Dim renglon = productos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(3).Value) = CStr(lineas(1)(0))).Index
                 GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(productos, {New DataGridViewCellEventArgs(productos.Columns("dgvBorrar").Index, renglon)})
                 Application.DoEvents()
-                Dejar(Caja(c, "tbTotalSurtido"), "25.00", Caja(c, "tbRemision"))
+                Sesion.Escribir(Caja(c, "tbTotalSurtido"), "25.00") : Sesion.Salir(Caja(c, "tbTotalSurtido"))
                 CType(Caja(c, "btnAceptar"), Button).PerformClick()
             End Sub)
         Assert.True(errores.Count = 0, String.Join(vbLf, errores))
