@@ -555,10 +555,11 @@ Partial Public Class ucIngresarCompra
         xCP.UcProducto1.DGyCP = pDGyCP
         xCP.UcProducto1.FormaDeIngreso = "I"
         xCP.UcProducto1.NombreDeUsuario = pNombreDeUsuario.Trim
-        xCP.UcProducto1.InicializarControl()
-        '    ------------------------------------------------------------------------------------------
+        ' The line the editor loads in InicializarControl.
         xCP.UcProducto1.IdCompraD = IdCompraD
         xCP.UcProducto1.Producto = Producto.Trim
+        xCP.UcProducto1.InicializarControl()
+        '    ------------------------------------------------------------------------------------------
 
         '        ------------------------------------------------------------------------------------------
         xCP.StartPosition = FormStartPosition.CenterScreen

@@ -389,9 +389,11 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
-    ''' Ingresar on a captured purchase in the list opens frmIngresarCompra with its two products;
-    ''' once their information is validated, Aceptar asks for its payment terms (frmFormaDePago), paid
-    ''' in one exhibition and marked as received: the purchase stands received (I) with its payable.
+    ''' Ingresar on a captured purchase in the list opens frmIngresarCompra with its two products; a
+    ''' click on the first one's code opens its line in the product editor and, closed, its row shows the
+    ''' line's presentation, department, family, sale price and margin (sp_ConsultaCompraED); once
+    ''' their information is validated, Aceptar asks for its payment terms (frmFormaDePago), paid in one
+    ''' exhibition and marked as received: the purchase stands received (I) with its payable.
     ''' </summary>
     <Fact>
     Public Sub UnaCompraCapturadaSeIngresa()
@@ -401,8 +403,9 @@ Public Class Prueba057Compras
         Assert.Equal("R-400", CStr(compra(2)))
         Dim errores As New List(Of String)
         Dim productos As Integer = 0
+        Dim procesado As String = Nothing, editado As String = Nothing
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim mdi = Iniciar()
             Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
             Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
             compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
@@ -410,7 +413,17 @@ Public Class Prueba057Compras
             Prueba046Catalogos.CuandoAbra("frmIngresarCompra",
                 Sub(i)
                     Try
-                        productos = CType(Caja(i, "dgvProductos"), DataGridView).Rows.Count
+                        Dim rejilla = CType(Caja(i, "dgvProductos"), DataGridView)
+                        productos = rejilla.Rows.Count
+                        Dim renglon = rejilla.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(3).Value) = CStr(lineas(0)(0)))
+                        Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
+                            Sub(p)
+                                editado = Caja(p, "tbDescripcion").Text
+                                p.Close()
+                            End Sub)
+                        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(rejilla.Columns("dgvProducto").Index, renglon.Index)})
+                        Application.DoEvents()
+                        procesado = String.Join("|", {"dgvPresentacion", "dgvDepartamento", "dgvFamilia", "dgvPrecioVenta", "dgvPorcUti"}.Select(Function(c) CStr(renglon.Cells(c).Value)))
                         CType(Caja(i, "btnValidarInformacion"), Button).PerformClick()
                         Prueba046Catalogos.CuandoAbra("frmFormaDePago",
                             Sub(p)
@@ -437,6 +450,8 @@ Public Class Prueba057Compras
             mdi.Dispose()
         End Using
         Assert.Equal(2, productos)
+        Assert.Equal(CStr(lineas(0)(3)), editado)
+        Assert.Equal("PIEZA|COMPRAS|TORNILLERIA|6.0000|100.00", procesado)
         Assert.Equal("I", CStr(Consulta("SELECT Situacion FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)))
         Assert.Equal(58D, CDec(Consulta("SELECT TotalAPagar FROM AVI016CXP WHERE IdCompraE = @v0", compra(0))(0)))
     End Sub
