@@ -320,6 +320,49 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
+    ''' A purchase against a supplier order (the order number typed and left: its lines and sale prices
+    ''' show, sp_ConsultaPedidoConPrecioVenta) whose product was sold on order (PSP): saved with no
+    ''' payment terms, Pago on it opens them and, closed, finds the sold line in the order
+    ''' (sp_ExistenProductosSPEnLaVenta) and reconciles it: the sale's line now takes its pieces from
+    ''' the purchase's (sp_ConciliarOrdenDeCompraYVentaPSP).
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCompraDeUnPedidoConciliaLaVentaSobrePedido()
+        Dim producto = "V" & (Now.Ticks Mod 100000000L)
+        Consulta("INSERT INTO VentasE (FechaDeVenta, Almacen) VALUES (NOW(), 1)")
+        Consulta("INSERT INTO VentasD (IdVentaE, Producto, Descripcion, Cantidad, Precio, Importe, PrecioMN, ImporteMN, ProductoSobrePedido) " &
+                 "SELECT MAX(IdVentaE), @v0, 'BISAGRA', 3, 9, 27, 9, 27, TRUE FROM VentasE", producto)
+        Dim venta = Consulta("SELECT IdVentaE, IdVentaD FROM VentasD WHERE Producto = @v0", producto)
+        Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
+        Dim pedido = Prueba034OrdenDeCompra.Pedido(957, Nothing, producto & ":3:2.5")
+        Consulta("UPDATE PedidosD SET ProductoSobrePedido = 1, IdVentaE = @v1, IdVentaD = @v2 WHERE IdPedidoE = @v0", pedido, venta(0), venta(1))
+        Dim orden As String = Nothing
+        CapturarCompra("R-900", {New Object() {producto, 3D, 2.5D, "BISAGRA"}}, New List(Of String), Nothing,
+            Sub(c)
+                Sesion.Escribir(Caja(c, "tbOrdenDeCompra"), CStr(pedido))
+                Sesion.Salir(Caja(c, "tbOrdenDeCompra"))
+                orden = String.Join(";", CType(Caja(c, "dgvProductosOC"), DataGridView).Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(
+                    Function(r) $"{r.Cells(2).Value}|{CDec(r.Cells(1).Value):0.##}|{r.Cells(11).Value}"))
+            End Sub)
+        Assert.Equal(producto & "|3|9.00", orden)
+        Dim compra = UltimaCompra()
+        Assert.Equal(CStr(pedido), CStr(Consulta("SELECT OrdenDeCompra FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)))
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Iniciar()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+            Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
+            compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
+            Application.DoEvents()
+            Prueba046Catalogos.CuandoAbra("frmFormaDePago", Sub(p) p.Close())
+            CType(Caja(f, "btnPago"), Button).PerformClick()
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+        Assert.Equal(CStr(compra(0)) & " " & CStr(Consulta("SELECT IdCompraD FROM AVI014COMD WHERE IdCompraE = @v0", compra(0))(0)),
+                     CStr(Consulta("SELECT CONCAT(IdCompraE, ' ', IdCompraD) FROM VentasD WHERE IdVentaD = @v0", venta(1))(0)))
+    End Sub
+
+    ''' <summary>
     ''' A purchase in dollars: with the national currency unticked, dollars picked and their rate typed,
     ''' the capture shows its total in national currency at that rate, and its lines and its payable
     ''' (paid in instalments) are saved in dollars at that rate.
