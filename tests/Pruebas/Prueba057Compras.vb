@@ -19,7 +19,7 @@ Public Class Prueba057Compras
     ''' (document types, supplier, brand, department) brought to its combos by Herramientas >
     ''' Actualizar XMLs.
     ''' </summary>
-    Private Shared Function Iniciar() As ALVIVIO.mdiMenuPrincipal
+    Friend Shared Function Iniciar() As ALVIVIO.mdiMenuPrincipal
         ' Warehouse 1 as Sesion records it, when a test recorded it earlier with its name alone.
         Consulta("UPDATE AVI002ALM SET RFC = IFNULL(RFC, 'EKU9003173C9'), ClaveRegimenFiscal = IFNULL(ClaveRegimenFiscal, 601), " &
                  "MonedaNacional = IFNULL(MonedaNacional, 'MXN'), Prefijo = IFNULL(Prefijo, 'M') WHERE Almacen = 1")

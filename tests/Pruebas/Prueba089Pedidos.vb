@@ -44,8 +44,9 @@ Public Class Prueba089Pedidos
     End Sub
 
     ''' <summary>
-    ''' Agregar: the supplier and two products typed in the order window (code, description, quantity,
-    ''' price, each with Enter), the customer, then Enter on the empty capture saves the order, which
+    ''' Agregar: the supplier, the salesperson (left: his name shows) and two products typed in the order
+    ''' window (code, description, quantity, price, each with Enter), each saved with the order's
+    ''' salesperson (sp_RegrabarVendedorDePedido), the customer, then Enter on the empty capture saves the order, which
     ''' shows its purchase order and closes; the list shows it with its quantity and amount, and a
     ''' click on its number shows it again with its lines, their unit prices and amounts.
     ''' </summary>
@@ -56,16 +57,19 @@ Public Class Prueba089Pedidos
                                 "INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, ClaveProdServ, ClaveUnidad) VALUES (0, 'PD1', 'TORNILLO', '31161500', 'H87'), (0, 'PD2', 'PINTURA', '31211500', 'LTR');" &
                                 "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (935, 'CLIENTE PEDIDO')")
         Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR CAPTURA'); SELECT LAST_INSERT_ID()"))
+        Dim vendedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno) VALUES ('VENDEDOR', 'DE PEDIDOS'); SELECT LAST_INSERT_ID()"))
+        Dim vendedorDelPedido As Object = Nothing
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            ' The day the start-up sets (mdiMenuPrincipal_Load), which the orders take as their date.
-            mdi.GetType().GetField("FechaDeOperacion", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(mdi, Now)
+            Dim mdi = Prueba057Compras.Iniciar()
             Dim f = Prueba046Catalogos.Abrir(mdi, "TerProPedidos")
             Dim oc As String() = Nothing
             Prueba046Catalogos.CuandoAbra("frmPedido",
                 Sub(p)
                     Teclear(Prueba046Catalogos.Caja(p, "tbProveedor"), CStr(proveedor))
                     Assert.Equal("PROVEEDOR CAPTURA", Prueba046Catalogos.Caja(p, "tbProveedorNombre").Text)
+                    Sesion.Escribir(Prueba046Catalogos.Caja(p, "tbVendedor"), CStr(vendedor))
+                    Sesion.Salir(Prueba046Catalogos.Caja(p, "tbVendedor"))
+                    Assert.Equal("VENDEDOR DE PEDIDOS", Prueba046Catalogos.Caja(p, "tbVendedorNombre").Text.Trim())
                     Dim captura = Prueba046Catalogos.Caja(p, "tbCaptura")
                     For Each valor In {"PD1", "TORNILLO 1/4", "10", "2.5", "PD2", "PINTURA", "3", "40"}
                         Teclear(captura, valor)
@@ -74,8 +78,8 @@ Public Class Prueba089Pedidos
                     Do While Now < limite AndAlso CInt(PruebaReportes.Ejecutar("SELECT COUNT(*) FROM PedidosD D JOIN PedidosE E ON E.IdPedidoE = D.IdPedidoE WHERE E.Proveedor = " & proveedor & " AND D.Descripcion IS NOT NULL")) < 2
                         Application.DoEvents()
                     Loop
+                    vendedorDelPedido = PruebaReportes.Ejecutar("SELECT E.Vendedor FROM PedidosE E WHERE E.Proveedor = " & proveedor)
                     Prueba046Catalogos.Caja(p, "tbCliente").Text = "935"
-                    Prueba046Catalogos.Caja(p, "tbVendedor").Text = "0"
                     Teclear(captura, "")
                 End Sub)
             CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
@@ -84,6 +88,7 @@ Public Class Prueba089Pedidos
             oc = PruebaReportes.Mostrado(ordenDeCompra, "ODC")
             ordenDeCompra.Close()
             Dim IdPedidoE = CInt(PruebaReportes.Ejecutar("SELECT MAX(IdPedidoE) FROM PedidosE WHERE Proveedor = " & proveedor))
+            Assert.Equal(vendedor, CInt(vendedorDelPedido))
             Assert.Equal("935|S", CStr(PruebaReportes.Ejecutar($"SELECT CONCAT(Cliente, '|', Estatus) FROM PedidosE WHERE IdPedidoE = {IdPedidoE}")))
             Assert.Equal("PD1|TORNILLO 1/4|10.000|H87;PD2|PINTURA|3.000|LTR", CStr(PruebaReportes.Ejecutar($"SELECT GROUP_CONCAT(CONCAT_WS('|', Producto, Descripcion, Cantidad, ClaveUnidad) ORDER BY IdPedidoD SEPARATOR ';') FROM PedidosD WHERE IdPedidoE = {IdPedidoE}")))
             Assert.Equal(2, oc.Length)
