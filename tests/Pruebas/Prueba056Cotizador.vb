@@ -139,4 +139,41 @@ Public Class Prueba056Cotizador
             End Try
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A salesperson typed in a new quotation (his number and Enter) shows his name (sp_DatosVendedor,
+    ''' through 089's BuscarInformacionDelVendedor), and the quotation of a product is written with him.
+    ''' </summary>
+    <Fact>
+    Public Sub ElVendedorTecleadoQuedaEnLaCotizacion()
+        Dim a As String = "QV" & (Now.Ticks Mod 100000000)
+        NuevoProducto(a, 15D)
+        Dim vendedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno, PorcentajeComision) VALUES ('VENDEDOR', 'DE MOSTRADOR', 2); SELECT LAST_INSERT_ID()"))
+        ' The store's generic customer, with whom a quotation starts.
+        Dim generico As Integer = CInt(Now.Ticks Mod 90000) + 10000
+        Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
+        Consulta("UPDATE AVI002ALM SET ClienteGenerico = @v WHERE Almacen = 1", generico)
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Prueba057Compras.Iniciar()
+            Try
+                Dim uc = Caja(AbrirCotizador(mdi), "UcCotizador1")
+                Dim captura = Caja(uc, "tbCaptura")
+                CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
+                Pruebas.Sesion.Escribir(Caja(uc, "tbVendedor"), CStr(vendedor), ChrW(13))
+                Assert.Equal("VENDEDOR DE MOSTRADOR", Caja(uc, "tbVendedorNombre").Text.Trim())
+                Teclear(captura, a)
+                Teclear(captura, "2")
+                Teclear(Caja(uc, "cboPrecio"), Nothing)
+                Dim IdCotizacionE = CInt(Caja(uc, "tbIdCotizacion").Text)
+                Dim limite = Now.AddSeconds(20)
+                While Now < limite AndAlso CInt(Consulta("SELECT COUNT(*) FROM CotizacionesD WHERE IdCotizacionE = @v AND Cantidad > 0", IdCotizacionE)(0)) < 1
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                End While
+                Assert.Equal(vendedor, CInt(Consulta("SELECT Vendedor FROM CotizacionesE WHERE IdCotizacionE = @v", IdCotizacionE)(0)))
+            Finally
+                Cerrar(mdi)
+            End Try
+        End Using
+    End Sub
 End Class
