@@ -269,7 +269,6 @@ Public Class Prueba057Compras
             End Sub)
         Dim compra = UltimaCompra()
         Assert.Equal("R-800", CStr(compra(2)))
-        Consulta("UPDATE AVI014COM SET Remision = NULL WHERE Proveedor = 957 AND Remision = 'R-801'")
         Dim errores As New List(Of String)
         Dim mensajes As New List(Of String)
         Dim Modificar =
@@ -494,7 +493,8 @@ Public Class Prueba057Compras
         End Using
         Assert.Equal(2, productos)
         Assert.Equal(CStr(lineas(0)(3)), editado)
-        Assert.Equal("PIEZA|COMPRAS|TORNILLERIA|6.0000|100.00", procesado)
+        Dim presentacion = Consulta("SELECT r.Descripcion FROM AVI014COMD d JOIN AVI009PRE r ON r.Presentacion = d.Presentacion WHERE d.IdCompraE = @v0 AND d.Producto = @v1", compra(0), lineas(0)(0))(0)
+        Assert.Equal(presentacion & "|COMPRAS|TORNILLERIA|6.0000|100.00", procesado)
         Assert.Equal("I", CStr(Consulta("SELECT Situacion FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)))
         Assert.Equal(58D, CDec(Consulta("SELECT TotalAPagar FROM AVI016CXP WHERE IdCompraE = @v0", compra(0))(0)))
     End Sub
