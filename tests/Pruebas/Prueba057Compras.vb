@@ -20,9 +20,10 @@ Public Class Prueba057Compras
     ''' Actualizar XMLs.
     ''' </summary>
     Friend Shared Function Iniciar() As ALVIVIO.mdiMenuPrincipal
-        ' Warehouse 1 as Sesion records it, when a test recorded it earlier with its name alone.
-        Consulta("UPDATE AVI002ALM SET RFC = IFNULL(RFC, 'EKU9003173C9'), ClaveRegimenFiscal = IFNULL(ClaveRegimenFiscal, 601), " &
-                 "MonedaNacional = IFNULL(MonedaNacional, 'MXN'), Prefijo = IFNULL(Prefijo, 'M') WHERE Almacen = 1")
+        ' Warehouse 1 with its fiscal regime (the start-up asks for it otherwise), also when a test
+        ' recorded it earlier with its name alone; no report prefix, which would stay for later tests.
+        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, MonedaNacional) VALUES (1, 'MATRIZ', 'MXN')")
+        Consulta("UPDATE AVI002ALM SET ClaveRegimenFiscal = IFNULL(ClaveRegimenFiscal, 601) WHERE Almacen = 1")
         Dim mdi = Sesion.Iniciar()
         CType(mdi.GetType().GetProperty("HerrActualizarXMLs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
         Application.DoEvents()
