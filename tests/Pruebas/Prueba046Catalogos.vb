@@ -58,9 +58,30 @@ Public Class Prueba046Catalogos
                 If f Is Nothing Then Exit Sub
                 reloj.Stop()
                 reloj.Dispose()
+                Esperas.Remove(reloj)
                 accion(f)
             End Sub
+        Esperas.Add(reloj)
         reloj.Start()
+    End Sub
+
+    ''' <summary>The waits of CuandoAbra not yet met.</summary>
+    Private Shared ReadOnly Esperas As New List(Of System.Windows.Forms.Timer)
+
+    ''' <summary>
+    ''' Ends the waits a finished test left unmet and closes the windows it left open, so that they
+    ''' don't act in the next test.
+    ''' </summary>
+    Friend Shared Sub OlvidarLaPruebaAnterior()
+        For Each reloj In Esperas.ToList()
+            reloj.Stop()
+            reloj.Dispose()
+        Next
+        Esperas.Clear()
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Visible Then f.Close()
+        Next
+        Application.DoEvents()
     End Sub
 
     Private Sub Aceptar(f As Form)

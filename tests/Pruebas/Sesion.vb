@@ -31,6 +31,7 @@ Public Class Sesion
     ''' MATRIZ with its RFC and fiscal regime, is recorded as test data when the store has none).
     ''' </summary>
     Friend Shared Function Iniciar(Optional almacen As Integer = 1) As ALVIVIO.mdiMenuPrincipal
+        Prueba046Catalogos.OlvidarLaPruebaAnterior()
         Prueba046Catalogos.Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, MonedaNacionalNombre) " &
                                     "VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'Peso Mexicano')")
         Dim Globales As Type = Modulo("mdlDefinicionesGlobales")
