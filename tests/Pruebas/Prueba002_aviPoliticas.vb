@@ -18,26 +18,10 @@ Public Class Prueba002_aviPoliticas
         control.GetType().GetMethod(nombre, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {argumentos.GetType()}, Nothing).Invoke(control, {argumentos})
     End Sub
 
-    ''' <summary>
-    ''' Types into a box as the user does: it takes the focus, each key goes through KeyPress (a key
-    ''' the box refuses is not written), then the optional closing key, and the box is left (Leave,
-    ''' Validating, Validated, LostFocus).
-    ''' </summary>
+    ''' <summary>Types into a box as the user does and leaves it (Sesion.Escribir, then Sesion.Salir).</summary>
     Friend Shared Sub Capturar(caja As Control, texto As String, Optional tecla As Char = Nothing)
-        caja.Focus()
-        Evento(caja, "OnGotFocus", EventArgs.Empty)
-        caja.Text = ""
-        For Each c As Char In texto
-            Dim e As New KeyPressEventArgs(c)
-            Evento(caja, "OnKeyPress", e)
-            If Not e.Handled Then caja.Text &= c
-        Next
-        If tecla <> Nothing Then Evento(caja, "OnKeyPress", New KeyPressEventArgs(tecla))
-        Evento(caja, "OnLeave", EventArgs.Empty)
-        Evento(caja, "OnValidating", New ComponentModel.CancelEventArgs())
-        Evento(caja, "OnValidated", EventArgs.Empty)
-        Evento(caja, "OnLostFocus", EventArgs.Empty)
-        Application.DoEvents()
+        Sesion.Escribir(caja, texto, tecla)
+        Sesion.Salir(caja)
     End Sub
 
     Private Shared Sub Pulsar(f As Control, boton As String)
@@ -79,7 +63,7 @@ Public Class Prueba002_aviPoliticas
     Public Sub UnaPoliticaConSusRenglonesSeGrabaCambiaYBorra()
         Dim nombre As String = "SIN DEVOLUCIONES " & Now.Ticks
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
-            Dim f = Prueba046Catalogos.Abrir(Prueba046Catalogos.MenuPrincipal(), "AlmCajPoliticas")
+            Dim f = Prueba046Catalogos.Abrir(Sesion.Iniciar(), "AlmCajPoliticas")
             Prueba046Catalogos.CuandoAbra("frmPolitica",
                 Sub(p)
                     Capturar(Caja(p, "tbDescripcion"), nombre)
