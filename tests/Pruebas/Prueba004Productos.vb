@@ -27,7 +27,7 @@ Public Class Prueba004Productos
     Friend Shared Function ProductoComprado(descripcion As String) As String
         Dim producto As String = CStr(Now.Ticks Mod 100000000000L)
         ' The warehouse with the place (nave, zona, anaquel) where the line is stored.
-        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'MATRIZ')")
+        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, Prefijo) VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'M')")
         Consulta("INSERT IGNORE INTO AVI002NAV (Almacen, IdNave, Descripcion) VALUES (1, 1, 'NAVE 1')")
         Consulta("INSERT IGNORE INTO AVI002ZNA (Almacen, IdNave, IdZona, Descripcion) VALUES (1, 1, 1, 'ZONA 1')")
         Consulta("INSERT IGNORE INTO AVI002ANA (Almacen, IdNave, IdZona, IdAnaquel, Descripcion) VALUES (1, 1, 1, 1, 'ANAQUEL 1')")
@@ -43,11 +43,13 @@ Public Class Prueba004Productos
     End Function
 
     Private Shared Function Catalogo() As Form
-        ' The local store the start-up creates, where the editor keeps the products' descriptions.
+        ' The local store the program's start creates, where the editor keeps the products' descriptions.
         Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
-        Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos("AVI7PRUEBAS", "SERVIDOR")
-        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
-        Return Prueba046Catalogos.Abrir(Prueba046Catalogos.MenuPrincipal(), "ProProCatalogo")
+        Dim mdi = Sesion.Iniciar()
+        ' The catalogue rows the test recorded reach the editor's lists as the user brings them: Herramientas > Actualizar XMLs.
+        CType(mdi.GetType().GetProperty("HerrActualizarXMLs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+        Application.DoEvents()
+        Return Prueba046Catalogos.Abrir(mdi, "ProProCatalogo")
     End Function
 
     Private Shared Function Buscar(f As Form, texto As String) As DataGridView
@@ -236,6 +238,59 @@ Public Class Prueba004Productos
             f.Dispose()
             Assert.Equal("HE0042", codigo)
             Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Modificar in the catalogue: in the editor the SAT product key typed with Enter brings its name
+    ''' from the SAT catalogue (an unknown key says so), the presentation and family buttons bring
+    ''' those recorded after the start-up, the order line typed with Enter is checked against the
+    ''' quantity (a different one is asked about); Aceptar saves the key, presentation and family on
+    ''' the product's purchase line.
+    ''' </summary>
+    <Fact>
+    Public Sub ElEditorTraeLaClaveSATLasListasYElPedido()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim producto = ProductoComprado("TORNILLO MADERA")
+            Dim f = Catalogo()
+            ' Recorded once the session's lists were made: a presentation, a family of the product's
+            ' department and an order line of 7 pieces of it.
+            Dim marca As String = CStr(Now.Ticks)
+            Consulta("INSERT INTO AVI009PRE (Descripcion, Usuario) VALUES (@v0, 'CAJERO1')", "BOLSA " & marca)
+            Dim presentacion = CInt(Consulta("SELECT MAX(Presentacion) FROM AVI009PRE")(0))
+            Consulta("INSERT INTO AVI008FAM (Departamento, Descripcion, Usuario) SELECT Departamento, @v1, 'CAJERO1' FROM AVI014COMD WHERE Producto = @v0", producto, "PIJAS " & marca)
+            Dim familia = CInt(Consulta("SELECT MAX(Familia) FROM AVI008FAM")(0))
+            Consulta("INSERT INTO PedidosD (IdPedidoE, IdPedidoD, Producto, Descripcion, Cantidad) SELECT COALESCE(MAX(IdPedidoE), 0) + 1, 1, @v0, 'TORNILLO MADERA', 7 FROM PedidosD", producto)
+            Dim vistos As New List(Of String)
+            Prueba046Catalogos.CuandoAbra("frmProducto",
+                Sub(editor)
+                    Try
+                        Prueba002_aviPoliticas.Capturar(Caja(editor, "tbClaveSAT"), "31161599", ChrW(13))
+                        vistos.Add(Caja(editor, "tbDescripcionSAT").Text)
+                        Prueba002_aviPoliticas.Capturar(Caja(editor, "tbClaveSAT"), "31161502", ChrW(13))
+                        vistos.Add(Caja(editor, "tbDescripcionSAT").Text)
+                        CType(Caja(editor, "btnPresentacion"), Button).PerformClick()
+                        CType(Caja(editor, "cmbPresentacion"), ComboBox).SelectedValue = presentacion
+                        CType(Caja(editor, "btnFamilia"), Button).PerformClick()
+                        CType(Caja(editor, "cmbFamilia"), ComboBox).SelectedValue = familia
+                        vistos.Add(Caja(editor, "cmbPresentacion").Text & "|" & Caja(editor, "cmbFamilia").Text)
+                        Prueba002_aviPoliticas.Capturar(Caja(editor, "tbIdPedidoD"), "1", ChrW(13))
+                        Dim listas = CType(Caja(editor, "dgvListasDePrecios"), DataGridView)
+                        listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = 95D
+                        CType(Caja(editor, "dgvImpTra"), DataGridView)(2, 0).Value = True
+                        CType(Caja(editor, "btnAceptar"), Button).PerformClick()
+                    Finally
+                        If editor.Visible Then editor.Close()
+                    End Try
+                End Sub)
+            Dim rejilla = Buscar(f, producto)
+            rejilla.CurrentCell = rejilla(0, 0)
+            CType(Caja(f, "btnModificar"), Button).PerformClick()
+            Assert.Equal({"", "Tornillos para madera", "BOLSA " & marca & "|PIJAS " & marca}, vistos.ToArray())
+            Assert.Contains(contestador.Mensajes, Function(m) m.StartsWith("No se encontro el producto en el catalogo del SAT"))
+            Assert.Contains(contestador.Mensajes, Function(m) m.StartsWith("La cantidad del pedido especificado es diferente") AndAlso m.Contains("[7"))
+            Esperar(Function() CStr(Consulta("SELECT ClaveProdServ FROM AVI014COMD WHERE Producto = @v0", producto)(0)) = "31161502")
+            Assert.Equal($"31161502|{presentacion}|{familia}", String.Join("|", Consulta("SELECT ClaveProdServ, Presentacion, Familia FROM AVI014COMD WHERE Producto = @v0", producto)))
         End Using
     End Sub
 End Class
