@@ -293,4 +293,49 @@ Public Class Prueba004Productos
             Assert.Equal($"31161502|{presentacion}|{familia}", String.Join("|", Consulta("SELECT ClaveProdServ, Presentacion, Familia FROM AVI014COMD WHERE Producto = @v0", producto)))
         End Using
     End Sub
+
+
+    ''' <summary>
+    ''' The editor's SAT key button opens 021's search (ucBuscarCodProdSAT): words typed with Enter
+    ''' list the keys whose name has them (none found is said), and Aceptar on the key picked brings
+    ''' it and its name back to the editor, which saves it on the product's purchase line.
+    ''' </summary>
+    <Fact>
+    Public Sub LaClaveSATSeBuscaPorPalabras()
+        Using contestador As New ContestadorDeMensajes
+            Dim producto = ProductoComprado("PIJA PARA MADERA")
+            Dim f = Catalogo()
+            Dim vistos As New List(Of String)
+            Prueba046Catalogos.CuandoAbra("frmProducto",
+                Sub(editor)
+                    Try
+                        Prueba046Catalogos.CuandoAbra("frmBuscarClaveProductoSAT",
+                            Sub(b)
+                                Prueba002_aviPoliticas.Capturar(Caja(b, "tbCadena"), "ALICATES", ChrW(13))
+                                Prueba002_aviPoliticas.Capturar(Caja(b, "tbCadena"), "tornillos madera", ChrW(13))
+                                Dim claves = CType(Caja(b, "dgvProductos"), DataGridView)
+                                vistos.Add(String.Join("|", claves.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & " " & r.Cells(5).Value)))
+                                claves.CurrentCell = claves(5, 0)
+                                Application.DoEvents()
+                                CType(Caja(b, "btnAceptar"), Button).PerformClick()
+                                If b.Visible Then b.Close()
+                            End Sub)
+                        CType(Caja(editor, "btnBuscarClaveProdSAT"), Button).PerformClick()
+                        vistos.Add(Caja(editor, "tbClaveSAT").Text & " " & Caja(editor, "tbDescripcionSAT").Text)
+                        Dim listas = CType(Caja(editor, "dgvListasDePrecios"), DataGridView)
+                        listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = 3D
+                        CType(Caja(editor, "dgvImpTra"), DataGridView)(2, 0).Value = True
+                        CType(Caja(editor, "btnAceptar"), Button).PerformClick()
+                    Finally
+                        If editor.Visible Then editor.Close()
+                    End Try
+                End Sub)
+            Dim rejilla = Buscar(f, producto)
+            rejilla.CurrentCell = rejilla(0, 0)
+            CType(Caja(f, "btnModificar"), Button).PerformClick()
+            Assert.Equal({"31161502 Tornillos para madera", "31161502 Tornillos para madera"}, vistos.ToArray())
+            Assert.Equal({"No se encontro información con las palabras solicitadas."}, contestador.Mensajes.Select(Function(m) m.Substring(0, m.IndexOf("."c) + 1)).ToArray())
+            Esperar(Function() CStr(Consulta("SELECT ClaveProdServ FROM AVI014COMD WHERE Producto = @v0", producto)(0)) = "31161502")
+        End Using
+    End Sub
 End Class
