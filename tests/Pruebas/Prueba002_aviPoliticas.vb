@@ -14,7 +14,7 @@ Public Class Prueba002_aviPoliticas
         Return Prueba046Catalogos.Caja(f, nombre)
     End Function
 
-    Private Shared Sub Evento(control As Control, nombre As String, argumentos As EventArgs)
+    Friend Shared Sub Evento(control As Control, nombre As String, argumentos As EventArgs)
         control.GetType().GetMethod(nombre, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {argumentos.GetType()}, Nothing).Invoke(control, {argumentos})
     End Sub
 

@@ -42,14 +42,21 @@ Public Class Prueba004Productos
         Return producto
     End Function
 
-    Private Shared Function Catalogo() As Form
+    ''' <summary>
+    ''' The main window after the start-up (Sesion.Iniciar), with the catalogue rows the test
+    ''' recorded brought to its lists as the user brings them: Herramientas > Actualizar XMLs.
+    ''' </summary>
+    Friend Shared Function SesionConListas() As ALVIVIO.mdiMenuPrincipal
         ' The local store the program's start creates, where the editor keeps the products' descriptions.
         Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
         Dim mdi = Sesion.Iniciar()
-        ' The catalogue rows the test recorded reach the editor's lists as the user brings them: Herramientas > Actualizar XMLs.
         CType(mdi.GetType().GetProperty("HerrActualizarXMLs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
         Application.DoEvents()
-        Return Prueba046Catalogos.Abrir(mdi, "ProProCatalogo")
+        Return mdi
+    End Function
+
+    Private Shared Function Catalogo() As Form
+        Return Prueba046Catalogos.Abrir(SesionConListas(), "ProProCatalogo")
     End Function
 
     Private Shared Function Buscar(f As Form, texto As String) As DataGridView

@@ -27,26 +27,25 @@ Public Class Prueba031Kits
 
     ''' <summary>
     ''' The kit's code, description and place are typed, two bought products are added with their
-    ''' quantities; Aceptar saves the kit's purchase line and its two products, the list shows it and
-    ''' Modificar brings it back.
+    ''' quantities and Calcular gives the kits their stock makes; Aceptar saves the kit's purchase line
+    ''' and its two products, the list shows it, Modificar brings it back and the Borrar of one of its
+    ''' products takes that one off the kit.
     ''' </summary>
     <Fact>
     Public Sub UnKitDeDosProductos()
         Dim tornillo = Prueba004Productos.ProductoComprado("TORNILLO KIT")
         Dim tuerca = Prueba004Productos.ProductoComprado("TUERCA KIT")
+        ' Their product records, which their stock is counted by.
+        Consulta("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES (@v0, 'TORNILLO KIT'), (@v1, 'TUERCA KIT')", tornillo, tuerca)
         Dim kit As String = "K" & CStr(Now.Ticks Mod 1000000000L)
         ' The editor's brand combo starts on its first brand.
         Consulta("INSERT INTO AVI013MAR (Descripcion, Usuario) VALUES ('TRUPER', 'CAJERO1')")
         Using contestador As New ContestadorDeMensajes
             ' A new product is priced on the lists offered as price options (list 1 here).
             Consulta("UPDATE AVI014PLP SET `Mostrar como opcion de precio` = 1 WHERE Lista = 1")
-            Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
-            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos("AVI7PRUEBAS", "SERVIDOR")
-            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
-            Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
-            Dim lista = Prueba046Catalogos.Abrir(Prueba046Catalogos.MenuPrincipal(), "ComKitDeProductos")
+            Dim lista = Prueba046Catalogos.Abrir(Prueba004Productos.SesionConListas(), "ComKitDeProductos")
             Dim mensajes As New List(Of String)
+            Dim total As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmArmaKit",
                 Sub(f)
                     Try
@@ -78,6 +77,9 @@ Public Class Prueba031Kits
                         Dim listas = CType(Caja(f, "dgvListasDePrecios"), DataGridView)
                         listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = 550D
                         CType(Caja(f, "dgvImpTra"), DataGridView)(2, 0).Value = True
+                        ' Calcular: 5 of each in stock, 5 / 2 and 5 / 3 rounded.
+                        CType(Caja(f, "btnCalcularTK"), Button).PerformClick()
+                        total = Caja(f, "tbTotalKits").Text & "|" & Caja(f, "btnCalcularTK").Enabled
                         mensajes.AddRange(contestador.Mensajes)
                         CType(Caja(f, "btnAceptar"), Button).PerformClick()
                     Finally
@@ -100,14 +102,32 @@ Public Class Prueba031Kits
             ' The list shows the kit; Modificar brings it back with its products.
             Dim kits = CType(Caja(lista, "dgvKits"), DataGridView)
             kits.CurrentCell = kits(0, kits.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Producto").Value) = kit).Index)
+            ' There the nut's Borrar takes it off the kit; the screw stays.
             Dim traido As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmArmaKit",
                 Sub(f)
-                    traido = Caja(f, "tbDescripcion").Text & "|" & String.Join("|", CType(Caja(f, "dgvProductos"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value & " " & CInt(r.Cells(4).Value)))
-                    f.Close()
+                    Try
+                        Dim productos = CType(Caja(f, "dgvProductos"), DataGridView)
+                        traido = Caja(f, "tbDescripcion").Text & "|" & String.Join("|", productos.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value & " " & CInt(r.Cells(4).Value)))
+                        Prueba002_aviPoliticas.Evento(productos, "OnCellClick", New DataGridViewCellEventArgs(productos.Columns("dgvBorrar").Index, 1))
+                        ' The kit's tax is ticked again, as the price capture asks on saving.
+                        CType(Caja(f, "dgvImpTra"), DataGridView)(2, 0).Value = True
+                        CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                    Finally
+                        If f.Visible Then f.Close()
+                    End Try
                 End Sub)
             CType(Caja(lista, "btnModificar"), Button).PerformClick()
             Assert.Equal("KIT DE TORNILLO Y TUERCA|" & tornillo & " 2|" & tuerca & " 3", traido)
+            Assert.Equal("2|True", total)
+            Assert.Contains(contestador.Mensajes, Function(m) m.StartsWith("El producto: [" & tuerca & "] será eliminado del kit"))
+            Dim Integrantes = Function() Convert.ToString(Consulta("SELECT GROUP_CONCAT(CONCAT(Producto, ' ', Cantidad) ORDER BY IdKitD SEPARATOR '|') FROM AVI014COMDSP WHERE IdCompraD = @v0", linea(1))(0))
+            limite = Now.AddSeconds(20)
+            While Integrantes() <> tornillo & " 2.000000" AndAlso Now < limite
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            End While
+            Assert.Equal(tornillo & " 2.000000", Integrantes())
         End Using
     End Sub
 End Class
