@@ -267,7 +267,9 @@ Public Class Prueba004Productos
             Dim presentacion = CInt(Consulta("SELECT MAX(Presentacion) FROM AVI009PRE")(0))
             Consulta("INSERT INTO AVI008FAM (Departamento, Descripcion, Usuario) SELECT Departamento, @v1, 'CAJERO1' FROM AVI014COMD WHERE Producto = @v0", producto, "PIJAS " & marca)
             Dim familia = CInt(Consulta("SELECT MAX(Familia) FROM AVI008FAM")(0))
-            Consulta("INSERT INTO PedidosD (IdPedidoE, IdPedidoD, Producto, Descripcion, Cantidad) SELECT COALESCE(MAX(IdPedidoE), 0) + 1, 1, @v0, 'TORNILLO MADERA', 7 FROM PedidosD", producto)
+            Consulta("INSERT INTO PedidosE (Almacen, Proveedor, FechaPedido) VALUES (1, 1, NOW())")
+            Dim pedido = CInt(Consulta("SELECT MAX(IdPedidoE) FROM PedidosE")(0))
+            Consulta("INSERT INTO PedidosD (IdPedidoE, IdPedidoD, Producto, Descripcion, Cantidad) VALUES (@v0, 1, @v1, 'TORNILLO MADERA', 7)", pedido, producto)
             Dim vistos As New List(Of String)
             Prueba046Catalogos.CuandoAbra("frmProducto",
                 Sub(editor)
@@ -296,6 +298,9 @@ Public Class Prueba004Productos
             Assert.Equal({"", "Tornillos para madera", "BOLSA " & marca & "|PIJAS " & marca}, vistos.ToArray())
             Assert.Contains(contestador.Mensajes, Function(m) m.StartsWith("No se encontro el producto en el catalogo del SAT"))
             Assert.Contains(contestador.Mensajes, Function(m) m.StartsWith("La cantidad del pedido especificado es diferente") AndAlso m.Contains("[7"))
+            ' The order was only read: it goes, so the orders' own tests do not list it.
+            Consulta("DELETE FROM PedidosD WHERE IdPedidoE = @v0", pedido)
+            Consulta("DELETE FROM PedidosE WHERE IdPedidoE = @v0", pedido)
             Esperar(Function() CStr(Consulta("SELECT ClaveProdServ FROM AVI014COMD WHERE Producto = @v0", producto)(0)) = "31161502")
             Assert.Equal($"31161502|{presentacion}|{familia}", String.Join("|", Consulta("SELECT ClaveProdServ, Presentacion, Familia FROM AVI014COMD WHERE Producto = @v0", producto)))
         End Using
