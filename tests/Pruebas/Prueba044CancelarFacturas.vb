@@ -78,11 +78,28 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
     End Sub
 
     ''' <summary>
+    ''' Runs accion on a later tick once dialog d is enabled again and listo holds (a dialog that
+    ''' opened another one is usable only when that one is gone); closes d after ten seconds.
+    ''' </summary>
+    Friend Shared Sub CuandoPueda(d As Form, listo As Func(Of Boolean), accion As Action)
+        Dim Reloj As New System.Windows.Forms.Timer With {.Interval = 100}, Vueltas As Integer = 0
+        AddHandler Reloj.Tick,
+            Sub()
+                Vueltas += 1
+                If Vueltas > 100 Then Reloj.Stop() : d.Close() : Exit Sub
+                If Not d.Enabled OrElse Not listo() Then Exit Sub
+                Reloj.Stop()
+                accion()
+            End Sub
+        Reloj.Start()
+    End Sub
+
+    ''' <summary>
     ''' A credit sale of two products in two instalments to a new customer, invoiced (A-folio) with
     ''' its stamp, listed from Facturas > Cancelar factura by its customer. Returns the screen's
     ''' window and the sale, invoice and UUID.
     ''' </summary>
-    Private Shared Function Listar(mdi As Form, folio As Integer, ByRef IdFacturaE As Integer, ByRef UUID As String) As Form
+    Private Shared Function Listar(mdi As Form, folio As Integer, ByRef IdFacturaE As Integer, ByRef UUID As String, Optional TrasElInicio As Boolean = False) As Form
         Dim Cliente = Receptor("FERRETERIA LA TUERCA")
         Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {})
         PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v, MetodoDePago = 'PPD' WHERE IdVentaE = " & IdVentaE, Cliente)
@@ -91,7 +108,7 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
         PruebaVentas.Consulta("INSERT INTO Comprobante40 (IdVentaE, Serie, Folio, Fecha, Total, UUID) VALUES (" & IdVentaE & ", 'A', " & folio & ", NOW(), 290, @v)", UUID)
         IdFacturaE = CInt(PruebaVentas.Consulta("SELECT MAX(IdFacturaE) FROM Comprobante40")(0))
         PruebaVentas.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 3, 'CAJA 3')")
-        DatosGenerales()
+        If Not TrasElInicio Then DatosGenerales()
 
         Dim f = Prueba046Catalogos.Abrir(mdi, "FacCancelarFactura")
         CType(Prueba046Catalogos.Caja(f, "chbSeleccionarCaja"), CheckBox).Checked = False
@@ -135,6 +152,55 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
                          PruebaVentas.Consulta("SELECT NombreCPDF, ArchivoCPDF FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE).Select(Function(x) CStr(x)).ToArray())
             Assert.Equal("", CStr(ventas(21, 0).Value))
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("terminado el proceso de Cancelacion"))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Reason 01 (replaced by another invoice): Agregar UUID opens 001's picker with the customer's
+    ''' valid invoices (the one being cancelled among them), the replacement is picked by a click on
+    ''' its row and accepted, and the request goes out with it as the substitute folio.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelaLaFacturaSustituidaPorOtraDelCliente()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim Carpeta = Emisor()
+            Dim mdi = Sesion.Iniciar()
+            Dim IdFacturaE As Integer, UUID As String = ""
+            Dim f = Listar(mdi, 17, IdFacturaE, UUID, True)
+            Dim Cliente = PruebaVentas.Consulta("SELECT v.Cliente FROM VentasE v JOIN Comprobante40 c ON c.IdVentaE = v.IdVentaE WHERE c.IdFacturaE = @v", IdFacturaE)(0)
+            Dim Otra = PruebaVentas.Venta(3, {"P1", 1D, 290D}, {})
+            PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & Otra, Cliente)
+            Dim Sustituta = Guid.NewGuid.ToString.ToUpper
+            PruebaVentas.Consulta("INSERT INTO Comprobante40 (IdVentaE, Serie, Folio, Fecha, Total, UUID) VALUES (" & Otra & ", 'A', 18, NOW() + INTERVAL 1 MINUTE, 290, @v)", Sustituta)
+            Dim ofrecidas As String = Nothing, relacionada As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmMotivo",
+                Sub(d)
+                    CType(Prueba046Catalogos.Caja(d, "cmbMotivoDeCancelacion"), ComboBox).SelectedValue = "01"
+                    Prueba046Catalogos.Caja(d, "tbMotivo").Text = "SE SUSTITUYE POR LA FACTURA A18"
+                    Prueba046Catalogos.CuandoAbra("frmUUIDEmisorCliente",
+                        Sub(u)
+                            Dim dgv = CType(Prueba046Catalogos.Caja(u, "dgvUUIDRelacionados"), DataGridView)
+                            ofrecidas = String.Join(",", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(4).Value & ":" & r.Cells(5).Value))
+                            ClicEnCelda(dgv, 0, 0)
+                            CType(Prueba046Catalogos.Caja(u, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    ' Back from the picker with its row, the dialog is enabled again on a later tick.
+                    CuandoPueda(d, Function() CType(Prueba046Catalogos.Caja(d, "dgvUUIDRelacionados"), DataGridView).Rows.Count > 0,
+                        Sub()
+                            relacionada = CStr(CType(Prueba046Catalogos.Caja(d, "dgvUUIDRelacionados"), DataGridView)(2, 0).Value)
+                            CType(Prueba046Catalogos.Caja(d, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    CType(Prueba046Catalogos.Caja(d, "btnAgregarUUID"), Button).PerformClick()
+                End Sub)
+            ClicEnCelda(CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView), 23, 0)
+
+            Assert.Equal("18:" & Sustituta & ",17:" & UUID, ofrecidas)
+            Assert.Equal(Sustituta, relacionada)
+            Dim Solicitud = IO.File.ReadAllText(Carpeta & "utilerias/Cancelacion17A.xml")
+            Assert.Contains("motivo=""01""", Solicitud)
+            Assert.Contains("folioSustitucion=""" & Sustituta & """", Solicitud)
+            Assert.Equal("RCancelacionA17.xml", CStr(PruebaVentas.Consulta("SELECT NombreCXML FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE)(0)))
             mdi.Dispose()
         End Using
     End Sub

@@ -14,6 +14,22 @@ Public Class Prueba057Compras
         Return Prueba046Catalogos.Caja(f, nombre)
     End Function
 
+    ''' <summary>
+    ''' The program after its start-up (Sesion.Iniciar), with the catalogue rows the test recorded
+    ''' (document types, supplier, brand, department) brought to its combos by Herramientas >
+    ''' Actualizar XMLs.
+    ''' </summary>
+    Friend Shared Function Iniciar() As ALVIVIO.mdiMenuPrincipal
+        ' Warehouse 1 with its fiscal regime (the start-up asks for it otherwise), also when a test
+        ' recorded it earlier with its name alone; no report prefix, which would stay for later tests.
+        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, MonedaNacional) VALUES (1, 'MATRIZ', 'MXN')")
+        Consulta("UPDATE AVI002ALM SET ClaveRegimenFiscal = IFNULL(ClaveRegimenFiscal, 601) WHERE Almacen = 1")
+        Dim mdi = Sesion.Iniciar()
+        CType(mdi.GetType().GetProperty("HerrActualizarXMLs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+        Application.DoEvents()
+        Return mdi
+    End Function
+
     ''' <summary>A product as the catalogue keeps it, in the line of an earlier purchase; its code.</summary>
     Private Shared Function ProductoComprado(descripcion As String) As String
         Dim producto As String = CStr(Now.Ticks Mod 100000000000L)
@@ -41,22 +57,22 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
-    ''' Nuevo: a remission from a supplier accepted with no products is refused with the capture's
-    ''' own message, and no purchase of that supplier is saved.
+    ''' Nuevo: leaving the remission box with a remission the supplier already has warns that the
+    ''' document exists (sp_ValidarDocumentoDeCompra); accepted with no products it is refused with the
+    ''' capture's own message, and no purchase of that supplier is saved.
     ''' </summary>
     <Fact>
     Public Sub UnaCompraSinProductosNoSeGraba()
         Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
         Dim proveedor = 957
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
+        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha, Remision) SELECT 1, 957, 'R', NOW(), 'R-200' FROM DUAL " &
+                 "WHERE NOT EXISTS (SELECT * FROM AVI014COM WHERE Proveedor = 957 AND TipoDeDocumento = 'R' AND Remision = 'R-200')")
         Dim antes = CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0))
         Dim nombre As String = Nothing
         Dim errores As New List(Of String)
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            ' The catalogues the start-up reads (document types, currencies, taxes).
-            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Iniciar()
             Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
             Assert.Equal("frmCompras", f.Name)
             Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
@@ -65,7 +81,7 @@ Public Class Prueba057Compras
                         CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
                         Teclear(Caja(c, "tbProveedor"), CStr(proveedor))
                         nombre = Caja(c, "tbNombreProveedor").Text
-                        Caja(c, "tbRemision").Text = "R-200"
+                        Sesion.Escribir(Caja(c, "tbRemision"), "R-200") : Sesion.Salir(Caja(c, "tbRemision"))
                         Caja(c, "tbTotalSurtido").Text = "73.00"
                         CType(Caja(c, "btnAceptar"), Button).PerformClick()
                     Catch ex As Exception
@@ -76,8 +92,9 @@ Public Class Prueba057Compras
             CType(Caja(f, "btnAgregar"), Button).PerformClick()
             Assert.Empty(errores)
             Assert.Equal("PROVEEDOR COMPRAS", nombre)
-            Assert.Single(contestador.Mensajes)
-            Assert.StartsWith("Debe agregar los productos del documento", contestador.Mensajes(0))
+            Assert.Equal(2, contestador.Mensajes.Count)
+            Assert.StartsWith("El documento que intenta ingresar ya existe en la base de datos.", contestador.Mensajes(0))
+            Assert.StartsWith("Debe agregar los productos del documento", contestador.Mensajes(1))
             Assert.Equal(antes, CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0)))
             mdi.Dispose()
         End Using
@@ -92,23 +109,22 @@ Public Class Prueba057Compras
         Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
         ProductoComprado("CLAVO")
+        ' Earlier runs' purchases of this remission, which leaving the box would report as repeated.
+        Consulta("UPDATE AVI014COM SET Remision = NULL WHERE Proveedor = 957 AND Remision = @v0", remision)
         Dim departamento = 957
         ' The local store the start-up creates, where the editor keeps the products' descriptions.
         Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
         Dim errores As New List(Of String)
         Dim renglones As Integer = 0
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            ' The catalogues the start-up reads (document types, currencies, taxes, price lists).
-            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Iniciar()
             Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
             Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
                 Sub(c)
                     Try
                         CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
                         Teclear(Caja(c, "tbProveedor"), "957")
-                        Caja(c, "tbRemision").Text = remision
+                        Sesion.Escribir(Caja(c, "tbRemision"), remision) : Sesion.Salir(Caja(c, "tbRemision"))
                         If antes IsNot Nothing Then antes(c)
                         For Each linea In lineas
                             Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
@@ -228,6 +244,125 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
+    ''' Modificar on a captured purchase of two products bought in two instalments: the remission is
+    ''' typed anew, the second product deleted from the grid (sp_BorrarProductoDeCompra), the
+    ''' remission's total typed again, and Aceptar saves the header (sp_ActualizarCompraEncabezado) and
+    ''' its payable for the new total in two instalments (sp_ModificarCuentaPorPagar); opened again,
+    ''' Borrar todo deletes the line left (sp_BorrarProductosDeCompra).
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCompraSeModificaYSeBorranSusProductos()
+        Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15), (30, 'MENSUAL', 30)")
+        Dim lineas = {New Object() {"T" & (Now.Ticks Mod 100000000L), 10D, 2.5D, "CLAVO 7"}, New Object() {"U" & (Now.Ticks Mod 100000000L), 4D, 12D, "TUERCA 7/8"}}
+        CapturarCompra("R-800", lineas, New List(Of String),
+            Sub(c)
+                Caja(c, "tbTotalSurtido").Text = Caja(c, "tbTotalCompra").Text
+                Prueba046Catalogos.CuandoAbra("frmFormaDePago",
+                    Sub(p)
+                        CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PUE"
+                        CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PPD"
+                        CType(Caja(p, "nudAbonos"), NumericUpDown).Value = 2
+                        CType(Caja(p, "cmbPeriodoDeTiempo"), ComboBox).SelectedValue = 15
+                        CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                        If p.Visible Then p.Close()
+                    End Sub)
+                CType(Caja(c, "btnAceptar"), Button).PerformClick()
+            End Sub)
+        Dim compra = UltimaCompra()
+        Assert.Equal("R-800", CStr(compra(2)))
+        Dim errores As New List(Of String)
+        Dim mensajes As New List(Of String)
+        Dim Modificar =
+            Sub(accion As Action(Of Form))
+                Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+                    Dim mdi = Iniciar()
+                    Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+                    Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
+                    compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
+                    Application.DoEvents()
+                    Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
+                        Sub(c)
+                            Try
+                                accion(c)
+                            Catch ex As Exception
+                                errores.Add(ex.ToString())
+                            End Try
+                            If c.Visible Then c.Close()
+                        End Sub)
+                    CType(Caja(f, "btnModificar"), Button).PerformClick()
+                    mensajes.AddRange(contestador.Mensajes)
+                    mdi.Dispose()
+                End Using
+            End Sub
+        Modificar(
+            Sub(c)
+                Sesion.Escribir(Caja(c, "tbRemision"), "R-801") : Sesion.Salir(Caja(c, "tbRemision"))
+                Dim productos = CType(Caja(c, "dgvProductos"), DataGridView)
+                Dim renglon = productos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(3).Value) = CStr(lineas(1)(0))).Index
+                GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(productos, {New DataGridViewCellEventArgs(productos.Columns("dgvBorrar").Index, renglon)})
+                Application.DoEvents()
+                Sesion.Escribir(Caja(c, "tbTotalSurtido"), "25.00") : Sesion.Salir(Caja(c, "tbTotalSurtido"))
+                CType(Caja(c, "btnAceptar"), Button).PerformClick()
+            End Sub)
+        Assert.True(errores.Count = 0, String.Join(vbLf, errores))
+        Assert.Equal(2, mensajes.Count)
+        Assert.StartsWith("Desea borrar el registro del producto [" & CStr(lineas(1)(0)) & "]", mensajes(0))
+        Assert.StartsWith("El registro ha sido actualizado correctamente.", mensajes(1))
+        Assert.Equal("R-801 25", CStr(Consulta("SELECT CONCAT(Remision, ' ', TotalSurtido * 1e0) FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)))
+        Assert.Equal(CStr(lineas(0)(0)), CStr(Consulta("SELECT GROUP_CONCAT(Producto) FROM AVI014COMD WHERE IdCompraE = @v0", compra(0))(0)))
+        Assert.Equal("25 2 12.5 12.5", CStr(Consulta("SELECT CONCAT(x.TotalAPagar * 1e0, ' ', x.CantidadDeAbonos, ' ', GROUP_CONCAT(g.TotalAPagar * 1e0 ORDER BY g.IdAbonoE SEPARATOR ' ')) " &
+                                                     "FROM AVI016CXP x JOIN AVI016CPG g ON g.IdCompraE = x.IdCompraE WHERE x.IdCompraE = @v0 GROUP BY x.IdCompraE", compra(0))(0)))
+        mensajes.Clear()
+        Modificar(Sub(c) CType(Caja(c, "btnBorraTodo"), Button).PerformClick())
+        Assert.True(errores.Count = 0, String.Join(vbLf, errores))
+        Assert.StartsWith("Desea borrar todos los productos", mensajes.Single())
+        Assert.Equal(0L, CLng(Consulta("SELECT COUNT(*) FROM AVI014COMD WHERE IdCompraE = @v0", compra(0))(0)))
+    End Sub
+
+    ''' <summary>
+    ''' A purchase against a supplier order (the order number typed and left: its lines and sale prices
+    ''' show, sp_ConsultaPedidoConPrecioVenta) whose product was sold on order (PSP): saved with no
+    ''' payment terms, Pago on it opens them and, closed, finds the sold line in the order
+    ''' (sp_ExistenProductosSPEnLaVenta) and reconciles it: the sale's line now takes its pieces from
+    ''' the purchase's (sp_ConciliarOrdenDeCompraYVentaPSP).
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCompraDeUnPedidoConciliaLaVentaSobrePedido()
+        Dim producto = "V" & (Now.Ticks Mod 100000000L)
+        Consulta("INSERT INTO VentasE (FechaDeVenta, Almacen) VALUES (NOW(), 1)")
+        Consulta("INSERT INTO VentasD (IdVentaE, Producto, Descripcion, Cantidad, Precio, Importe, PrecioMN, ImporteMN, ProductoSobrePedido) " &
+                 "SELECT MAX(IdVentaE), @v0, 'BISAGRA', 3, 9, 27, 9, 27, TRUE FROM VentasE", producto)
+        Dim venta = Consulta("SELECT IdVentaE, IdVentaD FROM VentasD WHERE Producto = @v0", producto)
+        Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
+        Dim pedido = Prueba034OrdenDeCompra.Pedido(957, Nothing, producto & ":3:2.5")
+        Consulta("UPDATE PedidosD SET ProductoSobrePedido = 1, IdVentaE = @v1, IdVentaD = @v2 WHERE IdPedidoE = @v0", pedido, venta(0), venta(1))
+        Dim orden As String = Nothing
+        CapturarCompra("R-900", {New Object() {producto, 3D, 2.5D, "BISAGRA"}}, New List(Of String), Nothing,
+            Sub(c)
+                Sesion.Escribir(Caja(c, "tbOrdenDeCompra"), CStr(pedido))
+                Sesion.Salir(Caja(c, "tbOrdenDeCompra"))
+                orden = String.Join(";", CType(Caja(c, "dgvProductosOC"), DataGridView).Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(
+                    Function(r) $"{r.Cells(2).Value}|{CDec(r.Cells(1).Value):0.##}|{r.Cells(11).Value}"))
+            End Sub)
+        Assert.Equal(producto & "|3|9.00", orden)
+        Dim compra = UltimaCompra()
+        Assert.Equal(CStr(pedido), CStr(Consulta("SELECT OrdenDeCompra FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)))
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Iniciar()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+            Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
+            compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
+            Application.DoEvents()
+            Prueba046Catalogos.CuandoAbra("frmFormaDePago", Sub(p) p.Close())
+            CType(Caja(f, "btnPago"), Button).PerformClick()
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+        Assert.Equal(CStr(compra(0)) & " " & CStr(Consulta("SELECT IdCompraD FROM AVI014COMD WHERE IdCompraE = @v0", compra(0))(0)),
+                     CStr(Consulta("SELECT CONCAT(IdCompraE, ' ', IdCompraD) FROM VentasD WHERE IdVentaD = @v0", venta(1))(0)))
+    End Sub
+
+    ''' <summary>
     ''' A purchase in dollars: with the national currency unticked, dollars picked and their rate typed,
     ''' the capture shows its total in national currency at that rate, and its lines and its payable
     ''' (paid in instalments) are saved in dollars at that rate.
@@ -297,9 +432,11 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
-    ''' Ingresar on a captured purchase in the list opens frmIngresarCompra with its two products;
-    ''' once their information is validated, Aceptar asks for its payment terms (frmFormaDePago), paid
-    ''' in one exhibition and marked as received: the purchase stands received (I) with its payable.
+    ''' Ingresar on a captured purchase in the list opens frmIngresarCompra with its two products; a
+    ''' click on the first one's code opens its line in the product editor and, closed, its row shows the
+    ''' line's presentation, department, family, sale price and margin (sp_ConsultaCompraED); once
+    ''' their information is validated, Aceptar asks for its payment terms (frmFormaDePago), paid in one
+    ''' exhibition and marked as received: the purchase stands received (I) with its payable.
     ''' </summary>
     <Fact>
     Public Sub UnaCompraCapturadaSeIngresa()
@@ -309,8 +446,9 @@ Public Class Prueba057Compras
         Assert.Equal("R-400", CStr(compra(2)))
         Dim errores As New List(Of String)
         Dim productos As Integer = 0
+        Dim procesado As String = Nothing, editado As String = Nothing
         Using contestador As New ContestadorDeMensajes
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim mdi = Iniciar()
             Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
             Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
             compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
@@ -318,7 +456,17 @@ Public Class Prueba057Compras
             Prueba046Catalogos.CuandoAbra("frmIngresarCompra",
                 Sub(i)
                     Try
-                        productos = CType(Caja(i, "dgvProductos"), DataGridView).Rows.Count
+                        Dim rejilla = CType(Caja(i, "dgvProductos"), DataGridView)
+                        productos = rejilla.Rows.Count
+                        Dim renglon = rejilla.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(3).Value) = CStr(lineas(0)(0)))
+                        Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
+                            Sub(p)
+                                editado = Caja(p, "tbDescripcion").Text
+                                p.Close()
+                            End Sub)
+                        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(rejilla.Columns("dgvProducto").Index, renglon.Index)})
+                        Application.DoEvents()
+                        procesado = String.Join("|", {"dgvPresentacion", "dgvDepartamento", "dgvFamilia", "dgvPrecioVenta", "dgvPorcUti"}.Select(Function(c) CStr(renglon.Cells(c).Value)))
                         CType(Caja(i, "btnValidarInformacion"), Button).PerformClick()
                         Prueba046Catalogos.CuandoAbra("frmFormaDePago",
                             Sub(p)
@@ -345,6 +493,9 @@ Public Class Prueba057Compras
             mdi.Dispose()
         End Using
         Assert.Equal(2, productos)
+        Assert.Equal(CStr(lineas(0)(3)), editado)
+        Dim presentacion = Consulta("SELECT r.Descripcion FROM AVI014COMD d JOIN AVI009PRE r ON r.Presentacion = d.Presentacion WHERE d.IdCompraE = @v0 AND d.Producto = @v1", compra(0), lineas(0)(0))(0)
+        Assert.Equal(presentacion & "|COMPRAS|TORNILLERIA|6.0000|100.00", procesado)
         Assert.Equal("I", CStr(Consulta("SELECT Situacion FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)))
         Assert.Equal(58D, CDec(Consulta("SELECT TotalAPagar FROM AVI016CXP WHERE IdCompraE = @v0", compra(0))(0)))
     End Sub
