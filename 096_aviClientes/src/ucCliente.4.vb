@@ -510,7 +510,7 @@ Partial Public Class ucCliente
         If IsNumeric(tbListaAsignada.Text) Then
             clbListasDePrecios.SelectedValue = CInt(tbListaAsignada.Text)
 
-            If clbListasDePrecios.GetItemChecked(CType(clbListasDePrecios.SelectedValue, Integer)) = False Then
+            If clbListasDePrecios.GetItemChecked(clbListasDePrecios.SelectedIndex) = False Then
                 clbListasDePrecios.SetItemChecked(clbListasDePrecios.SelectedIndex, True)
             End If
         End If

@@ -29,26 +29,19 @@ Public Class Prueba096Clientes
     End Function
 
     ''' <summary>
-    ''' The main window with the general data set its start-up loads (countries, states and
-    ''' municipalities of the SAT, and the price lists) as the customer editor reads it.
+    ''' The main window after the start-up, with price lists 1 and 2 offered as price options (the
+    ''' lists the customer editor shows).
     ''' </summary>
     Friend Shared Function MenuPrincipal() As ALVIVIO.mdiMenuPrincipal
-        Dim ds As New DataSet
-        Dim paises = ds.Tables.Add("PaisesSAT")
-        paises.Columns.Add("Pais") : paises.Columns.Add("Descripcion") : paises.Columns.Add("Predeterminado", GetType(Integer))
-        paises.Rows.Add("MEX", "México", 1)
-        Dim estados = ds.Tables.Add("EstadosSAT")
-        estados.Columns.Add("Pais") : estados.Columns.Add("Estado") : estados.Columns.Add("Nombre")
-        estados.Rows.Add("MEX", "JAL", "Jalisco")
-        Dim municipios = ds.Tables.Add("MunicipiosSAT")
-        municipios.Columns.Add("Pais") : municipios.Columns.Add("Estado") : municipios.Columns.Add("Municipio") : municipios.Columns.Add("Descripcion")
-        municipios.Rows.Add("MEX", "JAL", "039", "Guadalajara")
-        Dim listas = ds.Tables.Add("LDPB")
-        listas.Columns.Add("Lista", GetType(Integer)) : listas.Columns.Add("Descripcion")
-        listas.Rows.Add(0, "PUBLICO") : listas.Rows.Add(1, "MAYOREO") : listas.Rows.Add(2, "DISTRIBUIDOR")
-        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, ds)
+        Consulta("UPDATE AVI014PLP SET `Mostrar como opcion de precio` = 1 WHERE Lista IN (1, 2)")
         Return Prueba046Catalogos.MenuPrincipal()
     End Function
+
+    ''' <summary>Ticks the price list numbered lista in the editor's list, as the user does.</summary>
+    Private Shared Sub MarcarLista(f As Control, lista As Integer)
+        Dim listas = CType(Caja(f, "clbListasDePrecios"), CheckedListBox)
+        listas.SetItemChecked(listas.Items.Cast(Of DataRowView).ToList().FindIndex(Function(r) CInt(r("Lista")) = lista), True)
+    End Sub
 
     Private Shared Function Caja(f As Control, nombre As String) As Control
         Return Prueba046Catalogos.Caja(f, nombre)
@@ -88,7 +81,9 @@ Public Class Prueba096Clientes
                                                             Sesion.Salir(Caja(f, "tbRFC"))
                                                             Caja(f, "tbRegimenFiscal").Text = "612"
                                                             Caja(f, "tbLimiteDeCredito").Text = "15000"
-                                                            CType(Caja(f, "clbListasDePrecios"), CheckedListBox).SetItemChecked(2, True)
+                                                            CType(Caja(f, "cmbEstado"), ComboBox).SelectedValue = "JAL"
+                                                            CType(Caja(f, "cmbMunicipio"), ComboBox).SelectedValue = "039"
+                                                            MarcarLista(f, 2)
                                                             Aceptar(f)
                                                         End Sub)
             CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
@@ -149,7 +144,7 @@ Public Class Prueba096Clientes
                                                                   Aceptar(f)
                                                                   Caja(f, "tbNombre").Text = nombre
                                                                   Caja(f, "tbLimiteDeCredito").Text = "50000"
-                                                                  CType(Caja(f, "clbListasDePrecios"), CheckedListBox).SetItemChecked(1, True)
+                                                                  MarcarLista(f, 1)
                                                                   Aceptar(f)
                                                               End Sub)
             CType(Caja(pantalla, "btnAgregar"), Button).PerformClick()
