@@ -364,7 +364,7 @@ Partial Public Class mdiMenuPrincipal
         Dim mConfiguracion As Object
         Dim drParametros As OleDbDataReader
 
-        mConfiguracion = GetSetting("AVI7", "CNFG", "PPT")
+        mConfiguracion = GetSetting("AVI7", "CNFG", "PapelTapiz")
         If mConfiguracion.ToString.Trim.Length = 0 Then
             iParametros = 0
             'Es la primera vez que corre el software
@@ -384,7 +384,7 @@ Partial Public Class mdiMenuPrincipal
             mCnfgEntrno.SolicitarInformacion()
             If mCnfgEntrno._InformacionOK Then
                 PapelTapiz = mCnfgEntrno._PapelTapiz
-                If PapelTapiz.Trim.Length > 0 Then SaveSetting("AVI7", "CNFG", "PPT", PapelTapiz)
+                If PapelTapiz.Trim.Length > 0 Then SaveSetting("AVI7", "CNFG", "PapelTapiz", PapelTapiz)
                 iParametros = 0
             End If
         End If

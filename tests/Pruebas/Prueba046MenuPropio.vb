@@ -7,7 +7,7 @@ Imports Xunit
 ''' </summary>
 Public Class Prueba046MenuPropio
 
-    Private Shared Sub Clic(mdi As Form, opcion As String)
+    Friend Shared Sub Clic(mdi As Form, opcion As String)
         Dim item = CType(mdi.GetType().GetProperty(opcion, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
         item.PerformClick()
         Application.DoEvents()
@@ -147,7 +147,7 @@ Public Class Prueba046MenuPropio
 
     ''' <summary>
     ''' Herramientas > Actualizar XMLs writes the local catalogue files from the store database: a
-    ''' brand and a colour just recorded, and the SAT months, are in their files, which the
+    ''' brand, a department and a colour just recorded, and the SAT months, are in their files, which the
     ''' program's own reader (LeerXMLyLlenarDataSet) loads back; a catalogue with no rows leaves no
     ''' file.
     ''' </summary>
@@ -156,17 +156,19 @@ Public Class Prueba046MenuPropio
         Using contestador As New ContestadorDeMensajes
             Dim marca As String = "MARCA XML " & Now.Ticks
             Dim color As String = "COLOR XML " & Now.Ticks
+            Dim departamento As String = "DEPARTAMENTO XML " & Now.Ticks
             Prueba046Catalogos.Consulta("INSERT INTO AVI013MAR (Descripcion, Usuario) VALUES (@v, 'CAJERO1')", marca)
+            Prueba046Catalogos.Consulta("INSERT INTO AVI007DEP (Descripcion, Usuario, `Fecha de actualizacion`) VALUES (@v, 'CAJERO1', NOW())", departamento)
             Prueba046Catalogos.Consulta("INSERT INTO AVI039COL (Descripcion, `Color abreviado`, Usuario) VALUES (@v, 'CX', 'CAJERO1')", color)
             Prueba046Catalogos.Consulta("DELETE FROM AVI002ANA")
             IO.File.WriteAllText(IO.Path.Combine(Application.StartupPath, "ANA.xml"), "<ANA />")
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim mdi = Sesion.Iniciar()
             ' The item replaces the session's data set (dsDGyCP); the other tests' screens get it back.
-            Dim Sesion = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP")
-            Dim anterior = Sesion.GetValue(Nothing)
+            Dim Datos = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP")
+            Dim anterior = Datos.GetValue(Nothing)
             Clic(mdi, "HerrActualizarXMLs")
-            Assert.Contains(marca, CType(Sesion.GetValue(Nothing), DataSet).Tables("MAR").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Descripcion"))))
-            Sesion.SetValue(Nothing, anterior)
+            Assert.Contains(marca, CType(Datos.GetValue(Nothing), DataSet).Tables("MAR").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Descripcion"))))
+            Datos.SetValue(Nothing, anterior)
             Assert.Empty(contestador.Mensajes)
             Assert.Contains(marca, IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "MAR.xml")))
             Assert.False(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "ANA.xml")))
@@ -175,6 +177,7 @@ Public Class Prueba046MenuPropio
             Dim Archivos As Type = mdi.GetType().Assembly.GetType("ALVIVIO.mdlArchivosXML")
             Archivos.GetMethod("LeerXMLyLlenarDataSet").Invoke(Nothing, New Object() {leido})
             Assert.Contains(leido.Tables("MAR").Rows.Cast(Of DataRow), Function(r) CStr(r("Descripcion")) = marca)
+            Assert.Contains(leido.Tables("DEP").Rows.Cast(Of DataRow), Function(r) CStr(r("Descripcion")) = departamento AndAlso CDate(r("FechaDeActualizacion")).Date = Today)
             Assert.Contains(leido.Tables("COL").Rows.Cast(Of DataRow), Function(r) CStr(r("Descripcion")) = color AndAlso CStr(r("ColorAbreviado")) = "CX")
             Assert.Equal(18, leido.Tables("MesesSAT").Rows.Count)
             Assert.Equal("Diciembre", leido.Tables("MesesSAT").Rows(11)("Descripcion"))
@@ -184,7 +187,8 @@ Public Class Prueba046MenuPropio
 
     ''' <summary>
     ''' Herramientas > Seleccionar tapiz: the image picked in the file dialog becomes the main
-    ''' window's background and is kept in the saved settings (AVI7\CNFG\PapelTapiz).
+    ''' window's background and is kept in the saved settings (AVI7\CNFG\PapelTapiz), where the
+    ''' next start-up's Main2 finds it.
     ''' </summary>
     <Fact>
     Public Sub SeleccionarTapizPoneYGuardaLaImagen()
@@ -192,7 +196,7 @@ Public Class Prueba046MenuPropio
         Using mapa As New Bitmap(3, 2)
             mapa.Save(imagen, Imaging.ImageFormat.Png)
         End Using
-        Dim mdi = Prueba046Catalogos.MenuPrincipal()
+        Dim mdi = Sesion.Iniciar()
         Dim reloj As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler reloj.Tick,
             Sub()
@@ -215,6 +219,11 @@ Public Class Prueba046MenuPropio
         Assert.Equal(New Size(3, 2), mdi.BackgroundImage.Size)
         Assert.Equal(imagen, GetSetting("AVI7", "CNFG", "PapelTapiz", ""))
         mdi.Dispose()
+        ' The next start, in a new process where the wallpaper is not yet known.
+        Dim Tapiz = Sesion.Modulo("mdlDefinicionesGlobales").GetField("PapelTapiz")
+        Tapiz.SetValue(Nothing, "")
+        Sesion.Iniciar().Dispose()
+        Assert.Equal(imagen, Tapiz.GetValue(Nothing))
     End Sub
 
     ''' <summary>
@@ -240,4 +249,29 @@ Public Class Prueba046MenuPropio
     Private Shared Function ConsultaBase() As String
         Return If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
     End Function
+    ''' <summary>
+    ''' Ayuda > Aula virtual: the catalogue entries marked with a video tutorial (Departamentos,
+    ''' Familias, Marcas, Presentaciones, Tipos de merma), double-clicked in the index, hand their
+    ''' video to the browser as Almacenes does (here, with no browser, each ends in the same message).
+    ''' </summary>
+    <Fact>
+    Public Sub AulaVirtualAbreLosVideosDeLosCatalogos()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Sesion.Iniciar()
+            Prueba046Catalogos.CuandoAbra("frmVTIndice",
+                Sub(v)
+                    Dim arbol = CType(Prueba046Catalogos.Caja(v, "tvIndiceMenu"), TreeView)
+                    For Each nodo In {"ndoCRUDAlmacenes", "ndoDepartamentos", "ndoFamilias", "ndoMarcas", "ndoPresentaciones", "ndoTiposDeMerma"}
+                        Dim n = arbol.Nodes.Find(nodo, True).First()
+                        GetType(TreeView).GetMethod("OnNodeMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(arbol, {New TreeNodeMouseClickEventArgs(n, MouseButtons.Left, 2, 0, 0)})
+                        Application.DoEvents()
+                    Next
+                    v.Close()
+                End Sub)
+            Clic(mdi, "AyuAulaVirtual")
+            Assert.Equal(6, contestador.Mensajes.Count)
+            Assert.All(contestador.Mensajes, Sub(m) Assert.Equal(contestador.Mensajes(0), m))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
