@@ -90,11 +90,10 @@ Partial Public Class ucHorario
 
         Next
 
-        ' Array row 0 and pDiaEnProceso = 1 refer to the same first day: the array index is
-        ' zero-based and the day number is one-based.
+        ' The first day is shown and is the one Guardar writes back (array row 0).
         MoverArrayANuds(0)
 
-        pDiaEnProceso = 1
+        pDiaEnProceso = 0
 
         Cargando = False
     End Sub

@@ -237,13 +237,14 @@ Public Class PruebaPersonal
     ''' <summary>
     ''' Personal > Catálogos > Horarios: Nuevo asks for a day with hours (a schedule with none is
     ''' refused); Monday's first shift, kept with Guardar, is saved with the schedule; Modificar
-    ''' brings it and saves the new description; Borrar deletes it with its days.
+    ''' brings it and saves the new description and Monday's new exit hour on Monday; Borrar
+    ''' deletes it with its days.
     ''' </summary>
     <Fact>
     Public Sub HorarioConSusDiasDesdeElMenu()
         Using contestador As New ContestadorDeMensajes
             Dim descripcion As String = "TURNO " & Now.Ticks
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim mdi = Sesion.Iniciar()
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatHorarios")
             Dim dgv = CType(Caja(lista, "dgvRegistros"), DataGridView)
             Dim PonerHora = Sub(f As Form, nombre As String, valor As Integer) CType(Caja(f, nombre), NumericUpDown).Value = valor
@@ -273,6 +274,8 @@ Public Class PruebaPersonal
             Prueba046Catalogos.CuandoAbra("frmHorario", Sub(f)
                                                             traida = CType(Caja(f, "nudHHSalida1"), NumericUpDown).Value
                                                             Caja(f, "tbDescripcion").Text = descripcion & " B"
+                                                            PonerHora(f, "nudHHSalida1", 19)
+                                                            Pulsar(f, "btnGuardar")
                                                             Pulsar(f, "btnAceptar")
                                                             If f.Visible Then f.Close()
                                                         End Sub)
@@ -280,7 +283,8 @@ Public Class PruebaPersonal
             Assert.Equal(18D, traida)
             Assert.Contains("[" & numero & "] se actualizo correctamente", contestador.Mensajes.Last())
             Assert.Equal(descripcion & " B", Consulta("SELECT Descripcion FROM AVI082HOR WHERE IdHorarioE = @v0", numero)(0))
-            Assert.Equal(18, CInt(Consulta("SELECT HHSalida1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 1", numero)(0)))
+            Assert.Equal({9, 19, 30}, Consulta("SELECT HHIngreso1, HHSalida1, MMSalida1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 1", numero).Select(Function(c) CInt(c)))
+            Assert.Equal({0, 0}, Consulta("SELECT MAX(HHIngreso1), MAX(HHSalida1) FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia > 1", numero).Select(Function(c) CInt(c)))
 
             Seleccionar(dgv, numero)
             contestador.Respuesta = DialogResult.Yes
