@@ -395,8 +395,8 @@ Public Class ucEmpleado
         Dim CelularNotificar As Object = Nothing
         Dim Almacen As Integer = 0
         Dim Plaza As Integer = 0
-        ' ClavePuesto, Salario and NumeroDeContrato are never filled from the form and always go
-        ' to the data layer as 0.
+        ' ClavePuesto, Salario and NumeroDeContrato carry the position's TipoEmpleado,
+        ' PorcentajeComision and Horario.
         Dim ClavePuesto As Integer = 0
         Dim Salario As Decimal = 0
         Dim FechaIngreso As Object = Nothing
@@ -484,6 +484,11 @@ Public Class ucEmpleado
         End If
         If Me.cmbPlaza.SelectedIndex >= 0 Then
             Plaza = CInt(Me.cmbPlaza.SelectedValue)
+            ' The employee takes its position's type, commission and schedule, sent in their places.
+            Dim DatosDePlaza As OleDbDataReader = oMantPlazas.DatosPlaza(pBaseDeDatos, pServidor, Almacen, Plaza)
+            If DatosDePlaza.Read() Then
+                ClavePuesto = DatosDePlaza("TipoEmpleado") : Salario = DatosDePlaza("PorcentajeComision") : NumeroDeContrato = DatosDePlaza("Horario")
+            End If
         End If
         ' The hire date is always sent, since a DateTimePicker always holds a value.
         FechaIngreso = Me.dtpFechaIngreso.Value
@@ -658,6 +663,11 @@ Public Class ucEmpleado
         End If
         If Me.cmbPlaza.SelectedIndex >= 0 Then
             Plaza = CInt(Me.cmbPlaza.SelectedValue)
+            ' The employee takes its position's type, commission and schedule, sent in their places.
+            Dim DatosDePlaza As OleDbDataReader = oMantPlazas.DatosPlaza(pBaseDeDatos, pServidor, Almacen, Plaza)
+            If DatosDePlaza.Read() Then
+                ClavePuesto = DatosDePlaza("TipoEmpleado") : Salario = DatosDePlaza("PorcentajeComision") : NumeroDeContrato = DatosDePlaza("Horario")
+            End If
         End If
         FechaIngreso = Me.dtpFechaIngreso.Value
         If Me.chbBaja.Checked = True Then

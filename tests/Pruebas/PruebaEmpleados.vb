@@ -11,16 +11,23 @@ Public Class PruebaEmpleados
         Return Prueba046Catalogos.Caja(f, nombre)
     End Function
 
+    ''' <summary>
+    ''' Nuevo from the list: the employee is saved with its address, warehouse and position, and
+    ''' takes the position's employee type, commission and schedule.
+    ''' </summary>
     <Fact>
     Public Sub EmpleadoDesdeElMenu()
         Using contestador As New ContestadorDeMensajes
             Dim marca As String = CStr(Now.Ticks Mod 100000000)
             PruebaPersonal.Consulta("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno, Activo) VALUES (@v0, 'LISTA', 1)", "EMPLEADO " & marca)
-            If PruebaPersonal.Consulta("SELECT Plaza FROM AVI084PLA WHERE Almacen = 1") Is Nothing Then PruebaPersonal.Consulta("INSERT INTO AVI084PLA (Almacen, Descripcion, Grupo, TipoEmpleado) VALUES (1, 'CAJERO', 1, 1)")
-            Dim mdi = Prueba096Clientes.MenuPrincipal()
-            Dim almacenes = CType(GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").GetValue(Nothing), DataSet).Tables.Add("Almacenes")
-            almacenes.Columns.Add("Almacen", GetType(Integer)) : almacenes.Columns.Add("Nombre")
-            almacenes.Rows.Add(1, "MATRIZ")
+            PruebaPersonal.Consulta("INSERT INTO AVI082HOR (Descripcion) VALUES (@v0)", "HORARIO " & marca)
+            PruebaPersonal.Consulta("INSERT INTO AVI084PLA (Almacen, Descripcion, Grupo, TipoEmpleado, PorcentajeComision, Horario) SELECT 1, @v0, 1, 3, 2.5, IdHorarioE FROM AVI082HOR WHERE Descripcion = @v1", "PUESTO " & marca, "HORARIO " & marca)
+            Dim plaza = PruebaPersonal.Consulta("SELECT Plaza, Horario FROM AVI084PLA WHERE Descripcion = @v0", "PUESTO " & marca)
+            ' The SAT's state and municipality the new employee's address starts with, into the session through the XML cache.
+            PruebaPersonal.Consulta("INSERT IGNORE INTO SAT.SATEstado (Pais, Estado, Nombre) VALUES ('MEX', 'JAL', 'Jalisco')")
+            PruebaPersonal.Consulta("INSERT IGNORE INTO SAT.SATMunicipio (Pais, Estado, Municipio, Descripcion) VALUES ('MEX', 'JAL', '039', 'Guadalajara')")
+            Dim mdi = Sesion.Iniciar()
+            Prueba046MenuPropio.Clic(mdi, "HerrActualizarXMLs")
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatEmpleados")
             Dim dgv = CType(Caja(lista, "dgvEmpleados"), DataGridView)
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(1).Value) = "EMPLEADO " & marca & " LISTA")
@@ -31,12 +38,13 @@ Public Class PruebaEmpleados
                                                              Caja(f, "tbCalle").Text = "JUAREZ"
                                                              CType(Caja(f, "cmbAlmacen"), ComboBox).SelectedIndex = -1
                                                              CType(Caja(f, "cmbAlmacen"), ComboBox).SelectedValue = 1
+                                                             CType(Caja(f, "cmbPlaza"), ComboBox).SelectedValue = plaza(0)
                                                              CType(Caja(f, "btnAceptar"), Button).PerformClick()
                                                              If f.Visible Then f.Close()
                                                          End Sub)
             CType(Caja(lista, "btnNuevo"), Button).PerformClick()
-            Dim fila = PruebaPersonal.Consulta("SELECT Empleado, NombreCompleto, Calle, Pais, Estado, Municipio, Almacen, Activo FROM AVI085EMP WHERE Nombre = @v0", "NUEVO " & marca)
-            Assert.Equal({"NUEVO " & marca & " PEREZ", "JUAREZ", "MEX", "JAL", "039", "1", "True"}, fila.Skip(1).Select(Function(c) CStr(c)))
+            Dim fila = PruebaPersonal.Consulta("SELECT Empleado, NombreCompleto, Calle, Pais, Estado, Municipio, Almacen, Activo, Plaza, TipoEmpleado, PorcentajeComision, Horario FROM AVI085EMP WHERE Nombre = @v0", "NUEVO " & marca)
+            Assert.Equal({"NUEVO " & marca & " PEREZ", "JUAREZ", "MEX", "JAL", "039", "1", "True", CStr(plaza(0)), "3", "2.5", CStr(plaza(1))}, fila.Skip(1).Select(Function(c) If(TypeOf c Is Decimal, CDec(c).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CStr(c))))
             Assert.Contains("El registro se grabo con el numero " & CStr(fila(0)), contestador.Mensajes.Last())
             mdi.Close()
         End Using
