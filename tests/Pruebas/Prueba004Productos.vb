@@ -45,9 +45,10 @@ Public Class Prueba004Productos
     Private Shared Function Catalogo() As Form
         ' The local store the start-up creates, where the editor keeps the products' descriptions.
         Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
-        Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos("AVI7PRUEBAS", "SERVIDOR")
-        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
-        Return Prueba046Catalogos.Abrir(Prueba046Catalogos.MenuPrincipal(), "ProProCatalogo")
+        Dim mdi = Sesion.Iniciar()
+        ' The department and family just recorded reach the editor's lists through the XML cache.
+        Prueba046MenuPropio.Clic(mdi, "HerrActualizarXMLs")
+        Return Prueba046Catalogos.Abrir(mdi, "ProProCatalogo")
     End Function
 
     Private Shared Function Buscar(f As Form, texto As String) As DataGridView
@@ -60,7 +61,8 @@ Public Class Prueba004Productos
     ''' <summary>
     ''' The catalogue finds the bought product by its code; Modificar opens it in the editor, where
     ''' the new description and the price typed for list 1 (095's capture) are saved on its purchase
-    ''' line, product and price list; the catalogue then finds it by part of its new description.
+    ''' line, product and price list, the line keeping its unit cost (5 pieces at 80.00); the
+    ''' catalogue then finds it by part of its new description.
     ''' </summary>
     <Fact>
     Public Sub UnProductoCompradoSeModificaSePreciaYSeEncuentra()
@@ -75,7 +77,7 @@ Public Class Prueba004Productos
             Dim leido As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmProducto",
                 Sub(editor)
-                    leido = Caja(editor, "tbProducto").Text
+                    leido = Caja(editor, "tbProducto").Text & "|" & Caja(editor, "tbCosto").Text & "|" & Caja(editor, "tbCostoTotal").Text
                     Caja(editor, "tbDescripcion").Text = nueva
                     ' The price of list 1 and the transferred tax of the first rate, in the price capture.
                     Dim listas = CType(Caja(editor, "dgvListasDePrecios"), DataGridView)
@@ -86,10 +88,10 @@ Public Class Prueba004Productos
                 End Sub)
             rejilla.CurrentCell = rejilla(0, 0)
             CType(Caja(f, "btnModificar"), Button).PerformClick()
-            Assert.Equal(producto, leido)
+            Assert.Equal(producto & "|80.00|400.00", leido)
             Assert.Empty(contestador.Mensajes)
             Esperar(Function() Consulta("SELECT Precio FROM AVI015PLP WHERE Producto = @v0 AND Lista = 1", producto) IsNot Nothing)
-            Assert.Equal(nueva, CStr(Consulta("SELECT Descripcion FROM AVI014COMD WHERE Producto = @v0", producto)(0)))
+            Assert.Equal({nueva, "5", "80"}, Consulta("SELECT Descripcion, Cantidad, Costo FROM AVI014COMD WHERE Producto = @v0", producto).Select(Function(c) If(TypeOf c Is Decimal, CDec(c).ToString("0.##"), CStr(c))))
             Assert.Equal(nueva, CStr(Consulta("SELECT Descripcion FROM AVI015PRO WHERE Producto = @v0", producto)(0)))
             Assert.Equal(120D, CDec(Consulta("SELECT Precio FROM AVI015PLP WHERE Producto = @v0 AND Lista = 1", producto)(0)))
 

@@ -1,5 +1,6 @@
 -- Los datos de una partida de compra como los muestra el editor de productos (042
--- clsMantCompras.DatosProductoIdCompraD; 004 ucProducto).
+-- clsMantCompras.DatosProductoIdCompraD; 004 ucProducto). Costo es el unitario que graba la
+-- compra (057); CostoFinal, el total de la partida, que el editor divide entre la cantidad.
 DROP PROCEDURE IF EXISTS sp_DatosProductoIdCompraD;
 DELIMITER //
 CREATE PROCEDURE sp_DatosProductoIdCompraD(IN pIdCompraE INT, IN pIdCompraD INT)
@@ -10,8 +11,8 @@ BEGIN
            d.Almacen AS AlmacenDeposito, d.Nave AS NaveDeposito, d.Zona AS ZonaDeposito, d.Modelo, d.Color, d.Talla,
            d.Alto AS AltoProducto, d.Ancho AS AnchoProducto, d.Largo AS LargoProducto, d.Volumen AS VolumenProducto,
            d.Moneda, d.Moneda AS MonedaDescripcion, d.Costo, d.Costo * d.TipoCambio AS CostoMN,
-           d.Costo * (1 - d.PorcentajeDescuento / 100) AS CostoFinal,
-           d.Costo * (1 - d.PorcentajeDescuento / 100) * d.TipoCambio AS CostoFinalMN,
+           d.Costo * d.Cantidad * (1 - d.PorcentajeDescuento / 100) AS CostoFinal,
+           d.Costo * d.Cantidad * (1 - d.PorcentajeDescuento / 100) * d.TipoCambio AS CostoFinalMN,
            d.Cantidad AS PiezasSurtidas, d.Cantidad AS PiezasExistencia, d.KitArmado AS `Kit armado`,
            d.ProductoPP AS ProductoSobrePedido, d.RequiereSP AS RequiereSubProducto, CAST(NULL AS SIGNED) AS PSPIdPedidoD,
            d.ProductoSimilar1, s1.Descripcion AS ProductoSimilar1Descripcion, d.ProductoSimilar2,
