@@ -11,22 +11,9 @@ Public Class Prueba032NotasDeCreditoProveedor
         Return Prueba046Catalogos.Caja(f, nombre)
     End Function
 
-    ''' <summary>The session's currencies (MXN national) and document types, as the start-up loads them.</summary>
-    Private Shared Sub DatosDeSesion()
-        Dim ds As New DataSet
-        Dim monedas = ds.Tables.Add("TdeMSAT")
-        monedas.Columns.Add("Moneda") : monedas.Columns.Add("Descripcion") : monedas.Columns.Add("Predeterminado", GetType(Boolean))
-        monedas.Rows.Add("MXN", "Peso Mexicano", True) : monedas.Rows.Add("USD", "Dolar americano", False)
-        Dim documentos = ds.Tables.Add("TDD")
-        documentos.Columns.Add("TipoDeDocumento", GetType(Integer)) : documentos.Columns.Add("Descripcion") : documentos.Columns.Add("MostrarEnCompras", GetType(Boolean))
-        documentos.Rows.Add(1, "FACTURA", True) : documentos.Rows.Add(2, "REMISION", True) : documentos.Rows.Add(3, "TICKET", False)
-        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, ds)
-        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gMonedaNacional").SetValue(Nothing, "MXN")
-    End Sub
-
     ''' <summary>
     ''' Nuevo with the supplier looked up in the filter: a note with no description is refused; with one it is
-    ''' saved (currency MXN, rate 1, whole value as balance) and the list shows it; Modificar
+    ''' saved on a remission (its letter R, currency MXN, rate 1, whole value as balance) and the list shows it; Modificar
     ''' changes its value and balance, Borrar deletes it.
     ''' </summary>
     <Fact>
@@ -35,8 +22,10 @@ Public Class Prueba032NotasDeCreditoProveedor
             Dim nombre As String = "PROVEEDOR NDC " & Now.Ticks
             Prueba046Catalogos.Consulta("INSERT INTO AVI010PRV (Nombre) VALUES (@v)", nombre)
             Dim proveedor As Integer = CInt(Prueba046Catalogos.Consulta("SELECT Proveedor FROM AVI010PRV WHERE Nombre = @v", nombre)(0))
-            DatosDeSesion()
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            ' The document types the store's purchases use, into the session through the XML cache.
+            Prueba046Catalogos.Consulta("INSERT IGNORE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras) VALUES ('F', 'FACTURA', 1), ('R', 'REMISION', 1)")
+            Dim mdi = Sesion.Iniciar()
+            Prueba046MenuPropio.Clic(mdi, "HerrActualizarXMLs")
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ComNotasDeCredito")
             ' The supplier typed in the filter, Enter looks up its name.
             Caja(lista, "tbProveedor").Text = proveedor.ToString()
@@ -45,7 +34,7 @@ Public Class Prueba032NotasDeCreditoProveedor
 
             Prueba046Catalogos.CuandoAbra("frmNotaDeCreditoP",
                 Sub(f)
-                    CType(Caja(f, "cmbTipoDeDocumento"), ComboBox).SelectedValue = 2
+                    CType(Caja(f, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
                     Caja(f, "tbImporteDeLaNota").Text = "150.50"
                     CType(Caja(f, "btnAceptar"), Button).PerformClick()
                     Caja(f, "tbDescripcionNDC").Text = "DEVOLUCION DE MERCANCIA"
@@ -55,7 +44,7 @@ Public Class Prueba032NotasDeCreditoProveedor
             Assert.Contains("Debe especificar una descripcion", contestador.Mensajes(0))
             Dim nota As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero \[(\d+)\]").Groups(1).Value)
             Dim fila = Prueba046Catalogos.Consulta("SELECT Proveedor, Descripcion, TipoDeDocumento, Moneda, ImporteDevolucion, Saldo, Usuario FROM AVI032NDP WHERE IdNDCE = @v", nota)
-            Assert.Equal($"{proveedor}|DEVOLUCION DE MERCANCIA|2|MXN|150.50|150.50|CAJERO1", String.Join("|", fila.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v))))
+            Assert.Equal($"{proveedor}|DEVOLUCION DE MERCANCIA|R|MXN|150.50|150.50|{Sesion.Usuario}", String.Join("|", fila.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v))))
             Dim rejilla = CType(Caja(lista, "dgvNotasDeCredito"), DataGridView)
             Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(2).Value) = nota AndAlso CStr(r.Cells(1).Value) = nombre)
 
@@ -103,7 +92,7 @@ Public Class Prueba032NotasDeCreditoProveedor
         Dim nombre As String = "PROVEEDOR NDC CXP " & Now.Ticks
         Dim compra = Prueba052CuentasPorPagar.CompraACredito(nombre, 1000D, 2)
         Dim proveedor As Integer = CInt(Prueba046Catalogos.Consulta("SELECT Proveedor FROM AVI014COM WHERE IdCompraE = @v", compra)(0))
-        Dim grabada = New clsGARLERA7N.clsMantNDCProveedor().GrabarNDCProveedor(PruebaVentas.Base, "SERVIDOR", proveedor, "DEVOLUCION DE MERCANCIA", Today, 2, Nothing, Nothing, "MXN", 1D, Nothing, 600D, "CAJERO1")
+        Dim grabada = New clsGARLERA7N.clsMantNDCProveedor().GrabarNDCProveedor(PruebaVentas.Base, "SERVIDOR", proveedor, "DEVOLUCION DE MERCANCIA", Today, "R", Nothing, Nothing, "MXN", 1D, Nothing, 600D, "CAJERO1")
         grabada.Read()
         Dim nota As Integer = CInt(grabada("IdNDCE"))
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}

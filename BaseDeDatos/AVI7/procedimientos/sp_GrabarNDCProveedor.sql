@@ -2,7 +2,7 @@
 -- 'OK' y su IdNDCE, o 'NOK' y 0 (042 clsMantNDCProveedor.GrabarNDCProveedor).
 DROP PROCEDURE IF EXISTS sp_GrabarNDCProveedor;
 DELIMITER //
-CREATE PROCEDURE sp_GrabarNDCProveedor(IN pProveedor INT, IN pDescripcion VARCHAR(250), IN pFecha DATETIME, IN pTipoDeDocumento INT,
+CREATE PROCEDURE sp_GrabarNDCProveedor(IN pProveedor INT, IN pDescripcion VARCHAR(250), IN pFecha DATETIME, IN pTipoDeDocumento VARCHAR(2),
     IN pSFactura VARCHAR(20), IN pNFactura VARCHAR(20), IN pMoneda VARCHAR(3), IN pTipoCambio DECIMAL(18,6),
     IN pUUID VARCHAR(40), IN pValor DECIMAL(18,6), IN pUsuario VARCHAR(30))
 BEGIN

@@ -2,7 +2,7 @@
 -- 'NOK' (042 clsMantNDCProveedor.RegrabarNDCProveedor).
 DROP PROCEDURE IF EXISTS sp_RegrabarNDCProveedor;
 DELIMITER //
-CREATE PROCEDURE sp_RegrabarNDCProveedor(IN pProveedor INT, IN pIdNDC INT, IN pDescripcion VARCHAR(250), IN pFecha DATETIME, IN pTipoDeDocumento INT,
+CREATE PROCEDURE sp_RegrabarNDCProveedor(IN pProveedor INT, IN pIdNDC INT, IN pDescripcion VARCHAR(250), IN pFecha DATETIME, IN pTipoDeDocumento VARCHAR(2),
     IN pSFactura VARCHAR(20), IN pNFactura VARCHAR(20), IN pMoneda VARCHAR(3), IN pTipoCambio DECIMAL(18,6),
     IN pUUID VARCHAR(40), IN pValor DECIMAL(18,6), IN pUsuario VARCHAR(30))
 BEGIN

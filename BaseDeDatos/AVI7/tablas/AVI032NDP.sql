@@ -14,7 +14,7 @@ CREATE TABLE IF NOT EXISTS AVI032NDP (
     Complemento_UUID    VARCHAR(40) NULL,
     Saldo               DECIMAL(18,6) NOT NULL,
     Descripcion         VARCHAR(250) NULL,
-    TipoDeDocumento     INT NULL,
+    TipoDeDocumento     VARCHAR(2) NULL,
     SFactura            VARCHAR(20) NULL,
     NFactura            VARCHAR(20) NULL,
     TipoCambio          DECIMAL(18,6) NOT NULL DEFAULT 1,
