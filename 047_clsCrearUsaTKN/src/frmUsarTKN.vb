@@ -57,6 +57,7 @@ Public Class frmUsarTKN
     End Sub
     Private Sub btnAutorizado_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAutorizado.Click
         Me.Hide()
+        Me.Close()
     End Sub
     Private Sub btnUsarToken_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUsarToken.Click
         UsarToken()
@@ -74,6 +75,7 @@ Public Class frmUsarTKN
     Private Sub frmPuntoDeVentaAutorizacionDePrecios_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Hide()
+            Me.Close()
         End If
     End Sub
     Private Sub tbPassword_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbPassword.KeyPress
@@ -129,6 +131,7 @@ Public Class frmUsarTKN
                     tbPassword.Visible = False
                     btnAceptar.Visible = False
                     Me.Hide()
+                    Me.Close()
                 End If
             End If
         End If

@@ -483,7 +483,7 @@ Public Class Prueba057Compras
     ''' <summary>
     ''' Eliminar on a purchase already received (I) asks for an authorization; a supervisor's token used
     ''' in 047's frmUsarTKN lets it go on to the purchase opened for deletion, whose Aceptar deletes it
-    ''' with its lines. The token stands used for that purchase.
+    ''' with its lines. The token stands used for that purchase, and the purchases list takes input again.
     ''' </summary>
     <Fact>
     Public Sub UnaCompraIngresadaSeEliminaConToken()
@@ -497,9 +497,9 @@ Public Class Prueba057Compras
         Dim token = Consulta("SELECT MAX(Token) FROM Tokens")(0)
         Dim errores As New List(Of String)
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Sesion.Iniciar()
+            ' The warehouse's storage places reach the purchase through the XML cache.
+            Prueba046MenuPropio.Clic(mdi, "HerrActualizarXMLs")
             Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
             Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
             compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
@@ -519,6 +519,7 @@ Public Class Prueba057Compras
             Assert.Equal(3, contestador.Mensajes.Count)
             Assert.StartsWith("El documento ya ha sido ingresado a existencia.", contestador.Mensajes(0))
             Assert.StartsWith("El registro ha sido eliminado correctamente.", contestador.Mensajes(2))
+            Assert.True(f.Enabled)
             mdi.Dispose()
         End Using
         Assert.Equal(0L, CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE IdCompraE = @v0", compra(0))(0)) + CLng(Consulta("SELECT COUNT(*) FROM AVI014COMD WHERE IdCompraE = @v0", compra(0))(0)))
