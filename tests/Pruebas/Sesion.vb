@@ -28,11 +28,13 @@ Public Class Sesion
 
     ''' <summary>
     ''' The main window after the start-up, logged in on warehouse almacen (the store's first,
-    ''' MATRIZ with its RFC and fiscal regime, is recorded as test data when the store has none).
+    ''' MATRIZ with its RFC and fiscal regime, is recorded as test data when the store has none, and
+    ''' gets a regime and currency when a test recorded it without them).
     ''' </summary>
     Friend Shared Function Iniciar(Optional almacen As Integer = 1) As ALVIVIO.mdiMenuPrincipal
-        Prueba046Catalogos.Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, Prefijo) " &
-                                    "VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'M')")
+        Prueba046Catalogos.Consulta("INSERT INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, Prefijo) " &
+                                    "VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'M') " &
+                                    "ON DUPLICATE KEY UPDATE ClaveRegimenFiscal = IFNULL(ClaveRegimenFiscal, 601), MonedaNacional = IFNULL(MonedaNacional, 'MXN')")
         Dim Globales As Type = Modulo("mdlDefinicionesGlobales")
         ' What Inicio leaves behind the gate: the configured server (not dialled: the database
         ' stand-in's setting points at the local MariaDB) and the store database.
