@@ -2,9 +2,9 @@ Imports Xunit
 Imports Pruebas.Prueba046Catalogos
 
 ''' <summary>
-''' Herramientas > Código > Captura nivel 2 (023): under the session's code structure, a level code is
-''' added, refused when repeated, modified and deleted through its editor, on the MariaDB of
-''' BaseDeDatos/iniciar.sh.
+''' Herramientas > Código > Captura nivel 2 (023): under the code structure put to use in Configurar
+''' generador and taken by the next start, a level code is added, refused when repeated, modified
+''' and deleted through its editor, on the MariaDB of BaseDeDatos/iniciar.sh.
 ''' </summary>
 Public Class Prueba023CapturaNiveles
 
@@ -19,10 +19,15 @@ Public Class Prueba023CapturaNiveles
             Consulta("INSERT INTO AVI015CNF (Descripcion, TipoDeCaracteresN1, CantidadDeCaracteresN1, DescripcionN1, UsarTablaN1, " &
                      "TipoDeCaracteresN2, CantidadDeCaracteresN2, DescripcionN2, UsarTablaN2) VALUES ('PRUEBA 023', 'N', 2, 'DEPARTAMENTO', 'AVI015CNFN1', 'N', 3, 'FAMILIA', 'AVI015CNFN2')")
             Dim estructura = CInt(Consulta("SELECT MAX(Id) FROM AVI015CNF")(0))
+            ' The structure is put to use in Configurar generador; the next start takes its tables.
             Dim mdi = MenuPrincipal()
-            Dim Globales As Type = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-            Globales.GetField("gEstructuraGDC").SetValue(Nothing, estructura)
-            Globales.GetField("gTablaN2").SetValue(Nothing, "AVI015CNFN2")
+            Dim generador = CType(Caja(Abrir(mdi, "HerCGCConfiguraGenerador"), "dgvHistorial"), DataGridView)
+            contestador.Respuesta = DialogResult.Yes
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(generador,
+                {New DataGridViewCellEventArgs(generador.Columns("dgvUtilizar").Index, generador.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = estructura).Index)})
+            contestador.Respuesta = DialogResult.OK
+            mdi.Dispose()
+            mdi = MenuPrincipal()
             Dim lista As Form = Abrir(mdi, "HerCGCCapturaNivel2")
             Assert.Equal("FAMILIA", Caja(lista, "lblCorrespondeA").Text)
 

@@ -1,9 +1,9 @@
 Imports Xunit
 
 ''' <summary>
-''' 051's sale viewer opened as 065's credit notes open it (clsConsultaVenta.ConsultaVenta), on a
-''' sale made as the till makes it (PruebaVentas). Out of the build (Pruebas.vbproj) until 051
-''' joins: it waits for 004's frmProducto.
+''' 051's sale viewer opened as 065's credit notes open it (clsConsultaVenta.ConsultaVenta, with the
+''' session's server, database, warehouse, data set and user), on a sale made as the till makes it
+''' (PruebaVentas). The viewer has no menu item of its own.
 ''' </summary>
 Public Class Prueba051ConsultaVenta
 
@@ -18,10 +18,13 @@ Public Class Prueba051ConsultaVenta
             Dim IdVentaE = PruebaVentas.Venta(4, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
             PruebaVentas.Consulta("UPDATE VentasE SET Cliente = 9051 WHERE IdVentaE = @v", IdVentaE)
             Dim IdVentaD = CInt(PruebaVentas.Consulta("SELECT MAX(IdVentaD) FROM VentasD WHERE IdVentaE = @v", IdVentaE)(0))
-            Dim datos As New DataSet
-            Dim monedas = datos.Tables.Add("TdeMSAT")
-            monedas.Columns.Add("Moneda") : monedas.Columns.Add("Descripcion") : monedas.Columns.Add("ValorDeVenta", GetType(Decimal)) : monedas.Columns.Add("Predeterminado", GetType(Boolean))
-            monedas.Rows.Add("MXN", "PESO MEXICANO", 1, True)
+            PruebaExistencias.Sucursal(1, "MATRIZ")
+            Dim mdi = Sesion.Iniciar()
+            Dim Globales = Sesion.Modulo("mdlDefinicionesGlobales")
+            Dim Consultar = Sub(venta As Integer, renglon As Integer)
+                                Call New clsConsVenta.clsConsultaVenta().ConsultaVenta(Globales.GetField("gServer").GetValue(Nothing), Globales.GetField("gBaseDeDatos").GetValue(Nothing),
+                                    Globales.GetField("gAlmacen").GetValue(Nothing), Globales.GetField("dsDGyCP").GetValue(Nothing), venta, Globales.GetField("gUsuario").GetValue(Nothing), renglon)
+                            End Sub
 
             Dim visto As New Dictionary(Of String, String)
             Dim lineas As String = Nothing
@@ -41,7 +44,7 @@ Public Class Prueba051ConsultaVenta
                                                                 CType(Prueba046Catalogos.Caja(f, "btnFormaDePago"), Button).PerformClick()
                                                                 f.Close()
                                                             End Sub)
-            Call New clsConsVenta.clsConsultaVenta().ConsultaVenta("SERVIDOR", PruebaVentas.Base, 1, datos, IdVentaE, "CAJERO1", IdVentaD)
+            Consultar(IdVentaE, IdVentaD)
             Assert.Equal(Format(IdVentaE, "00000000"), visto("tbIdVentaE"))
             Assert.Equal("004", visto("tbCaja"))
             Assert.Equal("9051", visto("btnCliente"))
@@ -58,9 +61,10 @@ Public Class Prueba051ConsultaVenta
                                                                 visto("btnVoC") = Prueba046Catalogos.Caja(f, "btnVoC").Text
                                                                 f.Close()
                                                             End Sub)
-            Call New clsConsVenta.clsConsultaVenta().ConsultaVenta("SERVIDOR", PruebaVentas.Base, 1, datos, IdVentaE, "CAJERO1", 0)
+            Consultar(IdVentaE, 0)
             Assert.Equal("CANCELADO", visto("btnVoC"))
             Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
         End Using
     End Sub
 End Class

@@ -40,13 +40,12 @@ Public Class Prueba052CuentasPorPagar
         Return IdCompraE
     End Function
 
+    ''' <summary>
+    ''' The main window after the start-up, logged in on warehouse 1 with its national currency (the
+    ''' login takes it; the payments capture reads it with the session's currencies).
+    ''' </summary>
     Friend Shared Function MenuPrincipal() As ALVIVIO.mdiMenuPrincipal
-        Dim Globales As Type = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-        Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
-        ' The session's currencies (with their decimals and validity) as the start-up reads them.
-        Dim Sesion As New DataSet
-        Sesion.Tables.Add(New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(Base, Servidor).Tables("TdeMSAT").Copy())
-        Globales.GetField("dsDGyCP").SetValue(Nothing, Sesion)
+        PruebaExistencias.Sucursal(1, "MATRIZ")
         Return Prueba046Catalogos.MenuPrincipal()
     End Function
 

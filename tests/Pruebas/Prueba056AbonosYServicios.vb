@@ -16,8 +16,9 @@ Public Class Prueba056AbonosYServicios
     End Sub
 
     ''' <summary>
-    ''' The main window with the session's general data, and a new till of warehouse 1 with a ticket
-    ''' printer that the menu item opens with a float of 500; returns the window the item shows.
+    ''' The main window after the start-up on warehouse 1 (its national currency recorded), and a new
+    ''' till of it with a ticket printer that the menu item opens with a float of 500; returns the
+    ''' window the item shows.
     ''' </summary>
     Private Shared Function AbrirDesdeElMenu(opcion As String, ventana As String, ByRef mdi As Form) As Form
         Dim numero As Integer = CInt(Now.Ticks Mod 800) + 100
@@ -27,11 +28,8 @@ Public Class Prueba056AbonosYServicios
         ' The day's exchange rate, which both screens list.
         Consulta("INSERT IGNORE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES ('USD', CURDATE(), 17.5, 18, 17.75)")
         SaveSetting("AVI7", "AJUSTES", "CFGPRT", Format(Now, "yyyy-MM-dd"))
+        PruebaExistencias.Sucursal(1, "MATRIZ")
         mdi = MenuPrincipal()
-        Dim Globales = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-        Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
-        Globales.GetField("dsDGyCP").SetValue(Nothing, New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(
-            If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS")), "SERVIDOR\INSTANCIA,1433"))
         CuandoAbra("frmAbrirCaja", Sub(d)
                                        Dim dgv = CType(Caja(d, "dgvCajas"), DataGridView)
                                        dgv.CurrentCell = Nothing

@@ -2,7 +2,6 @@ Imports Xunit
 
 ''' <summary>
 ''' 077's sale cancellation from its menu item, on sales made as the till makes them (PruebaVentas).
-''' Out of the build (Pruebas.vbproj) until 077 joins: it waits for 004's frmProducto.
 ''' </summary>
 Public Class Prueba077CancelarVentas
     ''' <summary>Raises a grid's CellClick on a cell, as a click on it does.</summary>
@@ -23,18 +22,8 @@ Public Class Prueba077CancelarVentas
             PruebaVentas.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 6, 'CAJA 6')")
             Dim A = PruebaVentas.Venta(6, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
             Dim B = PruebaVentas.Venta(6, {"P3", 1D, 80D}, {"01", 80D})
-            Dim datos As New DataSet
-            Dim almacenes = datos.Tables.Add("Almacenes")
-            almacenes.Columns.Add("Almacen", GetType(Integer)) : almacenes.Columns.Add("Nombre")
-            almacenes.Rows.Add(1, "MATRIZ")
-            Dim monedas = datos.Tables.Add("TdeMSAT")
-            For Each c In {"Moneda", "Descripcion"} : monedas.Columns.Add(c) : Next
-            For Each c In {"Decimales", "PorcentajeVariacion", "ValorDeCompra", "ValorDeVenta", "ValorPromedio"} : monedas.Columns.Add(c, GetType(Decimal)) : Next
-            monedas.Columns.Add("InicioVigencia", GetType(Date)) : monedas.Columns.Add("FinVigencia", GetType(Date)) : monedas.Columns.Add("Predeterminado", GetType(Boolean))
-            monedas.Rows.Add("MXN", "PESO MEXICANO", 2, 0, 1, 1, 1, Today, Today, True)
-            monedas.Rows.Add("USD", "DOLAR AMERICANO", 2, 0, 17, 18, 17.5, Today, Today, False)
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
-
+            ' Warehouse 1 with its national currency, which the screen's currencies start from.
+            PruebaExistencias.Sucursal(1, "MATRIZ")
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim f = Prueba046Catalogos.Abrir(mdi, "VenCancelarVentas")
             CType(Prueba046Catalogos.Caja(f, "chbSeleccionarCaja"), CheckBox).Checked = True

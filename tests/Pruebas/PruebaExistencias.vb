@@ -14,9 +14,14 @@ Public Class PruebaExistencias
         Prueba046Catalogos.Consulta($"INSERT INTO VentasD (IdVentaE, Producto, Descripcion, Cantidad, Precio, Importe) SELECT MAX(IdVentaE), @v, 'TORNILLO', {vendido}, 5, {vendido * 5} FROM VentasE", producto)
     End Sub
 
-    ''' <summary>A branch a test logs in to, with the fiscal regime and the currency (code and name) the login reads.</summary>
+    ''' <summary>
+    ''' A branch a test logs in to, with the fiscal regime and the currency (code and name) the login
+    ''' reads; a branch already recorded keeps its name and gets what it lacks of them.
+    ''' </summary>
     Friend Shared Sub Sucursal(almacen As Integer, nombre As String)
-        Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, MonedaNacionalNombre) VALUES ({almacen}, @v, 'EKU9003173C9', 601, 'MXN', 'PESO MEXICANO')", nombre)
+        Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, MonedaNacionalNombre) VALUES ({almacen}, @v, 'EKU9003173C9', 601, 'MXN', 'PESO MEXICANO') " &
+                                    "ON DUPLICATE KEY UPDATE RFC = IFNULL(RFC, 'EKU9003173C9'), ClaveRegimenFiscal = IFNULL(ClaveRegimenFiscal, 601), " &
+                                    "MonedaNacional = IFNULL(NULLIF(MonedaNacional, ''), 'MXN'), MonedaNacionalNombre = IFNULL(NULLIF(MonedaNacionalNombre, ''), 'PESO MEXICANO')", nombre)
     End Sub
 
     ''' <summary>
@@ -40,20 +45,16 @@ Public Class PruebaExistencias
             CompraYVenta(marca & "A", 1, 10, 3)
             CompraYVenta(marca & "B", 1, 2, 2)
             CompraYVenta(marca & "A", 2, 50, 0)
-            Dim almacenes As New DataTable("Almacenes")
-            almacenes.Columns.Add("Almacen", GetType(Integer))
-            almacenes.Columns.Add("Nombre")
-            almacenes.Rows.Add(1, "MATRIZ")
-            almacenes.Rows.Add(2, "SUCURSAL")
-            Dim datos As New DataSet
-            datos.Tables.Add(almacenes)
+            ' The lookup has no menu item: it is handed the session's data as the order screens hand it.
+            Dim mdi = Sesion.Iniciar()
+            Dim Globales = Sesion.Modulo("mdlDefinicionesGlobales")
             Dim f As New melbeTra.frmConsultarExistencias
             With f.UcConsExistencias1
-                .BaseDeDatos = Prueba046Catalogos.Consulta("SELECT DATABASE()")(0)
-                .Servidor = "SERVIDOR\INSTANCIA,1433"
-                .Almacen = 1
-                .DGyCP = datos
-                .NombreDeUsuario = "CAJERO1"
+                .BaseDeDatos = Globales.GetField("gBaseDeDatos").GetValue(Nothing)
+                .Servidor = Globales.GetField("gServer").GetValue(Nothing)
+                .Almacen = Globales.GetField("gAlmacen").GetValue(Nothing)
+                .DGyCP = Globales.GetField("dsDGyCP").GetValue(Nothing)
+                .NombreDeUsuario = Globales.GetField("gUsuario").GetValue(Nothing)
                 .InicializarControl()
             End With
             f.Show()
@@ -67,6 +68,7 @@ Public Class PruebaExistencias
             Assert.Equal({Color.Empty, Color.Red}, filas.Select(Function(r) r.DefaultCellStyle.BackColor))
             Assert.Empty(contestador.Mensajes)
             f.Dispose()
+            mdi.Dispose()
         End Using
     End Sub
 
@@ -223,8 +225,8 @@ Public Class PruebaExistencias
             Prueba046Catalogos.Consulta($"INSERT INTO AVI002NAV (Almacen, IdNave, Descripcion) VALUES ({almacen}, 1, 'NAVE A')")
             Prueba046Catalogos.Consulta($"INSERT INTO AVI002ZNA (Almacen, IdNave, IdZona, Descripcion) VALUES ({almacen}, 1, 1, 'ZONA FRIA')")
             Prueba046Catalogos.Consulta($"INSERT INTO AVI002ANA (Almacen, IdNave, IdZona, IdAnaquel, Descripcion) VALUES ({almacen}, 1, 1, 1, 'LACTEOS'), ({almacen}, 1, 1, 2, 'CARNES')")
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            Sucursal(almacen, "BODEGA")
+            Dim mdi = Sesion.Iniciar(almacen)
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvInventarios")
             Prueba046Catalogos.CuandoAbra("frmInventario",
                 Sub(f)
@@ -272,8 +274,8 @@ Public Class PruebaExistencias
         Using contestador As New ContestadorDeMensajes
             Dim marca As String = "IC" & (Now.Ticks Mod 100000000)
             Dim almacen = InventarioAbierto(marca)
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            Sucursal(almacen, "BODEGA")
+            Dim mdi = Sesion.Iniciar(almacen)
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvInventarios")
             Entrar(CType(Prueba046Catalogos.Caja(lista, "dgvInventarios"), DataGridView), 0, 0)
             Entrar(CType(Prueba046Catalogos.Caja(lista, "dgvAnaqueles"), DataGridView), 0, 0)
@@ -430,8 +432,8 @@ Public Class PruebaExistencias
                 Dim l = Prueba046Catalogos.Consulta("SELECT i.IdInventarioD, d.IdCompraE, d.IdCompraD FROM AVI016INVD i JOIN AVI014COMD d ON d.Producto = i.Producto WHERE i.Producto = @v", marca & cuenta(0))
                 Prueba046Catalogos.Consulta($"CALL sp_GrabarMovimientoPorInventario({inventario}, {l(0)}, {l(1)}, {l(2)}, NOW(), {cuenta(1)}, 'CAJERO1')")
             Next
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("gAlmacen").SetValue(Nothing, almacen)
+            Sucursal(almacen, "BODEGA")
+            Dim mdi = Sesion.Iniciar(almacen)
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ProInvMovimientos")
             Prueba046Catalogos.Caja(lista, "tbInventarios").Text = $" {inventario}. "
             CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
@@ -521,24 +523,14 @@ Public Class PruebaExistencias
         Using contestador As New ContestadorDeMensajes
             Dim almacen As Integer = 830000 + CInt(Now.Ticks Mod 100000)
             Dim marca As String = "EA" & almacen
-            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({almacen}, 'BODEGA')")
+            Sucursal(almacen, "BODEGA")
             CompraYVenta(marca & "A", almacen, 10, 3)
             CompraYVenta(marca & "B", almacen, 5, 0)
             Prueba046Catalogos.Consulta($"INSERT INTO AVI018MMA (Almacen, Fecha, TipoDeMerma, Descripcion) VALUES ({almacen}, NOW(), 'CD', 'ROTO')")
             Prueba046Catalogos.Consulta("INSERT INTO AVI018MMAD (IdMermaE, IdCompraE, IdCompraD, Producto, PiezasMerma) SELECT (SELECT MAX(IdMermaE) FROM AVI018MMA), IdCompraE, IdCompraD, Producto, 1 FROM AVI014COMD WHERE Producto = @v", marca & "B")
             Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha) VALUES ({almacen}, 1, 'TR', NOW())")
             Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Cantidad) SELECT MAX(IdCompraE), @v, -2 FROM AVI014COM", marca & "A")
-            Dim almacenes As New DataTable("Almacenes")
-            almacenes.Columns.Add("Almacen", GetType(Integer))
-            almacenes.Columns.Add("Nombre")
-            almacenes.Rows.Add(almacen, "BODEGA")
-            Dim datos As New DataSet
-            datos.Tables.Add(almacenes)
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-            Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
-            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
-            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Sesion.Iniciar(almacen)
             Dim f = PruebaReportes.AbrirReporte(mdi, "ProRepExistencias", "frmConsultaExistenciasPorAlmacen")
             Dim filtro = Prueba046Catalogos.Caja(f, "UcFiltroGeneral1")
             CType(Prueba046Catalogos.Caja(filtro, "cmbOrden"), ComboBox).SelectedIndex = 0
@@ -556,7 +548,6 @@ Public Class PruebaExistencias
             Assert.Empty(contestador.Mensajes)
             f.Close()
             mdi.Dispose()
-            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
         End Using
     End Sub
 
@@ -571,7 +562,7 @@ Public Class PruebaExistencias
         Using contestador As New ContestadorDeMensajes
             Dim almacen As Integer = 840000 + CInt(Now.Ticks Mod 100000)
             Dim marca As String = "EC" & almacen
-            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({almacen}, 'BODEGA')")
+            Sucursal(almacen, "BODEGA")
             Prueba046Catalogos.Consulta($"INSERT INTO AVI010PRV (Proveedor, Nombre) VALUES ({almacen}, 'MAYORISTA')")
             Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES ({almacen}, {almacen}, NOW())")
             For Each producto In {marca & "A", marca & "B"}
@@ -582,17 +573,7 @@ Public Class PruebaExistencias
             Prueba046Catalogos.Consulta("INSERT INTO VentasD (IdVentaE, IdCompraD, Producto, Descripcion, Cantidad, Precio, Importe) SELECT (SELECT MAX(IdVentaE) FROM VentasE), IdCompraD, Producto, 'BROCHA', 3, 9, 27 FROM AVI014COMD WHERE Producto = @v", marca & "A")
             Prueba046Catalogos.Consulta($"INSERT INTO AVI018MMA (Almacen, Fecha, TipoDeMerma, Descripcion) VALUES ({almacen}, NOW(), 'CD', 'ROTA')")
             Prueba046Catalogos.Consulta("INSERT INTO AVI018MMAD (IdMermaE, IdCompraE, IdCompraD, Producto, PiezasMerma) SELECT (SELECT MAX(IdMermaE) FROM AVI018MMA), IdCompraE, IdCompraD, Producto, 1 FROM AVI014COMD WHERE Producto = @v", marca & "B")
-            Dim almacenes As New DataTable("Almacenes")
-            almacenes.Columns.Add("Almacen", GetType(Integer))
-            almacenes.Columns.Add("Nombre")
-            almacenes.Rows.Add(almacen, "BODEGA")
-            Dim datos As New DataSet
-            datos.Tables.Add(almacenes)
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-            Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
-            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
-            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Sesion.Iniciar(almacen)
             ' The screen looks up the supplier its last search saved (machine-wide): none.
             SaveSetting("AVI7", "CEXC", "PRO", "0")
             Dim f = PruebaReportes.AbrirReporte(mdi, "ComRepExistenciasPorCompra", "frmConsultaExistenciasPorCompra")
@@ -618,7 +599,6 @@ Public Class PruebaExistencias
             Assert.Single(contestador.Mensajes)
             f.Close()
             mdi.Dispose()
-            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
         End Using
     End Sub
 
@@ -634,20 +614,10 @@ Public Class PruebaExistencias
         Using contestador As New ContestadorDeMensajes
             Dim almacen As Integer = 860000 + CInt(Now.Ticks Mod 100000)
             Dim marca As String = "EV" & almacen
-            Prueba046Catalogos.Consulta($"INSERT INTO AVI002ALM (Almacen, Nombre) VALUES ({almacen}, 'BODEGA')")
+            Sucursal(almacen, "BODEGA")
             CompraYVenta(marca & "A", almacen, 10, 3)
             CompraYVenta(marca & "B", almacen, 5, 1)
-            Dim almacenes As New DataTable("Almacenes")
-            almacenes.Columns.Add("Almacen", GetType(Integer))
-            almacenes.Columns.Add("Nombre")
-            almacenes.Rows.Add(almacen, "BODEGA")
-            Dim datos As New DataSet
-            datos.Tables.Add(almacenes)
-            Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            Dim Globales = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-            Globales.GetField("gAlmacen").SetValue(Nothing, almacen)
-            Dim anteriores = Globales.GetField("dsDGyCP").GetValue(Nothing)
-            Globales.GetField("dsDGyCP").SetValue(Nothing, datos)
+            Dim mdi = Sesion.Iniciar(almacen)
             Dim f = PruebaReportes.AbrirReporte(mdi, opcion, "frmConsultaExistenciasPorVenta")
             CType(Prueba046Catalogos.Caja(f, "rbtnTodos"), RadioButton).Checked = True
             CType(Prueba046Catalogos.Caja(f, "rbtnLocal"), RadioButton).Checked = True
@@ -664,7 +634,6 @@ Public Class PruebaExistencias
             Assert.Empty(contestador.Mensajes)
             f.Close()
             mdi.Dispose()
-            Globales.GetField("dsDGyCP").SetValue(Nothing, anteriores)
         End Using
     End Sub
 End Class

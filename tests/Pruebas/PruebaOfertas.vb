@@ -2,7 +2,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Almacenes > Ofertas (issue 15) on the MariaDB of BaseDeDatos/iniciar.sh, from the menu items of
-''' the main window behind the licence gate (Prueba046Catalogos.MenuPrincipal).
+''' the main window after the program's start-up (Prueba046Catalogos.MenuPrincipal).
 ''' </summary>
 Public Class PruebaOfertas
 
@@ -25,14 +25,11 @@ Public Class PruebaOfertas
         Using contestador As New ContestadorDeMensajes
             Dim marca As String = "OF" & (Now.Ticks Mod 100000000)
             Dim productos = {marca & "A", marca & "B"}
-            Prueba046Catalogos.Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre) VALUES (1, 'MATRIZ')")
             For Each p In productos
                 Prueba046Catalogos.Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, 'MARTILLO')", p)
                 Prueba046Catalogos.Consulta("INSERT INTO AVI015PLP (Producto, Lista, Precio) VALUES (@v, 1, 100)", p)
             Next
             Dim inicio As New Date(2033, 5, 10)
-            ' The general data set the start-up loads (no departments, families or brands to filter by).
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, New DataSet)
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "AlmOfeConfiguracion")
 

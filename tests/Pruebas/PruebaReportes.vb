@@ -102,28 +102,16 @@ Public Class PruebaReportes
 
     ''' <summary>
     ''' Ventas > Reportes > General de ventas: the search button lies inside the window, and a date
-    ''' range with a department gives that department's products sold in the range, by amount, the
-    ''' largest first.
+    ''' range with a department (its family, brand and the rest erased) gives that department's
+    ''' products sold in the range, by amount, the largest first.
     ''' </summary>
     <Fact>
     Public Sub GeneralDeVentasDeUnDepartamento()
         EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-20 12:00|902|1|R1:1:10,R3:1:10",
                        "2031-05-01 12:00|902|1|R2:9:50")
+        ' The departments, which the start-up loads into the general data set.
+        Ejecutar("REPLACE INTO AVI007DEP (Departamento, Descripcion) VALUES (901, 'FERRETERIA'), (902, 'PINTURAS')")
         Using contestador As New ContestadorDeMensajes
-            Dim departamentos As New DataTable("DEP")
-            departamentos.Columns.Add("Departamento", GetType(Integer))
-            departamentos.Columns.Add("Descripcion")
-            departamentos.Rows.Add(901, "FERRETERIA")
-            departamentos.Rows.Add(902, "PINTURAS")
-            ' The departments and families the start-up loads into the general data set.
-            Dim familias As New DataTable("FAM")
-            familias.Columns.Add("Familia", GetType(Integer))
-            familias.Columns.Add("Departamento", GetType(Integer))
-            familias.Columns.Add("Descripcion")
-            Dim datos As New DataSet
-            datos.Tables.Add(departamentos)
-            datos.Tables.Add(familias)
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim f = AbrirReporte(mdi, "VenRepGeneralDeVentas", "frmRptGeneralDeVentas")
             Dim boton = Caja(Of Button)(f, "btnBuscar")
@@ -133,6 +121,10 @@ Public Class PruebaReportes
             Caja(Of DateTimePicker)(f, "dtpFechaInicia").Value = New Date(2031, 3, 1)
             Caja(Of DateTimePicker)(f, "dtpFechaTermina").Value = New Date(2031, 3, 31)
             Caja(Of ComboBox)(f, "cmbDepartamento").SelectedValue = 901
+            ' No family, brand, size, colour or model: each is erased with its button.
+            For Each filtro In {"Familia", "Marca", "Talla", "Color", "Modelo"}
+                Caja(Of Button)(f, "btnBorrar" & filtro).PerformClick()
+            Next
             Caja(Of ComboBox)(f, "cmbOrden").Text = "Importe"
             Caja(Of ComboBox)(f, "cmbDireccion").Text = "Descendente"
             Buscar(f)
@@ -239,21 +231,6 @@ Public Class PruebaReportes
                  "DELETE FROM AVI015PLP WHERE Producto LIKE 'R_';" &
                  "INSERT INTO AVI015PLP (Producto, Lista, Precio) VALUES ('R1', 1, 12.5), ('R1', 2, 11), ('R2', 1, 3)")
         Using contestador As New ContestadorDeMensajes
-            Dim datos As New DataSet
-            For Each consulta In {"AVI013MAR|Marca", "AVI007DEP|Departamento", "AVI008FAM|Familia,Departamento"}
-                Dim t = consulta.Split("|"c)
-                Dim tabla As New DataTable(t(0).Substring(6))
-                For Each columna In t(1).Split(","c)
-                    tabla.Columns.Add(columna, GetType(Integer))
-                Next
-                tabla.Columns.Add("Descripcion")
-                datos.Tables.Add(tabla)
-            Next
-            datos.Tables("MAR").Rows.Add(901, "ACME")
-            datos.Tables("DEP").Rows.Add(901, "FERRETERIA")
-            datos.Tables("FAM").Rows.Add(9011, 901, "FIJACION")
-            datos.Tables("FAM").Rows.Add(9012, 901, "HERRAMIENTA")
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim f = Prueba046Catalogos.Abrir(mdi, "ProRepProductos")
             Caja(Of ComboBox)(f, "cmbDepartamento").SelectedValue = 901

@@ -64,6 +64,18 @@ Public Class Sesion
             Resumen.Start()
             Assert.Equal(0, CInt(Invocar(mdi, "Main2")))
         End Using
+        ' The code structure picked in Herramientas > Código > Configurar generador: its level tables.
+        Dim Estructura As Integer = CInt(GetSetting("AVI7", "CNFG", "EGDC", "0"))
+        Globales.GetField("gEstructuraGDC").SetValue(Nothing, Estructura)
+        If Estructura > 0 Then
+            Dim Datos = New clsAVI7N.clsMantConfGDC().DatosEstructuraDeCodigo(Base, "SERVIDOR\INSTANCIA,1433", Estructura)
+            If Datos.HasRows Then
+                Datos.Read()
+                For n As Integer = 1 To 6
+                    Globales.GetField("gTablaN" & n).SetValue(Nothing, Datos("UsarTablaN" & n).ToString.Trim)
+                Next
+            End If
+        End If
         Dim Archivos As Type = Modulo("mdlArchivosXML")
         ' Each test starts as the day's first start: the cache is written from the database (a
         ' start on a day already begun reads it back instead: Prueba046Ingreso).
