@@ -33,6 +33,10 @@ CREATE TABLE IF NOT EXISTS AVI024COT (
     DescripcionD             VARCHAR(60) NULL,
     IDMAC                    VARCHAR(30) NULL,
     UsarBascula              BOOLEAN NOT NULL DEFAULT 0,
+    -- La báscula USB y los bits de parada del puerto (081 frmSeleccionarImpresora).
+    VendorId                 INT NOT NULL DEFAULT 0,
+    ProductId                INT NOT NULL DEFAULT 0,
+    StopBits                 INT NOT NULL DEFAULT 0,
     Puerto                   VARCHAR(30) NULL,
     BaudRate                 INT NOT NULL DEFAULT 0,
     Datos                    VARCHAR(10) NULL,
