@@ -88,8 +88,8 @@ Partial Public Class ucCaja
         tbImpuestosMN.Text = "0.00"
         tbTotalMN.Text = "0.00"
         'Limpiar las listas de capturas
-        ListaOriginal = Nothing
-        ListaUtilizada = Nothing
+        ListaOriginal.Clear()
+        ListaUtilizada.Clear()
         'Limpiar Arreglos
         ArrGridCaja = Nothing
         'Registros

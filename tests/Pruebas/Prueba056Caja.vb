@@ -319,4 +319,49 @@ Public Class Prueba056Caja
                 End Sub)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' After the start-up, two products captured at the till and the second one deleted from the bill
+    ''' (its delete button, confirmed): its line leaves the sale and the screen, its stock comes back
+    ''' and the total is the first line's.
+    ''' </summary>
+    <Fact>
+    Public Sub UnRenglonBorradoSaleDeLaVentaYDevuelveSuExistencia()
+        Dim a As String = "VA" & (Now.Ticks Mod 100000000)
+        Dim b As String = "VB" & (Now.Ticks Mod 100000000)
+        NuevoProducto(a, 15D)
+        NuevoProducto(b, 40D)
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Sesion.Iniciar()
+            Try
+                Dim uc = Caja(AbrirCaja(mdi, NuevaCaja()), "UcCaja1")
+                For Each renglon In {(a, "2"), (b, "3")}
+                    Sesion.Escribir(Caja(uc, "tbCaptura"), renglon.Item1, ChrW(13))
+                    Sesion.Escribir(Caja(uc, "tbCaptura"), renglon.Item2, ChrW(13))
+                    Teclear(Caja(uc, "cboPrecio"), Nothing)
+                Next
+                Dim IdVentaE = CInt(Caja(uc, "tbIdVentaE").Text)
+                Dim limite = Now.AddSeconds(20)
+                While Now < limite AndAlso CInt(Consulta("SELECT COUNT(*) FROM VentasD WHERE IdVentaE = @v AND Cantidad > 0", IdVentaE)(0)) < 2
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                End While
+                Assert.Equal(7D, Existencia(b))
+
+                Dim rejilla = CType(Caja(uc, "dgvCaja"), DataGridView)
+                Dim fila = rejilla.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = b).Index
+                Prueba044CancelarFacturas.ClicEnCelda(rejilla, rejilla.Columns("dgvBorrar").Index, fila)
+                Assert.Contains(contestador.Mensajes, Function(m) m.Contains("será eliminado de la cuenta"))
+                Assert.Equal(a, CStr(Consulta("SELECT GROUP_CONCAT(Producto) FROM VentasD WHERE IdVentaE = @v", IdVentaE)(0)))
+                Assert.Equal({a}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+                Assert.Equal("30.00", Caja(uc, "tbTotal").Text)
+                Assert.Equal(10D, Existencia(b))
+            Finally
+                For Each ventana In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCaja").ToList()
+                    ventana.Dispose()
+                Next
+                mdi.Dispose()
+            End Try
+        End Using
+    End Sub
 End Class
