@@ -139,4 +139,57 @@ Public Class Prueba056Cotizador
             End Try
         End Using
     End Sub
+
+    ''' <summary>
+    ''' After the start-up, a quotation of two products. Part of the second one's code, which matches
+    ''' no product, opens the product search with what was typed, listing that product with its stock;
+    ''' left with Escape, nothing is captured and the product is captured by its code. The first line,
+    ''' deleted from the quotation (its delete button, confirmed), leaves it and the screen.
+    ''' </summary>
+    <Fact>
+    Public Sub UnProductoSeBuscaYUnRenglonBorradoSaleDeLaCotizacion()
+        Dim a As String = "QA" & (Now.Ticks Mod 100000000)
+        Dim b As String = "QB" & (Now.Ticks Mod 100000000)
+        NuevoProducto(a, 15D)
+        NuevoProducto(b, 40D)
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Global.Pruebas.Sesion.Iniciar()
+            Try
+                Dim uc = Caja(AbrirCotizador(mdi), "UcCotizador1")
+                Dim captura = Caja(uc, "tbCaptura")
+                CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
+                Dim listado As String = Nothing
+                CuandoAbra("frmBuscarPorProducto", Sub(d)
+                                                         Dim fila = CType(Caja(d, "dgvProductos"), DataGridView).Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = b)
+                                                         listado = $"{fila.Cells(0).Value}|{fila.Cells(1).Value}|{CInt(fila.Cells(4).Value)}"
+                                                         Teclear(d, Nothing, ChrW(27))
+                                                     End Sub)
+                Global.Pruebas.Sesion.Escribir(captura, b.Substring(0, b.Length - 1), ChrW(13))
+                Assert.Equal($"{b}|PRODUCTO {b}|10", listado)
+                Assert.Equal(0, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Count)
+                For Each renglon In {(a, "2"), (b, "3")}
+                    Global.Pruebas.Sesion.Escribir(captura, renglon.Item1, ChrW(13))
+                    Global.Pruebas.Sesion.Escribir(captura, renglon.Item2, ChrW(13))
+                    Teclear(Caja(uc, "cboPrecio"), Nothing)
+                Next
+                Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
+
+                Dim IdCotizacionE = CInt(Caja(uc, "tbIdCotizacion").Text)
+                Dim limite = Now.AddSeconds(20)
+                While Now < limite AndAlso CInt(Consulta("SELECT COUNT(*) FROM CotizacionesD WHERE IdCotizacionE = @v AND Cantidad > 0", IdCotizacionE)(0)) < 2
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                End While
+                Dim rejilla = CType(Caja(uc, "dgvCaja"), DataGridView)
+                Dim renglonA = rejilla.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = a).Index
+                Prueba044CancelarFacturas.ClicEnCelda(rejilla, rejilla.Columns("dgvBorrar").Index, renglonA)
+                Assert.Contains(contestador.Mensajes, Function(m) m.Contains("será eliminado de la cuenta"))
+                Assert.Equal(b, CStr(Consulta("SELECT GROUP_CONCAT(Producto) FROM CotizacionesD WHERE IdCotizacionE = @v", IdCotizacionE)(0)))
+                Assert.Equal({b}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+                Assert.Equal("120.00", Caja(uc, "tbTotal").Text)
+            Finally
+                Cerrar(mdi)
+            End Try
+        End Using
+    End Sub
 End Class
