@@ -84,4 +84,66 @@ Public Class Prueba079Proveedores
         End Using
     End Sub
 
+    ''' <summary>
+    ''' After the start-up, a supplier brought with Modificar gets on its deposit-accounts tab an account
+    ''' with its bank (from the SAT catalogue, refreshed with Herramientas > Actualizar XMLs), number,
+    ''' CLABE and currency, listed with the bank's name; its modify button changes the CLABE, and its
+    ''' delete button, confirmed, removes it.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCuentaParaDepositoSeAgregaModificaYBorra()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim numero As Integer = CInt(Prueba046Catalogos.Consulta("SELECT COALESCE(MAX(Proveedor), 0) + 1 FROM AVI010PRV")(0))
+            Prueba046Catalogos.Consulta("INSERT INTO AVI010PRV (Proveedor, Nombre, RFC, RegimenFiscal, Movil, Activo, Usuario) VALUES (@v, 'PROVEEDOR CON CUENTA', 'XAXX010101000', 601, '5512345678', 1, 'CAJERO1')", numero)
+            Prueba046Catalogos.Consulta("INSERT IGNORE INTO SAT.SATBancos (Banco, Descripcion) VALUES ('002', 'BANAMEX')")
+            Dim mdi = Sesion.Iniciar()
+            Dim clic = Sub(opcion As String) CType(mdi.GetType().GetProperty(opcion, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem).PerformClick()
+            clic("HerrActualizarXMLs")
+            Dim rejilla As Form = Prueba046Catalogos.Abrir(mdi, "TerProCatalogo")
+            Dim listadas As New List(Of String)
+            Dim Cuentas = Function(f As Form) CType(Caja(f, "dgvCuentasParaDeposito"), DataGridView)
+            Dim Listar = Sub(f As Form) listadas.Add(String.Join(",", Cuentas(f).Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value}|{r.Cells(1).Value}|{r.Cells(2).Value}|{r.Cells(3).Value}|{r.Cells(4).Value}")))
+            Prueba046Catalogos.CuandoAbra("frmProveedores",
+                Sub(f)
+                    Dim pestañas = CType(Caja(f, "TabProveedores"), TabControl)
+                    pestañas.SelectedTab = CType(Caja(f, "tpCuentasParaDeposito"), TabPage)
+                    Application.DoEvents()
+                    Prueba046Catalogos.CuandoAbra("frmCuentasParaDoT",
+                        Sub(d)
+                            CType(Caja(d, "cmbBancos"), ComboBox).SelectedValue = "002"
+                            Sesion.Escribir(Caja(d, "tbNoCuenta"), "1234567890")
+                            Sesion.Escribir(Caja(d, "tbClabe"), "002180012345678901")
+                            CType(Caja(d, "cmbTipoDeMoneda"), ComboBox).SelectedValue = "MXN"
+                            CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                            If d.Visible Then d.Close()
+                        End Sub)
+                    CType(Caja(f, "btnAgregarCPD"), Button).PerformClick()
+                    Listar(f)
+                    Prueba046Catalogos.CuandoAbra("frmCuentasParaDoT",
+                        Sub(d)
+                            Sesion.Escribir(Caja(d, "tbClabe"), "002180099999999999")
+                            Sesion.Salir(Caja(d, "tbClabe"))
+                            CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                            If d.Visible Then d.Close()
+                        End Sub)
+                    Prueba044CancelarFacturas.ClicEnCelda(Cuentas(f), Cuentas(f).Columns("dgvModificar").Index, 0)
+                    Listar(f)
+                    Prueba046Catalogos.CuandoAbra("frmCuentasParaDoT", Sub(d)
+                                                                               CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                                                                               If d.Visible Then d.Close()
+                                                                           End Sub)
+                    Prueba044CancelarFacturas.ClicEnCelda(Cuentas(f), Cuentas(f).Columns("dgvEliminar").Index, 0)
+                    Listar(f)
+                    f.Hide()
+                End Sub)
+            Dim dgv = CType(Caja(rejilla, "dgvRegistros"), DataGridView)
+            Seleccionar(dgv, numero)
+            CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
+            Assert.Equal("", String.Join(" | ", contestador.Mensajes.Where(Function(m) Not m.Contains("Va a eliminar"))))
+            Assert.Equal({"002|BANAMEX|1234567890|002180012345678901|MXN", "002|BANAMEX|1234567890|002180099999999999|MXN", ""}, listadas.ToArray())
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Va a eliminar la cuenta"))
+            Assert.Null(Prueba046Catalogos.Consulta("SELECT Cuenta FROM AVI010PRVC WHERE Proveedor = @v", numero))
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
