@@ -39,11 +39,11 @@ Public Class frmSeleccionarImpresora
     ''' DBNull.Value in it for the database call instead of a printer name.
     ''' </summary>
     Private pImpresoraT1 = Nothing
-    Public Property ImpresoraT1 As String
+    Public Property ImpresoraT1 As Object
         Get
             Return pImpresoraT1
         End Get
-        Set(ByVal value As String)
+        Set(ByVal value As Object)
             pImpresoraT1 = value
         End Set
     End Property
@@ -127,11 +127,11 @@ Public Class frmSeleccionarImpresora
         End Set
     End Property
     Private pImpresoraT2 = Nothing
-    Public Property ImpresoraT2 As String
+    Public Property ImpresoraT2 As Object
         Get
             Return pImpresoraT2
         End Get
-        Set(ByVal value As String)
+        Set(ByVal value As Object)
             pImpresoraT2 = value
         End Set
     End Property
