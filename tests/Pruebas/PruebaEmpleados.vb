@@ -23,9 +23,6 @@ Public Class PruebaEmpleados
             PruebaPersonal.Consulta("INSERT INTO AVI082HOR (Descripcion) VALUES (@v0)", "HORARIO " & marca)
             PruebaPersonal.Consulta("INSERT INTO AVI084PLA (Almacen, Descripcion, Grupo, TipoEmpleado, PorcentajeComision, Horario) SELECT 1, @v0, 1, 3, 2.5, IdHorarioE FROM AVI082HOR WHERE Descripcion = @v1", "PUESTO " & marca, "HORARIO " & marca)
             Dim plaza = PruebaPersonal.Consulta("SELECT Plaza, Horario FROM AVI084PLA WHERE Descripcion = @v0", "PUESTO " & marca)
-            ' The SAT's state and municipality the new employee's address starts with, into the session through the XML cache.
-            PruebaPersonal.Consulta("INSERT IGNORE INTO SAT.SATEstado (Pais, Estado, Nombre) VALUES ('MEX', 'JAL', 'Jalisco')")
-            PruebaPersonal.Consulta("INSERT IGNORE INTO SAT.SATMunicipio (Pais, Estado, Municipio, Descripcion) VALUES ('MEX', 'JAL', '039', 'Guadalajara')")
             Dim mdi = Sesion.Iniciar()
             Prueba046MenuPropio.Clic(mdi, "HerrActualizarXMLs")
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatEmpleados")
@@ -36,6 +33,8 @@ Public Class PruebaEmpleados
                                                              Caja(f, "tbNombre").Text = "NUEVO " & marca
                                                              Caja(f, "tbApPaterno").Text = "PEREZ"
                                                              Caja(f, "tbCalle").Text = "JUAREZ"
+                                                             CType(Caja(f, "cmbEstado"), ComboBox).SelectedValue = "JAL"
+                                                             CType(Caja(f, "cmbMunicipio"), ComboBox).SelectedValue = "039"
                                                              CType(Caja(f, "cmbAlmacen"), ComboBox).SelectedIndex = -1
                                                              CType(Caja(f, "cmbAlmacen"), ComboBox).SelectedValue = 1
                                                              CType(Caja(f, "cmbPlaza"), ComboBox).SelectedValue = plaza(0)

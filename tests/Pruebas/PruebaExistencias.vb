@@ -382,6 +382,10 @@ Public Class PruebaExistencias
             ' Inventory added, subtracted and stock: by branch, of each product.
             Dim f1 = PruebaReportes.AbrirReporte(mdi, "ProRepExistencias", "frmConsultaExistenciasPorAlmacen")
             Dim filtro = Prueba046Catalogos.Caja(f1, "UcFiltroGeneral1")
+            ' No department, family, brand, size, colour or model: each is erased with its button.
+            For Each Catalogo In {"Departamento", "Familia", "Marca", "Talla", "Color", "Modelo"}
+                CType(Prueba046Catalogos.Caja(filtro, "btnBorrar" & Catalogo), Button).PerformClick()
+            Next
             CType(Prueba046Catalogos.Caja(filtro, "cmbOrden"), ComboBox).SelectedIndex = 0
             CType(Prueba046Catalogos.Caja(filtro, "cmbDireccion"), ComboBox).SelectedIndex = 0
             Sesion.Escribir(Prueba046Catalogos.Caja(filtro, "tbBuscar"), marca)
@@ -534,6 +538,10 @@ Public Class PruebaExistencias
             Dim mdi = Sesion.Iniciar(almacen)
             Dim f = PruebaReportes.AbrirReporte(mdi, "ProRepExistencias", "frmConsultaExistenciasPorAlmacen")
             Dim filtro = Prueba046Catalogos.Caja(f, "UcFiltroGeneral1")
+            ' No department, family, brand, size, colour or model: each is erased with its button.
+            For Each Catalogo In {"Departamento", "Familia", "Marca", "Talla", "Color", "Modelo"}
+                CType(Prueba046Catalogos.Caja(filtro, "btnBorrar" & Catalogo), Button).PerformClick()
+            Next
             Assert.True(PruebaReportes.ALaVista(Prueba046Catalogos.Caja(filtro, "btnBuscar")))
             CType(Prueba046Catalogos.Caja(filtro, "cmbOrden"), ComboBox).SelectedIndex = 0
             CType(Prueba046Catalogos.Caja(filtro, "cmbDireccion"), ComboBox).SelectedIndex = 0
