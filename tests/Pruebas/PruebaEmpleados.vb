@@ -65,10 +65,7 @@ Public Class PruebaEmpleados
             Dim plaza As String = CStr(PruebaPersonal.Consulta("SELECT Plaza FROM AVI084PLA WHERE Descripcion = @v0", "PUESTO " & nombre)(0))
             PruebaPersonal.Consulta("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno, Calle, Pais, Estado, Municipio, Almacen, Plaza, FechaIngreso, Activo) VALUES (@v0, 'RUIZ', 'HIDALGO', 'MEX', 'JAL', '039', 1, @v1, '2020-01-15', 1)", nombre, plaza)
             Dim numero As String = CStr(PruebaPersonal.Consulta("SELECT Empleado FROM AVI085EMP WHERE Nombre = @v0", nombre)(0))
-            Dim mdi = Prueba096Clientes.MenuPrincipal()
-            Dim almacenes = CType(GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").GetValue(Nothing), DataSet).Tables.Add("Almacenes")
-            almacenes.Columns.Add("Almacen", GetType(Integer)) : almacenes.Columns.Add("Nombre")
-            almacenes.Rows.Add(1, "MATRIZ")
+            Dim mdi = Sesion.Iniciar()
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatEmpleados")
             Dim dgv = CType(Caja(lista, "dgvEmpleados"), DataGridView)
             Caja(lista, "tbBuscar").Text = numero
