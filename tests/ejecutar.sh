@@ -21,10 +21,13 @@ grep -q legacyUnhandledExceptionPolicy "$runner.config" ||
 # its summary, that summary is the result: a runner still alive 30 s later (its crash reporter
 # hanging on the finalizer's abort) is ended with its process group. The tests run in the runner's
 # own domain: unloading a separate one runs those finalizers before the summary and may abort it.
+# The program keeps its saved settings (GetSetting, SaveSetting) in Mono's registry under HOME: each
+# run of the tests starts from none, in a home of its own, as on a machine where it never ran.
 for intento in 1 2; do
     registro=$(mktemp)
+    casa=$(mktemp -d)
     set +e
-    setsid bash -c 'timeout -k 30 1200 xvfb-run -a mono "$0" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow -noappdomain "${@:2}" 2>&1 | tee "$1"; exit "${PIPESTATUS[0]}"' \
+    HOME="$casa" setsid bash -c 'timeout -k 30 1200 xvfb-run -a mono "$0" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow -noappdomain "${@:2}" 2>&1 | tee "$1"; exit "${PIPESTATUS[0]}"' \
         "$runner" "$registro" "$@" &
     grupo=$!
     espera=0
@@ -44,6 +47,6 @@ for intento in 1 2; do
         echo "tests/ejecutar.sh: Mono aborted in native code (not a test failure); running the tests once more" >&2
         rm -f "$registro"; continue
     fi
-    rm -f "$registro"
+    rm -rf "$registro" "$casa"
     exit "$rc"
 done
