@@ -35,7 +35,9 @@ Public Class PruebaReportes
                  "ON DUPLICATE KEY UPDATE Nombre = VALUES(Nombre), RFC = VALUES(RFC), ClaveRegimenFiscal = COALESCE(ClaveRegimenFiscal, 601), MonedaNacional = COALESCE(MonedaNacional, 'MXN'), Prefijo = '';" &
                  "REPLACE INTO FormasDePago (FormaDePago, Descripcion) VALUES (1, 'EFECTIVO'), (4, 'TARJETA DE CREDITO');" &
                  "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (901, 'CLIENTE REPORTE UNO'), (902, 'CLIENTE REPORTE DOS');" &
-                 "REPLACE INTO AVI015PRO (Producto, Descripcion, Departamento) VALUES ('R1', 'TORNILLO', 901), ('R2', 'TUERCA', 901), ('R3', 'PINTURA', 902)")
+                 "REPLACE INTO AVI015PRO (Producto, Descripcion, Departamento) VALUES ('R1', 'TORNILLO', 901), ('R2', 'TUERCA', 901), ('R3', 'PINTURA', 902);" &
+                 "REPLACE INTO AVI007DEP (Departamento, Descripcion) VALUES (901, 'FERRETERIA'), (902, 'PINTURAS');" &
+                 "REPLACE INTO AVI008FAM (Familia, Departamento, Descripcion) VALUES (9011, 901, 'FIJACION'), (9012, 901, 'HERRAMIENTA')")
         For Each venta In ventas
             Dim partes = venta.Split("|"c)
             Ejecutar($"INSERT INTO VentasE (FechaDeVenta, Almacen, Cliente, FormaDePago) VALUES ('{partes(0)}', 1, {partes(1)}, {partes(2)});")
