@@ -518,6 +518,8 @@ Public Class PruebaReportes
             Caja(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Trimestral"
             Caja(Of ComboBox)(f, "cmbPeriodo").SelectedIndex = 0
             Caja(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Caja(Of ComboBox)(f, "cmbOrden").Text = "Importe"
+            Caja(Of ComboBox)(f, "cmbDireccion").Text = "Descendente"
             Buscar(f)
             Assert.Empty(contestador.Mensajes)
             Assert.Equal({$"{compra}|PROVEEDOR REPORTE|90|60|30", $"{compra + 1}|PROVEEDOR REPORTE|20|20|0"},
