@@ -116,8 +116,7 @@ Public Class Prueba046Ingreso
     ''' <summary>
     ''' A second start on the same day reads the catalogues back from the day's XML files
     ''' (LeerXMLyLlenarDataSet) instead of the database: each table the first start wrote comes
-    ''' back with all its rows (but the SAT tax rates, whose percentage the reader takes as a whole
-    ''' number and whose tax object as a flag, while the database gives a rate and a code).
+    ''' back with all its rows.
     ''' </summary>
     <Fact>
     Public Sub OtroIngresoDelDiaLeeLosCatalogosEscritos()
@@ -126,7 +125,7 @@ Public Class Prueba046Ingreso
         Dim leidos As New DataSet
         Sesion.Modulo("mdlArchivosXML").GetMethod("LeerXMLyLlenarDataSet").Invoke(Nothing, New Object() {leidos})
         Dim Cuenta = Function(ds As DataSet) String.Join(" ", ds.Tables.Cast(Of DataTable).Where(
-            Function(t) IO.File.Exists(IO.Path.Combine(Application.StartupPath, t.TableName & ".xml")) AndAlso Not t.TableName.StartsWith("Imp")).Select(Function(t) t.TableName & ":" & t.Rows.Count).OrderBy(Function(x) x))
+            Function(t) IO.File.Exists(IO.Path.Combine(Application.StartupPath, t.TableName & ".xml"))).Select(Function(t) t.TableName & ":" & t.Rows.Count).OrderBy(Function(x) x))
         Assert.Equal(Cuenta(escritos), Cuenta(leidos))
         mdi.Dispose()
     End Sub
