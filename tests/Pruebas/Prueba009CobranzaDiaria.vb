@@ -52,17 +52,24 @@ Public Class Prueba009CobranzaDiaria
             Assert.Equal(200D, CDec(Renglon().Cells(13).Value))
             Dim retrasadoAntes = Retrasado()
 
-            ' Yes to "pay this instalment", the 200 it owes in cash, no printout.
+            ' Yes to "pay this instalment", the 200 it owes typed in vouchers on their tab, no printout.
+            Dim habilitado As Boolean
             Prueba046Catalogos.CuandoAbra("frmCapturaDePagos",
                 Sub(f)
-                    Prueba046Catalogos.Caja(f, "tbImporteMN").Text = "200"
+                    Dim Pestañas = CType(Prueba046Catalogos.Caja(f, "tcFormasDePago"), TabControl)
+                    Pestañas.SelectedTab = Pestañas.TabPages("tpVales")
+                    Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"), "200.00")
+                    Sesion.Salir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"))
+                    habilitado = Prueba046Catalogos.Caja(f, "btnRegistrar").Enabled
                     CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
+                    f.Hide()
                 End Sub)
             Prueba046Catalogos.CuandoAbra("frmSeleccionDeImpresion", Sub(f) f.Close())
             PulsarLaParcialidadVencida(matriz, venta)
 
             Dim pago = Prueba096Clientes.Consulta("SELECT IdAbonoE, Pagado, FormaDePagoP, DATE(FechaPago) = CURDATE(), Caja FROM Pagos WHERE IdVentaE = @v0 AND IdAbonoE > 0 ORDER BY IdPagoE DESC", venta)
-            Assert.Equal({"1", "200.00", "01", "1", "1"}, pago.Select(Function(v) CStr(v)).ToArray())
+            Assert.True(habilitado)
+            Assert.Equal({"1", "200.00", "08", "1", "1"}, pago.Select(Function(v) CStr(v)).ToArray())
             ' The second instalment is now the one to collect, and the day's late balance fell by 200.
             Assert.Equal(2, CInt(Renglon().Cells(9).Value))
             Assert.Equal(500D, CDec(Renglon().Cells(13).Value))
@@ -84,7 +91,8 @@ Public Class Prueba009CobranzaDiaria
             Dim matriz = CType(Prueba046Catalogos.Caja(pantalla, "dgvMatrizCXC"), DataGridView)
             Prueba046Catalogos.CuandoAbra("frmCapturaDePagos",
                 Sub(f)
-                    Prueba046Catalogos.Caja(f, "tbImporteMN").Text = "150"
+                    Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbImporteMN"), "150")
+                    Sesion.Salir(Prueba046Catalogos.Caja(f, "tbImporteMN"))
                     CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
                     Application.DoEvents()
                     f.Hide()
