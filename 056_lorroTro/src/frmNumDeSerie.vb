@@ -8,6 +8,7 @@ Public Class frmNumDeSerie
     Public WithEvents UcNumDeSerie1 As New ucNumDeSerie With {.Dock = DockStyle.Fill}
 
     Public Sub New()
+        Name = "frmNumDeSerie"
         Text = "NUMERO DE SERIE"
         ClientSize = New Size(300, 260)
         StartPosition = FormStartPosition.CenterScreen

@@ -747,8 +747,8 @@ Partial Module mdlProcesosGlobales
   ''' <summary>
   ''' The till's form of 070's KeyPressEnCboPrecio (ucCaja's call): the price chosen in the combo goes
   ''' to the row as there, the till's totals add it (the line's price, discount, taxes and points) and
-  ''' the line is registered through RegistrarProducto with the till's header boxes, as ucCaja does
-  ''' for a price taken directly.
+  ''' the line is registered through RegistrarProducto with the till's header boxes and the chosen
+  ''' price's tax details, as ucCaja does for a price taken directly.
   ''' </summary>
   Public Sub KeyPressEnCboPrecio(ByVal e As KeyPressEventArgs, ByVal Programa As String, ByVal pBaseDeDatos As String, ByVal pServidor As String,
                             ByVal MonSel As Object, ByVal TdCSel As Decimal,
@@ -878,7 +878,7 @@ Partial Module mdlProcesosGlobales
                                     cPorcentajeDescuento, cDescuento, cDescuentoMN, cPrecioFinal, cPrecioFinalMN, cMoneda, cTipoCambio,
                                     cImpRetenidos, cImpRetenidosMN, cImpTrasladados, cImpTrasladadosMN, cListaDePrecios, cValorSignificativo,
                                     cNumeroDeSerie, cValorEnPuntos, cIdCompraE, cIdCompraD, cIdDetalle, cKitArmado, cRequiereSP, cCantidadSP,
-                                    cProductoSobrePedido, ArrSubPro)
+                                    cProductoSobrePedido, ArrSubPro, ArrPrecios(20, ElementoCombo), ArrPrecios(21, ElementoCombo))
                   MueveIdDetalleAlGrid(cIdDetalle, cNumeroDeRenglon, dgvCaja, cIdDetalle)
                   tbProcesoDeCaptura.Text = 0
                   cboPrecio.Items.Clear()

@@ -158,7 +158,7 @@ Partial Public Class ucCaja
 #End Region
 
     ''' <summary>
-    ''' Asks for the serial number of the product in tbCaptura and stores it in column 23 of the
+    ''' Asks for the serial number of the line's product and stores it in column 23 of the
     ''' current row, rejecting a number already present in column 23 of any grid row. An empty
     ''' choice shows a warning and stores nothing.
     ''' </summary>
@@ -173,7 +173,7 @@ Partial Public Class ucCaja
                 With .UcNumDeSerie1
                     .Servidor = pServidor
                     .BaseDeDatos = pBaseDeDatos
-                    .Producto = Trim(tbCaptura.Text)
+                    .Producto = cProducto
                     .NombreDeUsuario = pNombreDeUsuario
                 End With
                 .Visible = False

@@ -203,8 +203,8 @@ Partial Public Class ucCotizador
             With FrmNumDeSerie
                 .UcNumDeSerie1.Servidor = pServidor
                 .UcNumDeSerie1.BaseDeDatos = pBaseDeDatos
-                ' The product code given to the picker is the current text of tbCaptura.
-                .UcNumDeSerie1.Producto = Trim(tbCaptura.Text)
+                ' The picker gets the line's product code (tbCaptura holds its description by now).
+                .UcNumDeSerie1.Producto = cProducto
                 .UcNumDeSerie1.NombreDeUsuario = pNombreDeUsuario
                 ' ShowDialog(Me) blocks here, with this control as owner, until the picker closes.
                 .Visible = False

@@ -127,8 +127,8 @@ Partial Public Class ucCotizador
         Me.tbArticulos.Text = 0
 
         'Listas de Origen y de bajas
-        Me.ListaOriginal = Nothing
-        Me.ListaUtilizada = Nothing
+        Me.ListaOriginal.Clear()
+        Me.ListaUtilizada.Clear()
         Me.ArrGridCaja = Nothing
 
         Me.btnNuevaCotizacion.Enabled = True

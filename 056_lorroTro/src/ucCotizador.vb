@@ -66,11 +66,10 @@ Partial Public Class ucCotizador
     Private PMRenglon As Integer
 
     ''' <summary>
-    ''' Both lists are Nothing until created with New; calling Add or Count on an uncreated list
-    ''' throws.
+    ''' The lists the reprocess (btnReprocesarClick) fills and reads: each line's former price list.
     ''' </summary>
-    Private ListaOriginal As List(Of Integer)
-    Private ListaUtilizada As List(Of Integer)
+    Private ListaOriginal As New List(Of Integer)
+    Private ListaUtilizada As New List(Of Integer)
     ''' <summary>
     ''' Arrays declared without bounds are Nothing and need ReDim before any element is used; ReDim
     ''' without Preserve discards the current contents, and ReDim Preserve can resize only the last

@@ -34,6 +34,77 @@ Public Class Prueba056Caja
         Consulta($"INSERT INTO AVI015PLP (Producto, Lista, Precio) SELECT @v, Lista, {precio} FROM AVI014PLP", producto)
     End Sub
 
+    ''' <summary>
+    ''' For a sale or quotation: a product priced 116.00 (58.00 in list 2) with 16% VAT transferred in every
+    ''' list (prefijo + "I"), and a kit at 20.00 of two bought products that asks their quantities when sold
+    ''' (prefijo + "K", made of prefijo + "KA" and prefijo + "KB").
+    ''' </summary>
+    Friend Shared Sub NuevosProductosConIVAYKit(prefijo As String)
+        For Each p In {"I", "K", "KA", "KB"}
+            NuevoProducto(prefijo & p, If(p = "I", 116D, 20D))
+        Next
+        Consulta("UPDATE AVI015PLP SET Precio = 58 WHERE Producto = @v AND Lista = 2", prefijo & "I")
+        Consulta("INSERT INTO AVI014COMDI (IdCompraE, IdCompraD, Lista, TipoDeImpuesto, Porcentaje) SELECT d.IdCompraE, d.IdCompraD, l.Lista, 'T', 16 FROM AVI014COMD d, AVI014PLP l WHERE d.Producto = @v", prefijo & "I")
+        Consulta("UPDATE AVI014COMD SET KitArmado = 1, RequiereSP = 1, CantidadSP = 2 WHERE Producto = @v", prefijo & "K")
+        Consulta("INSERT INTO AVI014COMDSP (IdCompraE, IdCompraD, Producto, Cantidad) SELECT IdCompraE, IdCompraD, CONCAT(Producto, 'A'), 1 FROM AVI014COMD WHERE Producto = @v " &
+                 "UNION ALL SELECT IdCompraE, IdCompraD, CONCAT(Producto, 'B'), 1 FROM AVI014COMD WHERE Producto = @v", prefijo & "K")
+    End Sub
+
+    ''' <summary>A product bought at 10.00 with serial numbers 1000 (sold), 1001 and 1002, whose presentation lets its description be changed.</summary>
+    Friend Shared Sub NuevoProductoConSeries(producto As String)
+        NuevoProducto(producto, 10D)
+        Consulta("INSERT INTO AVI009PRE (Descripcion, `Permitir cambiar cantidad de producto`, `Permitir cambiar descripcion del producto`, Usuario) VALUES ('PIEZA CON SERIE', 1, 1, 'CAJERO1')")
+        Consulta("UPDATE AVI014COMD SET Presentacion = (SELECT MAX(Presentacion) FROM AVI009PRE) WHERE Producto = @v", producto)
+        Consulta("INSERT INTO AVI014COMDSeries (IdCompraE, IdCompraD, NumeroDeSerie, Vendido) SELECT IdCompraE, IdCompraD, s.n, s.n = '1000' " &
+                 "FROM AVI014COMD, (SELECT '1000' AS n UNION SELECT '1001' UNION SELECT '1002') s WHERE Producto = @v", producto)
+    End Sub
+
+    ''' <summary>
+    ''' Captures such a product as a user does: its code, its description as offered, then serial 1002 picked
+    ''' (Enter) from the list the serial dialog shows, which it returns; one piece at the offered price.
+    ''' </summary>
+    Friend Shared Function CapturarConSerie(uc As Control, producto As String) As String
+        Dim series As String = Nothing
+        CuandoAbra("frmNumDeSerie", Sub(d)
+                                        Dim lista = CType(d.Controls(0).Controls(0), ListBox)
+                                        series = String.Join(",", lista.Items.Cast(Of String))
+                                        lista.SelectedItem = "1002"
+                                        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lista, {New KeyEventArgs(Keys.Enter)})
+                                    End Sub)
+        For Each tecleo In {producto, "", "1"}
+            Sesion.Escribir(Caja(uc, "tbCaptura"), tecleo, ChrW(13))
+        Next
+        Teclear(Caja(uc, "cboPrecio"), Nothing)
+        Return series
+    End Function
+
+    ''' <summary>
+    ''' Captures a product as a user does: its code, the quantity and the price offered; a kit's sub-products,
+    ''' asked first, are one of the first and two of the second.
+    ''' </summary>
+    Friend Shared Sub Capturar(uc As Control, producto As String, cantidad As String)
+        CuandoAbra("frmCapturarSubProducto", Sub(d)
+                                                 Dim dgv = CType(Caja(d, "dgvProductos"), DataGridView)
+                                                 dgv.Item(2, 0).Value = "1"
+                                                 dgv.Item(2, 1).Value = "2"
+                                                 CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                                             End Sub)
+        Sesion.Escribir(Caja(uc, "tbCaptura"), producto, ChrW(13))
+        Sesion.Escribir(Caja(uc, "tbCaptura"), cantidad, ChrW(13))
+        Teclear(Caja(uc, "cboPrecio"), Nothing)
+    End Sub
+
+    ''' <summary>Waits for the rows the background line writer leaves (clsRegistrarProductoSP) and returns them.</summary>
+    Friend Shared Function Esperar(sql As String, valor As Object, esperado As String) As String
+        Dim limite = Now.AddSeconds(20), leido As String = ""
+        Do
+            Application.DoEvents()
+            leido = Convert.ToString(Consulta(sql, valor)(0))
+            If leido = esperado OrElse Now > limite Then Return leido
+            Threading.Thread.Sleep(50)
+        Loop
+    End Function
+
     Private Shared Function Existencia(producto As String) As Decimal
         Return CDec(Consulta("SELECT COALESCE(SUM(PiezasExistencia), 0) FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v", producto)(0))
     End Function
@@ -358,6 +429,50 @@ Public Class Prueba056Caja
                 Assert.Equal({a}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
                 Assert.Equal("30.00", Caja(uc, "tbTotal").Text)
                 Assert.Equal(10D, Existencia(b))
+            Finally
+                For Each ventana In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCaja").ToList()
+                    ventana.Dispose()
+                Next
+                mdi.Dispose()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' After the start-up, a salesperson typed at the till (his number and Enter), then a product with VAT
+    ''' and one with serial numbers captured: the serial dialog lists the unsold ones; the sale is written
+    ''' with the salesperson, the serial picked and the VAT of its line (32.00 of 2 at 116.00). List 2 typed
+    ''' and the sale reprocessed prices the lines anew (2 at 58.00 and 10.00): that VAT is replaced by 16.00.
+    ''' A kit then captured is written with the two sub-products chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub LosImpuestosSeriesSubProductosYVendedorQuedanEnLaVenta()
+        Dim prefijo As String = "VT" & (Now.Ticks Mod 100000000)
+        NuevosProductosConIVAYKit(prefijo)
+        NuevoProductoConSeries(prefijo & "S")
+        Dim vendedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno) VALUES ('VENDEDOR', 'DE CAJA'); SELECT LAST_INSERT_ID()"))
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Sesion.Iniciar()
+            Try
+                Dim uc = Caja(AbrirCaja(mdi, NuevaCaja()), "UcCaja1")
+                Sesion.Escribir(Caja(uc, "tbVendedor"), CStr(vendedor), ChrW(13))
+                Assert.Equal("VENDEDOR DE CAJA", Caja(uc, "tbVendedorNombre").Text.Trim())
+                Capturar(uc, prefijo & "I", "2")
+                Assert.Equal("1001,1002", CapturarConSerie(uc, prefijo & "S"))
+                Dim IdVentaE = CInt(Caja(uc, "tbIdVentaE").Text)
+                Dim Impuestos = "SELECT GROUP_CONCAT(CONCAT_WS(' ', Impuesto, TipoFactor, TasaOCuota * 1E0, Importe * 1E0)) FROM VentasDImpuestos WHERE IdVentaE = @v"
+                Assert.Equal("002 Tasa 0.16 32", Esperar(Impuestos, IdVentaE, "002 Tasa 0.16 32"))
+                Assert.Equal("1002", Esperar("SELECT GROUP_CONCAT(NumeroDeSerie) FROM VentasD WHERE IdVentaE = @v", IdVentaE, "1002"))
+                Assert.Equal(CStr(vendedor), CStr(Consulta("SELECT Vendedor FROM VentasE WHERE IdVentaE = @v", IdVentaE)(0)))
+
+                Sesion.Escribir(Caja(uc, "tbListaDePrecios"), "2")
+                CType(Caja(uc, "btnReprocesar"), Button).PerformClick()
+                Assert.Equal("126.00", Caja(uc, "tbTotal").Text)
+                Assert.Equal("002 Tasa 0.16 16", Esperar(Impuestos, IdVentaE, "002 Tasa 0.16 16"))
+
+                Caja(uc, "tbListaDePrecios").Text = ""
+                Capturar(uc, prefijo & "K", "1")
+                Assert.Equal($"{prefijo}KA 1,{prefijo}KB 2", Esperar("SELECT GROUP_CONCAT(CONCAT(Producto, ' ', Cantidad * 1E0) ORDER BY Producto) FROM VentasDSP WHERE IdVentaE = @v", IdVentaE, $"{prefijo}KA 1,{prefijo}KB 2"))
             Finally
                 For Each ventana In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCaja").ToList()
                     ventana.Dispose()
