@@ -79,11 +79,11 @@ Public Class Prueba056Caja
     End Function
 
     ''' <summary>
-    ''' Captures a product as a user does: its code, the quantity and the price offered; a kit's sub-products,
-    ''' asked first, are one of the first and two of the second.
+    ''' Captures a product as a user does: its code, the quantity and the price offered; a kit's sub-products
+    ''' (kit True), asked first, are one of the first and two of the second.
     ''' </summary>
-    Friend Shared Sub Capturar(uc As Control, producto As String, cantidad As String)
-        CuandoAbra("frmCapturarSubProducto", Sub(d)
+    Friend Shared Sub Capturar(uc As Control, producto As String, cantidad As String, Optional kit As Boolean = False)
+        If kit Then CuandoAbra("frmCapturarSubProducto", Sub(d)
                                                  Dim dgv = CType(Caja(d, "dgvProductos"), DataGridView)
                                                  dgv.Item(2, 0).Value = "1"
                                                  dgv.Item(2, 1).Value = "2"
@@ -471,7 +471,7 @@ Public Class Prueba056Caja
                 Assert.Equal("002 Tasa 0.16 16", Esperar(Impuestos, IdVentaE, "002 Tasa 0.16 16"))
 
                 Caja(uc, "tbListaDePrecios").Text = ""
-                Capturar(uc, prefijo & "K", "1")
+                Capturar(uc, prefijo & "K", "1", kit:=True)
                 Assert.Equal($"{prefijo}KA 1,{prefijo}KB 2", Esperar("SELECT GROUP_CONCAT(CONCAT(Producto, ' ', Cantidad * 1E0) ORDER BY Producto) FROM VentasDSP WHERE IdVentaE = @v", IdVentaE, $"{prefijo}KA 1,{prefijo}KB 2"))
             Finally
                 For Each ventana In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCaja").ToList()

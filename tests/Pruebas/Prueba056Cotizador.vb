@@ -259,7 +259,7 @@ Public Class Prueba056Cotizador
                 Assert.Equal("T 002 16 16", Esperar(Impuestos, IdCotizacionE, "T 002 16 16"))
 
                 Caja(uc, "tbListaDePrecios").Text = ""
-                Capturar(uc, prefijo & "K", "1")
+                Capturar(uc, prefijo & "K", "1", kit:=True)
                 Assert.Equal($"{prefijo}KA 1,{prefijo}KB 2", Esperar("SELECT GROUP_CONCAT(CONCAT(Producto, ' ', Cantidad * 1E0) ORDER BY Producto) FROM CotizacionesDSP WHERE IdCotizacionE = @v", IdCotizacionE, $"{prefijo}KA 1,{prefijo}KB 2"))
             Finally
                 Cerrar(mdi)
