@@ -1,10 +1,13 @@
 ''' <summary>
-''' Hides the sub-product window once its capture control reports the selection finished.
+''' Closes the sub-product window once its capture control reports the selection finished.
 ''' </summary>
 Public Class frmCapturarSubProducto
 
     Private Sub UcCapturarSubProducto1_SeleccionTerminada() Handles UcCapturarSubProducto1.SeleccionTerminada
-        Me.Hide()
+        ' Closing ends the ShowDialog of its callers (056 ucCaja, ucCotizador; 070), which read the
+        ' sub-products after it; hidden inside its modal loop it left the till or quoter disabled
+        ' under Mono.
+        Me.Close()
     End Sub
 
 End Class

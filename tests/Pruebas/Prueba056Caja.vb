@@ -443,7 +443,7 @@ Public Class Prueba056Caja
     ''' and one with serial numbers captured: the serial dialog lists the unsold ones; the sale is written
     ''' with the salesperson, the serial picked and the VAT of its line (32.00 of 2 at 116.00). List 2 typed
     ''' and the sale reprocessed prices the lines anew (2 at 58.00 and 10.00): that VAT is replaced by 16.00.
-    ''' A kit then captured is written with the two sub-products chosen.
+    ''' A kit then captured is written with the two sub-products chosen, and the till is ready again.
     ''' </summary>
     <Fact>
     Public Sub LosImpuestosSeriesSubProductosYVendedorQuedanEnLaVenta()
@@ -473,6 +473,7 @@ Public Class Prueba056Caja
                 Caja(uc, "tbListaDePrecios").Text = ""
                 Capturar(uc, prefijo & "K", "1", kit:=True)
                 Assert.Equal($"{prefijo}KA 1,{prefijo}KB 2", Esperar("SELECT GROUP_CONCAT(CONCAT(Producto, ' ', Cantidad * 1E0) ORDER BY Producto) FROM VentasDSP WHERE IdVentaE = @v", IdVentaE, $"{prefijo}KA 1,{prefijo}KB 2"))
+                Assert.True(uc.FindForm().Enabled)
             Finally
                 For Each ventana In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCaja").ToList()
                     ventana.Dispose()
