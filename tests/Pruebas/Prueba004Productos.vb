@@ -110,6 +110,34 @@ Public Class Prueba004Productos
     End Sub
 
     ''' <summary>
+    ''' Consultar opens the product to be deleted: its Aceptar, answered Yes, deletes its purchase
+    ''' line; a product already sold keeps its line.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsultarYAceptarBorraElProductoSinVentas()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim libre = ProductoComprado("ARANDELA")
+            Dim vendido = ProductoComprado("RONDANA")
+            Consulta("INSERT INTO VentasD (IdVentaE, IdCompraE, IdCompraD, Producto, Descripcion, Cantidad, Precio, Importe) SELECT 0, IdCompraE, IdCompraD, Producto, Descripcion, 1, 100, 100 FROM AVI014COMD WHERE Producto = @v0", vendido)
+            Dim f = Catalogo()
+            For Each producto In {libre, vendido}
+                Dim rejilla = Buscar(f, producto)
+                Prueba046Catalogos.CuandoAbra("frmProducto",
+                    Sub(editor)
+                        CType(Caja(editor, "btnAceptar"), Button).PerformClick()
+                        If editor.Visible Then editor.Close()
+                    End Sub)
+                rejilla.CurrentCell = rejilla(0, 0)
+                CType(Caja(f, "btnConsultar"), Button).PerformClick()
+            Next
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("intentará borrar el registro"))
+            Assert.Null(Consulta("SELECT IdCompraD FROM AVI014COMD WHERE Producto = @v0", libre))
+            Assert.NotNull(Consulta("SELECT IdCompraD FROM AVI014COMD WHERE Producto = @v0", vendido))
+            Consulta("DELETE FROM VentasD WHERE Producto = @v0", vendido)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The editor keeps a product without its SAT product key from being saved: it says so, stays
     ''' open, and the purchase line keeps its description.
     ''' </summary>
