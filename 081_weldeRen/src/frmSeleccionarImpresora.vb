@@ -729,9 +729,10 @@ Public Class frmSeleccionarImpresora
                 ' documents printer is not part of the test print.
                 ImprimirMensajeDeConfiguracionDeImpresoras(pImpresoraT1, pAnchoImpresoraT1, pImpresoraT2, pIEIMT, pAnchoImpresoraT2)
             End If
-            ' Hide keeps the form instance alive, so the caller can still read its properties
-            ' after the save.
+            ' Hidden and closed (Mono ends a modal dialog only when it closes); a dialog shown modally
+            ' is not disposed on closing, so the caller can still read its properties after the save.
             Me.Hide()
+            Me.Close()
         End If
     End Sub
 End Class

@@ -8,8 +8,8 @@ Imports Pruebas.Prueba056Caja
 ''' </summary>
 Public Class Prueba056Cotizador
 
-    ''' <summary>Ventas > Cotizar: the station picked in 081's dialog, then frmCotizador.</summary>
-    Private Shared Function AbrirCotizador(mdi As Form) As Form
+    ''' <summary>Ventas > Cotizar: the station picked in 081's dialog (antes, if given, acts on it and its number first), then frmCotizador.</summary>
+    Private Shared Function AbrirCotizador(mdi As Form, Optional antes As Action(Of Form, Integer) = Nothing) As Form
         Dim numero As Integer = CInt(Now.Ticks Mod 800) + 100
         Consulta("DELETE FROM AVI024COT WHERE Almacen = 1 AND Cotizador = @v", numero)
         Consulta("INSERT INTO AVI024COT (Almacen, Cotizador, Descripcion, ImpresoraTickets1, ITT58, UsarBascula) VALUES (1, @v, 'COTIZADOR DE PRUEBA', 'TICKETS', 1, 0)", numero)
@@ -18,6 +18,7 @@ Public Class Prueba056Cotizador
                                             Dim dgv = CType(Caja(d, "dgvCotizadores"), DataGridView)
                                             dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = numero).Cells(1)
                                             Application.DoEvents()
+                                            If antes IsNot Nothing Then antes(d, numero)
                                             CType(Caja(d, "btnAbrirCotizador"), Button).PerformClick()
                                         End Sub)
         Dim item = CType(mdi.GetType().GetProperty("VenCotizar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
@@ -109,6 +110,32 @@ Public Class Prueba056Cotizador
                 Assert.Equal({a, b}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
                 Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
                 Assert.Equal(CStr(IdCotizacionE), Caja(uc, "tbCotizacionRegistrada").Text)
+            Finally
+                Cerrar(mdi)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Seleccionar impresoras in 081's dialog records the station's printers (no ticket printer,
+    ''' after the test print is declined) and the station opens with them.
+    ''' </summary>
+    <Fact>
+    Public Sub LasImpresorasElegidasQuedanEnElCotizador()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.No}
+            Dim mdi = Sesion(), numero As Integer
+            Try
+                AbrirCotizador(mdi, Sub(d, n)
+                                        numero = n
+                                        CuandoAbra("frmSeleccionarImpresora", Sub(s)
+                                                                                   CType(Caja(s, "cmbImpresoraT1"), ComboBox).Text = "Ninguna"
+                                                                                   CType(Caja(s, "btnRegistrar"), Button).PerformClick()
+                                                                               End Sub)
+                                        CType(Caja(d, "btnSeleccionarImpresoras"), Button).PerformClick()
+                                        Application.DoEvents()
+                                    End Sub)
+                Assert.Contains(contestador.Mensajes, Function(m) m.Contains("impresion de prueba"))
+                Assert.Equal({CObj(DBNull.Value), CObj(DBNull.Value)}, Consulta("SELECT ImpresoraTickets1, TipoDeImpresoraTT FROM AVI024COT WHERE Almacen = 1 AND Cotizador = @v", numero))
             Finally
                 Cerrar(mdi)
             End Try
