@@ -1,11 +1,13 @@
 ''' <summary>
 ''' Hides the search window when its search control finishes a selection or when Escape is pressed,
-''' setting CerrarPorEscape first in the Escape case.
+''' setting CerrarPorEscape first in the Escape case; a dialog shown modally is not disposed when it
+''' closes, so Close after hiding only ends ShowDialog, which Mono needs to give the owner input back.
 ''' </summary>
 Public Class frmBuscarProducto
 
     Private Sub UcBuscarp1_SeleccionTerminada() Handles UcBuscarP1.SeleccionTerminada
         Me.Hide()
+        Me.Close()
     End Sub
 
     'Descripción: Cerrar la ventana al presionar escape
@@ -16,6 +18,7 @@ Public Class frmBuscarProducto
         If KeyAscii = System.Windows.Forms.Keys.Escape Then
             CerrarPorEscape = True
             Me.Hide()
+            Me.Close()
         End If
     End Sub
 

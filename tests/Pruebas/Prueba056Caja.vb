@@ -267,6 +267,33 @@ Public Class Prueba056Caja
     End Sub
 
     ''' <summary>
+    ''' F2 on the till opens the product search (074): the product found by its description typed
+    ''' and accepted is taken into the sale.
+    ''' </summary>
+    <Fact>
+    Public Sub UnProductoBuscadoConF2PasaALaVenta()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    CuandoAbra("frmBuscarProducto", Sub(d)
+                                                        Sesion.Escribir(Caja(d, "tbCadena"), "PRODUCTO " & a, ChrW(13))
+                                                        Dim dgv = CType(Caja(d, "dgvProductos"), DataGridView)
+                                                        Dim limite = Now.AddSeconds(10)
+                                                        While Now < limite AndAlso dgv.Rows.Count = 0
+                                                            Application.DoEvents()
+                                                        End While
+                                                        dgv.CurrentCell = Nothing
+                                                        dgv.CurrentCell = dgv.Rows(0).Cells(1)
+                                                        CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                                                    End Sub)
+                    CType(Caja(uc, "btnF2"), Button).PerformClick()
+                    Application.DoEvents()
+                    Assert.Equal(a, CStr(CType(Caja(uc, "dgvCaja"), DataGridView).Rows(0).Cells(1).Value))
+                End Sub, capturar:=False)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Cash short of the sale's total is refused with the capture's message; Escape gives the
     ''' payment up and the sale stays open, unpaid, on the till.
     ''' </summary>
