@@ -1,10 +1,12 @@
 Imports System.Data.SqlClient
 Public Class frmBuscarPorProductoPOS
     ''' <summary>
-    ''' Hides instead of closing, so the form and its search control stay alive for reuse.
+    ''' Hides, so the form and its search control stay alive for reuse; a dialog shown modally is not
+    ''' disposed when it closes, so Close after it only ends ShowDialog, which Mono needs.
     ''' </summary>
     Private Sub UcBuscarXPOS1_SeleccionTerminada() Handles UcBuscarXPOS1.SeleccionTerminada
         Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub frmBuscarPorProductoPOS_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -12,6 +14,7 @@ Public Class frmBuscarPorProductoPOS
         Select Case Asc(e.KeyChar)
             Case 27 'Esc
                 Me.Hide()
+                Me.Close()
         End Select
     End Sub
 End Class

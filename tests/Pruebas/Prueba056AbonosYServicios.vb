@@ -137,14 +137,21 @@ Public Class Prueba056AbonosYServicios
     End Sub
 
     ''' <summary>
-    ''' Ventas > Pago de servicios with two services of the catalogue captured by code, quantity and
-    ''' price; returns the screen's control and the payment's number once its lines are written.
+    ''' Ventas > Pago de servicios with two services of the catalogue captured (the first picked in the
+    ''' search that a text which is no code opens, the second by code), quantity and price; returns
+    ''' the screen's control and the payment's number once its lines are written.
     ''' </summary>
     Private Shared Function DosServicios(ByRef mdi As Form, ByRef pago As Integer) As Control
         Consulta("INSERT IGNORE INTO ProductosYServicios (Codigo, Descripcion, Categoria, SubCategoria) VALUES ('S6LUZ', 'RECIBO DE LUZ', 'LUZ', 'CFE'), ('S6AGUA', 'RECIBO DE AGUA', 'AGUA', 'SAC')")
         Dim uc = Caja(AbrirDesdeElMenu("VenPSPagoDeServicios", "frmCajaEgresos", mdi), "UcCajaEgresos1")
         Dim captura = Caja(uc, "tbCaptura")
-        For Each servicio In {"S6LUZ|2|150", "S6AGUA|1|350"}
+        CuandoAbra("frmBuscarPorProductoPOS", Sub(f)
+                                                  Dim dgv = CType(Caja(f, "dgvProductos"), DataGridView)
+                                                  dgv.CurrentCell = Nothing
+                                                  dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "S6LUZ").Cells(0)
+                                                  CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                                              End Sub)
+        For Each servicio In {"DE LUZ|2|150", "S6AGUA|1|350"}
             For Each dato In servicio.Split("|"c)
                 Teclear(captura, dato)
             Next
@@ -190,7 +197,8 @@ Public Class Prueba056AbonosYServicios
 
     ''' <summary>
     ''' Cash that differs from the services' total is refused by the capture with its message; the
-    ''' cashier leaves it with Escape and the payment stays uncollected on the screen.
+    ''' cashier leaves it with Escape and the payment stays uncollected on the screen until Cancelar
+    ''' gives it up as cancelled.
     ''' </summary>
     <Fact>
     Public Sub UnImporteDistintoDelTotalNoSeCobra()
@@ -210,6 +218,10 @@ Public Class Prueba056AbonosYServicios
                 Assert.Contains("IMPORTES DIFERENTES", contestador.Mensajes.Single())
                 Assert.Equal("0.00", CStr(Consulta("SELECT ValorTotalMN FROM PagosPOSE WHERE IdPOSE = @v", pago)(0)))
                 Assert.Equal("650.00", Caja(uc, "tbTotal").Text)
+                ' The cashier gives the payment up (Escape, then Cancelar): it is cancelled.
+                Teclear(Caja(uc, "tbCaptura"), "", ChrW(27))
+                CType(Caja(uc, "btnCancelar"), Button).PerformClick()
+                Assert.True(CBool(Consulta("SELECT Cancelado FROM PagosPOSE WHERE IdPOSE = @v", pago)(0)))
             Finally
                 Cerrar(mdi, "frmCajaEgresos")
             End Try
