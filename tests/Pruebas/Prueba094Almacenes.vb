@@ -22,12 +22,14 @@ Public Class Prueba094Almacenes
     ''' <summary>
     ''' A warehouse without its name is refused with the editor's message; typed with its name,
     ''' street, RFC, series, currency, tax, price list and a social link it is saved with the next
-    ''' number and listed; Modificar brings its street and saves the new one; Borrar deletes it.
+    ''' number and listed; Modificar brings its street and saves the new one, and its Parámetros
+    ''' generales keep the store's first outgoing mail settings typed; Borrar deletes it.
     ''' </summary>
     <Fact>
     Public Sub AlmacenDesdeElMenu()
         Using contestador As New ContestadorDeMensajes
             Dim nombre = "SUCURSAL " & (Now.Ticks Mod 100000)
+            Consulta("DELETE FROM Generales")
             Dim mdi = MenuPrincipal()
             Dim lista As Form = Abrir(mdi, "AlmConAlmacenes")
             Dim dgv = CType(Caja(lista, "dgvAlmacenes"), DataGridView)
@@ -58,12 +60,23 @@ Public Class Prueba094Almacenes
             CuandoAbra("frmAlmacen", Sub(f)
                                          traida = Caja(f, "tbCalle").Text & "|" & Caja(f, "tbFacebook").Text & "|" & CType(Caja(f, "cmbLDPAsignada"), ComboBox).SelectedValue
                                          Caja(f, "tbCalle").Text = "AV. HIDALGO"
+                                         CuandoAbra("frmParametrosGenerales", Sub(g)
+                                                                                  Sesion.Escribir(Caja(g, "tbServidorSMTP"), "smtp.tienda.mx")
+                                                                                  Sesion.Escribir(Caja(g, "tbUsuarioSMTP"), "ventas@tienda.mx")
+                                                                                  Sesion.Escribir(Caja(g, "tbPuertoSMTP"), "587")
+                                                                                  Aceptar(g)
+                                                                                  g.Close()
+                                                                              End Sub)
+                                         CType(Caja(f, "TabAlmacen"), TabControl).SelectedTab = CType(Caja(f, "TabConfiguracion"), TabPage)
+                                         CType(Caja(f, "btnParametrosGenerales"), Button).PerformClick()
                                          Aceptar(f)
                                      End Sub)
             CType(Caja(lista, "btnModificar"), Button).PerformClick()
             Assert.Equal("AV. JUAREZ|fb.com/sucursal|2", traida)
             Assert.Equal("AV. HIDALGO", Fila()(1))
             Assert.Equal(nombre, Fila()(0))
+            Assert.Equal({CObj("smtp.tienda.mx"), "ventas@tienda.mx", 587}, Consulta("SELECT ServidorDeCorreoSMTP, UsuarioDeCorreoSMTP, PuertoDeCorreoSMTP FROM Generales"))
+            Consulta("DELETE FROM Generales")
 
             Seleccionar(dgv, almacen)
             CuandoAbra("frmAlmacen", Sub(f) Aceptar(f))
