@@ -11,8 +11,9 @@ Public Class Prueba046Ingreso
     ''' <summary>
     ''' A warehouse typed in Almacenes > Configurar > Almacenes with its RFC and its fiscal regime
     ''' (picked in the SAT search) is offered at the login: chosen there, the main window shows it in
-    ''' its title, with the XML cache written and the exchange-rate combo filled (the national
-    ''' currency at 1 where no rate is recorded), and no message.
+    ''' its title, with the XML cache written, the local product copy (AVI7Lite.db) made anew from
+    ''' the store's products and the exchange-rate combo filled (the national currency at 1 where no
+    ''' rate is recorded), and no message.
     ''' </summary>
     <Fact>
     Public Sub SeEntraConElAlmacenCreadoEnSuPantalla()
@@ -56,7 +57,12 @@ Public Class Prueba046Ingreso
             mdi.Dispose()
 
             contestador.Mensajes.Clear()
+            Consulta("INSERT IGNORE INTO AVI015PRO (Producto, Descripcion, CodigoAlterno) VALUES ('L46COPIA', 'PRODUCTO DE LA COPIA LOCAL', 'ALT46')")
+            ' A first start without the local copy (its pooled connections closed, so the file really goes).
+            Microsoft.Data.Sqlite.SqliteConnection.ClearAllPools()
+            IO.File.Delete(clsAVI7NL.clsSQLite.RutaBase)
             mdi = Sesion.Iniciar(almacen)
+            Assert.Contains(New clsAVI7NL.clsMantProductos().ProductosPorDescripcion("COPIA LOCAL").Tables("Productos").Rows.Cast(Of DataRow), Function(r) CStr(r("Producto")) & "|" & CStr(r("CodigoAlterno")) = "L46COPIA|ALT46")
             Assert.Contains(nombre, mdi.Text)
             Dim Combo = CType(mdi.GetType().GetProperty("cmbTiposDeCambio", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripComboBox)
             Assert.NotEmpty(Combo.Items)

@@ -90,7 +90,13 @@ Public Class Sesion
         mdi.GetType().GetField("FechaDeOperacion", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(mdi, Now)
         mdi.Enabled = True
 
-        ' The rest of the Load: the exchange-rate combo.
+        ' The rest of the Load: the local product copy (its file created when missing, filled from
+        ' the store when empty) and the exchange-rate combo.
+        If Not IO.File.Exists(clsAVI7NL.clsSQLite.RutaBase) Then
+            Call New clsAVI7NL.clsSQLite().CreaBaseDeDatosSqlLite()
+            Call New clsAVI7NL.clsSQLite().CreaIndiceAVIL014PRO()
+        End If
+        Call New clsAVI7NL.clsMantProductos().VerificaContenidoProductos(Base, "SERVIDOR\INSTANCIA,1433")
         Dim Combo = mdi.GetType().GetProperty("cmbTiposDeCambio", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(mdi)
         Invocar(Modulo("mdlInicio"), "LLenarComboMonedasYTDC", Base, "SERVIDOR\INSTANCIA,1433", Now, Combo)
         CType(Combo, ToolStripComboBox).SelectedIndex = 0
