@@ -310,9 +310,9 @@ Partial Public Class ucCapturaDePagos
                         dgvNotasDeCredito.Item(10, dgvNotasDeCredito.Rows.Count - 1).Value = pNotasDeCredito(10, Registro)
                         dgvNotasDeCredito.Item(11, dgvNotasDeCredito.Rows.Count - 1).Value = pNotasDeCredito(11, Registro)
                         dgvNotasDeCredito.Item(12, dgvNotasDeCredito.Rows.Count - 1).Value = pNotasDeCredito(12, Registro)
-                        ' Columns 13 and 14 are not copied from the search result, and column 16
-                        ' is cleared to an empty string.
-                        dgvNotasDeCredito.Item(15, dgvNotasDeCredito.Rows.Count - 1).Value = pNotasDeCredito(15, Registro)
+                        ' Columns 13 and 14 are not copied from the search result; column 15 takes
+                        ' the search's NotaPorSobrante (its last, 13), and column 16 is cleared.
+                        dgvNotasDeCredito.Item(15, dgvNotasDeCredito.Rows.Count - 1).Value = pNotasDeCredito(13, Registro)
                         dgvNotasDeCredito.Item(16, dgvNotasDeCredito.Rows.Count - 1).Value = ""
                     Next
 
