@@ -87,9 +87,6 @@ Public Class Prueba056Caja
         Dim generico As Integer = CInt(Now.Ticks Mod 90000) + 10000
         Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
         Globales.GetField("ClienteGenerico").SetValue(Nothing, generico)
-        ' The session's general data and catalogues, as the start-up leaves them (mdlArchivosXML).
-        Globales.GetField("dsDGyCP").SetValue(Nothing, New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(
-            If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS")), "SERVIDOR\INSTANCIA,1433"))
         Try
             Dim f = AbrirCaja(mdi, NuevaCaja())
             Dim uc = Caja(f, "UcCaja1")
@@ -318,6 +315,38 @@ Public Class Prueba056Caja
                     Assert.Equal("", String.Join(" | ", contestador.Mensajes.Skip(mensajes)))
                     Assert.Equal({"04", "150.00", "AUT123"}, Consulta("SELECT FormaDePagoP, Pagado, NumOperacion FROM Pagos WHERE IdVentaE = @v", IdVentaE).Select(Function(x) CStr(x)).ToArray())
                     Assert.Equal("4", CStr(Consulta("SELECT FormaDePago FROM VentasE WHERE IdVentaE = @v", IdVentaE)(0)))
+                End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A customer's sale paid in cash and invoiced from the till's print choice: its use list, from the
+    ''' start-up's catalogues, shows the customer's use (G03); the use the cashier picks instead (G01)
+    ''' is kept as the customer's (sp_ActualizaUsoCFDIxCliente) before the invoice is made.
+    ''' </summary>
+    <Fact>
+    Public Sub AlFacturarElUsoDelCFDIElegidoQuedaEnElCliente()
+        Using contestador As New ContestadorDeMensajes
+            Dim cliente = Prueba044CancelarFacturas.Receptor("CLIENTE QUE FACTURA")
+            ConDosProductosCapturados(contestador,
+                Sub(uc, IdVentaE, a, b)
+                    Teclear(Caja(uc, "tbCliente"), CStr(cliente))
+                    Dim usos As String = Nothing
+                    CuandoAbra("frmCapturaDePagos", Sub(p)
+                                                        Caja(p, "tbImporteMN").Text = "150"
+                                                        CuandoAbra("frmSeleccionDeImpresion", Sub(i)
+                                                                                                  CType(Caja(i, "btnFactura"), Button).PerformClick()
+                                                                                                  Dim uso = CType(Caja(i, "cmbUsoCFDI"), ComboBox)
+                                                                                                  usos = $"{uso.Items.Count} {uso.SelectedValue}"
+                                                                                                  uso.SelectedValue = "G01"
+                                                                                                  CType(Caja(i, "btnIr"), Button).PerformClick()
+                                                                                              End Sub)
+                                                        CType(Caja(p, "btnRegistrar"), Button).PerformClick()
+                                                        If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
+                                                    End Sub)
+                    Teclear(Caja(uc, "tbCaptura"), "")
+                    Assert.Equal("24 G03", usos)
+                    Assert.Equal("G01", CStr(Consulta("SELECT UsoCFDI FROM AVI023CLI WHERE Cliente = @v", cliente)(0)))
                 End Sub)
         End Using
     End Sub
