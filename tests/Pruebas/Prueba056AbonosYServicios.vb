@@ -111,6 +111,50 @@ Public Class Prueba056AbonosYServicios
     End Sub
 
     ''' <summary>
+    ''' The late instalment paid and invoiced: in the print choice, relation 04 and Agregar UUID open
+    ''' 001's picker with the customer's stamped payment complements, the newest first and the
+    ''' cancelled one left out; the one clicked and accepted is related.
+    ''' </summary>
+    <Fact>
+    Public Sub AlFacturarElAbonoSeRelacionaUnComplementoDelCliente()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim venta As Integer, mdi As Form = Nothing
+            Dim uc = AbonosDeUnCliente("VenAACAbonarCredito", venta, mdi)
+            Try
+                Dim UUIDs = {Guid.NewGuid.ToString.ToUpper, Guid.NewGuid.ToString.ToUpper, Guid.NewGuid.ToString.ToUpper}
+                Prueba096Clientes.Consulta("INSERT INTO Comprobante40 (IdVentaE, IdAbonoE, Serie, Folio, Fecha, Total, UUID, TipoDeComprobante, NombreCXML) VALUES " &
+                                           "(@v0, 1, 'P', 1, NOW() - INTERVAL 2 DAY, 100, @v1, 'P', NULL), (@v0, 1, 'P', 2, NOW() - INTERVAL 1 DAY, 200, @v2, 'P', NULL), " &
+                                           "(@v0, 1, 'P', 3, NOW(), 300, @v3, 'P', 'RCancelacionP3.xml')", venta, UUIDs(0), UUIDs(1), UUIDs(2))
+                CType(Caja(uc, "btnPagoTotalVencido"), Button).PerformClick()
+                CuandoAbra("frmCapturaDePagos", Sub(f)
+                                                    Caja(f, "tbImporteMN").Text = "500"
+                                                    CType(Caja(f, "btnRegistrar"), Button).PerformClick()
+                                                End Sub)
+                Dim ofrecidos As String = Nothing, relacionado As String = Nothing
+                CuandoAbra("frmSeleccionDeImpresion", Sub(f)
+                                                          CType(Caja(f, "btnFactura"), Button).PerformClick()
+                                                          CType(Caja(f, "cmbTipoDeRelacion"), ComboBox).SelectedValue = "04"
+                                                          CuandoAbra("frmUUIDEmisorCliente", Sub(u)
+                                                                                                 Dim dgv = CType(Caja(u, "dgvUUIDRelacionados"), DataGridView)
+                                                                                                 ofrecidos = String.Join(",", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(4).Value & ":" & r.Cells(5).Value))
+                                                                                                 Prueba044CancelarFacturas.ClicEnCelda(dgv, 0, 1)
+                                                                                                 CType(Caja(u, "btnAceptar"), Button).PerformClick()
+                                                                                             End Sub)
+                                                          CType(Caja(f, "btnAgregarUUID"), Button).PerformClick()
+                                                          relacionado = CStr(CType(Caja(f, "dgvUUIDRelacionados"), DataGridView)(2, 0).Value)
+                                                          CType(Caja(f, "btnIr"), Button).PerformClick()
+                                                      End Sub)
+                CType(Caja(uc, "btnRegistrar"), Button).PerformClick()
+                Application.DoEvents()
+                Assert.Equal($"2:{UUIDs(1)},1:{UUIDs(0)}", ofrecidos)
+                Assert.Equal(UUIDs(0), relacionado)
+            Finally
+                Cerrar(mdi, "frmCajaAbonos")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Terceros > Clientes > Cuentas por cobrar opens the same screen; a selective payment of the
     ''' second instalment while the first is unpaid is refused with its message, and nothing is paid.
     ''' </summary>
