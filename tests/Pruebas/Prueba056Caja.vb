@@ -121,7 +121,7 @@ Public Class Prueba056Caja
     ''' <summary>
     ''' The till totals the two products, the sale is written with its two lines (quantity and
     ''' price, the first marked sold on order as its product is) and each product's stock goes
-    ''' down by what is sold.
+    ''' down by what is sold; the sale repriced at another list takes that list's prices.
     ''' </summary>
     <Fact>
     Public Sub DosProductosCapturadosQuedanEnLaVentaYBajanLaExistencia()
@@ -135,8 +135,16 @@ Public Class Prueba056Caja
                     Assert.Equal("1,0", CStr(Consulta("SELECT GROUP_CONCAT(ProductoSobrePedido + 0 ORDER BY IdVentaD) FROM VentasD WHERE IdVentaE = @v", IdVentaE)(0)))
                     Assert.Equal(8D, Existencia(a))
                     Assert.Equal(7D, Existencia(b))
+                    ' List 3 typed and Reprocesar: each line is read again by its purchase and priced
+                    ' at that list (the first product at 12.00 there).
+                    Sesion.Escribir(Caja(uc, "tbListaDePrecios"), "3")
+                    CType(Caja(uc, "btnReprocesar"), Button).PerformClick()
+                    Assert.Equal("144.00", Caja(uc, "tbTotal").Text)
                 End Sub,
-                Sub(a) Consulta("UPDATE AVI014COMD SET ProductoPP = 1 WHERE Producto = @v", a))
+                Sub(a)
+                    Consulta("UPDATE AVI014COMD SET ProductoPP = 1 WHERE Producto = @v", a)
+                    Consulta("UPDATE AVI015PLP SET Precio = 12 WHERE Lista = 3 AND Producto = @v", a)
+                End Sub)
         End Using
     End Sub
 
