@@ -27,7 +27,7 @@ Public Class Prueba031Kits
 
     ''' <summary>
     ''' The kit's code, description and place are typed, two bought products are added with their
-    ''' quantities and Calcular gives the kits their stock makes; Aceptar saves the kit's purchase line
+    ''' quantities (the second by its alternate code, which brings its own code) and Calcular gives the kits their stock makes; Aceptar saves the kit's purchase line
     ''' and its two products, the list shows it, Modificar brings it back and the Borrar of one of its
     ''' products takes that one off the kit.
     ''' </summary>
@@ -35,8 +35,9 @@ Public Class Prueba031Kits
     Public Sub UnKitDeDosProductos()
         Dim tornillo = Prueba004Productos.ProductoComprado("TORNILLO KIT")
         Dim tuerca = Prueba004Productos.ProductoComprado("TUERCA KIT")
-        ' Their product records, which their stock is counted by.
+        ' Their product records, which their stock is counted by; the nut is typed by its alternate code.
         Consulta("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES (@v0, 'TORNILLO KIT'), (@v1, 'TUERCA KIT')", tornillo, tuerca)
+        Consulta("UPDATE AVI014COMD SET CodigoAlterno = CONCAT('A', @v0) WHERE Producto = @v0", tuerca)
         Dim kit As String = "K" & CStr(Now.Ticks Mod 1000000000L)
         ' The editor's brand combo starts on its first brand.
         Consulta("INSERT INTO AVI013MAR (Descripcion, Usuario) VALUES ('TRUPER', 'CAJERO1')")
@@ -68,7 +69,7 @@ Public Class Prueba031Kits
                         End While
                         CType(pagina.Parent, TabControl).SelectedTab = CType(pagina, TabPage)
                         Application.DoEvents()
-                        For Each p In {tornillo, "2", tuerca, "3"}.Select(Function(x, i) New With {x, i}).GroupBy(Function(a) a.i \ 2)
+                        For Each p In {tornillo, "2", "A" & tuerca, "3"}.Select(Function(x, i) New With {x, i}).GroupBy(Function(a) a.i \ 2)
                             Teclear(Caja(f, "tbProductoKit"), p(0).x)
                             Caja(f, "tbCantidadKit").Text = p(1).x
                             CType(Caja(f, "btnAgregarProducto"), Button).PerformClick()
