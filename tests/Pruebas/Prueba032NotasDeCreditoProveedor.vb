@@ -32,10 +32,35 @@ Public Class Prueba032NotasDeCreditoProveedor
             GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Caja(lista, "tbProveedor"), {New KeyPressEventArgs(ChrW(13))})
             Assert.Equal(nombre, Caja(lista, "tbProveedorNombre").Text)
 
+            ' The supplier's PDF of the note, picked with the PDF button in the file dialog.
+            Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "NDC" & Now.Ticks & ".pdf")
+            IO.File.WriteAllText(pdf, "%PDF-1.4 NOTA")
             Prueba046Catalogos.CuandoAbra("frmNotaDeCreditoP",
                 Sub(f)
                     CType(Caja(f, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "R"
                     Caja(f, "tbImporteDeLaNota").Text = "150.50"
+                    Dim Dialogo As New System.Windows.Forms.Timer With {.Interval = 100}
+                    AddHandler Dialogo.Tick, Sub()
+                                                 Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
+                                                 If d Is Nothing Then Exit Sub
+                                                 Dialogo.Stop()
+                                                 Dim Controles As New List(Of Control)
+                                                 Dim Pila As New Stack(Of Control)({d})
+                                                 While Pila.Count > 0
+                                                     For Each c As Control In Pila.Pop().Controls
+                                                         Controles.Add(c) : Pila.Push(c)
+                                                     Next
+                                                 End While
+                                                 ' Mono's file dialog: the path typed in its file name box, then Open.
+                                                 Try
+                                                     Controles.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = pdf
+                                                     Controles.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Abrir").PerformClick()
+                                                 Finally
+                                                     If d.Visible Then d.Close()
+                                                 End Try
+                                             End Sub
+                    Dialogo.Start()
+                    CType(Caja(f, "btnPDFDeArchivo"), Button).PerformClick()
                     CType(Caja(f, "btnAceptar"), Button).PerformClick()
                     Caja(f, "tbDescripcionNDC").Text = "DEVOLUCION DE MERCANCIA"
                     CType(Caja(f, "btnAceptar"), Button).PerformClick()
@@ -44,6 +69,7 @@ Public Class Prueba032NotasDeCreditoProveedor
             Assert.Contains("Debe especificar una descripcion", contestador.Mensajes(0))
             Dim nota As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero \[(\d+)\]").Groups(1).Value)
             Dim fila = Prueba046Catalogos.Consulta("SELECT Proveedor, Descripcion, TipoDeDocumento, Moneda, ImporteDevolucion, Saldo, Usuario FROM AVI032NDP WHERE IdNDCE = @v", nota)
+            Assert.Equal({CObj(IO.Path.GetFileName(pdf)), "%PDF-1.4 NOTA"}, Prueba046Catalogos.Consulta("SELECT NombrePDF, CAST(LEFT(ArchivoPDF, 13) AS CHAR) FROM AVI032NDP WHERE IdNDCE = @v", nota))
             Assert.Equal($"{proveedor}|DEVOLUCION DE MERCANCIA|R|MXN|150.50|150.50|{Sesion.Usuario}", String.Join("|", fila.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v))))
             Dim rejilla = CType(Caja(lista, "dgvNotasDeCredito"), DataGridView)
             Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(2).Value) = nota AndAlso CStr(r.Cells(1).Value) = nombre)
