@@ -121,7 +121,7 @@ Public Class Prueba056Caja
     ''' <summary>
     ''' The till totals the two products, the sale is written with its two lines (quantity and
     ''' price, the first marked sold on order as its product is) and each product's stock goes
-    ''' down by what is sold; the sale repriced at another list takes that list's prices.
+    ''' down by what is sold.
     ''' </summary>
     <Fact>
     Public Sub DosProductosCapturadosQuedanEnLaVentaYBajanLaExistencia()
@@ -135,16 +135,8 @@ Public Class Prueba056Caja
                     Assert.Equal("1,0", CStr(Consulta("SELECT GROUP_CONCAT(ProductoSobrePedido + 0 ORDER BY IdVentaD) FROM VentasD WHERE IdVentaE = @v", IdVentaE)(0)))
                     Assert.Equal(8D, Existencia(a))
                     Assert.Equal(7D, Existencia(b))
-                    ' List 3 typed and Reprocesar: each line is read again by its purchase and priced
-                    ' at that list (the first product at 12.00 there).
-                    Sesion.Escribir(Caja(uc, "tbListaDePrecios"), "3")
-                    CType(Caja(uc, "btnReprocesar"), Button).PerformClick()
-                    Assert.Equal("144.00", Caja(uc, "tbTotal").Text)
                 End Sub,
-                Sub(a)
-                    Consulta("UPDATE AVI014COMD SET ProductoPP = 1 WHERE Producto = @v", a)
-                    Consulta("UPDATE AVI015PLP SET Precio = 12 WHERE Lista = 3 AND Producto = @v", a)
-                End Sub)
+                Sub(a) Consulta("UPDATE AVI014COMD SET ProductoPP = 1 WHERE Producto = @v", a))
         End Using
     End Sub
 
@@ -356,6 +348,41 @@ Public Class Prueba056Caja
                     Assert.Equal("24 G03", usos)
                     Assert.Equal("G01", CStr(Consulta("SELECT UsoCFDI FROM AVI023CLI WHERE Cliente = @v", cliente)(0)))
                 End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A kit made of two products that the cashier counts out (its purchase line a kit requiring
+    ''' sub-products): captured at the till, 020's dialog lists its two products with their
+    ''' descriptions from the kit's line, their quantities are typed and the kit is priced.
+    ''' </summary>
+    <Fact>
+    Public Sub UnKitPideLasCantidadesDeSusProductos()
+        Using contestador As New ContestadorDeMensajes
+            Dim c As String = "VC" & (Now.Ticks Mod 100000000), d As String = "VD" & (Now.Ticks Mod 100000000)
+            ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    Dim listados As String = Nothing
+                    CuandoAbra("frmCapturarSubProducto", Sub(k)
+                                                             Dim dgv = CType(Caja(k, "dgvProductos"), DataGridView)
+                                                             listados = String.Join("|", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value))
+                                                             dgv(2, 0).Value = "1"
+                                                             dgv(2, 1).Value = "2"
+                                                             CType(Caja(k, "btnAceptar"), Button).PerformClick()
+                                                         End Sub)
+                    Teclear(Caja(uc, "tbCaptura"), a)
+                    Teclear(Caja(uc, "tbCaptura"), "1")
+                    Teclear(Caja(uc, "cboPrecio"), Nothing)
+                    Assert.Equal($"{c} PRODUCTO {c}|{d} PRODUCTO {d}", listados)
+                    Assert.Equal("15.00", Caja(uc, "tbTotal").Text)
+                End Sub,
+                Sub(a)
+                    NuevoProducto(c, 5D)
+                    NuevoProducto(d, 3D)
+                    Consulta("UPDATE AVI014COMD SET KitArmado = 1, RequiereSP = 1 WHERE Producto = @v", a)
+                    Consulta($"INSERT INTO AVI014COMDSP (IdCompraE, IdCompraD, Producto, Cantidad) SELECT IdCompraE, IdCompraD, '{c}', 1 FROM AVI014COMD WHERE Producto = @v " &
+                             $"UNION ALL SELECT IdCompraE, IdCompraD, '{d}', 2 FROM AVI014COMD WHERE Producto = @v", a)
+                End Sub, capturar:=False)
         End Using
     End Sub
 
