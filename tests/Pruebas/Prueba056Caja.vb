@@ -158,9 +158,6 @@ Public Class Prueba056Caja
         Dim generico As Integer = CInt(Now.Ticks Mod 90000) + 10000
         Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
         Globales.GetField("ClienteGenerico").SetValue(Nothing, generico)
-        ' The session's general data and catalogues, as the start-up leaves them (mdlArchivosXML).
-        Globales.GetField("dsDGyCP").SetValue(Nothing, New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(
-            If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS")), "SERVIDOR\INSTANCIA,1433"))
         Try
             Dim f = AbrirCaja(mdi, NuevaCaja())
             Dim uc = Caja(f, "UcCaja1")
@@ -417,6 +414,73 @@ Public Class Prueba056Caja
                     Assert.Equal({"04", "150.00", "AUT123"}, Consulta("SELECT FormaDePagoP, Pagado, NumOperacion FROM Pagos WHERE IdVentaE = @v", IdVentaE).Select(Function(x) CStr(x)).ToArray())
                     Assert.Equal("4", CStr(Consulta("SELECT FormaDePago FROM VentasE WHERE IdVentaE = @v", IdVentaE)(0)))
                 End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A customer's sale paid in cash and invoiced from the till's print choice: its use list, from the
+    ''' start-up's catalogues, shows the customer's use (G03); the use the cashier picks instead (G01)
+    ''' is kept as the customer's (sp_ActualizaUsoCFDIxCliente) before the invoice is made.
+    ''' </summary>
+    <Fact>
+    Public Sub AlFacturarElUsoDelCFDIElegidoQuedaEnElCliente()
+        Using contestador As New ContestadorDeMensajes
+            Dim cliente = Prueba044CancelarFacturas.Receptor("CLIENTE QUE FACTURA")
+            ConDosProductosCapturados(contestador,
+                Sub(uc, IdVentaE, a, b)
+                    Teclear(Caja(uc, "tbCliente"), CStr(cliente))
+                    Dim usos As String = Nothing
+                    CuandoAbra("frmCapturaDePagos", Sub(p)
+                                                        Caja(p, "tbImporteMN").Text = "150"
+                                                        CuandoAbra("frmSeleccionDeImpresion", Sub(i)
+                                                                                                  CType(Caja(i, "btnFactura"), Button).PerformClick()
+                                                                                                  Dim uso = CType(Caja(i, "cmbUsoCFDI"), ComboBox)
+                                                                                                  usos = $"{uso.Items.Count} {uso.SelectedValue}"
+                                                                                                  uso.SelectedValue = "G01"
+                                                                                                  CType(Caja(i, "btnIr"), Button).PerformClick()
+                                                                                              End Sub)
+                                                        CType(Caja(p, "btnRegistrar"), Button).PerformClick()
+                                                        If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
+                                                    End Sub)
+                    Teclear(Caja(uc, "tbCaptura"), "")
+                    Assert.Equal("24 G03", usos)
+                    Assert.Equal("G01", CStr(Consulta("SELECT UsoCFDI FROM AVI023CLI WHERE Cliente = @v", cliente)(0)))
+                End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A kit made of two products that the cashier counts out (its purchase line a kit requiring
+    ''' sub-products): captured at the till, 020's dialog lists its two products with their
+    ''' descriptions from the kit's line, their quantities are typed and the kit is priced.
+    ''' </summary>
+    <Fact>
+    Public Sub UnKitPideLasCantidadesDeSusProductos()
+        Using contestador As New ContestadorDeMensajes
+            Dim c As String = "VC" & (Now.Ticks Mod 100000000), d As String = "VD" & (Now.Ticks Mod 100000000)
+            ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    Dim listados As String = Nothing
+                    CuandoAbra("frmCapturarSubProducto", Sub(k)
+                                                             Dim dgv = CType(Caja(k, "dgvProductos"), DataGridView)
+                                                             listados = String.Join("|", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value))
+                                                             dgv(2, 0).Value = "1"
+                                                             dgv(2, 1).Value = "2"
+                                                             CType(Caja(k, "btnAceptar"), Button).PerformClick()
+                                                         End Sub)
+                    Teclear(Caja(uc, "tbCaptura"), a)
+                    Teclear(Caja(uc, "tbCaptura"), "1")
+                    Teclear(Caja(uc, "cboPrecio"), Nothing)
+                    Assert.Equal($"{c} PRODUCTO {c}|{d} PRODUCTO {d}", listados)
+                    Assert.Equal("15.00", Caja(uc, "tbTotal").Text)
+                End Sub,
+                Sub(a)
+                    NuevoProducto(c, 5D)
+                    NuevoProducto(d, 3D)
+                    Consulta("UPDATE AVI014COMD SET KitArmado = 1, RequiereSP = 1 WHERE Producto = @v", a)
+                    Consulta($"INSERT INTO AVI014COMDSP (IdCompraE, IdCompraD, Producto, Cantidad) SELECT IdCompraE, IdCompraD, '{c}', 1 FROM AVI014COMD WHERE Producto = @v " &
+                             $"UNION ALL SELECT IdCompraE, IdCompraD, '{d}', 2 FROM AVI014COMD WHERE Producto = @v", a)
+                End Sub, capturar:=False)
         End Using
     End Sub
 
