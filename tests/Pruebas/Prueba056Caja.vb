@@ -23,6 +23,13 @@ Public Class Prueba056Caja
         Return numero
     End Function
 
+    ''' <summary>A new generic customer, configured as warehouse 1's.</summary>
+    Friend Shared Sub GenericoDelAlmacen()
+        Dim generico As Integer = CInt(Consulta("SELECT IFNULL(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
+        Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
+        Consulta("UPDATE AVI002ALM SET ClienteGenerico = @v WHERE Almacen = 1", generico)
+    End Sub
+
     ''' <summary>A product bought (ten pieces at 2.00, a presentation whose quantity the till asks) with its price in every list.</summary>
     Friend Shared Sub NuevoProducto(producto As String, precio As Decimal)
         Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, CONCAT('PRODUCTO ', @v))", producto)
@@ -149,15 +156,9 @@ Public Class Prueba056Caja
         ' The day's exchange rate, which the till lists.
         Consulta("INSERT IGNORE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES ('USD', CURDATE(), 17.5, 18, 17.75)")
         contestador.Respuesta = DialogResult.Yes
+        ' The till starts each sale with the warehouse's generic customer, which the start-up reads.
+        GenericoDelAlmacen()
         Dim mdi = MenuPrincipal()
-        Dim Globales = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-        Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
-        ' The branch's invoice version, as the start-up reads it from its warehouse.
-        Globales.GetField("VersionFactura").SetValue(Nothing, "4.0")
-        ' The till starts each sale with the configured generic customer.
-        Dim generico As Integer = CInt(Now.Ticks Mod 90000) + 10000
-        Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
-        Globales.GetField("ClienteGenerico").SetValue(Nothing, generico)
         Try
             Dim f = AbrirCaja(mdi, NuevaCaja())
             Dim uc = Caja(f, "UcCaja1")

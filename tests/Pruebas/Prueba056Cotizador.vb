@@ -29,14 +29,8 @@ Public Class Prueba056Cotizador
 
     ''' <summary>The session as the start-up leaves it, with the generic customer the quoter starts with.</summary>
     Private Shared Function Sesion() As Form
+        Prueba056Caja.GenericoDelAlmacen()
         Dim mdi = MenuPrincipal()
-        Dim Globales = mdi.GetType().Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-        Globales.GetField("gMonedaNacional").SetValue(Nothing, "MXN")
-        Dim generico As Integer = CInt(Now.Ticks Mod 90000) + 10000
-        Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
-        Globales.GetField("ClienteGenerico").SetValue(Nothing, generico)
-        Globales.GetField("dsDGyCP").SetValue(Nothing, New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(
-            If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS")), "SERVIDOR\INSTANCIA,1433"))
         Consulta("INSERT IGNORE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES ('USD', CURDATE(), 17.5, 18, 17.75)")
         Return mdi
     End Function
@@ -177,9 +171,7 @@ Public Class Prueba056Cotizador
         NuevoProducto(a, 15D)
         Dim vendedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno, PorcentajeComision) VALUES ('VENDEDOR', 'DE MOSTRADOR', 2); SELECT LAST_INSERT_ID()"))
         ' The store's generic customer, with whom a quotation starts.
-        Dim generico As Integer = CInt(Now.Ticks Mod 90000) + 10000
-        Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
-        Consulta("UPDATE AVI002ALM SET ClienteGenerico = @v WHERE Almacen = 1", generico)
+        Prueba056Caja.GenericoDelAlmacen()
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
             Dim mdi = Prueba057Compras.Iniciar()
             Try

@@ -175,8 +175,7 @@ Public Class Prueba065NotasDeCredito
                     "<xsl:stylesheet version=""1.0"" xmlns:xsl=""http://www.w3.org/1999/XSL/Transform""><xsl:output method=""text""/>" &
                     "<xsl:template match=""/"">||<xsl:for-each select=""//@*[name()!='Sello' and name()!='Certificado']""><xsl:value-of select="".""/>|</xsl:for-each>|</xsl:template></xsl:stylesheet>")
             End If
-            PruebaVentas.Consulta("UPDATE AVI002ALM SET LetraDeNDC = 'NC', ConsecutivoDeNDC = 40, Nombre = 'MATRIZ' WHERE Almacen = 1")
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("VersionFactura").SetValue(Nothing, "4.0")
+            PruebaVentas.Consulta("UPDATE AVI002ALM SET LetraDeNDC = 'NC', ConsecutivoDeNDC = 40, Nombre = 'MATRIZ', VersionFactura = '4.0' WHERE Almacen = 1")
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim Cliente As Integer, IdVentaE As Integer
             Dim Abierto As Boolean
