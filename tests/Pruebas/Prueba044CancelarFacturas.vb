@@ -55,21 +55,6 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
         Return Cliente
     End Function
 
-    ''' <summary>What the start-up leaves in dsDGyCP: the branches with their RFC, the currencies.</summary>
-    Friend Shared Sub DatosGenerales()
-        Dim datos As New DataSet
-        Dim almacenes = datos.Tables.Add("Almacenes")
-        almacenes.Columns.Add("Almacen", GetType(Integer)) : almacenes.Columns.Add("Nombre") : almacenes.Columns.Add("RFC")
-        almacenes.Rows.Add(1, "MATRIZ", "EKU9003173C9")
-        Dim monedas = datos.Tables.Add("TdeMSAT")
-        For Each c In {"Moneda", "Descripcion"} : monedas.Columns.Add(c) : Next
-        For Each c In {"Decimales", "PorcentajeVariacion", "ValorDeCompra", "ValorDeVenta", "ValorPromedio"} : monedas.Columns.Add(c, GetType(Decimal)) : Next
-        monedas.Columns.Add("InicioVigencia", GetType(Date)) : monedas.Columns.Add("FinVigencia", GetType(Date)) : monedas.Columns.Add("Predeterminado", GetType(Boolean))
-        monedas.Rows.Add("MXN", "PESO MEXICANO", 2, 0, 1, 1, 1, Today, Today, True)
-        monedas.Rows.Add("USD", "DOLAR AMERICANO", 2, 0, 17, 18, 17.5, Today, Today, False)
-        GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
-    End Sub
-
     ''' <summary>Raises a grid's CellClick on a cell, as a click on it does.</summary>
     Friend Shared Sub ClicEnCelda(dgv As DataGridView, columna As Integer, renglon As Integer)
         dgv.CurrentCell = dgv.Rows(renglon).Cells(columna)
@@ -99,7 +84,7 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
     ''' its stamp, listed from Facturas > Cancelar factura by its customer. Returns the screen's
     ''' window and the sale, invoice and UUID.
     ''' </summary>
-    Private Shared Function Listar(mdi As Form, folio As Integer, ByRef IdFacturaE As Integer, ByRef UUID As String, Optional TrasElInicio As Boolean = False) As Form
+    Private Shared Function Listar(mdi As Form, folio As Integer, ByRef IdFacturaE As Integer, ByRef UUID As String) As Form
         Dim Cliente = Receptor("FERRETERIA LA TUERCA")
         Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {})
         PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v, MetodoDePago = 'PPD' WHERE IdVentaE = " & IdVentaE, Cliente)
@@ -108,7 +93,6 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
         PruebaVentas.Consulta("INSERT INTO Comprobante40 (IdVentaE, Serie, Folio, Fecha, Total, UUID) VALUES (" & IdVentaE & ", 'A', " & folio & ", NOW(), 290, @v)", UUID)
         IdFacturaE = CInt(PruebaVentas.Consulta("SELECT MAX(IdFacturaE) FROM Comprobante40")(0))
         PruebaVentas.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 3, 'CAJA 3')")
-        If Not TrasElInicio Then DatosGenerales()
 
         Dim f = Prueba046Catalogos.Abrir(mdi, "FacCancelarFactura")
         CType(Prueba046Catalogos.Caja(f, "chbSeleccionarCaja"), CheckBox).Checked = False
@@ -167,7 +151,7 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
             Dim Carpeta = Emisor()
             Dim mdi = Sesion.Iniciar()
             Dim IdFacturaE As Integer, UUID As String = ""
-            Dim f = Listar(mdi, 17, IdFacturaE, UUID, True)
+            Dim f = Listar(mdi, 17, IdFacturaE, UUID)
             Dim Cliente = PruebaVentas.Consulta("SELECT v.Cliente FROM VentasE v JOIN Comprobante40 c ON c.IdVentaE = v.IdVentaE WHERE c.IdFacturaE = @v", IdFacturaE)(0)
             Dim Otra = PruebaVentas.Venta(3, {"P1", 1D, 290D}, {})
             PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & Otra, Cliente)
@@ -227,7 +211,6 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
     <Fact>
     Public Sub SinClienteNoSeBuscanFacturas()
         Using contestador As New ContestadorDeMensajes
-            DatosGenerales()
             PruebaVentas.Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 3, 'CAJA 3')")
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim f = Prueba046Catalogos.Abrir(mdi, "FacCancelarFactura")

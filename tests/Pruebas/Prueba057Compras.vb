@@ -564,8 +564,6 @@ Public Class Prueba057Compras
         Dim renglones As New List(Of String)
         Using contestador As New ContestadorDeMensajes
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
-            Dim datos = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(PruebaVentas.Base, "SERVIDOR")
-            GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales").GetField("dsDGyCP").SetValue(Nothing, datos)
             Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
             Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
                 Sub(c)

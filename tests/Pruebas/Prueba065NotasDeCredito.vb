@@ -66,7 +66,6 @@ Public Class Prueba065NotasDeCredito
             IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 250D})
             PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & IdVentaE, Cliente)
         End If
-        Prueba044CancelarFacturas.DatosGenerales()
         Dim f = Prueba046Catalogos.Abrir(mdi, opcion)
         Caja(f, "tbCliente").Text = CStr(Cliente)
         Caja(f, "tbClienteNombre").Text = "ABARROTES LA DEVOLUCION"
