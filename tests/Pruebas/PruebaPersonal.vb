@@ -191,20 +191,12 @@ Public Class PruebaPersonal
 
             ' The sign-in, with the general data the start-up hands to it (the warehouses to choose).
             Dim Globales As Type = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
-            Dim almacenes As New DataTable("Almacenes")
-            For Each columna In {"Almacen", "Nombre", "ClaveRegimenFiscal", "Prefijo", "ManejarSistemaDePuntos", "VigenciaDeCotizacionesEnDias", "RFC", "noCertificado", "ClienteGenerico", "VersionFactura"}
-                almacenes.Columns.Add(columna, If(columna = "Almacen" OrElse columna.StartsWith("Vigencia"), GetType(Integer), If(columna.StartsWith("Manejar"), GetType(Boolean), GetType(String))))
-            Next
-            almacenes.Rows.Add(1, "MATRIZ", "601", "M", False, 15, "AAA010101AAA", "", "1", "4.0")
-            almacenes.Rows.Add(2, "SUCURSAL", "601", "S", False, 15, "AAA010101AAA", "", "1", "4.0")
-            Dim generales As New DataSet
-            generales.Tables.Add(almacenes)
-            Globales.GetField("dsDGyCP").SetValue(Nothing, generales)
+            Dim generales = CType(Globales.GetField("dsDGyCP").GetValue(Nothing), DataSet)
             Dim login As New ALVIVIO.frmLogin With {.Servidor = "SERVIDOR\INSTANCIA,1433", .BaseDeDatos = Base, .DGyCP = generales}
             contestador.Mensajes.Clear()
             contestador.Respuesta = DialogResult.OK
             Prueba046Catalogos.CuandoAbra("frmLogin", Sub(f)
-                                                          CType(Caja(f, "cmbAlmacen"), ComboBox).SelectedValue = 2
+                                                          CType(Caja(f, "cmbAlmacen"), ComboBox).SelectedValue = 1
                                                           Caja(f, "tbUsuario").Text = perfil
                                                           Caja(f, "tbPassword").Text = "Secreta2"
                                                           Pulsar(f, "OK")
@@ -216,7 +208,7 @@ Public Class PruebaPersonal
             Assert.Contains("Credenciales invalidas. Verifique", contestador.Mensajes.Single())
             Assert.Equal(perfil, Globales.GetField("gUsuario").GetValue(Nothing))
             Assert.Equal(grupo, Globales.GetField("gGrupo").GetValue(Nothing))
-            Assert.Equal(2, login.Almacen)
+            Assert.Equal(1, login.Almacen)
 
             ' The start-up after the login (its summary of debts and credits left aside).
             Dim Resumen = [Delegate].CreateDelegate(GetType(EventHandler), mdi, "tbDisparaMSG_TextChanged")
@@ -405,7 +397,7 @@ Public Class PruebaPersonal
 
             Dim Globales As Type = GetType(ALVIVIO.mdiMenuPrincipal).Assembly.GetType("ALVIVIO.mdlDefinicionesGlobales")
             Dim Ingresar = Sub(clave As String, confirmacion As String)
-                               Dim login As New ALVIVIO.frmLogin With {.Servidor = "SERVIDOR\INSTANCIA,1433", .BaseDeDatos = Base, .DGyCP = New DataSet}
+                               Dim login As New ALVIVIO.frmLogin With {.Servidor = "SERVIDOR\INSTANCIA,1433", .BaseDeDatos = Base, .DGyCP = CType(Globales.GetField("dsDGyCP").GetValue(Nothing), DataSet)}
                                Prueba046Catalogos.CuandoAbra("frmLogin", Sub(f)
                                                                              Caja(f, "tbUsuario").Text = perfil
                                                                              Caja(f, "tbPassword").Text = clave
