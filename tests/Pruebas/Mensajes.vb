@@ -2,8 +2,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' Answers the message boxes the program's code raises while a test drives it: a timer on the
-''' test's UI thread ticks inside the modal loop of the box, records its text and closes it, so no
-''' test waits on a dialog. Mensajes holds what each box said, in order.
+''' test's UI thread ticks inside the modal loop of the box, records its text and presses its
+''' button, so no test waits on a dialog. Mensajes holds what each box said, in order.
 ''' </summary>
 Public NotInheritable Class ContestadorDeMensajes
     Implements IDisposable
@@ -24,8 +24,9 @@ Public NotInheritable Class ContestadorDeMensajes
                 Dim Texto = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Mensajes.Add(If(Texto Is Nothing, "", Texto.GetValue(f) & " ") &
                              String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text).Where(Function(t) t <> "")) & " " & f.Text)
-                f.DialogResult = Respuesta
-                f.Close()
+                ' As the user does: its button of that answer is pressed (closed with it where it has none).
+                Dim Boton = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = Respuesta.ToString())
+                If Boton IsNot Nothing Then Boton.PerformClick() Else f.DialogResult = Respuesta : f.Close()
             End If
         Next
     End Sub

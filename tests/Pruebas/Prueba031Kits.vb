@@ -26,8 +26,9 @@ Public Class Prueba031Kits
     End Sub
 
     ''' <summary>
-    ''' The kit's code, description and place are typed, two bought products are added with their
-    ''' quantities and Calcular gives the kits their stock makes; Aceptar saves the kit's purchase line
+    ''' Aceptar with no code shows the code's message (its box answered with its button) and saves
+    ''' nothing; then the kit's code, description and place are typed, two bought products are added
+    ''' with their quantities and Calcular gives the kits their stock makes; Aceptar saves the kit's line
     ''' and its two products, the list shows it, Modificar brings it back and the Borrar of one of its
     ''' products takes that one off the kit.
     ''' </summary>
@@ -45,10 +46,15 @@ Public Class Prueba031Kits
             Consulta("UPDATE AVI014PLP SET `Mostrar como opcion de precio` = 1 WHERE Lista = 1")
             Dim lista = Prueba046Catalogos.Abrir(Prueba004Productos.SesionConListas(), "ComKitDeProductos")
             Dim mensajes As New List(Of String)
-            Dim total As String = Nothing
+            Dim total As String = Nothing, vacio As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmArmaKit",
                 Sub(f)
                     Try
+                        ' Aceptar with no code yet: the box says so, nothing is written, the editor stays open.
+                        Dim lineas = Consulta("SELECT COUNT(*) FROM AVI014COMD")(0)
+                        CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                        vacio = contestador.Mensajes.FirstOrDefault() & "|" & f.Visible & "|" & Consulta("SELECT COUNT(*) FROM AVI014COMD")(0).Equals(lineas)
+                        contestador.Mensajes.Clear()
                         Teclear(Caja(f, "tbProducto"), kit)
                         Caja(f, "tbDescripcion").Text = "KIT DE TORNILLO Y TUERCA"
                         Caja(f, "tbCantidad").Text = "1"
@@ -87,6 +93,7 @@ Public Class Prueba031Kits
                     End Try
                 End Sub)
             CType(Caja(lista, "btnAgregar"), Button).PerformClick()
+            Assert.Equal("Debe especificar un código de producto OK CÓDIGO DE PRODUCTO|True|True", vacio)
             Assert.Empty(mensajes)
             Assert.Empty(contestador.Mensajes)
             ' The kit's line is written in the background (004's frmGrabaEnSP).
