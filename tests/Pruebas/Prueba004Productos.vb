@@ -27,7 +27,7 @@ Public Class Prueba004Productos
     Friend Shared Function ProductoComprado(descripcion As String) As String
         Dim producto As String = CStr(Now.Ticks Mod 100000000000L)
         ' The warehouse with the place (nave, zona, anaquel) where the line is stored.
-        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, Prefijo) VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'M')")
+        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional) VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN')")
         Consulta("INSERT IGNORE INTO AVI002NAV (Almacen, IdNave, Descripcion) VALUES (1, 1, 'NAVE 1')")
         Consulta("INSERT IGNORE INTO AVI002ZNA (Almacen, IdNave, IdZona, Descripcion) VALUES (1, 1, 1, 'ZONA 1')")
         Consulta("INSERT IGNORE INTO AVI002ANA (Almacen, IdNave, IdZona, IdAnaquel, Descripcion) VALUES (1, 1, 1, 1, 'ANAQUEL 1')")
