@@ -28,7 +28,8 @@ Public Class Prueba031Kits
     ''' <summary>
     ''' Aceptar with no code shows the code's message (its box answered with its button) and saves
     ''' nothing; then the kit's code, description and place are typed, two bought products are added
-    ''' with their quantities (the second by its alternate code, which brings its own code) and
+    ''' with their quantities (the first picked in the product search, the second typed by its
+    ''' alternate code, which brings its own code) and
     ''' Calcular gives the kits their stock makes; Aceptar saves the kit's line
     ''' and its two products, the list shows it, Modificar brings it back and the Borrar of one of its
     ''' products takes that one off the kit.
@@ -76,8 +77,28 @@ Public Class Prueba031Kits
                         End While
                         CType(pagina.Parent, TabControl).SelectedTab = CType(pagina, TabPage)
                         Application.DoEvents()
-                        For Each p In {tornillo, "2", "A" & tuerca, "3"}.Select(Function(x, i) New With {x, i}).GroupBy(Function(a) a.i \ 2)
-                            Teclear(Caja(f, "tbProductoKit"), p(0).x)
+                        ' The screw is found by its description in 074's search, the nut typed by its alternate code.
+                        Prueba046Catalogos.CuandoAbra("frmBuscarProducto",
+                            Sub(d)
+                                Sesion.Escribir(Caja(d, "tbCadena"), "TORNILLO KIT", ChrW(13))
+                                Dim dgv = CType(Caja(d, "dgvProductos"), DataGridView)
+                                Dim Fila = Function() dgv.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) Convert.ToString(c.Value) = tornillo))
+                                Dim hasta = Now.AddSeconds(10)
+                                While Now < hasta AndAlso Fila() Is Nothing
+                                    Application.DoEvents()
+                                End While
+                                dgv.CurrentCell = Nothing
+                                dgv.CurrentCell = Fila().Cells(1)
+                                ' The kit editor hands the search no warehouse, so it shows no stock and asks whether to go on.
+                                contestador.Respuesta = DialogResult.Yes
+                                CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                            End Sub)
+                        CType(Caja(f, "btnSubProductoKit"), Button).PerformClick()
+                        contestador.Respuesta = DialogResult.OK
+                        Assert.Contains("[" & tornillo & "] no cuenta con existencia", contestador.Mensajes.Single())
+                        contestador.Mensajes.Clear()
+                        For Each p In {"", "2", "A" & tuerca, "3"}.Select(Function(x, i) New With {x, i}).GroupBy(Function(a) a.i \ 2)
+                            If p(0).x <> "" Then Teclear(Caja(f, "tbProductoKit"), p(0).x)
                             Caja(f, "tbCantidadKit").Text = p(1).x
                             CType(Caja(f, "btnAgregarProducto"), Button).PerformClick()
                         Next
