@@ -15,7 +15,7 @@ Public Class Prueba004Productos
     End Function
 
     ''' <summary>Waits, pumping messages, until the condition holds (the writers run in the background).</summary>
-    Private Shared Sub Esperar(condicion As Func(Of Boolean))
+    Friend Shared Sub Esperar(condicion As Func(Of Boolean))
         Dim limite = Now.AddSeconds(20)
         While Not condicion() AndAlso Now < limite
             Application.DoEvents()

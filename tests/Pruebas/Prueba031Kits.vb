@@ -83,10 +83,7 @@ Public Class Prueba031Kits
                                 Sesion.Escribir(Caja(d, "tbCadena"), "TORNILLO KIT", ChrW(13))
                                 Dim dgv = CType(Caja(d, "dgvProductos"), DataGridView)
                                 Dim Fila = Function() dgv.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) Convert.ToString(c.Value) = tornillo))
-                                Dim hasta = Now.AddSeconds(10)
-                                While Now < hasta AndAlso Fila() Is Nothing
-                                    Application.DoEvents()
-                                End While
+                                Prueba004Productos.Esperar(Function() Fila() IsNot Nothing)
                                 dgv.CurrentCell = Nothing
                                 dgv.CurrentCell = Fila().Cells(1)
                                 ' The kit editor hands the search no warehouse, so it shows no stock and asks whether to go on.

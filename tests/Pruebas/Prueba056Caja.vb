@@ -103,13 +103,9 @@ Public Class Prueba056Caja
 
     ''' <summary>Waits for the rows the background line writer leaves (clsRegistrarProductoSP) and returns them.</summary>
     Friend Shared Function Esperar(sql As String, valor As Object, esperado As String) As String
-        Dim limite = Now.AddSeconds(20), leido As String = ""
-        Do
-            Application.DoEvents()
-            leido = Convert.ToString(Consulta(sql, valor)(0))
-            If leido = esperado OrElse Now > limite Then Return leido
-            Threading.Thread.Sleep(50)
-        Loop
+        Dim Leido = Function() Convert.ToString(Consulta(sql, valor)(0))
+        Prueba004Productos.Esperar(Function() Leido() = esperado)
+        Return Leido()
     End Function
 
     Private Shared Function Existencia(producto As String) As Decimal
