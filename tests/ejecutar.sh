@@ -16,10 +16,11 @@ runner="tests/Pruebas/bin/Debug/xunit.console.exe"
 grep -q legacyUnhandledExceptionPolicy "$runner.config" ||
     sed -i 's|<runtime>|<runtime>\n    <legacyUnhandledExceptionPolicy enabled="1" />|' "$runner.config"
 # Mono's libgdiplus now and then aborts on a font freed by the finalizer thread ("double free",
-# Native Crash Reporting) and its crash reporter may then hang: a run is bounded in time, and a run
-# that Mono itself brought down (not a failed test) is made once more. Once the runner has printed
-# its summary, that summary is the result: a runner still alive 30 s later (its crash reporter
-# hanging on the finalizer's abort) is ended with its process group. The tests run in the runner's
+# Native Crash Reporting): its crash reporter, which may hang, is off (no-gdb-backtrace), so such an
+# abort ends the runner at once. A run is bounded in time (its whole process group is ended: xvfb-run,
+# mono and tee), and a run that Mono itself brought down (not a failed test) is made once more. Once
+# the runner has printed its summary, that summary is the result: a runner still alive 30 s later
+# (hanging on the finalizer's abort) is ended with its process group. The tests run in the runner's
 # own domain: unloading a separate one runs those finalizers before the summary and may abort it.
 # The program keeps its saved settings (GetSetting, SaveSetting) in Mono's registry under HOME: each
 # run of the tests starts from none, in a home of its own, as on a machine where it never ran.
@@ -27,11 +28,13 @@ for intento in 1 2; do
     registro=$(mktemp)
     casa=$(mktemp -d)
     set +e
-    HOME="$casa" setsid bash -c 'timeout -k 30 1200 xvfb-run -a mono "$0" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow -noappdomain "${@:2}" 2>&1 | tee "$1"; exit "${PIPESTATUS[0]}"' \
+    HOME="$casa" MONO_DEBUG=no-gdb-backtrace setsid bash -c 'xvfb-run -a mono "$0" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow -noappdomain "${@:2}" 2>&1 | tee "$1"; exit "${PIPESTATUS[0]}"' \
         "$runner" "$registro" "$@" &
     grupo=$!
     espera=0
+    inicio=$SECONDS
     while kill -0 "$grupo" 2>/dev/null; do
+        [ $((SECONDS - inicio)) -gt 1200 ] && kill -- -"$grupo" 2>/dev/null
         if grep -q "=== TEST EXECUTION SUMMARY ===" "$registro"; then
             espera=$((espera + 1))
             [ "$espera" -gt 15 ] && kill -- -"$grupo" 2>/dev/null
