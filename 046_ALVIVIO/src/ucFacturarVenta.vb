@@ -99,7 +99,7 @@ Public Class ucFacturarVenta
             IdVentaE = rsVenta("IdVentaE")
             tbFecha.Text = Format(rsVenta("FechaDeVenta"), "dd/MM/yyyy HH:mm")
             Cliente = If(IsDBNull(rsVenta("Cliente")), 0, rsVenta("Cliente"))
-            Total = rsVenta("ImporteVenta") + rsVenta("TotalImpuestosTrasladados")
+            Total = rsVenta("ImporteVenta")
             Do
                 If Not IsDBNull(rsVenta("Producto")) Then
                     dgvProductos.Rows.Add(rsVenta("Producto"), rsVenta("Descripcion"), rsVenta("Cantidad"),

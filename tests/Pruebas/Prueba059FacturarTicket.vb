@@ -11,8 +11,9 @@ Public Class Prueba059FacturarTicket
 
     ''' <summary>
     ''' A ticket of two products to a customer with its tax data is found by its number, its lines
-    ''' and the customer's RFC, regime and CFDI use are shown; Facturar stops at the stamp-package
-    ''' check with its message, and no invoice is written.
+    ''' and the customer's RFC, regime and CFDI use are shown, and the sale's total (its lines' amounts
+    ''' hold their VAT, as the till writes them); Facturar stops at the stamp-package check with its
+    ''' message, and no invoice is written.
     ''' </summary>
     <Fact>
     Public Sub UnTicketSeMuestraYSuFacturaSeDetieneEnLaRevisionDelPaqueteDeTimbres()
@@ -20,6 +21,8 @@ Public Class Prueba059FacturarTicket
             Dim Cliente = Prueba044CancelarFacturas.Receptor("TORNILLOS DEL NORTE")
             Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 250D})
             PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v WHERE IdVentaE = " & IdVentaE, Cliente)
+            PruebaVentas.Consulta("INSERT INTO VentasDImpuestos (IdVentaE, IdVentaD, Impuesto, TipoFactor, TasaOCuota, Importe) " &
+                                  "SELECT IdVentaE, IdVentaD, '002', 'Tasa', 0.16, Importe - Importe / 1.16 FROM VentasD WHERE IdVentaE = @v", IdVentaE)
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim f = Prueba046Catalogos.Abrir(mdi, "FacFacturarTicket")
             Prueba046Catalogos.Caja(f, "tbVenta").Text = CStr(IdVentaE)
@@ -29,6 +32,7 @@ Public Class Prueba059FacturarTicket
             Assert.Equal({"P1", "P2"}, productos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
             Assert.Equal({"TORNILLOS DEL NORTE", "XIA190128J61", "601", "G03"},
                          {"tbNombre", "tbRFC", "tbRegimenFiscal", "tbUsoCFDI"}.Select(Function(n) Prueba046Catalogos.Caja(f, n).Text).ToArray())
+            Assert.Equal("250.00", Prueba046Catalogos.Caja(f, "tbTotal").Text)
 
             CType(Prueba046Catalogos.Caja(f, "btnFacturar"), Button).PerformClick()
             Application.DoEvents()
