@@ -21,8 +21,8 @@ Module mdlProcesosGenerales
             RFC = rdClientes.Item("RFC").ToString.Trim
             ' A null tax regime leaves RegFis unchanged, so callers should set it to a default
             ' before the call. PersonaFoM, unlike the other fields, is not trimmed.
-            If Not rdClientes.Item("RegimenFiscal") = DBNull.Value Then
-                RegFis = rdClientes.Item("RegimenFiscal").ToString.Trim
+            If rdClientes.Item("ClaveRegimenFiscal") IsNot DBNull.Value Then
+                RegFis = rdClientes.Item("ClaveRegimenFiscal").ToString.Trim
             End If
             PersonaFoM = rdClientes.Item("PersonaFisicaOMoral").ToString
         Else 'No se encontró el proveedor

@@ -446,7 +446,7 @@ Public Class ucCXCDiaria : Inherits UserControl
     End Sub
 
     ''' <summary>
-    ''' Opens the search dialog over table AVI010PRV, with key field Proveedor and description
+    ''' Opens the search dialog over table AVI023CLI, with key field Cliente and description
     ''' Nombre. The code reads Valor1 and Valor2 back after the call as the chosen key and name.
     ''' Filling tbCliente and tbNombre raises their TextChanged handlers, so the name filter applies
     ''' at once. The grid itself reloads only when the client box is left or Enter is pressed there.
@@ -454,8 +454,8 @@ Public Class ucCXCDiaria : Inherits UserControl
     Private Sub btnBuscarCliente_Click(sender As Object, e As EventArgs) Handles btnBuscarCliente.Click
 
         Dim oBusquedaDeClientes As New clsBuscarCliente.clsBuscarCliente
-        Dim Tabla1 As Object = "AVI010PRV"
-        Dim CampoCVE1 As Object = "Proveedor"
+        Dim Tabla1 As Object = "AVI023CLI"
+        Dim CampoCVE1 As Object = "Cliente"
         Dim CampoDes1 As Object = "Nombre"
         Dim Valor1 As Object = Nothing
         Dim Valor2 As Object = Nothing

@@ -125,4 +125,36 @@ Public Class Prueba009CobranzaDiaria
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The customer box takes the customer's number typed and Enter, and shows its name; its search
+    ''' button lists the customers by name, and the one picked comes into the number and name boxes.
+    ''' </summary>
+    <Fact>
+    Public Sub ElClienteSeTecleaOSeBusca()
+        Using contestador As New ContestadorDeMensajes
+            Dim venta As Integer, pantalla As Form = Nothing
+            Dim mdi = Abrir(venta, pantalla)
+            Dim cliente = CStr(Prueba096Clientes.Consulta("SELECT Cliente FROM VentasE WHERE IdVentaE = @v0", venta)(0))
+            Dim clave = Prueba046Catalogos.Caja(pantalla, "tbCliente"), nombre = Prueba046Catalogos.Caja(pantalla, "tbNombre")
+            Sesion.Escribir(clave, cliente, ChrW(13))
+            Assert.Equal("CLIENTE COBRANZA", nombre.Text)
+
+            clave.Text = ""
+            Dim listados As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmBuscar",
+                Sub(b)
+                    Sesion.Escribir(Prueba046Catalogos.Caja(b, "tbCadena"), "CLIENTE COBRANZA", ChrW(13))
+                    Dim lista = CType(Prueba046Catalogos.Caja(b, "dgvRegistros"), DataGridView)
+                    listados = lista.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value).Trim).Distinct().ToArray()
+                    lista.CurrentCell = lista.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = cliente).Cells(0)
+                    CType(Prueba046Catalogos.Caja(b, "btnAceptar"), Button).PerformClick()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(pantalla, "btnBuscarCliente"), Button).PerformClick()
+            Assert.Equal({"CLIENTE COBRANZA"}, listados)
+            Assert.Equal({cliente, "CLIENTE COBRANZA"}, {clave.Text, nombre.Text})
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
