@@ -190,8 +190,8 @@ Partial Public Class ucHorario
                     MsgBox("Especifique los horarios correspondientes y de CLICK en el botón [GUARDAR]", vbInformation, "ESTABLEZCA HORARIOS")
                     InicializarNUDS()
                     ' pDiaEnProceso is the only place btnGuardarClick looks for its target row.
-                    ' Selecting a different day afterwards shows that day's values but does not
-                    ' move where they are saved.
+                    ' Selecting a different day afterwards shows that day's values and makes it the
+                    ' day saved.
                     pDiaEnProceso = e.Index
                     gbHorario.Enabled = True
                 End If
@@ -262,9 +262,10 @@ Partial Public Class ucHorario
         If Indice = -1 Then
             Exit Sub
         Else
-            ' Selection only displays values. Unsaved changes in the editors are overwritten
-            ' without a prompt.
+            ' Selection displays the day's values and makes it the day Guardar writes. Unsaved
+            ' changes in the editors are overwritten without a prompt.
             MoverArrayANuds(Indice)
+            pDiaEnProceso = Indice
         End If
     End Sub
 #End Region 'SUCESOS

@@ -228,8 +228,9 @@ Public Class PruebaPersonal
     End Sub
     ''' <summary>
     ''' Personal > Catálogos > Horarios: Nuevo asks for a day with hours (a schedule with none is
-    ''' refused); Monday's first shift, kept with Guardar, is saved with the schedule; Modificar
-    ''' brings it and saves the new description and Monday's new exit hour on Monday; Borrar
+    ''' refused); Monday's and Tuesday's first shifts, each kept with Guardar, are saved with the
+    ''' schedule; Modificar brings it and saves the new description, Monday's new exit hour on
+    ''' Monday and, once Tuesday is selected, Tuesday's new entry hour on Tuesday only; Borrar
     ''' deletes it with its days.
     ''' </summary>
     <Fact>
@@ -249,6 +250,10 @@ Public Class PruebaPersonal
                                                             PonerHora(f, "nudHHSalida1", 18)
                                                             PonerHora(f, "nudMMSalida1", 30)
                                                             Pulsar(f, "btnGuardar")
+                                                            CType(Caja(f, "clbSemana"), CheckedListBox).SetItemChecked(1, True)
+                                                            PonerHora(f, "nudHHIngreso1", 10)
+                                                            PonerHora(f, "nudHHSalida1", 18)
+                                                            Pulsar(f, "btnGuardar")
                                                             Pulsar(f, "btnAceptar")
                                                             If f.Visible Then f.Close()
                                                         End Sub)
@@ -258,25 +263,30 @@ Public Class PruebaPersonal
             Dim numero As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero (\d+)").Groups(1).Value)
             Assert.Equal(descripcion, Consulta("SELECT Descripcion FROM AVI082HOR WHERE IdHorarioE = @v0", numero)(0))
             Assert.Equal({9, 0, 18, 30}, Consulta("SELECT HHIngreso1, MMIngreso1, HHSalida1, MMSalida1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 1", numero).Select(Function(c) CInt(c)))
-            Assert.Equal(0, CInt(Consulta("SELECT HHIngreso1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 2", numero)(0)))
+            Assert.Equal(0, CInt(Consulta("SELECT HHIngreso1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 3", numero)(0)))
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero)
 
             Seleccionar(dgv, numero)
-            Dim traida As Decimal = -1
+            Dim traida As Decimal = -1, martes As Decimal = -1
             Prueba046Catalogos.CuandoAbra("frmHorario", Sub(f)
                                                             traida = CType(Caja(f, "nudHHSalida1"), NumericUpDown).Value
                                                             Caja(f, "tbDescripcion").Text = descripcion & " B"
                                                             PonerHora(f, "nudHHSalida1", 19)
                                                             Pulsar(f, "btnGuardar")
+                                                            CType(Caja(f, "clbSemana"), CheckedListBox).SelectedIndex = 1
+                                                            martes = CType(Caja(f, "nudHHIngreso1"), NumericUpDown).Value
+                                                            PonerHora(f, "nudHHIngreso1", 11)
+                                                            Pulsar(f, "btnGuardar")
                                                             Pulsar(f, "btnAceptar")
                                                             If f.Visible Then f.Close()
                                                         End Sub)
             Pulsar(lista, "btnModificar")
-            Assert.Equal(18D, traida)
+            Assert.Equal({18D, 10D}, {traida, martes})
             Assert.Contains("[" & numero & "] se actualizo correctamente", contestador.Mensajes.Last())
             Assert.Equal(descripcion & " B", Consulta("SELECT Descripcion FROM AVI082HOR WHERE IdHorarioE = @v0", numero)(0))
             Assert.Equal({9, 19, 30}, Consulta("SELECT HHIngreso1, HHSalida1, MMSalida1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 1", numero).Select(Function(c) CInt(c)))
-            Assert.Equal({0, 0}, Consulta("SELECT MAX(HHIngreso1), MAX(HHSalida1) FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia > 1", numero).Select(Function(c) CInt(c)))
+            Assert.Equal({11, 18}, Consulta("SELECT HHIngreso1, HHSalida1 FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia = 2", numero).Select(Function(c) CInt(c)))
+            Assert.Equal({0, 0}, Consulta("SELECT MAX(HHIngreso1), MAX(HHSalida1) FROM AVI082HORD WHERE IdHorarioE = @v0 AND Dia > 2", numero).Select(Function(c) CInt(c)))
 
             Seleccionar(dgv, numero)
             contestador.Respuesta = DialogResult.Yes
