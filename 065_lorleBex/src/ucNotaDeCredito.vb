@@ -36,7 +36,8 @@ Public Class ucNotaDeCredito
     Dim pIdNDC                          As Integer = 0
     ''' <summary>
     ''' Selects the mode in InicializarControl and btnAceptarClick: 2 starts a blank note and 3, 4
-    ''' and 5 work on an existing one. With 5, btnNDCSimple reprints instead of saving.
+    ''' and 5 work on an existing one. With 5, btnNDCSimple reprints instead of saving; with 4 it
+    ''' deletes.
     ''' </summary>
     Dim pProcesoDeOperacion             As Integer = 0
     ''' <summary>
@@ -743,15 +744,17 @@ Public Class ucNotaDeCredito
     End Sub
 
     ''' <summary>
-    ''' In consult mode the saved note is reprinted. Otherwise the inputs are checked and the note
-    ''' is saved and printed, and the control closes only when GenerarNDCSimple returns an empty
-    ''' code.
+    ''' In consult mode the saved note is reprinted and in delete mode it is deleted after its
+    ''' confirmation (btnAceptarClick). Otherwise the inputs are checked and the note is saved and
+    ''' printed, and the control closes only when GenerarNDCSimple returns an empty code.
     ''' </summary>
     Private Sub btnGenerarNDCSimple()
         Dim iNDC As Integer = 0
         If IsNumeric(tbNDC.Text) Then iNDC = tbNDC.Text
         If pProcesoDeOperacion = 5 Then
             ImprimirNotaDeCreditoSimple(iNDC)
+        ElseIf pProcesoDeOperacion = 4 Then
+            btnAceptarClick()
         Else
             If ValidarInformacionIntroducida() Then
                 If GenerarNDCSimple.ToString.Trim.Length = 0 Then

@@ -287,6 +287,38 @@ Public Class Prueba065NotasDeCredito
         End Using
     End Sub
     ''' <summary>
+    ''' Borrar on a note not applied opens it in its delete mode, where its button asks for the
+    ''' confirmation: answered No the note stays and the editor open; answered Yes the note and its
+    ''' line are deleted and the editor closes.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaNotaNoAplicadaSeBorraTrasSuConfirmacion()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim Cliente As Integer, IdVentaE As Integer
+            Dim f = Devolver(mdi, "VenNDCDevolucion", Cliente, IdVentaE,
+                Sub(d)
+                    Prueba046Catalogos.CuandoAbra("frmReporteNotaDeCredito", Sub(v) v.Close())
+                    CType(Caja(d, "btnNDCSimple"), Button).PerformClick()
+                End Sub)
+            Dim IdNDCE = CInt(Prueba046Catalogos.Consulta("SELECT IdNDCE FROM NotasDeCreditoE WHERE Cliente = @v", Cliente)(0))
+            CType(Caja(f, "btnBorrar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim Editor = Application.OpenForms.Cast(Of Form).First(Function(x) x.Name = "frmNotaDeCredito" AndAlso x.Visible)
+            contestador.Respuesta = DialogResult.No
+            CType(Caja(Editor, "btnNDCSimple"), Button).PerformClick()
+            Assert.Contains("será eliminada", contestador.Mensajes.Last())
+            Assert.True(Editor.Visible)
+            Assert.Equal(1, CInt(Prueba046Catalogos.Consulta("SELECT COUNT(*) FROM NotasDeCreditoE WHERE IdNDCE = @v", IdNDCE)(0)))
+            contestador.Respuesta = DialogResult.Yes
+            CType(Caja(Editor, "btnNDCSimple"), Button).PerformClick()
+            Assert.False(Editor.Visible)
+            Assert.Equal(0, CInt(Prueba046Catalogos.Consulta("SELECT COUNT(*) FROM NotasDeCreditoE WHERE IdNDCE = @v", IdNDCE)(0)))
+            Assert.Equal(0, CInt(Prueba046Catalogos.Consulta("SELECT COUNT(*) FROM NotasDeCreditoD WHERE IdNDCE = @v", IdNDCE)(0)))
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
     ''' The pieces already returned count: the last P1 of the sale is returned in a second note,
     ''' which keeps that one piece and its value; the sale then shows as partly returned (2 of its 3
     ''' pieces) and its P1 line as wholly returned, whose pieces the picker no longer lets be chosen.
