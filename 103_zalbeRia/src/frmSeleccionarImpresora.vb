@@ -61,7 +61,9 @@ Public Class frmSeleccionarImpresora
 
         Me.tbSalir.Text = "A"
 
-        ' Hidden rather than closed, so the caller can still read tbSalir.
+        ' Hidden and closed (Mono ends a modal dialog only when it closes); a dialog shown modally
+        ' is not disposed on closing, so the caller can still read tbSalir.
         Me.Hide()
+        Me.Close()
     End Sub
 End Class

@@ -169,6 +169,11 @@ Partial Public Class ucReimprimirVenta
     ''' </summary>
     Private Sub ReimprimirTicket(ByVal IdVentaE As Integer)
         Dim Ancho As New frmSeleccionarImpresora
+        ' The dialog's width choices start hidden and disabled; the caller shows them, as 016's do.
+        For Each Opcion In {Ancho.rbtnITT48, Ancho.rbtnITT58, Ancho.rbtnITT80}
+            Opcion.Visible = True
+            Opcion.Enabled = True
+        Next
         Ancho.StartPosition = FormStartPosition.CenterScreen
         Ancho.ShowDialog(Me)
         If Ancho.tbSalir.Text = "A" Then

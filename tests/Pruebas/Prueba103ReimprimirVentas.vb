@@ -14,7 +14,8 @@ Public Class Prueba103ReimprimirVentas
 
     ''' <summary>
     ''' Ventas > Reimprimir ventas: a till's sales of the day are found, a sale's lines are shown,
-    ''' and its ticket is reprinted at the width chosen, holding the sale's lines.
+    ''' and its ticket is reprinted at the width clicked among the dialog's choices (58 mm), holding
+    ''' the sale's lines; the screen takes input again once the ticket's viewer closes.
     ''' </summary>
     <Fact>
     Public Sub ReimprimeElTicketDeUnaVentaDesdeElMenu()
@@ -41,18 +42,24 @@ Public Class Prueba103ReimprimirVentas
 
             ' The ticket of A at 58 mm.
             Dim detalle As String() = Nothing
-            Dim visor As String = Nothing
+            Dim visor As String = Nothing, opcion As Boolean, pestanas As String = ""
             Prueba046Catalogos.CuandoAbra("frmSeleccionarImpresora", Sub(d)
-                                                                       CType(Prueba046Catalogos.Caja(d, "rbtnITT58"), RadioButton).Checked = True
+                                                                       Dim De58 = CType(Prueba046Catalogos.Caja(d, "rbtnITT58"), RadioButton)
+                                                                       opcion = De58.Visible AndAlso De58.Enabled
+                                                                       De58.PerformClick()
                                                                        CType(Prueba046Catalogos.Caja(d, "btnAceptar"), Button).PerformClick()
                                                                    End Sub)
             Prueba046Catalogos.CuandoAbra("frmTicket", Sub(d)
                                                          detalle = PruebaReportes.Mostrado(d, "Detalle")
+                                                         pestanas = String.Join(",", CType(Prueba046Catalogos.Caja(d, "tcDatos"), TabControl).TabPages.Cast(Of TabPage).Select(Function(t) t.Name))
                                                          visor = d.Name
                                                          d.Close()
                                                      End Sub)
             ClicEnCelda(ventas, 22, 1)
             Assert.Equal("frmTicket", visor)
+            Assert.True(opcion)
+            Assert.Contains("rptEncabezadoTkt58.rpt: Membrete", pestanas)
+            Assert.True(mdi.Enabled AndAlso f.Enabled)
             Assert.Equal(2, detalle.Length)
             Assert.Contains(detalle, Function(r) r.Contains("PRODUCTO P1"))
             Assert.Equal("1", GetSetting("AVI7", "RV", "TKT58", "0"))
