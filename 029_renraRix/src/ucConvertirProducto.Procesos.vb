@@ -136,10 +136,10 @@ Partial Public Class ucConvertirProducto
     End Function
 
     ''' <summary>
-    ''' Writes the two documents (store, date, amounts to convert and converted, currency and
-    ''' exchange rate of the purchase row): the CR takes out of each selected line the quantity
-    ''' taken (ps_Cantidad), the CA puts in the pieces it gives (ps_CantidadConvertida). True when
-    ''' the header was written ("Resultado" = "OK").
+    ''' Writes the two documents (store, supplier typed or searched, date, amounts to convert and
+    ''' converted, currency and exchange rate of the purchase row): the CR takes out of each selected
+    ''' line the quantity taken (ps_Cantidad), the CA puts in the pieces it gives
+    ''' (ps_CantidadConvertida). True when the header was written ("Resultado" = "OK").
     ''' </summary>
     Private Function GrabarConversion() As Boolean
         Dim NImporteConvertir As Decimal = 0D
@@ -151,7 +151,7 @@ Partial Public Class ucConvertirProducto
         If IsNumeric(dgvCompras.Item(rc_TipoCambio, pRCompras).Value) Then NTipoDeCambio = dgvCompras.Item(rc_TipoCambio, pRCompras).Value
 
         Dim dr As OleDb.OleDbDataReader = oMantCompras.GrabarConversionE(pBaseDeDatos, pServidor, pAlmacen, pAlmacenNombre, dtpFecha.Value,
-                                                                           NImporteConvertir, NImporteConvertido, CMoneda, NTipoDeCambio, pUsuario)
+                                                                           NImporteConvertir, NImporteConvertido, CMoneda, NTipoDeCambio, pUsuario, Val(tbProveedor.Text))
         If Not dr.HasRows Then Return False
         dr.Read()
         If dr("Resultado") <> "OK" Then Return False

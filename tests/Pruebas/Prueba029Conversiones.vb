@@ -26,7 +26,7 @@ Public Class Prueba029Conversiones
     ''' <summary>
     ''' 4 of the 10 boxes (cost 60) of a purchase of the supplier are split into 12 pieces each: the
     ''' box leaves stock by 4 and 48 pieces at 5 enter it; the list shows the CR with -4 and the CA
-    ''' with 48 pieces, and the CA is consulted with its pieces.
+    ''' with 48 pieces, both of the supplier typed, and the CA is consulted with its pieces.
     ''' </summary>
     <Fact>
     Public Sub CuatroCajasSeConviertenEnPiezas()
@@ -103,6 +103,7 @@ Public Class Prueba029Conversiones
                 Assert.Equal(1, lista.Rows.Count)
                 Assert.Equal(CStr(documento(1)), CStr(lista(5, 0).Value))
                 Assert.Equal(CDec(documento(2)), CDec(lista(15, 0).Value))
+                Assert.Equal(929, CInt(Consulta("SELECT Proveedor FROM AVI014COM WHERE IdCompraE = @v0", documento(0))(0)))
             Next
 
             Prueba046Catalogos.CuandoAbra("frmConvertirMBC",

@@ -30,7 +30,7 @@ Public Class Prueba083Estructuras
 
             ' Without a last level the structure is refused; with level 2 as the last it is saved.
             CuandoAbra("frmCapturarEstructura", Sub(f)
-                                                    Caja(f, "tbUso").Text = "P"
+                                                    Sesion.Escribir(Caja(f, "tbUso"), "Ferreteria")
                                                     Nivel(f, 1, 2, "DEPARTAMENTO")
                                                     Nivel(f, 2, 3, "FAMILIA")
                                                     Aceptar(f)
@@ -43,15 +43,16 @@ Public Class Prueba083Estructuras
             Dim id = CInt(Consulta("SELECT MAX(Id) FROM AVI015CNF")(0))
             Assert.True(id > antes)
             Dim Fila = Function() Consulta("SELECT CONCAT_WS('|', Uso, TipoDeCaracteresN1, CantidadDeCaracteresN1, DescripcionN1, UsarTablaN1, UltimoNivelN2 + 0, TipoDeCaracteresN2, CantidadDeCaracteresN2, DescripcionN2, UsarTablaN2, CantidadDeCaracteresN3) FROM AVI015CNF WHERE Id = @v", id)
-            Assert.Equal("P|N|2|DEPARTAMENTO|AVI015CNFN1|1|N|3|FAMILIA|AVI015CNFN2|0", Fila()(0))
+            Assert.Equal("Ferreteria|N|2|DEPARTAMENTO|AVI015CNFN1|1|N|3|FAMILIA|AVI015CNFN2|0", Fila()(0))
 
             ' The list reloads once the editor closes; Modificar on the structure's row brings it.
             Dim renglon = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = id).Index
+            Assert.Equal("Ferreteria", dgv(1, renglon).Value)
             Dim Clic = Sub() CType(dgv.GetType().GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance), Reflection.MethodInfo).Invoke(dgv, {New DataGridViewCellEventArgs(1, renglon)})
             Clic()
             Dim traida As String = Nothing
             CuandoAbra("frmCapturarEstructura", Sub(f)
-                                                    traida = Caja(f, "tbDescripcionN2").Text
+                                                    traida = Caja(f, "tbUso").Text & "|" & Caja(f, "tbDescripcionN2").Text
                                                     Caja(f, "tbDescripcionN2").Text = "LINEA"
                                                     ' The editor brings the levels back, not their tables: they are picked again.
                                                     CType(Caja(f, "cmbTablaAUtilizarN1"), ComboBox).SelectedIndex = 0
@@ -59,8 +60,8 @@ Public Class Prueba083Estructuras
                                                     Aceptar(f)
                                                 End Sub)
             CType(Caja(lista, "btnModificar"), Button).PerformClick()
-            Assert.Equal("FAMILIA", traida)
-            Assert.Equal("P|N|2|DEPARTAMENTO|AVI015CNFN1|1|N|3|LINEA|AVI015CNFN2|0", Fila()(0))
+            Assert.Equal("Ferreteria|FAMILIA", traida)
+            Assert.Equal("Ferreteria|N|2|DEPARTAMENTO|AVI015CNFN1|1|N|3|LINEA|AVI015CNFN2|0", Fila()(0))
             Assert.Equal(id, CInt(Consulta("SELECT MAX(Id) FROM AVI015CNF")(0)))
 
             Clic()

@@ -808,7 +808,7 @@ Public Class clsMantCompras
     Public Function GrabarConversionE(ByVal BDD As String, ByVal SVR As String, ByVal AlmacenOrigen As Integer, ByVal AlmacenNombre As String, _
                               ByVal FechaPedido As Object, ByVal TotalPedido As Decimal, ByVal TotalSurido As Decimal, _
                               ByVal Moneda As String, ByVal TipoCambio As Decimal, _
-                              ByVal Usuario As String) As OleDbDataReader
+                              ByVal Usuario As String, ByVal Proveedor As Integer) As OleDbDataReader
 
         Dim oConn As New OleDbConnection
         Dim oCmd As New OleDbCommand
@@ -824,6 +824,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Moneda", Moneda)
         oCmd.Parameters.AddWithValue("@TipoCambio", TipoCambio)
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
+        oCmd.Parameters.AddWithValue("@Proveedor", Proveedor)
         Call AbrirConexion(oConn)
         Return oCmd.ExecuteReader
 

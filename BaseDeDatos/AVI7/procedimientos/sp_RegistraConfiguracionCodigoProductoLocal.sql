@@ -3,7 +3,7 @@
 -- que manda tras la tabla de cada nivel el indicador de último nivel del siguiente).
 DROP PROCEDURE IF EXISTS sp_RegistraConfiguracionCodigoProductoLocal;
 DELIMITER //
-CREATE PROCEDURE sp_RegistraConfiguracionCodigoProductoLocal(IN pId INT, IN pUso VARCHAR(1), IN pTdCN1 VARCHAR(1), IN pCdCN1 INT, IN pDscN1 VARCHAR(60),
+CREATE PROCEDURE sp_RegistraConfiguracionCodigoProductoLocal(IN pId INT, IN pUso TEXT, IN pTdCN1 VARCHAR(1), IN pCdCN1 INT, IN pDscN1 VARCHAR(60),
     IN pTblN1 VARCHAR(30), IN pUNN2 BOOLEAN, IN pTdCN2 VARCHAR(1), IN pCdCN2 INT,
     IN pDscN2 VARCHAR(60), IN pTblN2 VARCHAR(30), IN pUNN3 BOOLEAN, IN pTdCN3 VARCHAR(1),
     IN pCdCN3 INT, IN pDscN3 VARCHAR(60), IN pTblN3 VARCHAR(30), IN pUNN4 BOOLEAN,
