@@ -67,7 +67,8 @@ Public Class Prueba004Productos
     End Function
 
     ''' <summary>
-    ''' The catalogue finds the bought product by its code; Modificar opens it in the editor, where
+    ''' The catalogue finds the bought product by its code; Modificar opens it in the editor (its SAT
+    ''' key shown with its name), where
     ''' the new description and the price typed for list 1 (095's capture) are saved on its purchase
     ''' line, product and price list, the line keeping its unit cost (5 pieces at 80.00); the
     ''' catalogue then finds it by part of its new description.
@@ -85,7 +86,7 @@ Public Class Prueba004Productos
             Dim leido As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmProducto",
                 Sub(editor)
-                    leido = Caja(editor, "tbProducto").Text & "|" & Caja(editor, "tbCosto").Text & "|" & Caja(editor, "tbCostoTotal").Text
+                    leido = Caja(editor, "tbProducto").Text & "|" & Caja(editor, "tbCosto").Text & "|" & Caja(editor, "tbCostoTotal").Text & "|" & Caja(editor, "tbDescripcionSAT").Text
                     Caja(editor, "tbDescripcion").Text = nueva
                     ' The price of list 1 and the transferred tax of the first rate, in the price capture.
                     Dim listas = CType(Caja(editor, "dgvListasDePrecios"), DataGridView)
@@ -96,7 +97,7 @@ Public Class Prueba004Productos
                 End Sub)
             rejilla.CurrentCell = rejilla(0, 0)
             CType(Caja(f, "btnModificar"), Button).PerformClick()
-            Assert.Equal(producto & "|80.00|400.00", leido)
+            Assert.Equal(producto & "|80.00|400.00|Tornillos", leido)
             Assert.Empty(contestador.Mensajes)
             Esperar(Function() Consulta("SELECT Precio FROM AVI015PLP WHERE Producto = @v0 AND Lista = 1", producto) IsNot Nothing)
             Assert.Equal({nueva, "5", "80"}, Consulta("SELECT Descripcion, Cantidad, Costo FROM AVI014COMD WHERE Producto = @v0", producto).Select(Function(c) If(TypeOf c Is Decimal, CDec(c).ToString("0.##"), CStr(c))))

@@ -28,8 +28,8 @@ Public Class Prueba031Kits
     ''' <summary>
     ''' Aceptar with no code shows the code's message (its box answered with its button) and saves
     ''' nothing; then the kit's code, description and place are typed, two bought products are added
-    ''' with their quantities (the first picked in the product search, the second typed by its
-    ''' alternate code, which brings its own code) and
+    ''' (the first picked in the product search, the second typed by its
+    ''' alternate code, which brings its own code), their quantities typed, and
     ''' Calcular gives the kits their stock makes; Aceptar saves the kit's line
     ''' and its two products, the list shows it, Modificar brings it back and the Borrar of one of its
     ''' products takes that one off the kit.
@@ -96,7 +96,7 @@ Public Class Prueba031Kits
                         contestador.Mensajes.Clear()
                         For Each p In {"", "2", "A" & tuerca, "3"}.Select(Function(x, i) New With {x, i}).GroupBy(Function(a) a.i \ 2)
                             If p(0).x <> "" Then Teclear(Caja(f, "tbProductoKit"), p(0).x)
-                            Caja(f, "tbCantidadKit").Text = p(1).x
+                            Sesion.Escribir(Caja(f, "tbCantidadKit"), p(1).x)
                             CType(Caja(f, "btnAgregarProducto"), Button).PerformClick()
                         Next
                         ' The kit's price for list 1 and the transferred tax of the first rate (095's capture).

@@ -1,13 +1,14 @@
 -- Los datos de una partida de compra como los muestra el editor de productos (042
 -- clsMantCompras.DatosProductoIdCompraD; 004 ucProducto). Costo es el unitario que graba la
--- compra (057); CostoFinal, el total de la partida, que el editor divide entre la cantidad.
+-- compra (057); CostoFinal, el total de la partida, que el editor divide entre la cantidad;
+-- ClaveProdServDescripcion, el nombre de la clave en el catálogo del SAT.
 DROP PROCEDURE IF EXISTS sp_DatosProductoIdCompraD;
 DELIMITER //
 CREATE PROCEDURE sp_DatosProductoIdCompraD(IN pIdCompraE INT, IN pIdCompraD INT)
 BEGIN
     SELECT d.IdCompraE, d.IdCompraD, d.Producto, d.Descripcion, d.ClaveProdServ,
-           CAST(NULL AS CHAR(250)) AS ClaveProdServDescripcion, d.ClaveUnidad, d.CodigoAlterno AS `Codigo alterno`,
-           d.Presentacion, d.Contenido AS ContenidoDeLaPresentacion, d.Marca, d.Departamento, d.Familia,
+           c.Descripcion AS ClaveProdServDescripcion, d.ClaveUnidad, d.CodigoAlterno AS `Codigo alterno`,
+           d.Presentacion, COALESCE(p.`Permite fracciones`, 0) AS `Permite fracciones`, d.Contenido AS ContenidoDeLaPresentacion, d.Marca, d.Departamento, d.Familia,
            d.Almacen AS AlmacenDeposito, d.Nave AS NaveDeposito, d.Zona AS ZonaDeposito, d.Modelo, d.Color, d.Talla,
            d.Alto AS AltoProducto, d.Ancho AS AnchoProducto, d.Largo AS LargoProducto, d.Volumen AS VolumenProducto,
            d.Moneda, d.Moneda AS MonedaDescripcion, d.Costo, d.Costo * d.TipoCambio AS CostoMN,
@@ -19,6 +20,8 @@ BEGIN
            s2.Descripcion AS ProductoSimilar2Descripcion, d.ProductoSimilar3, s3.Descripcion AS ProductoSimilar3Descripcion,
            d.Usuario, d.`Fecha de actualizacion` AS FechaDeActualizacion
       FROM AVI014COMD d
+      LEFT JOIN SAT.SATClaveProdServ c ON c.ClaveProdServ = d.ClaveProdServ
+      LEFT JOIN AVI009PRE p ON p.Presentacion = d.Presentacion
       LEFT JOIN AVI015PRO s1 ON s1.Producto = d.ProductoSimilar1
       LEFT JOIN AVI015PRO s2 ON s2.Producto = d.ProductoSimilar2
       LEFT JOIN AVI015PRO s3 ON s3.Producto = d.ProductoSimilar3
