@@ -353,8 +353,8 @@ Partial Public Class ucCapturaDeAbonos
     End Function
 
     ''' <summary>
-    ''' The cash amount comes from tbTotalDelPagoMN, not from IMN. The rate is fixed at 1, so the
-    ''' foreign and national amounts written are the same.
+    ''' The cash written is IMN, the cash the user gave, up to what the notes and documents left
+    ''' unpaid. The rate is fixed at 1, so the foreign and national amounts written are the same.
     ''' </summary>
     Private Function RegistrarEfectivoPagado(ByVal IdAbonoE As Integer, ByRef IMN As Decimal, ByVal ImporteDocumento As Decimal, ByVal ImporteDocumentoMN As Decimal,
                                              ByRef ImporteCubierto As Decimal, ByRef ImporteCubiertoMN As Decimal, ByVal MDP As String,
@@ -418,7 +418,7 @@ Partial Public Class ucCapturaDeAbonos
 
 
             'Si el Efectivo es mayor a cero, liquidamos con lo que se pueda
-            ImporteL = TotalDelPagoMNFD
+            ImporteL = Math.Min(IMN, ImporteDocumentoMN - ImporteCubiertoMN)
 
             If ImporteL > 0 Then
                 'Liquidamos con lo que se pueda

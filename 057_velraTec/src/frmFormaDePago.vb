@@ -358,7 +358,9 @@ Public Class frmFormaDePago
                 If rsData("Resultado") = "NOK" Then
                     MsgBox("Error al registrar la forma de pago. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "FORMA DE PAGO NO REGISTRADA")
                 Else
-                    ' Reached for any Resultado other than "NOK".
+                    ' Reached for any Resultado other than "NOK". The method and form of payment
+                    ' chosen go on the purchase with its terms, as Modificar saves them.
+                    oMantCXP.ModificarCuentaPorPagar(pBDD, pSVR, pIdCompraE, pMDP, pFDP, Anticipo, pImporteCompra - Anticipo, Abonos, IIf(IsNothing(PDT), 0, PDT), APartirDe, pNombreDeUsuario, Now)
                     Dim Situacion = ""
 
                     If chbMarcarIngresado.Checked Then

@@ -24,13 +24,14 @@ Public Class Prueba052CuentasPorPagar
     End Function
 
     ''' <summary>
-    ''' A supplier and a purchase of Total on credit in Abonos instalments every 15 days from today,
-    ''' saved as the purchase screens save them; gives back IdCompraE.
+    ''' A supplier and a purchase of Total on credit in Abonos fortnightly instalments, the first due
+    ''' today, saved as the purchase screens save them; gives back IdCompraE.
     ''' </summary>
     Friend Shared Function CompraACredito(Nombre As String, Total As Decimal, Abonos As Integer, Optional APartirDe As Date = Nothing) As Integer
         Consulta($"INSERT INTO AVI010PRV (Nombre) SELECT '{Nombre}' WHERE NOT EXISTS (SELECT 1 FROM AVI010PRV WHERE Nombre = '{Nombre}')")
         Dim Proveedor As Integer = Consulta($"SELECT MAX(Proveedor) FROM AVI010PRV WHERE Nombre = '{Nombre}'")
-        If APartirDe = Nothing Then APartirDe = Today
+        Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15)")
+        If APartirDe = Nothing Then APartirDe = Today.AddDays(-15)
         Dim dr = New clsALVIVIO.clsMantCompras().RegistrarCompraEncabezado(Base, Servidor, 1, Proveedor, "CO", False, Today, "A", "1001", "R-1", Nothing, Nothing, Nothing, Total, Total, Today)
         dr.Read()
         Dim IdCompraE As Integer = dr("IdCompraE")
@@ -54,11 +55,11 @@ Public Class Prueba052CuentasPorPagar
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Pays the instalment on the given row of the payments grid with Importe in cash.</summary>
+    ''' <summary>Pays the instalment on the given row of the payments grid with Importe typed in cash.</summary>
     Private Shared Sub PagarAbono(pagos As DataGridView, renglon As Integer, importe As String)
         Prueba046Catalogos.CuandoAbra("frmCapturaDeAbonos",
             Sub(f)
-                Prueba046Catalogos.Caja(f, "tbImporteMN").Text = importe
+                Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbImporteMN"), importe)
                 CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
             End Sub)
         Pulsar(pagos, "OnCellContentClick", 7, renglon)
@@ -112,6 +113,30 @@ Public Class Prueba052CuentasPorPagar
             Assert.DoesNotContain(contestador.Mensajes, Function(m) m.Contains("no cubre"))
             mdi.Dispose()
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' An instalment of 36.50 paid with the supplier's credit note of 10.00 (the capture offers it,
+    ''' answered Yes) and 26.50 typed in cash: each part is stored once, the instalment is paid whole
+    ''' and the account owes the other instalment.
+    ''' </summary>
+    <Fact>
+    Public Sub UnAbonoSePagaConNotaDeCreditoYEfectivo()
+        Dim Nombre As String = "PROVEEDOR NOTA Y EFECTIVO " & Now.Ticks
+        Dim IdCompraE = CompraACredito(Nombre, 73D, 2)
+        Call New clsGARLERA7N.clsMantNDCProveedor().GrabarNDCProveedor(Base, Servidor, Consulta($"SELECT Proveedor FROM AVI014COM WHERE IdCompraE = {IdCompraE}"), "DEVOLUCION", Today, "R", Nothing, Nothing, "MXN", 1D, Nothing, 10D, "CAJERO1").Close()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = MenuPrincipal()
+            Dim f = CuentasDe(mdi, Nombre)
+            Dim cuentas = CType(Prueba046Catalogos.Caja(f, "dgvCuentasPorPagar"), DataGridView)
+            Pulsar(cuentas, "OnCellClick", 2, Fila(cuentas, IdCompraE).Index)
+            PagarAbono(CType(Prueba046Catalogos.Caja(f, "dgvPagosCXP"), DataGridView), 0, "26.50")
+            Assert.Contains(contestador.Mensajes, Function(m) m.StartsWith("El cliente tiene notas de credito vigentes"))
+            Assert.Equal("36.50", Fila(cuentas, IdCompraE).Cells(12).Value)
+            mdi.Dispose()
+        End Using
+        Assert.Equal("10.00|26.50", Consulta($"SELECT GROUP_CONCAT(FORMAT(PagadoMN, 2) ORDER BY IdPago SEPARATOR '|') FROM AVI016PAG WHERE IdCompraE = {IdCompraE}"))
+        Assert.Equal(36.5D, CDec(Consulta($"SELECT ImporteDelPago FROM AVI016CPG WHERE IdCompraE = {IdCompraE} AND IdAbonoE = 1")))
     End Sub
 
     ''' <summary>

@@ -203,13 +203,14 @@ Public Class Prueba057Compras
 
     ''' <summary>
     ''' Aceptar on a purchase of two products opens frmFormaDePago; paid in instalments (PPD), two
-    ''' every fifteen days, it writes the purchase's payable for its total with its two instalments.
+    ''' every fifteen days, it writes the purchase's payable for its total with its two instalments on
+    ''' the dates the screen shows, the first a fortnight after the start.
     ''' </summary>
     <Fact>
     Public Sub UnaCompraACreditoGrabaSuCuentaPorPagar()
         Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15), (30, 'MENSUAL', 30)")
         Dim lineas = {New Object() {"C" & (Now.Ticks Mod 100000000L), 10D, 2.5D, "CLAVO 3"""}, New Object() {"D" & (Now.Ticks Mod 100000000L), 4D, 12D, "TUERCA 3/8"}}
-        Dim total As String = Nothing
+        Dim total As String = Nothing, fechas As String = Nothing
         Dim errores As New List(Of String)
         Dim mensajes As New List(Of String)
         CapturarCompra("R-300", lineas, mensajes,
@@ -226,6 +227,7 @@ Public Class Prueba057Compras
                             CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PPD"
                             CType(Caja(p, "nudAbonos"), NumericUpDown).Value = 2
                             CType(Caja(p, "cmbPeriodoDeTiempo"), ComboBox).SelectedValue = 15
+                            fechas = String.Join("|", CType(Caja(p, "dgvPagos"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
                             CType(Caja(p, "btnAceptar"), Button).PerformClick()
                         Catch ex As Exception
                             errores.Add(ex.ToString())
@@ -241,6 +243,8 @@ Public Class Prueba057Compras
         Dim cuenta = Consulta("SELECT TotalAPagar, CantidadDeAbonos, PeriodoDeTiempo, (SELECT COUNT(*) FROM AVI016CPG g WHERE g.IdCompraE = x.IdCompraE) FROM AVI016CXP x WHERE IdCompraE = @v0", compra(0))
         Assert.Equal(CDec(total), CDec(cuenta(0)))
         Assert.Equal({2, 15, 2}, {CInt(cuenta(1)), CInt(cuenta(2)), CInt(cuenta(3))})
+        Assert.StartsWith(Today.AddDays(15).ToString("yyyy-MM-dd") & "|", fechas)
+        Assert.Equal(fechas, CStr(Consulta("SELECT GROUP_CONCAT(DATE_FORMAT(FechaProgramada, '%Y-%m-%d') ORDER BY IdAbonoE SEPARATOR '|') FROM AVI016CPG WHERE IdCompraE = @v0", compra(0))(0)))
     End Sub
 
     ''' <summary>

@@ -458,7 +458,8 @@ Public Class PruebaExistencias
     ''' to; the transfer is refused without a receiving warehouse, then 4 and 2 pieces are sent to the
     ''' other: the sender's stock goes down by them, the receiver's up, and the list shows the shipment.
     ''' Logged in at the receiving branch, Ingresar on the shipment's entry opens the receiving screen
-    ''' with the branch's name.
+    ''' with the branch's name; its lines validated, it is received paid in one exhibition (PUE) in
+    ''' cash (01), the method and form stored on the entry.
     ''' </summary>
     <Fact>
     Public Sub UnaTransferenciaMueveLaExistenciaEntreAlmacenes()
@@ -471,7 +472,8 @@ Public Class PruebaExistencias
             Prueba046Catalogos.Consulta($"INSERT INTO AVI014COM (Almacen, Proveedor, Fecha) VALUES ({origen}, 1, NOW())")
             For Each producto In {marca & "A", marca & "B"}
                 Prueba046Catalogos.Consulta("INSERT INTO AVI015PRO (Producto, Descripcion) VALUES (@v, 'CLAVO')", producto)
-                Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, Cantidad, Costo, Importe) SELECT MAX(IdCompraE), @v, 'CLAVO', 10, 3, 30 FROM AVI014COM", producto)
+                Prueba046Catalogos.Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, ClaveProdServ, ClaveUnidad, Presentacion, Departamento, Familia, Cantidad, Costo, Importe) " &
+                                            "SELECT MAX(IdCompraE), @v, 'CLAVO', '31161500', 'H87', 1, 1, 1, 10, 3, 30 FROM AVI014COM", producto)
             Next
             Dim mdi = SesionEn(origen)
             Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "ComTransferenciaDeProducto")
@@ -508,12 +510,25 @@ Public Class PruebaExistencias
             Prueba046Catalogos.CuandoAbra("frmIngresarTransferencia",
                 Sub(i)
                     recibe = Prueba046Catalogos.Caja(i, "tbAlmacenNombre").Text
-                    i.Close()
+                    CType(Prueba046Catalogos.Caja(i, "btnValidarInformacion"), Button).PerformClick()
+                    Prueba046Catalogos.CuandoAbra("frmFormaDePago",
+                        Sub(p)
+                            CType(Prueba046Catalogos.Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PUE"
+                            CType(Prueba046Catalogos.Caja(p, "cmbFDP"), ComboBox).SelectedValue = "01"
+                            CType(Prueba046Catalogos.Caja(p, "chbMarcarIngresado"), CheckBox).Checked = True
+                            CType(Prueba046Catalogos.Caja(p, "btnAceptar"), Button).PerformClick()
+                            If p.Visible Then p.Close()
+                        End Sub)
+                    CType(Prueba046Catalogos.Caja(i, "btnAceptar"), Button).PerformClick()
+                    If i.Visible Then i.Close()
                 End Sub)
             Entrar(rejilla, entrada.Index, 1)
             CType(Prueba046Catalogos.Caja(lista, "btnIngresarTransferencia"), Button).PerformClick()
             Assert.Equal("DESTINO " & destino, recibe)
-            Assert.Equal(2, contestador.Mensajes.Count)
+            Assert.Equal(4, contestador.Mensajes.Count)
+            Assert.StartsWith("Productos con información completa", contestador.Mensajes(2))
+            Assert.StartsWith("Proceso Terminado", contestador.Mensajes(3))
+            Assert.Equal({"PUE", "01", "I"}, Prueba046Catalogos.Consulta("SELECT MetodoDePago, FormaDePago, Situacion FROM AVI014COM WHERE IdCompraE = @v", entrada.Cells(0).Value).Select(Function(v) v.ToString()))
             mdi.Dispose()
         End Using
     End Sub

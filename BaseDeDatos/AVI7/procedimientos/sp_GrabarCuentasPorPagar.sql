@@ -1,7 +1,7 @@
 -- Abre la cuenta por pagar de una compra y su calendario: lo que queda tras el anticipo se reparte
--- en CantidadDeAbonos abonos iguales (el último lleva el residuo), cada PeriodoDeTiempo días a
--- partir de APartirDe; un pago en una sola exhibición (sin abonos) no lleva calendario (042
--- clsMantCXP.GrabarCuentaPorPagar).
+-- en CantidadDeAbonos abonos iguales (el último lleva el residuo), el primero un periodo después de
+-- APartirDe, como los muestra 057 frmFormaDePago (los días del periodo se leen en PeriodosDeTiempo);
+-- un pago en una sola exhibición (sin abonos) no lleva calendario (042 clsMantCXP.GrabarCuentaPorPagar).
 DROP PROCEDURE IF EXISTS sp_GrabarCuentasPorPagar;
 DELIMITER //
 CREATE PROCEDURE sp_GrabarCuentasPorPagar(IN pIdCompraE INT, IN pMoneda VARCHAR(3), IN pTipoCambio DECIMAL(18,6),
@@ -10,7 +10,9 @@ CREATE PROCEDURE sp_GrabarCuentasPorPagar(IN pIdCompraE INT, IN pMoneda VARCHAR(
 BEGIN
     DECLARE vAbono INT DEFAULT 1;
     DECLARE vImporte DECIMAL(18,6);
+    DECLARE vDias INT;
     DECLARE EXIT HANDLER FOR SQLEXCEPTION BEGIN ROLLBACK; SELECT 'NOK' AS Resultado; END;
+    SELECT COALESCE(MAX(EquivalenciaEnDias), 0) INTO vDias FROM PeriodosDeTiempo WHERE Periodo = pPeriodoDeTiempo;
     START TRANSACTION;
     INSERT INTO AVI016CXP (IdCompraE, Moneda, TipoCambio, Anticipo, CantidadDeAbonos, PeriodoDeTiempo, APartirDe, TotalAPagar)
     VALUES (pIdCompraE, pMoneda, pTipoCambio, pAnticipo, pCantidadDeAbonos, pPeriodoDeTiempo, IFNULL(pAPartirDe, NOW()), pTotalAPagar);
@@ -18,7 +20,7 @@ BEGIN
     WHILE vAbono <= pCantidadDeAbonos DO
         INSERT INTO AVI016CPG (IdCompraE, IdAbonoE, FechaProgramada, TotalAPagar)
         VALUES (pIdCompraE, vAbono,
-                DATE_ADD(IFNULL(pAPartirDe, NOW()), INTERVAL IFNULL(pPeriodoDeTiempo, 0) * (vAbono - 1) DAY),
+                DATE_ADD(DATE(IFNULL(pAPartirDe, NOW())), INTERVAL vDias * vAbono DAY),
                 IF(vAbono = pCantidadDeAbonos, pTotalAPagar - pAnticipo - vImporte * (pCantidadDeAbonos - 1), vImporte));
         SET vAbono = vAbono + 1;
     END WHILE;

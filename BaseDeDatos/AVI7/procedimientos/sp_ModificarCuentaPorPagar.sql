@@ -10,7 +10,9 @@ CREATE PROCEDURE sp_ModificarCuentaPorPagar(IN pIdCompra INT, IN pMetodoDePago V
 BEGIN
     DECLARE vAbono INT DEFAULT 1;
     DECLARE vImporte DECIMAL(18,6);
+    DECLARE vDias INT;
     DECLARE EXIT HANDLER FOR SQLEXCEPTION BEGIN ROLLBACK; SELECT 'NOK' AS Resultado; END;
+    SELECT COALESCE(MAX(EquivalenciaEnDias), 0) INTO vDias FROM PeriodosDeTiempo WHERE Periodo = pPeriodoDeTiempo;
     START TRANSACTION;
     UPDATE AVI014COM
        SET MetodoDePago = IFNULL(NULLIF(pMetodoDePago, ''), MetodoDePago), FormaDePago = NULLIF(pFormaDePago, ''),
@@ -27,7 +29,7 @@ BEGIN
         SET vImporte = ROUND(pTotalAPagar / NULLIF(pCantidadDePagos, 0), 2);
         WHILE vAbono <= pCantidadDePagos DO
             INSERT INTO AVI016CPG (IdCompraE, IdAbonoE, FechaProgramada, TotalAPagar)
-            SELECT pIdCompra, vAbono, DATE_ADD(APartirDe, INTERVAL IFNULL(pPeriodoDeTiempo, 0) * (vAbono - 1) DAY),
+            SELECT pIdCompra, vAbono, DATE_ADD(DATE(APartirDe), INTERVAL vDias * vAbono DAY),
                    IF(vAbono = pCantidadDePagos, pTotalAPagar - vImporte * (pCantidadDePagos - 1), vImporte)
               FROM AVI016CXP WHERE IdCompraE = pIdCompra;
             SET vAbono = vAbono + 1;
