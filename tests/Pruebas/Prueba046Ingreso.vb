@@ -13,13 +13,16 @@ Public Class Prueba046Ingreso
     ''' (picked in the SAT search) is offered at the login: chosen there, the main window shows it in
     ''' its title, with the XML cache written, the local product copy (AVI7Lite.db) made anew from
     ''' the store's products and the exchange-rate combo filled (the national currency at 1 where no
-    ''' rate is recorded), and no message.
+    ''' rate is recorded), and no message. The administrator's group has every option authorised, so
+    ''' Main2 leaves every menu of the bar in view.
     ''' </summary>
     <Fact>
     Public Sub SeEntraConElAlmacenCreadoEnSuPantalla()
         Using contestador As New ContestadorDeMensajes
             Dim nombre = "TIENDA " & (Now.Ticks Mod 100000)
             Dim mdi = Sesion.Iniciar()
+            Dim Barra = CType(mdi.GetType().GetProperty("mnuMenuPrincipal", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mdi), MenuStrip)
+            Assert.All(Barra.Items.OfType(Of ToolStripMenuItem), Sub(m) Assert.True(m.Visible, m.Name))
             Dim lista As Form = Abrir(mdi, "AlmConAlmacenes")
             CuandoAbra("frmAlmacen", Sub(f)
                                          Try
