@@ -50,10 +50,59 @@ Public Class PruebaEmpleados
     End Sub
 
     ''' <summary>
+    ''' An employee added from Personal > Catálogos > Empleados with a user profile and a position
+    ''' becomes a user of the position's group: the profile logs in through frmLogin (the password
+    ''' typed twice at its first login) and the main window shows that group's menus only.
+    ''' </summary>
+    <Fact>
+    Public Sub EmpleadoConPerfilEntraConLosMenusDeSuPlaza()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = CStr(Now.Ticks Mod 100000000)
+            Dim perfil As String = "EMP" & marca
+            PruebaPersonal.Consulta("INSERT INTO AVI090GRU (Descripcion) VALUES (@v0)", "VENDEDORES " & marca)
+            Dim grupo = PruebaPersonal.Consulta("SELECT Grupo FROM AVI090GRU WHERE Descripcion = @v0", "VENDEDORES " & marca)(0)
+            PruebaPersonal.Consulta("INSERT INTO AVI092AUT (Grupo, Opcion, Autorizado) SELECT @v0, Opcion, 1 FROM AVI093OPC WHERE `Nombre en el menu` IN ('mnuVentas', 'VenCotizar')", grupo)
+            PruebaPersonal.Consulta("INSERT INTO AVI082HOR (Descripcion) VALUES (@v0)", "HORARIO " & marca)
+            PruebaPersonal.Consulta("INSERT INTO AVI084PLA (Almacen, Descripcion, Grupo, TipoEmpleado, Horario) SELECT 1, @v0, @v1, 1, IdHorarioE FROM AVI082HOR WHERE Descripcion = @v2", "VENDEDOR " & marca, grupo, "HORARIO " & marca)
+            Dim plaza = PruebaPersonal.Consulta("SELECT Plaza FROM AVI084PLA WHERE Descripcion = @v0", "VENDEDOR " & marca)(0)
+            Dim mdi = Sesion.Iniciar()
+            Dim Opcion = Function(m As Form, nombre As String) CType(m.GetType().GetProperty(nombre, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m), ToolStripMenuItem)
+            Opcion(mdi, "mnuPersonal").ShowDropDown()
+            Opcion(mdi, "PerCatalogo").ShowDropDown()
+            Assert.True(Opcion(mdi, "PerCatEmpleados").Visible)
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatEmpleados")
+            Prueba046Catalogos.CuandoAbra("frmEmpleado", Sub(f)
+                                                             Sesion.Escribir(Caja(f, "tbNombre"), "ANA " & marca)
+                                                             Sesion.Escribir(Caja(f, "tbApPaterno"), "LOPEZ")
+                                                             CType(Caja(f, "TabClientes"), TabControl).SelectedTab = CType(Caja(f, "tpPuestoDeTrabajo"), TabPage)
+                                                             CType(Caja(f, "cmbAlmacen"), ComboBox).SelectedIndex = -1
+                                                             CType(Caja(f, "cmbAlmacen"), ComboBox).SelectedValue = 1
+                                                             CType(Caja(f, "cmbPlaza"), ComboBox).SelectedValue = plaza
+                                                             Sesion.Escribir(Caja(f, "tbPerfil"), perfil)
+                                                             CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                                                             If f.Visible Then f.Close()
+                                                         End Sub)
+            CType(Caja(lista, "btnNuevo"), Button).PerformClick()
+            Assert.Contains("El registro se grabo con el numero", contestador.Mensajes.Last())
+            mdi.Dispose()
+
+            mdi = Sesion.Iniciar(1, perfil)
+            Assert.Equal(grupo, Sesion.Modulo("mdlDefinicionesGlobales").GetField("gGrupo").GetValue(Nothing))
+            Assert.True(Opcion(mdi, "mnuVentas").Visible)
+            Assert.False(Opcion(mdi, "mnuPersonal").Visible)
+            Assert.False(Opcion(mdi, "mnuAlmacenes").Visible)
+            Assert.Equal("ANA " & marca & " LOPEZ", PruebaPersonal.Consulta("SELECT Nombre FROM AVI091USU WHERE Perfil = @v0", perfil)(0))
+            mdi.Dispose()
+            PruebaPersonal.Consulta("DELETE FROM AVI091USU WHERE Grupo = @v0", grupo)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Modificar brings the employee found by its number, whose position opens from it; a blank
     ''' name is refused; two bank
     ''' accounts are added from the editor and one is deleted from its grid; the new street and the
-    ''' leave (baja) with its reason are saved. Borrar, confirmed, deletes the employee with its
+    ''' leave (baja) with its reason are saved, and the user profile given makes the employee a user
+    ''' of the position's group. Borrar, confirmed, deletes the employee with its
     ''' accounts.
     ''' </summary>
     <Fact>
@@ -96,6 +145,7 @@ Public Class PruebaEmpleados
                                                              GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(5, 0)})
                                                              cuentas = String.Join(",", rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value & "|" & r.Cells(4).Value))
                                                              Caja(f, "tbCalle").Text = "MORELOS"
+                                                             Caja(f, "tbPerfil").Text = nombre.Replace(" ", "")
                                                              CType(Caja(f, "chbBaja"), CheckBox).Checked = True
                                                              Caja(f, "tbMotivoBaja").Text = "RENUNCIA"
                                                              CType(Caja(f, "btnAceptar"), Button).PerformClick()
@@ -109,6 +159,8 @@ Public Class PruebaEmpleados
             Assert.Equal({"012", "444555666", "1"}, PruebaPersonal.Consulta("SELECT MAX(Banco), MAX(Cuenta), COUNT(*) FROM AVI085EMPC WHERE Empleado = @v0", numero).Select(Function(c) CStr(c)))
             Dim fila = PruebaPersonal.Consulta("SELECT Nombre, Calle, Municipio, Plaza, Activo, MotivoBaja FROM AVI085EMP WHERE Empleado = @v0", numero)
             Assert.Equal({nombre, "MORELOS", "039", plaza, "False", "RENUNCIA"}, fila.Select(Function(c) CStr(c)))
+            Assert.Equal({"1", nombre & " RUIZ"}, PruebaPersonal.Consulta("SELECT Grupo, Nombre FROM AVI091USU WHERE Perfil = @v0", nombre.Replace(" ", "")).Select(Function(c) CStr(c)))
+            PruebaPersonal.Consulta("DELETE FROM AVI091USU WHERE Perfil = @v0", nombre.Replace(" ", ""))
 
             dgv.CurrentCell = dgv.Rows(0).Cells(0)
             contestador.Respuesta = DialogResult.Yes

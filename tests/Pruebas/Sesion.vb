@@ -27,11 +27,12 @@ Public Class Sesion
     End Function
 
     ''' <summary>
-    ''' The main window after the start-up, logged in on warehouse almacen (the store's first,
+    ''' The main window after the start-up, logged in as perfil (the store's administrator when none)
+    ''' on warehouse almacen (the store's first,
     ''' MATRIZ with its RFC and fiscal regime, is recorded as test data when the store has none, and
     ''' gets a regime and currency when a test recorded it without them).
     ''' </summary>
-    Friend Shared Function Iniciar(Optional almacen As Integer = 1) As ALVIVIO.mdiMenuPrincipal
+    Friend Shared Function Iniciar(Optional almacen As Integer = 1, Optional perfil As String = Nothing) As ALVIVIO.mdiMenuPrincipal
         Prueba046Catalogos.OlvidarLaPruebaAnterior()
         Prueba046Catalogos.Consulta("INSERT INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, MonedaNacionalNombre) " &
                                     "VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'Peso Mexicano') " &
@@ -52,8 +53,8 @@ Public Class Sesion
         Dim Generales = Globales.GetField("oMantGenerales").GetValue(Nothing)
         Dim ds As DataSet = CType(Invocar(Generales, "DSConsultaDatosGenerales", Base, "SERVIDOR\INSTANCIA,1433"), DataSet)
         Globales.GetField("dsDGyCP").SetValue(Nothing, ds)
-        Dim login = Entrar(mdi, ds, almacen, Usuario, Contraseña)
-        Assert.Equal(Usuario, Globales.GetField("gUsuario").GetValue(Nothing))
+        Dim login = Entrar(mdi, ds, almacen, If(perfil, Usuario), Contraseña)
+        Assert.Equal(If(perfil, Usuario), Globales.GetField("gUsuario").GetValue(Nothing))
 
         ' IniciarPrograma after a good login; the summary of debts and credits that Main2 shows
         ' (frmMensaje) is closed as the user closes it.
