@@ -243,7 +243,7 @@ Public Class frmGrabaEnSP
                     ' no transferred table no withheld rows are written either. For example,
                     ' ImpTra(2, 0) = "" fails IsNumeric and skips both kinds.
                     If IsNumeric(ImpTra(2, 0)) = True Then
-                        MensRegProducto = RegistrarImpuestosCotizacionPorTabla(BaseDeDatos, Servidor, IdEncabezado, IdDetalle, cPrecioFinal, cPrecioFinalMN, ImpRet, ImpTra)
+                        MensRegProducto = RegistrarImpuestosCotizacionPorTabla(BaseDeDatos, Servidor, IdEncabezado, IdDetalle, cPrecioFinal * cCantidad, cPrecioFinalMN * cCantidad, ImpRet, ImpTra)
                     End If
                 End If
             Else
@@ -305,7 +305,7 @@ Public Class frmGrabaEnSP
     End Function
     ''' <summary>
     ''' Writes one tax row per filled entry, withheld ones first with key "R", then transferred ones
-    ''' with key "T". Every row shares the same base, the line's final price in both currencies.
+    ''' with key "T". Every row shares the same base, the line's amount (final price by quantity) in both currencies.
     ''' Each "NOK" overwrites the message, so only the last failure is returned, and "" means none
     ''' was reported.
     ''' </summary>

@@ -114,7 +114,7 @@ Partial Public Class ucCaja
         dgvCaja.AutoResizeColumns()
     End Sub
     ''' <summary>
-    ''' Attaches each ImpuestosIRT record to the grid row whose cells contain its IdCotizacionD.
+    ''' Attaches each ImpuestosRT record to the grid row whose cells contain its IdCotizacionD.
     ''' Retained ("R") and transferred ("T") taxes go into cDetImpRet and cDetImpTra; any other type
     ''' is ignored. Concepts are 0 Impuesto, 1 Tasa, 2 Importe, 4 ClaveImpuesto and 5 Porcentaje.
     ''' </summary>
@@ -129,8 +129,8 @@ Partial Public Class ucCaja
         cDetImpTra = Nothing
 
         ' A missing or empty tax table leaves both arrays as Nothing.
-        If DS.Tables.Contains("ImpuestosIRT") AndAlso DS.Tables("ImpuestosIRT").Rows.Count > 0 Then
-            For Each rwImpuestoD In DS.Tables("ImpuestosIRT").Rows
+        If DS.Tables.Contains("ImpuestosRT") AndAlso DS.Tables("ImpuestosRT").Rows.Count > 0 Then
+            For Each rwImpuestoD In DS.Tables("ImpuestosRT").Rows
                 FilaImpuestos = -1
                 Encontrado = False
 

@@ -59,8 +59,8 @@ Public Class ucConsultaInformacion
         ' The controls are cleared first, so a customer with no row keeps the zero defaults
         ' instead of the previous customer's data.
         ControlesInicioOperacion()
-        ' The returned DataSet must hold tables named "Cliente" and "Saldo". Only the first row of
-        ' each is read.
+        ' The returned DataSet must hold tables named "Cliente" and "Disponible". Only the first row
+        ' of each is read.
         DSetDatosCliente = oMantClientes.DSInformacionGeneralCliente(pBaseDeDatos, pServidor, pCliente, FechaDeOperacion)
         'Mover datos del RS al formulario 
         If DSetDatosCliente.Tables("Cliente").Rows.Count > 0 Then
@@ -71,12 +71,12 @@ Public Class ucConsultaInformacion
             ' "$12,345.50" with the current culture's separators.
             tbLimiteDeCredito.Text = Format(DSetDatosCliente.Tables("Cliente").Rows(0).Item("Limite de credito"), "$###,###,###,##0.00")
             'Traer el saldo
-            If DSetDatosCliente.Tables("Saldo").Rows.Count > 0 Then
-                ' Disponible is the credit limit minus the first Saldo row's "Total Cobrado". For
-                ' example, a limit of 10000 with 2500 collected shows "$7,500.00".
-                tbDisponible.Text = Format(DSetDatosCliente.Tables("Cliente").Rows(0).Item("Limite de credito") - DSetDatosCliente.Tables("Saldo").Rows(0).Item("Total Cobrado"), "$###,###,###,##0.00")
+            If DSetDatosCliente.Tables("Disponible").Rows.Count > 0 Then
+                ' Disponible is the credit limit minus what the customer owes. For example, a limit
+                ' of 10000 with 2500 owed shows "$7,500.00".
+                tbDisponible.Text = Format(DSetDatosCliente.Tables("Disponible").Rows(0).Item("Disponible"), "$###,###,###,##0.00")
             Else
-                ' With no Saldo rows this shows $0.00, not the full credit limit.
+                ' With no Disponible row this shows $0.00, not the full credit limit.
                 tbDisponible.Text = "$0.00"
             End If
             ' The pattern shows at least two and at most six decimals, so 1234.5 shows "1,234.50"
@@ -101,7 +101,7 @@ Public Class ucConsultaInformacion
 
             'Mover datos del RS al formulario v7.3.0
             tbClaveRegimenFiscal.Text = IIf(Len(DSetDatosCliente.Tables("Cliente").Rows(0).Item("ClaveRegimenFiscal").ToString.Trim) = 0, "", DSetDatosCliente.Tables("Cliente").Rows(0).Item("ClaveRegimenFiscal").ToString.Trim)
-            tbRegimenFiscal.Text = IIf(Len(DSetDatosCliente.Tables("Cliente").Rows(0).Item("RegimenFiscal").ToString.Trim) = 0, "", DSetDatosCliente.Tables("Cliente").Rows(0).Item("RegimenFiscal").ToString.Trim)
+            tbRegimenFiscal.Text = IIf(Len(DSetDatosCliente.Tables("Cliente").Rows(0).Item("RegimenFiscalDescripcion").ToString.Trim) = 0, "", DSetDatosCliente.Tables("Cliente").Rows(0).Item("RegimenFiscalDescripcion").ToString.Trim)
         End If
     End Sub
     Private Sub ControlesInicioOperacion()

@@ -249,9 +249,10 @@ Public Class Prueba056Caja
     End Sub
 
     ''' <summary>
-    ''' A customer with credit typed at the till takes the sale on credit: the payment method PPD,
-    ''' two fortnightly instalments; the sale is written as a credit sale with its calendar, and the
-    ''' customer's instalments owing and credit used rise by its total.
+    ''' A customer with credit typed at the till takes the sale on credit (the first product with 16% VAT
+    ''' in its price): the payment method PPD, two fortnightly instalments; the sale is written as a credit
+    ''' sale whose credit and calendar are the total the till shows, and the customer's instalments owing
+    ''' and credit used rise by it; a click on the customer's name shows their limit and what is left.
     ''' </summary>
     <Fact>
     Public Sub UnaVentaACreditoSubeElSaldoDelCliente()
@@ -272,23 +273,35 @@ Public Class Prueba056Caja
                                                         CType(Caja(p, "btnRegistrar"), Button).PerformClick()
                                                         If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
                                                     End Sub)
+                    Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
                     Teclear(Caja(uc, "tbCaptura"), "")
                     Assert.Equal("", String.Join(" | ", contestador.Mensajes.Skip(mensajes)))
+                    Assert.Equal(150D, CDec(Consulta("SELECT Monto FROM Pagos WHERE IdVentaE = @v AND MetodoDePago = 'PPD'", IdVentaE)(0)))
                     Assert.Equal({"PPD", "99", CStr(cliente)}, Consulta("SELECT MetodoDePago, FormaDePago, Cliente FROM VentasE WHERE IdVentaE = @v", IdVentaE).Select(Function(x) CStr(x)).ToArray())
                     Dim quincena = Today.AddDays(15).ToString("yyyy-MM-dd"), dos = Today.AddDays(30).ToString("yyyy-MM-dd")
                     Assert.Equal($"1 {quincena} 75.00,2 {dos} 75.00", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT_WS(' ', NumeroDePago, FechaDePago, Importe) ORDER BY NumeroDePago) FROM CalendarioDePagos WHERE IdVentaE = @v", IdVentaE)(0)))
                     Dim saldo = New clsAVI7N.clsMantClientes().DSInformacionGeneralCliente(PruebaVentas.Base, "SERVIDOR\INSTANCIA,1433", cliente, Now)
                     Assert.Equal({"1 75.00", "2 75.00"}, saldo.Tables("Saldos").Rows.Cast(Of DataRow).Select(Function(r) $"{r("IdAbonoE")} {r("Saldo")}"))
                     Assert.Equal(4850D, CDec(saldo.Tables("Disponible").Rows(0)("Disponible")))
-                End Sub)
+                    Teclear(Caja(uc, "tbCliente"), CStr(cliente))
+                    Dim informacion As String = Nothing
+                    CuandoAbra("frmInformacionCliente", Sub(i)
+                                                            informacion = String.Join(" ", {"tbNombre", "tbLimiteDeCredito", "tbDisponible"}.Select(Function(n) Caja(i, n).Text))
+                                                            Teclear(i, Nothing, ChrW(27))
+                                                        End Sub)
+                    GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Caja(uc, "tbClienteNombre"), {EventArgs.Empty})
+                    Assert.Equal("CLIENTE A CREDITO $5,000.00 $4,850.00", informacion)
+                    Assert.True(uc.FindForm().Enabled)
+                End Sub,
+                Sub(a) Consulta("INSERT INTO AVI014COMDI (IdCompraE, IdCompraD, Lista, TipoDeImpuesto, Porcentaje) SELECT d.IdCompraE, d.IdCompraD, l.Lista, 'T', 16 FROM AVI014COMD d, AVI014PLP l WHERE d.Producto = @v", a))
         End Using
     End Sub
 
     ''' <summary>
     ''' A written quotation of the two products (2 at 15.00 and 3 at 40.00) for the till's generic
-    ''' customer, looked up from the till's own quotation button, comes into a new sale of the till
-    ''' with its two lines and total, and is paid in cash: the sale keeps its quotation and lines
-    ''' and is paid by its total.
+    ''' customer, the first line with its VAT, looked up from the till's own quotation button, comes into
+    ''' a new sale of the till with its two lines, taxes and total, and is paid in cash: the sale keeps its
+    ''' quotation, lines and taxes and is paid by its total.
     ''' </summary>
     <Fact>
     Public Sub UnaCotizacionSeRecuperaEnLaCajaYSePagaEnEfectivo()
@@ -302,6 +315,8 @@ Public Class Prueba056Caja
                         Consulta($"INSERT INTO CotizacionesD (IdCotizacionE, Producto, Descripcion, Cantidad, Moneda, Precio, PrecioMN, Importe, ImporteMN, ListaDePrecios, IdCompraE, IdCompraD) " &
                                  $"SELECT {cotizacion}, Producto, Descripcion, {dato(1)}, 'MXN', {dato(2)}, {dato(2)}, {dato(1)} * {dato(2)}, {dato(1)} * {dato(2)}, (SELECT MIN(Lista) FROM AVI014PLP), IdCompraE, IdCompraD FROM AVI014COMD WHERE Producto = @v", dato(0))
                     Next
+                    Consulta("INSERT INTO CotizacionesDImpuestos (IdCotizacionE, IdCotizacionD, TipoDeImpuesto, Impuesto, Tasa, ClaveImpuesto, Porcentaje, Base, BaseMN, Importe, ImporteMN) " &
+                             "SELECT IdCotizacionE, IdCotizacionD, 'T', 'IVA', 16, '002', 1, 30, 30, 4.1379, 4.1379 FROM CotizacionesD WHERE IdCotizacionE = @v ORDER BY IdCotizacionD LIMIT 1", cotizacion)
                     Dim mensajes = contestador.Mensajes.Count
                     CuandoAbra("frmBuscarCotizacion", Sub(d)
                                                           CType(Caja(d, "rbtnFechas"), RadioButton).Checked = True
@@ -312,7 +327,7 @@ Public Class Prueba056Caja
                     CType(Caja(uc, "btnCotizacion"), Button).PerformClick()
                     Application.DoEvents()
                     Assert.Equal({a, b}, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
-                    Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
+                    Assert.Equal("150.00 4.1379", Caja(uc, "tbTotal").Text & " " & Caja(uc, "tbImpuestos").Text)
                     Assert.Equal(CStr(cotizacion), Caja(uc, "tbCotizacionRegistrada").Text)
                     Dim IdVentaE = CInt(Caja(uc, "tbIdVentaE").Text)
                     CuandoAbra("frmCapturaDePagos", Sub(p)
@@ -325,6 +340,7 @@ Public Class Prueba056Caja
                     Assert.Equal("", String.Join(" | ", contestador.Mensajes.Skip(mensajes)))
                     Assert.Equal({"PUE", CStr(cotizacion)}, Consulta("SELECT MetodoDePago, IdCotizacion FROM VentasE WHERE IdVentaE = @v", IdVentaE).Select(Function(x) CStr(x)).ToArray())
                     Assert.Equal($"{a} 2 15,{b} 3 40", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT_WS(' ', Producto, Cantidad * 1E0, Precio * 1E0) ORDER BY IdVentaD) FROM VentasD WHERE IdVentaE = @v", IdVentaE)(0)))
+                    Assert.Equal($"{a} 002 0.16 4.1379", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT_WS(' ', d.Producto, i.Impuesto, i.TasaOCuota * 1E0, i.Importe * 1E0)) FROM VentasDImpuestos i JOIN VentasD d ON d.IdVentaD = i.IdVentaD WHERE i.IdVentaE = @v", IdVentaE)(0)))
                     Assert.Equal(150D, CDec(Consulta("SELECT SUM(Pagado) FROM Pagos WHERE IdVentaE = @v", IdVentaE)(0)))
                     Assert.Equal("", Caja(uc, "tbIdVentaE").Text)
                 End Sub, capturar:=False)

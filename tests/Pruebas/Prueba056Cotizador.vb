@@ -252,8 +252,8 @@ Public Class Prueba056Cotizador
     ''' <summary>
     ''' After the start-up, a product with VAT and one with serial numbers quoted: the serial dialog lists the
     ''' unsold ones; the quotation is written with the serial picked and the VAT of its line (32.00 of 2 at
-    ''' 116.00). List 2 typed and the quotation reprocessed prices the lines anew (2 at 58.00 and 10.00): that
-    ''' VAT is replaced by 16.00. A kit then quoted is written with the two sub-products chosen.
+    ''' 116.00, on the line's 232.00). List 2 typed and the quotation reprocessed prices the lines anew (2 at 58.00
+    ''' and 10.00): that VAT is replaced by 16.00 on 116.00. A kit then quoted is written with the two sub-products chosen.
     ''' </summary>
     <Fact>
     Public Sub LosImpuestosSeriesYSubProductosQuedanEnLaCotizacion()
@@ -268,14 +268,14 @@ Public Class Prueba056Cotizador
                 Capturar(uc, prefijo & "I", "2")
                 Assert.Equal("1001,1002", CapturarConSerie(uc, prefijo & "S"))
                 Dim IdCotizacionE = CInt(Caja(uc, "tbIdCotizacion").Text)
-                Dim Impuestos = "SELECT GROUP_CONCAT(CONCAT_WS(' ', TipoDeImpuesto, ClaveImpuesto, Tasa * 1E0, Importe * 1E0)) FROM CotizacionesDImpuestos WHERE IdCotizacionE = @v"
-                Assert.Equal("T 002 16 32", Esperar(Impuestos, IdCotizacionE, "T 002 16 32"))
+                Dim Impuestos = "SELECT GROUP_CONCAT(CONCAT_WS(' ', TipoDeImpuesto, ClaveImpuesto, Tasa * 1E0, Importe * 1E0, Base * 1E0)) FROM CotizacionesDImpuestos WHERE IdCotizacionE = @v"
+                Assert.Equal("T 002 16 32 232", Esperar(Impuestos, IdCotizacionE, "T 002 16 32 232"))
                 Assert.Equal("1002", Esperar("SELECT GROUP_CONCAT(NumeroDeSerie) FROM CotizacionesD WHERE IdCotizacionE = @v", IdCotizacionE, "1002"))
 
                 Global.Pruebas.Sesion.Escribir(Caja(uc, "tbListaDePrecios"), "2")
                 CType(Caja(uc, "btnReprocesar"), Button).PerformClick()
                 Assert.Equal("126.00", Caja(uc, "tbTotal").Text)
-                Assert.Equal("T 002 16 16", Esperar(Impuestos, IdCotizacionE, "T 002 16 16"))
+                Assert.Equal("T 002 16 16 116", Esperar(Impuestos, IdCotizacionE, "T 002 16 16 116"))
 
                 Caja(uc, "tbListaDePrecios").Text = ""
                 Capturar(uc, prefijo & "K", "1", kit:=True)

@@ -1,6 +1,7 @@
 -- Una venta a crédito (042 clsALVIVIO.clsMantCXC.GrabaCuentasPorCobrar, que 050's captura de pagos llama
 -- con el método PPD): la venta queda con su método y forma de pago (pFormaDePago trae el método, PPD;
--- pMetodoDePago la forma, 99), lo que queda tras el anticipo va a crédito como su pago de venta (Pagos,
+-- pMetodoDePago la forma, 99), lo que queda del importe de la venta (sus renglones ya llevan sus impuestos,
+-- como la caja los muestra) tras el anticipo va a crédito como su pago de venta (Pagos,
 -- IdAbonoE 0, PPD, lo que leen el saldo y el disponible del cliente) y se reparte en el calendario de
 -- pagos en pCantidadDeAbonos parcialidades iguales (la última lleva el residuo), la primera un periodo
 -- después de pAPartirDe, como las muestra la captura; el periodo se lee en PeriodosDeTiempo.
@@ -15,7 +16,7 @@ BEGIN
     DECLARE vCredito DECIMAL(18,2);
     DECLARE vImporte DECIMAL(18,2);
     DECLARE EXIT HANDLER FOR SQLEXCEPTION BEGIN ROLLBACK; SELECT 'NOK' AS Resultado; END;
-    SELECT COALESCE(SUM(d.Importe), 0) + (SELECT COALESCE(SUM(Importe), 0) FROM VentasDImpuestos WHERE IdVentaE = pIdVentaE) - pAnticipo
+    SELECT COALESCE(SUM(d.Importe), 0) - pAnticipo
       INTO vCredito FROM VentasD d WHERE d.IdVentaE = pIdVentaE;
     SELECT COALESCE(MAX(EquivalenciaEnDias), 0) INTO vDias FROM PeriodosDeTiempo WHERE Periodo = pPeriodoDeTiempo;
     START TRANSACTION;

@@ -1,7 +1,8 @@
 -- Una cotización recuperada en la caja pasa a ser una venta (042 clsAVI7N.clsMantOpCaja.MoverCotizacionAVenta,
 -- que 056 ucCaja llama al cargarla): una venta nueva del almacén y la caja, con el siguiente número de
 -- operación, con la moneda, el cliente, el vendedor, su comisión y las observaciones de la cotización,
--- y los renglones de la cotización con su cantidad, precio, descuento y compra, en su orden.
+-- y los renglones de la cotización con su cantidad, precio, descuento y compra, en su orden, con sus impuestos
+-- (su tasa en por ciento pasa a tasa o cuota, como la caja graba los suyos).
 DROP PROCEDURE IF EXISTS sp_MoverCotizacionAVenta;
 DELIMITER //
 CREATE PROCEDURE sp_MoverCotizacionAVenta(IN pIdCotizacionE INT, IN pAlmacen INT, IN pCaja INT,
@@ -23,6 +24,13 @@ BEGIN
     SELECT vIdVentaE, Producto, Descripcion, Cantidad, Precio, Importe, Moneda, TipoCambio, PrecioMN, ImporteMN,
            PorcentajeDeDescuento, ListaDePrecios, NumeroDeSerie, IdCompraE, IdCompraD
       FROM CotizacionesD WHERE IdCotizacionE = pIdCotizacionE AND Cantidad > 0 ORDER BY IdCotizacionD;
+    INSERT INTO VentasDImpuestos (IdVentaE, IdVentaD, Impuesto, TipoFactor, TasaOCuota, Importe)
+    SELECT vIdVentaE, v.IdVentaD, i.ClaveImpuesto, 'Tasa', i.Tasa / 100, i.Importe
+      FROM CotizacionesDImpuestos i
+      JOIN (SELECT IdCotizacionD, ROW_NUMBER() OVER (ORDER BY IdCotizacionD) AS n FROM CotizacionesD
+             WHERE IdCotizacionE = pIdCotizacionE AND Cantidad > 0) c ON c.IdCotizacionD = i.IdCotizacionD
+      JOIN (SELECT IdVentaD, ROW_NUMBER() OVER (ORDER BY IdVentaD) AS n FROM VentasD WHERE IdVentaE = vIdVentaE) v ON v.n = c.n
+     WHERE i.IdCotizacionE = pIdCotizacionE;
     COMMIT;
     SELECT 'OK' AS Resultado, vIdVentaE AS IdVentaE, vOperacion AS Operacion;
 END //
