@@ -342,13 +342,15 @@ Public Class ucCalculaProductoLibre
     ''' <summary>
     ''' A checkbox click only marks the cell dirty. Committing at once makes the cell Value reflect
     ''' the tick before the totals are recomputed; without the commit the change would be seen only
-    ''' after the cell leaves edit mode.
+    ''' after the cell leaves edit mode. Mono's grid neither marks a clicked check cell dirty nor
+    ''' raises this event: its click comes through CellContentClick, with the tick still only in the
+    ''' edited value (where .NET has already committed it, so nothing runs twice).
     ''' </summary>
     Private Sub dgvImpuestosT_CurrentCellDirtyStateChanged(
     sender As Object,
     e As System.EventArgs) _
-    Handles dgvImpuestosT.CurrentCellDirtyStateChanged
-        If dgvImpuestosT.IsCurrentCellDirty Then
+    Handles dgvImpuestosT.CurrentCellDirtyStateChanged, dgvImpuestosT.CellContentClick
+        If dgvImpuestosT.IsCurrentCellDirty OrElse dgvImpuestosT.CurrentCell.EditedFormattedValue <> dgvImpuestosT.CurrentCell.Value Then
             dgvImpuestosT.CommitEdit(DataGridViewDataErrorContexts.Commit)
             CalculaPrecioDelProducto(gp_Cantidad)
         End If
@@ -360,8 +362,8 @@ Public Class ucCalculaProductoLibre
     Private Sub dgvImpuestosR_CurrentCellDirtyStateChanged(
     sender As Object,
     e As System.EventArgs) _
-    Handles dgvImpuestosR.CurrentCellDirtyStateChanged
-        If dgvImpuestosR.IsCurrentCellDirty Then
+    Handles dgvImpuestosR.CurrentCellDirtyStateChanged, dgvImpuestosR.CellContentClick
+        If dgvImpuestosR.IsCurrentCellDirty OrElse dgvImpuestosR.CurrentCell.EditedFormattedValue <> dgvImpuestosR.CurrentCell.Value Then
             dgvImpuestosR.CommitEdit(DataGridViewDataErrorContexts.Commit)
             CalculaPrecioDelProducto(gp_Cantidad)
         End If

@@ -459,10 +459,12 @@ Public Class ucCapturarPrecios
     ''' <summary>
     ''' Committing on the dirty state makes a checkbox click raise CellValueChanged at once, instead
     ''' of when the cell loses focus. The selection arrays and all prices are then rebuilt from the
-    ''' new state.
+    ''' new state. Mono's grid neither marks a clicked check cell dirty nor raises this event: its
+    ''' click reaches here through CellContentClick, with the tick still only in the edited value
+    ''' (where .NET has already committed it, so nothing runs twice).
     ''' </summary>
-    Private Sub dgvImpTra_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dgvImpTra.CurrentCellDirtyStateChanged
-        If dgvImpTra.IsCurrentCellDirty Then
+    Private Sub dgvImpTra_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dgvImpTra.CurrentCellDirtyStateChanged, dgvImpTra.CellContentClick
+        If dgvImpTra.IsCurrentCellDirty OrElse dgvImpTra.CurrentCell.EditedFormattedValue <> dgvImpTra.CurrentCell.Value Then
             dgvImpTra.CommitEdit(DataGridViewDataErrorContexts.Commit)
             ObtenerImpuestosSeleccionados()
             ' Warns when the only selected transferred tax has key "003". The selection itself is

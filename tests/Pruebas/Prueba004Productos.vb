@@ -55,6 +55,22 @@ Public Class Prueba004Productos
         Return mdi
     End Function
 
+    ''' <summary>Clicks a grid's cell as the user does: its tabs brought up, the mouse pressed and released on it.</summary>
+    Friend Shared Sub Clic(rejilla As DataGridView, columna As Integer, fila As Integer)
+        Dim pagina As Control = rejilla
+        While pagina IsNot Nothing
+            If TypeOf pagina Is TabPage Then CType(pagina.Parent, TabControl).SelectedTab = CType(pagina, TabPage)
+            pagina = pagina.Parent
+        End While
+        Application.DoEvents()
+        Dim celda = rejilla.GetCellDisplayRectangle(columna, fila, False)
+        Dim raton As New MouseEventArgs(MouseButtons.Left, 1, celda.X + celda.Width \ 2, celda.Y + celda.Height \ 2, 0)
+        For Each evento In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            Prueba002_aviPoliticas.Evento(rejilla, evento, raton)
+        Next
+        Application.DoEvents()
+    End Sub
+
     Private Shared Function Catalogo() As Form
         Return Prueba046Catalogos.Abrir(SesionConListas(), "ProProCatalogo")
     End Function
@@ -106,6 +122,45 @@ Public Class Prueba004Productos
             rejilla = Buscar(f, nueva.Substring(3))
             Assert.Equal(producto, CStr(rejilla(0, 0).Value))
             Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Modificar: IVA ticked with a click on its cell in the price capture's transferred taxes is
+    ''' taken: Aceptar saves it for the price lists, and the line's amount (5 pieces at 80.00, the
+    ''' 400.00 shown as its total cost); the editor opened again shows IVA ticked.
+    ''' </summary>
+    <Fact>
+    Public Sub ElIVAMarcadoConUnClicSeGrabaYSeVuelveAVer()
+        Using contestador As New ContestadorDeMensajes
+            Dim producto = ProductoComprado("TUERCA")
+            Dim f = Catalogo()
+            Dim rejilla = Buscar(f, producto)
+            Dim vistos As New List(Of String)
+            For Each vez In {1, 2}
+                Prueba046Catalogos.CuandoAbra("frmProducto",
+                    Sub(editor)
+                        Dim impuestos = CType(Caja(editor, "dgvImpTra"), DataGridView)
+                        Dim iva = impuestos.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "002" AndAlso CStr(r.Cells(1).Value) = "16").Index
+                        If vez = 1 Then
+                            Clic(impuestos, 2, iva)
+                            Dim listas = CType(Caja(editor, "dgvListasDePrecios"), DataGridView)
+                            listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = 116D
+                            vistos.Add(Caja(editor, "tbCostoTotal").Text)
+                            CType(Caja(editor, "btnAceptar"), Button).PerformClick()
+                        End If
+                        vistos.Add(CStr(impuestos(2, iva).Value))
+                        If editor.Visible Then editor.Close()
+                    End Sub)
+                rejilla.CurrentCell = rejilla(0, 0)
+                CType(Caja(f, "btnModificar"), Button).PerformClick()
+                ' The line and its taxes are written in the background.
+                Esperar(Function() Consulta("SELECT i.Porcentaje FROM AVI014COMD d JOIN AVI014COMDI i USING (IdCompraE, IdCompraD) WHERE d.Producto = @v0 AND d.Importe > 0 AND i.Lista = 1 AND i.TipoDeImpuesto = 'T'", producto) IsNot Nothing)
+            Next
+            Assert.Equal({"400.00", "True", "True"}, vistos.ToArray())
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal(400D, CDec(Consulta("SELECT Importe FROM AVI014COMD WHERE Producto = @v0", producto)(0)))
+            Assert.Equal(16D, CDec(Consulta("SELECT Porcentaje FROM AVI014COMDI i JOIN AVI014COMD d USING (IdCompraE, IdCompraD) WHERE d.Producto = @v0 AND i.Lista = 1 AND i.TipoDeImpuesto = 'T'", producto)(0)))
         End Using
     End Sub
 

@@ -1,5 +1,6 @@
--- Regraba una partida de compra con lo que capturó el editor de productos, y el producto en el
--- catálogo AVI015PRO (042 clsMantCompras.ActualizarRegistroCompraDetalle; 004 frmGrabaEnSP).
+-- Regraba una partida de compra con lo que capturó el editor de productos (su importe es el costo
+-- total que muestra, cantidad por costo), y el producto en el catálogo AVI015PRO (042
+-- clsMantCompras.ActualizarRegistroCompraDetalle; 004 frmGrabaEnSP).
 DROP PROCEDURE IF EXISTS sp_ActualizarRegistroCompraDetalle;
 DELIMITER //
 CREATE PROCEDURE sp_ActualizarRegistroCompraDetalle(
@@ -22,7 +23,7 @@ BEGIN
            Ancho = pAncho, Largo = pLargo, Volumen = pVolumen, Marca = pMarca, Departamento = pDepartamento,
            Familia = pFamilia, Almacen = pAlmacen, Nave = pNave, Zona = pZona, Anaquel = pAnaquel,
            Modelo = pModelo, Color = pColor, Talla = pTalla, Moneda = pMoneda, TipoCambio = pTipoCambio,
-           Cantidad = pCantidad, Costo = pCosto, PorcentajeDescuento = pPorcentajeDescuento,
+           Cantidad = pCantidad, Costo = pCosto, Importe = pCantidad * pCosto, PorcentajeDescuento = pPorcentajeDescuento,
            ProductoSimilar1 = pProductoSimilar1, ProductoSimilar2 = pProductoSimilar2,
            ProductoSimilar3 = pProductoSimilar3, Usuario = pUsuario, `Fecha de actualizacion` = pFechaDeActualizacion
      WHERE IdCompraE = pIdCompraE AND IdCompraD = pIdCompraD;
