@@ -127,8 +127,9 @@ Public Class Prueba004Productos
 
     ''' <summary>
     ''' Modificar: IVA ticked with a click on its cell in the price capture's transferred taxes is
-    ''' taken: Aceptar saves it for the price lists, and the line's amount (5 pieces at 80.00, the
-    ''' 400.00 shown as its total cost); the editor opened again shows IVA ticked.
+    ''' taken: the price typed for list 1 (116) shows its VAT (16.00); Aceptar saves the tax for the
+    ''' price lists and the line's amount (5 pieces at 80.00, the 400.00 shown as its total cost);
+    ''' the editor opened again shows IVA ticked.
     ''' </summary>
     <Fact>
     Public Sub ElIVAMarcadoConUnClicSeGrabaYSeVuelveAVer()
@@ -144,9 +145,13 @@ Public Class Prueba004Productos
                         Dim iva = impuestos.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "002" AndAlso CStr(r.Cells(1).Value) = "16").Index
                         If vez = 1 Then
                             Clic(impuestos, 2, iva)
+                            ' The price of list 1 typed in its cell; the list shows its VAT.
                             Dim listas = CType(Caja(editor, "dgvListasDePrecios"), DataGridView)
-                            listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = 116D
-                            vistos.Add(Caja(editor, "tbCostoTotal").Text)
+                            listas.CurrentCell = listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index)
+                            listas.BeginEdit(True)
+                            listas.EditingControl.Text = "116"
+                            listas.EndEdit()
+                            vistos.Add(Caja(editor, "tbCostoTotal").Text & " " & CStr(listas(8, listas.CurrentCell.RowIndex).Value))
                             CType(Caja(editor, "btnAceptar"), Button).PerformClick()
                         End If
                         vistos.Add(CStr(impuestos(2, iva).Value))
@@ -157,7 +162,7 @@ Public Class Prueba004Productos
                 ' The line and its taxes are written in the background.
                 Esperar(Function() Consulta("SELECT i.Porcentaje FROM AVI014COMD d JOIN AVI014COMDI i USING (IdCompraE, IdCompraD) WHERE d.Producto = @v0 AND d.Importe > 0 AND i.Lista = 1 AND i.TipoDeImpuesto = 'T'", producto) IsNot Nothing)
             Next
-            Assert.Equal({"400.00", "True", "True"}, vistos.ToArray())
+            Assert.Equal({"400.00 16.00", "True", "True"}, vistos.ToArray())
             Assert.Empty(contestador.Mensajes)
             Assert.Equal(400D, CDec(Consulta("SELECT Importe FROM AVI014COMD WHERE Producto = @v0", producto)(0)))
             Assert.Equal(16D, CDec(Consulta("SELECT Porcentaje FROM AVI014COMDI i JOIN AVI014COMD d USING (IdCompraE, IdCompraD) WHERE d.Producto = @v0 AND i.Lista = 1 AND i.TipoDeImpuesto = 'T'", producto)(0)))

@@ -142,12 +142,10 @@ Public Class Prueba057Compras
                                         CType(Caja(p, "cmbFamilia"), ComboBox).SelectedIndex = 0
                                         Caja(p, "tbCantidad").Text = CStr(linea(1))
                                         Caja(p, "tbCosto").Text = CStr(linea(2))
-                                        ' Its sale price in list 1 (on the prices tab) and the transferred tax of the first rate.
+                                        ' The transferred tax of the first rate, ticked with a click (on the prices tab), and its sale price in list 1.
+                                        Prueba004Productos.Clic(CType(Caja(p, "dgvImpTra"), DataGridView), 2, 0)
                                         Dim listas = CType(Caja(p, "dgvListasDePrecios"), DataGridView)
-                                        CType(Caja(p, "tabProductos"), TabControl).SelectedTab = CType(Caja(p, "tpPrecios"), TabPage)
-                                        Application.DoEvents()
                                         listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = CDec(linea(2)) * 2
-                                        CType(Caja(p, "dgvImpTra"), DataGridView)(2, 0).Value = True
                                         ' The user clicks Aceptar, which takes the focus from the code.
                                         p.ActiveControl = Caja(p, "btnAceptar")
                                         CType(Caja(p, "btnAceptar"), Button).PerformClick()
@@ -197,6 +195,7 @@ Public Class Prueba057Compras
             Dim renglon = Consulta("SELECT Cantidad, Costo, Descripcion FROM AVI014COMD WHERE IdCompraE = @v0 AND Producto = @v1", compra(0), linea(0))
             Assert.Equal(CDec(linea(1)), CDec(renglon(0)))
             Assert.Equal(CDec(linea(2)), CDec(renglon(1)))
+            Assert.Equal(CDec(linea(1)) * CDec(linea(2)), CDec(Consulta("SELECT Importe FROM AVI014COMD WHERE IdCompraE = @v0 AND Producto = @v1", compra(0), linea(0))(0)))
             Assert.Equal(CDec(linea(1)), CDec(Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v0", linea(0))(0)))
         Next
     End Sub
@@ -396,15 +395,16 @@ Public Class Prueba057Compras
                 Caja(c, "tbTipoCambio").Text = "17.50"
             End Sub)
         Assert.StartsWith("Verifique el tipo de cambio", mensajes(0))
-        Assert.Equal(73D, CDec(total))
-        Assert.Equal(73D * 17.5D, CDec(totalMN))
+        ' 73.00 of the lines and their VAT ticked in the editor (16 %).
+        Assert.Equal(84.68D, CDec(total))
+        Assert.Equal(84.68D * 17.5D, CDec(totalMN))
         Dim compra = UltimaCompra()(0)
         For Each linea In lineas
             Dim renglon = Consulta("SELECT Moneda, TipoCambio FROM AVI014COMD WHERE IdCompraE = @v0 AND Producto = @v1", compra, linea(0))
             Assert.Equal("USD 17.5", renglon(0) & " " & CDec(renglon(1)).ToString("0.##"))
         Next
         Dim cuenta = Consulta("SELECT Moneda, TipoCambio, TotalAPagar FROM AVI016CXP WHERE IdCompraE = @v0", compra)
-        Assert.Equal("USD 17.5 73", cuenta(0) & " " & CDec(cuenta(1)).ToString("0.##") & " " & CDec(cuenta(2)).ToString("0.##"))
+        Assert.Equal("USD 17.5 84.68", cuenta(0) & " " & CDec(cuenta(1)).ToString("0.##") & " " & CDec(cuenta(2)).ToString("0.##"))
     End Sub
 
     ''' <summary>

@@ -1,12 +1,13 @@
 -- Los impuestos retenidos (R) o trasladados (T) de una lista en una partida de compra, con la
--- clave del impuesto del SAT y su tasa, también como valor máximo, con el que 095 la busca (042 clsMantImpuestos.ConsultaImpuestosPorIdCompraEyDListaTDI;
+-- clave del impuesto del SAT y su tasa, también como el valor máximo (en porcentaje) con el que 095 la
+-- busca (042 clsMantImpuestos.ConsultaImpuestosPorIdCompraEyDListaTDI;
 -- 095 ucCapturarPrecios los marca en sus rejillas).
 DROP PROCEDURE IF EXISTS sp_ConsultaImpuestosPorIdCompraEyDListaTDI;
 DELIMITER //
 CREATE PROCEDURE sp_ConsultaImpuestosPorIdCompraEyDListaTDI(IN pIdCompraE INT, IN pIdCompraD INT, IN pLista INT,
                                                             IN pTipoDeImpuesto VARCHAR(1))
 BEGIN
-    SELECT DISTINCT s.Impuesto AS ClaveImpuesto, i.Porcentaje AS LlaveToC, s.ValorMaximo
+    SELECT DISTINCT s.Impuesto AS ClaveImpuesto, i.Porcentaje AS LlaveToC, s.Porcentaje AS ValorMaximo
       FROM AVI014COMDI i
       JOIN SAT.vwImpuestosTasaOCuota s ON s.Porcentaje = i.Porcentaje
        AND ((i.TipoDeImpuesto = 'R' AND s.Retencion = 1) OR (i.TipoDeImpuesto = 'T' AND s.Traslado = 1))
