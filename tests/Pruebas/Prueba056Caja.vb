@@ -298,25 +298,27 @@ Public Class Prueba056Caja
     End Sub
 
     ''' <summary>
-    ''' A written quotation of the two products (2 at 15.00 and 3 at 40.00) for the till's generic
-    ''' customer, the first line with its VAT, looked up from the till's own quotation button, comes into
-    ''' a new sale of the till with its two lines, taxes and total, and is paid in cash: the sale keeps its
-    ''' quotation, lines and taxes and is paid by its total.
+    ''' A quotation made at Ventas > Cotizar with the till open (2 of a product at 116.00 with its VAT),
+    ''' looked up from the till's own quotation button, comes into a new sale of the till with its line,
+    ''' taxes and total, and is paid in cash: the sale keeps its quotation, line and taxes and is paid by its total.
     ''' </summary>
     <Fact>
     Public Sub UnaCotizacionSeRecuperaEnLaCajaYSePagaEnEfectivo()
+        Dim prefijo As String = "VC" & (Now.Ticks Mod 100000000)
+        NuevosProductosConIVAYKit(prefijo)
         Using contestador As New ContestadorDeMensajes
             ConDosProductosCapturados(contestador,
                 Sub(uc, nada, a, b)
-                    Consulta("INSERT INTO CotizacionesE (FechaDeCotizacion, Almacen, Cotizador, Cotizacion, Moneda, TipoCambio, Cliente, Usuario) VALUES (NOW(), 1, 1, 1, 'MXN', 1, @v, 'CAJERO1')", CInt(Caja(uc, "tbCliente").Text))
-                    Dim cotizacion = CInt(Consulta("SELECT MAX(IdCotizacionE) FROM CotizacionesE")(0))
-                    For Each renglon In {$"{a}|2|15", $"{b}|3|40"}
-                        Dim dato = renglon.Split("|"c)
-                        Consulta($"INSERT INTO CotizacionesD (IdCotizacionE, Producto, Descripcion, Cantidad, Moneda, Precio, PrecioMN, Importe, ImporteMN, ListaDePrecios, IdCompraE, IdCompraD) " &
-                                 $"SELECT {cotizacion}, Producto, Descripcion, {dato(1)}, 'MXN', {dato(2)}, {dato(2)}, {dato(1)} * {dato(2)}, {dato(1)} * {dato(2)}, (SELECT MIN(Lista) FROM AVI014PLP), IdCompraE, IdCompraD FROM AVI014COMD WHERE Producto = @v", dato(0))
-                    Next
-                    Consulta("INSERT INTO CotizacionesDImpuestos (IdCotizacionE, IdCotizacionD, TipoDeImpuesto, Impuesto, Tasa, ClaveImpuesto, Porcentaje, Base, BaseMN, Importe, ImporteMN) " &
-                             "SELECT IdCotizacionE, IdCotizacionD, 'T', 'IVA', 16, '002', 1, 30, 30, 4.1379, 4.1379 FROM CotizacionesD WHERE IdCotizacionE = @v ORDER BY IdCotizacionD LIMIT 1", cotizacion)
+                    ' Ventas > Cotizar: two of the product with VAT (232.00, of which 32.00 VAT), registered as a full page.
+                    Dim cotizador = Caja(Prueba056Cotizador.AbrirCotizador(Application.OpenForms.OfType(Of ALVIVIO.mdiMenuPrincipal).Single()), "UcCotizador1")
+                    CType(Caja(cotizador, "btnNuevaCotizacion"), Button).PerformClick()
+                    Capturar(cotizador, prefijo & "I", "2")
+                    Dim cotizacion = CInt(Caja(cotizador, "tbIdCotizacion").Text)
+                    Esperar("SELECT SUM(Importe) * 1E0 FROM CotizacionesDImpuestos WHERE IdCotizacionE = @v", cotizacion, "32")
+                    CuandoAbra("frmSeleccionDeCotizacion", Sub(d) CType(Caja(d, "btnHoja"), Button).PerformClick())
+                    CuandoAbra("frmRptCotizaciones", Sub(f) f.Close())
+                    Teclear(Caja(cotizador, "tbCaptura"), "")
+                    cotizador.FindForm().Dispose()
                     Dim mensajes = contestador.Mensajes.Count
                     CuandoAbra("frmBuscarCotizacion", Sub(d)
                                                           CType(Caja(d, "rbtnFechas"), RadioButton).Checked = True
@@ -326,12 +328,12 @@ Public Class Prueba056Caja
                                                       End Sub)
                     CType(Caja(uc, "btnCotizacion"), Button).PerformClick()
                     Application.DoEvents()
-                    Assert.Equal({a, b}, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
-                    Assert.Equal("150.00 4.1379", Caja(uc, "tbTotal").Text & " " & Caja(uc, "tbImpuestos").Text)
+                    Assert.Equal({prefijo & "I"}, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+                    Assert.Equal("232.00 32.00", Caja(uc, "tbTotal").Text & " " & Caja(uc, "tbImpuestos").Text)
                     Assert.Equal(CStr(cotizacion), Caja(uc, "tbCotizacionRegistrada").Text)
                     Dim IdVentaE = CInt(Caja(uc, "tbIdVentaE").Text)
                     CuandoAbra("frmCapturaDePagos", Sub(p)
-                                                        Caja(p, "tbImporteMN").Text = "150"
+                                                        Caja(p, "tbImporteMN").Text = "232"
                                                         CuandoAbra("frmSeleccionDeImpresion", Sub(i) CType(Caja(i, "btnNada"), Button).PerformClick())
                                                         CType(Caja(p, "btnRegistrar"), Button).PerformClick()
                                                         If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
@@ -339,9 +341,9 @@ Public Class Prueba056Caja
                     CType(Caja(uc, "btnRegistrar"), Button).PerformClick()
                     Assert.Equal("", String.Join(" | ", contestador.Mensajes.Skip(mensajes)))
                     Assert.Equal({"PUE", CStr(cotizacion)}, Consulta("SELECT MetodoDePago, IdCotizacion FROM VentasE WHERE IdVentaE = @v", IdVentaE).Select(Function(x) CStr(x)).ToArray())
-                    Assert.Equal($"{a} 2 15,{b} 3 40", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT_WS(' ', Producto, Cantidad * 1E0, Precio * 1E0) ORDER BY IdVentaD) FROM VentasD WHERE IdVentaE = @v", IdVentaE)(0)))
-                    Assert.Equal($"{a} 002 0.16 4.1379", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT_WS(' ', d.Producto, i.Impuesto, i.TasaOCuota * 1E0, i.Importe * 1E0)) FROM VentasDImpuestos i JOIN VentasD d ON d.IdVentaD = i.IdVentaD WHERE i.IdVentaE = @v", IdVentaE)(0)))
-                    Assert.Equal(150D, CDec(Consulta("SELECT SUM(Pagado) FROM Pagos WHERE IdVentaE = @v", IdVentaE)(0)))
+                    Assert.Equal($"{prefijo}I 2 116", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT_WS(' ', Producto, Cantidad * 1E0, Precio * 1E0) ORDER BY IdVentaD) FROM VentasD WHERE IdVentaE = @v", IdVentaE)(0)))
+                    Assert.Equal($"{prefijo}I 002 0.16 32", CStr(Consulta("SELECT GROUP_CONCAT(CONCAT_WS(' ', d.Producto, i.Impuesto, i.TasaOCuota * 1E0, i.Importe * 1E0)) FROM VentasDImpuestos i JOIN VentasD d ON d.IdVentaD = i.IdVentaD WHERE i.IdVentaE = @v", IdVentaE)(0)))
+                    Assert.Equal(232D, CDec(Consulta("SELECT SUM(Pagado) FROM Pagos WHERE IdVentaE = @v", IdVentaE)(0)))
                     Assert.Equal("", Caja(uc, "tbIdVentaE").Text)
                 End Sub, capturar:=False)
         End Using

@@ -9,7 +9,7 @@ Imports Pruebas.Prueba056Caja
 Public Class Prueba056Cotizador
 
     ''' <summary>Ventas > Cotizar: the station picked in 081's dialog (antes, if given, acts on it and its number first), then frmCotizador.</summary>
-    Private Shared Function AbrirCotizador(mdi As Form, Optional antes As Action(Of Form, Integer) = Nothing) As Form
+    Friend Shared Function AbrirCotizador(mdi As Form, Optional antes As Action(Of Form, Integer) = Nothing) As Form
         Dim numero As Integer = CInt(Now.Ticks Mod 800) + 100
         Consulta("DELETE FROM AVI024COT WHERE Almacen = 1 AND Cotizador = @v", numero)
         Consulta("INSERT INTO AVI024COT (Almacen, Cotizador, Descripcion, ImpresoraTickets1, ITT58, UsarBascula) VALUES (1, @v, 'COTIZADOR DE PRUEBA', 'TICKETS', 1, 0)", numero)
