@@ -375,7 +375,6 @@ Partial Public Class ucCapturaDeAbonos
         Dim TotalAPagarFD As Decimal = 0
         Dim TotalAPagarMNFD As Decimal = 0
         Dim TotalDelPagoFD As Decimal = 0
-        Dim TotalDelPagoMNFD As Decimal = 0
 
         Dim ImporteFD As Decimal = 0
         Dim ImporteMNFD As Decimal = 0
@@ -391,9 +390,6 @@ Partial Public Class ucCapturaDeAbonos
 
         If IsNumeric(tbTotalDelPago.Text) Then
             TotalDelPagoFD = Replace(tbTotalDelPago.Text, "$", "")
-        End If
-        If IsNumeric(tbTotalDelPagoMN.Text) Then
-            TotalDelPagoMNFD = Replace(tbTotalDelPagoMN.Text, "$", "")
         End If
 
 
