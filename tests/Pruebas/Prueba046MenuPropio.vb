@@ -274,4 +274,17 @@ Public Class Prueba046MenuPropio
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>Alt+P in the main window (KeyPreview) opens Productos > Catálogo, as its menu item does.</summary>
+    <Fact>
+    Public Sub AltPAbreElCatalogoDeProductos()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Sesion.Iniciar()
+            mdi.Focus()
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(mdi, {New KeyEventArgs(Keys.Alt Or Keys.P)})
+            Application.DoEvents()
+            Assert.Contains(mdi.MdiChildren, Function(f) f.Name = "frmCatalogoProductos" AndAlso f.Visible)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
