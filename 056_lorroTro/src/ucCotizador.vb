@@ -140,7 +140,7 @@ Partial Public Class ucCotizador
     Dim cRequiereSP As Integer
     Dim cCantidadSP As Integer
 
-    Dim Programa As String
+    Dim Programa As String = "C"
     Dim ModoDeOperacion As Integer
     Dim ArrPrecios(,) As Object
     ''' <summary>

@@ -111,6 +111,33 @@ Public Class Prueba056Cotizador
     End Sub
 
     ''' <summary>
+    ''' With Manual unticked, a product's code and quantity typed in a new quotation are priced from its
+    ''' list at once, and the quotation is written with that line.
+    ''' </summary>
+    <Fact>
+    Public Sub SinManualElProductoTecleadoQuedaEnLaCotizacion()
+        Dim a As String = "QM" & (Now.Ticks Mod 100000000)
+        NuevoProducto(a, 15D)
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Sesion()
+            Try
+                Dim uc = Caja(AbrirCotizador(mdi), "UcCotizador1")
+                CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
+                CType(Caja(uc, "chbProcesarManual"), CheckBox).Checked = False
+                Global.Pruebas.Sesion.Escribir(Caja(uc, "tbCaptura"), a, ChrW(13))
+                Global.Pruebas.Sesion.Escribir(Caja(uc, "tbCaptura"), "2", ChrW(13))
+                Assert.Equal("30.00", Caja(uc, "tbTotal").Text)
+                Dim IdCotizacionE = CInt(Caja(uc, "tbIdCotizacion").Text)
+                Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM CotizacionesE WHERE IdCotizacionE = @v", IdCotizacionE)(0)))
+                Assert.Equal($"{a} 2 15", Esperar("SELECT GROUP_CONCAT(CONCAT_WS(' ', Producto, Cantidad * 1E0, Precio * 1E0)) FROM CotizacionesD WHERE IdCotizacionE = @v", IdCotizacionE, $"{a} 2 15"))
+            Finally
+                SaveSetting("AVI7", "OPVIS", "manual", "1")
+                Cerrar(mdi)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Seleccionar impresoras in 081's dialog records the station's printers (no ticket printer,
     ''' after the test print is declined) and the station opens with them.
     ''' </summary>
