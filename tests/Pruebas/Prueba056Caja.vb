@@ -252,13 +252,14 @@ Public Class Prueba056Caja
     ''' A customer with credit typed at the till takes the sale on credit (the first product with 16% VAT
     ''' in its price): the payment method PPD, two fortnightly instalments; the sale is written as a credit
     ''' sale whose credit and calendar are the total the till shows, and the customer's instalments owing
-    ''' and credit used rise by it; a click on the customer's name shows their limit and what is left.
+    ''' and credit used rise by it; a click on the customer's name shows their limit, what is left and
+    ''' their tax regime by name.
     ''' </summary>
     <Fact>
     Public Sub UnaVentaACreditoSubeElSaldoDelCliente()
         Using contestador As New ContestadorDeMensajes
             Dim cliente As Integer = CInt(Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
-            Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'CLIENTE A CREDITO', 5000, 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
+            Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'CLIENTE A CREDITO', 5000, '612', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
             Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15), (30, 'MENSUAL', 30)")
             ConDosProductosCapturados(contestador,
                 Sub(uc, IdVentaE, a, b)
@@ -286,11 +287,11 @@ Public Class Prueba056Caja
                     Teclear(Caja(uc, "tbCliente"), CStr(cliente))
                     Dim informacion As String = Nothing
                     CuandoAbra("frmInformacionCliente", Sub(i)
-                                                            informacion = String.Join(" ", {"tbNombre", "tbLimiteDeCredito", "tbDisponible"}.Select(Function(n) Caja(i, n).Text))
+                                                            informacion = String.Join(" ", {"tbNombre", "tbLimiteDeCredito", "tbDisponible", "tbRegimenFiscal"}.Select(Function(n) Caja(i, n).Text))
                                                             Teclear(i, Nothing, ChrW(27))
                                                         End Sub)
                     GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Caja(uc, "tbClienteNombre"), {EventArgs.Empty})
-                    Assert.Equal("CLIENTE A CREDITO $5,000.00 $4,850.00", informacion)
+                    Assert.Equal("CLIENTE A CREDITO $5,000.00 $4,850.00 Personas Físicas con Actividades Empresariales y Profesionales", informacion)
                     Assert.True(uc.FindForm().Enabled)
                 End Sub,
                 Sub(a) Consulta("INSERT INTO AVI014COMDI (IdCompraE, IdCompraD, Lista, TipoDeImpuesto, Porcentaje) SELECT d.IdCompraE, d.IdCompraD, l.Lista, 'T', 16 FROM AVI014COMD d, AVI014PLP l WHERE d.Producto = @v", a))

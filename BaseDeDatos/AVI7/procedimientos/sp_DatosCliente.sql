@@ -8,7 +8,7 @@ BEGIN
     SELECT c.Cliente, c.Nombre, c.RFC, c.RegimenDeCapital, c.Calle, c.NoExterior, c.NoInterior,
            c.Colonia AS NombreColonia, c.Localidad, c.Referencia, c.Pais, c.Estado, c.Municipio,
            c.CodigoPostal, c.Telefono, c.Movil, c.`e-mail1`, c.`e-mail2`, c.ClaveRegimenFiscal,
-           CAST(NULL AS CHAR(200)) AS RegimenFiscalDescripcion, c.NumRegIdTrib, c.RfcEmisorCtaOrd,
+           r.Descripcion AS RegimenFiscalDescripcion, c.NumRegIdTrib, c.RfcEmisorCtaOrd,
            c.NomBancoOrdExt, c.`Limite de credito`, c.`Lista de precios asignada`, c.Activo,
            c.`Enviar factura por correo`, c.`Enviar XML por correo`, c.UsoCFDI, c.Empresa, c.Usuario,
            c.`Fecha de actualizacion`,
@@ -16,6 +16,7 @@ BEGIN
            c.Localidad AS NombreLocalidad, m.Descripcion AS NombreMunicipio, e.Nombre AS NombreEstado,
            p.Descripcion AS NombrePais, g.Nombre AS NombreEmpresa, 0 AS `Puntos acumulados`
       FROM AVI023CLI c
+      LEFT JOIN SAT.SATRegimenFiscal r ON r.RegimenFiscal = c.ClaveRegimenFiscal
       LEFT JOIN SAT.SATPais p ON p.Pais = c.Pais
       LEFT JOIN SAT.SATEstado e ON e.Pais = c.Pais AND e.Estado = c.Estado
       LEFT JOIN SAT.SATMunicipio m ON m.Pais = c.Pais AND m.Estado = c.Estado AND m.Municipio = c.Municipio
