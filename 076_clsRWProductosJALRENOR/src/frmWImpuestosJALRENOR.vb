@@ -119,12 +119,13 @@ Public Class frmWImpuestosJALRENOR
             Next
         End If
 
-        ' Same steps as the withheld loop, using type "T" and the same list numbering.
+        ' Same steps as the withheld loop, using type "T" and the same list numbering; a rate at 0
+        ' (IVA at 0 %) is sent too, as 095 lists only the ticked transferred rates.
         If Not IsNothing(ArrPorIT) Then
             For I As Integer = 0 To UBound(ArrPorIT)
                 Dim CodigoIT As Integer = 0
                 If IsNumeric(ArrPorIT(I)) Then
-                    If ArrPorIT(I) > 0 Then
+                    If ArrPorIT(I) >= 0 Then
                         CodigoIT = ArrPorIT(I)
                         lec = oMantImpuestos.RegrabarImpuestosPorLDP(BDD, SVR, IdCompraE, IdCompraD, Lista, I + 1, "T", CodigoIT)
 
@@ -213,7 +214,7 @@ Public Class frmWImpuestosJALRENOR
             For I As Integer = 0 To UBound(ArrPorIT)
                 Dim CodigoIT As Integer = 0
                 If IsNumeric(ArrPorIT(I)) Then
-                    If ArrPorIT(I) > 0 Then
+                    If ArrPorIT(I) >= 0 Then
                         CodigoIT = ArrPorIT(I)
                         ' The letter "T" marks a transferred code. Index 0 of ArrPorIT is list 1,
                         ' as in the withheld array.

@@ -171,6 +171,49 @@ Public Class Prueba004Productos
     End Sub
 
     ''' <summary>
+    ''' Modificar: IVA at 0 % (one of the SAT's rates, beside 8 and 16 % and the IEPS at 0 %) ticked with a
+    ''' click is saved with the price typed for list 1, as the lists' tax at 0; the editor opened again
+    ''' shows it, and it alone, ticked.
+    ''' </summary>
+    <Fact>
+    Public Sub ElIVAAlCeroSeGrabaYSeVuelveAVer()
+        Using contestador As New ContestadorDeMensajes
+            Dim producto = ProductoComprado("SEMILLA")
+            Dim f = Catalogo()
+            Dim rejilla = Buscar(f, producto)
+            Dim marcados As New List(Of String)
+            Dim LeerImpuesto = Function() Consulta("SELECT i.Porcentaje FROM AVI014COMD d JOIN AVI014COMDI i USING (IdCompraE, IdCompraD) WHERE d.Producto = @v0 AND i.Lista = 1 AND i.TipoDeImpuesto = 'T'", producto)
+            For Each vez In {1, 2}
+                Prueba046Catalogos.CuandoAbra("frmProducto",
+                    Sub(editor)
+                        Try
+                            Dim impuestos = CType(Caja(editor, "dgvImpTra"), DataGridView)
+                            If vez = 1 Then
+                                Clic(impuestos, 2, impuestos.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "002" AndAlso CStr(r.Cells(1).Value) = "0").Index)
+                                Dim listas = CType(Caja(editor, "dgvListasDePrecios"), DataGridView)
+                                listas.CurrentCell = listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index)
+                                listas.BeginEdit(True)
+                                listas.EditingControl.Text = "100"
+                                listas.EndEdit()
+                                CType(Caja(editor, "btnAceptar"), Button).PerformClick()
+                            Else
+                                marcados.AddRange(impuestos.Rows.Cast(Of DataGridViewRow).Where(Function(r) CBool(r.Cells(2).Value)).Select(Function(r) CStr(r.Cells(3).Value) & " " & CStr(r.Cells(1).Value)))
+                            End If
+                        Finally
+                            If editor.Visible Then editor.Close()
+                        End Try
+                    End Sub)
+                rejilla.CurrentCell = rejilla(0, 0)
+                CType(Caja(f, "btnModificar"), Button).PerformClick()
+                Esperar(Function() LeerImpuesto() IsNot Nothing)
+            Next
+            Assert.Equal({"IVA 0"}, marcados.ToArray())
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal(0D, CDec(LeerImpuesto()(0)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Consultar opens the product to be deleted: its Aceptar, answered Yes, deletes its purchase
     ''' line; a product already sold keeps its line.
     ''' </summary>

@@ -142,8 +142,9 @@ Public Class Prueba057Compras
                                         CType(Caja(p, "cmbFamilia"), ComboBox).SelectedIndex = 0
                                         Caja(p, "tbCantidad").Text = CStr(linea(1))
                                         Caja(p, "tbCosto").Text = CStr(linea(2))
-                                        ' The transferred tax of the first rate, ticked with a click (on the prices tab), and its sale price in list 1.
-                                        Prueba004Productos.Clic(CType(Caja(p, "dgvImpTra"), DataGridView), 2, 0)
+                                        ' IVA at 16 %, ticked with a click (on the prices tab), and its sale price in list 1.
+                                        Dim impuestos = CType(Caja(p, "dgvImpTra"), DataGridView)
+                                        Prueba004Productos.Clic(impuestos, 2, impuestos.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "002" AndAlso CStr(r.Cells(1).Value) = "16").Index)
                                         Dim listas = CType(Caja(p, "dgvListasDePrecios"), DataGridView)
                                         listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = CDec(linea(2)) * 2
                                         ' The user clicks Aceptar, which takes the focus from the code.
