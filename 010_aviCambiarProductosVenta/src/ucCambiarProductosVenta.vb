@@ -109,7 +109,8 @@ Public Class ucCambiarProductosVenta
     ''' <summary>
     ''' The selected line's product leaves the sale (sp_EliminarElProductoDeLaVenta) and the new
     ''' product takes its place (sp_ConsecutivoVentaDetalle, sp_RegrabarVentaDetalle) with the line's
-    ''' quantity, currency, price, discount and price list. A cancelled sale, an empty or unknown
+    ''' quantity, currency, price, discount and price list; the line's taxes move with it to the new
+    ''' line (sp_BorrarImpuestosVentaPorProducto, then the till's sp_GrabarDetalleImpuestosPorProducto). A cancelled sale, an empty or unknown
     ''' product, or the same product are refused; the user confirms the exchange first.
     ''' </summary>
     Private Sub CambiarProducto()
@@ -150,7 +151,12 @@ Public Class ucCambiarProductosVenta
         End If
 
         Dim IdVentaE As Integer = Venta("IdVentaE")
+        Dim Impuestos As New DataTable
+        Using dr As OleDb.OleDbDataReader = oMantOpCaja.ImpuestosVenta(pBaseDeDatos, pServidor, IdVentaE)
+            Impuestos.Load(dr)
+        End Using
         oMantOpCaja.EliminarElProductoDeLaVenta(pBaseDeDatos, pServidor, Venta("Almacen"), Venta("Caja"), Venta("Operacion"), Linea("Producto").ToString.Trim).Close()
+        oMantOpCaja.BorrarImpuestosVentaPorProducto(pBaseDeDatos, pServidor, IdVentaE, Linea("IdVentaD")).Close()
         Dim IdVentaD As Integer = 0
         Using dr As OleDb.OleDbDataReader = oMantOpCaja.ConsecutivoVentaDetalle(pBaseDeDatos, pServidor, IdVentaE, Nuevo)
             If dr.Read() AndAlso dr("Resultado") = "OK" Then IdVentaD = dr("IdVentaD")
@@ -162,6 +168,10 @@ Public Class ucCambiarProductosVenta
         oMantOpCaja.RegrabarVentaDetalle(pBaseDeDatos, pServidor, IdVentaE, IdVentaD, Descripcion, Linea("Cantidad"), Linea("Moneda").ToString, Linea("TipoCambio"),
                                          Linea("PrecioFinal"), Linea("PrecioFinalMN"), Linea("PorcentajeDeDescuento"), Linea("Lista de precios"),
                                          Linea("NumeroDeSerie"), Linea("IdCompraE"), Linea("IdCompraD")).Close()
+        For Each Impuesto As DataRow In Impuestos.Select("IdVentaD = " & Linea("IdVentaD"))
+            oMantOpCaja.GrabarVentaDetalleDeImpuestosPorProducto(pBaseDeDatos, pServidor, IdVentaE, IdVentaD, Impuesto("TipoDeImpuesto"), Impuesto("Impuesto"), Impuesto("Tasa"), Impuesto("ClaveImpuesto"),
+                                                                 Impuesto("Porcentaje"), Impuesto("Base"), Impuesto("BaseMN"), Impuesto("Importe"), Impuesto("ImporteMN")).Close()
+        Next
 
         MostrarArticulos(IdVentaE)
         tbProductoNuevo.Text = ""

@@ -23,8 +23,9 @@ Public Class Prueba056Caja
         Return numero
     End Function
 
-    ''' <summary>A new generic customer, configured as warehouse 1's.</summary>
+    ''' <summary>A new generic customer, configured as warehouse 1's (recorded first as the start-up records it when the store has none).</summary>
     Friend Shared Sub GenericoDelAlmacen()
+        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, MonedaNacionalNombre) VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'Peso Mexicano')")
         Dim generico As Integer = CInt(Consulta("SELECT IFNULL(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
         Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
         Consulta("UPDATE AVI002ALM SET ClienteGenerico = @v WHERE Almacen = 1", generico)
@@ -143,7 +144,7 @@ Public Class Prueba056Caja
     ''' antes, if given, gets the first product before it is captured; with capturar False the
     ''' products are bought but not captured, and prueba gets the empty till and sale 0.
     ''' </summary>
-    Private Shared Sub ConDosProductosCapturados(contestador As ContestadorDeMensajes, prueba As Action(Of Control, Integer, String, String), Optional antes As Action(Of String) = Nothing, Optional capturar As Boolean = True)
+    Friend Shared Sub ConDosProductosCapturados(contestador As ContestadorDeMensajes, prueba As Action(Of Control, Integer, String, String), Optional antes As Action(Of String) = Nothing, Optional capturar As Boolean = True)
         Dim a As String = "VA" & (Now.Ticks Mod 100000000)
         Dim b As String = "VB" & (Now.Ticks Mod 100000000)
         NuevoProducto(a, 15D)

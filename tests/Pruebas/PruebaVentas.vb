@@ -1,10 +1,12 @@
 Imports Xunit
+Imports Pruebas.Prueba046Catalogos
+Imports Pruebas.Prueba056Caja
 
 ''' <summary>
 ''' The screens that work on sales already made (issue 18: the sale viewer and its payment
-''' breakdown, reprints, cancellations, exchanges, the cash cut). The till does not run here: each
-''' sale is written through the same 042 procedures the till's code calls (clsMantOpCaja,
-''' clsMantPagos), on the MariaDB of BaseDeDatos/iniciar.sh.
+''' breakdown, reprints, cancellations, exchanges, the cash cut). Save the exchange of a line with VAT,
+''' sold at the till, each sale is written through the same 042 procedures the till's code calls
+''' (clsMantOpCaja, clsMantPagos), on the MariaDB of BaseDeDatos/iniciar.sh.
 ''' </summary>
 Public Class PruebaVentas
     Friend Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
@@ -237,6 +239,48 @@ Public Class PruebaVentas
             ' The two pieces given back are in stock again, the two taken are out.
             Assert.Equal({Roja + 2D, Azul - 2D}, {Existencia("CAM-ROJA"), Existencia("CAM-AZUL")})
             mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A till's cash sale of two of a product with VAT (232.00, 32.00 of it VAT) exchanged at Ventas > Notas de
+    ''' crédito > Cambiar productos de una venta for another product with VAT: the new line carries the 32.00 VAT
+    ''' that sp_DatosVentaDetalle (the invoice's) reads, and no tax row is left on the deleted line.
+    ''' </summary>
+    <Fact>
+    Public Sub UnProductoCambiadoConservaSuIVA()
+        Dim prefijo As String = "VX" & (Now.Ticks Mod 100000000)
+        NuevosProductosConIVAYKit(prefijo)
+        NuevosProductosConIVAYKit(prefijo & "N")
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    Capturar(uc, prefijo & "I", "2")
+                    Dim IdVentaE = CInt(Caja(uc, "tbIdVentaE").Text)
+                    Esperar("SELECT SUM(Importe) * 1E0 FROM VentasDImpuestos WHERE IdVentaE = @v", IdVentaE, "32")
+                    CuandoAbra("frmCapturaDePagos", Sub(p)
+                                                        Caja(p, "tbImporteMN").Text = "232"
+                                                        CuandoAbra("frmSeleccionDeImpresion", Sub(i) CType(Caja(i, "btnNada"), Button).PerformClick())
+                                                        CType(Caja(p, "btnRegistrar"), Button).PerformClick()
+                                                        If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
+                                                    End Sub)
+                    CType(Caja(uc, "btnRegistrar"), Button).PerformClick()
+
+                    Dim f = Abrir(Application.OpenForms.OfType(Of ALVIVIO.mdiMenuPrincipal).Single(), "VenNDCCambiarProductosDeUnaVenta")
+                    Sesion.Escribir(Caja(f, "tbCaja"), CStr(Consulta("SELECT Caja FROM VentasE WHERE IdVentaE = @v", IdVentaE)(0)))
+                    CType(Caja(f, "btnBuscar"), Button).PerformClick()
+                    Application.DoEvents()
+                    Dim articulos = CType(Caja(f, "dgvArticulos"), DataGridView)
+                    articulos.CurrentCell = articulos.Rows(0).Cells(0)
+                    Sesion.Escribir(Caja(f, "tbProductoNuevo"), prefijo & "NI")
+                    CType(Caja(f, "btnCambiar"), Button).PerformClick()
+                    Assert.Contains("El producto se cambió correctamente", contestador.Mensajes.Last())
+                    Dim Detalle As New DataTable
+                    Detalle.Load(New clsALVIVIO.clsMantOpCaja().DatosVentaDetalle(Base, Servidor, IdVentaE))
+                    Assert.Equal({$"{prefijo}NI 32.00"}, Detalle.Rows.Cast(Of DataRow).Select(Function(r) $"{r("Producto")} {CDec(r("TotalImpuestosTrasladados")):0.00}").ToArray())
+                    Assert.Null(Consulta("SELECT IdVentaD FROM VentasDImpuestos i WHERE IdVentaE = @v AND NOT EXISTS (SELECT 1 FROM VentasD d WHERE d.IdVentaD = i.IdVentaD)", IdVentaE))
+                    f.Dispose()
+                End Sub, capturar:=False)
         End Using
     End Sub
 
