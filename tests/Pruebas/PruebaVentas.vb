@@ -4,9 +4,9 @@ Imports Pruebas.Prueba056Caja
 
 ''' <summary>
 ''' The screens that work on sales already made (issue 18: the sale viewer and its payment
-''' breakdown, reprints, cancellations, exchanges, the cash cut). Save the exchange of a line with VAT,
-''' sold at the till, each sale is written through the same 042 procedures the till's code calls
-''' (clsMantOpCaja, clsMantPagos), on the MariaDB of BaseDeDatos/iniciar.sh.
+''' breakdown, reprints, cancellations, exchanges, the cash cut). Each sale is written through the
+''' same 042 procedures the till's code calls (clsMantOpCaja, clsMantPagos), on the MariaDB of
+''' BaseDeDatos/iniciar.sh; the exchange of a line with VAT is of a sale made at the till.
 ''' </summary>
 Public Class PruebaVentas
     Friend Shared ReadOnly Base As String = If(String.IsNullOrEmpty(Environ("AVI_BASEDEDATOS")), "AVI7PRUEBAS", Environ("AVI_BASEDEDATOS"))
