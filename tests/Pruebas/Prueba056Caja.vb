@@ -23,9 +23,9 @@ Public Class Prueba056Caja
         Return numero
     End Function
 
-    ''' <summary>A new generic customer, configured as warehouse 1's (recorded first as the start-up records it when the store has none).</summary>
+    ''' <summary>A new generic customer, configured as warehouse 1's (recorded first, as the start-up records it).</summary>
     Friend Shared Sub GenericoDelAlmacen()
-        Consulta("INSERT IGNORE INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, MonedaNacionalNombre) VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'Peso Mexicano')")
+        Global.Pruebas.Sesion.RegistrarLaMatriz()
         Dim generico As Integer = CInt(Consulta("SELECT IFNULL(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
         Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, RFC, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'PUBLICO EN GENERAL', 'XAXX010101000', '616', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", generico)
         Consulta("UPDATE AVI002ALM SET ClienteGenerico = @v WHERE Almacen = 1", generico)

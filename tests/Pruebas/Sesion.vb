@@ -27,17 +27,23 @@ Public Class Sesion
     End Function
 
     ''' <summary>
-    ''' The main window after the start-up, logged in as perfil (the store's administrator when none)
-    ''' on warehouse almacen (the store's first,
-    ''' MATRIZ with its RFC and fiscal regime, is recorded as test data when the store has none, and
-    ''' gets a regime and currency when a test recorded it without them).
+    ''' The store's first warehouse, MATRIZ with its RFC and fiscal regime, recorded as test data when
+    ''' the store has none; one a test recorded without them gets a regime and currency.
     ''' </summary>
-    Friend Shared Function Iniciar(Optional almacen As Integer = 1, Optional perfil As String = Nothing) As ALVIVIO.mdiMenuPrincipal
-        Prueba046Catalogos.OlvidarLaPruebaAnterior()
+    Friend Shared Sub RegistrarLaMatriz()
         Prueba046Catalogos.Consulta("INSERT INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, MonedaNacionalNombre) " &
                                     "VALUES (1, 'MATRIZ', 'EKU9003173C9', 601, 'MXN', 'Peso Mexicano') " &
                                     "ON DUPLICATE KEY UPDATE ClaveRegimenFiscal = IFNULL(ClaveRegimenFiscal, 601), MonedaNacional = IFNULL(MonedaNacional, 'MXN'), " &
                                     "MonedaNacionalNombre = IFNULL(MonedaNacionalNombre, 'Peso Mexicano')")
+    End Sub
+
+    ''' <summary>
+    ''' The main window after the start-up, logged in as perfil (the store's administrator when none)
+    ''' on warehouse almacen (the store's first recorded as RegistrarLaMatriz records it).
+    ''' </summary>
+    Friend Shared Function Iniciar(Optional almacen As Integer = 1, Optional perfil As String = Nothing) As ALVIVIO.mdiMenuPrincipal
+        Prueba046Catalogos.OlvidarLaPruebaAnterior()
+        RegistrarLaMatriz()
         Dim Globales As Type = Modulo("mdlDefinicionesGlobales")
         ' What Inicio leaves behind the gate: the configured server (not dialled: the database
         ' stand-in's setting points at the local MariaDB) and the store database.
