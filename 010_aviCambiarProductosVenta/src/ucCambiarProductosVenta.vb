@@ -110,8 +110,9 @@ Public Class ucCambiarProductosVenta
     ''' The selected line's product leaves the sale (sp_EliminarElProductoDeLaVenta) and the new
     ''' product takes its place (sp_ConsecutivoVentaDetalle, sp_RegrabarVentaDetalle) with the line's
     ''' quantity, currency, price, discount and price list; the line's taxes move with it to the new
-    ''' line (sp_BorrarImpuestosVentaPorProducto, then the till's sp_GrabarDetalleImpuestosPorProducto). A cancelled sale, an empty or unknown
-    ''' product, or the same product are refused; the user confirms the exchange first.
+    ''' line (sp_BorrarImpuestosVentaPorProducto, then the till's sp_GrabarDetalleImpuestosPorProducto).
+    ''' A cancelled sale, an empty or unknown product, or the same product are refused; the user
+    ''' confirms the exchange first.
     ''' </summary>
     Private Sub CambiarProducto()
         If dgvVentas.CurrentRow Is Nothing OrElse dgvArticulos.CurrentRow Is Nothing Then
