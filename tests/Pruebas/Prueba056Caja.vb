@@ -312,7 +312,8 @@ Public Class Prueba056Caja
             ConDosProductosCapturados(contestador,
                 Sub(uc, nada, a, b)
                     ' Ventas > Cotizar: two of the product with VAT (232.00, of which 32.00 VAT), registered as a full page.
-                    Dim cotizador = Caja(Prueba056Cotizador.AbrirCotizador(Application.OpenForms.OfType(Of ALVIVIO.mdiMenuPrincipal).Single()), "UcCotizador1")
+                    ' This start-up's main window (the last opened: an earlier test's may still be open, hidden).
+                    Dim cotizador = Caja(Prueba056Cotizador.AbrirCotizador(Application.OpenForms.OfType(Of ALVIVIO.mdiMenuPrincipal).Last()), "UcCotizador1")
                     CType(Caja(cotizador, "btnNuevaCotizacion"), Button).PerformClick()
                     Capturar(cotizador, prefijo & "I", "2")
                     Dim cotizacion = CInt(Caja(cotizador, "tbIdCotizacion").Text)
@@ -560,7 +561,8 @@ Public Class Prueba056Caja
         NuevoProductoConSeries(prefijo & "S")
         Dim vendedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno) VALUES ('VENDEDOR', 'DE CAJA'); SELECT LAST_INSERT_ID()"))
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
-            Dim mdi = Sesion.Iniciar()
+            ' Lists 1 and 2 offered as price options, so that list 2 is one the till accepts.
+            Dim mdi = Prueba096Clientes.MenuPrincipal()
             Try
                 Dim uc = Caja(AbrirCaja(mdi, NuevaCaja()), "UcCaja1")
                 Sesion.Escribir(Caja(uc, "tbVendedor"), CStr(vendedor), ChrW(13))

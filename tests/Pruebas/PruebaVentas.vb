@@ -266,7 +266,8 @@ Public Class PruebaVentas
                                                     End Sub)
                     CType(Caja(uc, "btnRegistrar"), Button).PerformClick()
 
-                    Dim f = Abrir(Application.OpenForms.OfType(Of ALVIVIO.mdiMenuPrincipal).Single(), "VenNDCCambiarProductosDeUnaVenta")
+                    ' This start-up's main window (the last opened: an earlier test's may still be open, hidden).
+                    Dim f = Abrir(Application.OpenForms.OfType(Of ALVIVIO.mdiMenuPrincipal).Last(), "VenNDCCambiarProductosDeUnaVenta")
                     Sesion.Escribir(Caja(f, "tbCaja"), CStr(Consulta("SELECT Caja FROM VentasE WHERE IdVentaE = @v", IdVentaE)(0)))
                     CType(Caja(f, "btnBuscar"), Button).PerformClick()
                     Application.DoEvents()
