@@ -288,7 +288,8 @@ Public Class Prueba056Cotizador
         NuevosProductosConIVAYKit(prefijo)
         NuevoProductoConSeries(prefijo & "S")
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
-            Dim mdi = Global.Pruebas.Sesion.Iniciar()
+            ' Lists 1 and 2 offered as price options, so that list 2 is one the quoter accepts.
+            Dim mdi = Prueba096Clientes.MenuPrincipal()
             Try
                 Dim uc = Caja(AbrirCotizador(mdi), "UcCotizador1")
                 CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
