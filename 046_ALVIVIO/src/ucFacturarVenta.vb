@@ -71,8 +71,9 @@ Public Class ucFacturarVenta
     End Sub
 
     ''' <summary>
-    ''' Shows the sale typed (sp_DatosVenta: one row per line with its header) and its customer's
-    ''' tax data (sp_DatosCliente). A sale of another branch or a cancelled one is not offered.
+    ''' Shows the sale typed (sp_DatosVenta: one row per line with its header; the lines with their
+    ''' VAT, as the total) and its customer's tax data (sp_DatosCliente). A sale of another branch
+    ''' or a cancelled one is not offered.
     ''' </summary>
     Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
         LimpiarPantalla()
@@ -103,7 +104,7 @@ Public Class ucFacturarVenta
             Do
                 If Not IsDBNull(rsVenta("Producto")) Then
                     dgvProductos.Rows.Add(rsVenta("Producto"), rsVenta("Descripcion"), rsVenta("Cantidad"),
-                                          Format(rsVenta("Precio unitario"), "#,##0.00"), Format(rsVenta("Importe de venta"), "#,##0.00"))
+                                          Format(rsVenta("Precio unitario con impuestos"), "#,##0.00"), Format(rsVenta("Importe de venta con impuestos"), "#,##0.00"))
                 End If
             Loop While rsVenta.Read()
         End Using

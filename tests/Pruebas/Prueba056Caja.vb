@@ -187,6 +187,27 @@ Public Class Prueba056Caja
         End Try
     End Sub
 
+    ''' <summary>A new customer with a credit of 5,000.00, and the fortnightly and monthly periods of its instalments.</summary>
+    Friend Shared Function ClienteACredito() As Integer
+        Dim cliente As Integer = CInt(Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
+        Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'CLIENTE A CREDITO', 5000, '612', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
+        Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15), (30, 'MENSUAL', 30)")
+        Return cliente
+    End Function
+
+    ''' <summary>Enter on the empty capture closes the till's sale on credit: payment method PPD, two fortnightly instalments, nothing printed.</summary>
+    Friend Shared Sub PagarACredito(uc As Control)
+        CuandoAbra("frmCapturaDePagos", Sub(p)
+                                            CType(Caja(p, "cmbMetodoDePago"), ComboBox).SelectedValue = "PPD"
+                                            CType(Caja(p, "cmbPeriodosDeTiempo"), ComboBox).SelectedValue = 15
+                                            CType(Caja(p, "nudNumeroDePagos"), NumericUpDown).Value = 2
+                                            CuandoAbra("frmSeleccionDeImpresion", Sub(i) CType(Caja(i, "btnNada"), Button).PerformClick())
+                                            CType(Caja(p, "btnRegistrar"), Button).PerformClick()
+                                            If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
+                                        End Sub)
+        Teclear(Caja(uc, "tbCaptura"), "")
+    End Sub
+
     ''' <summary>
     ''' The till totals the two products, the sale is written with its two lines (quantity and
     ''' price, the first marked sold on order as its product is) and each product's stock goes
@@ -259,24 +280,14 @@ Public Class Prueba056Caja
     <Fact>
     Public Sub UnaVentaACreditoSubeElSaldoDelCliente()
         Using contestador As New ContestadorDeMensajes
-            Dim cliente As Integer = CInt(Consulta("SELECT COALESCE(MAX(Cliente), 0) + 1 FROM AVI023CLI")(0))
-            Consulta("INSERT INTO AVI023CLI (Cliente, Nombre, `Limite de credito`, ClaveRegimenFiscal, Pais, Estado, Municipio, Usuario, `Fecha de actualizacion`) VALUES (@v, 'CLIENTE A CREDITO', 5000, '612', 'MEX', 'JAL', '039', 'CAJERO1', NOW())", cliente)
-            Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15), (30, 'MENSUAL', 30)")
+            Dim cliente = ClienteACredito()
             ConDosProductosCapturados(contestador,
                 Sub(uc, IdVentaE, a, b)
                     Teclear(Caja(uc, "tbCliente"), CStr(cliente))
                     Assert.Equal("CLIENTE A CREDITO", Caja(uc, "tbClienteNombre").Text)
-                    Dim mensajes = contestador.Mensajes.Count
-                    CuandoAbra("frmCapturaDePagos", Sub(p)
-                                                        CType(Caja(p, "cmbMetodoDePago"), ComboBox).SelectedValue = "PPD"
-                                                        CType(Caja(p, "cmbPeriodosDeTiempo"), ComboBox).SelectedValue = 15
-                                                        CType(Caja(p, "nudNumeroDePagos"), NumericUpDown).Value = 2
-                                                        CuandoAbra("frmSeleccionDeImpresion", Sub(i) CType(Caja(i, "btnNada"), Button).PerformClick())
-                                                        CType(Caja(p, "btnRegistrar"), Button).PerformClick()
-                                                        If p.Visible Then Teclear(Caja(p, "UcCapturaDePagos1"), Nothing, ChrW(27))
-                                                    End Sub)
                     Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
-                    Teclear(Caja(uc, "tbCaptura"), "")
+                    Dim mensajes = contestador.Mensajes.Count
+                    PagarACredito(uc)
                     Assert.Equal("", String.Join(" | ", contestador.Mensajes.Skip(mensajes)))
                     Assert.Equal(150D, CDec(Consulta("SELECT Monto FROM Pagos WHERE IdVentaE = @v AND MetodoDePago = 'PPD'", IdVentaE)(0)))
                     Assert.Equal({"PPD", "99", CStr(cliente)}, Consulta("SELECT MetodoDePago, FormaDePago, Cliente FROM VentasE WHERE IdVentaE = @v", IdVentaE).Select(Function(x) CStr(x)).ToArray())

@@ -97,4 +97,37 @@ Public Class Prueba091EstadoDeCuenta
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A product at 116.00 with its 16% VAT sold on credit at the till: the statement's Articulos
+    ''' shows its line's price and amount without the VAT and with it.
+    ''' </summary>
+    <Fact>
+    Public Sub LosArticulosDeUnaVentaMuestranSusPreciosSinYConIVA()
+        Dim prefijo As String = "EC" & (Now.Ticks Mod 100000000)
+        Prueba056Caja.NuevosProductosConIVAYKit(prefijo)
+        Dim cliente = Prueba056Caja.ClienteACredito()
+        Using contestador As New ContestadorDeMensajes
+            Prueba056Caja.ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    Prueba056Caja.Capturar(uc, prefijo & "I", "1")
+                    Prueba056Caja.Esperar("SELECT SUM(i.Importe) * 1E0 FROM VentasDImpuestos i JOIN VentasD d ON d.IdVentaD = i.IdVentaD WHERE d.Producto = @v", prefijo & "I", "16")
+                    Prueba056Caja.Teclear(Prueba046Catalogos.Caja(uc, "tbCliente"), CStr(cliente))
+                    Prueba056Caja.PagarACredito(uc)
+                    Dim pantalla = Prueba046Catalogos.Abrir(Application.OpenForms.OfType(Of ALVIVIO.mdiMenuPrincipal).Last(), "TerCliEstadoDeCuenta")
+                    Sesion.Escribir(Prueba046Catalogos.Caja(pantalla, "tbCliente"), CStr(cliente))
+                    CType(Prueba046Catalogos.Caja(pantalla, "btnProcesar"), Button).PerformClick()
+                    Application.DoEvents()
+                    Dim rejilla = CType(Prueba046Catalogos.Caja(pantalla, "dgvDetalle"), DataGridView)
+                    Dim precios As String = Nothing
+                    Prueba046Catalogos.CuandoAbra("frmVenta", Sub(f)
+                                                                  Dim fila = CType(Prueba046Catalogos.Caja(f, "dgvCaja"), DataGridView).Rows(0)
+                                                                  precios = String.Join(" ", {5, 6, 7, 8}.Select(Function(c) fila.Cells(c).Value))
+                                                                  f.Close()
+                                                              End Sub)
+                    GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(rejilla.Columns("dgvArticulos").Index, 0)})
+                    Assert.Equal("$100.00 $116.00 $100.00 $116.00", precios)
+                End Sub, capturar:=False)
+        End Using
+    End Sub
 End Class

@@ -1,5 +1,6 @@
 -- Una venta, un renglón por producto con los datos del encabezado repetidos: cliente, totales de la
--- venta e impuestos (los de VentasDImpuestos son trasladados) (042 clsMantOpCaja.DatosVenta y
+-- venta e impuestos (los de VentasDImpuestos son trasladados; precio e importe del renglón los incluyen,
+-- como la caja los graba, y sin impuestos se les quitan en proporción) (042 clsMantOpCaja.DatosVenta y
 -- DSDatosVentaYVentaDetalle, tabla VentaE; 051 frmConsultaVenta lee el encabezado, 091 ucVenta
 -- los renglones). No hay catálogo de vendedores aún: VendedorNombre sale vacío. La factura (059, por 042
 -- clsAVI7N.clsFacturacion.DSDatosParaFacturar40) lee además impuestos, descuento y clave de exportación;
@@ -16,9 +17,9 @@ BEGIN
            c.`Lista de precios asignada`, t.ImporteVenta, t.ImporteVentaMN, t.ImporteDescuentoMN,
            0 AS TotalImpuestosRetenidos, t.TotalImpuestosTrasladados,
            d.IdVentaD AS Secuencia, d.Producto, d.Descripcion, d.Cantidad, CAST(NULL AS CHAR(20)) AS Unidad,
-           d.Precio AS `Precio unitario`,
-           d.Precio + IF(d.Cantidad = 0, 0, COALESCE(i.Importe, 0) / d.Cantidad) AS `Precio unitario con impuestos`,
-           d.Importe AS `Importe de venta`, d.Importe + COALESCE(i.Importe, 0) AS `Importe de venta con impuestos`,
+           IF(d.Importe = 0, d.Precio, d.Precio * (d.Importe - COALESCE(i.Importe, 0)) / d.Importe) AS `Precio unitario`,
+           d.Precio AS `Precio unitario con impuestos`,
+           d.Importe - COALESCE(i.Importe, 0) AS `Importe de venta`, d.Importe AS `Importe de venta con impuestos`,
            d.Cantidad * d.Precio - d.Importe AS `Importe de descuento`, d.NumeroDeSerie AS `Numero de serie`,
            0 AS `Impuestos retenidos`, COALESCE(i.Importe, 0) AS `Impuestos trasladados`,
            0 AS `Importe de aportacion excenta`, 1 AS `Valor significativo`, d.ListaDePrecios AS `Lista de precios`,
