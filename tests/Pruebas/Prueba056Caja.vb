@@ -467,6 +467,33 @@ Public Class Prueba056Caja
         End Using
     End Sub
 
+    ''' <summary>A new customer with price list 2 assigned.</summary>
+    Friend Shared Function ClienteDeLaLista2() As Integer
+        Dim cliente = Prueba044CancelarFacturas.Receptor("CLIENTE DE LA LISTA 2")
+        Consulta("UPDATE AVI023CLI SET `Lista de precios asignada` = 2 WHERE Cliente = @v", cliente)
+        Return cliente
+    End Function
+
+    ''' <summary>
+    ''' A customer with price list 2 assigned, typed at the till, buys a product at list 2's price (12.00,
+    ''' where the other lists ask 15.00): the till totals it and the sale's line is written with it and its list.
+    ''' </summary>
+    <Fact>
+    Public Sub UnClienteConListaAsignadaCompraAlPrecioDeEsaLista()
+        Dim cliente = ClienteDeLaLista2()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    Sesion.Escribir(Caja(uc, "tbCliente"), CStr(cliente), ChrW(13))
+                    Capturar(uc, a, "2")
+                    Assert.Equal("24.00", Caja(uc, "tbTotal").Text)
+                    Dim IdVentaE = CInt(Caja(uc, "tbIdVentaE").Text)
+                    Assert.Equal("2 12 2", Esperar("SELECT CONCAT_WS(' ', Cantidad * 1E0, Precio * 1E0, ListaDePrecios) FROM VentasD WHERE IdVentaE = @v", IdVentaE, "2 12 2"))
+                End Sub,
+                Sub(a) Consulta("UPDATE AVI015PLP SET Precio = 12 WHERE Producto = @v AND Lista = 2", a), capturar:=False)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' A kit made of two products that the cashier counts out (its purchase line a kit requiring
     ''' sub-products): captured at the till, 020's dialog lists its two products with their

@@ -138,6 +138,32 @@ Public Class Prueba056Cotizador
     End Sub
 
     ''' <summary>
+    ''' A customer with price list 2 assigned, typed in a new quotation, is quoted a product at list 2's price
+    ''' (12.00, where the other lists ask 15.00).
+    ''' </summary>
+    <Fact>
+    Public Sub UnClienteConListaAsignadaSeCotizaAlPrecioDeEsaLista()
+        Dim a As String = "QL" & (Now.Ticks Mod 100000000)
+        NuevoProducto(a, 15D)
+        Consulta("UPDATE AVI015PLP SET Precio = 12 WHERE Producto = @v AND Lista = 2", a)
+        Dim cliente = ClienteDeLaLista2()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Sesion()
+            Try
+                Dim uc = Caja(AbrirCotizador(mdi), "UcCotizador1")
+                CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
+                Global.Pruebas.Sesion.Escribir(Caja(uc, "tbCliente"), CStr(cliente), ChrW(13))
+                Capturar(uc, a, "2")
+                Assert.Equal("24.00", Caja(uc, "tbTotal").Text)
+                Dim IdCotizacionE = CInt(Caja(uc, "tbIdCotizacion").Text)
+                Assert.Equal("2 12 2", Esperar("SELECT CONCAT_WS(' ', Cantidad * 1E0, Precio * 1E0, ListaDePrecios) FROM CotizacionesD WHERE IdCotizacionE = @v", IdCotizacionE, "2 12 2"))
+            Finally
+                Cerrar(mdi)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Seleccionar impresoras in 081's dialog records the station's printers (no ticket printer,
     ''' after the test print is declined) and the station opens with them.
     ''' </summary>

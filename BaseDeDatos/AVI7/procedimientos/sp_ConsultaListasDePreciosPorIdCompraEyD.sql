@@ -1,5 +1,8 @@
--- Las listas de precios de una partida de compra (todas, o pLista si no es -1) con el precio
--- que tiene su producto en cada una y la utilidad sobre el costo (042
+-- Las listas de precios de una partida de compra, un renglón por lista en su orden, con el precio
+-- que tiene su producto en cada una y la utilidad sobre el costo; con pLista, la lista asignada al
+-- cliente (-1 si no tiene), cada renglón da la de pLista: quienes los leen toman el número de lista
+-- como posición del renglón (089 TrabajarPrecios) y la caja y el cotizador ofrecen al cliente una
+-- sola opción, la primera (042
 -- clsMantListasDePrecios.ConsultaListasDePreciosPorProducto; 095 ucCapturarPrecios;
 -- clsMantProductos.DSDatosProductoVenta, tabla LDP, lee Producto, Precio, Descuento y su vigencia;
 -- 022 ucConsultaPrecio muestra el Precio de venta; la caja de 056 lee también si la lista requiere
@@ -19,10 +22,11 @@ BEGIN
            l.`Mostrar como opcion de precio`, 0 AS `Cantidad inicial de producto para precio`,
            0 AS `Cantidad final de producto para precio`, l.`Requiere autorizacion`
       FROM AVI014COMD d
-      JOIN AVI014PLP l ON pLista = -1 OR l.Lista = pLista
+      JOIN AVI014PLP r
+      JOIN AVI014PLP l ON l.Lista = IF(pLista = -1, r.Lista, pLista)
       LEFT JOIN AVI015PLP p ON p.Producto = d.Producto AND p.Lista = l.Lista
       LEFT JOIN AVI015PLP b ON b.Producto = d.Producto AND b.Lista = 0
      WHERE d.IdCompraE = pIdCompraE AND d.IdCompraD = pIdCompraD
-     ORDER BY l.Lista;
+     ORDER BY r.Lista;
 END //
 DELIMITER ;
