@@ -1,10 +1,13 @@
 Imports System.Data.SqlClient
 Public Class frmBuscarPorProducto
     ''' <summary>
-    ''' Hides instead of closing, so the form and its control stay alive for reuse.
+    ''' Hides, then closes: a dialog shown modally is not disposed when it closes, so its control
+    ''' keeps the pick for the caller, and Close ends ShowDialog, which Mono needs to give the owner
+    ''' input back.
     ''' </summary>
     Private Sub UcBuscarxp1_SeleccionTerminada() Handles UcBuscarXP1.SeleccionTerminada
         Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub frmBuscarPorProducto_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -12,6 +15,7 @@ Public Class frmBuscarPorProducto
         Select Case Asc(e.KeyChar)
             Case 27 'Esc
                 Me.Hide()
+                Me.Close()
         End Select
     End Sub
 End Class

@@ -28,7 +28,7 @@ Partial Public Class ucCaja
         tbCliente.Text = rwVentaE("Cliente").ToString.Trim
         tbClienteNombre.Text = rwVentaE("ClienteNombre").ToString.Trim
         tbVendedor.Text = rwVentaE("Vendedor").ToString.Trim
-        tbClienteNombre.Text = rwVentaE("VendedorNombre").ToString.Trim
+        tbVendedorNombre.Text = rwVentaE("VendedorNombre").ToString.Trim
         ' Assigned without ToString, so the column value is converted implicitly to text and a
         ' DBNull here would throw.
         tbPorcentajeComision.Text = rwVentaE("Porcentaje de comision")

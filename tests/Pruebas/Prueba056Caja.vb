@@ -102,6 +102,16 @@ Public Class Prueba056Caja
         Teclear(Caja(uc, "cboPrecio"), Nothing)
     End Sub
 
+    ''' <summary>When the product search (frmBuscarPorProducto) opens, picks producto's row from its list and accepts it.</summary>
+    Friend Shared Sub ElegirAlBuscar(producto As String)
+        CuandoAbra("frmBuscarPorProducto", Sub(d)
+                                                 Dim dgv = CType(Caja(d, "dgvProductos"), DataGridView)
+                                                 dgv.CurrentCell = Nothing
+                                                 dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = producto).Cells(0)
+                                                 CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                                             End Sub)
+    End Sub
+
     ''' <summary>Waits for the rows the background line writer leaves (clsRegistrarProductoSP) and returns them.</summary>
     Friend Shared Function Esperar(sql As String, valor As Object, esperado As String) As String
         Dim Leido = Function() Convert.ToString(Consulta(sql, valor)(0))
@@ -300,14 +310,16 @@ Public Class Prueba056Caja
     End Sub
 
     ''' <summary>
-    ''' A quotation made at Ventas > Cotizar with the till open (2 of a product at 116.00 with its VAT),
-    ''' looked up from the till's own quotation button, comes into a new sale of the till with its line,
-    ''' taxes and total, and is paid in cash: the sale keeps its quotation, line and taxes and is paid by its total.
+    ''' A quotation made at Ventas > Cotizar with the till open (a customer typed, 2 of a product at 116.00 with
+    ''' its VAT), looked up from the till's own quotation button, comes into a new sale of the till with its
+    ''' customer's number and name, line, taxes and total, and is paid in cash: the sale keeps its quotation,
+    ''' line and taxes and is paid by its total.
     ''' </summary>
     <Fact>
     Public Sub UnaCotizacionSeRecuperaEnLaCajaYSePagaEnEfectivo()
         Dim prefijo As String = "VC" & (Now.Ticks Mod 100000000)
         NuevosProductosConIVAYKit(prefijo)
+        Dim cliente = Prueba044CancelarFacturas.Receptor("CLIENTE COTIZADO")
         Using contestador As New ContestadorDeMensajes
             ConDosProductosCapturados(contestador,
                 Sub(uc, nada, a, b)
@@ -315,6 +327,7 @@ Public Class Prueba056Caja
                     ' This start-up's main window (the last opened: an earlier test's may still be open, hidden).
                     Dim cotizador = Caja(Prueba056Cotizador.AbrirCotizador(Application.OpenForms.OfType(Of ALVIVIO.mdiMenuPrincipal).Last()), "UcCotizador1")
                     CType(Caja(cotizador, "btnNuevaCotizacion"), Button).PerformClick()
+                    Sesion.Escribir(Caja(cotizador, "tbCliente"), CStr(cliente), ChrW(13))
                     Capturar(cotizador, prefijo & "I", "2")
                     Dim cotizacion = CInt(Caja(cotizador, "tbIdCotizacion").Text)
                     Esperar("SELECT SUM(Importe) * 1E0 FROM CotizacionesDImpuestos WHERE IdCotizacionE = @v", cotizacion, "32")
@@ -334,6 +347,7 @@ Public Class Prueba056Caja
                     Assert.Equal({prefijo & "I"}, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
                     Assert.Equal("232.00 32.00", Caja(uc, "tbTotal").Text & " " & Caja(uc, "tbImpuestos").Text)
                     Assert.Equal(CStr(cotizacion), Caja(uc, "tbCotizacionRegistrada").Text)
+                    Assert.Equal($"{cliente} CLIENTE COTIZADO", Caja(uc, "tbCliente").Text & " " & Caja(uc, "tbClienteNombre").Text)
                     Dim IdVentaE = CInt(Caja(uc, "tbIdVentaE").Text)
                     CuandoAbra("frmCapturaDePagos", Sub(p)
                                                         Caja(p, "tbImporteMN").Text = "232"
@@ -349,6 +363,31 @@ Public Class Prueba056Caja
                     Assert.Equal(232D, CDec(Consulta("SELECT SUM(Pagado) FROM Pagos WHERE IdVentaE = @v", IdVentaE)(0)))
                     Assert.Equal("", Caja(uc, "tbIdVentaE").Text)
                 End Sub, capturar:=False)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A word of a product's description typed at the till (MARTILLO), which is no product's code, opens the
+    ''' product search (frmBuscarPorProducto): left with Esc, the till is given back with nothing captured;
+    ''' typed again, the product picked there and its quantity typed add its line to the sale, and the till is
+    ''' given back.
+    ''' </summary>
+    <Fact>
+    Public Sub UnProductoBuscadoPorSuDescripcionSeVendeYLaCajaSigue()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    CuandoAbra("frmBuscarPorProducto", Sub(d) Teclear(d, Nothing, ChrW(27)))
+                    Sesion.Escribir(Caja(uc, "tbCaptura"), "MARTILLO", ChrW(13))
+                    Assert.True(uc.FindForm().Enabled)
+                    Assert.Equal(0, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Count)
+                    ElegirAlBuscar(a)
+                    Capturar(uc, "MARTILLO", "2")
+                    Assert.True(uc.FindForm().Enabled)
+                    Assert.Equal("30.00", Caja(uc, "tbTotal").Text)
+                    Assert.Equal($"{a} 2", Esperar("SELECT GROUP_CONCAT(CONCAT_WS(' ', Producto, Cantidad * 1E0)) FROM VentasD WHERE IdVentaE = @v", CInt(Caja(uc, "tbIdVentaE").Text), $"{a} 2"))
+                End Sub,
+                Sub(a) Consulta("UPDATE AVI015PRO SET Descripcion = CONCAT('MARTILLO ', Producto) WHERE Producto = @v", a), capturar:=False)
         End Using
     End Sub
 

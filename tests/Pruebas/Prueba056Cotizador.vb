@@ -226,8 +226,9 @@ Public Class Prueba056Cotizador
     ''' <summary>
     ''' After the start-up, a quotation of two products. Part of the second one's code, which matches
     ''' no product, opens the product search with what was typed, listing that product with its stock;
-    ''' left with Escape, nothing is captured and the product is captured by its code. The first line,
-    ''' deleted from the quotation (its delete button, confirmed), leaves it and the screen.
+    ''' left with Escape, the quoter is given back with nothing captured and the product is captured by
+    ''' its code. The first line, deleted from the quotation (its delete button, confirmed), leaves it
+    ''' and the screen.
     ''' </summary>
     <Fact>
     Public Sub UnProductoSeBuscaYUnRenglonBorradoSaleDeLaCotizacion()
@@ -249,6 +250,7 @@ Public Class Prueba056Cotizador
                                                      End Sub)
                 Global.Pruebas.Sesion.Escribir(captura, b.Substring(0, b.Length - 1), ChrW(13))
                 Assert.Equal($"{b}|PRODUCTO {b}|10", listado)
+                Assert.True(uc.FindForm().Enabled)
                 Assert.Equal(0, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Count)
                 For Each renglon In {(a, "2"), (b, "3")}
                     Global.Pruebas.Sesion.Escribir(captura, renglon.Item1, ChrW(13))
@@ -270,6 +272,32 @@ Public Class Prueba056Cotizador
                 Assert.Equal(b, CStr(Consulta("SELECT GROUP_CONCAT(Producto) FROM CotizacionesD WHERE IdCotizacionE = @v", IdCotizacionE)(0)))
                 Assert.Equal({b}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
                 Assert.Equal("120.00", Caja(uc, "tbTotal").Text)
+            Finally
+                Cerrar(mdi)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' After the start-up, a word of a product's description typed in a new quotation (MARTILLO), which is no
+    ''' product's code, opens the product search; the product picked there and its quantity typed add its line
+    ''' to the quotation, and the quoter is given back.
+    ''' </summary>
+    <Fact>
+    Public Sub UnProductoBuscadoPorSuDescripcionSeCotiza()
+        Dim a As String = "QD" & (Now.Ticks Mod 100000000)
+        NuevoProducto(a, 15D)
+        Consulta("UPDATE AVI015PRO SET Descripcion = CONCAT('MARTILLO ', Producto) WHERE Producto = @v", a)
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Sesion()
+            Try
+                Dim uc = Caja(AbrirCotizador(mdi), "UcCotizador1")
+                CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
+                ElegirAlBuscar(a)
+                Capturar(uc, "MARTILLO", "2")
+                Assert.True(uc.FindForm().Enabled)
+                Assert.Equal("30.00", Caja(uc, "tbTotal").Text)
+                Assert.Equal($"{a} 2", Esperar("SELECT GROUP_CONCAT(CONCAT_WS(' ', Producto, Cantidad * 1E0)) FROM CotizacionesD WHERE IdCotizacionE = @v", CInt(Caja(uc, "tbIdCotizacion").Text), $"{a} 2"))
             Finally
                 Cerrar(mdi)
             End Try
