@@ -33,7 +33,6 @@ Public Class PruebaReportes
                  "DELETE FROM VentasE WHERE YEAR(FechaDeVenta) = 2031;" &
                  "INSERT INTO AVI002ALM (Almacen, Nombre, RFC, ClaveRegimenFiscal, MonedaNacional, Prefijo) VALUES (1, 'SUCURSAL MATRIZ', 'XAXX010101000', 601, 'MXN', '') " &
                  "ON DUPLICATE KEY UPDATE Nombre = VALUES(Nombre), RFC = VALUES(RFC), ClaveRegimenFiscal = COALESCE(ClaveRegimenFiscal, 601), MonedaNacional = COALESCE(MonedaNacional, 'MXN'), Prefijo = '';" &
-                 "REPLACE INTO FormasDePago (FormaDePago, Descripcion) VALUES (1, 'EFECTIVO'), (4, 'TARJETA DE CREDITO');" &
                  "REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (901, 'CLIENTE REPORTE UNO'), (902, 'CLIENTE REPORTE DOS');" &
                  "REPLACE INTO AVI015PRO (Producto, Descripcion, Departamento) VALUES ('R1', 'TORNILLO', 901), ('R2', 'TUERCA', 901), ('R3', 'PINTURA', 902);" &
                  "REPLACE INTO AVI007DEP (Departamento, Descripcion) VALUES (901, 'FERRETERIA'), (902, 'PINTURAS');" &
@@ -126,12 +125,12 @@ Public Class PruebaReportes
             Caja(Of ComboBox)(f, "cmbDireccion").Text = "Ascendente"
             Buscar(f)
             Assert.Empty(contestador.Mensajes)
-            Assert.Equal({"INGRESOS||EFECTIVO|2|35", "INGRESOS||TARJETA DE CREDITO|1|300"}, Mostrado(f, "IYE"))
+            Assert.Equal({"INGRESOS||Efectivo|2|35", "INGRESOS||Tarjeta de crédito|1|300"}, Mostrado(f, "IYE"))
             Assert.StartsWith("1|SUCURSAL MATRIZ|XAXX010101000|", Mostrado(f, "rptEncabezadoGV.rpt: Encabezado").Single())
             Assert.Equal({"DescripcionPeriodo|Marzo_Abril"}, Mostrado(f, "Parametros"))
             Caja(Of ComboBox)(f, "cmbDireccion").Text = "Descendente"
             Buscar(f)
-            Assert.Equal({"INGRESOS||TARJETA DE CREDITO|1|300", "INGRESOS||EFECTIVO|2|35"}, Mostrado(f, "IYE"))
+            Assert.Equal({"INGRESOS||Tarjeta de crédito|1|300", "INGRESOS||Efectivo|2|35"}, Mostrado(f, "IYE"))
             f.Close()
             mdi.Dispose()
         End Using
@@ -367,7 +366,7 @@ Public Class PruebaReportes
             Caja(Of Button)(lista, "btnMovimientosDeCaja").PerformClick()
             mdi.Dispose()
             Assert.Empty(contestador.Mensajes)
-            Assert.Equal({"01|EFECTIVO|70|15|85", "04|TARJETA DE CREDITO|10|0|10"}, caratula)
+            Assert.Equal({"01|Efectivo|70|15|85", "04|Tarjeta de crédito|10|0|10"}, caratula)
             Assert.Equal({$"{primera}|10:00:00|901|CLIENTE REPORTE UNO||70|70|False", $"{primera + 1}|12:00:00|902|CLIENTE REPORTE DOS||10|10|False",
                           $"{primera + 3}|12:30:00|901|CLIENTE REPORTE UNO||80|80|True"}, ventas)
             Assert.Equal({$"{primera + 1}|1|13:00:00|01|15"}, abonos)

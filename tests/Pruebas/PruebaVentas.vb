@@ -105,7 +105,7 @@ Public Class PruebaVentas
 
     ''' <summary>
     ''' Ventas > Corte de caja: the till list of the warehouse opens from the menu; the cut of the
-    ''' chosen till lists the day's sales and totals what was paid by payment form, the change given
+    ''' chosen till lists the day's sales and totals what was paid by payment form, named, the change given
     ''' in cash, and its printout holds those totals. A sale cancelled from the cut, with its reason,
     ''' leaves the sales and the totals and its pieces are back in stock.
     ''' The movements report's menu item opens the same list, whose button opens the printout.
@@ -139,6 +139,7 @@ Public Class PruebaVentas
             Assert.Equal("2", Prueba046Catalogos.Caja(corte, "lblTotalTickets").Text)
             ' Cash: 200 + 100 paid, 50 + 20 change; card: 100.
             Assert.Equal("300.00,70.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
+            Assert.Equal({"Efectivo", "Tarjeta de crédito"}, totales.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("DescripcionFDP").Value)).ToArray())
             Assert.Empty(contestador.Mensajes)
 
             ' Corte: the cut's printout (shown, as the till list asks) holds the same totals.
