@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Starts the MariaDB that stands in for the program's SQL Server (see README, "Base de datos") and
 # loads the schema of this folder. Run it again at any time: a server already answering on that
-# address is kept and the tables and procedures are loaded anew (a table already there keeps its rows).
+# address is kept and the tables and procedures are loaded anew (a table already there keeps its rows;
+# with --nueva the store database is dropped first and made anew, empty).
 #   AVI_MARIADB      host:port the server listens on and the OleDb stand-in dials (127.0.0.1:3316)
 #   AVI_BASEDEDATOS  name of the store database, AVI7<perfil> (AVI7PRUEBAS); BaseDeDatos/AVI7 loads there
 # The data folder is .db/ at the root of the repository (git ignores it).
@@ -41,6 +42,8 @@ if ! cliente -e "SELECT 1" >/dev/null 2>&1; then
     # The user the stand-in connects with; it reaches the server only through the loopback.
     raiz -e "CREATE USER IF NOT EXISTS 'avi'@'127.0.0.1'; GRANT ALL ON *.* TO 'avi'@'127.0.0.1';"
 fi
+
+[ "${1:-}" = "--nueva" ] && cliente -e "DROP DATABASE IF EXISTS \`$TIENDA\`"
 
 # The other databases the code opens by name (the licence servers' are refused by the stand-in).
 for base in SAT SATCP Addendas master; do

@@ -4,12 +4,15 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 export LANG=es_MX.UTF-8 MONO_IOMAP=all
 dotnet build Programa.sln -nologo -v:q
-bash BaseDeDatos/iniciar.sh   # MariaDB, the database stand-in (AVI_MARIADB, AVI_BASEDEDATOS)
+# MariaDB, the database stand-in (AVI_MARIADB), with the tests' own store, made anew at each run: a
+# store a user works in (AVI_BASEDEDATOS, AVI7PRUEBAS by default) keeps its rows.
+export AVI_BASEDEDATOS=AVI7PRUEBASAUTO
+bash BaseDeDatos/iniciar.sh --nueva
 paquetes=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 # The runner runs from the tests' output folder, as the program runs from its own: the report
 # screens open their report files from Application.StartupPath, the running executable's folder.
 cp -n "$paquetes"/xunit.runner.console/2.9.3/tools/net472/xunit.* tests/Pruebas/bin/Debug/
-runner="tests/Pruebas/bin/Debug/xunit.console.exe"
+runner="$PWD/tests/Pruebas/bin/Debug/xunit.console.exe"
 # A form a test leaves to the garbage collector is disposed on Mono's finalizer thread, where
 # libgdiplus may throw on its freed font, also after the summary: the legacy policy keeps an
 # exception on such a thread from ending the runner (a failed test still fails the run).
@@ -23,12 +26,13 @@ grep -q legacyUnhandledExceptionPolicy "$runner.config" ||
 # (hanging on the finalizer's abort) is ended with its process group. The tests run in the runner's
 # own domain: unloading a separate one runs those finalizers before the summary and may abort it.
 # The program keeps its saved settings (GetSetting, SaveSetting) in Mono's registry under HOME: each
-# run of the tests starts from none, in a home of its own, as on a machine where it never ran.
+# run of the tests starts from none, in a home of its own, as on a machine where it never ran; it runs
+# from that home, where the program keeps its local copy AVI7Lite.db, made anew from the new store.
 for intento in 1 2; do
     registro=$(mktemp)
     casa=$(mktemp -d)
     set +e
-    HOME="$casa" MONO_DEBUG=no-gdb-backtrace setsid bash -c 'xvfb-run -a mono "$0" tests/Pruebas/bin/Debug/Pruebas.dll -parallel none -noshadow -noappdomain "${@:2}" 2>&1 | tee "$1"; exit "${PIPESTATUS[0]}"' \
+    HOME="$casa" MONO_DEBUG=no-gdb-backtrace setsid bash -c 'cd "$HOME" && xvfb-run -a mono "$0" "${0%/*}/Pruebas.dll" -parallel none -noshadow -noappdomain "${@:2}" 2>&1 | tee "$1"; exit "${PIPESTATUS[0]}"' \
         "$runner" "$registro" "$@" &
     grupo=$!
     espera=0

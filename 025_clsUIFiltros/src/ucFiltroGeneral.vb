@@ -11,7 +11,6 @@ Public Class ucFiltroGeneral
     ''' <summary>
     ''' Starts as an empty DataSet, so CargarCombos can call Tables.Contains before the host assigns
     ''' DGyCP. Catalog tables are looked up by the names DEP, MAR, TAL, COL, MOD and FAM.
-    ''' CargarFamilias reads FAM without checking that it exists.
     ''' </summary>
     Private pDGyCP As New DataSet
     ''' <summary>
@@ -638,6 +637,9 @@ Public Class ucFiltroGeneral
 
     Private Sub CargarFamilias(Departamento As Integer)
         Dim myDS As New DataSet
+        ' A store without families has no FAM table (DSDatosGeneralesYCombosDeProductos adds a
+        ' table only when it has rows).
+        If Not pDGyCP.Tables.Contains("FAM") Then Exit Sub
         ' Clone copies only the schema of FAM. Select applies a filter such as Departamento=3, and
         ' ImportRow copies each matching row into the new table. The combo thus lists only that
         ' department's families, and the source table is left unchanged.

@@ -28,7 +28,7 @@ Public Class Prueba003_clsBuscar
 
         Dim Llave As Object = Nothing, Nombre As Object = Nothing
         Dim Busqueda As New clsBuscarProveedor.clsBuscarProveedor
-        Busqueda.BuscarProveedor("localhost", "AVI7PRUEBAS", "AVI010PRV", "Proveedor", "Nombre", Llave, Nombre)
+        Busqueda.BuscarProveedor("localhost", Sesion.Base, "AVI010PRV", "Proveedor", "Nombre", Llave, Nombre)
 
         Assert.Equal("7", Llave)
         Assert.Equal("ACME", Nombre)

@@ -351,8 +351,8 @@ Public Class Prueba004Productos
             With f.Controls.OfType(Of garveVex.ucProducto)().Single()
                 .ProcesoDeOperacion = 2
                 .SRV = "SERVIDOR"
-                .BDD = "AVI7PRUEBAS"
-                .DGyCP = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos("AVI7PRUEBAS", "SERVIDOR")
+                .BDD = Sesion.Base
+                .DGyCP = New clsALVIVIO.clsMantGenerales().DSDatosGeneralesYCombosDeProductos(Sesion.Base, "SERVIDOR")
                 .AlmacenCompra = 1
                 .FormaDeIngreso = "D"
                 .Moneda = "MXN"
