@@ -517,10 +517,14 @@ Public Class Prueba056Caja
         End Using
     End Sub
 
-    ''' <summary>A new customer with price list 2 assigned.</summary>
+    ''' <summary>
+    ''' A new customer with price list 2 assigned; list 2 asks for no authorisation (Porcentajes generales
+    ''' may have set it to ask, and the price then waits for a supervisor).
+    ''' </summary>
     Friend Shared Function ClienteDeLaLista2() As Integer
         Dim cliente = Prueba044CancelarFacturas.Receptor("CLIENTE DE LA LISTA 2")
         Consulta("UPDATE AVI023CLI SET `Lista de precios asignada` = 2 WHERE Cliente = @v", cliente)
+        Consulta("UPDATE AVI014PLP SET `Requiere autorizacion` = 0 WHERE Lista = 2")
         Return cliente
     End Function
 
