@@ -278,9 +278,10 @@ Public Class frmConvertidor
         ' tbtSalir is a hidden box that records how the window was left: InicializarCampos puts
         ' "S" in it, and only this button sets "A".
         tbtSalir.Text = "A"
-        ' The window is hidden rather than closed, so the form instance and its values remain in
-        ' memory.
+        ' The window is hidden and closed (Mono re-enables the windows a modal dialog disabled only
+        ' when it closes); closed from ShowDialog, the form instance and its values remain in memory.
         Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub frmConvertidor_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -426,6 +427,7 @@ Public Class frmConvertidor
         Select Case TeclaPresionada
             Case 27
                 Me.Hide()
+                Me.Close()
         End Select
     End Sub
 End Class

@@ -4,7 +4,8 @@
 ''' fills the maximum-amount boxes and the currency list, and the check box then chooses which
 ''' amount box is editable and where the rate comes from. The two TextChanged handlers keep both
 ''' amount boxes in step through the rate. Accept writes "A" into the hidden tbSalir (otherwise it
-''' stays "S") and hides the form rather than closing it, so its state can still be read afterwards.
+''' stays "S") and hides and closes the form; closed from ShowDialog it is not disposed, so its state can
+''' still be read afterwards.
 ''' </summary>
 Public Class frmImporteDePago
 
@@ -379,8 +380,10 @@ Public Class frmImporteDePago
             Exit Sub
         End If
 
-        ' "A" marks acceptance, and Hide keeps the instance alive for the caller.
+        ' "A" marks acceptance. Closed, not only hidden (Mono re-enables the windows a modal dialog
+        ' disabled only when it closes); the caller still reads the instance.
         tbSalir.Text = "A"
         Me.Hide()
+        Me.Close()
     End Sub
 End Class

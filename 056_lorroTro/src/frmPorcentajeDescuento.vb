@@ -181,6 +181,7 @@ Public Class frmPorcentajeDescuento
         Dim vcc As Short = Asc(e.KeyChar)
         If vcc = 27 Then
             Hide()
+            Close()
         End If
     End Sub
 
@@ -471,9 +472,10 @@ Public Class frmPorcentajeDescuento
             pImporteVentaFinalMN = dImporteVentaFinalMN
         End If
 
-        ' Hide leaves the form undisposed, so the caller can still read the result properties
-        ' afterwards.
+        ' Closed from ShowDialog the form is not disposed, so the caller can still read the result
+        ' properties afterwards (Mono re-enables the windows a modal dialog disabled only when it closes).
         Me.Hide()
+        Me.Close()
     End Sub
 
 

@@ -172,6 +172,7 @@ Public Class frmDescuento
         Select Case oChar
             Case Asc(Chr(Keys.Escape))  'ESCAPE
                 Me.Hide()
+                Me.Close()
         End Select
     End Sub
 
@@ -372,9 +373,11 @@ Public Class frmDescuento
         pImporteDescuentoMN = oIDMN
         pPrecioFinal = oPF
         pPrecioFinalMN = oPFMN
-        ' The form is hidden rather than closed, so the caller can still read Descuento,
-        ' ImporteDescuento and the final-price properties afterwards.
+        ' The form is hidden and closed (Mono re-enables the windows a modal dialog disabled only
+        ' when it closes); closed from ShowDialog it is not disposed, so the caller can still read
+        ' Descuento, ImporteDescuento and the final-price properties afterwards.
         Me.Hide()
+        Me.Close()
     End Sub
 
 End Class

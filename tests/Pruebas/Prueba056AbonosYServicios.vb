@@ -155,6 +155,48 @@ Public Class Prueba056AbonosYServicios
     End Sub
 
     ''' <summary>
+    ''' A credit sale of 232.00 made at the till in two instalments of 116.00: at Ventas > Abonar a
+    ''' crédito, Pago Automático with 116.00 typed in national currency marks the first instalment,
+    ''' the screen is given back and Registrar takes 116.00 in cash, written to that instalment.
+    ''' </summary>
+    <Fact>
+    Public Sub UnPagoAutomaticoDeUnaParcialidadSeRegistra()
+        Using contestador As New ContestadorDeMensajes
+            Dim cliente = Prueba056Caja.ClienteACredito(), venta As Integer, mdi As Form = Nothing
+            Prueba056Caja.ConDosProductosCapturados(contestador,
+                Sub(tpv, nada, a, b)
+                    Teclear(Caja(tpv, "tbCliente"), CStr(cliente))
+                    Prueba056Caja.Capturar(tpv, a, "2")
+                    venta = CInt(Caja(tpv, "tbIdVentaE").Text)
+                    Prueba056Caja.Esperar("SELECT COUNT(*) FROM VentasD WHERE IdVentaE = @v", venta, "1")
+                    Prueba056Caja.PagarACredito(tpv)
+                End Sub,
+                Sub(a) Consulta("UPDATE AVI015PLP SET Precio = 116 WHERE Producto = @v", a), capturar:=False)
+            Dim uc = Caja(AbrirDesdeElMenu("VenAACAbonarCredito", "frmCajaAbonos", mdi), "UcCajaAbonos1")
+            Try
+                Teclear(Caja(uc, "tbCliente"), CStr(cliente))
+                CuandoAbra("frmImporteDePago", Sub(f)
+                                                   Sesion.Escribir(Caja(f, "tbImporteDelPagoMN"), "116.00")
+                                                   Sesion.Salir(Caja(f, "tbImporteDelPagoMN"))
+                                                   CType(Caja(f, "btnAceptar"), Button).PerformClick()
+                                               End Sub)
+                CType(Caja(uc, "btnPagoAutomatico"), Button).PerformClick()
+                Assert.Equal("116.00", Caja(uc, "tbTotalAPagarMN").Text)
+                CuandoAbra("frmCapturaDePagos", Sub(f)
+                                                    Caja(f, "tbImporteMN").Text = "116"
+                                                    CType(Caja(f, "btnRegistrar"), Button).PerformClick()
+                                                End Sub)
+                CuandoAbra("frmSeleccionDeImpresion", Sub(f) f.Close())
+                CType(Caja(uc, "btnRegistrar"), Button).PerformClick()
+                Application.DoEvents()
+                Assert.Equal("1 116.00 01", CStr(Consulta("SELECT CONCAT_WS(' ', IdAbonoE, Pagado, FormaDePagoP) FROM Pagos WHERE IdVentaE = @v AND IdAbonoE > 0", venta)?(0)))
+            Finally
+                Cerrar(mdi, "frmCajaAbonos")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Terceros > Clientes > Cuentas por cobrar opens the same screen; a selective payment of the
     ''' second instalment while the first is unpaid is refused with its message, and nothing is paid.
     ''' </summary>
