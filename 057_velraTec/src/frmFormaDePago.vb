@@ -389,9 +389,11 @@ Public Class frmFormaDePago
                 End If
             End If
 
-            ' Reached for every save attempt, including one that reported NOK; the form is hidden,
-            ' not closed, so its instance stays alive for the caller.
+            ' Reached for every save attempt, including one that reported NOK; the form is hidden
+            ' and closed (Mono re-enables the owner windows of a modal dialog only when it closes),
+            ' not disposed, so its instance stays alive for the caller.
             Me.Hide()
+            Me.Close()
         Else
             MsgBox(Msg, MsgBoxStyle.Exclamation, "ERROR EN LA FORMA DE PAGO")
         End If

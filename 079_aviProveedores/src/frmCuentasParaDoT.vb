@@ -132,8 +132,9 @@ Public Class frmCuentasParaDoT
     Private oConsTdM As New clsMantTpoDeMoneda
 
     ''' <summary>
-    ''' The form is hidden only after validation passes or a delete is confirmed, so a failed check
-    ''' or a No answer leaves the dialog open for correction.
+    ''' The form is hidden and closed (Mono re-enables the owner windows of a modal dialog only when
+    ''' it closes) only after validation passes or a delete is confirmed, so a failed check or a No
+    ''' answer leaves the dialog open for correction.
     ''' </summary>
     Private Sub btnAceptar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
 
@@ -146,6 +147,7 @@ Public Class frmCuentasParaDoT
                 ' screen.
                 GrabarRegistroDOT()
                 Call Me.Hide()
+                Call Me.Close()
             End If
 
         ElseIf pProcesoDeOperacion = ModificandoRegistro Then
@@ -153,6 +155,7 @@ Public Class frmCuentasParaDoT
             If ValidarInformacion() Then
                 RegrabarRegistroDOT()
                 Call Me.Hide()
+                Call Me.Close()
             End If
 
         ElseIf pProcesoDeOperacion = BorrandoRegistro Then
@@ -171,6 +174,7 @@ Public Class frmCuentasParaDoT
             If DialogResult = MsgBoxResult.Yes Then
                 BorrarRegistroDOT()
                 Call Me.Hide()
+                Call Me.Close()
             End If
 
         End If

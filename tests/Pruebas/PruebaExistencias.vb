@@ -458,8 +458,8 @@ Public Class PruebaExistencias
     ''' to; the transfer is refused without a receiving warehouse, then 4 and 2 pieces are sent to the
     ''' other: the sender's stock goes down by them, the receiver's up, and the list shows the shipment.
     ''' Logged in at the receiving branch, Ingresar on the shipment's entry opens the receiving screen
-    ''' with the branch's name; its lines validated, it is received paid in one exhibition (PUE) in
-    ''' cash (01), the method and form stored on the entry.
+    ''' with the branch's name and the sender's as its supplier; its lines validated, it is received
+    ''' paid in one exhibition (PUE) in cash (01), the method and form stored on the entry.
     ''' </summary>
     <Fact>
     Public Sub UnaTransferenciaMueveLaExistenciaEntreAlmacenes()
@@ -506,10 +506,11 @@ Public Class PruebaExistencias
             CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
             rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvRegistros"), DataGridView)
             Dim entrada = rejilla.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = "TA" AndAlso CInt(r.Cells(3).Value) = destino)
-            Dim recibe As String = Nothing
+            Dim recibe As String = Nothing, envia As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmIngresarTransferencia",
                 Sub(i)
                     recibe = Prueba046Catalogos.Caja(i, "tbAlmacenNombre").Text
+                    envia = Prueba046Catalogos.Caja(i, "tbNombreProveedor").Text
                     CType(Prueba046Catalogos.Caja(i, "btnValidarInformacion"), Button).PerformClick()
                     Prueba046Catalogos.CuandoAbra("frmFormaDePago",
                         Sub(p)
@@ -524,7 +525,7 @@ Public Class PruebaExistencias
                 End Sub)
             Entrar(rejilla, entrada.Index, 1)
             CType(Prueba046Catalogos.Caja(lista, "btnIngresarTransferencia"), Button).PerformClick()
-            Assert.Equal("DESTINO " & destino, recibe)
+            Assert.Equal({"DESTINO " & destino, "ORIGEN"}, {recibe, envia})
             Assert.Equal(4, contestador.Mensajes.Count)
             Assert.StartsWith("Productos con información completa", contestador.Mensajes(2))
             Assert.StartsWith("Proceso Terminado", contestador.Mensajes(3))

@@ -6,7 +6,7 @@ DELIMITER //
 CREATE PROCEDURE sp_ConsultaCompraE(IN pIdCompraE INT)
 BEGIN
     SELECT c.IdCompraE, c.ViaXML, IFNULL(a.Nombre, '') AS AlmacenNombreCompra, c.Proveedor,
-           IFNULL(p.Nombre, '') AS ProveedorNombre, c.Fecha, c.TipoDeDocumento,
+           IF(c.TipoDeDocumento IN ('TR', 'TA'), IFNULL(o.Nombre, ''), IFNULL(p.Nombre, '')) AS ProveedorNombre, c.Fecha, c.TipoDeDocumento,
            IFNULL(t.Descripcion, '') AS TipoDeDocumentoDescripcion, c.SFactura, c.NFactura, c.Remision,
            c.OrdenDeCompra, c.Moneda, IFNULL(m.Descripcion, c.Moneda) AS MonedaDescripcion, c.TipoCambio,
            c.FechaPedido, c.TotalPedido, c.FechaSurtido, c.TotalSurtido, c.TotalSurtido * c.TipoCambio AS TotalSurtidoMN,
@@ -28,6 +28,7 @@ BEGIN
       FROM AVI014COM c
       LEFT JOIN AVI002ALM a ON a.Almacen = c.Almacen
       LEFT JOIN AVI010PRV p ON p.Proveedor = c.Proveedor
+      LEFT JOIN AVI002ALM o ON o.Almacen = c.Proveedor
       LEFT JOIN AVI003TDD t ON t.TipoDeDocumento = c.TipoDeDocumento
       LEFT JOIN SAT.SATMoneda m ON m.Moneda = c.Moneda
       LEFT JOIN (SELECT IdCompraE, SUM(Cantidad) AS Piezas, SUM(Cantidad * Costo) AS Importe,
