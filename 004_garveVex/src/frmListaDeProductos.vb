@@ -462,7 +462,7 @@ Public Class frmListaDeProductos
 #End Region
 
     ''' <summary>
-    ''' Copies the selected row into the result fields and hides the form.
+    ''' Copies the selected row into the result fields, then hides and closes the form.
     ''' </summary>
     Private Sub btnAceptarClick()
 
@@ -487,9 +487,11 @@ Public Class frmListaDeProductos
 
         pTDC = CDec(dgvRegistros.Item(dgv_TipoCambio, pRenglon).Value)
 
-        ' Hide keeps the form and its fields alive, so the caller can still read IdCompraE, Moneda
-        ' and the other results.
+        ' Closed after hiding (Mono re-enables the owner windows of a modal dialog only when it
+        ' closes); a form closed from ShowDialog is not disposed, so the caller can still read
+        ' IdCompraE, Moneda and the other results.
         Me.Hide()
+        Me.Close()
 
     End Sub
 

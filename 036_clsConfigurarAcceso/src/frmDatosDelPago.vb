@@ -5,8 +5,9 @@ Imports System.Data.OleDb
 Partial Public Class frmDatosDelPago
     Private ArrFDP(), ArrInstituciones() As Integer
     ''' <summary>
-    ''' The form is hidden, not closed, so its controls, including tbProcesoOK ("1" on success, "0"
-    ''' on failure), can still be read until the form is disposed.
+    ''' The form is hidden and closed (Mono re-enables the owner windows of a modal dialog only when
+    ''' it closes); closed from ShowDialog it is not disposed, so its controls, including tbProcesoOK
+    ''' ("1" on success, "0" on failure), can still be read until the form is disposed.
     ''' </summary>
     Private Sub btnEnviarComprobante_Click(sender As System.Object, e As System.EventArgs) Handles btnEnviarComprobante.Click
         Me.Cursor = Cursors.WaitCursor
@@ -16,6 +17,7 @@ Partial Public Class frmDatosDelPago
             tbProcesoOK.Text = 0 'Fallo
         End If
         Me.Hide()
+        Me.Close()
         Me.Cursor = Cursors.Default
     End Sub
 
