@@ -483,4 +483,55 @@ Public Class Prueba004Productos
             Esperar(Function() CStr(Consulta("SELECT ClaveProdServ FROM AVI014COMD WHERE Producto = @v0", producto)(0)) = "31161502")
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Consultar on a product bought twice opens the choice of its purchase lines, the newest first
+    ''' with each line's cost; the older one clicked and Aceptar open the editor on it (80.00), and
+    ''' once the editor is closed the main window is enabled again.
+    ''' </summary>
+    <Fact>
+    Public Sub DeUnProductoCompradoDosVecesSeEligeLaPartida()
+        Using contestador As New ContestadorDeMensajes
+            Dim producto = ProductoComprado("TAQUETE")
+            Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha) VALUES (1, 1, 'F', NOW())")
+            Consulta("INSERT INTO AVI014COMD (IdCompraE, Producto, Descripcion, ClaveProdServ, Presentacion, Contenido, ClaveUnidad, Departamento, Familia, Almacen, Nave, Zona, Anaquel, Cantidad, Costo) " &
+                     "SELECT (SELECT MAX(IdCompraE) FROM AVI014COM), Producto, Descripcion, ClaveProdServ, Presentacion, Contenido, ClaveUnidad, Departamento, Familia, Almacen, Nave, Zona, Anaquel, 3, 95 FROM AVI014COMD WHERE Producto = @v0", producto)
+            Dim f = Catalogo()
+            Dim rejilla = Buscar(f, producto)
+            Dim vistos As New List(Of String)
+            Dim limite = Now.AddSeconds(20)
+            Dim Elegir As Action(Of Form) = Nothing
+            Elegir =
+                Sub(lista)
+                    Dim lineas = CType(Caja(lista, "dgvRegistros"), DataGridView)
+                    ' The dialog is visible while its Load still lets its wait cursor paint, before it shows its lines.
+                    If lineas.Rows.Count = 0 AndAlso Now < limite Then
+                        Prueba046Catalogos.CuandoAbra("frmListaDeProductos", Elegir)
+                        Exit Sub
+                    End If
+                    Dim cerrada As Boolean = False
+                    AddHandler lista.FormClosed, Sub() cerrada = True
+                    Try
+                        vistos.Add(String.Join("|", lineas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDec(r.Cells(15).Value).ToString("0.00"))))
+                        Clic(lineas, 3, 1)
+                        CType(Caja(lista, "btnAceptar"), Button).PerformClick()
+                    Catch ex As Exception
+                        vistos.Add(ex.GetType().Name)
+                    End Try
+                    ' Left open (only hidden, its ShowDialog never ends) it is closed here, so the test goes on.
+                    If Not cerrada Then vistos.Add("abierta") : lista.Close()
+                End Sub
+            Prueba046Catalogos.CuandoAbra("frmListaDeProductos", Elegir)
+            Prueba046Catalogos.CuandoAbra("frmProducto",
+                Sub(editor)
+                    vistos.Add(Caja(editor, "tbCosto").Text)
+                    editor.Close()
+                End Sub)
+            rejilla.CurrentCell = rejilla(0, 0)
+            CType(Caja(f, "btnConsultar"), Button).PerformClick()
+            Assert.Equal({"95.00|80.00", "80.00"}, vistos.ToArray())
+            Assert.True(f.MdiParent.Enabled)
+            Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
 End Class
