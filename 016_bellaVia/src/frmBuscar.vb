@@ -19,6 +19,7 @@ Public Class frmBuscar
         ' Code 27 is Escape; the designer's KeyPreview lets the form receive it first.
         If hKeyAscii = 27 Then
             Me.Hide()
+            Me.Close()
         End If
     End Sub
 End Class

@@ -198,6 +198,7 @@ Public Class frmMotivo
 
         ' Solo si la opcion elegida es la número 1 se hace la peticion de incluir los UUID relacionados
         Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub btnAgregarUUID_Click(sender As Object, e As EventArgs) Handles btnAgregarUUID.Click

@@ -1,10 +1,11 @@
 Public Class frmCapturaDeAbonos
 
     ''' <summary>
-    ''' Hide rather than Close keeps this instance for reuse.
+    ''' Closed after hiding: closed from ShowDialog, this instance is not disposed and stays for reuse.
     ''' </summary>
     Private Sub UcCapturaDeAbonos1_SalirDeAbonos() Handles UcCapturaDeAbonos1.SalirDeAbonos
         Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub frmCapturaDeAbonos_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -13,6 +14,7 @@ Public Class frmCapturaDeAbonos
         ' Keys.Escape is 27, the Escape character's code, so they compare directly.
         If asciicode = Windows.Forms.Keys.Escape Then
             Me.Hide()
+            Me.Close()
         End If
     End Sub
 End Class

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class frmBuscarCotizacion
     ''' <summary>
-    ''' Hides instead of closing, so the caller can still read the control's results.
+    ''' Hides and closes (not disposed from ShowDialog), so the caller can still read the control's results.
     ''' </summary>
     Private Sub UcBuscarCotizacion1_SeleccionTerminada() Handles UcBuscarCotizacion1.SeleccionTerminada
         Me.Hide()
@@ -17,6 +17,7 @@ Public Class frmBuscarCotizacion
         Select Case Asc(e.KeyChar)
             Case 27 'Esc
                 Me.Hide()
+                Me.Close()
         End Select
     End Sub
 End Class

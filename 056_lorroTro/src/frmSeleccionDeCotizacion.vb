@@ -11,8 +11,8 @@ Partial Public Class frmSeleccionDeCotizacion
     End Sub
 
     ''' <summary>
-    ''' Hides rather than closes the form when the embedded control signals exit, so the same
-    ''' instance stays alive and can be shown again.
+    ''' Hides and closes the form when the embedded control signals exit; closed from ShowDialog,
+    ''' the instance is not disposed, so the caller still reads the control.
     ''' </summary>
     Private Sub UcSeleccionDeCotizacion1_SalirDeSeleccionDeImpresion() Handles UcSeleccionDeCotizacion1.SalirDeSeleccionDeImpresion
         Me.Hide()
@@ -26,6 +26,7 @@ Partial Public Class frmSeleccionDeCotizacion
         Select Case CShort(Asc(e.KeyChar))
             Case Keys.Escape
                 Me.Hide()
+                Me.Close()
         End Select
     End Sub
 End Class

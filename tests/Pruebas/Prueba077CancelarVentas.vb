@@ -59,4 +59,29 @@ Public Class Prueba077CancelarVentas
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Ventas > Cancelar ventas, the Cliente button: the customer search (016's frmBuscar) left with
+    ''' Esc gives the screen back, and the button opens the search again.
+    ''' </summary>
+    <Fact>
+    Public Sub EscEnLaBusquedaDeClienteDevuelveLaPantalla()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "VenCancelarVentas")
+            Dim cliente = CType(Prueba046Catalogos.Caja(f, "btnBuscarCliente"), Button)
+            Dim busquedas As Integer = 0
+            For vez As Integer = 1 To 2
+                Prueba046Catalogos.CuandoAbra("frmBuscar", Sub(d)
+                                                              busquedas += 1
+                                                              Prueba056Caja.Teclear(d, Nothing, ChrW(27))
+                                                          End Sub)
+                cliente.PerformClick()
+                Application.DoEvents()
+            Next
+            Assert.Equal(2, busquedas)
+            Assert.True(f.Enabled)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
