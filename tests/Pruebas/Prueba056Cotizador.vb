@@ -44,16 +44,19 @@ Public Class Prueba056Cotizador
     End Sub
 
     ''' <summary>
-    ''' A quotation of two products captured by code with their quantities and list prices is
-    ''' totalled and written with its two lines; registered, its printout shows them; looked up
-    ''' again through the quotation search, it comes back on screen with its lines and total.
+    ''' A quotation of two products with 16% VAT in their list prices (87.00 once, 116.00 twice), captured
+    ''' by code with their quantities, is totalled and written with its two lines; registered, its printout
+    ''' shows them; looked up again through the quotation search, it comes back on screen with its lines
+    ''' and the sub total, taxes and total it was captured with.
     ''' </summary>
     <Fact>
     Public Sub DosProductosSeCotizanYLaCotizacionSeRecupera()
         Dim a As String = "QA" & (Now.Ticks Mod 100000000)
         Dim b As String = "QB" & (Now.Ticks Mod 100000000)
-        NuevoProducto(a, 15D)
-        NuevoProducto(b, 40D)
+        For Each p In {a, b}
+            NuevoProducto(p, If(p = a, 87D, 116D))
+            Consulta("INSERT INTO AVI014COMDI (IdCompraE, IdCompraD, Lista, TipoDeImpuesto, Porcentaje) SELECT d.IdCompraE, d.IdCompraD, l.Lista, 'T', 16 FROM AVI014COMD d, AVI014PLP l WHERE d.Producto = @v", p)
+        Next
         Using contestador As New ContestadorDeMensajes
             contestador.Respuesta = DialogResult.Yes
             Dim mdi = Sesion()
@@ -63,12 +66,13 @@ Public Class Prueba056Cotizador
                 Dim precio = Caja(uc, "cboPrecio")
                 CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
                 Teclear(captura, a)
-                Teclear(captura, "2")
+                Teclear(captura, "1")
                 Teclear(precio, Nothing)
                 Teclear(captura, b)
-                Teclear(captura, "3")
+                Teclear(captura, "2")
                 Teclear(precio, Nothing)
-                Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
+                Dim Totales = Function() String.Join(" ", {"tbSubTotal", "tbImpuestos", "tbTotal"}.Select(Function(x) Caja(uc, x).Text))
+                Assert.Equal("275.00 44.00 319.00", Totales())
 
                 ' The lines are written in the background (clsRegistrarProductoSP).
                 Dim IdCotizacionE = CInt(Caja(uc, "tbIdCotizacion").Text)
@@ -77,8 +81,8 @@ Public Class Prueba056Cotizador
                     Application.DoEvents()
                     Threading.Thread.Sleep(50)
                 End While
-                Assert.Equal({CObj(2D), CObj(15D)}, Consulta($"SELECT Cantidad, Precio FROM CotizacionesD WHERE IdCotizacionE = {IdCotizacionE} AND Producto = @v", a).Select(Function(x) CObj(CDec(x))).ToArray())
-                Assert.Equal({CObj(3D), CObj(40D)}, Consulta($"SELECT Cantidad, Precio FROM CotizacionesD WHERE IdCotizacionE = {IdCotizacionE} AND Producto = @v", b).Select(Function(x) CObj(CDec(x))).ToArray())
+                Assert.Equal({CObj(1D), CObj(87D)}, Consulta($"SELECT Cantidad, Precio FROM CotizacionesD WHERE IdCotizacionE = {IdCotizacionE} AND Producto = @v", a).Select(Function(x) CObj(CDec(x))).ToArray())
+                Assert.Equal({CObj(2D), CObj(116D)}, Consulta($"SELECT Cantidad, Precio FROM CotizacionesD WHERE IdCotizacionE = {IdCotizacionE} AND Producto = @v", b).Select(Function(x) CObj(CDec(x))).ToArray())
 
                 ' Registered (Enter on the empty capture box) as a full-page printout (078).
                 Dim lineas As String() = Nothing
@@ -102,7 +106,8 @@ Public Class Prueba056Cotizador
                 Application.DoEvents()
                 Dim rejilla = CType(Caja(uc, "dgvCaja"), DataGridView)
                 Assert.Equal({a, b}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
-                Assert.Equal("150.00", Caja(uc, "tbTotal").Text)
+                Assert.Equal({"87.00", "232.00"}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(17).Value)).ToArray())
+                Assert.Equal("275.00 44.00 319.00", Totales())
                 Assert.Equal(CStr(IdCotizacionE), Caja(uc, "tbCotizacionRegistrada").Text)
             Finally
                 Cerrar(mdi)
