@@ -42,6 +42,11 @@ Public Class Prueba056Caja
         Consulta($"INSERT INTO AVI015PLP (Producto, Lista, Precio) SELECT @v, Lista, {precio} FROM AVI014PLP", producto)
     End Sub
 
+    ''' <summary>16% VAT transferred in every list of the product's purchase lines.</summary>
+    Friend Shared Sub ConIVA(producto As String)
+        Consulta("INSERT INTO AVI014COMDI (IdCompraE, IdCompraD, Lista, TipoDeImpuesto, Porcentaje) SELECT d.IdCompraE, d.IdCompraD, l.Lista, 'T', 16 FROM AVI014COMD d, AVI014PLP l WHERE d.Producto = @v", producto)
+    End Sub
+
     ''' <summary>
     ''' For a sale or quotation: a product priced 116.00 (58.00 in list 2) with 16% VAT transferred in every
     ''' list (prefijo + "I"), and a kit at 20.00 of two bought products that asks their quantities when sold
@@ -52,7 +57,7 @@ Public Class Prueba056Caja
             NuevoProducto(prefijo & p, If(p = "I", 116D, 20D))
         Next
         Consulta("UPDATE AVI015PLP SET Precio = 58 WHERE Producto = @v AND Lista = 2", prefijo & "I")
-        Consulta("INSERT INTO AVI014COMDI (IdCompraE, IdCompraD, Lista, TipoDeImpuesto, Porcentaje) SELECT d.IdCompraE, d.IdCompraD, l.Lista, 'T', 16 FROM AVI014COMD d, AVI014PLP l WHERE d.Producto = @v", prefijo & "I")
+        ConIVA(prefijo & "I")
         Consulta("UPDATE AVI014COMD SET KitArmado = 1, RequiereSP = 1, CantidadSP = 2 WHERE Producto = @v", prefijo & "K")
         Consulta("INSERT INTO AVI014COMDSP (IdCompraE, IdCompraD, Producto, Cantidad) SELECT IdCompraE, IdCompraD, CONCAT(Producto, 'A'), 1 FROM AVI014COMD WHERE Producto = @v " &
                  "UNION ALL SELECT IdCompraE, IdCompraD, CONCAT(Producto, 'B'), 1 FROM AVI014COMD WHERE Producto = @v", prefijo & "K")
@@ -316,7 +321,7 @@ Public Class Prueba056Caja
                     Assert.Equal("CLIENTE A CREDITO $5,000.00 $4,850.00 Personas Físicas con Actividades Empresariales y Profesionales", informacion)
                     Assert.True(uc.FindForm().Enabled)
                 End Sub,
-                Sub(a) Consulta("INSERT INTO AVI014COMDI (IdCompraE, IdCompraD, Lista, TipoDeImpuesto, Porcentaje) SELECT d.IdCompraE, d.IdCompraD, l.Lista, 'T', 16 FROM AVI014COMD d, AVI014PLP l WHERE d.Producto = @v", a))
+                Sub(a) ConIVA(a))
         End Using
     End Sub
 

@@ -53,10 +53,10 @@ Public Class Prueba056Cotizador
     Public Sub DosProductosSeCotizanYLaCotizacionSeRecupera()
         Dim a As String = "QA" & (Now.Ticks Mod 100000000)
         Dim b As String = "QB" & (Now.Ticks Mod 100000000)
-        For Each p In {a, b}
-            NuevoProducto(p, If(p = a, 87D, 116D))
-            Consulta("INSERT INTO AVI014COMDI (IdCompraE, IdCompraD, Lista, TipoDeImpuesto, Porcentaje) SELECT d.IdCompraE, d.IdCompraD, l.Lista, 'T', 16 FROM AVI014COMD d, AVI014PLP l WHERE d.Producto = @v", p)
-        Next
+        NuevoProducto(a, 87D)
+        NuevoProducto(b, 116D)
+        ConIVA(a)
+        ConIVA(b)
         Using contestador As New ContestadorDeMensajes
             contestador.Respuesta = DialogResult.Yes
             Dim mdi = Sesion()
