@@ -129,15 +129,18 @@ Public Class ucPolitica
                 tbIdPoliticaE.Text = iIdPoliticaE
                 MsgBox("El registro se grabo con el numero " & iIdPoliticaE, vbInformation + vbOKOnly,
                             "REGISTRO GRABADO")
+                rsOleDb.Close()
                 Return iExito
             Else
                 MsgBox("Ha ocurrido un error al grabar la política de devolución. Notifique a su administrador del sistema.",
                          MsgBoxStyle.Critical, "ERROR AL REGISTRAR POLITICA")
+                rsOleDb.Close()
                 Return iExito
             End If 'If rsOleDb.Item("Resultado") = "OK" Then
         Else
             MsgBox("Ha ocurrido un error al grabar la política de devolución. Notifique a su administrador del sistema.",
                                 MsgBoxStyle.Critical, "ERROR AL REGISTRAR POLITICA")
+            rsOleDb.Close()
             Return iExito
         End If 'If rsOleDb.HasRows = True Then
     End Function
@@ -169,9 +172,11 @@ Public Class ucPolitica
             If rsOleDb.Item("Resultado") <> "OK" Then
                 MsgBox("Ha ocurrido un error al regrabar la politica. Notifique a su administrador de sistemas.",
                              vbOKOnly, "ERROR")
+                rsOleDb.Close()
+                Return 1
             End If 'If rsOleDb.Item("Resultado") <> "OK" Then
-            rsOleDb.Close()
         End If 'If rsOleDb.HasRows = True Then
+        rsOleDb.Close()
 
         Return iExito
     End Function
@@ -201,7 +206,7 @@ Public Class ucPolitica
 
         If pProcesoDeOperacion = EnEspera Then
             'BUSCAR EL REGISTRO
-            If CDbl(tbIdPoliticaE.Text) <= 0 Then
+            If Val(tbIdPoliticaE.Text) <= 0 Then
                 MsgBox("Debe digitar un Id de política", vbOKOnly + vbExclamation, "ID POLITICA")
                 tbIdPoliticaE.Focus()
             Else
@@ -216,6 +221,7 @@ Public Class ucPolitica
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation + vbOKOnly, "REGISTRO NO ENCONTRADO")
                     tbIdPoliticaE.Focus()
                 End If
+                rsOleDb.Close()
             End If 'If CDbl(tbIdPoliticaE.Text) <= 0 Then
             Exit Sub
         End If 'If pProcesoDeOperacion = EnEspera Then
@@ -262,6 +268,7 @@ Public Class ucPolitica
                                 rsOleDb.Item("MsgError").ToString.Trim, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "BORRAR REGISTRO")
                 End If 'If rsOleDb.Item("Resultado") = "OK" Then
             End If 'If rsOleDb.HasRows = True Then
+            rsOleDb.Close()
         End If 'If MsgBox...
     End Sub
 
