@@ -185,6 +185,7 @@ Public Class ucPoliticaD
                     MsgBox("El registro no existe.", vbExclamation, "REGISTRO NO ENCONTRADO")
                     tbIdPoliticaE.Focus()
                 End If
+                rsData.Close()
             Else
                 MsgBox("Debe digitar un código de cliente", vbExclamation, "CÓDIGO DE CLIENTE")
                 tbIdPoliticaE.Focus()
@@ -217,8 +218,8 @@ Public Class ucPoliticaD
             Exit Sub
         End If
 
-        ' BorrarRegistro returns 0 on every path, so the panel closes even when the user answers
-        ' No.
+        ' BorrarRegistro returns 0 only when the delete is confirmed and not reported as failed,
+        ' so the panel stays open otherwise.
         If pProcesoDeOperacion = 4 Then
             If BorrarRegistro() = 0 Then
                 RaiseEvent CerrarElControl()
@@ -374,10 +375,13 @@ Public Class ucPoliticaD
                 ' message.
                 If rsData("Resultado") = "NOK" Then
                     MsgBox("Ocurrio un error al borrar el registro de politica detalle " & tbIdPoliticaD.Text, vbInformation, "REGISTRO NO BORRADO")
+                    intRetorno = 1
                 End If
-                rsData.Close()
             End If
+            rsData.Close()
 
+        Else
+            intRetorno = 1
         End If
 
         Return intRetorno
@@ -415,7 +419,7 @@ Public Class ucPoliticaD
             MsgBox("El registro se grabo con el numero " & tbIdPoliticaD.Text, vbInformation, "REGISTRO GRABADO")
             rsData.Close()
         Else
-            intRetorno = CInt(rsData("Resultado"))
+            intRetorno = 1
             rsData.Close()
         End If
 
@@ -456,8 +460,8 @@ Public Class ucPoliticaD
                     MsgBox("Ha ocurrido un error al regrabar la politica. Notifique a su administrador de sistemas.", , "ERROR")
                     intRetorno = 1
                 End If
-                rsData.Close()
             End If
+            rsData.Close()
 
         End If
 
