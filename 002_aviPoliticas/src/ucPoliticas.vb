@@ -12,7 +12,7 @@ Public Class ucPoliticas
 
     ''' <summary>
     ''' All four flags start False. If the host never assigns MostrarBotones, Load disables the new,
-    ''' modify and delete buttons even though pMostrarBotones holds "1111".
+    ''' modify, view and delete buttons even though pMostrarBotones holds "1111".
     ''' </summary>
     Private pBotonNuevo As Boolean = False      'Indica si se puede mostrar el boton de Alta
     Private pBotonModifica As Boolean = False   'Indica si se puede mostrar el boton de Cambio
@@ -120,7 +120,7 @@ Public Class ucPoliticas
                 lId = dgvRegistros(dgv_Id, e.RowIndex).Value
                 lPoliticaE = dgvRegistros(dgv_Descripcion, e.RowIndex).Value
 
-                ' The detail form always receives "1111", whatever this control's own flags are.
+                ' The detail form receives this control's own button mask.
                 ' It is shown modally, and the grid is not reloaded afterwards.
                 Dim oCapDetalle = New frmPoliticasD()
                 With oCapDetalle
@@ -128,10 +128,11 @@ Public Class ucPoliticas
                     .UcPoliticasD1.BDD = Me.pBDD
                     .UcPoliticasD1.IdPoliticaE = lId
                     .UcPoliticasD1.txPoliticaE = lPoliticaE
-                    .UcPoliticasD1.MostrarBotones = "1111"
+                    .UcPoliticasD1.MostrarBotones = Me.pMostrarBotones
                     .UcPoliticasD1.NombreDeUsuario = Me.pNombreDeUsuario
                     .WindowState = FormWindowState.Normal
                     Call .ShowDialog()
+                    .Dispose()
                 End With
                 Me.Cursor = Cursors.Default
             End If
@@ -146,7 +147,7 @@ Public Class ucPoliticas
         'Click de doble en la celda?
         gRenglon = e.RowIndex
         gColumna = e.ColumnIndex
-        ClickEnBotonModificar()
+        If pBotonModifica Then ClickEnBotonModificar()
     End Sub
 
     ''' <summary>
@@ -219,7 +220,7 @@ Public Class ucPoliticas
     End Sub
 
     ''' <summary>
-    ''' PageDown goes one page back and PageUp one page forward, just like the left and right
+    ''' PageUp goes one page back and PageDown one page forward, just like the left and right
     ''' arrows. Enter calls AccionTeclaIntro, which does nothing, and the up-style keys leave at
     ''' once.
     ''' </summary>
@@ -229,9 +230,9 @@ Public Class ucPoliticas
                 AccionTeclaFin()
             Case Keys.Home, Keys.NumPad7
                 AccionTeclaInicio()
-            Case Keys.Left, Keys.PageDown, Keys.NumPad4, Keys.NumPad9
+            Case Keys.Left, Keys.PageUp, Keys.NumPad4, Keys.NumPad9
                 AccionFlechaIzquierda()
-            Case Keys.Right, Keys.PageUp, Keys.NumPad6, Keys.NumPad3
+            Case Keys.Right, Keys.PageDown, Keys.NumPad6, Keys.NumPad3
                 AccionFlechaDerecha()
             Case Keys.Enter
                 AccionTeclaIntro(True)
@@ -290,18 +291,21 @@ Public Class ucPoliticas
     End Sub
 
     ''' <summary>
-    ''' The first page is loaded with the current search text. A failure in that query is swallowed,
-    ''' so the button states below are still applied even when the grid stays empty.
+    ''' The first page is loaded with the current search text. A failure in that query is reported,
+    ''' and the button states below are still applied even when the grid stays empty.
     ''' </summary>
     Private Sub frmCatalogoGenerico_Load(sender As Object, e As EventArgs) Handles Me.Load
         tbPagina.Text = "1"
         Try
             AccionTeclaInicio()
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message)
         End Try
 
-        ' pBotonConsulta is not applied here, so btnConsultar keeps its designer state.
+        ' All four button states come from the MostrarBotones flags.
         btnNuevo.Enabled = pBotonNuevo
+        btnConsultar.Enabled = pBotonConsulta
         btnModificar.Enabled = pBotonModifica
         btnBorrar.Enabled = pBotonBorra
     End Sub
@@ -569,7 +573,7 @@ Public Class ucPoliticas
             lPagina = tbPaginas.Text
         End If
 
-        If lPagina > CInt(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso lPagina > CInt(tbPaginas.Text.Trim) Then
             lPagina = CInt(tbPaginas.Text.Trim)
         End If
 
@@ -722,12 +726,12 @@ Public Class ucPoliticas
 
     ''' <summary>
     ''' Opens the capture form in add mode with id 0. The Rows.Count test is always true, so the
-    ''' form opens whenever gRenglon is not negative. The form is shown modally and owned by this
+    ''' form always opens. The form is shown modally and owned by this
     ''' control, and the current page is reloaded after it closes.
     ''' </summary>
     Private Sub ClickEnBotonNuevo()
         'Abre el programa de capturar un nueva articulo y cuando regrese actualiza el grid
-        If dgvRegistros.Rows.Count >= 0 AndAlso gRenglon >= 0 Then
+        If dgvRegistros.Rows.Count >= 0 Then
             Dim ofrmSolicitud = New frmPolitica()
             With ofrmSolicitud
 
@@ -770,6 +774,7 @@ Public Class ucPoliticas
                 .StartPosition = FormStartPosition.CenterScreen
                 .Tag = Me.Tag
                 Call .ShowDialog(Me)
+                .Dispose()
             End With
             AccionPaginaEspecifica()
         End If
@@ -795,6 +800,7 @@ Public Class ucPoliticas
                 .WindowState = FormWindowState.Normal
                 .Tag = Me.Tag
                 Call .ShowDialog(Me)
+                .Dispose()
             End With
             AccionPaginaEspecifica()
         End If
@@ -821,6 +827,7 @@ Public Class ucPoliticas
                 .WindowState = FormWindowState.Normal
                 .Tag = Me.Tag
                 Call .ShowDialog(Me)
+                .Dispose()
             End With
             AccionPaginaEspecifica()
         End If
