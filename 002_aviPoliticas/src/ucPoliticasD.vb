@@ -95,14 +95,17 @@ Public Class ucPoliticasD
     Dim oAccBDD As New clsAVI7N.clsAccesarBdD
 
     ''' <summary>
-    ''' A double-click opens the modify dialog for that row. A double-click on a column header gives
-    ''' RowIndex -1, and the gRenglon &gt;= 0 check in ClickEnBotonModificar then skips it.
+    ''' A double-click opens the modify dialog for that row when the Modify button is enabled. A
+    ''' double-click on a column header gives RowIndex -1, and the gRenglon &gt;= 0 check in
+    ''' ClickEnBotonModificar then skips it.
     ''' </summary>
     Private Sub dgvPoliticas_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvPoliticas.CellDoubleClick
         gRenglon = e.RowIndex
         gColumna = e.ColumnIndex
 
-        ClickEnBotonModificar()
+        If btnModificar.Enabled Then
+            ClickEnBotonModificar()
+        End If
     End Sub
 
     Private Sub dgvPoliticas_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvPoliticas.CellEnter
@@ -161,7 +164,7 @@ Public Class ucPoliticasD
 
     ''' <summary>
     ''' Keys on the control map to paging: End/NumPad1 goes to the last page, Home/NumPad7 to the
-    ''' first, PageDown/Left/NumPad4/NumPad9 to the previous page, and PageUp/Right/NumPad6/NumPad3
+    ''' first, PageUp/Left/NumPad4/NumPad9 to the previous page, and PageDown/Right/NumPad6/NumPad3
     ''' to the next. Enter calls AccionTeclaIntro, which has an empty body, and the vertical keys do
     ''' nothing.
     ''' </summary>
@@ -173,10 +176,10 @@ Public Class ucPoliticasD
             Case Keys.Home, Keys.NumPad7
                 AccionTeclaInicio()
 
-            Case Keys.PageDown, Keys.Left, Keys.NumPad4, Keys.NumPad9
+            Case Keys.PageUp, Keys.Left, Keys.NumPad4, Keys.NumPad9
                 AccionFlechaIzquierda()
 
-            Case Keys.PageUp, Keys.Right, Keys.NumPad6, Keys.NumPad3
+            Case Keys.PageDown, Keys.Right, Keys.NumPad6, Keys.NumPad3
                 AccionFlechaDerecha()
 
             Case Keys.Enter
@@ -557,6 +560,7 @@ Public Class ucPoliticasD
 
             ' ShowDialog blocks until the dialog closes. Only then does the current page reload.
             frmPoliticasD.ShowDialog(Me)
+            frmPoliticasD.Dispose()
 
             AccionPaginaEspecifica()
 
@@ -594,6 +598,7 @@ Public Class ucPoliticasD
             frmPoliticasD.Tag = Me.Tag
 
             frmPoliticasD.ShowDialog(Me)
+            frmPoliticasD.Dispose()
 
             AccionPaginaEspecifica()
         End If
@@ -628,6 +633,7 @@ Public Class ucPoliticasD
             frmPoliticasD.WindowState = FormWindowState.Normal
             frmPoliticasD.Tag = Me.Tag
             frmPoliticasD.ShowDialog(Me)
+            frmPoliticasD.Dispose()
 
             AccionPaginaEspecifica()
         End If
@@ -661,6 +667,7 @@ Public Class ucPoliticasD
             frmPoliticasD.WindowState = FormWindowState.Normal
             frmPoliticasD.Tag = Me.Tag
             frmPoliticasD.ShowDialog(Me)
+            frmPoliticasD.Dispose()
 
             AccionPaginaEspecifica()
         End If
