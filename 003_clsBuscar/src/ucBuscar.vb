@@ -239,6 +239,7 @@ Public Class ucBuscar
     ''' the chosen key. The wait cursor stays on while the host's handlers run.
     ''' </summary>
     Private Sub btnAceptarClick()
+        If dgvRegistros.Rows.Count = 0 Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         ClicEnAceptar = True
         pRegistro = dgvRegistros.Item(gr_Llave, pRenglon).Value
@@ -272,8 +273,10 @@ Public Class ucBuscar
             End While
         Else
             MsgBox("No existen registros que cumplan el criterio de busqueda asignado.", MsgBoxStyle.Exclamation, "NO SE ENCONTRO INFORMACION")
+            Rs.Close()
             Exit Sub
         End If
+        Rs.Close()
     End Sub
 
     ''' <summary>
@@ -283,6 +286,7 @@ Public Class ucBuscar
     ''' </summary>
     Private Sub VerFotografia()
         Dim Sql As String = ""
+        If dgvRegistros.Rows.Count = 0 Then Exit Sub
         Sql = "Select * from " & pTablaOVista _
                 & " where " & pCampoLlave & " = " & LiteralSql(dgvRegistros.Item(gr_Llave, pRenglon).Value)
         Dim Rs As OleDbDataReader = oConsGenerica.ConsultaGenericaDeInformacion(pBaseDeDatos, pServidor, Sql)
@@ -297,6 +301,8 @@ Public Class ucBuscar
                 End If
             End If
         Catch ex As Exception
+        Finally
+            Rs.Close()
         End Try
     End Sub
 
