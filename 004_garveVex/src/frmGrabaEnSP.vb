@@ -520,10 +520,12 @@ Public Class frmGrabaEnSP
             Else
                 ' A detail row other than OK stops the chain, so neither the photo update nor the
                 ' price copy runs.
+                lector.Close()
                 MsgBox("Ocurrio un error al actualizar el registro de producto", vbCritical, "ERROR AL REGRABAR")
             End If
         Else
             ' A detail update that returns no rows is treated like a rejected update.
+            lector.Close()
             MsgBox("Ocurrio un error al actualizar el registro de producto", vbCritical, "ERROR AL REGRABAR")
         End If
 
