@@ -156,6 +156,11 @@ Public Class frmListasYPorcentajes
                 'Mover datos
                 Call MoverDatosListasDePrecios(rsLyP)
 
+            Else
+
+                'Cerrar Lectora
+                rsLyP.Close()
+
             End If
 
         Else
