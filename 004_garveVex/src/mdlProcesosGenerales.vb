@@ -39,6 +39,7 @@ Public Module mdlProcesosGenerales
         Else
             ' Reached only when the product query returned no rows. The base lists are read with
             ' the same column names, so the rows are built the same way.
+            LdP.Close()
             LdP = oMantPorcentajesBase.ConsultaListasDePreciosBase(gBaseDeDatos, gServidor, True)
             If LdP.HasRows = True Then
                 Do While LdP.Read
