@@ -257,6 +257,7 @@ Partial Public Class ucProducto
 
         End If
 
+        lrDatosProducto.Close()
 
         Return lnRetorno
 
