@@ -53,6 +53,8 @@ Partial Public Class ucProducto
 
                 End If
 
+                rsFotografia.Close()
+
                 Me.Cursor = Cursors.Default
                 Application.DoEvents()
 
@@ -282,6 +284,7 @@ Partial Public Class ucProducto
 
         End If
 
+        fEditarImagen.Dispose()
         fEditarImagen = Nothing
 
     End Sub
@@ -387,6 +390,7 @@ Partial Public Class ucProducto
                 Catch ex As Exception
                     ' Any failure while loading or measuring ends the method without marking the
                     ' photo as loaded.
+                    MsgBox("No se pudo cargar la imagen seleccionada." & vbCrLf & ex.Message, vbExclamation, "FOTOGRAFIA")
                     Exit Sub
                 End Try
 
@@ -670,7 +674,11 @@ Partial Public Class ucProducto
         Dim idPedidoD As Integer = 0
 
         If IsNumeric(sender.text) Then
-            idPedidoD = sender.text
+            Try
+                idPedidoD = sender.text
+            Catch ex As OverflowException
+                idPedidoD = 0
+            End Try
         End If
 
         If idPedidoD > 0 Then
@@ -749,6 +757,9 @@ Partial Public Class ucProducto
                     End If
 
                 Catch ex As Exception
+                    MsgBox("No se pudieron cargar los datos del producto." & vbCrLf & ex.Message, vbCritical, "ERROR AL CARGAR")
+                Finally
+                    If rsDatosProducto IsNot Nothing Then rsDatosProducto.Close()
                 End Try
 
             ElseIf pFormaDeIngreso = "CP" Then
