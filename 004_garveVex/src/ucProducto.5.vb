@@ -89,7 +89,7 @@ Partial Public Class ucProducto
         Select Case Kc
             Case ConsoleKey.Enter
                 lIdPedido = 0
-                If IsNumeric(tbIdPedidoD.Text) = True Then
+                If IsNumeric(tbIdPedidoD.Text) = True AndAlso CDbl(tbIdPedidoD.Text) > 0 AndAlso CDbl(tbIdPedidoD.Text) < Integer.MaxValue + 0.5 Then
                     lIdPedido = CInt(tbIdPedidoD.Text)
                 End If
                 If lIdPedido > 0 Then
@@ -306,10 +306,13 @@ Partial Public Class ucProducto
                     Datos = Row.Row
 
                     Anaquel = Datos("IdAnaquel").ToString()
-                    ' An empty or DBNull column turns into "" and makes CDec throw. The Catch then
-                    ' leaves both stock boxes with their previous text.
-                    Minimo = CDec(Datos("StockMinimo").ToString())
-                    Maximo = CDec(Datos("StockMaximo").ToString())
+                    ' An empty, DBNull or non-numeric column leaves its limit at 0.
+                    If IsNumeric(Datos("StockMinimo").ToString()) = True Then
+                        Minimo = CDec(Datos("StockMinimo").ToString())
+                    End If
+                    If IsNumeric(Datos("StockMaximo").ToString()) = True Then
+                        Maximo = CDec(Datos("StockMaximo").ToString())
+                    End If
 
                     ' The format uses three decimals with thousands separators, so 1234.5 shows as
                     ' "1,234.500".
@@ -388,9 +391,9 @@ Partial Public Class ucProducto
         End If
 
         If lVolumen > 0 Then
-            ' tbMetros3 shows CalcularRaiz3 of the volume divided by 100. When the volume is not
-            ' positive it shows 0, with at most three decimals.
-            lCubicM = oProcGenerales.CalcularRaiz3(lVolumen) / 100
+            ' tbMetros3 shows the volume in cubic centimetres divided by 1,000,000. When the volume
+            ' is not positive it shows 0, with at most three decimals.
+            lCubicM = lVolumen / 1000000
         End If
 
         tbMetros3.Text = Format(lCubicM, "###,###,###,##0.###")
