@@ -40,6 +40,7 @@ Partial Public Class ucProducto
                     pDGyCP.Tables.Add("PRE")
                     pDGyCP.Tables("PRE").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, Elemento, cmbPresentacion, "PRE", "Descripcion", "Presentacion")
                 oProcesarXML.CrearArchivoXML(pDGyCP, "PRE")
             Case "btnMedida"
@@ -90,7 +91,7 @@ Partial Public Class ucProducto
                     pDGyCP.Tables.Add("FAM")
                     pDGyCP.Tables("FAM").Load(rsData)
                 End If
-                ActualizaTablaDelDataSet(pDGyCP, Elemento, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
+                ActualizaTablaDelDataSet(pDGyCP, Fam, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
                 oProcesarXML.CrearArchivoXML(pDGyCP, "FAM")
             ' Refreshing families alone leaves the department list as it is and filters families
             ' by the department currently selected.
@@ -104,7 +105,7 @@ Partial Public Class ucProducto
                     pDGyCP.Tables.Add("FAM")
                     pDGyCP.Tables("FAM").Load(rsData)
                 End If
-                ActualizaTablaDelDataSet(pDGyCP, Elemento, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
+                ActualizaTablaDelDataSet(pDGyCP, Fam, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
                 oProcesarXML.CrearArchivoXML(pDGyCP, "FAM")
             Case "btnColor"
                 Elemento = cmbColor.SelectedValue
@@ -322,6 +323,7 @@ Partial Public Class ucProducto
             dsData.Tables("Producto").Load(rsData)
             MoverDatosDelProductoAlFormulario(dsData)
         End If
+        rsData.Close()
     End Sub
 
     ''' <summary>
@@ -339,6 +341,7 @@ Partial Public Class ucProducto
             dsData.Tables("Producto").Load(rsData)
             MoverDatosDelProductoAlFormulario(dsData)
         End If
+        rsData.Close()
     End Sub
 
     ''' <summary>
@@ -382,6 +385,7 @@ Partial Public Class ucProducto
                 MoverDatosDelProductoAlFormulario(dsData)
                 tabProductos.SelectedTab = tabProductos.TabPages(0)
             Else
+                rsData.Close()
                 MsgBox("El registro no existe.", vbExclamation + vbOKOnly, "REGISTRO NO ENCONTRADO")
                 tbProducto.Focus()
             End If
