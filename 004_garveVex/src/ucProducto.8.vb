@@ -250,11 +250,13 @@ Partial Public Class ucProducto
 
         Else 'Caso para los productos que no son kit armado:
 
-            ' Products that are not built kits always get the full location chain, built from the
-            ' stored deposit warehouse, Nave and Zona.
-            LlenarComboNaves(oDR("AlmacenDeposito"))
-            LlenarComboZonas(oDR("AlmacenDeposito"), oDR("NaveDeposito"))
-            LlenarComboAnaqueles(oDR("AlmacenDeposito"), oDR("NaveDeposito"), oDR("ZonaDeposito"))
+            ' Products that are not built kits get the full location chain when a deposit warehouse
+            ' is stored, built from the stored deposit warehouse, Nave and Zona.
+            If Not IsDBNull(oDR("AlmacenDeposito")) Then
+                LlenarComboNaves(oDR("AlmacenDeposito"))
+                LlenarComboZonas(oDR("AlmacenDeposito"), oDR("NaveDeposito"))
+                LlenarComboAnaqueles(oDR("AlmacenDeposito"), oDR("NaveDeposito"), oDR("ZonaDeposito"))
+            End If
             pnlAlmacenaje.Enabled = True
 
         End If
