@@ -60,7 +60,7 @@ Partial Public Class ucProducto
         If Me.tbProducto.Text.Trim.Length > 0 Then
             Producto = Me.tbProducto.Text.Trim
         End If
-        If Me.tbCantidad.Text.Trim.Length > 0 Then
+        If IsNumeric(Me.tbCantidad.Text) = True Then
             Cantidad = Me.tbCantidad.Text.Trim
         End If
         If Me.tbDescripcion.Text.Trim.Length > 0 Then
@@ -146,7 +146,7 @@ Partial Public Class ucProducto
         If IsNumeric(Me.tbIdPedidoD.Text) = True Then
             IdPedidoD = Me.tbIdPedidoD.Text
         End If
-        If Len(Me.tbModelo.Text.Trim) >= 0 Then
+        If Len(Me.tbModelo.Text.Trim) > 0 Then
             Modelo = Me.tbModelo.Text.Trim
         Else
             Modelo = DBNull.Value
@@ -391,8 +391,8 @@ Partial Public Class ucProducto
             If ConsultaNombreDelProducto.HasRows Then
                 ConsultaNombreDelProducto.Read()
                 Nombre = ConsultaNombreDelProducto!Descripcion
-                ConsultaNombreDelProducto.Close()
             End If
+            ConsultaNombreDelProducto.Close()
         End If
         Return Nombre
     End Function
@@ -464,6 +464,7 @@ Partial Public Class ucProducto
                 End If
             End If
         Else
+            ConsultaIdPedidoD.Close()
             If MsgBox("El registro [IdPedidoD] No existe. Ingresar el producto de todos modos?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "IdPedidoD NO EXISTE") = MsgBoxResult.Yes Then
                 BuscarYValidarIdPedidoD = True
             Else
@@ -492,7 +493,6 @@ Partial Public Class ucProducto
                 ' Only the first row is read; any other Resultado is treated as a failure.
                 If ConsultaRegistroDetalle.Item("Resultado") = "OK" Then
                     iRegistroProductoAceptado = ConsultaRegistroDetalle.Item("IdCompraD")
-                    ConsultaRegistroDetalle.Close()
                 Else
                     iRegistroProductoAceptado = 0
                     MsgBox("Ocurrio un error al actualizar el registro", MsgBoxStyle.Critical, "ERROR AL REGRABAR")
@@ -501,6 +501,7 @@ Partial Public Class ucProducto
                 iRegistroProductoAceptado = 0
                 MsgBox("Ocurrio un error al actualizar el registro", MsgBoxStyle.Critical, "ERROR AL REGRABAR")
             End If
+            ConsultaRegistroDetalle.Close()
         End If
         Return iRegistroProductoAceptado
     End Function
@@ -514,6 +515,7 @@ Partial Public Class ucProducto
             ConsultaNombreDelProducto.Read()
             Descripcion = ConsultaNombreDelProducto!Descripcion.ToString.Trim
         End If
+        ConsultaNombreDelProducto.Close()
         Return Descripcion
     End Function
 
