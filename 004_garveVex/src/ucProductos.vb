@@ -356,7 +356,9 @@ Public Class ucProductos
     Private Sub dgvRegistros_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvRegistros.CellDoubleClick
         gRenglon = e.RowIndex
         gColumna = e.ColumnIndex
-        ClickEnBotonModificar()
+        If btnModificar.Enabled = True Then
+            ClickEnBotonModificar()
+        End If
     End Sub
 
     ''' <summary>
@@ -393,11 +395,12 @@ Public Class ucProductos
     ''' blocking work. DoEvents also lets other queued events run at that point.
     ''' </summary>
     Private Sub btnConsultar_Click(sender As Object, e As EventArgs) Handles btnConsultar.Click
+        Dim lModificarHabilitado As Boolean = btnModificar.Enabled
         btnModificar.Enabled = False
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
         ClickEnBotonConsultar()
-        btnModificar.Enabled = True
+        btnModificar.Enabled = lModificarHabilitado
         Me.Cursor = Cursors.Default
         Application.DoEvents()
     End Sub
@@ -556,7 +559,7 @@ Public Class ucProductos
             End If
             Me.Cursor = Cursors.WaitCursor
             Application.DoEvents()
-            AccionTeclaInicio()
+            AccionPaginaEspecifica()
             Me.Cursor = Cursors.Default
             Application.DoEvents()
             '----
@@ -574,8 +577,8 @@ Public Class ucProductos
 
     ''' <summary>
     ''' Runs once when the control loads, so all configuring properties must already be set. The
-    ''' page-1 fetch happens before the button states are applied. Any exception ends the method
-    ''' silently, leaving the buttons not yet set in their designer state.
+    ''' page-1 fetch happens after the button states are applied. Any exception is shown to the
+    ''' user and its message is kept in MensajeDeError.
     ''' </summary>
     Private Sub frmCatalogoProductos_Load(sender As Object, e As EventArgs) Handles Me.Load
 
@@ -583,7 +586,6 @@ Public Class ucProductos
             gServidor = pSRV
             gBaseDeDatos = pBDD
             tbPagina.Text = "1"
-            AccionTeclaInicio()
             btnNuevo.Enabled = pBotonNuevo
             btnModificar.Enabled = pBotonModifica
             btnCopiar.Enabled = pMostrarBotonCYM
@@ -599,10 +601,13 @@ Public Class ucProductos
             Else
                 btnImagenesWeb.Enabled = False
             End If
+            AccionTeclaInicio()
 
 
         Catch ex As Exception
-
+            pMensajeDeError = ex.Message
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, vbCritical, "ERROR")
         End Try
 
     End Sub
@@ -719,6 +724,7 @@ Public Class ucProductos
             dgvRegistros.DataSource = dv
             dgvRegistros.Visible = True
         Catch ex As Exception
+            dgvRegistros.Visible = True
         End Try
     End Sub
     ''' <summary>
@@ -1244,6 +1250,7 @@ Public Class ucProductos
                 frmC = Nothing
 
             End If
+            lDr.Close()
 
         End If
         ' Re-enables the button disabled by btnModificarPrecios_Click on every path, including no
@@ -1311,8 +1318,8 @@ Public Class ucProductos
                     Aplicar = True
                     IdCompraE = pFrmProducto.IdCompraE
                     IdCompraD = pFrmProducto.IdCompraD
-                    pFrmProducto.Dispose()
                 End If
+                pFrmProducto.Dispose()
 
                 pFrmProducto = Nothing
 
