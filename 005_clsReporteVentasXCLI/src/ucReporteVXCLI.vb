@@ -147,12 +147,11 @@ Public Class ucReporteVXCLI
         ' convertible to Integer or the conversion throws before any query runs.
         Dim Readerventas As OleDb.OleDbDataReader = clsConsR.ReporteDeVentasPorCliente(pBDD, pSVR, CInt(Almacen), CInt(Cliente), MDP, FDP, Producto, ProductoDescripcion, TDA, TDP, PER, A, FDI, FDT)
 
-        ' Each table is added only when its reader returned rows, so DS may lack "Encabezado" or
-        ' "Ventas".
-        If dtrEncabezado.HasRows Then
-            DS.Tables.Add("Encabezado")
-            DS.Tables("Encabezado").Load(dtrEncabezado)
-        End If
+        ' "Encabezado" is always added, without rows when its reader returned none. "Ventas" is
+        ' added only when its reader returned rows, so DS may lack "Ventas".
+        DS.Tables.Add("Encabezado")
+        DS.Tables("Encabezado").Load(dtrEncabezado)
+        dtrEncabezado.Close()
 
         ' The viewer is added to Controls before the notice label and overlaps it, so it covers
         ' the label. Hiding the viewer in either no-data branch uncovers the "No se encontró
@@ -169,6 +168,7 @@ Public Class ucReporteVXCLI
         Else
             CrystalReportViewer1.Visible = False
         End If
+        Readerventas.Close()
 
     End Sub
 
@@ -250,7 +250,12 @@ Public Class ucReporteVXCLI
 
             ' Assigning ReportSource comes after ParameterFieldInfo, so the caption is already in
             ' place when the viewer shows the report.
+            Dim rptAnterior As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
             CrystalReportViewer1.ReportSource = rptV11
+            If rptAnterior IsNot Nothing Then
+                rptAnterior.Close()
+                rptAnterior.Dispose()
+            End If
             CrystalReportViewer1.Show()
             CrystalReportViewer1.Visible = True
         End If
