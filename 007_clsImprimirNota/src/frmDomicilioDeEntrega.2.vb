@@ -145,6 +145,7 @@ Public Class frmDomicilioDeEntrega
                 MsgBox("No se actualizó el domicilio de entrega. Notifique a su Administrador de sistemas.")
             End If
         End If
+        dtrResultado.Close()
     End Sub
 
 End Class
