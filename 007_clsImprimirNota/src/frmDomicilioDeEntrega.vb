@@ -193,6 +193,7 @@ Public Class frmDomicilioDeEntrega
                 MsgBox("No se actualizó el domicilio de entrega. Notifique a su Administrador de sistemas.")
             End If
         End If
+        rdoS.Close()
 
 
     End Sub
