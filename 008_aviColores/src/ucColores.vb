@@ -141,6 +141,7 @@ Public Class ucColores
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                     tbNumero.Focus()
                 End If
+                rsDocumentos.Close()
             Else
                 MsgBox("Debe digitar un código de documento", MsgBoxStyle.Exclamation, "CÓDIGO DE DOCUMENTO")
                 tbNumero.Focus()
@@ -312,6 +313,7 @@ Public Class ucColores
             vlResultado = 1
         End If
 
+        rsBorrar.Close()
         Return vlResultado
 
     End Function
@@ -338,6 +340,7 @@ Public Class ucColores
             MsgBox("Ha ocurrido un error al grabar el departamento. Notifique a su administrador del sistema.", _
                 MsgBoxStyle.Critical, "ERROR AL REGISTRAR DEPARTAMENTO")
         End If
+        rsGrabar.Close()
 
         Return vlRegistroGrabado
 
@@ -365,6 +368,7 @@ Public Class ucColores
             MsgBox("Ha ocurrido un error al actualizar el documento. Notifique a su administrador del sistema.", _
                 MsgBoxStyle.Critical, "ERROR AL REGISTRAR DOCUMENTO")
         End If
+        rsGrabar.Close()
 
         Return vlRegistroGrabado
 
