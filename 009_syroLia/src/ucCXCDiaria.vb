@@ -152,8 +152,8 @@ Public Class ucCXCDiaria : Inherits UserControl
     ''' </summary>
     Private Const dgv_Columnas As Integer = 15
     ''' <summary>
-    ''' The colouring check compares against this with a strict greater-than, so that check starts
-    ''' at index 16.
+    ''' The colouring check compares against this with greater-than-or-equal, so that check starts
+    ''' at index 15.
     ''' </summary>
     Private Const dgv_ColsFijas As Integer = 15
 
@@ -357,6 +357,7 @@ Public Class ucCXCDiaria : Inherits UserControl
                                 ' below still opens with the same row keys.
                                 MsgBox("El cliente no ha sido localizado", vbCritical, "CLIENTE NO LOCALIZADO [CXCDIARIA]")
                             End If
+                            drCliente.Close()
 
                             'Ir a la función para registrar el pago del abono
                             MuestraLaVentanaDeRegistroDePago(IdCliente, RFCDelCliente, IdCredito, IdAbonoE, TotalACobrar, TotalACobrarMN, IdCredito, IdAbonoE, CodigoDeFin)
@@ -728,6 +729,7 @@ Public Class ucCXCDiaria : Inherits UserControl
                 DSDatosImpresora.Tables.Add("Cajas")
                 DSDatosImpresora.Tables("Cajas").Load(drDatos)
             End If
+            drDatos.Close()
         End If
 
         Return DSDatosImpresora
@@ -839,6 +841,7 @@ Public Class ucCXCDiaria : Inherits UserControl
                 MsgBox("Ocurrio un error al actualizar el uso del CFDI en la base de datos. Notifique al encargado del sistema.", vbCritical, "ERROR AL ACTUALIZAR USO DEL CFDI EN LA BASE DE DATOS")
             End If
         End If
+        drResult.Close()
 
     End Sub
 
@@ -934,8 +937,8 @@ Public Class ucCXCDiaria : Inherits UserControl
     ''' <summary>
     ''' Generates the invoice with payment complement for one instalment and then uploads its files.
     ''' A real error shows its code and rolls back the 4.0 document for the credit and instalment,
-    ''' while a WARNING only shows the message. In both cases pMensajeDeError is no longer empty, so
-    ''' the upload below runs only when the generator returned no message at all.
+    ''' while a WARNING only shows the message. The upload below runs when the generator returned no
+    ''' code at all or only WARNING.
     ''' </summary>
     Private Sub GenerarFacturaConComplementoDePago(Credito As Integer, NumeroDeAbono As Integer, VersionDeDemostracion As Boolean, VersionCFDI As String)
 
@@ -974,7 +977,7 @@ Public Class ucCXCDiaria : Inherits UserControl
         End Select
 
         'Si no hubo problemas
-        If pMensajeDeError.Trim = "" Then
+        If pMensajeDeError.Trim = "" OrElse pMensajeDeError = "WARNING" Then
             ' The XML and CXML file names are sent empty; only the PDF pair carries the file name
             ' returned by the generator.
             NombreDelArchivoCFDIXML = ""
@@ -1202,8 +1205,8 @@ Public Class ucCXCDiaria : Inherits UserControl
                         'Recorrido de las columnas que se han encontrado
                         For IC As Integer = 0 To dgvMatrizCXC.Columns.Count - 1
                             'Si existe dato no es nulo, y es una columna dinámica
-                            If dgvMatrizCXC(IC, IFila).Value.ToString.Trim > "" And IC > dgv_ColsFijas Then 'Columnas de fechas operativas
-                                ' Cells in columns above index 15 that hold text are compared as
+                            If dgvMatrizCXC(IC, IFila).Value.ToString.Trim > "" And IC >= dgv_ColsFijas Then 'Columnas de fechas operativas
+                                ' Cells in columns from index 15 on that hold text are compared as
                                 ' text with the machine's current date, not with dtpFechaActual.
                                 ' Earlier is overdue and turns OrangeRed, equal is due today and
                                 ' turns LightBlue, and later is upcoming and turns LightGreen.
@@ -1425,19 +1428,19 @@ Public Class ucCXCDiaria : Inherits UserControl
     'Ocultar en el grid aquellas columnas.
     Private Sub OcultaColumnasVacias(ByVal Ocultar As Boolean)
         'Recorrido de campos
-        For IC As Integer = 16 To dgvMatrizCXC.Columns.Count - 1
+        For IC As Integer = dgv_Columnas To dgvMatrizCXC.Columns.Count - 1
             'Bandera general
             Dim BanderaGeneral = True
             'Recorrido de las filas que se han encontrado
             For IFila As Integer = 0 To dgvMatrizCXC.Rows.Count - 1
                 'Si existe dato no es nulo, y es una columna dinámica
-                If dgvMatrizCXC(IC, IFila).Value.ToString.Trim > "" And IC > dgv_ColsFijas Then 'Columnas de fechas operativas
+                If dgvMatrizCXC(IC, IFila).Value.ToString.Trim > "" And IC >= dgv_ColsFijas Then 'Columnas de fechas operativas
                     ' A single non-blank cell in any row keeps the column out of the hide step.
                     BanderaGeneral = False 'No ocultar la columna
                 End If
             Next
             ' Columns blank in every row are hidden when Ocultar is True and shown when it is
-            ' False; columns with data are left as they are. The scan starts at index 16. For
+            ' False; columns with data are left as they are. The scan starts at index 15. For
             ' example, with three rows all blank in one date column, that column is hidden.
             If BanderaGeneral Then
                 If Ocultar Then
@@ -1601,6 +1604,7 @@ Public Class ucCXCDiaria : Inherits UserControl
                         MsgBox("Ocurrio un error al actualizar UUIDs relacionados en la base de datos. Notifique al encargado del sistema.", vbCritical, "ERROR AL ACTUALIZAR UUIDs RELACIONADOS EN LA BASE DE DATOS")
                     End If
                 End If
+                drResult.Close()
             Next
         End If
 
