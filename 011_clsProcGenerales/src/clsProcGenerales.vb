@@ -378,7 +378,7 @@ Public Class clsProcGenerales
     End Function
     Public Function CargarImagen(ByVal sPath As String, ByVal Ancho As Integer, ByVal Alto As Integer) As Image
         Try
-            Dim Img1 As Image = Image.FromFile(sPath.ToString)
+            Using Img1 As Image = Image.FromFile(sPath.ToString)
 
             Dim RelAnchoFin1 As Double = Ancho / Img1.Width
             Dim RelAltoFin As Double = Alto / Img1.Height
@@ -399,6 +399,7 @@ Public Class clsProcGenerales
             ' 200x200 box gives ratios 0.2 and 0.4, so the result is 200x100. The Double sizes are
             ' converted to Integer implicitly.
             Return Img1.GetThumbnailImage(Img1.Width * RelFinal, Img1.Height * RelFinal, CallBack, IntPtr.Zero)
+            End Using
         Catch oom As OutOfMemoryException
             Return Nothing
         End Try
@@ -450,23 +451,31 @@ Public Class clsProcGenerales
         programProcess.Start()
         Dim stdOut As System.IO.StreamReader = programProcess.StandardOutput
         Dim stdErr As System.IO.StreamReader = programProcess.StandardError
+        Dim tareaErr As System.Threading.Tasks.Task(Of String) = stdErr.ReadToEndAsync()
         strStdOut = stdOut.ReadToEnd
-        strStdErr = stdErr.ReadToEnd
+        strStdErr = tareaErr.Result
         programProcess.Close()
         If Len(strStdOut.Trim) > 0 Then
-            ' The trimmed arguments become part of the file name; for example, "abc" gives
+            ' The trimmed arguments, with characters not allowed in a file name replaced by "_",
+            ' become part of the file name; for example, "abc" gives
             ' "logShellOutabc". A log is written only when the stream has non-blank text, and an
             ' existing file is overwritten.
-            AbrirArchivoDeTextoEscritura(objStreamWriter, RutaArchivoUtilerias & "logShellOut" & Argumentos.Trim)
+            AbrirArchivoDeTextoEscritura(objStreamWriter, RutaArchivoUtilerias & "logShellOut" & NombreArchivoValido(Argumentos.Trim))
             EscribirLineaDeTexto(objStreamWriter, strStdOut)
             CerrarArchivoDeTextoEscritura(objStreamWriter)
         End If
         If Len(strStdErr.Trim) > 0 Then
-            AbrirArchivoDeTextoEscritura(objStreamWriter, RutaArchivoUtilerias & "logShellErr" & Argumentos.Trim)
+            AbrirArchivoDeTextoEscritura(objStreamWriter, RutaArchivoUtilerias & "logShellErr" & NombreArchivoValido(Argumentos.Trim))
             EscribirLineaDeTexto(objStreamWriter, strStdErr)
             CerrarArchivoDeTextoEscritura(objStreamWriter)
         End If
         Return intReturnStatus
+    End Function
+    Private Function NombreArchivoValido(ByVal Texto As String) As String
+        For Each c As Char In System.IO.Path.GetInvalidFileNameChars()
+            Texto = Texto.Replace(c, "_"c)
+        Next
+        Return Texto
     End Function
     Public Function CalcularPorcentajeDeUtilidad(ByVal CostoUnitario As Decimal, ByVal PrecioDeVenta As Decimal) As Decimal
         Dim Porcentaje As Decimal = 0
