@@ -5,8 +5,8 @@
 ''' </summary>
 Public Class frmVTIndice
     ''' <summary>
-    ''' Shared by both trees. Only tvIndiceMenu's MouseDown writes it, and the Before handlers of
-    ''' both trees read it. It is True while the latest press in tvIndiceMenu was the second click
+    ''' Shared by both trees. The MouseDown handler of both trees writes it, and the Before handlers
+    ''' of both trees read it. It is True while the latest press in either tree was the second click
     ''' of a double-click.
     ''' </summary>
     Dim IsDoubleClick As Boolean = False
@@ -34,7 +34,7 @@ Public Class frmVTIndice
     ''' being set before the toggle is raised. Any single press resets the flag to False, so later
     ''' expansion by other means is not blocked.
     ''' </summary>
-    Private Sub tvIndiceMenu_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tvIndiceMenu.MouseDown
+    Private Sub tvIndiceMenu_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tvIndiceMenu.MouseDown, tvIndiceTema.MouseDown
         If e.Clicks > 1 Then
             IsDoubleClick = True
         Else
