@@ -58,6 +58,7 @@ Public Class frmUsuarios
         End If
       End If
     End If
+    If mRsGn2 IsNot Nothing Then mRsGn2.Close()
     ' Hide keeps the instance alive, so the caller can still read its properties.
     Me.Hide()
   End Sub
