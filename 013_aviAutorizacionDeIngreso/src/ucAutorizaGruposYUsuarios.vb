@@ -72,6 +72,8 @@ Public Class ucAutorizaGruposYUsuarios
         Dim frmATemp As frmGrupos = Nothing
         frmATemp = New frmGrupos
         frmATemp.ShowDialog(Me)
+        frmATemp.Dispose()
+        LlenarListasDeGrupos()
     End Sub
     ''' <summary>
     ''' Opens the user editor in mode "A" with the current group and user IDs, disposes it after it
@@ -151,6 +153,7 @@ Public Class ucAutorizaGruposYUsuarios
                         MsgBox("Ocurrio un error al eliminar al usuario de la base de datos. Notifique a su administrador de sistemas.", MsgBoxStyle.Exclamation, "ERROR AL ELIMINAR USUARIO")
                     End If
                 End If
+                dr.Close()
             End If
             LlenarListaDeUsuarios()
         Else
@@ -178,10 +181,12 @@ Public Class ucAutorizaGruposYUsuarios
             If dr.HasRows Then
                 dr.Read()
                 If dr("Resultado") = "OK" Then
+                    dr.Close()
                     dr = oMantUsuarios.BorrarUsuariosDeUnGrupo(pBaseDeDatos, pServidor, CType(tbGrupo.Text, Integer))
                     If dr.HasRows Then
                         dr.Read()
                         If dr("Resultado") = "OK" Then
+                            dr.Close()
                             dr = oMantGrupos.BorrarGrupo(pBaseDeDatos, pServidor, CType(tbGrupo.Text, Integer))
                             If dr.HasRows Then
                                 dr.Read()
@@ -205,6 +210,7 @@ Public Class ucAutorizaGruposYUsuarios
                 MsgBox("Ocurrio un error al borrar las autorizaciones del grupo S/R. Notifique a su administrador de sistemas", MsgBoxStyle.Critical, "BORRAR AUTORIZACIONES DEL GRUPO")
             End If
         End If
+        If dr IsNot Nothing Then dr.Close()
         LlenarListasDeGrupos()
     End Sub
 
@@ -233,6 +239,7 @@ Public Class ucAutorizaGruposYUsuarios
                 End With
                 LlenarListaDeUsuarios()
             End If
+            dr.Close()
         End If
     End Sub
 
@@ -256,6 +263,7 @@ Public Class ucAutorizaGruposYUsuarios
                         MsgBox("Ocurrio un error al resetear la contraseña del usuario. Notifique a su administrador de sistemas.", MsgBoxStyle.Exclamation, "ERROR AL RESETEAR USUARIO")
                     End If
                 End If
+                dr.Close()
             End If
         End If
     End Sub
@@ -421,6 +429,7 @@ Public Class ucAutorizaGruposYUsuarios
                 Temp = Temp + 1
             End While
         End If
+        dr.Close()
 
     End Sub
 
@@ -447,6 +456,7 @@ Public Class ucAutorizaGruposYUsuarios
                 Temp = Temp + 1
             End While
         End If
+        dr.Close()
 
     End Sub
 
@@ -508,6 +518,7 @@ Public Class ucAutorizaGruposYUsuarios
             TreeView1.SelectedNode = TreeView1.Nodes(0)
             TreeView1.HideSelection = False
         End If
+        dr.Close()
         TreeView1.Visible = True
     End Sub
 
@@ -528,6 +539,7 @@ Public Class ucAutorizaGruposYUsuarios
                     MsgBox("Ocurrio un error al registrar las autorizaciones del grupo: " & lbGrupos.Text & " Llave: " & tnTemp.Tag & " Notifique a su administrador de sistemas.", MsgBoxStyle.Exclamation, "ERROR AL REGISTRAR AUTORIZACIONES")
                 End If
             End If
+            dr.Close()
             RegrabarAutorizacionesDelArbol(tnTemp)
             Application.DoEvents()
         Next
