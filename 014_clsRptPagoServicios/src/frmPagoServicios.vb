@@ -113,6 +113,7 @@ Public Class frmPagoServicios
         Try
             ConsultarCajas()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
         Try
             ' The designer leaves the box unticked, so with default settings categories load only
@@ -160,6 +161,8 @@ Public Class frmPagoServicios
         If RS_Datos.HasRows Then
             Ds_Datos.Tables.Add("CAJ")
             Ds_Datos.Tables("CAJ").Load(RS_Datos)
+        Else
+            RS_Datos.Close()
         End If
 
         If Ds_Datos.Tables.Contains("CAJ") Then
@@ -225,6 +228,8 @@ Public Class frmPagoServicios
             If RS_Datos.HasRows Then
                 Ds_Datos.Tables.Add("SCAT")
                 Ds_Datos.Tables("SCAT").Load(RS_Datos)
+            Else
+                RS_Datos.Close()
             End If
 
             If Ds_Datos.Tables.Contains("SCAT") Then
@@ -302,15 +307,26 @@ Public Class frmPagoServicios
         If RS_Enc.HasRows Then
             Dsd_Imp.Tables.Add("Encabezado")
             Dsd_Imp.Tables("Encabezado").Load(RS_Enc)
+        Else
+            Dsd_Imp.Tables.Add("Encabezado").Load(RS_Enc)
         End If
 
         If RS_Prod.HasRows Then
             Dsd_Imp.Tables.Add("PYS")
             Dsd_Imp.Tables("PYS").Load(RS_Prod)
+        Else
+            RS_Prod.Close()
         End If
 
-        ' The report is rebound only when product rows came back. With no rows the viewer keeps
-        ' whatever it showed before.
+        Dim oRptAnt As ReportDocument = TryCast(Me.CrystalReportViewer1.ReportSource, ReportDocument)
+        Me.CrystalReportViewer1.ReportSource = Nothing
+        If oRptAnt IsNot Nothing Then
+            oRptAnt.Close()
+            oRptAnt.Dispose()
+        End If
+
+        ' The report is rebound only when product rows came back. With no rows the viewer is
+        ' left empty.
         If Dsd_Imp.Tables.Contains("PYS") Then
             Dim oRpt As ReportDocument
             oRpt = New ReportDocument
