@@ -246,6 +246,7 @@ Public Class ucBuscarCotizacion
             dgvCotizaciones.Columns(gc_Valor).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             dgvCotizaciones.Columns(gc_Valor).DefaultCellStyle.Format = "c"
         End If
+        OleDbDataReader.Close()
 
     End Sub
 
