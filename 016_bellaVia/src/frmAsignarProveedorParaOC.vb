@@ -276,6 +276,7 @@ Public Class frmAsignarProveedorParaOC
                 oCaptura.ShowDialog()
 
                 pCostoProducto = oCaptura.Precio
+                oCaptura.Dispose()
                 ' Line total = unit cost × required quantity; for example, a cost of 12.5 and a
                 ' quantity of 4 give 50.
                 pTotalAPagar = pCostoProducto * pCantidadRequerida
@@ -496,6 +497,7 @@ Public Class frmAsignarProveedorParaOC
                                                         ProcesoExitoso = False
                                                     End If
                                                 End If
+                                                oResD.Close()
                                             Else
                                                 MsgBox("Ocurrio un error al registrar el pedido (D). Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "PEDIDO NO REGISTRADO")
                                                 ProcesoExitoso = False
@@ -507,6 +509,7 @@ Public Class frmAsignarProveedorParaOC
                                     ProcesoExitoso = False
                                 End If
                             End If
+                            oResultado.Close()
                         Else
                             ' Reached when RegistrarPedidoE returned 0. If that came from a "not
                             ' OK" result, RegistrarPedidoE has already shown its own message, so
@@ -550,6 +553,7 @@ Public Class frmAsignarProveedorParaOC
                 IdPedido = 0
             End If
         End If
+        oResultado.Close()
         Return IdPedido
     End Function
 
@@ -574,6 +578,7 @@ Public Class frmAsignarProveedorParaOC
                 IdPedidoD = 0
             End If
         End If
+        oResultado.Close()
 
         Return IdPedidoD
     End Function
