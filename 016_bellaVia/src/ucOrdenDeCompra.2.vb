@@ -124,7 +124,7 @@ Partial Public Class ucOrdenDeCompra
             cmbMoneda.Visible = True
             ' Always resets to the first currency, so each time the box is cleared the lookup uses
             ' item 0, whatever was chosen earlier.
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
             tbMonedaNacional.Visible = False
             If cmbMoneda.Items.Count > 0 Then
                 '   Obtener el tipo de cambio de la moneda seleccionada p/la venta.
@@ -151,6 +151,7 @@ Partial Public Class ucOrdenDeCompra
                         pTdCSel = objDrTdC("ValorPromedio")
                     End If
                 End If
+                objDrTdC.Close()
                 ' The format shows two to four decimals with thousands separators: 17.5 shows as
                 ' 17.50 and 1234.56789 as 1,234.5679.
                 MsgBox("Verifique el tipo de cambio si su venta sera en moneda extranjera." + vbNewLine + vbNewLine + _
