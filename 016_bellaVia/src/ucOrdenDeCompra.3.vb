@@ -84,17 +84,17 @@ Partial Public Class ucOrdenDeCompra
                 frmC.Cantidad = dgvArticulosS.Item(e.ColumnIndex, e.RowIndex).Value
                 frmC.ShowDialog()
                 nCantidad = frmC.Cantidad
-                ' Price 12.5 and quantity 4 give 50. This branch writes the same 50 to both column
-                ' 18 and column 19 and copies the unchanged price into columns 11, 12, 16 and 17,
-                ' with no pTdCSel factor.
+                ' Price 12.5 and quantity 4 give 50. This branch writes 50 to column 18 and 50
+                ' times pTdCSel to column 19, the price into columns 11 and 16, and the price
+                ' times pTdCSel into columns 12 and 17.
                 dTotal = dPrecio * nCantidad
                 dgvArticulosS.Item(7, e.RowIndex).Value = Format(nCantidad, "###,###,###,##0.000")
                 dgvArticulosS.Item(11, e.RowIndex).Value = Format(dPrecio, "###,###,###,##0.00####")
-                dgvArticulosS.Item(12, e.RowIndex).Value = Format(dPrecio, "###,###,###,##0.00####")
+                dgvArticulosS.Item(12, e.RowIndex).Value = Format(dPrecio * pTdCSel, "###,###,###,##0.00####")
                 dgvArticulosS.Item(16, e.RowIndex).Value = Format(dPrecio, "###,###,###,##0.00####")
-                dgvArticulosS.Item(17, e.RowIndex).Value = Format(dPrecio, "###,###,###,##0.00####")
+                dgvArticulosS.Item(17, e.RowIndex).Value = Format(dPrecio * pTdCSel, "###,###,###,##0.00####")
                 dgvArticulosS.Item(gp_ImporteVentaD, e.RowIndex).Value = Format(dTotal, "###,###,###,##0.00####")
-                dgvArticulosS.Item(gp_ImporteVentaDMN, e.RowIndex).Value = Format(dTotal, "###,###,###,##0.00####")
+                dgvArticulosS.Item(gp_ImporteVentaDMN, e.RowIndex).Value = Format(dTotal * pTdCSel, "###,###,###,##0.00####")
                 ' Flags the row as having a cost set by the user. Both the quantity branch and the
                 ' price branch set it.
                 dgvArticulosS.Item(gp_CostoAsignado, e.RowIndex).Value = True
@@ -146,9 +146,9 @@ Partial Public Class ucOrdenDeCompra
         End If
     End Sub
     Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
-        ' PF is always written as "0" here, whatever the check box state. ucOrdenDeCompra_Load
+        ' PF is written as "1" when the check box is checked and "0" otherwise. ucOrdenDeCompra_Load
         ' reads PF to decide whether the date panel starts enabled.
-        SaveSetting("AVI7", "ODCD", "PF", "0")
+        SaveSetting("AVI7", "ODCD", "PF", If(chbPorFecha.Checked, "1", "0"))
         SaveSetting("AVI7", "ODCD", "FD", Format(dtpFechaDesde.Value, "yyyy-MM-dd"))
         SaveSetting("AVI7", "ODCD", "FH", Format(dtpFechaHasta.Value, "yyyy-MM-dd"))
         Dim oMantOpCaja As New clsMantOpCaja
@@ -162,11 +162,14 @@ Partial Public Class ucOrdenDeCompra
             FD = dtpFechaDesde.Value
             FH = dtpFechaHasta.Value
         End If
-        ' The line grid is cleared on every search. The detail and grouped grids are rebound only
-        ' when rows come back, so an empty result leaves their previous contents on screen.
+        ' The line, detail and grouped grids are cleared on every search. The detail and grouped
+        ' grids are rebound only when rows come back, so an empty result leaves them empty.
         dgvArticulosS.DataSource = Nothing
         dgvArticulosS.Rows.Clear()
+        dgvArticulosD.DataSource = Nothing
+        dgvArticulosA.DataSource = Nothing
         dr = oMantOpCaja.DatosVentaDetallePSP(pBaseDeDatos, pServidor, pAlmacen, FD, FH)
+        Try
         If dr.HasRows Then
             dsArticulos = New System.Data.DataSet
             dsArticulos.Tables.Add("Articulos")
@@ -211,6 +214,9 @@ Partial Public Class ucOrdenDeCompra
             MostrarColumnasSegunMonedaArticulosA()
             dgvArticulosA.AutoResizeColumns()
         End If
+        Finally
+            dr.Close()
+        End Try
     End Sub
     Private Sub btnBuscarCliente_Click(sender As Object, e As EventArgs) Handles btnBuscarCliente.Click
         ' The wait cursor covers the modal customer search and is reset only after it returns.
@@ -275,6 +281,7 @@ Partial Public Class ucOrdenDeCompra
                         oConsulta.Read()
                         tbClienteNombre.Text = oConsulta.Item("Nombre").ToString.Trim
                     End If
+                    oConsulta.Close()
                 End If
             Case Else
                 ' A key is blocked when SoloNumeros returns a different code for it.
@@ -327,6 +334,7 @@ Partial Public Class ucOrdenDeCompra
         If nPorFecha = 0 Then
             pnlFechas.Enabled = False
         ElseIf nPorFecha = 1 Then
+            chbPorFecha.Checked = True
             pnlFechas.Enabled = True
         End If
     End Sub
@@ -342,7 +350,8 @@ Partial Public Class ucOrdenDeCompra
             Exit Sub
         End If
         ' A code of zero is treated like a blank code and clears the name.
-        If Integer.Parse(tbCliente.Text) = 0 Then
+        Dim dCodigo As Double = 0
+        If Double.TryParse(tbCliente.Text, dCodigo) AndAlso dCodigo = 0 Then
             tbClienteNombre.Text = ""
         End If
     End Sub
