@@ -19,6 +19,8 @@ Partial Public Class ucOrdenDeCompra
             frmEspere.Show()
             frmEspere.Refresh()
 
+            Try
+
             ' Both in-memory tables must exist before the loop, because the Select and NewRow
             ' calls below address them by name.
             CrearTablasTemporales(dsPedidos)
@@ -192,6 +194,7 @@ Partial Public Class ucOrdenDeCompra
                                                     btnRegistrarClick = False
                                                 End If
                                             End If
+                                            rspPedidoD.Close()
                                         Else
                                             MsgBox("Ocurrio un error al registrar el pedido (D). Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "PEDIDO NO REGISTRADO")
                                             btnRegistrarClick = False
@@ -203,6 +206,7 @@ Partial Public Class ucOrdenDeCompra
                                 btnRegistrarClick = False
                             End If
                         End If
+                        rspPedidoE.Close()
                     Else
                         MsgBox("Ocurrio un error al registrar el pedido (E). Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "PEDIDO NO REGISTRADO")
                         btnRegistrarClick = False
@@ -218,13 +222,15 @@ Partial Public Class ucOrdenDeCompra
 
                 End Try
 
-                ' One clsMostrarOC is created per header row, so each supplier's order is shown
+                ' One clsMostrarOC is created per registered header row, so each supplier's order is shown
                 ' separately, using the IdPedidoE stored earlier.
                 If dsPedidos.Tables.Contains("PedidosE") AndAlso dsPedidos.Tables("PedidosE").Rows.Count > 0 Then
                     For Each rw As DataRow In dsPedidos.Tables("PedidosE").Rows
+                        If CInt(rw("IdPedidoE")) > 0 Then
                         Dim mostrarOC As New clsMostrarOC.clsMostrarOC
 
                         mostrarOC.MostrarOrdenDeCompra(pServidor, pBaseDeDatos, pDGyCP, rw("IdPedidoE"), rw("Proveedor"), pPFIJO)
+                        End If
                     Next
                 End If
             End If
@@ -235,6 +241,9 @@ Partial Public Class ucOrdenDeCompra
                 frmEspere.Hide()
             Catch ex As Exception
 
+            End Try
+            Finally
+                frmEspere.Dispose()
             End Try
         End If
     End Function
@@ -263,6 +272,7 @@ Partial Public Class ucOrdenDeCompra
                 RegistrarPedidoE = 0
             End If
         End If
+        rspPedidoE.Close()
     End Function
     ''' <summary>
     ''' This is the detail counterpart of RegistrarPedidoE. It returns the new IdPedidoD for the
@@ -289,6 +299,7 @@ Partial Public Class ucOrdenDeCompra
                 RegistrarPedidoD = 0
             End If
         End If
+        rspPedidoD.Close()
     End Function
     ''' <summary>
     ''' This checks whether a sale line, identified by IdVentaE and IdVentaD, is already among the
