@@ -305,7 +305,7 @@ Partial Class ucOrdenDeCompra
         End If
         ' Quantity 3 with three checked D rows sets column 6 to True and paints the A row green;
         ' with two checked nothing changes.
-        If iSeleccionados = iCantidad Then
+        If iRenglon >= 0 AndAlso iSeleccionados = iCantidad Then
             dgvArticulosA(6, iRenglon).Value = True
             dgvArticulosA.Rows(iRenglon).DefaultCellStyle.BackColor = Color.LightGreen
         End If
