@@ -213,10 +213,10 @@ Public Class ucOrdenDeCompraMCB
         Else
             cmbMoneda.Enabled = True
             cmbMoneda.Visible = True
-            cmbMoneda.SelectedIndex = 0
             tbMonedaNacional.Visible = False
             '
             If cmbMoneda.Items.Count > 0 Then
+                cmbMoneda.SelectedIndex = 0
                 Dim oMantHistoricoMonedas As New clsALVIVIO.clsMantHistoricoMonedas
                 Dim oDatos As OleDbDataReader = Nothing
                 ' Reads the stored rate record for the selected currency; only the first row
@@ -296,16 +296,16 @@ Public Class ucOrdenDeCompraMCB
                 oCapturarCantidad.ShowDialog()
                 '
                 nCantidadNueva = oCapturarCantidad.Cantidad
-                ' National and foreign prices and totals all receive the same values here; e.g.
-                ' price 12.50 and new quantity 4 write "4.000", "12.50" to both price columns and
-                ' "50.00" to both totals.
+                ' National price and total are the foreign values multiplied by pTdCSel; e.g.
+                ' price 12.50 and new quantity 4 at rate 1 write "4.000", "12.50" to both price
+                ' columns and "50.00" to both totals.
                 nTotalAPagar = nPrecioUnitario * nCantidadNueva
                 '
                 dgvArticulosS.Item(7, e.RowIndex).Value = Format(nCantidadNueva, "###,###,###,##0.000")
                 dgvArticulosS.Item(gp_PrecioUnitario, e.RowIndex).Value = Format(nPrecioUnitario, "###,###,###,##0.00####")
-                dgvArticulosS.Item(gp_PrecioUnitarioMN, e.RowIndex).Value = Format(nPrecioUnitario, "###,###,###,##0.00####")
+                dgvArticulosS.Item(gp_PrecioUnitarioMN, e.RowIndex).Value = Format(nPrecioUnitario * pTdCSel, "###,###,###,##0.00####")
                 dgvArticulosS.Item(gp_TotalAPagar, e.RowIndex).Value = Format(nTotalAPagar, "###,###,###,##0.00####")
-                dgvArticulosS.Item(gp_TotalAPagarMN, e.RowIndex).Value = Format(nTotalAPagar, "###,###,###,##0.00####")
+                dgvArticulosS.Item(gp_TotalAPagarMN, e.RowIndex).Value = Format(nTotalAPagar * pTdCSel, "###,###,###,##0.00####")
                 ' Marks the row as priced, which ValidarCostoAsignado requires before
                 ' registration.
                 dgvArticulosS.Item(gp_CostoAsignado, e.RowIndex).Value = True
@@ -494,6 +494,7 @@ Public Class ucOrdenDeCompraMCB
             frEspere.BringToFront()
             frEspere.Show()
             frEspere.Refresh()
+            Try
             '
             CrearTablasTemporales(dsPedidos)
             ' Agrupamos registros por proveedor
@@ -690,6 +691,9 @@ Public Class ucOrdenDeCompraMCB
                 frEspere.Hide()
             Catch ex As Exception
 
+            End Try
+            Finally
+                frEspere.Dispose()
             End Try
 
 
@@ -1054,7 +1058,7 @@ Public Class ucOrdenDeCompraMCB
             If IsNumeric(row.Cells(gp_TotalAPagar).Value) Then
                 nTotalAPagar += Decimal.Parse(Replace(row.Cells(gp_TotalAPagar).Value, "$", ""))
             End If
-            If IsNumeric(row.Cells(7).Value) Then
+            If IsNumeric(row.Cells(gp_TotalAPagarMN).Value) Then
                 nTotalAPagarMN += Decimal.Parse(Replace(row.Cells(gp_TotalAPagarMN).Value, "$", ""))
             End If
         Next
