@@ -141,6 +141,7 @@ Public Class ucOrdenesDeCompra
         OCo.UcOrdenDeCompra1.ProcesoDeOperacion = 2
         OCo.UcOrdenDeCompra1.InicializarControl()
         OCo.ShowDialog()
+        OCo.Dispose()
         btnProcesarClick()
     End Sub
 
@@ -182,8 +183,9 @@ Public Class ucOrdenesDeCompra
                 OCe.UcOrdenDeCompraMCB1.ProcesoDeOperacion = 4
                 OCe.UcOrdenDeCompraMCB1.InicializarControl()
                 OCe.ShowDialog()
+                OCe.Dispose()
                 ' Reloads the same page number so the grid reflects the deletion; if that page now
-                ' returns no rows, the grid keeps its previous rows.
+                ' returns no rows, the grid is emptied.
                 btnProcesarClick()
             End If
         End If
@@ -235,27 +237,26 @@ Public Class ucOrdenesDeCompra
     End Sub
 
     ''' <summary>
-    ''' Restores the status choice and the date-panel state from section ODCD, keys SIT, PF, FD and
-    ''' FH.
+    ''' Restores the status choice, date toggle and dates from section ODC, keys SIT, UF, FD and FH.
     ''' </summary>
     Private Sub ucOrdenesDeCompra_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim R0 As String = ""
         Dim R1 As Integer = 0
         Dim R2
         Dim R3
-        R0 = GetSetting("AVI7", "ODCD", "SIT", "")
-        ' The default "0" covers only a missing key; Integer.Parse throws if PF holds non-integer
+        R0 = GetSetting("AVI7", "ODC", "SIT", "")
+        ' The default "0" covers only a missing key; Integer.Parse throws if UF holds non-integer
         ' text.
-        R1 = Integer.Parse(GetSetting("AVI7", "ODCD", "PF", "0"))
+        R1 = Integer.Parse(GetSetting("AVI7", "ODC", "UF", "0"))
         ' A missing key yields "", which Date.Parse rejects, so the catch sets the value to
         ' DBNull.
         Try
-            R2 = Date.Parse(GetSetting("AVI7", "ODCD", "FD", ""))
+            R2 = Date.Parse(GetSetting("AVI7", "ODC", "FD", ""))
         Catch ex1 As Exception
             R2 = System.DBNull.Value
         End Try
         Try
-            R3 = Date.Parse(GetSetting("AVI7", "ODCD", "FH", ""))
+            R3 = Date.Parse(GetSetting("AVI7", "ODC", "FH", ""))
         Catch ex As Exception
             R3 = System.DBNull.Value
         End Try
@@ -266,11 +267,14 @@ Public Class ucOrdenesDeCompra
         Else
             cmbEstadoRoF.SelectedIndex = 0
         End If
-        ' PF 0 disables the panel and 1 enables it; any other number leaves the panel as the
-        ' designer set it. chbPorFecha itself is not changed here.
+        If TypeOf R2 Is Date Then dtpFechaDesde.Value = CDate(R2)
+        If TypeOf R3 Is Date Then dtpFechaHasta.Value = CDate(R3)
+        ' UF 0 disables the panel and 1 ticks chbPorFecha and enables it; any other number leaves
+        ' the panel as the designer set it.
         If R1 = 0 Then
             pnlFechas.Enabled = False
         ElseIf R1 = 1 Then
+            chbPorFecha.Checked = True
             pnlFechas.Enabled = True
         End If
 
@@ -319,6 +323,7 @@ Public Class ucOrdenesDeCompra
                 OCm.UcOrdenDeCompraMCB1.ProcesoDeOperacion = 7
                 OCm.UcOrdenDeCompraMCB1.InicializarControl()
                 OCm.ShowDialog()
+                OCm.Dispose()
             End If
 
         End If
@@ -477,11 +482,13 @@ Public Class ucOrdenesDeCompra
                                                                   lTamañoDePagina,
                                            lPaginasTotales)
 
-        ' If the table is missing or empty, the grid keeps the rows it already had, while the page
-        ' boxes below are still overwritten.
+        ' If the table is missing, the grid keeps the rows it already had; if it is empty, the grid
+        ' is emptied. The page boxes below are still overwritten.
         If ds.Tables.Contains("Pedidos") Then
             If ds.Tables("Pedidos").Rows.Count > 0 Then
                 MoverInformacionAPantalla(ds)
+            Else
+                dgvPedidos.Rows.Clear()
             End If
         End If
 
