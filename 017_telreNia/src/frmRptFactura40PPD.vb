@@ -107,7 +107,7 @@ Public Class frmRptFactura40PPD
         Dim ErrorValidacion As Integer = 0
         Dim ArchivoPDF As String
         Dim NombreDelPDF As String
-        Dim Almacen As String = Nothing
+        Dim Almacen As String = ""
         Dim AppFolder As String = Application.StartupPath
         Dim folder As String = ""
         Dim nombreDelReporte As String = "rptFactura40PPD.rpt"
@@ -210,10 +210,10 @@ Public Class frmRptFactura40PPD
             ErrorValidacion = ValidaParametrosSMTP(CodError, MsgError)
             If ErrorValidacion = 0 Then
                 Try
-                    Dim attachmentPDF As New Net.Mail.Attachment(Path.Combine(tbRutaDeFacturasPDF.Text, EmisorRFC.Trim() & "_factura_" & Replace(Mid(Fecha.Trim(), 1, 10), "-", "") & "_" & Serie.Trim() & Folio.Trim() & ".pdf"))
-                    Dim attachmentXMLCFDI As New Net.Mail.Attachment(Path.Combine(tbRutaDeFacturasXML.Text, EmisorRFC.Trim() & "_factura_" & Replace(Mid(Fecha.Trim(), 1, 10), "-", "") & "_" & Serie.Trim() & Folio.Trim() & ".xml"))
+                    Dim attachmentPDF As Net.Mail.Attachment = Nothing
+                    Dim attachmentXMLCFDI As Net.Mail.Attachment = Nothing
 
-                    Dim TheMail As New Net.Mail.MailMessage()
+                    Using TheMail As New Net.Mail.MailMessage()
 
                     'del
                     TheMail.From = New Net.Mail.MailAddress(UsuarioSMTP.Trim())
@@ -234,11 +234,17 @@ Public Class frmRptFactura40PPD
                     'Armo el cuerpo del mensaje
                     TheMail.Body = "Se envia como documento adjunto archivo en formato PDF de factura digital y archivo XML"
 
-                    'Agrego los archivos adjuntos PDF y XML.
-                    TheMail.Attachments.Add(attachmentPDF)
-                    TheMail.Attachments.Add(attachmentXMLCFDI)
+                    'Agrego los archivos adjuntos PDF y/o XML seleccionados.
+                    If chbEnviarPDF.CheckState = CheckState.Checked Then
+                        attachmentPDF = New Net.Mail.Attachment(Path.Combine(tbRutaDeFacturasPDF.Text, EmisorRFC.Trim() & "_factura_" & Replace(Mid(Fecha.Trim(), 1, 10), "-", "") & "_" & Serie.Trim() & Folio.Trim() & ".pdf"))
+                        TheMail.Attachments.Add(attachmentPDF)
+                    End If
+                    If chbEnviarXML.CheckState = CheckState.Checked Then
+                        attachmentXMLCFDI = New Net.Mail.Attachment(Path.Combine(tbRutaDeFacturasXML.Text, EmisorRFC.Trim() & "_factura_" & Replace(Mid(Fecha.Trim(), 1, 10), "-", "") & "_" & Serie.Trim() & Folio.Trim() & ".xml"))
+                        TheMail.Attachments.Add(attachmentXMLCFDI)
+                    End If
 
-                    Dim smtp As New Net.Mail.SmtpClient()
+                    Using smtp As New Net.Mail.SmtpClient()
 
                     smtp.Host = ServidorSMTP.Trim()
                     smtp.Port = PuertoSMTP.Trim()
@@ -248,6 +254,8 @@ Public Class frmRptFactura40PPD
                     smtp.Send(TheMail)
                     MsgBox("Correo enviado!")
                     Me.Hide()
+                    End Using
+                    End Using
 
                 Catch ex As Exception
                     MsgBox("El correo no ha sido enviado!")
@@ -278,7 +286,7 @@ Public Class frmRptFactura40PPD
         If FacturaPDF.Trim() > "" Then
             ElFileStream = Nothing
             ElFileStream = New FileStream(FacturaPDF.Trim(), FileMode.OpenOrCreate, FileAccess.Read)
-            ReDim Facturapdfb(CInt(ElFileStream.Length))
+            ReDim Facturapdfb(CInt(ElFileStream.Length) - 1)
             ElFileStream.Read(Facturapdfb, 0, Facturapdfb.Length)
             ElFileStream.Close()
         End If
@@ -287,7 +295,7 @@ Public Class frmRptFactura40PPD
         If FacturaXML.Trim() > "" Then
             ElFileStream = Nothing
             ElFileStream = New FileStream(FacturaXML.Trim(), FileMode.OpenOrCreate, FileAccess.Read)
-            ReDim FacturaXMLb(CInt(ElFileStream.Length))
+            ReDim FacturaXMLb(CInt(ElFileStream.Length) - 1)
             ElFileStream.Read(FacturaXMLb, 0, FacturaXMLb.Length)
             ElFileStream.Close()
         End If
