@@ -104,6 +104,7 @@ Public Class ucCalendarioDeOfertas
             frm.StartPosition = FormStartPosition.CenterScreen
             frm.WindowState = FormWindowState.Normal
             frm.ShowDialog(Me)
+            frm.Dispose()
             ' Runs only after the modal window has closed.
             Me.Cursor = Cursors.Default
         End If
@@ -258,6 +259,7 @@ Public Class ucCalendarioDeOfertas
 
         ' If nothing comes back, only the fixed columns are shown and no rows are added.
         oDataReader = oMantOfertas.ConsultaOfertasPorFecha(pBDD, pSRV, pAlmacen, Fecha, Direccion)
+        Try
         If oDataReader.HasRows Then
 
             listaOfertas = ConvertirALista(oDataReader)
@@ -339,6 +341,9 @@ Public Class ucCalendarioDeOfertas
                 Next
             Next
         End If
+        Finally
+            oDataReader.Close()
+        End Try
         ' The grid is shown again even when the query returned no rows.
         dgvResultados.Visible = True
     End Sub
