@@ -35,7 +35,7 @@ Public Class frmRptNDC
     ''' </summary>
     Private Function GenerarFactura(Optional ByRef MsgError As String = "") As Integer
         Dim Resp As Integer = 0
-        Dim Sucursal As String = Nothing
+        Dim Sucursal As String = ""
         Dim CarpetaLocal As String = Application.StartupPath
         Dim CarpetaLocalPlantillas As String = ""
         ' Kept as the template name when neither template file checked below exists in the startup
