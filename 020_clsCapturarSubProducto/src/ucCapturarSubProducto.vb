@@ -253,13 +253,20 @@ Public Class ucCapturarSubProducto
 
 
     ''' <summary>
-    ''' Marks the row in pRenglon as done, then either moves to the next row's quantity cell or
-    ''' sends focus to the accept button, and afterwards stops the polling timer. Moving to the next
+    ''' Marks the row in pRenglon as done and stops the polling timer, then either moves to the next
+    ''' row's quantity cell or sends focus to the accept button. Moving to the next
     ''' row's quantity cell can open the scale for that row through RowEnter and CellEnter.
     ''' </summary>
     Private Sub MarcaRenglonIngresado()
 
         dgvProductos.Item(gp_Ingresado, pRenglon).Value = "Ingresado"
+
+        Try
+            timer.Stop()
+
+        Catch ex As Exception
+
+        End Try
 
         ' Example: with 3 rows, Rows.Count - 1 is 2, so rows 0 and 1 advance and row 2 hands focus
         ' to the button.
@@ -278,13 +285,6 @@ Public Class ucCapturarSubProducto
             btnAceptar.Focus()
 
         End If
-
-        Try
-            timer.Stop()
-
-        Catch ex As Exception
-
-        End Try
 
 
     End Sub
@@ -369,8 +369,8 @@ Public Class ucCapturarSubProducto
             pDescripcion = Fila.Cells(gp_Descripcion).Value.ToString.Trim
 
             ' A cell holding "2.5" passes IsNumeric and converts to 2.5.
-            If IsNumeric(Fila.Cells(gp_Cantidad).Value) Then
-                pCantidadDeProducto = Fila.Cells(gp_Cantidad).Value
+            If IsNumeric(CantidadSinUnidad(Fila.Cells(gp_Cantidad).Value)) Then
+                pCantidadDeProducto = CantidadSinUnidad(Fila.Cells(gp_Cantidad).Value)
             End If
 
             If pCantidadDeProducto = 0 Then
@@ -498,8 +498,8 @@ Public Class ucCapturarSubProducto
             pDescripcion = Fila.Cells(gp_Descripcion).Value.ToString.Trim
 
 
-            If IsNumeric(Fila.Cells(gp_Cantidad).Value) Then
-                pCantidadDeProducto = Fila.Cells(gp_Cantidad).Value
+            If IsNumeric(CantidadSinUnidad(Fila.Cells(gp_Cantidad).Value)) Then
+                pCantidadDeProducto = CantidadSinUnidad(Fila.Cells(gp_Cantidad).Value)
             End If
 
 
@@ -580,7 +580,9 @@ Public Class ucCapturarSubProducto
 
                               ' The cell in row pRenglon receives text such as "0.09 KG", the
                               ' number and unit together.
-                              dgvProductos.Item(gp_Cantidad, pRenglon).Value = pPeso.ToString & " " & pUnidadCompra
+                              If Not IsNothing(pPeso) Then
+                                  dgvProductos.Item(gp_Cantidad, pRenglon).Value = pPeso.ToString & " " & pUnidadCompra
+                              End If
 
 
                           End Sub)
@@ -707,5 +709,16 @@ Public Class ucCapturarSubProducto
         End Try
 
     End Sub
+
+    Private Function CantidadSinUnidad(ByVal pValor As Object) As Object
+        If IsNothing(pValor) Then Return pValor
+        Dim pTexto As String = pValor.ToString.Trim
+        For Each pUnidad As String In {"KG", "LB", "OZ"}
+            If pTexto.ToUpper.EndsWith(" " & pUnidad) Then
+                Return pTexto.Substring(0, pTexto.Length - pUnidad.Length).Trim
+            End If
+        Next
+        Return pValor
+    End Function
 
 End Class
