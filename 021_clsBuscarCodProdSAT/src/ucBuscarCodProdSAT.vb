@@ -247,6 +247,7 @@ Public Class ucBuscarCodProdSAT
     ''' </summary>
     Public Sub InicializarControl()
         tbSalir.Text = "S"
+        ClicEnAceptar = False
         cTipo = ""
         cDivision = ""
         cGrupo = ""
@@ -390,7 +391,6 @@ Public Class ucBuscarCodProdSAT
     Private Sub ClicEnBotonAceptar()
         If NoElegible Then 'Si la subclave es "00", no es elegible, ya que porduce claves genéricas que no son de utilidad en el XML de 4.0
             MsgBox("El registro seleccionado no es elegible. Solo puede seleccionar registros cuya SubClave sea igual o mayor a [00]", MsgBoxStyle.Critical, "REGISTRO NO ELEGIBLE")
-            NoElegible = False
         Else
             pRegistro = dgvProductos.Item(dgv_Clave, Renglon).Value
             ' Through tbSalir_TextChanged, this makes OpcionDeSalida return "A".
@@ -473,6 +473,7 @@ Public Class ucBuscarCodProdSAT
             tbPaginas.Text = TotPages
         Else
             MsgBox("No se encontro información con las palabras solicitadas.", MsgBoxStyle.Exclamation, "LA BUSQUEDA NO ARROJO RESULTADOS")
+            tbPaginas.Text = ""
         End If
     End Sub
     ''' <summary>
