@@ -74,7 +74,7 @@ Public Class ucConsultaPrecio
     End Sub
 
     ''' <summary>
-    ''' Counts ticks since the countdown began; it is set back to zero only in InicializarControl.
+    ''' Counts ticks since the countdown began; it is set back to zero when a countdown starts and in InicializarControl.
     ''' </summary>
     Private tContadorDeSegundos As Integer
 
@@ -111,6 +111,8 @@ Public Class ucConsultaPrecio
                     ' Setting Parent to Nothing takes the tab page out of the tab control;
                     ' assigning tcConsultaPrecio puts it back.
                     tpListasDePrecios.Parent = Nothing
+                    tContadorDeSegundos = 0
+                    pbAvance.Value = 0
                     Timer1.Enabled = True
                 Else
                     tpListasDePrecios.Parent = tcConsultaPrecio
