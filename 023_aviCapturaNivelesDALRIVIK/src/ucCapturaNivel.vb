@@ -199,6 +199,7 @@ Public Class ucCapturaNivel
                        "ERROR AL GRABAR")
                 GrabarRegistro = False
             End If
+            DRAVI7Nx.Close()
         Else
             ' An empty reply fails silently, with no message shown.
             GrabarRegistro = False
@@ -249,6 +250,7 @@ Public Class ucCapturaNivel
                        "ERROR AL ACTUALIZAR")
                 RegrabarRegistro = False
             End If
+            DRAVI7Nx.Close()
         Else
             RegrabarRegistro = False
             DRAVI7Nx.Close()
@@ -291,11 +293,13 @@ Public Class ucCapturaNivel
                            "No se permite borrar el registro para no afectar el historial de movimientos.",
                            MsgBoxStyle.Critical,
                            "BORRAR REGISTRO")
+                    DRAVI7Nx.Close()
                     Exit Sub
                 Else
                     RaiseEvent CerrarElControl()
                 End If
             End If
+            DRAVI7Nx.Close()
         End If
     End sub
 
