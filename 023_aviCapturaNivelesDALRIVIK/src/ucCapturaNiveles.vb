@@ -127,15 +127,15 @@ Public Class ucCapturaNiveles
     ''' reads them; the radio default makes searches match on description.
     ''' </summary>
     Private Sub ucCapturaNiveles_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Any exception during loading is discarded, so a failed connection leaves the masks and
-        ' grid empty with no message shown.
+        ' Any exception during loading is shown in a message, and a failed connection leaves the
+        ' masks and grid empty.
         Try
             rbtnDescripcion.Checked = True
             tbPagina.Text = "1"
             CargarEstructuraActual()
             AccionTeclaInicio()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Name, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub dgvRegistros_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvRegistros.RowEnter
@@ -175,6 +175,7 @@ Public Class ucCapturaNiveles
         ' ShowDialog blocks until the dialog closes, so the refresh below runs only after the
         ' dialog is finished.
         vntana.ShowDialog(Me)
+        vntana.Dispose()
         ' una vez cerrada la ventana, se actualiza el DataGridView
         AccionPaginaEspecifica()
     End Sub
@@ -211,6 +212,7 @@ Public Class ucCapturaNiveles
                 vntana.StartPosition = FormStartPosition.CenterScreen
                 vntana.Tag = Me.Tag
                 vntana.ShowDialog(Me)
+                vntana.Dispose()
                 ' una vez cerrada la ventana, se actualiza el DataGridView
                 AccionPaginaEspecifica()
             End If
@@ -246,6 +248,7 @@ Public Class ucCapturaNiveles
                 vntana.StartPosition = FormStartPosition.CenterScreen
                 vntana.Tag = Me.Tag
                 vntana.ShowDialog(Me)
+                vntana.Dispose()
                 ' una vez cerrada la ventana, se actualiza el DataGridView
                 AccionPaginaEspecifica()
             End If
@@ -282,6 +285,7 @@ Public Class ucCapturaNiveles
                 vntana.StartPosition = FormStartPosition.CenterScreen
                 vntana.Tag = Me.Tag
                 vntana.ShowDialog(Me)
+                vntana.Dispose()
                 ' una vez cerrada la ventana, se actualiza el DataGridView
                 AccionPaginaEspecifica()
             End If
@@ -587,6 +591,7 @@ Public Class ucCapturaNiveles
                 End Select
             End If
         End If
+        rMantConfGDC.Close()
     End Sub
     ''' <summary>
     ''' Appends one grid row per record of the Registros table and relies on the caller having
