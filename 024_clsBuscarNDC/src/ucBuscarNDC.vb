@@ -295,6 +295,8 @@ Public Class ucBuscarNDC
             dgvNotasDeCredito.Columns.Item(gc_ValorMN).DefaultCellStyle.Format = "###,###,###,##0.00####"
             dgvNotasDeCredito.AutoResizeColumns()
         End If
+
+        dr.Close()
     End Sub
 
     ''' <summary>
