@@ -275,7 +275,7 @@ Public Class ucFiltroPOS
 
     Private Sub pbVideoTutorial_Click(sender As Object, e As EventArgs) Handles pbVideoTutorial.Click
         Dim objVT As New clsVideoTutorial.clsVideoTutorial With {
-            .Video = Path.Combine("https://www.youtube.com/embed", CStr(pVT))
+            .Video = "https://www.youtube.com/embed/" & CStr(pVT)
         }
         objVT.VideoTutorial()
     End Sub
@@ -388,7 +388,7 @@ Public Class ucFiltroPOS
 
     ''' <summary>
     ''' Public entry point that the host calls after setting the properties. The combos must be
-    ''' bound before CargarSettings runs, because the stored selections are applied as list indexes.
+    ''' bound before CargarSettings runs, because the stored selections are applied to the bound lists.
     ''' </summary>
     Public Sub InicializarControl()
         'Poniendo el almacen que llego
@@ -434,6 +434,7 @@ Public Class ucFiltroPOS
                 cmbSubCategoria.DataSource = pDGyCP.Tables("SCAT")
                 cmbSubCategoria.DisplayMember = "Descripcion"
                 cmbSubCategoria.ValueMember = "SubCategoria"
+                If cmbCategoria.SelectedIndex >= 0 Then cmbCategoria_SelectedIndexChanged(cmbCategoria, EventArgs.Empty)
             End If
         End If
     End Sub
@@ -490,15 +491,14 @@ Public Class ucFiltroPOS
         '1.- La informacion de los filtros
         'Categoria
         Try
-            ' The stored value is applied as a list position minus one. A stored 0 clears the
-            ' selection, and a value outside the list throws ArgumentOutOfRangeException, which
-            ' the Catch turns into the first item. For example, a stored 7 with three categories
-            ' selects index 0.
+            ' The stored value is the Categoria column of the selected row. A stored 0 clears
+            ' the selection, and a value not found in the list selects the first item.
             If IsNumeric(pCAT) Then
                 If pCAT = 0 Then
                     cmbCategoria.SelectedIndex = -1
                 Else
-                    cmbCategoria.SelectedIndex = pCAT - 1
+                    cmbCategoria.SelectedValue = pCAT
+                    If cmbCategoria.SelectedIndex = -1 AndAlso cmbCategoria.Items.Count > 0 Then cmbCategoria.SelectedIndex = 0
                 End If
             End If
         Catch ex As Exception
@@ -511,13 +511,14 @@ Public Class ucFiltroPOS
 
         'SubCategoria
         Try
-            ' Follows the same index rule as the category. Selecting the category above may
+            ' Follows the same rule as the category. Selecting the category above may
             ' already have rebound this combo to the filtered subcategories.
             If IsNumeric(pSCAT) Then
                 If pSCAT = 0 Then
                     cmbSubCategoria.SelectedIndex = -1
                 Else
-                    cmbSubCategoria.SelectedIndex = pSCAT - 1
+                    cmbSubCategoria.SelectedValue = pSCAT
+                    If cmbSubCategoria.SelectedIndex = -1 AndAlso cmbSubCategoria.Items.Count > 0 Then cmbSubCategoria.SelectedIndex = 0
                 End If
             End If
         Catch ex As Exception
