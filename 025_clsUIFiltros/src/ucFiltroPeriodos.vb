@@ -194,7 +194,7 @@ Public Class ucFiltroPeriodos
                 ' below.
                 cmbTipoPeriodo.SelectedIndex = 0
             End If
-            If cmbPeriodo.SelectedIndex = -1 Then
+            If cmbPeriodo.SelectedIndex = -1 AndAlso cmbPeriodo.Items.Count > 0 Then
                 cmbPeriodo.SelectedIndex = 0
             End If
             pnlFechas.Visible = False
@@ -230,9 +230,9 @@ Public Class ucFiltroPeriodos
         End If
     End Sub
     Private Sub pbVideoTutorial_Click(sender As Object, e As EventArgs) Handles pbVideoTutorial.Click
-        ' CStr turns an unset video name into an empty string, in which case Path.Combine returns
-        ' the base address alone; otherwise it puts a separator between base and name.
-        Dim tutorial As clsVideoTutorial.clsVideoTutorial = New clsVideoTutorial.clsVideoTutorial() With {.Video = IO.Path.Combine("https://www.youtube.com/embed", CStr(pVT))}
+        ' An unset or empty video name gives the base address alone; otherwise a slash is put
+        ' between base and name.
+        Dim tutorial As clsVideoTutorial.clsVideoTutorial = New clsVideoTutorial.clsVideoTutorial() With {.Video = "https://www.youtube.com/embed" & If(CStr(pVT) = "", "", "/" & CStr(pVT))}
         tutorial.VideoTutorial()
     End Sub
     Private Sub ucFiltroPOS_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
