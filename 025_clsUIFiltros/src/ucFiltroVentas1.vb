@@ -16,6 +16,7 @@ Public Class ucFiltroVentas1
     ''' True only while InicializarControl is filling the combos and restoring the saved selections.
     ''' </summary>
     Dim pCargando As Boolean = False
+    Dim pAsignandoProducto As Boolean = False
     ''' <summary>
     ''' Server and database names are passed to every catalog query and to the product search, so
     ''' they must be set before InicializarControl or BuscarProducto runs.
@@ -496,11 +497,11 @@ Public Class ucFiltroVentas1
     ''' other.
     ''' </summary>
     Private Sub tbProducto_TextChanged(sender As Object, e As EventArgs) Handles tbProducto.TextChanged
-        Me.tbProductoDescripcion.Text = ""
+        If Not pAsignandoProducto Then Me.tbProductoDescripcion.Text = ""
     End Sub
 
     Private Sub tbProductoDescripcion_TextChanged(sender As Object, e As EventArgs) Handles tbProductoDescripcion.TextChanged
-        Me.tbProducto.Text = ""
+        If Not pAsignandoProducto Then Me.tbProducto.Text = ""
     End Sub
 
     ''' <summary>
@@ -530,6 +531,7 @@ Public Class ucFiltroVentas1
             If BP.CerrarPorEscape = False Then
                 If BP.UcBuscarP1.Producto.ToString.Trim.Length > 0 Then
                     Dim DR As OleDb.OleDbDataReader = Nothing
+                    pAsignandoProducto = True
                     Me.tbProducto.Text = BP.UcBuscarP1.Producto.ToString.Trim
                     IdProducto = Me.tbProducto.Text.Trim
                     ' IdProveedor stays 0 and is passed in the Cliente position of the lookup. The
@@ -556,6 +558,7 @@ Public Class ucFiltroVentas1
             ' description. No error is shown.
             Me.tbProductoDescripcion.Text = ""
         End Try
+        pAsignandoProducto = False
 
         ' The dialog is disposed only after its UcBuscarP1.Producto has been read.
         BP.Dispose()
@@ -607,6 +610,8 @@ Public Class ucFiltroVentas1
             End If
         End If
 
+        DR.Close()
+
         'Metodos de Pago
 
         Dim clsMDP As New clsAVI7N.clsMantMetodosDePago
@@ -623,6 +628,8 @@ Public Class ucFiltroVentas1
             End If
         End If
 
+        DRMDP.Close()
+
         'Formas de pago
 
         Dim clsFDP As New clsAVI7N.clsMantFormasDePago
@@ -638,6 +645,7 @@ Public Class ucFiltroVentas1
                 Me.cmbFormaDePago.ValueMember = "FormaDePago"
             End If
         End If
+        DRFDP.Close()
     End Sub
 
     ''' <summary>
