@@ -120,6 +120,7 @@ Public Class ucNivel
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                     tbNivel.Focus()
                 End If
+                rsNIVELs.Close()
             Else
                 MsgBox("Debe digitar un código de NIVEL", MsgBoxStyle.Exclamation, "CÓDIGO DE NIVEL")
                 tbNivel.Focus()
@@ -298,6 +299,7 @@ Public Class ucNivel
         Else
             lResultado = 1
         End If
+        rsERRORs.Close()
         Return lResultado
     End Function
     ''' <summary>
@@ -322,6 +324,7 @@ Public Class ucNivel
             'Debe marcar error al grabar
             MsgBox("Ha ocurrido un error al grabar la nivel. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR nivel")
         End If
+        rsERRORs.Close()
         Return lResultado
     End Function
     ''' <summary>
@@ -344,6 +347,7 @@ Public Class ucNivel
             'Debe marcar error al regrabar
             MsgBox("Ha ocurrido un error al actualizar el nivel. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR NIVEL")
         End If
+        rsERRORs.Close()
         Return lResultado
     End Function
 
