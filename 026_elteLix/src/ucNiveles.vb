@@ -169,7 +169,7 @@ Public Class ucNiveles
     End Sub
 
     ''' <summary>
-    ''' PageDown and NumPad9 go back a page, while PageUp and NumPad3 go forward. Enter goes to
+    ''' PageUp and NumPad9 go back a page, while PageDown and NumPad3 go forward. Enter goes to
     ''' AccionTeclaIntro, whose body is empty.
     ''' </summary>
     Private Sub frmCatalogos_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -182,11 +182,11 @@ Public Class ucNiveles
                 AccionTeclaFin()
                 Exit Sub
 
-            Case Keys.Left, Keys.NumPad4, Keys.NumPad9, Keys.PageDown
+            Case Keys.Left, Keys.NumPad4, Keys.NumPad9, Keys.PageUp
                 AccionFlechaIzquierda()
                 Exit Sub
 
-            Case Keys.Right, Keys.NumPad3, Keys.NumPad6, Keys.PageUp
+            Case Keys.Right, Keys.NumPad3, Keys.NumPad6, Keys.PageDown
                 AccionFlechaDerecha()
                 Exit Sub
 
@@ -236,8 +236,8 @@ Public Class ucNiveles
 
             Me.Cursor = Cursors.WaitCursor
             System.Windows.Forms.Application.DoEvents()
-            ' AccionTeclaInicio always requests page 1 and overwrites tbPagina with the result.
-            AccionTeclaInicio()
+            ' AccionPaginaEspecifica requests the page in tbPagina and overwrites tbPagina with the result.
+            AccionPaginaEspecifica()
             Me.Cursor = Cursors.Default
             System.Windows.Forms.Application.DoEvents()
 
@@ -255,8 +255,8 @@ Public Class ucNiveles
     End Sub
 
     ''' <summary>
-    ''' Loads page 1 first, then enables the buttons. An exception from either step is swallowed,
-    ''' which leaves the grid empty and the buttons in their designer state.
+    ''' Loads page 1 first, then enables the buttons. An exception from either step is shown in a
+    ''' message box, and leaves the grid empty and the buttons in their designer state.
     ''' </summary>
     Private Sub ucEmpleados_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
@@ -264,16 +264,16 @@ Public Class ucNiveles
             tbPagina.Text = "1"
             AccionTeclaInicio()
 
-            ' The whole flag string is converted as one number, not per character, so any nonzero
-            ' value enables all four buttons. For example, "0100" gives 100 and so True; only an
-            ' all-zero string disables them.
-            btnBaja.Enabled = pMostrarBotones
-            btnModificar.Enabled = pMostrarBotones
-            btnConsultar.Enabled = pMostrarBotones
-            btnNuevo.Enabled = pMostrarBotones
+            ' Each flag character is converted on its own, in the order Nuevo, Modifica, Consulta,
+            ' Borra. For example, "0100" enables only the Modificar button.
+            btnBaja.Enabled = Mid(pMostrarBotones, 4, 1)
+            btnModificar.Enabled = Mid(pMostrarBotones, 2, 1)
+            btnConsultar.Enabled = Mid(pMostrarBotones, 3, 1)
+            btnNuevo.Enabled = Mid(pMostrarBotones, 1, 1)
 
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -465,9 +465,9 @@ Public Class ucNiveles
             Int32.TryParse(tbPaginas.Text, _Pag)
         End If
 
-        ' Integer.Parse throws if tbPaginas is empty or not a number, and nothing here catches it.
+        ' Integer.Parse runs only when tbPaginas holds a number.
         ' After any completed load the box holds the page count written back by ProcesarCatalogo.
-        If _Pag > Integer.Parse(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso _Pag > Integer.Parse(tbPaginas.Text.Trim) Then
             _Pag = Integer.Parse(tbPaginas.Text.Trim)
         End If
 
