@@ -325,6 +325,7 @@ Public Class ucLeyendas
         Else
             lResultado = 1
         End If
+        rsData.Close()
         Return lResultado
     End Function
     '============================================================================================================================
@@ -364,6 +365,7 @@ Public Class ucLeyendas
             rsData.Read()
             If rsData.Item("Resultado") = "OK" Then
                 lLlaveMaestro = rsData.Item("Llave")
+                rsData.Close()
                 ' Lines are sent in grid order with 0 as the line number. If a line fails, the
                 ' header is already written. The loop still goes on with the remaining lines and
                 ' the function returns False, so the control stays open.
@@ -379,6 +381,7 @@ Public Class ucLeyendas
                             lSalida = False
                         End If
                     End If
+                    rsData.Close()
                 Next
                 If lSalida Then
                     MsgBox("El registro se grabo con el numero: " & lLlaveMaestro & " correctamente.", MsgBoxStyle.Information, "REGISTRO GRABADO")
@@ -391,6 +394,7 @@ Public Class ucLeyendas
             MsgBox("Ha ocurrido un error al grabar el documento. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DOCUMENTO")
             lSalida = False
         End If
+        If Not rsData.IsClosed Then rsData.Close()
         Return lSalida
     End Function
     '============================================================================================================================
@@ -426,6 +430,7 @@ Public Class ucLeyendas
         If rsData.HasRows Then
             rsData.Read()
             If rsData.Item("Resultado") = "OK" Then
+                rsData.Close()
                 ' Same line loop as GrabarRegistro: a failed line shows its number, the loop
                 ' continues, and the function returns False.
                 For NReng As Integer = 0 To dgvDescripciones.Rows.Count - 1
@@ -440,6 +445,7 @@ Public Class ucLeyendas
                             lSalida = False
                         End If
                     End If
+                    rsData.Close()
                 Next
                 If lSalida Then
                     MsgBox("El membrete [" & tbNumero.Text.Trim & "] se actualizo correctamente.", MsgBoxStyle.Information, "REGISTRO ACTUALIZADO")
@@ -452,6 +458,7 @@ Public Class ucLeyendas
             MsgBox("Ha ocurrido un error al actualizar el documento. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DOCUMENTO")
             lSalida = False
         End If
+        If Not rsData.IsClosed Then rsData.Close()
         Return lSalida
     End Function
     '============================================================================================================================
@@ -474,7 +481,7 @@ Public Class ucLeyendas
         ' is chosen. A found record leaves every edit control disabled until InicializarControl
         ' enables what the mode needs.
         If pProcesoDeOperacion = EnEspera Then
-            If tbNumero.Text > 0 Then
+            If Val(tbNumero.Text) > 0 Then
                 rsMembretes = oMantLeyendas.ConsultaDatosLeyendas(pBaseDeDatos, pServidor, tbNumero.Text)
                 If rsMembretes.HasRows() Then
                     MoverDatosRsAFormulario(rsMembretes)
@@ -482,6 +489,7 @@ Public Class ucLeyendas
                 Else
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                 End If
+                rsMembretes.Close()
             Else
                 MsgBox("Debe digitar un código de documento", MsgBoxStyle.Exclamation, "CÓDIGO DE DOCUMENTO")
                 tbNumero.Focus()
