@@ -222,6 +222,7 @@ Public Class ucBuscarPedido
             ' with the local currency symbol and decimals.
             dgvPedidos.Columns(gc_Valor).DefaultCellStyle.Format = "c"
         End If
+        cursor.Close()
     End Sub
 
     Private Sub dgvPedidos_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvPedidos.CellDoubleClick
