@@ -162,7 +162,7 @@ Public Class ucConversiones
         ' column shows "0" through NullValue, so 0 is then passed as IdCompraE.
         Dim Folio As Integer = 0
 
-        If e.ColumnIndex >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
             If dgvRegistros.Columns(e.ColumnIndex).Name = "dgvIdCompraE" Then
                 If IsNumeric(dgvRegistros(dgr_IdCompraE, e.RowIndex).Value) Then
                     Folio = dgvRegistros(dgr_IdCompraE, e.RowIndex).Value
@@ -280,15 +280,15 @@ Public Class ucConversiones
     End Sub
     ''' <summary>
     ''' Maps keys to page actions: End and NumPad1 go to the last page, Home and NumPad7 to the
-    ''' first. Left, Next, NumPad4 and NumPad9 go back one page; Right, Prior, NumPad3 and NumPad6
+    ''' first. Left, Prior, NumPad4 and NumPad9 go back one page; Right, Next, NumPad3 and NumPad6
     ''' go forward one. Up and NumPad2, 5 and 8 are caught and do nothing.
     ''' </summary>
     Private Sub ucConversiones_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.End, Keys.NumPad1 : AccionTeclaFin()
             Case Keys.Home, Keys.NumPad7 : AccionTeclaInicio()
-            Case Keys.Left, Keys.Next, Keys.NumPad4, Keys.NumPad9 : AccionFlechaIzquierda()
-            Case Keys.Right, Keys.Prior, Keys.NumPad3, Keys.NumPad6 : AccionFlechaDerecha()
+            Case Keys.Left, Keys.Prior, Keys.NumPad4, Keys.NumPad9 : AccionFlechaIzquierda()
+            Case Keys.Right, Keys.Next, Keys.NumPad3, Keys.NumPad6 : AccionFlechaDerecha()
             Case Keys.Up, Keys.NumPad2, Keys.NumPad5, Keys.NumPad8
             Case Keys.Enter : AccionTeclaIntro(True)
         End Select
@@ -320,7 +320,7 @@ Public Class ucConversiones
             Else
                 tbPagina.Text = 1
             End If
-            AccionTeclaInicio()
+            AccionPaginaEspecifica()
             Return
         End If
 
@@ -454,8 +454,9 @@ Public Class ucConversiones
         OrdenadoPor = "[IdCompraE]"
     End Sub
     ''' <summary>
-    ''' Hides loaded rows whose column 1 text does not contain the search text. The grid is hidden
-    ''' during the loop so it does not repaint row by row. Any exception for a row is swallowed, so
+    ''' Hides loaded rows whose folio or supplier name does not contain the search text, the two
+    ''' fields the Enter search looks in. The grid is hidden during the loop so it does not repaint
+    ''' row by row. Any exception for a row is swallowed, so
     ''' that row keeps its previous visibility.
     ''' </summary>
     Private Sub FiltrarGrid()
@@ -464,7 +465,7 @@ Public Class ucConversiones
             dgvRegistros.Visible = False
             For p = 0 To dgvRegistros.Rows.Count - 1
                 Try
-                    If dgvRegistros(1, p).Value.Contains(tbBuscar.Text.Trim) Then
+                    If CStr(dgvRegistros(dgr_IdCompraE, p).Value).Contains(tbBuscar.Text.Trim) OrElse CStr(dgvRegistros(dgr_AlmacenProveedor, p).Value).Contains(tbBuscar.Text.Trim) Then
                         dgvRegistros.Rows(p).Visible = True
                     Else
                         ' The current cell is cleared first because DataGridView refuses to hide
@@ -520,7 +521,7 @@ Public Class ucConversiones
         Application.DoEvents()
     End Sub
     ''' <summary>
-    ''' Always requests page 1. Load, BuscarInformacion and the page box's Enter key go through
+    ''' Always requests page 1. Load and BuscarInformacion go through
     ''' here, and it also refreshes the total page count.
     ''' </summary>
     Private Sub AccionTeclaInicio()
@@ -671,6 +672,7 @@ Public Class ucConversiones
                 .Tag = Me.Tag
                 .ShowDialog(Me)
                 AccionPaginaEspecifica()
+                .Dispose()
             End With
         End If
     End Sub
@@ -692,6 +694,7 @@ Public Class ucConversiones
                     .Almacen = pAlmacen
                     .AlmacenNombre = pAlmacenNombre
                     .Usuario = pUsuario
+                    .Registro = Folio
                     .ProcesoDeOperacion = 4
                 End With
                 .StartPosition = FormStartPosition.CenterParent
@@ -699,6 +702,7 @@ Public Class ucConversiones
                 .Tag = Me.Tag
                 .ShowDialog(Me)
                 AccionPaginaEspecifica()
+                .Dispose()
             End With
         End If
     End Sub
@@ -728,6 +732,7 @@ Public Class ucConversiones
                 .Tag = Me.Tag
                 .ShowDialog(Me)
                 AccionPaginaEspecifica()
+                .Dispose()
             End With
         End If
     End Sub
@@ -757,6 +762,7 @@ Public Class ucConversiones
                 .Tag = Me.Tag
                 .ShowDialog(Me)
                 AccionPaginaEspecifica()
+                .Dispose()
             End With
         End If
     End Sub
