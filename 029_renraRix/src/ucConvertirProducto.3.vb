@@ -99,7 +99,7 @@ Partial Public Class ucConvertirProducto
     End Sub
 
     Private Sub dgvProductosSEL_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvProductosSEL.CellClick
-        If e.ColumnIndex > 0 Then
+        If e.ColumnIndex > 0 AndAlso e.RowIndex >= 0 Then
             ' The same process-code check as for the quantity column, so a locked operation cannot
             ' delete lines either.
             If pProcesoDeOperacion = 7 Then Exit Sub
