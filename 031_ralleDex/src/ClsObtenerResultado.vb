@@ -46,7 +46,9 @@ Public Class clsObtenerResultado
 
         ' CInt rounds each scaled side to the nearest integer.
         Dim TargetToScale As New Bitmap(CInt(SourceToImage.Width * CoeficienteDimension), CInt(SourceToImage.Height * CoeficienteDimension))
-        Dim thumbGraph As Graphics = Graphics.FromImage(TargetToScale)
+        Dim thumbGraph As Graphics = Nothing
+        Try
+        thumbGraph = Graphics.FromImage(TargetToScale)
 
         thumbGraph.DrawImage(SourceToImage, 0, 0, TargetToScale.Width, TargetToScale.Height)
         Try
@@ -54,6 +56,8 @@ Public Class clsObtenerResultado
                                                             Application.StartupPath & "\temp.jpg", Compresion)
         Catch ex As Exception
             MessageBox.Show(ex.Message, " Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            DetalleDestino = ""
+            Return myPhoto
         End Try
         myPhoto.SizeMode = PictureBoxSizeMode.CenterImage
         ' Reloading the saved file makes the preview show the compressed result, not the scaled
@@ -79,9 +83,11 @@ Public Class clsObtenerResultado
         DetalleDestino &= " - Alto=" & TargetToScale.Height & " px"
         DetalleDestino &= vbCrLf & "(" & FOResultado.Length & " bytes)"
 
-        thumbGraph.Dispose()
-
         Return myPhoto
+        Finally
+            If thumbGraph IsNot Nothing Then thumbGraph.Dispose()
+            TargetToScale.Dispose()
+        End Try
     End Function
 
 End Class
