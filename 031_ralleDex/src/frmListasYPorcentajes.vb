@@ -120,6 +120,7 @@ Public Class frmListasYPorcentajes
                 Call MoverDatosListasDePrecios(rsData)
             End If
         End If
+        If rsData IsNot Nothing AndAlso Not rsData.IsClosed Then rsData.Close()
 
 
     End Sub
