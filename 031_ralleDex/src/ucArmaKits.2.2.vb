@@ -97,7 +97,7 @@ Partial Public Class ucArmaKits
         Else
             cmbMoneda.Enabled = True
             cmbMoneda.Visible = True
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
             tbMoneda.Visible = False
             If cmbMoneda.Items.Count > 0 Then
                 Dim oMon As New clsALVIVIO.clsMantHistoricoMonedas
@@ -127,6 +127,7 @@ Partial Public Class ucArmaKits
                         pTdCSel = CDec(rgMon("ValorPromedio"))
                     End If
                 End If
+                rgMon.Close()
                 ' The foreign-currency warning appears only in process 2 or 3.
                 If pProcesoDeOperacion = 2 Or pProcesoDeOperacion = 3 Then
                     MsgBox("Verifique el tipo de cambio si su venta sera en moneda extranjera." + vbCrLf + vbCrLf + _
@@ -166,6 +167,7 @@ Partial Public Class ucArmaKits
                         pbFotografia.BackgroundImage = oProcGenerales.Bytes2Image(rgFotosK("Fotografia"))
                     End If
                 End If
+                rgFotosK.Close()
                 Me.Cursor = Cursors.Default
                 Application.DoEvents()
             Else
@@ -216,7 +218,7 @@ Partial Public Class ucArmaKits
         If e.ColumnIndex >= 0 Then
             ' Kept for every cell click, not only delete clicks.
             pRenglon = e.RowIndex
-            If dgvProductos.Columns.Item(e.ColumnIndex).Name = "dgvBorrar" Then
+            If dgvProductos.Columns.Item(e.ColumnIndex).Name = "dgvBorrar" AndAlso e.RowIndex >= 0 Then
                 If pProcesoDeOperacion = 2 Or pProcesoDeOperacion = 3 Then
                     With dgvProductos.Rows.Item(e.RowIndex)
                         ' The row is painted red on yellow while the confirmation is open; Cancel
@@ -386,6 +388,7 @@ Partial Public Class ucArmaKits
             pbFotografia.Image = Nothing
             ImagenCargada = True
         End If
+        fEI.Dispose()
         fEI = Nothing
     End Sub
 
@@ -480,6 +483,7 @@ Partial Public Class ucArmaKits
             .WindowState = FormWindowState.Normal
             .ShowDialog(Me)
         End With
+        oListasYPorcentajes.Dispose()
     End Sub
 
     Private Sub btnPresentacion_Click(sender As Object, e As EventArgs) Handles btnPresentacion.Click, btnTalla.Click, btnMedida.Click, btnMarca.Click, btnFamilia.Click, btnDepartamento.Click, btnColor.Click
@@ -499,6 +503,7 @@ Partial Public Class ucArmaKits
         Dim frmTip As New frmTipsDeFotografia
 
         frmTip.ShowDialog(Me)
+        frmTip.Dispose()
     End Sub
 
     Private Sub btnProductoKit_Click(sender As Object, e As EventArgs) Handles btnSubProductoKit.Click
@@ -534,6 +539,7 @@ Partial Public Class ucArmaKits
                     tbCantidadKit.Focus()
                 End If
             End If
+            rgProducto.Close()
         End If
     End Sub
 
@@ -556,6 +562,11 @@ Partial Public Class ucArmaKits
             _RangoProductos = _RangoProductos & "'" & dgvProductos.Item(2, row.Index).Value.ToString.Trim.Replace("'", "''") & "',"
         Next
 
+        If IsNothing(_RangoProductos) Then
+            tbTotalKits.Text = Format(_TotalKits, "###,###,###,##0")
+            Exit Sub
+        End If
+
         ' Drops the trailing comma the loop leaves after the last code, giving "'A','O''B'".
         _RangoProductos = Mid(_RangoProductos, 1, _RangoProductos.ToString.Trim.Length - 1)
         _RgExistencias = oMantKits.ConsultaExistenciaParaKits(pBDD, pSVR, _RangoProductos)
@@ -566,6 +577,7 @@ Partial Public Class ucArmaKits
             _TotalKits = CalcularKits(_DsExistencias)
 
         End If
+        _RgExistencias.Close()
         ' The total stays 0 when the stock query returns no rows, so missing stock shows as zero
         ' kits rather than keeping the previous figure.
         tbTotalKits.Text = Format(_TotalKits, "###,###,###,##0")
