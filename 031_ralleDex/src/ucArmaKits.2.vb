@@ -122,7 +122,7 @@ Partial Public Class ucArmaKits
             cmbMoneda.Visible = True
             ' Selecting the first entry gives SelectedValue a currency to pass to the rate lookup
             ' below.
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
             tbMoneda.Visible = False
 
             If cmbMoneda.Items.Count > 0 Then
@@ -154,6 +154,7 @@ Partial Public Class ucArmaKits
                         pTdCSel = CDec(oTdCDR("ValorPromedio"))
                     End If
                 End If
+                oTdCDR.Close()
 
                 '-02072022 Msgbox para que se aplique el precio en moneda extranjera de la VENTA.
                 If pProcesoDeOperacion = 2 Or pProcesoDeOperacion = 3 Then
@@ -209,6 +210,7 @@ Partial Public Class ucArmaKits
                         pbFotografia.BackgroundImage = oProcGenerales.Bytes2Image(ImagenDB)
                     End If
                 End If
+                oReader.Close()
 
                 Me.Cursor = Cursors.Default
                 Application.DoEvents()
@@ -261,7 +263,7 @@ Partial Public Class ucArmaKits
 
     Private Sub dgvProductos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvProductos.CellClick
         ' A ColumnIndex of -1 means the row header was clicked, which never triggers a delete.
-        If e.ColumnIndex >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
             pRenglon = e.RowIndex
 
             If dgvProductos.Columns(e.ColumnIndex).Name = "dgvBorrar" Then
@@ -484,6 +486,7 @@ Partial Public Class ucArmaKits
             ImagenCargada = True
         End If
 
+        oEditarImg.Dispose()
         oEditarImg = Nothing
     End Sub
 
@@ -530,7 +533,8 @@ Partial Public Class ucArmaKits
                 Try
                     System.IO.File.Copy(rArchivo, ArchivoLocal)
                 Catch ex As Exception
-
+                    MsgBox("No se pudo copiar la imagen seleccionada." & vbCrLf & ex.Message, vbExclamation, "IMAGEN")
+                    Exit Sub
                 End Try
 
                 Try
@@ -628,6 +632,11 @@ Partial Public Class ucArmaKits
             CodigosProd = CodigosProd & "'" + dgvProductos.Item(3, Renglon.Index).Value.ToString.Trim.Replace("'", "''") + "',"
         Next
 
+        If CodigosProd Is Nothing Then
+            tbTotalKits.Text = Format(CantidadDeKitsCumulables, "###,###,###,##0")
+            Exit Sub
+        End If
+
         ' The trailing comma is dropped, so "'A1','B''2'," becomes "'A1','B''2'" for the query.
         CodigosProd = Mid(CodigosProd, 1, CodigosProd.ToString.Trim.Length - 1)
 
@@ -641,6 +650,7 @@ Partial Public Class ucArmaKits
 
             CantidadDeKitsCumulables = CalcularKits(ExistenciaTK)
         End If
+        sStrPTK.Close()
 
         ' The kit count is an Integer, so it shows with thousands separators and no decimals, for
         ' example "1,250".
