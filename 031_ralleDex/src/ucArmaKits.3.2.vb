@@ -217,7 +217,7 @@ Partial Public Class ucArmaKits
             If IsNumeric(IDNave) Then
                 If IDNave > 0 Then
                     LlenarComboZonas(lAlmacen, IDNave)
-                    cmbZona.SelectedIndex = 0
+                    If cmbZona.Items.Count > 0 Then cmbZona.SelectedIndex = 0
                 End If 'idnave
             End If 'isnumeric(idnave)
         End If 'nave
@@ -244,7 +244,7 @@ Partial Public Class ucArmaKits
             If IsNumeric(IDZona) Then
                 If IDZona > 0 Then
                     LlenarComboAnaqueles(lAlmacen, IDNave, IDZona)
-                    cmbAnaquel.SelectedIndex = 0
+                    If cmbAnaquel.Items.Count > 0 Then cmbAnaquel.SelectedIndex = 0
                 End If 'idzona
             End If
         End If 'zona
@@ -481,7 +481,7 @@ Partial Public Class ucArmaKits
                 UcCapturarPrecios1.IdCompraE = pIdCompraE
                 UcCapturarPrecios1.IdCompraD = pIdCompraD
                 UcCapturarPrecios1.Producto = tbProducto.Text.Trim
-                PriVez = True
+                PriVez = False
             ElseIf wExisteElProducto = 2 Then
                 If MsgBox("Ya existe un producto registrado con el codigo alterno [" & tbProducto.Text.Trim & "]. Desea utilizar la información para alimentar este registro?.", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "PRODUCTO REGISTRADO") = MsgBoxResult.Yes Then
                     Dim Prod3 As OleDb.OleDbDataReader = Nothing
