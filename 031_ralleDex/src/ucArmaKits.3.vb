@@ -626,7 +626,7 @@ Partial Public Class ucArmaKits
                 UcCapturarPrecios1.IdCompraE = pIdCompraE
                 UcCapturarPrecios1.IdCompraD = pIdCompraD
                 UcCapturarPrecios1.Producto = tbProducto.Text.Trim
-                PriVez = True
+                PriVez = False
             ElseIf vExisteProducto = 2 Then
 
                 ' Same flow as the product code case, but the record is fetched by alternate code.
@@ -645,7 +645,7 @@ Partial Public Class ucArmaKits
                 UcCapturarPrecios1.IdCompraE = pIdCompraE
                 UcCapturarPrecios1.IdCompraD = pIdCompraD
                 UcCapturarPrecios1.Producto = tbProducto.Text.Trim
-                PriVez = True
+                PriVez = False
             Else
                 ' When no product exists, a non-blank code is still recorded and passed to the
                 ' price control; a blank code changes nothing.
@@ -655,7 +655,7 @@ Partial Public Class ucArmaKits
                     UcCapturarPrecios1.IdCompraE = pIdCompraE
                     UcCapturarPrecios1.IdCompraD = pIdCompraD
                     UcCapturarPrecios1.Producto = tbProducto.Text.Trim
-                    PriVez = True
+                    PriVez = False
                 End If
             End If
 
