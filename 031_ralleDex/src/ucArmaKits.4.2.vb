@@ -138,7 +138,7 @@ Partial Public Class ucArmaKits
         RequiereSP = chbRequiereSP.CheckState
         If IsNumeric(tbCantidadSP.Text) Then CantidadSP = tbCantidadSP.Text
 
-        If Len(tbModelo.Text.Trim) >= 0 Then
+        If Len(tbModelo.Text.Trim) > 0 Then
             Modelo = tbModelo.Text.Trim
         Else
             Modelo = DBNull.Value
@@ -224,9 +224,9 @@ Partial Public Class ucArmaKits
                 .Volumen = Volumen
                 .Observaciones = Observaciones
 
-                .ProductoS1 = tbProductoS1.Text.Trim
-                .ProductoS2 = tbProductoS2.Text.Trim
-                .ProductoS3 = tbProductoS3.Text.Trim
+                .ProductoS1 = ProductoS1
+                .ProductoS2 = ProductoS2
+                .ProductoS3 = ProductoS3
                 ' Photo bytes are sent only when an image was loaded in this session. Otherwise
                 ' Nothing is sent.
                 If ImagenCargada Then
@@ -295,8 +295,8 @@ Partial Public Class ucArmaKits
             If drBuscarProducto.HasRows Then
                 drBuscarProducto.Read()
                 Resultado = drBuscarProducto.Item("Descripcion")
-                drBuscarProducto.Close()
             End If
+            drBuscarProducto.Close()
         End If
         Return Resultado
     End Function
@@ -374,15 +374,17 @@ Partial Public Class ucArmaKits
                     If RowsFound.Count > 0 Then
                         drFound = RowsFound(0)
                         If IsNumeric(drFound("Existencia")) Then pExistencia = drFound("Existencia")
-                        ' A component missing from Existencias, or with zero stock or zero
-                        ' quantity, is skipped. It does not cap the kit count.
-                        If pExistencia > 0 And pCantidad > 0 Then
+                        ' A component with zero quantity is skipped. A component with zero
+                        ' or negative stock caps the kit count at 0.
+                        If pCantidad > 0 Then
                             If (pExistencia / pCantidad) < Resultado Then
-                                ' The quotient is a Decimal stored in an Integer, so a fractional
-                                ' result is rounded on assignment.
-                                Resultado = (pExistencia / pCantidad)
+                                ' The quotient is rounded down, so only whole kits are counted.
+                                Resultado = Math.Floor(Math.Max(pExistencia, 0) / pCantidad)
                             End If
                         End If
+                    Else
+                        ' A component missing from Existencias caps the kit count at 0.
+                        Resultado = 0
                     End If
                 Next
             End If
@@ -412,7 +414,6 @@ Partial Public Class ucArmaKits
                     drCapturaCD.Read()
                     If drCapturaCD.Item("Resultado") = "OK" Then
                         Resultado = drCapturaCD.Item("IdCompraD")
-                        drCapturaCD.Close()
                     Else
                         Resultado = 0
                         MsgBox("Ocurrio un error al actualizar el registro", MsgBoxStyle.Critical, "ERROR AL REGRABAR")
@@ -421,6 +422,7 @@ Partial Public Class ucArmaKits
                     Resultado = 0
                     MsgBox("Ocurrio un error al actualizar el registro", MsgBoxStyle.Critical, "ERROR AL REGRABAR")
                 End If
+                drCapturaCD.Close()
             End With
         End If
         Return Resultado
@@ -462,7 +464,6 @@ Partial Public Class ucArmaKits
                     drGrabarCompraE.Read()
                     If drGrabarCompraE.Item("Resultado") = "OK" Then
                         Resultado = drGrabarCompraE.Item("IdCompraE")
-                        drGrabarCompraE.Close()
                     Else
                         Resultado = 0
                         MsgBox("Ocurrio un error al actualizar el registro [K]", MsgBoxStyle.Critical, "ERROR AL GRABAR")
@@ -471,6 +472,7 @@ Partial Public Class ucArmaKits
                     Resultado = 0
                     MsgBox("Ocurrio un error al actualizar el registro [K]", MsgBoxStyle.Critical, "ERROR AL GRABAR")
                 End If
+                drGrabarCompraE.Close()
             End With
         End If
         Return Resultado
@@ -488,6 +490,7 @@ Partial Public Class ucArmaKits
                 drNombreDelProducto.Read()
                 Resultado = drNombreDelProducto.Item("Descripcion").ToString.Trim
             End If
+            drNombreDelProducto.Close()
         End With
         Return Resultado
     End Function
@@ -659,6 +662,7 @@ Partial Public Class ucArmaKits
                     Resultado = 0
                 End If
             End If
+            drExisteElProductoE.Close()
         End With
         Return Resultado
     End Function
