@@ -242,7 +242,7 @@ Partial Public Class ucArmaKits
         If IsNumeric(tbCantidadSP.Text) Then
             CantidadSP = CInt(tbCantidadSP.Text)
         End If
-        If Len(tbModelo.Text.Trim()) >= 0 Then
+        If Len(tbModelo.Text.Trim()) > 0 Then
             Modelo = tbModelo.Text.Trim()
         Else
             Modelo = DBNull.Value
@@ -446,8 +446,8 @@ Partial Public Class ucArmaKits
                 DbReader.Read()
                 ' Only the first row is read, and any further rows are ignored.
                 NombreDelProducto = DbReader("Descripcion")
-                DbReader.Close()
             End If
+            DbReader.Close()
 
         End If
 
@@ -634,7 +634,6 @@ Partial Public Class ucArmaKits
                 ' treat 0 as failure.
                 If dbReader("Resultado") = "OK" Then
                     GrabarRegistroCompraDetalle = dbReader("IdCompraD")
-                    dbReader.Close()
                 Else
                     GrabarRegistroCompraDetalle = 0
                     MsgBox("Ocurrio un error al actualizar el registro", MsgBoxStyle.Critical, "ERROR AL REGRABAR")
@@ -643,6 +642,7 @@ Partial Public Class ucArmaKits
                 GrabarRegistroCompraDetalle = 0
                 MsgBox("Ocurrio un error al actualizar el registro", MsgBoxStyle.Critical, "ERROR AL REGRABAR")
             End If
+            dbReader.Close()
 
         End If
 
@@ -688,7 +688,6 @@ Partial Public Class ucArmaKits
                 ' outcome returns 0 and shows an error.
                 If dbReader("Resultado") = "OK" Then
                     GrabarRegistroCompraEncabezado = dbReader("IdCompraE")
-                    dbReader.Close()
                 Else
                     GrabarRegistroCompraEncabezado = 0
                     MsgBox("Ocurrio un error al actualizar el registro [K]", MsgBoxStyle.Critical, "ERROR AL GRABAR")
@@ -697,6 +696,7 @@ Partial Public Class ucArmaKits
                 GrabarRegistroCompraEncabezado = 0
                 MsgBox("Ocurrio un error al actualizar el registro [K]", MsgBoxStyle.Critical, "ERROR AL GRABAR")
             End If
+            dbReader.Close()
 
         End If
 
@@ -717,6 +717,7 @@ Partial Public Class ucArmaKits
             dbReader.Read()
             ObtenerNombreDelProducto = dbReader("Descripcion").ToString().Trim()
         End If
+        dbReader.Close()
 
     End Function
 
