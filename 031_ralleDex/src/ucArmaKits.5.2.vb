@@ -87,7 +87,7 @@ Partial Public Class ucArmaKits
                     pDGyCP.Tables.Add("FAM")
                     pDGyCP.Tables("FAM").Load(rsKit)
                 End If
-                Me.ActualizaTablaDelDataSet(pDGyCP, vElemento, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
+                Me.ActualizaTablaDelDataSet(pDGyCP, vElemento1, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
                 oArchivosXML.CrearArchivoXML(pDGyCP, "FAM")
             Case "btnFamilia"
                 vElemento = cmbDepartamento.SelectedValue
@@ -100,7 +100,7 @@ Partial Public Class ucArmaKits
                     pDGyCP.Tables.Add("FAM")
                     pDGyCP.Tables("FAM").Load(rsKit)
                 End If
-                Me.ActualizaTablaDelDataSet(pDGyCP, vElemento, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
+                Me.ActualizaTablaDelDataSet(pDGyCP, vElemento1, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
                 oArchivosXML.CrearArchivoXML(pDGyCP, "FAM")
 
             Case "btnColor"
@@ -207,18 +207,19 @@ Partial Public Class ucArmaKits
                 MsgBox("Ocurrio un error al borrar el sub producto del kit en la base de datos. Notifique al encargado del sistema.", 16, "ERROR AL BORRAR SUB PRODUCTO DE KIR DE BASE DE DATOS")
             End If
         End If
+        rsKit.Close()
     End Sub
     Private Sub BorrarTodosLosRegistrosDeProductos()
-        For Each oRows As DataGridViewRow In dgvProductos.Rows
+        For iRenglon As Integer = dgvProductos.Rows.Count - 1 To 0 Step -1
             Dim IdKitE As Integer = 0, IdKitD As Integer = 0
 
-            If IsNumeric(dgvProductos(0, pRenglon).Value) Then IdKitE = dgvProductos(0, pRenglon).Value
-            If IsNumeric(dgvProductos(1, pRenglon).Value) Then IdKitD = dgvProductos(1, pRenglon).Value
+            If IsNumeric(dgvProductos(0, iRenglon).Value) Then IdKitE = dgvProductos(0, iRenglon).Value
+            If IsNumeric(dgvProductos(1, iRenglon).Value) Then IdKitD = dgvProductos(1, iRenglon).Value
             ' Rows with both ids above 0 exist in the database and are deleted there first.
             ' Unsaved rows are only removed from the grid.
-            If IdKitE > 0 And IdKitD > 0 Then Call BorrarRegistroDeProductos(dgvProductos(0, pRenglon).Value, dgvProductos(1, pRenglon).Value)
+            If IdKitE > 0 And IdKitD > 0 Then Call BorrarRegistroDeProductos(dgvProductos(0, iRenglon).Value, dgvProductos(1, iRenglon).Value)
 
-            dgvProductos.Rows.RemoveAt(pRenglon)
+            dgvProductos.Rows.RemoveAt(iRenglon)
         Next
     End Sub
     ''' <summary>
@@ -278,6 +279,7 @@ Partial Public Class ucArmaKits
                 Call MoverDatosDelProductoAlFormulario(dsKit)
                 tabKits.SelectedTab = tabKits.TabPages(0)
             Else
+                rsKit.Close()
                 MsgBox("El registro no existe.", 48, "REGISTRO NO ENCONTRADO")
                 tbProducto.Focus()
             End If
@@ -287,6 +289,8 @@ Partial Public Class ucArmaKits
                 dsKit.Tables.Add("SubProducto")
                 dsKit.Tables("SubProducto").Load(rsSubKit)
                 Call MoverDatosDelSubProductoAlFormulario(dsKit)
+            Else
+                rsSubKit.Close()
             End If
 
         ElseIf pProcesoDeOperacion = 2 Then  'ES ALTA
