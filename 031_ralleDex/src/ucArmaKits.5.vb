@@ -10,8 +10,8 @@ Partial Public Class ucArmaKits
         Dim iRegistroExiste As Integer = 0
         Dim rsData As OleDb.OleDbDataReader = Nothing
 
-        ' The reader comes back open and is not closed here, so the connection behind it stays
-        ' with the reader until it is released elsewhere.
+        ' The reader comes back open and is closed here once its first row has been read, which
+        ' also releases the connection behind it.
         rsData = oMantCompras.VerificaExistenciaDelProducto(pBDD, pSVR, Producto)
         If rsData.HasRows Then
             rsData.Read()
@@ -23,6 +23,7 @@ Partial Public Class ucArmaKits
                 iRegistroExiste = 0
             End If
         End If
+        rsData.Close()
         Return iRegistroExiste
     End Function
     ''' <summary>
@@ -54,6 +55,7 @@ Partial Public Class ucArmaKits
                     pDGyCP.Tables.Add("PRE")
                     pDGyCP.Tables("PRE").Load(rsData)
                 End If
+                rsData.Close()
                 ' Picks the DataSet overload because pDGyCP is a DataSet. The combo shows the
                 ' Descripcion column and uses Presentacion as its value.
                 ActualizaTablaDelDataSet(pDGyCP, iCodigoKey, cmbPresentacion, "PRE", "Descripcion", "Presentacion")
@@ -68,6 +70,7 @@ Partial Public Class ucArmaKits
                     pDGyCP.Tables.Add("UdeMSAT")
                     pDGyCP.Tables("UdeMSAT").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, iCodigoKey, cmbUnidadDeMedida, "UdeMSAT", "Nombre", "ClaveUnidad")
                 oXMLArchivos.CrearArchivoXML(pDGyCP, "UdeMSAT")
 
@@ -80,6 +83,7 @@ Partial Public Class ucArmaKits
                     pDGyCP.Tables.Add("MAR")
                     pDGyCP.Tables("MAR").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, iCodigoKey, cmbMarca, "MAR", "Descripcion", "Marca")
                 oXMLArchivos.CrearArchivoXML(pDGyCP, "MAR")
             Case "btnDepartamento"
@@ -96,6 +100,7 @@ Partial Public Class ucArmaKits
                     pDGyCP.Tables.Add("DEP")
                     pDGyCP.Tables("DEP").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, iCodigoKey, cmbDepartamento, "DEP", "Descripcion", "Departamento")
                 oXMLArchivos.CrearArchivoXML(pDGyCP, "DEP")
                 ' Families are queried for the department that is selected after the refill above,
@@ -106,6 +111,7 @@ Partial Public Class ucArmaKits
                     pDGyCP.Tables.Add("FAM")
                     pDGyCP.Tables("FAM").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, iCodFam, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
                 oXMLArchivos.CrearArchivoXML(pDGyCP, "FAM")
             Case "btnFamilia"
@@ -120,6 +126,7 @@ Partial Public Class ucArmaKits
                     pDGyCP.Tables.Add("FAM")
                     pDGyCP.Tables("FAM").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, iCodFam, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
                 oXMLArchivos.CrearArchivoXML(pDGyCP, "FAM")
             Case "btnColor"
@@ -131,6 +138,7 @@ Partial Public Class ucArmaKits
                     pDGyCP.Tables.Add("COL")
                     pDGyCP.Tables("COL").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, iCodigoKey, cmbColor, "COL", "Descripcion", "Color")
                 oXMLArchivos.CrearArchivoXML(pDGyCP, "COL")
             Case "btnTalla"
@@ -142,6 +150,7 @@ Partial Public Class ucArmaKits
                     pDGyCP.Tables.Add("TAL")
                     pDGyCP.Tables("TAL").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, iCodigoKey, cmbTalla, "TAL", "Descripcion", "Talla")
                 oXMLArchivos.CrearArchivoXML(pDGyCP, "TAL")
         End Select
@@ -187,8 +196,8 @@ Partial Public Class ucArmaKits
             If dsData.Tables(Tabla).Rows.Count > 0 Then
                 oProcGenerales.LlenarComboDS(Combo, pDGyCP.Tables(Tabla), CampoD, CampoK)
                 ' A prior value that is no longer in the reloaded list is simply not matched by
-                ' the combo. DBNull means there was no selection, so the index is cleared instead.
-                If Not IsDBNull(Elemento) Then
+                ' the combo. DBNull or Nothing means there was no selection, so the index is cleared instead.
+                If Not IsDBNull(Elemento) AndAlso Elemento IsNot Nothing Then
                     Combo.SelectedValue = Elemento
                 Else
                     Combo.SelectedIndex = -1
@@ -270,6 +279,7 @@ Partial Public Class ucArmaKits
                 MsgBox("Ocurrio un error al borrar el sub producto del kit en la base de datos. Notifique al encargado del sistema.", MsgBoxStyle.Critical, "ERROR AL BORRAR SUB PRODUCTO DE KIR DE BASE DE DATOS")
             End If
         End If
+        rsData.Close()
     End Sub
     ''' <summary>
     ''' Empties the component grid. Database deletes are sent only for rows that carry saved ids.
@@ -367,30 +377,31 @@ Partial Public Class ucArmaKits
                 MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                 tbProducto.Focus()
             End If
+            rsData.Close()
             If rsDataS.HasRows Then
                 Dim pDSProducto As New DataSet
                 pDSProducto.Tables.Add("SubProducto")
                 pDSProducto.Tables("SubProducto").Load(rsDataS)
                 MoverDatosDelSubProductoAlFormulario(pDSProducto)
             End If
+            rsDataS.Close()
         ElseIf pProcesoDeOperacion = 2 Then
             Me.Cursor = Cursors.WaitCursor
             Application.DoEvents()
-            ' Saving order: the header is written first to obtain pIdCompraE, then the prices are
-            ' validated, then the detail, the detail update and the sub-products are written, and
-            ' prices are written last. If price validation fails, the header has already been
-            ' written and pIdCompraE keeps its new id.
+            ' Saving order: the prices are validated first, then the header is written to obtain
+            ' pIdCompraE, then the detail, the detail update and the sub-products are written, and
+            ' prices are written last. If price validation fails, nothing has been written yet.
             If ValidarInformacionIntroducida() Then
-                pIdCompraE = GrabarRegistroCompraEncabezado()
-                If pIdCompraE > 0 Then
-                    UcCapturarPrecios1.ValidarInformacion = True
-                    ' The string comparison is true for any non-empty code. VB treats Nothing as
-                    ' "" here, so a missing code counts as no error.
-                    If UcCapturarPrecios1.CodigoDeError > "" Then
-                        Me.Cursor = Cursors.Default
-                        Application.DoEvents()
-                        MsgBox("Error " & UcCapturarPrecios1.CodigoDeError.Trim & " " & UcCapturarPrecios1.MensajeDeError.Trim & ". Lo cual podria ocasionar errores al facturar. Verifique.", MsgBoxStyle.Exclamation, "ERROR EN CAPTURA DE PRECIOS")
-                    Else
+                UcCapturarPrecios1.ValidarInformacion = True
+                ' The string comparison is true for any non-empty code. VB treats Nothing as
+                ' "" here, so a missing code counts as no error.
+                If UcCapturarPrecios1.CodigoDeError > "" Then
+                    Me.Cursor = Cursors.Default
+                    Application.DoEvents()
+                    MsgBox("Error " & UcCapturarPrecios1.CodigoDeError.Trim & " " & UcCapturarPrecios1.MensajeDeError.Trim & ". Lo cual podria ocasionar errores al facturar. Verifique.", MsgBoxStyle.Exclamation, "ERROR EN CAPTURA DE PRECIOS")
+                Else
+                    pIdCompraE = GrabarRegistroCompraEncabezado()
+                    If pIdCompraE > 0 Then
                         pIdCompraD = GrabarRegistroCompraDetalle()
                         ActualizarRegistroCompraDetalle(pIdCompraE, pIdCompraD)
                         ActualizarSubProductos(pIdCompraE, pIdCompraD)
