@@ -167,18 +167,17 @@ Partial Public Class ucArmaKits
         If NPv_CapturarSP Then
             'Calcular el porcentaje de participación del componente en el kit y el costo total
             For n = 0 To NPv_ArrCapturados.GetLength(1) - 1
-                ' When the foreign-currency total is zero, this division raises an exception, so
-                ' spreading needs at least one row with a nonzero cost.
-                NPv_ArrCapturados(4, n) = ((NPv_ArrCapturados(2, n) * 100) / NPv_CostoTotal)
-                ' Each part is weighted by its own share. For parts of 30 and 70 with a total of
-                ' 100, the shares are 30 and 70, the weighted costs are 9 and 49, and the spread
-                ' total becomes 58 instead of 100.
-                NPv_ArrCapturados(5, n) = (NPv_ArrCapturados(4, n) * NPv_ArrCapturados(2, n)) / 100
+                ' When the foreign-currency total is zero, the share is left at zero.
+                NPv_ArrCapturados(4, n) = If(NPv_CostoTotal = 0, 0D, (NPv_ArrCapturados(2, n) * 100) / NPv_CostoTotal)
+                ' Each part is weighted by its share of the total. For parts of 30 and 70 with a
+                ' total of 100, the shares are 30 and 70, the weighted costs are 30 and 70, and the
+                ' spread total stays 100.
+                NPv_ArrCapturados(5, n) = (NPv_ArrCapturados(4, n) * NPv_CostoTotal) / 100
 
                 ' Row 4 is overwritten with the local-currency share, so after the loop it holds
-                ' only that share. A zero local-currency total raises an exception here too.
-                NPv_ArrCapturados(4, n) = ((NPv_ArrCapturados(3, n) * 100) / NPv_CostoTotalMN)
-                NPv_ArrCapturados(6, n) = (NPv_ArrCapturados(4, n) * NPv_ArrCapturados(3, n)) / 100
+                ' only that share. A zero local-currency total leaves the share at zero too.
+                NPv_ArrCapturados(4, n) = If(NPv_CostoTotalMN = 0, 0D, (NPv_ArrCapturados(3, n) * 100) / NPv_CostoTotalMN)
+                NPv_ArrCapturados(6, n) = (NPv_ArrCapturados(4, n) * NPv_CostoTotalMN) / 100
             Next
             'Totalizar el costo con la lista de participación 
             NPv_CostoTotal = 0
