@@ -278,10 +278,10 @@ Partial Public Class ucArmaKits
                 '---------------------------------------------------------------------------------------------------------------------------
                 ' Cálcula el porcentaje de participación del costo de cada producto dentro del costo total del kit
                 '---------------------------------------------------------------------------------------------------------------------------
-                arrDatos(4, wCont) = (arrDatos(2, wCont) * 100) / wTotalCosto                   ' Porcentaje de participación en dólares
-                arrDatos(5, wCont) = (arrDatos(4, wCont) * arrDatos(2, wCont)) / 100            ' Costo fraccionado
-                arrDatos(4, wCont) = (arrDatos(3, wCont) * 100) / wTotalCostoMN                 ' Porcentaje de participación en moneda nacional
-                arrDatos(6, wCont) = (arrDatos(4, wCont) * arrDatos(3, wCont)) / 100            ' Costo fraccionado
+                arrDatos(4, wCont) = If(wTotalCosto = 0, 0D, (arrDatos(2, wCont) * 100) / wTotalCosto)      ' Porcentaje de participación en dólares
+                arrDatos(5, wCont) = (arrDatos(4, wCont) * wTotalCosto) / 100                   ' Costo fraccionado
+                arrDatos(4, wCont) = If(wTotalCostoMN = 0, 0D, (arrDatos(3, wCont) * 100) / wTotalCostoMN)  ' Porcentaje de participación en moneda nacional
+                arrDatos(6, wCont) = (arrDatos(4, wCont) * wTotalCostoMN) / 100                 ' Costo fraccionado
             Next
 
             '---------------------------------------------------------------------------------------------------------------------------
