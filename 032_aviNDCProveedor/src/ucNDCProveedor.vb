@@ -163,7 +163,7 @@ Public Class ucNDCProveedor
         If dgvNotasDeCredito.Rows.Count > 0 Then
             ' A click on the row header gives column index -1, which cannot be looked up in
             ' Columns.
-            If e.ColumnIndex < 0 Then Exit Sub
+            If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
             ' Clicking the IdCompraE button of an applied note opens it read-only through
             ' btnConsultarClick. That method reads the row from gRenglon, which CellEnter has set
             ' for the clicked cell.
@@ -193,6 +193,7 @@ Public Class ucNDCProveedor
 
     Private Sub dgvNotasDeCredito_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvNotasDeCredito.CellDoubleClick
         ' A double-click records the cell and opens the note read-only, like the Consulta button.
+        If e.RowIndex < 0 Then Exit Sub
         gRenglon = e.RowIndex
         gColumna = e.ColumnIndex
         btnConsultarClick()
@@ -254,6 +255,7 @@ Public Class ucNDCProveedor
             .WindowState = Windows.Forms.FormWindowState.Normal
             .ShowDialog()
         End With
+        frmNDCP.Dispose()
         ' ShowDialog blocks, so this search runs only after the editor closes. It reloads from
         ' page 1 to show the change.
         btnBuscarClick() 'Para que muestre el ultimo movimiento que se hizo.
@@ -292,10 +294,10 @@ Public Class ucNDCProveedor
                     .Proveedor = Proveedor : .ProveedorNombre = Nombre : .InicializarControl()
                 End With
                 .WindowState = Windows.Forms.FormWindowState.Normal
-                ' Unlike the other actions, this form opens with Show, which returns at once, so
-                ' the reload below runs while the editor is still open.
-                .Show()
+                ' The form opens modally, so the reload below runs after the editor closes.
+                .ShowDialog()
             End With
+            FecNDCP.Dispose()
             btnBuscarClick() 'Para que muestre el ultimo movimiento que se hizo.
         End If
     End Sub
@@ -506,6 +508,7 @@ Public Class ucNDCProveedor
                 End With
                 .WindowState = Windows.Forms.FormWindowState.Normal : .ShowDialog()
             End With
+            FrmNDCP.Dispose()
         End If
     End Sub
 
@@ -525,6 +528,7 @@ Public Class ucNDCProveedor
                 End With
                 .WindowState = Windows.Forms.FormWindowState.Normal : .ShowDialog()
             End With
+            FrmNDCP.Dispose()
         End If
     End Sub
 
