@@ -157,7 +157,7 @@ Public Class ucNotaDeCreditoP
             cmbMoneda.Visible = True
             ' Always starts from the first currency in the list. That item's SelectedValue is the
             ' currency whose latest rate is then requested.
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
 
             tbMonedaNacional.Visible = False
 
@@ -188,6 +188,7 @@ Public Class ucNotaDeCreditoP
                         pTdCSel = rsTdC.Item("ValorPromedio")
                     End If
                 End If
+                rsTdC.Close()
 
                 ' The format gives two to four decimals with group separators, so a rate of
                 ' 19.87654 shows as "19.8765" and 1234.5 as "1,234.50".
@@ -262,7 +263,7 @@ Public Class ucNotaDeCreditoP
         Dim vRutaPDF = Nothing
 
         With ofd
-            .Filter = "Archivos PDF *.pdf|*.*"
+            .Filter = "Archivos PDF *.pdf|*.pdf"
             .FilterIndex = 1
             .FileName = ""
             If .ShowDialog() <> DialogResult.OK Then Exit Sub
@@ -277,7 +278,7 @@ Public Class ucNotaDeCreditoP
         ' If the copy fails, the exception is caught and the handler ends without a message, while
         ' ArchivoPDF keeps the chosen name.
         Try
-            System.IO.File.Copy(vRutaPDF, System.IO.Path.Combine(Application.StartupPath, ArchivoPDF))
+            System.IO.File.Copy(vRutaPDF, System.IO.Path.Combine(Application.StartupPath, ArchivoPDF), True)
         Catch ex As Exception
 
         End Try
@@ -459,6 +460,7 @@ Public Class ucNotaDeCreditoP
                     MoverDatosRsAFormulario(dsDocumentos)
                 Else
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
+                    rsDocumentos.Close()
                 End If
             End If
         ElseIf pProcesoDeOperacion = 2 Then
@@ -811,6 +813,7 @@ Public Class ucNotaDeCreditoP
             Exito = 1
         End If
 
+        rsNDCP.Close()
         Return Exito
     End Function
     ''' <summary>
@@ -861,11 +864,15 @@ Public Class ucNotaDeCreditoP
                 IdNDCAG = CDec(rsNDCP("IdNDCE"))
                 tbIdNDC.Text = IdNDCAG
 
+                Dim PDFCargado As Boolean = True
                 If Not IsNothing(ArchivoPDF) Then
-                    LevantaArchivosPDF(ProveedorAG, IdNDCAG)
+                    PDFCargado = LevantaArchivosPDF(ProveedorAG, IdNDCAG)
                 End If
 
                 MsgBox("El registro se grabo con el numero [" & IdNDCAG & "]", vbInformation, "REGISTRO GRABADO")
+                If Not PDFCargado Then
+                    MsgBox("Ocurrio un error al cargar el archivo PDF de la nota de credito. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL CARGAR PDF")
+                End If
             Else
                 MsgBox("Ha ocurrido un error al grabar la nota de credito. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DEPARTAMENTO")
             End If
@@ -873,6 +880,7 @@ Public Class ucNotaDeCreditoP
             MsgBox("Ha ocurrido un error al grabar la nota de credito. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DEPARTAMENTO")
         End If
 
+        rsNDCP.Close()
         Return CInt(IdNDCAG)
     End Function
     ''' <summary>
@@ -894,7 +902,7 @@ Public Class ucNotaDeCreditoP
             Filestream = New System.IO.FileStream(ArchivoAUsar, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
             ' VB's ReDim takes the upper bound, not the length, and the Read call fills the array
             ' from offset 0.
-            ReDim FileData(CInt(Filestream.Length))
+            ReDim FileData(CInt(Filestream.Length) - 1)
             Filestream.Read(FileData, 0, FileData.Length)
             Filestream.Close()
         End If
@@ -902,7 +910,7 @@ Public Class ucNotaDeCreditoP
         If Not IsNothing(ArchivoXML) Then
             Dim ArchivoAUsar As String = System.IO.Path.Combine(Application.StartupPath, ArchivoXML.Trim)
             FilestreamXML = New System.IO.FileStream(ArchivoAUsar, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-            ReDim FileDataXML(CInt(FilestreamXML.Length))
+            ReDim FileDataXML(CInt(FilestreamXML.Length) - 1)
             FilestreamXML.Read(FileDataXML, 0, FileDataXML.Length)
             FilestreamXML.Close()
         End If
@@ -954,8 +962,8 @@ Public Class ucNotaDeCreditoP
             If rsNDCP.Item("Resultado") = "OK" Then
 
                 ' The PDF is uploaded again only when ArchivoPDF is set, either from the loaded
-                ' record or from a file picked in this session.
-                If Not IsNothing(ArchivoPDF) Then
+                ' record or from a file picked in this session, and that file is in the startup folder.
+                If Not IsNothing(ArchivoPDF) AndAlso System.IO.File.Exists(System.IO.Path.Combine(Application.StartupPath, ArchivoPDF.ToString.Trim)) Then
                     LevantaArchivosPDF(ProveedorAG, IdNDCAG)
                 End If
 
@@ -968,6 +976,7 @@ Public Class ucNotaDeCreditoP
             MsgBox("Ha ocurrido un error al actualizar el documento. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DOCUMENTO")
         End If
 
+        rsNDCP.Close()
         Return Exito
     End Function
     ''' <summary>
