@@ -171,6 +171,7 @@ Public Class frmODCXIDPE
             nTelefono = dr("TelefonoEntrega").ToString.Trim
             nCelular = dr("CelularEntrega").ToString.Trim
         End If
+        dr.Close()
         Dim frm As New frmDomicilioEntrega
         With frm
             .Servidor = pSVR
@@ -325,21 +326,23 @@ Public Class frmODCXIDPE
             pPFIJO = ""
         End If
 
-        ' A failure here only shows a message. The method carries on to the export.
+        ' A failure here shows a message and ends the method.
         Try
             If Not System.IO.Directory.Exists(RutaODC) Then
                 System.IO.Directory.CreateDirectory(RutaODC)
             End If
         Catch ex As Exception
             MsgBox("Error al crear la carpeta de OrdenesDeCompra")
+            Exit Sub
         End Try
 
         Archivo = Path.Combine(Application.StartupPath, (pPFIJO.Trim + rptODC))
-        ' A missing report file only shows a message and sets iError. Execution still continues to
-        ' the load step below.
+        ' A missing report file shows a message, sets iError and ends the method before the
+        ' load step below.
         If Not File.Exists(Archivo) Then
             MsgBox("No se encuentra el archivo " & Archivo & " necesario para generar el reporte.", vbCritical + vbOKOnly, "ARCHIVO NO ENCONTRADO")
             iError = 10
+            Exit Sub
         End If
 
 
@@ -422,7 +425,12 @@ Public Class frmODCXIDPE
                 ' away. An existing file with the same name is replaced.
                 rptODCompra.ExportToDisk(ExportFormatType.PortableDocFormat, rutaArchivo)
 
+                Dim rptAnterior As ReportDocument = TryCast(CrystalReportViewer1.ReportSource, ReportDocument)
                 CrystalReportViewer1.ReportSource = rptODCompra
+                If rptAnterior IsNot Nothing Then
+                    rptAnterior.Close()
+                    rptAnterior.Dispose()
+                End If
                 CrystalReportViewer1.Show()
                 CrystalReportViewer1.Visible = True
                 Me.BringToFront()
@@ -480,6 +488,7 @@ Public Class frmODCXIDPE
         Dim oVentas As New clsAVI7N.clsMantOpCaja
         drProductosSolicitados = oPedidos.ProductosSobrePedidoPorIdPedidoE(pBDD, pSVR, pIPE, pPRO)
         drDomicilioEntrega = oVentas.ObtenerDomicilioDeEntregaAlmacen(pBDD, pSVR, pALM)
+        drDomicilioEntrega.Close()
         If drProductosSolicitados.HasRows Then dsSolicitado.Tables("ODC").Load(drProductosSolicitados)
         ' Unlike the sale-based variant, this schema is always added by hand here, so it never
         ' depends on the address reader.
@@ -565,12 +574,15 @@ Public Class frmODCXIDPE
             If chbEnviarPDF.CheckState = CheckState.Checked Then
                 Caso = ValidaParametrosSMTP(CodError, MsgError)
                 If Caso = 0 Then 'Todos los parametros requeridos existen para el servidor SMTP
+                    Dim miAdjunto As Attachment = Nothing
+                    Dim miCorreo As MailMessage = Nothing
+                    Dim miSMTP As SmtpClient = Nothing
                     Try
                         ' Attaches the file produced by the last Generar call. If that file does
                         ' not exist, this throws and ends in the "no enviado" message.
-                        Dim miAdjunto As Attachment = New Attachment(Path.Combine(RutaODC, nPDF))
+                        miAdjunto = New Attachment(Path.Combine(RutaODC, nPDF))
 
-                        Dim miCorreo As MailMessage = New MailMessage
+                        miCorreo = New MailMessage
                         miCorreo.From = New MailAddress(UsuarioSMTP.Trim)
                         miCorreo.Subject = "Envio de Orden de Compra (PDF)."
                         ' String comparison with "" is True for any non-empty text, so each filled
@@ -580,7 +592,7 @@ Public Class frmODCXIDPE
                         miCorreo.Body = "Se envia como documento adjunto archivo en formato PDF de Orden de Compra"
                         miCorreo.Attachments.Add(miAdjunto)
 
-                        Dim miSMTP As SmtpClient = New SmtpClient
+                        miSMTP = New SmtpClient
                         miSMTP.Host = ServidorSMTP.Trim
                         ' The port text is converted implicitly to an Integer, so "587" becomes
                         ' 587. Non-numeric text throws and is caught below.
@@ -598,6 +610,10 @@ Public Class frmODCXIDPE
                         ' Every failure, whether attachment, address format, port or server, ends
                         ' in this one message, and the exception text is not shown.
                         MsgBox("El correo no ha sido enviado!", vbCritical + vbOKOnly, "CORREO NO ENVIADO")
+                    Finally
+                        If miCorreo IsNot Nothing Then miCorreo.Dispose()
+                        If miAdjunto IsNot Nothing Then miAdjunto.Dispose()
+                        If miSMTP IsNot Nothing Then miSMTP.Dispose()
                     End Try
                 Else
                     MsgError = "La informacion de servidor SMTP esta incompleta. Verifique en el modulo de almacen pestaña CONFIGURACION (Parametros para correo)"
