@@ -143,6 +143,7 @@ Public Class frmOrdenDeCompra
             TelefonoEntrega = oDR("TelefonoEntrega").ToString.Trim
             CelularEntrega = oDR("CelularEntrega").ToString.Trim
         End If
+        oDR.Close()
 
         ' The dialog gets the same server, database and order identifiers so it can save the
         ' address against this order.
@@ -289,7 +290,7 @@ Public Class frmOrdenDeCompra
             MsgBox("Error al crear la carpeta de OrdenesDeCompra")
         End Try
 
-        ' Wait window shown before the database and report work; every exit path below hides it,
+        ' Wait window shown before the database and report work; every exit path below hides or closes it,
         ' each hide wrapped in its own Try.
         Dim oEsperar As New clsEspere.frmEspere
 
@@ -305,7 +306,7 @@ Public Class frmOrdenDeCompra
 
         If Not File.Exists(rutaRPT) Then
             Try
-                oEsperar.Hide()
+                oEsperar.Close()
             Catch ex As Exception
 
             End Try
@@ -334,6 +335,7 @@ Public Class frmOrdenDeCompra
         If ODC.HasRows Then
             myDS.Tables("ODC").Load(ODC)
         End If
+        ODC.Close()
         ' With no saved address, a one-row DDE table is built by hand with the same column names
         ' the loaded table would have, so the subreport still binds.
         If DDE.HasRows Then
@@ -377,6 +379,7 @@ Public Class frmOrdenDeCompra
                 tbEMail2.Text = rwODC("eMail2Cliente").ToString.Trim
             End If
         End If
+        DDE.Close()
 
         If myDS.Tables.Contains("ODC") Then
             If myDS.Tables("ODC").Rows.Count > 0 Then
@@ -415,7 +418,7 @@ Public Class frmOrdenDeCompra
         End If
 
         Try
-            oEsperar.Hide()
+            oEsperar.Close()
         Catch ex As Exception
         End Try
     End Sub
@@ -449,11 +452,14 @@ Public Class frmOrdenDeCompra
             If chbEnviarPDF.CheckState = CheckState.Checked Then
                 rslt = ValidaParametrosSMTP(CodError, MsgError)
                 If rslt = 0 Then
+                    Dim adjunto As Attachment = Nothing
+                    Dim MMsg As MailMessage = Nothing
+                    Dim smpt As SmtpClient = Nothing
                     Try
                         ' Opens the PDF generated earlier; a missing file throws and lands in the
                         ' catch as "not sent".
-                        Dim adjunto As New Attachment(Path.Combine(RutaODC, nPDF))
-                        Dim MMsg As New MailMessage
+                        adjunto = New Attachment(Path.Combine(RutaODC, nPDF))
+                        MMsg = New MailMessage
                         '**********************************************
                         MMsg.From = New MailAddress(UsuarioSMTP.Trim)
                         MMsg.Subject = "Envio de Orden de Compra (PDF)."
@@ -465,7 +471,7 @@ Public Class frmOrdenDeCompra
                         MMsg.Body = "Se envia como documento adjunto archivo en formato PDF de Orden de Compra"
                         MMsg.Attachments.Add(adjunto)
                         '**********************************************
-                        Dim smpt As New SmtpClient
+                        smpt = New SmtpClient
                         '**********************************************
                         smpt.Host = ServidorSMTP.Trim
                         ' The port text is converted to an Integer on assignment; non-numeric text
@@ -481,6 +487,10 @@ Public Class frmOrdenDeCompra
                         Me.Hide()
                     Catch ex As Exception
                         MsgBox("El correo no ha sido enviado!", MsgBoxStyle.Critical, "CORREO NO ENVIADO")
+                    Finally
+                        If MMsg IsNot Nothing Then MMsg.Dispose()
+                        If adjunto IsNot Nothing Then adjunto.Dispose()
+                        If smpt IsNot Nothing Then smpt.Dispose()
                     End Try
                 Else
                     MsgError = "La informacion de servidor SMTP esta incompleta. Verifique en el modulo de almacen pestaña CONFIGURACION (Parametros para correo)"
