@@ -990,7 +990,7 @@ Public Class ucConfiguraAcceso
         Else
             ' Nothing below runs unless tbCliente holds a number above zero. Otherwise
             ' ProcesoExitoso stays False and the control ends with code 9999.
-            If CInt(tbCliente.Text.Trim) > 0 Then 'El cliente ya esta en el sistema
+            If IsNumeric(tbCliente.Text.Trim) AndAlso CInt(tbCliente.Text.Trim) > 0 Then 'El cliente ya esta en el sistema
                 'Valida si se puede crear la base de datos
                 Dim ValidaBDDUsar As Integer = 0
                 ' Every "AVI7" is removed from the typed name and a single one is prefixed, so
