@@ -981,7 +981,7 @@ Public Class ucConfiguraAcceso
 
         Me.Cursor = Cursors.WaitCursor
         Try
-            Using Cnx As New OleDb.OleDbConnection(CnBELTAVEL)
+            Dim Cnx As New OleDb.OleDbConnection(CnBELTAVEL)
                 Dim cmd As New OleDb.OleDbCommand
                 cmd.Connection = Cnx
                 cmd.CommandTimeout = 60
@@ -989,8 +989,7 @@ Public Class ucConfiguraAcceso
                 cmd.CommandText = "sp_BDDPorClienteAVI7"
                 cmd.Parameters.AddWithValue("@Cliente", Cliente)
                 Cnx.Open()
-                ConsultarBasesDeDatosRegistradas = cmd.ExecuteReader()
-            End Using
+                ConsultarBasesDeDatosRegistradas = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Catch ex As Exception
             MsgBox("Ha ocurrido un error al leer bases de datos por cliente.", MsgBoxStyle.Exclamation, "ERROR EN BASES DE DATOS")
             ConsultarBasesDeDatosRegistradas = Nothing
