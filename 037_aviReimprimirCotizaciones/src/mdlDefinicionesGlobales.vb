@@ -22,9 +22,9 @@ Module mdlDefinicionesGlobales
     Public Const MascaraFechaAMD As String = "yyyy-MM-dd"
     Public Const MascaraFechaAMDD As String = "yyyy/MM/dd"
     ''' <summary>
-    ''' "hh" is a 12-hour clock with no AM/PM marker, so 14:05:09 shows as "02:05:09".
+    ''' "HH" is a 24-hour clock, so 14:05:09 shows as "14:05:09".
     ''' </summary>
-    Public Const MascaraHoraHMS As String = "hh:mm:ss"
+    Public Const MascaraHoraHMS As String = "HH:mm:ss"
 #End Region
 #Region "ESTADOS"
     ''' <summary>
