@@ -281,7 +281,7 @@ Partial Public Class ucHorario
         If pProcesoDeOperacion = 0 Then
             ' An id of 0, which ControlesInicioOperacion puts in the box, is treated as no id
             ' entered.
-            If tbIdHorarioE.Text > 0 Then
+            If Val(tbIdHorarioE.Text) > 0 Then
                 ' The reader returned by DatosHorario is copied into a DataSet table named
                 ' "Horarios". MoverDatosRsAFormulario then works from that table rather than from
                 ' the live reader.
