@@ -122,6 +122,7 @@ Partial Public Class ucHorario
             Resultado = 1
         End If
 
+        oDR.Close()
         Return Resultado
     End Function
 
@@ -143,6 +144,8 @@ Partial Public Class ucHorario
                 ' The id from the header reply becomes both the key for every detail record and
                 ' the return value. That makes it nonzero exactly when the header was saved.
                 Resultado = oDR("IdHorarioE")
+                Dim DetallesOK As Boolean = True
+                oDR.Close()
 
                 '   ahora grabamos la informacion relacionada de detalle.
                 For i As Integer = 0 To 6
@@ -172,12 +175,18 @@ Partial Public Class ucHorario
                                                                            Convert.ToInt32(nudHHAlimentosEF.Value), Convert.ToInt32(nudMMAlimentosEF.Value),
                                                                            Convert.ToInt32(nudHHDescansoEI.Value), Convert.ToInt32(nudMMDescansoEI.Value),
                                                                            Convert.ToInt32(nudHHDescansoEF.Value), Convert.ToInt32(nudMMDescansoEF.Value))
+                    If Not (oDR.HasRows AndAlso oDR.Read() AndAlso oDR("Resultado").ToString = "OK") Then DetallesOK = False
+                    oDR.Close()
 
                 Next
 
                 ' Reached only after all seven detail calls have returned. The message shows the
                 ' id that the data layer assigned.
-                MsgBox("El registro se grabo con el numero " & Resultado, vbInformation, "REGISTRO GRABADO")
+                If DetallesOK Then
+                    MsgBox("El registro se grabo con el numero " & Resultado, vbInformation, "REGISTRO GRABADO")
+                Else
+                    MsgBox("Ha ocurrido un error al grabar la grupo. Notifique a su administrador del sistema.", vbCritical, "ERROR AL REGISTRAR grupo")
+                End If
             Else
                 MsgBox("Ha ocurrido un error al grabar la grupo. Notifique a su administrador del sistema.", vbCritical, "ERROR AL REGISTRAR grupo")
             End If
@@ -185,6 +194,7 @@ Partial Public Class ucHorario
             MsgBox("Ha ocurrido un error al grabar la grupo. Notifique a su administrador del sistema.", vbCritical, "ERROR AL REGISTRAR grupo")
         End If
 
+        oDR.Close()
         Return Resultado
     End Function
 
@@ -281,6 +291,8 @@ salir5:
         If oDR.HasRows Then
             oDR.Read()
             If oDR("Resultado") = "OK" Then
+                Dim DetallesOK As Boolean = True
+                oDR.Close()
                 For i As Integer = 0 To 6
                     MoverArrayANuds(i)
                     ' Uses the same array-to-controls step and argument order as the insert path.
@@ -303,11 +315,17 @@ salir5:
                                                                            Convert.ToInt32(nudHHAlimentosEF.Value), Convert.ToInt32(nudMMAlimentosEF.Value),
                                                                            Convert.ToInt32(nudHHDescansoEI.Value), Convert.ToInt32(nudMMDescansoEI.Value),
                                                                            Convert.ToInt32(nudHHDescansoEF.Value), Convert.ToInt32(nudMMDescansoEF.Value))
+                    If Not (oDR.HasRows AndAlso oDR.Read() AndAlso oDR("Resultado").ToString = "OK") Then DetallesOK = False
+                    oDR.Close()
                 Next
-                ' Success is set after the loop, so the result depends only on the header reply
-                ' and not on the seven detail replies.
-                Resultado = 1
-                MsgBox("El registro [" & tbIdHorarioE.Text.Trim & "] se actualizo correctamente.", vbInformation, "REGISTRO GRABADO")
+                ' Success is set after the loop, and only when the header reply and all seven
+                ' detail replies were accepted.
+                If DetallesOK Then
+                    Resultado = 1
+                    MsgBox("El registro [" & tbIdHorarioE.Text.Trim & "] se actualizo correctamente.", vbInformation, "REGISTRO GRABADO")
+                Else
+                    MsgBox("Ha ocurrido un error al actualizar el grupo. Notifique a su administrador del sistema.", vbCritical, "ERROR AL REGISTRAR DOCUMENTO")
+                End If
             Else
                 MsgBox("Ha ocurrido un error al actualizar el grupo. Notifique a su administrador del sistema.", vbCritical, "ERROR AL REGISTRAR DOCUMENTO")
             End If
@@ -315,6 +333,7 @@ salir5:
             MsgBox("Ha ocurrido un error al actualizar el grupo. Notifique a su administrador del sistema.", vbCritical, "ERROR AL REGISTRAR DOCUMENTO")
         End If
 
+        oDR.Close()
         Return Resultado
     End Function
 
