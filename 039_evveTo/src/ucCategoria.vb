@@ -153,6 +153,7 @@ Public Class ucCategoria
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                     tbCategoria.Focus()
                 End If
+                rsCategorias.Close()
             Else
                 MsgBox("Debe digitar un código de documento", MsgBoxStyle.Exclamation, "CÓDIGO DE DOCUMENTO")
                 tbCategoria.Focus()
@@ -348,6 +349,7 @@ Public Class ucCategoria
             iRegBorrados = 1
         End If
 
+        rsBorrarRegistro.Close()
         Return iRegBorrados
     End Function
 
@@ -379,6 +381,7 @@ Public Class ucCategoria
                    MsgBoxStyle.Critical, "ERROR AL REGISTRAR CATEGORIA")
         End If
 
+        rsGrabaRegistro.Close()
         Return iRegGrabados
     End Function
 
@@ -409,21 +412,22 @@ Public Class ucCategoria
                    MsgBoxStyle.Critical, "ERROR AL REGISTRAR CATEGORIA")
         End If
 
+        rsRegrabaRegistro.Close()
         Return iRegReGrabados
     End Function
 
     Private Function ValidarInformacionIntroducida() As Boolean
         Dim bAutorizado As Boolean = True
 
-        ' Len counts spaces, so this only rejects a fully empty box. The description is checked
+        ' Spaces are ignored, so a box holding only spaces is rejected as empty. The description is checked
         ' only if the category passed, so at most one message is shown.
-        If Len(tbCategoria.Text) = 0 Then
+        If Len(tbCategoria.Text.Trim()) = 0 Then
             MsgBox("Debe especificar una categoria", MsgBoxStyle.Exclamation, "CATEGORIA")
             bAutorizado = False
         End If
 
         If bAutorizado Then
-            If Len(tbDescripcion.Text) = 0 Then
+            If Len(tbDescripcion.Text.Trim()) = 0 Then
                 MsgBox("Debe especificar una descripcion", MsgBoxStyle.Exclamation, "DESCRIPCION DE CATEGORIA")
                 bAutorizado = False
             End If
