@@ -177,9 +177,9 @@ Public Class ucCategoriasPYS
                 AccionTeclaFin()
             Case Keys.Home, Keys.NumPad7
                 AccionTeclaInicio()
-            Case Keys.Left, Keys.PageDown, Keys.NumPad4, Keys.NumPad9
+            Case Keys.Left, Keys.PageUp, Keys.NumPad4, Keys.NumPad9
                 AccionFlechaIzquierda()
-            Case Keys.Right, Keys.PageUp, Keys.NumPad6, Keys.NumPad3
+            Case Keys.Right, Keys.PageDown, Keys.NumPad6, Keys.NumPad3
                 AccionFlechaDerecha()
             Case Keys.Enter
                 AccionTeclaIntro(True)
@@ -448,13 +448,14 @@ Public Class ucCategoriasPYS
         If IsNumeric(tbPaginas.Text) Then
             Integer.TryParse(tbPaginas.Text, liRegistrosLeidosDeLaPagina)
         End If
-        If liRegistrosLeidosDeLaPagina > Integer.Parse(tbPaginas.Text.Trim) Then
-            liRegistrosLeidosDeLaPagina = Integer.Parse(tbPaginas.Text.Trim)
+        Dim liPaginas As Integer = 0
+        If Integer.TryParse(tbPaginas.Text.Trim, liPaginas) AndAlso liRegistrosLeidosDeLaPagina > liPaginas Then
+            liRegistrosLeidosDeLaPagina = liPaginas
         End If
         lParametro = tbCategoria.Text.Trim
         DS = oMantPYS.PaginarCategoriasPYS(pSRV, pBDD, liRegistrosLeidosDeLaPagina, lTamañoDePagina, liRegistrosTotales, lParametro)
-        If DS.Tables.Contains("Registros") Then
-            If DS.Tables("Registros").Rows.Count > 0 Then
+        If DS.Tables.Contains("CAT") Then
+            If DS.Tables("CAT").Rows.Count > 0 Then
                 LlenarGridCategorias(DS)
                 dgvCategorias.AutoResizeColumns()
             Else
@@ -488,8 +489,8 @@ Public Class ucCategoriasPYS
         End If
         lParametro = tbCategoria.Text.Trim
         DS = oMantPYS.PaginarCategoriasPYS(pSRV, pBDD, liRegistrosLeidosDeLaPagina, lTamañoDePagina, liRegistrosTotales, lParametro)
-        If DS.Tables.Contains("Registros") Then
-            If DS.Tables("Registros").Rows.Count > 0 Then
+        If DS.Tables.Contains("CAT") Then
+            If DS.Tables("CAT").Rows.Count > 0 Then
                 LlenarGridCategorias(DS)
                 dgvCategorias.AutoResizeColumns()
             Else
@@ -573,6 +574,7 @@ Public Class ucCategoriasPYS
         ' so the reload below sees any change it made.
         frmCat.Tag = Tag
         frmCat.ShowDialog(Me)
+        frmCat.Dispose()
         AccionPaginaEspecifica()
     End Sub
 
@@ -601,6 +603,7 @@ Public Class ucCategoriasPYS
                 frmCat.StartPosition = FormStartPosition.CenterScreen
                 frmCat.Tag = Tag
                 frmCat.ShowDialog(Me)
+                frmCat.Dispose()
                 AccionPaginaEspecifica()
             End If
         End If
@@ -631,6 +634,7 @@ Public Class ucCategoriasPYS
                 frmCat.StartPosition = FormStartPosition.CenterScreen
                 frmCat.Tag = Tag
                 frmCat.ShowDialog(Me)
+                frmCat.Dispose()
                 AccionPaginaEspecifica()
             End If
         End If
@@ -662,6 +666,7 @@ Public Class ucCategoriasPYS
                 frmCat.StartPosition = FormStartPosition.CenterScreen
                 frmCat.Tag = Tag
                 frmCat.ShowDialog(Me)
+                frmCat.Dispose()
                 AccionPaginaEspecifica()
             End If
         End If
