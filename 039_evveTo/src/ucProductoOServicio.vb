@@ -167,6 +167,7 @@ Public Class ucProductoOServicio
             BorrarProductoOServicio = 2
             MsgBox("Ha ocurrido un error al borrar el producto o servicio. Notifique a su administrador del sistema.", MsgBoxStyle.Exclamation, "PRODUCO O SERVICIO NO ACTUALIZADA")
         End If
+        rs.Close()
 
     End Function
     ''' <summary>
@@ -215,6 +216,7 @@ Public Class ucProductoOServicio
             MsgBox("Ha ocurrido un error al registrar el producto o servicio. Notifique a su administrador del sistema.", MsgBoxStyle.Exclamation, "PRODUCTO O SERVICIO NO REGISTRADO")
             GrabarProductoOServicio = 0
         End If
+        rs.Close()
 
     End Function
     ''' <summary>
@@ -259,6 +261,7 @@ Public Class ucProductoOServicio
             MsgBox("Ha ocurrido un error al actualizar el producto o servicio. Notifique a su administrador del sistema.", MsgBoxStyle.Exclamation, "PRODUCTO O SERVICIO NO REGISTRADO")
             RegrabarProductoOServicio = 0
         End If
+        rs.Close()
 
     End Function
     ''' <summary>
@@ -307,6 +310,7 @@ Public Class ucProductoOServicio
                 tbCodigo.Select()
                 tbCodigo.Focus()
             End If
+            rs.Close()
 
         ElseIf pProcesoDeOperacion = 2 Then
             If ValidarInformacionIntroducida() Then
