@@ -418,9 +418,7 @@ Public Class ucPoliticasD
             Integer.TryParse(tbPaginas.Text, xPagina)
         End If
 
-        ' This comparison parses tbPaginas.Text directly, so the box must contain an integer at
-        ' this point.
-        If xPagina > Integer.Parse(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso xPagina > Integer.Parse(tbPaginas.Text.Trim) Then
             xPagina = Integer.Parse(tbPaginas.Text.Trim)
         End If
 
@@ -534,8 +532,7 @@ Public Class ucPoliticasD
     Private Sub ClickEnBotonNuevo()
         Dim PoliticaD As Integer = 0
 
-        If dgvPoliticas.Rows.Count >= 0 AndAlso
-            gRenglon >= 0 Then
+        If dgvPoliticas.Rows.Count >= 0 Then
 
             ' The dialog is created hidden, so InicializarControl can run before ShowDialog
             ' displays it.
