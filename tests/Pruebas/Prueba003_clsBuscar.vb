@@ -35,4 +35,39 @@ Public Class Prueba003_clsBuscar
         Reloj.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Compras > Reportes > Existencias por compra, its supplier search: a name that nothing has is
+    ''' said so, Aceptar on the empty list leaves the search open (no error), and Esc gives the
+    ''' screen back with its supplier as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub AceptarSinResultadosNoFalla()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Sesion.Iniciar()
+            SaveSetting("AVI7", "CEXC", "PRO", "0")
+            Dim f = PruebaReportes.AbrirReporte(mdi, "ComRepExistenciasPorCompra", "frmConsultaExistenciasPorCompra")
+            Dim Fallo As Exception = Nothing, Abierta As Boolean = False
+            Dim Proveedor = Prueba046Catalogos.Caja(f, "tbProveedor").Text
+            Prueba046Catalogos.CuandoAbra("frmBuscar",
+                Sub(b)
+                    Try
+                        Sesion.Escribir(Prueba046Catalogos.Caja(b, "tbCadena"), "SIN PROVEEDOR " & Now.Ticks, ChrW(13))
+                        CType(Prueba046Catalogos.Caja(b, "btnAceptar"), Button).PerformClick()
+                        Abierta = b.Visible
+                    Catch ex As Exception
+                        Fallo = ex
+                    Finally
+                        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {New KeyPressEventArgs(ChrW(27))})
+                    End Try
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnBuscarProveedor"), Button).PerformClick()
+            Assert.Null(Fallo)
+            Assert.True(Abierta)
+            Assert.StartsWith("No existen registros", contestador.Mensajes.Single())
+            Assert.Equal(Proveedor, Prueba046Catalogos.Caja(f, "tbProveedor").Text)
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
 End Class
