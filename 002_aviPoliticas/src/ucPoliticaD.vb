@@ -171,7 +171,7 @@ Public Class ucPoliticaD
             ' The box only gates the lookup; the query itself uses pIdPoliticaD, which
             ' InicializarControl has just copied into the box, so id 7 gives "7" and a query for
             ' 7.
-            If CDbl(tbIdPoliticaD.Text) > 0 Then
+            If Val(tbIdPoliticaD.Text) > 0 Then
 
                 Dim rsData As OleDb.OleDbDataReader
                 rsData = oMantPoliticas.ConsultarPoliticaD(pBDD, pSVR, pIdPoliticaE, pIdPoliticaD)
