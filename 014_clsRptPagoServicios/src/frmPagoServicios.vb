@@ -193,6 +193,8 @@ Public Class frmPagoServicios
         If RS_Datos.HasRows Then
             Ds_Datos.Tables.Add("CAT")
             Ds_Datos.Tables("CAT").Load(RS_Datos)
+        Else
+            RS_Datos.Close()
         End If
 
         If Ds_Datos.Tables.Contains("CAT") Then
