@@ -80,6 +80,22 @@ Public Class Prueba009CobranzaDiaria
     End Sub
 
     ''' <summary>
+    ''' Every instalment's date cell is painted by its due state, in the first date column too.
+    ''' </summary>
+    <Fact>
+    Public Sub LaPrimeraColumnaDeFechasSePintaComoLasDemas()
+        Using contestador As New ContestadorDeMensajes
+            Dim venta As Integer, pantalla As Form = Nothing
+            Dim mdi = Abrir(venta, pantalla)
+            Dim matriz = CType(Prueba046Catalogos.Caja(pantalla, "dgvMatrizCXC"), DataGridView)
+            Dim primera = matriz.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(15)).Where(Function(c) CStr(c.Value).Trim > "").ToList()
+            Assert.NotEmpty(primera)
+            Assert.All(primera, Sub(c) Assert.NotEqual(System.Drawing.Color.Empty, c.Style.BackColor))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Cash short of what the instalment owes is refused by the capture with its message, and
     ''' nothing is paid. After, the capture's credit-note search (024) lists a customer's two notes
     ''' by number and the one picked, a note for change left over, comes into the notes grid.

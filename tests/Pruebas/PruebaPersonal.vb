@@ -177,6 +177,7 @@ Public Class PruebaPersonal
                                                            If f.Visible Then f.Close()
                                                        End Sub)
             Pulsar(control, "btnAgregarGrupo")
+            Assert.Contains("0 SUPERVISORES", CType(Caja(control, "lbGrupos"), ListBox).Items.Cast(Of Object).Select(Function(g) CStr(g)))
             Dim copia As Integer = CInt(Consulta("SELECT Grupo FROM AVI090GRU WHERE Descripcion = '0 SUPERVISORES'")(0))
             Assert.True(Autorizado(copia, "PerCatGrupos"))
             Assert.False(Autorizado(copia, "mnuAlmacenes"))
