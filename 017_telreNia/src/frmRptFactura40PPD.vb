@@ -304,7 +304,7 @@ Public Class frmRptFactura40PPD
         If XMLCancelacion.Trim() > "" Then
             ElFileStream = Nothing
             ElFileStream = New FileStream(XMLCancelacion.Trim(), FileMode.OpenOrCreate, FileAccess.Read)
-            ReDim XMLCanceladob(CInt(ElFileStream.Length))
+            ReDim XMLCanceladob(CInt(ElFileStream.Length) - 1)
             ElFileStream.Read(XMLCanceladob, 0, XMLCanceladob.Length)
             ElFileStream.Close()
         End If
