@@ -276,6 +276,62 @@ Public Class Prueba016OrdenesDeCompra
         End Using
     End Sub
     ''' <summary>
+    ''' Nuevo in a foreign currency (the national box cleared, its first currency at rate 2): a cost
+    ''' of 10 captured and then the quantity changed to 5 keep the national cost at 20, and
+    ''' Registrar writes 10 and 20.
+    ''' </summary>
+    <Fact>
+    Public Sub LaCantidadCambiadaConservaElCostoEnMonedaNacional()
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("DELETE FROM AVI010PRV WHERE Nombre = 'PROVEEDOR EN DIVISA'; INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR EN DIVISA'); SELECT LAST_INSERT_ID()"))
+        PruebaReportes.Ejecutar("REPLACE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) " &
+                                "SELECT Moneda, CURDATE(), 2, 2, 2 FROM SAT.SATMoneda WHERE Predeterminado = 0 ORDER BY Descripcion LIMIT 1")
+        PruebaReportes.Ejecutar("REPLACE INTO AVI023CLI (Cliente, Nombre) VALUES (939, 'CLIENTE EN DIVISA')")
+        Dim venta = PruebaVentas.Venta(1, {"OC1", 4, 30}, {})
+        PruebaReportes.Ejecutar($"UPDATE VentasE SET Cliente = 939 WHERE IdVentaE = {venta}; UPDATE VentasD SET ProductoSobrePedido = TRUE WHERE IdVentaE = {venta}")
+        SaveSetting("AVI7", "AVI010PRV", "BSQ", "PROVEEDOR EN DIVISA")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim f = Lista(mdi, proveedor)
+            Prueba046Catalogos.CuandoAbra("frmOrdenDeCompra",
+                Sub(o)
+                    CType(Prueba046Catalogos.Caja(o, "chbMonedaNacional"), CheckBox).Checked = False
+                    CType(Prueba046Catalogos.Caja(o, "btnBuscar"), Button).PerformClick()
+                    Dim vendidos = CType(Prueba046Catalogos.Caja(o, "dgvArticulosD"), DataGridView)
+                    Prueba044CancelarFacturas.ClicEnCelda(vendidos, 1, vendidos.Rows.Cast(Of DataGridViewRow).Single(Function(x) CInt(x.Cells(0).Value) = venta).Index)
+                    Dim pedir = CType(Prueba046Catalogos.Caja(o, "dgvArticulosS"), DataGridView)
+                    Prueba046Catalogos.CuandoAbra("frmBuscar",
+                        Sub(b)
+                            Prueba046Catalogos.Caja(b, "tbCadena").Text = "PROVEEDOR EN DIVISA"
+                            CType(Prueba046Catalogos.Caja(b, "btnBuscar"), Button).PerformClick()
+                            Dim lista = CType(Prueba046Catalogos.Caja(b, "dgvRegistros"), DataGridView)
+                            lista.CurrentCell = lista.Item(0, 0)
+                            CType(Prueba046Catalogos.Caja(b, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 2, 0)
+                    Prueba046Catalogos.CuandoAbra("frmCapturarPrecio",
+                        Sub(c)
+                            Prueba046Catalogos.Caja(c, "tbPrecio").Text = "10"
+                            CType(Prueba046Catalogos.Caja(c, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 17, 0)
+                    Prueba046Catalogos.CuandoAbra("frmCapturarCantidad",
+                        Sub(c)
+                            Prueba046Catalogos.Caja(c, "tbCantidad").Text = "5"
+                            CType(Prueba046Catalogos.Caja(c, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 7, 0)
+                    CType(Prueba046Catalogos.Caja(o, "btnRegistrar"), Button).PerformClick()
+                    Application.DoEvents()
+                    OrdenDeCompraMostrada().Close()
+                End Sub)
+            CType(Prueba046Catalogos.Caja(f, "btnAgregar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal("5.000|10.00|20.00", CStr(PruebaReportes.Ejecutar($"SELECT CONCAT(d.Cantidad, '|', CAST(d.PrecioUnitario AS DECIMAL(18,2)), '|', CAST(d.PrecioUnitarioMN AS DECIMAL(18,2))) FROM PedidosD d JOIN PedidosE e ON e.IdPedidoE = d.IdPedidoE WHERE e.Proveedor = {proveedor}")))
+            Assert.Contains("VENTA EN MONEDA EXTRANJERA", contestador.Mensajes.Single())
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
     ''' Consultar > Imprimir > Cambiar domicilio (034) changes the order's delivery address: with no
     ''' colony it is refused and nothing is written; with street and colony it is written and the
     ''' purchase order shows it in place of the customer's; opened again the dialog reads it back,
