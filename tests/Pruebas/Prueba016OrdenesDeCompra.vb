@@ -276,6 +276,28 @@ Public Class Prueba016OrdenesDeCompra
         End Using
     End Sub
     ''' <summary>
+    ''' A search for a supplier with no orders, after one that listed an order, leaves the list empty.
+    ''' </summary>
+    <Fact>
+    Public Sub LaBusquedaSinOrdenesVaciaLaLista()
+        PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion) VALUES ('OC1', 'CLAVO')")
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR CON ORDEN'); SELECT LAST_INSERT_ID()"))
+        Dim otro = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR SIN ORDEN'); SELECT LAST_INSERT_ID()"))
+        Prueba034OrdenDeCompra.Pedido(proveedor, Nothing, "OC1:1:2")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim f = Lista(mdi, proveedor)
+            Dim pedidos = CType(Prueba046Catalogos.Caja(f, "dgvPedidos"), DataGridView)
+            Assert.Equal(1, pedidos.Rows.Count)
+            Prueba046Catalogos.Caja(f, "tbProveedor").Text = CStr(otro)
+            CType(Prueba046Catalogos.Caja(f, "btnProcesar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal(0, pedidos.Rows.Count)
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
     ''' Nuevo in a foreign currency (the national box cleared, its first currency at rate 2): a cost
     ''' of 10 captured and then the quantity changed to 5 keep the national cost at 20, and
     ''' Registrar writes 10 and 20.
