@@ -328,7 +328,7 @@ Public Class ucFiltroGeneral
             If cmbTipoPeriodo.SelectedIndex = -1 Then
                 cmbTipoPeriodo.SelectedIndex = 0
             End If
-            If cmbPeriodo.SelectedIndex = -1 Then
+            If cmbPeriodo.SelectedIndex = -1 AndAlso cmbPeriodo.Items.Count > 0 Then
                 cmbPeriodo.SelectedIndex = 0
             End If
             pnlFechas.Visible = False
@@ -433,9 +433,9 @@ Public Class ucFiltroGeneral
     End Sub
 
     Private Sub pbVideoTutorial_Click(sender As Object, e As EventArgs) Handles pbVideoTutorial.Click
-        ' The Video address is built by IO.Path.Combine from the fixed embed base and the name
+        ' The Video address is the fixed embed base, a slash and the name
         ' given through VideoTutorial. Playback is left to clsVideoTutorial.
-        Dim myVideoTutorial As New clsVideoTutorial.clsVideoTutorial With {.Video = IO.Path.Combine("https://www.youtube.com/embed", pVT)}
+        Dim myVideoTutorial As New clsVideoTutorial.clsVideoTutorial With {.Video = "https://www.youtube.com/embed/" & pVT}
         myVideoTutorial.VideoTutorial()
     End Sub
 

@@ -218,7 +218,7 @@ Public Class ucFiltroPOS
             ' cmbTipoPeriodo_SelectedIndexChanged, which fills cmbPeriodo. That is why the period
             ' default is applied on the following line.
             If cmbTipoPeriodo.SelectedIndex = -1 Then cmbTipoPeriodo.SelectedIndex = 0
-            If cmbPeriodo.SelectedIndex = -1 Then cmbPeriodo.SelectedIndex = 0
+            If cmbPeriodo.SelectedIndex = -1 AndAlso cmbPeriodo.Items.Count > 0 Then cmbPeriodo.SelectedIndex = 0
 
             pnlFechas.Visible = False
             pnlFechas.Enabled = False

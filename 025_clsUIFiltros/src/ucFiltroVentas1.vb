@@ -339,7 +339,7 @@ Public Class ucFiltroVentas1
             If Me.cmbTipoPeriodo.SelectedIndex = -1 Then
                 Me.cmbTipoPeriodo.SelectedIndex = 0
             End If
-            If Me.cmbPeriodo.SelectedIndex = -1 Then
+            If Me.cmbPeriodo.SelectedIndex = -1 AndAlso Me.cmbPeriodo.Items.Count > 0 Then
                 Me.cmbPeriodo.SelectedIndex = 0
             End If
             Me.pnlFechas.Visible = False
@@ -417,7 +417,7 @@ Public Class ucFiltroVentas1
     ''' </summary>
     Private Sub pbVideoTutorial_Click(sender As Object, e As EventArgs) Handles pbVideoTutorial.Click
         Dim VT As New clsVideoTutorial.clsVideoTutorial
-        VT.Video = IO.Path.Combine("https://www.youtube.com/embed", pVT)
+        VT.Video = "https://www.youtube.com/embed/" & pVT
         VT.VideoTutorial()
     End Sub
 
