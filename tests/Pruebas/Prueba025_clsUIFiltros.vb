@@ -3,7 +3,8 @@ Imports Xunit
 ''' <summary>
 ''' 025_clsUIFiltros: the filter panel of the purchases report (090 places it as ucFiltroDivInt)
 ''' hands the report the period the user picks, and refuses a date range that ends before it
-''' starts without asking the report to search (no database).
+''' starts without asking the report to search (no database); the cash-flow report's period filter
+''' keeps the year picked.
 ''' </summary>
 Public Class Prueba025_clsUIFiltros
 
@@ -62,6 +63,31 @@ Public Class Prueba025_clsUIFiltros
                 Assert.Single(Contestador.Mensajes)
             End Using
             Assert.Equal(0, Busquedas)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Almacenes > Reportes > Generales > Flujo de efectivo: the year picked as the period, then the
+    ''' date range, then the period again: the year is still the period searched.
+    ''' </summary>
+    <Fact>
+    Public Sub ElAñoSigueElegidoTrasElRangoDeFechas()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Sesion.Iniciar()
+            Dim f = PruebaReportes.AbrirReporte(mdi, "AlmRepGenFlujoDeEfectivo", "frmRptFlujoEfectivo")
+            Control(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Control(Of ComboBox)(f, "cmbTipoPeriodo").Text = "Anual"
+            Control(Of RadioButton)(f, "rbtnFechas").Checked = True
+            Control(Of RadioButton)(f, "rbtnPeriodos").Checked = True
+            Control(Of NumericUpDown)(f, "nudAño").Value = 2031
+            Control(Of ComboBox)(f, "cmbOrden").Text = "Importe"
+            Control(Of ComboBox)(f, "cmbDireccion").Text = "Ascendente"
+            Control(Of Button)(f, "btnBuscar").PerformClick()
+            Application.DoEvents()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"DescripcionPeriodo|ANUAL"}, PruebaReportes.Mostrado(f, "Parametros"))
+            f.Close()
+            mdi.Dispose()
         End Using
     End Sub
 
