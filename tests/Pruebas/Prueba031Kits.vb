@@ -103,7 +103,7 @@ Public Class Prueba031Kits
                         Dim listas = CType(Caja(f, "dgvListasDePrecios"), DataGridView)
                         listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = 550D
                         CType(Caja(f, "dgvImpTra"), DataGridView)(2, 0).Value = True
-                        ' Calcular: 5 of each in stock, 5 / 2 and 5 / 3 rounded.
+                        ' Calcular: 5 of each in stock, 5 / 2 and 5 / 3 in whole kits.
                         CType(Caja(f, "btnCalcularTK"), Button).PerformClick()
                         total = Caja(f, "tbTotalKits").Text & "|" & Caja(f, "btnCalcularTK").Enabled
                         mensajes.AddRange(contestador.Mensajes)
@@ -146,7 +146,7 @@ Public Class Prueba031Kits
                 End Sub)
             CType(Caja(lista, "btnModificar"), Button).PerformClick()
             Assert.Equal("KIT DE TORNILLO Y TUERCA|" & tornillo & " 2|" & tuerca & " 3", traido)
-            Assert.Equal("2|True", total)
+            Assert.Equal("1|True", total)
             Assert.Contains(contestador.Mensajes, Function(m) m.StartsWith("El producto: [" & tuerca & "] será eliminado del kit"))
             Dim Integrantes = Function() Convert.ToString(Consulta("SELECT GROUP_CONCAT(CONCAT(Producto, ' ', Cantidad) ORDER BY IdKitD SEPARATOR '|') FROM AVI014COMDSP WHERE IdCompraD = @v0", linea(1))(0))
             limite = Now.AddSeconds(20)
