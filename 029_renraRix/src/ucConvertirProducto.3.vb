@@ -69,11 +69,11 @@ Partial Public Class ucConvertirProducto
 
 #Region "Eventos"
     ''' <summary>
-    ''' ColumnIndex &gt; 0 ignores the first column and row-header clicks (index -1). Only the
-    ''' quantity column opens the split/merge choice.
+    ''' ColumnIndex &gt; 0 ignores the first column and row-header clicks (index -1), RowIndex
+    ''' &gt;= 0 the column-header clicks. Only the quantity column opens the split/merge choice.
     ''' </summary>
     Private Sub dgvProductosPE_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvProductosPE.CellClick
-        If e.ColumnIndex > 0 Then
+        If e.ColumnIndex > 0 AndAlso e.RowIndex >= 0 Then
             If dgvProductosPE.Columns(e.ColumnIndex).Name = "dgvCantidad" Then
                 If pProcesoDeOperacion = 7 Then Exit Sub
 
