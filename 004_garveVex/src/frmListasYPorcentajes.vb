@@ -179,6 +179,11 @@ Public Class frmListasYPorcentajes
                 'Mover datos
                 Call MoverDatosListasDePrecios(rsLyP)
 
+            Else
+
+                'Cerrar Lectora
+                rsLyP.Close()
+
             End If
 
         End If
