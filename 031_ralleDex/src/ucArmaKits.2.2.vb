@@ -398,8 +398,8 @@ Partial Public Class ucArmaKits
         Dim rutaArchivoDeImagen As String
 
         Try
-            ' A failure to create the folder is ignored here; the later copy then fails silently
-            ' as well.
+            ' A failure to create the folder is ignored here; the later copy then fails with its
+            ' message.
             If Not Directory.Exists(Path.Combine(Application.StartupPath, pRutaDeImagenesWebLocales)) Then
                 Directory.CreateDirectory(Path.Combine(Application.StartupPath, pRutaDeImagenesWebLocales))
             End If
@@ -431,7 +431,8 @@ Partial Public Class ucArmaKits
                 Try
                     File.Copy(rutaDeArchivoOriginal, rutaArchivoDeImagen)
                 Catch ex As Exception
-
+                    MsgBox("No se pudo copiar la imagen seleccionada." & vbCrLf & ex.Message, vbExclamation, "IMAGEN")
+                    Exit Sub
                 End Try
 
                 Dim bmap As Bitmap = Nothing
