@@ -498,7 +498,7 @@ Partial Public Class ucArmaKits
                 UcCapturarPrecios1.IdCompraE = pIdCompraE
                 UcCapturarPrecios1.IdCompraD = pIdCompraD
                 UcCapturarPrecios1.Producto = tbProducto.Text.Trim
-                PriVez = True
+                PriVez = False
             Else
                 ' An empty code leaves CodigoCapturado and UcCapturarPrecios1 unchanged.
                 If tbProducto.Text.Trim.Length > 0 Then
@@ -506,7 +506,7 @@ Partial Public Class ucArmaKits
                     UcCapturarPrecios1.IdCompraE = pIdCompraE
                     UcCapturarPrecios1.IdCompraD = pIdCompraD
                     UcCapturarPrecios1.Producto = tbProducto.Text.Trim
-                    PriVez = True
+                    PriVez = False
                 End If 'que el texto sea mayor a cero
             End If
         End If
