@@ -81,6 +81,7 @@ Partial Public Class ucArmaKits
                 End If
                 Me.ActualizaTablaDelDataSet(pDGyCP, vElemento, cmbDepartamento, "DEP", "Descripcion", "Departamento")
                 oArchivosXML.CrearArchivoXML(pDGyCP, "DEP")
+                rsKit.Close()
 
                 rsKit = New clsAVI7N.clsMantFamilias().ConsultaFamiliasPorDepartamento(pBDD, pSVR, cmbDepartamento.SelectedValue)
                 If rsKit.HasRows Then
@@ -127,6 +128,7 @@ Partial Public Class ucArmaKits
                 Me.ActualizaTablaDelDataSet(pDGyCP, vElemento, cmbTalla, "TAL", "Descripcion", "Talla")
                 oArchivosXML.CrearArchivoXML(pDGyCP, "TAL")
         End Select
+        If rsKit IsNot Nothing Then rsKit.Close()
     End Sub
     ''' <summary>
     ''' This overload adds and loads the table itself, so the caller must make sure no table with
@@ -155,7 +157,7 @@ Partial Public Class ucArmaKits
         If dsData.Tables.Contains(Tabla) Then
             If dsData.Tables(Tabla).Rows.Count > 0 Then
                 oProcGenerales.LlenarComboDS(Combo, DGyCP.Tables(Tabla), CampoD, CampoK)
-                If Not IsDBNull(Elemento) Then
+                If Not IsDBNull(Elemento) AndAlso Elemento IsNot Nothing Then
                     Combo.SelectedValue = Elemento
                 Else
                     Combo.SelectedIndex = -1
@@ -298,21 +300,19 @@ Partial Public Class ucArmaKits
             Application.DoEvents()
 
             If ValidarInformacionIntroducida() Then
-                pIdCompraE = GrabarRegistroCompraEncabezado()
-                If pIdCompraE > 0 Then
-
-                    ' Setting ValidarInformacion runs the price control's own check, and the
-                    ' result is read back through CodigoDeError and MensajeDeError. In add mode
-                    ' this check runs after GrabarRegistroCompraEncabezado has already set
-                    ' pIdCompraE.
-                    UcCapturarPrecios1.ValidarInformacion = True
-                    ' In VB, Nothing compares equal to "", so any non-empty code counts as an
-                    ' error and a Nothing code counts as none.
-                    If UcCapturarPrecios1.CodigoDeError > "" Then
-                        Me.Cursor = Cursors.Default
-                        Application.DoEvents()
-                        MsgBox("Error " & UcCapturarPrecios1.CodigoDeError.Trim & " " & UcCapturarPrecios1.MensajeDeError.Trim & ". Lo cual podria ocasionar errores al facturar. Verifique.", 48, "ERROR EN CAPTURA DE PRECIOS")
-                    Else
+                ' Setting ValidarInformacion runs the price control's own check, and the
+                ' result is read back through CodigoDeError and MensajeDeError. The header is
+                ' written only once the check passes, so a refused attempt writes nothing.
+                UcCapturarPrecios1.ValidarInformacion = True
+                ' In VB, Nothing compares equal to "", so any non-empty code counts as an
+                ' error and a Nothing code counts as none.
+                If UcCapturarPrecios1.CodigoDeError > "" Then
+                    Me.Cursor = Cursors.Default
+                    Application.DoEvents()
+                    MsgBox("Error " & UcCapturarPrecios1.CodigoDeError.Trim & " " & UcCapturarPrecios1.MensajeDeError.Trim & ". Lo cual podria ocasionar errores al facturar. Verifique.", 48, "ERROR EN CAPTURA DE PRECIOS")
+                Else
+                    pIdCompraE = GrabarRegistroCompraEncabezado()
+                    If pIdCompraE > 0 Then
                         ' The detail is saved first to get pIdCompraD. The detail update and the
                         ' sub-product save both need the header and detail ids.
                         pIdCompraD = GrabarRegistroCompraDetalle()
