@@ -166,4 +166,30 @@ Public Class Prueba029Conversiones
         End Using
         Assert.Equal(CLng(antes), CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE TipoDeDocumento IN ('CR', 'CA')")(0)))
     End Sub
+
+    ''' <summary>
+    ''' Borrar on a listed conversion opens frmConvertirMBC on that conversion.
+    ''' </summary>
+    <Fact>
+    Public Sub BorrarAbreLaConversionDelRenglon()
+        Consulta("INSERT INTO AVI014COM (Almacen, Proveedor, TipoDeDocumento, Fecha, Remision) VALUES (1, 929, 'CA', NOW(), 'R-029B')")
+        Dim folio = CStr(Consulta("SELECT MAX(IdCompraE) FROM AVI014COM")(0))
+        Dim abierta As String = Nothing
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComConversionUDM")
+            Dim lista = CType(Caja(f, "dgvRegistros"), DataGridView)
+            Caja(f, "tbBuscar").Text = folio
+            CType(Caja(f, "btnBuscar"), Button).PerformClick()
+            Prueba046Catalogos.CuandoAbra("frmConvertirMBC",
+                Sub(c)
+                    abierta = Caja(c, "tbIdConversionE").Text
+                    c.Close()
+                End Sub)
+            Entrar(lista, 0, 1)
+            CType(Caja(f, "btnBorrar"), Button).PerformClick()
+            mdi.Dispose()
+        End Using
+        Assert.Equal(folio, abierta)
+    End Sub
 End Class
