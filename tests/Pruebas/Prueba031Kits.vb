@@ -157,4 +157,49 @@ Public Class Prueba031Kits
             Assert.Equal(tornillo & " 2.000000", Integrantes())
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Two bought products typed by their codes into a new kit, then Borrar todo (answered Yes):
+    ''' the kit's list is left empty.
+    ''' </summary>
+    <Fact>
+    Public Sub BorrarTodoVaciaElKit()
+        Dim tornillo = Prueba004Productos.ProductoComprado("TORNILLO BORRAR")
+        Dim tuerca = Prueba004Productos.ProductoComprado("TUERCA BORRAR")
+        ' The editor's brand combo starts on its first brand.
+        Consulta("INSERT INTO AVI013MAR (Descripcion, Usuario) VALUES ('TRUPER', 'CAJERO1')")
+        Dim errores As New List(Of String)
+        Dim renglones As String = Nothing
+        Using contestador As New ContestadorDeMensajes
+            Dim lista = Prueba046Catalogos.Abrir(Prueba004Productos.SesionConListas(), "ComKitDeProductos")
+            Prueba046Catalogos.CuandoAbra("frmArmaKit",
+                Sub(f)
+                    Try
+                        Dim pagina As Control = Caja(f, "btnAgregarProducto")
+                        While Not TypeOf pagina Is TabPage
+                            pagina = pagina.Parent
+                        End While
+                        CType(pagina.Parent, TabControl).SelectedTab = CType(pagina, TabPage)
+                        Application.DoEvents()
+                        Dim productos = CType(Caja(f, "dgvProductos"), DataGridView)
+                        For Each producto In {tornillo, tuerca}
+                            Teclear(Caja(f, "tbProductoKit"), producto)
+                            Sesion.Escribir(Caja(f, "tbCantidadKit"), "1")
+                            CType(Caja(f, "btnAgregarProducto"), Button).PerformClick()
+                        Next
+                        renglones = CStr(productos.Rows.Count)
+                        contestador.Respuesta = DialogResult.Yes
+                        CType(Caja(f, "btnBorraTodo"), Button).PerformClick()
+                        renglones &= "|" & productos.Rows.Count
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    Finally
+                        If f.Visible Then f.Close()
+                    End Try
+                End Sub)
+            CType(Caja(lista, "btnAgregar"), Button).PerformClick()
+        End Using
+        Assert.Empty(errores)
+        Assert.Equal("2|0", renglones)
+    End Sub
 End Class
