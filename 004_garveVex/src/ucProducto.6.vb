@@ -54,6 +54,7 @@ Partial Public Class ucProducto
                     pDGyCP.Tables.Add("UdeMSAT")
                     pDGyCP.Tables("UdeMSAT").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, Elemento, cmbUnidadDeMedida, "UdeMSAT", "Nombre", "ClaveUnidad")
                 oProcesarXML.CrearArchivoXML(pDGyCP, "UdeMSAT")
             Case "btnMarca"
@@ -65,6 +66,7 @@ Partial Public Class ucProducto
                     pDGyCP.Tables.Add("MAR")
                     pDGyCP.Tables("MAR").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, Elemento, cmbMarca, "MAR", "Descripcion", "Marca")
                 oProcesarXML.CrearArchivoXML(pDGyCP, "MAR")
             ' Department and family are refreshed together. Both keys are cleared, departments are
@@ -82,6 +84,7 @@ Partial Public Class ucProducto
                     pDGyCP.Tables.Add("DEP")
                     pDGyCP.Tables("DEP").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, Elemento, cmbDepartamento, "DEP", "Descripcion", "Departamento")
                 oProcesarXML.CrearArchivoXML(pDGyCP, "DEP")
                 ' This query reads cmbDepartamento.SelectedValue after the rebinding above, so it
@@ -91,6 +94,7 @@ Partial Public Class ucProducto
                     pDGyCP.Tables.Add("FAM")
                     pDGyCP.Tables("FAM").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, Fam, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
                 oProcesarXML.CrearArchivoXML(pDGyCP, "FAM")
             ' Refreshing families alone leaves the department list as it is and filters families
@@ -105,6 +109,7 @@ Partial Public Class ucProducto
                     pDGyCP.Tables.Add("FAM")
                     pDGyCP.Tables("FAM").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, Fam, cmbFamilia, "FAM", "DescripcionFamilia", "Familia")
                 oProcesarXML.CrearArchivoXML(pDGyCP, "FAM")
             Case "btnColor"
@@ -116,6 +121,7 @@ Partial Public Class ucProducto
                     pDGyCP.Tables.Add("COL")
                     pDGyCP.Tables("COL").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, Elemento, cmbColor, "COL", "Descripcion", "Color")
                 oProcesarXML.CrearArchivoXML(pDGyCP, "COL")
             Case "btnTalla"
@@ -127,6 +133,7 @@ Partial Public Class ucProducto
                     pDGyCP.Tables.Add("TAL")
                     pDGyCP.Tables("TAL").Load(rsData)
                 End If
+                rsData.Close()
                 ActualizaTablaDelDataSet(pDGyCP, Elemento, cmbTalla, "TAL", "Descripcion", "Talla")
                 oProcesarXML.CrearArchivoXML(pDGyCP, "TAL")
         End Select
