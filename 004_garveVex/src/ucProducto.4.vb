@@ -797,6 +797,9 @@ Partial Public Class ucProducto
                     End If
 
                 Catch ex As Exception
+                    MsgBox("No se pudieron cargar los datos del producto." & vbCrLf & ex.Message, vbCritical, "ERROR AL CARGAR")
+                Finally
+                    If rsDatosProducto IsNot Nothing Then rsDatosProducto.Close()
                 End Try
 
             End If
