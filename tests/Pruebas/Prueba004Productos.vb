@@ -534,4 +534,63 @@ Public Class Prueba004Productos
             Assert.Empty(contestador.Mensajes)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Modificar on a product whose purchase line was saved with no place chosen (no warehouse, nave,
+    ''' zona or anaquel) opens the editor on it.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaPartidaSinAlmacenSeAbreEnElEditor()
+        Using contestador As New ContestadorDeMensajes
+            Dim producto = ProductoComprado("GRAPA")
+            Consulta("UPDATE AVI014COMD SET Almacen = NULL, Nave = NULL, Zona = NULL, Anaquel = NULL WHERE Producto = @v0", producto)
+            Dim f = Catalogo()
+            Dim rejilla = Buscar(f, producto)
+            Dim leido As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmProducto",
+                Sub(editor)
+                    leido = Caja(editor, "tbProducto").Text & "|" & Caja(editor, "tbDescripcion").Text
+                    editor.Close()
+                End Sub)
+            rejilla.CurrentCell = rejilla(0, 0)
+            CType(Caja(f, "btnModificar"), Button).PerformClick()
+            Assert.Equal(producto & "|GRAPA", leido)
+            Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Modificar: the family button brings the department's families again and keeps the product's
+    ''' family chosen; Aceptar saves the line with that family.
+    ''' </summary>
+    <Fact>
+    Public Sub ElBotonDeFamiliasConservaLaFamiliaDelProducto()
+        Using contestador As New ContestadorDeMensajes
+            Dim producto = ProductoComprado("CLAVO")
+            ' A second family of its department; the line has the one whose key is not the department's.
+            Consulta("INSERT INTO AVI008FAM (Departamento, Descripcion, Usuario) SELECT Departamento, 'CLAVOS', 'CAJERO1' FROM AVI014COMD WHERE Producto = @v0", producto)
+            Consulta("UPDATE AVI014COMD d SET Familia = (SELECT MAX(f.Familia) FROM AVI008FAM f WHERE f.Departamento = d.Departamento AND f.Familia <> d.Departamento) WHERE Producto = @v0", producto)
+            Dim familia = CInt(Consulta("SELECT Familia FROM AVI014COMD WHERE Producto = @v0", producto)(0))
+            Dim f = Catalogo()
+            Prueba046Catalogos.CuandoAbra("frmProducto",
+                Sub(editor)
+                    Try
+                        Caja(editor, "tbDescripcion").Text = "CLAVO DE ACERO"
+                        CType(Caja(editor, "btnFamilia"), Button).PerformClick()
+                        Dim listas = CType(Caja(editor, "dgvListasDePrecios"), DataGridView)
+                        listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value = 50D
+                        CType(Caja(editor, "dgvImpTra"), DataGridView)(2, 0).Value = True
+                        CType(Caja(editor, "btnAceptar"), Button).PerformClick()
+                    Finally
+                        If editor.Visible Then editor.Close()
+                    End Try
+                End Sub)
+            Dim rejilla = Buscar(f, producto)
+            rejilla.CurrentCell = rejilla(0, 0)
+            CType(Caja(f, "btnModificar"), Button).PerformClick()
+            Esperar(Function() CStr(Consulta("SELECT Descripcion FROM AVI014COMD WHERE Producto = @v0", producto)(0)) = "CLAVO DE ACERO")
+            Assert.Equal(familia, CInt(Consulta("SELECT Familia FROM AVI014COMD WHERE Producto = @v0", producto)(0)))
+            Assert.Empty(contestador.Mensajes)
+        End Using
+    End Sub
 End Class
