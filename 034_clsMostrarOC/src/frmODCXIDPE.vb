@@ -470,12 +470,14 @@ Public Class frmODCXIDPE
             End If
         Catch ex As Exception
             MsgBox("Error al crear la carpeta de OrdenesDeCompra")
+            Exit Sub
         End Try
 
         Archivo = Path.Combine(Application.StartupPath, (pPFIJO.Trim + rptODC))
         If Not File.Exists(Archivo) Then
             MsgBox("No se encuentra el archivo " & Archivo & " necesario para generar el reporte.", vbCritical + vbOKOnly, "ARCHIVO NO ENCONTRADO")
             iError = 10
+            Exit Sub
         End If
 
         Dim dsSolicitado As New DataSet
