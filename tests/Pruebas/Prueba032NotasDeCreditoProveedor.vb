@@ -14,7 +14,7 @@ Public Class Prueba032NotasDeCreditoProveedor
     ''' <summary>
     ''' Nuevo with the supplier looked up in the filter: a note with no description is refused; with one it is
     ''' saved on a remission (its letter R, currency MXN, rate 1, whole value as balance) and the list shows it; Modificar
-    ''' changes its value and balance, Borrar deletes it.
+    ''' changes its value and balance, Borrar deletes it and the list drops it.
     ''' </summary>
     <Fact>
     Public Sub UnaNotaDeCreditoSeRegistraYSeLista()
@@ -69,7 +69,7 @@ Public Class Prueba032NotasDeCreditoProveedor
             Assert.Contains("Debe especificar una descripcion", contestador.Mensajes(0))
             Dim nota As Integer = CInt(Text.RegularExpressions.Regex.Match(contestador.Mensajes.Last(), "numero \[(\d+)\]").Groups(1).Value)
             Dim fila = Prueba046Catalogos.Consulta("SELECT Proveedor, Descripcion, TipoDeDocumento, Moneda, ImporteDevolucion, Saldo, Usuario FROM AVI032NDP WHERE IdNDCE = @v", nota)
-            Assert.Equal({CObj(IO.Path.GetFileName(pdf)), "%PDF-1.4 NOTA"}, Prueba046Catalogos.Consulta("SELECT NombrePDF, CAST(LEFT(ArchivoPDF, 13) AS CHAR) FROM AVI032NDP WHERE IdNDCE = @v", nota))
+            Assert.Equal({CObj(IO.Path.GetFileName(pdf)), "%PDF-1.4 NOTA", 13}, Prueba046Catalogos.Consulta("SELECT NombrePDF, CAST(ArchivoPDF AS CHAR), LENGTH(ArchivoPDF) FROM AVI032NDP WHERE IdNDCE = @v", nota))
             Assert.Equal($"{proveedor}|DEVOLUCION DE MERCANCIA|R|MXN|150.50|150.50|{Sesion.Usuario}", String.Join("|", fila.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v))))
             Dim rejilla = CType(Caja(lista, "dgvNotasDeCredito"), DataGridView)
             Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(2).Value) = nota AndAlso CStr(r.Cells(1).Value) = nombre)
@@ -104,6 +104,7 @@ Public Class Prueba032NotasDeCreditoProveedor
             Next
             Assert.Contains("será eliminada", contestador.Mensajes.Last())
             Assert.Null(Prueba046Catalogos.Consulta("SELECT IdNDCE FROM AVI032NDP WHERE IdNDCE = @v", nota))
+            Assert.DoesNotContain(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(2).Value) = nota)
             mdi.Dispose()
         End Using
     End Sub
