@@ -497,8 +497,8 @@ Public Class ucProductos
 
 
     ''' <summary>
-    ''' Keyboard paging. End and Home jump to the last and first page. PageDown, Left, NumPad4 and
-    ''' NumPad9 go one page back; PageUp, Right, NumPad3 and NumPad6 go one page forward. Up and the
+    ''' Keyboard paging. End and Home jump to the last and first page. PageUp, Left, NumPad4 and
+    ''' NumPad9 go one page back; PageDown, Right, NumPad3 and NumPad6 go one page forward. Up and the
     ''' remaining numpad keys are listed with no action.
     ''' </summary>
     Private Sub frmCatalogos_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
@@ -509,10 +509,10 @@ Public Class ucProductos
             Case Keys.Home, Keys.NumPad7
                 AccionTeclaInicio()
 
-            Case Keys.PageDown, Keys.Left, Keys.NumPad4, Keys.NumPad9
+            Case Keys.PageUp, Keys.Left, Keys.NumPad4, Keys.NumPad9
                 AccionFlechaIzquierda()
 
-            Case Keys.PageUp, Keys.Right, Keys.NumPad3, Keys.NumPad6
+            Case Keys.PageDown, Keys.Right, Keys.NumPad3, Keys.NumPad6
                 AccionFlechaDerecha()
 
             Case Keys.Enter

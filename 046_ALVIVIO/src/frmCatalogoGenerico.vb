@@ -293,8 +293,8 @@ Public Class frmCatalogoGenerico
     End Sub
     ''' <summary>
     ''' Maps keys to paging: End or NumPad1 goes to the last page, Home or NumPad7 to the first,
-    ''' Left, NumPad4, PageDown or NumPad9 back one page, and Right, NumPad6, PageUp or NumPad3
-    ''' forward one. PageUp therefore moves forward and PageDown back. KeyPreview keeps its default
+    ''' Left, NumPad4, PageUp or NumPad9 back one page, and Right, NumPad6, PageDown or NumPad3
+    ''' forward one. KeyPreview keeps its default
     ''' in the designer, so keys typed while a child control has focus do not reach this handler.
     ''' </summary>
     Private Sub frmCatalogos_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -307,10 +307,10 @@ Public Class frmCatalogoGenerico
             Case Keys.NumPad7, Keys.Home
                 AccionTeclaInicio()
 
-            Case Keys.NumPad4, Keys.Left, Keys.PageDown, Keys.NumPad9
+            Case Keys.NumPad4, Keys.Left, Keys.PageUp, Keys.NumPad9
                 AccionFlechaIzquierda()
 
-            Case Keys.NumPad3, Keys.Right, Keys.PageUp, Keys.NumPad6
+            Case Keys.NumPad3, Keys.Right, Keys.PageDown, Keys.NumPad6
                 AccionFlechaDerecha()
 
             Case Keys.Enter

@@ -243,11 +243,11 @@ Public Class frmCatalogoGenerico1
 
                 Call AccionTeclaInicio()
 
-            Case Keys.Left, Keys.NumPad4, Keys.PageDown, Keys.NumPad9
+            Case Keys.Left, Keys.NumPad4, Keys.PageUp, Keys.NumPad9
 
                 Call AccionFlechaIzquierda()
 
-            Case Keys.Right, Keys.NumPad6, Keys.PageUp, Keys.NumPad3
+            Case Keys.Right, Keys.NumPad6, Keys.PageDown, Keys.NumPad3
 
                 Call AccionFlechaDerecha()
 

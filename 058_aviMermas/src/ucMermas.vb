@@ -162,7 +162,7 @@ Public Class ucMermas
 
     ''' <summary>
     ''' Keyboard paging for the whole control: End and NumPad1 jump to the last page, Home and
-    ''' NumPad7 to the first, PageDown, Left, NumPad4 and NumPad9 go back a page, PageUp, Right,
+    ''' NumPad7 to the first, PageUp, Left, NumPad4 and NumPad9 go back a page, PageDown, Right,
     ''' NumPad3 and NumPad6 go forward.
     ''' </summary>
     Private Sub frmCatalogos_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
@@ -171,9 +171,9 @@ Public Class ucMermas
                 AccionTeclaFin()
             Case Keys.Home, Keys.NumPad7
                 AccionTeclaInicio()
-            Case Keys.PageDown, Keys.Left, Keys.NumPad4, Keys.NumPad9
+            Case Keys.PageUp, Keys.Left, Keys.NumPad4, Keys.NumPad9
                 AccionFlechaIzquierda()
-            Case Keys.PageUp, Keys.Right, Keys.NumPad3, Keys.NumPad6
+            Case Keys.PageDown, Keys.Right, Keys.NumPad3, Keys.NumPad6
                 AccionFlechaDerecha()
             Case Keys.Return
                 AccionTeclaIntro(True)

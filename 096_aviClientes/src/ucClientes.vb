@@ -160,8 +160,8 @@ Public Class ucClientes
 
 
     ''' <summary>
-    ''' End/NumPad1 goes to the last page, Home/NumPad7 to the first, Left/NumPad4/PageDown/NumPad9
-    ''' back one page, and Right/NumPad3/NumPad6/PageUp forward one page.
+    ''' End/NumPad1 goes to the last page, Home/NumPad7 to the first, Left/NumPad4/PageUp/NumPad9
+    ''' back one page, and Right/NumPad3/NumPad6/PageDown forward one page.
     ''' </summary>
     Private Sub frmCatalogos_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
@@ -171,9 +171,9 @@ Public Class ucClientes
                 AccionTeclaFin()
             Case Keys.Home, Keys.NumPad7
                 AccionTeclaInicio()
-            Case Keys.Left, Keys.NumPad4, Keys.PageDown, Keys.NumPad9
+            Case Keys.Left, Keys.NumPad4, Keys.PageUp, Keys.NumPad9
                 AccionFlechaIzquierda()
-            Case Keys.NumPad3, Keys.NumPad6, Keys.PageUp, Keys.Right
+            Case Keys.NumPad3, Keys.NumPad6, Keys.PageDown, Keys.Right
                 AccionFlechaDerecha()
             Case Keys.Enter
                 AccionTeclaIntro(True)
