@@ -856,7 +856,7 @@ Public Class clsGenerarCancelacion40G
         If FacturaPDF.Trim > "" Then
             wFile = Nothing
             wFile = New System.IO.FileStream(FacturaPDF.Trim, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Read)
-            ReDim baTimbradoPDF(wFile.Length)
+            ReDim baTimbradoPDF(CInt(wFile.Length) - 1)
             wFile.Read(baTimbradoPDF, 0, baTimbradoPDF.Length)
             wFile.Close()
         End If
@@ -864,7 +864,7 @@ Public Class clsGenerarCancelacion40G
         If FacturaXML.Trim > "" Then
             wFile = Nothing
             wFile = New System.IO.FileStream(FacturaXML.Trim, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Read)
-            ReDim baTimbradoXML(wFile.Length)
+            ReDim baTimbradoXML(CInt(wFile.Length) - 1)
             wFile.Read(baTimbradoXML, 0, baTimbradoXML.Length)
             wFile.Close()
         End If
@@ -872,7 +872,7 @@ Public Class clsGenerarCancelacion40G
         If FacturaCPDF.Trim > "" Then
             wFile = Nothing
             wFile = New System.IO.FileStream(FacturaCPDF.Trim, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Read)
-            ReDim baCancelacionPDF(wFile.Length)
+            ReDim baCancelacionPDF(CInt(wFile.Length) - 1)
             wFile.Read(baCancelacionPDF, 0, baCancelacionPDF.Length)
             wFile.Close()
         End If
@@ -880,7 +880,7 @@ Public Class clsGenerarCancelacion40G
         If FacturaCXML.Trim > "" Then
             wFile = Nothing
             wFile = New System.IO.FileStream(FacturaCXML.Trim, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Read)
-            ReDim baCancelacionXML(wFile.Length)
+            ReDim baCancelacionXML(CInt(wFile.Length) - 1)
             wFile.Read(baCancelacionXML, 0, baCancelacionXML.Length)
             wFile.Close()
         End If
@@ -906,7 +906,7 @@ Public Class clsGenerarCancelacion40G
         If FacturaPDF.Trim > "" Then
             wFile = Nothing
             wFile = New System.IO.FileStream(FacturaPDF.Trim, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Read)
-            ReDim baTimbradoPDF(wFile.Length)
+            ReDim baTimbradoPDF(CInt(wFile.Length) - 1)
             wFile.Read(baTimbradoPDF, 0, baTimbradoPDF.Length)
             wFile.Close()
         End If
@@ -914,7 +914,7 @@ Public Class clsGenerarCancelacion40G
         If FacturaXML.Trim > "" Then
             wFile = Nothing
             wFile = New System.IO.FileStream(FacturaXML.Trim, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Read)
-            ReDim baTimbradoXML(wFile.Length)
+            ReDim baTimbradoXML(CInt(wFile.Length) - 1)
             wFile.Read(baTimbradoXML, 0, baTimbradoXML.Length)
             wFile.Close()
         End If
@@ -922,7 +922,7 @@ Public Class clsGenerarCancelacion40G
         If XMLCancelacion.Trim > "" Then
             wFile = Nothing
             wFile = New System.IO.FileStream(XMLCancelacion.Trim, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Read)
-            ReDim baCancelacionXML(wFile.Length)
+            ReDim baCancelacionXML(CInt(wFile.Length) - 1)
             wFile.Read(baCancelacionXML, 0, baCancelacionXML.Length)
             wFile.Close()
         End If

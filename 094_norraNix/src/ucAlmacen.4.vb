@@ -226,7 +226,7 @@ Partial Public Class ucAlmacen
         IO.File.Delete(IO.Path.Combine(tbRutaUtilerias.Text, wArchivoKey.Trim)) 'Borra el key del archivo copiado
         wFile = Nothing
         wFile = New IO.FileStream(IO.Path.Combine(tbRutaUtilerias.Text.Trim, tbNombreArchivoKey.Text.Trim), IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-        ReDim binarioKey(CInt(wFile.Length))
+        ReDim binarioKey(CInt(wFile.Length) - 1)
 
         wFile.Read(binarioKey, 0, CInt(binarioKey.Length))
         wFile.Close()
@@ -371,7 +371,7 @@ Partial Public Class ucAlmacen
 
         wFile = Nothing
         wFile = New IO.FileStream(IO.Path.Combine(tbRutaUtilerias.Text.Trim, tbNombreArchivoCer.Text.Trim), IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-        ReDim binarioCer(CInt(wFile.Length))
+        ReDim binarioCer(CInt(wFile.Length) - 1)
         wFile.Read(binarioCer, 0, CInt(binarioCer.Length))
         wFile.Close()
         tbArchivoCer.Text = Convert.ToString(binarioCer)
