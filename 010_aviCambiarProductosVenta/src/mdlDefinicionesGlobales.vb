@@ -20,9 +20,9 @@ Module mdlDefinicionesGlobales
     Public Const MascaraFechaAMD = "yyyy-MM-dd"
     Public Const MascaraFechaAMDD = "yyyy/MM/dd"
     ''' <summary>
-    ''' "hh" is a 12-hour clock with no AM/PM marker, so 13:05:00 prints as "01:05:00".
+    ''' "HH" is a 24-hour clock, so 13:05:00 prints as "13:05:00".
     ''' </summary>
-    Public Const MascaraHoraHMS = "hh:mm:ss"
+    Public Const MascaraHoraHMS = "HH:mm:ss"
 
     '--> Acciones en las formas...
     Public Const EnEspera = 0

@@ -25,9 +25,9 @@ Module mdlDefinicionesGlobales
     Public Const MascaraFechaAMD As String = "yyyy-MM-dd"
     Public Const MascaraFechaAMDD As String = "yyyy/MM/dd"
     ''' <summary>
-    ''' hh is the 12-hour clock without AM/PM, so 13:05:00 shows as 01:05:00.
+    ''' HH is the 24-hour clock, so 13:05:00 shows as 13:05:00.
     ''' </summary>
-    Public Const MascaraHoraHMS As String = "hh:mm:ss"
+    Public Const MascaraHoraHMS As String = "HH:mm:ss"
 
     ''' <summary>
     ''' The codes 0 to 8 are all distinct, so a new state needs an unused value.

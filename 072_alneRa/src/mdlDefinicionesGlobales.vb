@@ -21,7 +21,7 @@ Module mdlDefinicionesGlobales
     Public Const MascaraPuntos As String = "###,###,###,##0.00"
     Public Const MascaraFechaAMD As String = "yyyy-MM-dd"             'fecha año,mes,dia
     Public Const MascaraFechaDMA As String = "dd/MM/yyyy"            'fecha dia,mes,año
-    Public Const MascaraHoraHMS As String = "hh:mm:ss"             'Hora horas - minutos - segundos
+    Public Const MascaraHoraHMS As String = "HH:mm:ss"             'Hora horas - minutos - segundos
 
     '===== DEFINICION DE ESTADOS DE LA APLICACION =============================
     Public Const EnEspera As Integer = 0

@@ -70,9 +70,7 @@ Public Class ucHistorialTDC
                 .Item(4, dgvHistorial.Rows.Count - 1).Value = dr("ClienteNombre").ToString.Trim
                 .Item(5, dgvHistorial.Rows.Count - 1).Value = dr("CreditoCliente")
                 .Item(6, dgvHistorial.Rows.Count - 1).Value = dr("Fecha de Venta")
-                ' The hh pattern is a 12-hour clock with no AM/PM marker, so 15:30:00 shows as
-                ' 03:30:00.
-                .Item(7, dgvHistorial.Rows.Count - 1).Value = Format(CDate(dr("Hora de Venta")), "hh:mm:ss")
+                .Item(7, dgvHistorial.Rows.Count - 1).Value = Format(CDate(dr("Hora de Venta")), "HH:mm:ss")
                 .Item(8, dgvHistorial.Rows.Count - 1).Value = dr("ImporteVenta")
                 .Item(9, dgvHistorial.Rows.Count - 1).Value = "Borrar"
             End With

@@ -798,9 +798,7 @@ Partial Public Class ucCancelarVentas
                 .Item(4, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Credito")
                 .Item(5, dgvVentas.Rows.Count - 1).Value = Renglon.Item("CreditoCliente")
                 .Item(6, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Fecha de Venta")
-                ' "hh" is a 12-hour clock with no AM/PM marker, so a sale at 14:05:00 is shown as
-                ' 02:05:00.
-                .Item(7, dgvVentas.Rows.Count - 1).Value = Format(CDate(Renglon.Item("Hora de Venta")), "hh:mm:ss")
+                .Item(7, dgvVentas.Rows.Count - 1).Value = Format(CDate(Renglon.Item("Hora de Venta")), "HH:mm:ss")
                 .Item(8, dgvVentas.Rows.Count - 1).Value = Renglon.Item("Moneda")
                 .Item(9, dgvVentas.Rows.Count - 1).Value = Renglon.Item("TipoCambio")
                 .Item(10, dgvVentas.Rows.Count - 1).Value = Renglon.Item("MetodoDePago").ToString.Trim

@@ -545,10 +545,9 @@ Public Class ucEstadoDeCuenta
                     values(ec_Fecha) = ""
                 End If
 
-                ' A time that is null, or not greater than "00:00:00.000", shows as blank. "hh" is
-                ' the 12-hour clock, so 14:30:00 shows as "02:30:00".
+                ' A time that is null, or not greater than "00:00:00.000", shows as blank.
                 If Not IsDBNull(Ren.Item("Hora")) AndAlso Ren.Item("Hora") > "00:00:00.000" Then
-                    values(ec_Hora) = Format(CDate(Ren.Item("Hora")), "hh:mm:ss")
+                    values(ec_Hora) = Format(CDate(Ren.Item("Hora")), "HH:mm:ss")
                 Else
                     values(ec_Hora) = ""
                 End If

@@ -375,7 +375,7 @@ Partial Public Class ucCXCobrar
                 .Item(4, dgvCreditosPorCobrar.Rows.Count - 1).Value = Renglon("ClienteNombre").ToString.Trim
                 .Item(5, dgvCreditosPorCobrar.Rows.Count - 1).Value = Renglon("CreditoCliente")
                 .Item(6, dgvCreditosPorCobrar.Rows.Count - 1).Value = Renglon("Fecha de Venta")
-                .Item(7, dgvCreditosPorCobrar.Rows.Count - 1).Value = Format(CDate(Renglon("Hora de Venta")), "hh:mm:ss")
+                .Item(7, dgvCreditosPorCobrar.Rows.Count - 1).Value = Format(CDate(Renglon("Hora de Venta")), "HH:mm:ss")
                 .Item(8, dgvCreditosPorCobrar.Rows.Count - 1).Value = Renglon("ImporteVenta")
                 vreAcumuladorDeVentas += Renglon("ImporteVenta")
                 .Item(9, dgvCreditosPorCobrar.Rows.Count - 1).Value = Renglon("ImporteVentaMN")
