@@ -292,6 +292,9 @@ Public Class ucOfertas
 
         Dim lDsFamilias As New DataSet
         Dim lFamilias As DataTable = Nothing
+        ' A store without families has no FAM table (DSDatosGeneralesYCombosDeProductos adds a
+        ' table only when it has rows).
+        If Not pDGyCP.Tables.Contains("FAM") Then Exit Sub
         ' Clone copies only the columns, so the new table starts empty and ImportRow adds the
         ' matching rows.
         lFamilias = pDGyCP.Tables("FAM").Clone
