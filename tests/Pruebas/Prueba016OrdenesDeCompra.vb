@@ -19,6 +19,29 @@ Public Class Prueba016OrdenesDeCompra
         Return f
     End Function
 
+    ''' <summary>A click on the first line's supplier cell opens the search; the supplier named is found and picked.</summary>
+    Private Shared Sub ElegirProveedor(pedir As DataGridView, nombre As String)
+        Prueba046Catalogos.CuandoAbra("frmBuscar",
+            Sub(b)
+                Prueba046Catalogos.Caja(b, "tbCadena").Text = nombre
+                CType(Prueba046Catalogos.Caja(b, "btnBuscar"), Button).PerformClick()
+                Dim lista = CType(Prueba046Catalogos.Caja(b, "dgvRegistros"), DataGridView)
+                lista.CurrentCell = lista.Item(0, 0)
+                CType(Prueba046Catalogos.Caja(b, "btnAceptar"), Button).PerformClick()
+            End Sub)
+        Prueba044CancelarFacturas.ClicEnCelda(pedir, 2, 0)
+    End Sub
+
+    ''' <summary>A click on a line's cell opens the dialog named; the value is typed in its box and accepted.</summary>
+    Private Shared Sub CapturarEnCelda(pedir As DataGridView, columna As Integer, fila As Integer, dialogo As String, caja As String, valor As String)
+        Prueba046Catalogos.CuandoAbra(dialogo,
+            Sub(c)
+                Prueba046Catalogos.Caja(c, caja).Text = valor
+                CType(Prueba046Catalogos.Caja(c, "btnAceptar"), Button).PerformClick()
+            End Sub)
+        Prueba044CancelarFacturas.ClicEnCelda(pedir, columna, fila)
+    End Sub
+
     Private Shared Function OrdenDeCompraMostrada() As Form
         Return Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmOrdenDeCompra" AndAlso x.Visible AndAlso x.GetType().Namespace = "clsMostrarOC")
     End Function
@@ -210,28 +233,10 @@ Public Class Prueba016OrdenesDeCompra
                         Prueba044CancelarFacturas.ClicEnCelda(vendidos, 1, r.Index)
                     Next
                     Dim pedir = CType(Prueba046Catalogos.Caja(o, "dgvArticulosS"), DataGridView)
-                    Prueba046Catalogos.CuandoAbra("frmBuscar",
-                        Sub(b)
-                            Prueba046Catalogos.Caja(b, "tbCadena").Text = "PROVEEDOR NUEVA ORDEN"
-                            CType(Prueba046Catalogos.Caja(b, "btnBuscar"), Button).PerformClick()
-                            Dim lista = CType(Prueba046Catalogos.Caja(b, "dgvRegistros"), DataGridView)
-                            lista.CurrentCell = lista.Item(0, 0)
-                            CType(Prueba046Catalogos.Caja(b, "btnAceptar"), Button).PerformClick()
-                        End Sub)
-                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 2, 0)
+                    ElegirProveedor(pedir, "PROVEEDOR NUEVA ORDEN")
                     CType(Prueba046Catalogos.Caja(o, "chbMismoProveedor"), CheckBox).Checked = True
-                    Prueba046Catalogos.CuandoAbra("frmCapturarCantidad",
-                        Sub(c)
-                            Prueba046Catalogos.Caja(c, "tbCantidad").Text = "5"
-                            CType(Prueba046Catalogos.Caja(c, "btnAceptar"), Button).PerformClick()
-                        End Sub)
-                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 7, 0)
-                    Prueba046Catalogos.CuandoAbra("frmCapturarPrecio",
-                        Sub(c)
-                            Prueba046Catalogos.Caja(c, "tbPrecio").Text = "140"
-                            CType(Prueba046Catalogos.Caja(c, "btnAceptar"), Button).PerformClick()
-                        End Sub)
-                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 17, 1)
+                    CapturarEnCelda(pedir, 7, 0, "frmCapturarCantidad", "tbCantidad", "5")
+                    CapturarEnCelda(pedir, 17, 1, "frmCapturarPrecio", "tbPrecio", "140")
                     CType(Prueba046Catalogos.Caja(o, "btnRegistrar"), Button).PerformClick()
                     Application.DoEvents()
                     Dim oc = OrdenDeCompraMostrada()
@@ -321,27 +326,9 @@ Public Class Prueba016OrdenesDeCompra
                     Dim vendidos = CType(Prueba046Catalogos.Caja(o, "dgvArticulosD"), DataGridView)
                     Prueba044CancelarFacturas.ClicEnCelda(vendidos, 1, vendidos.Rows.Cast(Of DataGridViewRow).Single(Function(x) CInt(x.Cells(0).Value) = venta).Index)
                     Dim pedir = CType(Prueba046Catalogos.Caja(o, "dgvArticulosS"), DataGridView)
-                    Prueba046Catalogos.CuandoAbra("frmBuscar",
-                        Sub(b)
-                            Prueba046Catalogos.Caja(b, "tbCadena").Text = "PROVEEDOR EN DIVISA"
-                            CType(Prueba046Catalogos.Caja(b, "btnBuscar"), Button).PerformClick()
-                            Dim lista = CType(Prueba046Catalogos.Caja(b, "dgvRegistros"), DataGridView)
-                            lista.CurrentCell = lista.Item(0, 0)
-                            CType(Prueba046Catalogos.Caja(b, "btnAceptar"), Button).PerformClick()
-                        End Sub)
-                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 2, 0)
-                    Prueba046Catalogos.CuandoAbra("frmCapturarPrecio",
-                        Sub(c)
-                            Prueba046Catalogos.Caja(c, "tbPrecio").Text = "10"
-                            CType(Prueba046Catalogos.Caja(c, "btnAceptar"), Button).PerformClick()
-                        End Sub)
-                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 17, 0)
-                    Prueba046Catalogos.CuandoAbra("frmCapturarCantidad",
-                        Sub(c)
-                            Prueba046Catalogos.Caja(c, "tbCantidad").Text = "5"
-                            CType(Prueba046Catalogos.Caja(c, "btnAceptar"), Button).PerformClick()
-                        End Sub)
-                    Prueba044CancelarFacturas.ClicEnCelda(pedir, 7, 0)
+                    ElegirProveedor(pedir, "PROVEEDOR EN DIVISA")
+                    CapturarEnCelda(pedir, 17, 0, "frmCapturarPrecio", "tbPrecio", "10")
+                    CapturarEnCelda(pedir, 7, 0, "frmCapturarCantidad", "tbCantidad", "5")
                     CType(Prueba046Catalogos.Caja(o, "btnRegistrar"), Button).PerformClick()
                     Application.DoEvents()
                     OrdenDeCompraMostrada().Close()

@@ -20,6 +20,16 @@ Public Class Prueba031Kits
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Brings up the editor's tab that holds the kit's products.</summary>
+    Private Shared Sub PestañaDeProductos(f As Control)
+        Dim pagina As Control = Caja(f, "btnAgregarProducto")
+        While Not TypeOf pagina Is TabPage
+            pagina = pagina.Parent
+        End While
+        CType(pagina.Parent, TabControl).SelectedTab = CType(pagina, TabPage)
+        Application.DoEvents()
+    End Sub
+
     Private Shared Sub Elegir(f As Control, nombre As String)
         Dim combo = CType(Caja(f, nombre), ComboBox)
         If combo.Items.Count > 0 Then combo.SelectedIndex = 0
@@ -71,12 +81,7 @@ Public Class Prueba031Kits
                         CType(Caja(f, "cmbDepartamento"), ComboBox).SelectedValue = CInt(Consulta("SELECT MAX(Departamento) FROM AVI008FAM")(0))
                         Elegir(f, "cmbFamilia")
                         ' The products of the kit are on their own tab, brought up first.
-                        Dim pagina As Control = Caja(f, "btnAgregarProducto")
-                        While Not TypeOf pagina Is TabPage
-                            pagina = pagina.Parent
-                        End While
-                        CType(pagina.Parent, TabControl).SelectedTab = CType(pagina, TabPage)
-                        Application.DoEvents()
+                        PestañaDeProductos(f)
                         ' The screw is found by its description in 074's search, the nut typed by its alternate code.
                         Prueba046Catalogos.CuandoAbra("frmBuscarProducto",
                             Sub(d)
@@ -175,12 +180,7 @@ Public Class Prueba031Kits
             Prueba046Catalogos.CuandoAbra("frmArmaKit",
                 Sub(f)
                     Try
-                        Dim pagina As Control = Caja(f, "btnAgregarProducto")
-                        While Not TypeOf pagina Is TabPage
-                            pagina = pagina.Parent
-                        End While
-                        CType(pagina.Parent, TabControl).SelectedTab = CType(pagina, TabPage)
-                        Application.DoEvents()
+                        PestañaDeProductos(f)
                         Dim productos = CType(Caja(f, "dgvProductos"), DataGridView)
                         For Each producto In {tornillo, tuerca}
                             Teclear(Caja(f, "tbProductoKit"), producto)
