@@ -306,12 +306,8 @@ Public Class frmPagoServicios
 
         RS_Prod = oMantPYS.RSProductosYServiciosEgresados(pBDD, pSVR, pALM, pCajas, pFD, pFH, pCategoria, pSubCategoria)
 
-        If RS_Enc.HasRows Then
-            Dsd_Imp.Tables.Add("Encabezado")
-            Dsd_Imp.Tables("Encabezado").Load(RS_Enc)
-        Else
-            Dsd_Imp.Tables.Add("Encabezado").Load(RS_Enc)
-        End If
+        Dsd_Imp.Tables.Add("Encabezado")
+        Dsd_Imp.Tables("Encabezado").Load(RS_Enc)
 
         If RS_Prod.HasRows Then
             Dsd_Imp.Tables.Add("PYS")

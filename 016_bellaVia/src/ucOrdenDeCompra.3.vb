@@ -169,7 +169,6 @@ Partial Public Class ucOrdenDeCompra
         dgvArticulosD.DataSource = Nothing
         dgvArticulosA.DataSource = Nothing
         dr = oMantOpCaja.DatosVentaDetallePSP(pBaseDeDatos, pServidor, pAlmacen, FD, FH)
-        Try
         If dr.HasRows Then
             dsArticulos = New System.Data.DataSet
             dsArticulos.Tables.Add("Articulos")
@@ -214,9 +213,7 @@ Partial Public Class ucOrdenDeCompra
             MostrarColumnasSegunMonedaArticulosA()
             dgvArticulosA.AutoResizeColumns()
         End If
-        Finally
-            dr.Close()
-        End Try
+        dr.Close()
     End Sub
     Private Sub btnBuscarCliente_Click(sender As Object, e As EventArgs) Handles btnBuscarCliente.Click
         ' The wait cursor covers the modal customer search and is reset only after it returns.

@@ -259,7 +259,6 @@ Public Class ucCalendarioDeOfertas
 
         ' If nothing comes back, only the fixed columns are shown and no rows are added.
         oDataReader = oMantOfertas.ConsultaOfertasPorFecha(pBDD, pSRV, pAlmacen, Fecha, Direccion)
-        Try
         If oDataReader.HasRows Then
 
             listaOfertas = ConvertirALista(oDataReader)
@@ -341,9 +340,7 @@ Public Class ucCalendarioDeOfertas
                 Next
             Next
         End If
-        Finally
-            oDataReader.Close()
-        End Try
+        oDataReader.Close()
         ' The grid is shown again even when the query returned no rows.
         dgvResultados.Visible = True
     End Sub
