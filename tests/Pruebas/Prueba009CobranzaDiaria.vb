@@ -157,6 +157,7 @@ Public Class Prueba009CobranzaDiaria
             Assert.Equal("CLIENTE COBRANZA", nombre.Text)
 
             clave.Text = ""
+            SaveSetting("AVI7", "AVI023CLI", "BSQ", "CLIENTE COBRANZA")
             Dim listados As String() = Nothing
             Prueba046Catalogos.CuandoAbra("frmBuscar",
                 Sub(b)

@@ -58,6 +58,8 @@ Public Class Prueba068DevolucionesAProveedor
         Dim datos = CompraGrabada()
         Dim compra = CInt(datos(0))
         Assert.Equal("OK", Consulta("CALL sp_GrabarCuentasPorPagar(@v0, 'MXN', 1, 0, 2, 15, NOW(), 73)", compra)(0))
+        ' The supplier search first repeats the search saved by an earlier one (another test's supplier may be gone).
+        SaveSetting("AVI7", "AVI010PRV", "BSQ", "PROVEEDOR DEVOLUCIONES")
         Dim errores As New List(Of String)
         Dim cancelado As String = Nothing
         Using contestador As New ContestadorDeMensajes
