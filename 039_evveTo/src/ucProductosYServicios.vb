@@ -206,7 +206,7 @@ Public Class ucProductosYServicios
             End If
             Me.Cursor = Cursors.WaitCursor
             Application.DoEvents()
-            Call AccionTeclaInicio()
+            Call AccionPaginaEspecifica()
             Me.Cursor = Cursors.Default
             Application.DoEvents()
             Exit Sub
@@ -220,7 +220,7 @@ Public Class ucProductosYServicios
     ''' <summary>
     ''' Order matters here: the combos must be bound before InicializarCombos selects their first
     ''' items. A page is only requested when a subcategory exists, so with none the grid stays
-    ''' empty. Any exception while loading is caught and discarded.
+    ''' empty. Any exception while loading is caught and shown in a message.
     ''' </summary>
     Private Sub ucSubCategorias_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
@@ -232,6 +232,8 @@ Public Class ucProductosYServicios
                 Exit Sub
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub tbBuscar_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbBuscar.LostFocus
@@ -290,7 +292,11 @@ Public Class ucProductosYServicios
                 If cmbSubCategorias.SelectedValue > "" Then
                     Call AccionTeclaInicio()
                 End If
+            Catch ex As InvalidCastException
+                Me.Cursor = Cursors.Default
             Catch ex As Exception
+                Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
@@ -322,10 +328,14 @@ Public Class ucProductosYServicios
         ' Argument order here is database then server, while PaginarProductosYServicios takes the
         ' server first.
         CategoriaReader = oConsCategorias.ConsultaCategoriasPYSPorDescripcion(pBDD, pSRV)
-        If CategoriaReader.HasRows Then
-            DScategorias.Tables.Add("CAT")
-            DScategorias.Tables("CAT").Load(CategoriaReader)
-        End If
+        Try
+            If CategoriaReader.HasRows Then
+                DScategorias.Tables.Add("CAT")
+                DScategorias.Tables("CAT").Load(CategoriaReader)
+            End If
+        Finally
+            CategoriaReader.Close()
+        End Try
         If DScategorias.Tables.Contains("CAT") Then
             If DScategorias.Tables("CAT").Rows.Count > 0 Then
                 cmbCategorias.DataSource = DScategorias.Tables("CAT")
@@ -348,10 +358,14 @@ Public Class ucProductosYServicios
             SubCategoriaReader = oConsCategorias.ConsultaSubCategoriasPYSPorCategoria(pBDD, pSRV, lnCategoria)
             ' No rows means no SCAT table, so neither branch below runs and the combo stays
             ' cleared with its Enabled state unchanged.
-            If SubCategoriaReader.HasRows Then
-                DSSubCategorias.Tables.Add("SCAT")
-                DSSubCategorias.Tables("SCAT").Load(SubCategoriaReader)
-            End If
+            Try
+                If SubCategoriaReader.HasRows Then
+                    DSSubCategorias.Tables.Add("SCAT")
+                    DSSubCategorias.Tables("SCAT").Load(SubCategoriaReader)
+                End If
+            Finally
+                SubCategoriaReader.Close()
+            End Try
             If DSSubCategorias.Tables.Contains("SCAT") Then
                 If DSSubCategorias.Tables("SCAT").Rows.Count > 0 Then
                     cmbSubCategorias.DataSource = DSSubCategorias.Tables("SCAT")
@@ -384,6 +398,7 @@ Public Class ucProductosYServicios
                         ' A row that holds the current cell can't be made invisible, so the
                         ' current cell is cleared first.
                         dgvPYS.CurrentCell = Nothing
+                        gRenglon = -1
                         dgvPYS.Rows(i).Visible = False
                     End If
                 Catch ex As Exception
@@ -533,7 +548,7 @@ Public Class ucProductosYServicios
             Integer.TryParse(tbPaginas.Text, lPagina)
         End If
         ' Clamps the page to the page count; CInt needs tbPaginas to hold a number at this point.
-        If lPagina > CInt(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso lPagina > CInt(tbPaginas.Text.Trim) Then
             lPagina = CInt(tbPaginas.Text.Trim)
         End If
         dgvPYS.DataSource = Nothing
@@ -671,6 +686,7 @@ Public Class ucProductosYServicios
         ' The control's Tag is handed on unchanged to the dialog.
         frmPYS.Tag = Me.Tag
         frmPYS.ShowDialog(Me)
+        frmPYS.Dispose()
         Call AccionPaginaEspecifica()
     End Sub
     'Procedimiento que manda abrir la mini forma para modificar productos y/ò servicios que ya estan registrados
@@ -695,6 +711,7 @@ Public Class ucProductosYServicios
                 frmPYS.StartPosition = FormStartPosition.CenterScreen
                 frmPYS.Tag = Me.Tag
                 frmPYS.ShowDialog(Me)
+                frmPYS.Dispose()
                 Call AccionPaginaEspecifica()
             End If
         End If
@@ -720,6 +737,7 @@ Public Class ucProductosYServicios
                 frmPYS.StartPosition = FormStartPosition.CenterScreen
                 frmPYS.Tag = Me.Tag
                 frmPYS.ShowDialog(Me)
+                frmPYS.Dispose()
                 Call AccionPaginaEspecifica()
             End If
         End If
@@ -745,6 +763,7 @@ Public Class ucProductosYServicios
                 frmPYS.StartPosition = FormStartPosition.CenterScreen
                 frmPYS.Tag = Me.Tag
                 frmPYS.ShowDialog(Me)
+                frmPYS.Dispose()
                 Call AccionPaginaEspecifica()
             End If
         End If
