@@ -196,6 +196,7 @@ Public Class ucSubCategoria
             Resultado = 2
             MsgBox("Ha ocurrido un error al actualizar la sub categoria. Notifique a su administrador del sistema.", MsgBoxStyle.Exclamation, "SUB-CATEGORIA NO ACTUALIZADA")
         End If
+        ordSubCat.Close()
 
         Return Resultado
     End Function
@@ -237,6 +238,7 @@ Public Class ucSubCategoria
             MsgBox("Ha ocurrido un error al registrar la sub categoria. Notifique a su administrador del sistema.", MsgBoxStyle.Exclamation, "SUB-CATEGORIA NO REGISTRADA")
             Resultado = 0
         End If
+        ordSubC.Close()
 
         Return Resultado
     End Function
@@ -278,6 +280,7 @@ Public Class ucSubCategoria
             MsgBox("Ha ocurrido un error al actualizar la sub categoria. Notifique a su administrador del sistema.", MsgBoxStyle.Exclamation, "SUB-CATEGORIA NO REGISTRADA")
             Resultado = 0
         End If
+        ordSubC.Close()
 
         Return Resultado
     End Function
@@ -344,6 +347,7 @@ Public Class ucSubCategoria
                 Me.tbSubCategoria.Select()
                 Me.tbSubCategoria.Focus()
             End If
+            ordSubC.Close()
 
         ElseIf pProcesoDeOperacion = clsMantProductosYServicios.OpcionMenu.Agregar Then
             If ValidarInformacionIntroducida() Then
