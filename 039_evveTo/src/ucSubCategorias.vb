@@ -233,7 +233,7 @@ Public Class ucSubCategorias
             End If
             Me.Cursor = Cursors.WaitCursor
             Application.DoEvents()
-            AccionTeclaInicio()
+            AccionPaginaEspecifica()
             Me.Cursor = Cursors.Default
             Application.DoEvents()
         Else
@@ -247,7 +247,7 @@ Public Class ucSubCategorias
 
     ''' <summary>
     ''' Page 1 is loaded only when at least one category exists; any exception during this first
-    ''' load is swallowed, leaving the control empty instead of failing the host.
+    ''' load is shown in a message, leaving the control empty instead of failing the host.
     ''' </summary>
     Private Sub ucSubCategorias_Load(ByVal sender As System.Object,
                                      ByVal e As System.EventArgs) Handles MyBase.Load
@@ -259,6 +259,8 @@ Public Class ucSubCategorias
                 AccionTeclaInicio()
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -357,6 +359,7 @@ Public Class ucSubCategorias
             DS.Tables.Add("CAT")
             DS.Tables("CAT").Load(OleDbDatosReader)
         End If
+        OleDbDatosReader.Close()
 
         If DS.Tables.Contains("CAT") Then
             If DS.Tables("CAT").Rows.Count > 0 Then
@@ -391,6 +394,7 @@ Public Class ucSubCategorias
                         ' The current cell is cleared first because the grid refuses to hide the
                         ' row that holds it.
                         dgvSubCategorias.CurrentCell = Nothing
+                        gRenglon = -1
                         dgvSubCategorias.Rows(I).Visible = False
                     End If
                 Catch ex As Exception
@@ -540,7 +544,7 @@ Public Class ucSubCategorias
         Dim mBusqueda As Object = Nothing
 
         If IsNumeric(tbPaginas.Text) Then Integer.TryParse(tbPaginas.Text, lPagina)
-        If lPagina > CInt(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso lPagina > CInt(tbPaginas.Text.Trim) Then
             lPagina = CInt(tbPaginas.Text.Trim)
         End If
         dgvSubCategorias.DataSource = Nothing
@@ -668,6 +672,7 @@ Public Class ucSubCategorias
         ofrmSubCatego.WindowState = FormWindowState.Normal
         ofrmSubCatego.Tag = Me.Tag
         ofrmSubCatego.ShowDialog(Me)
+        ofrmSubCatego.Dispose()
 
         AccionPaginaEspecifica()
     End Sub
@@ -699,6 +704,7 @@ Public Class ucSubCategorias
             ofrmSubCatego.StartPosition = FormStartPosition.CenterScreen
             ofrmSubCatego.Tag = Me.Tag
             ofrmSubCatego.ShowDialog(Me)
+            ofrmSubCatego.Dispose()
 
             AccionPaginaEspecifica()
         End If
@@ -731,6 +737,7 @@ Public Class ucSubCategorias
             ofrmSubCatego.StartPosition = FormStartPosition.CenterScreen
             ofrmSubCatego.Tag = Me.Tag
             ofrmSubCatego.ShowDialog(Me)
+            ofrmSubCatego.Dispose()
 
             AccionPaginaEspecifica()
         End If
@@ -762,6 +769,7 @@ Public Class ucSubCategorias
             ofrmSubCatego.StartPosition = FormStartPosition.CenterScreen
             ofrmSubCatego.Tag = Me.Tag
             ofrmSubCatego.ShowDialog(Me)
+            ofrmSubCatego.Dispose()
 
             AccionPaginaEspecifica()
         End If
