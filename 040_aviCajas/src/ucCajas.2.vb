@@ -128,8 +128,8 @@ Public Class ucCajas
         Dim oSeleccionarImpresora As frmBuscarImpresora
 
         ' Printer cells react only while adding or modifying. A negative column index means the
-        ' row header was clicked.
-        If e.ColumnIndex >= 0 AndAlso (pProcesoDeOperacion = AgregandoRegistro Or pProcesoDeOperacion = ModificandoRegistro) Then
+        ' row header was clicked, and a negative row index means the column header was clicked.
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 AndAlso (pProcesoDeOperacion = AgregandoRegistro Or pProcesoDeOperacion = ModificandoRegistro) Then
             '--------------------------------------------------------------------------
             ' Buscar impresora termica tickets
             '--------------------------------------------------------------------------
@@ -378,6 +378,8 @@ Public Class ucCajas
             End If
         End If
 
+        rsData.Close()
+
         Return ln_Resultado
     End Function
 
@@ -446,6 +448,8 @@ Public Class ucCajas
             End If
         End If
 
+        rsData.Close()
+
         Return ln_Resultado
     End Function
 
@@ -499,6 +503,8 @@ Public Class ucCajas
             Else
                 '-- Actualiza las impresoras
                 If dgvImpresoras.Rows.Count > 0 AndAlso dgvImpresoras.Item(2, 0).Value.ToString.Trim.Length > 0 Then
+                    rsData.Close()
+
                     rsData = oMantCajas.RegrabarDispositivoDeImpresion(pBaseDeDatos, pServidor, pAlmacen, Caja, dgvImpresoras.Item(2, 0).Value, dgvImpresoras.Item(3, 0).Value, dgvImpresoras.Item(4, 0).Value)
 
                     If rsData.HasRows Then
@@ -514,6 +520,8 @@ Public Class ucCajas
                 ln_Resultado = 1
             End If
         End If
+
+        rsData.Close()
 
         Return ln_Resultado
     End Function
@@ -626,6 +634,12 @@ Public Class ucCajas
                 ControlesInicioOperacion(False)
 
                 RaiseEvent CerrarElControl()
+            Else
+                MsgBox("El registro no se pudo borrar. Notifique a su administrador de sistema.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "BORRAR REGISTRO")
+
+                ControlesEnOperacion()
+
+                ProcesoDeOperacion = EnEspera
             End If
         Else
             ' Proceso de consulta de la caja
@@ -638,6 +652,8 @@ Public Class ucCajas
 
                 ProcesoDeOperacion = EnEspera
             End If
+
+            rsData.Close()
         End If
     End Sub
 
@@ -791,6 +807,8 @@ Public Class ucCajas
             End If
         End If
 
+        rsData.Close()
+
         dgvImpresoras.AutoResizeColumns()
 
         dgvImpresoras.Refresh()
@@ -940,6 +958,8 @@ Public Class ucCajas
             ln_Caja = tbCaja.Text
         End If
 
+        dgvImpresoras.Rows.Clear()
+
         rsData = oMantImpresoras.ListaDeImpresorasAsignadasCaja(pBaseDeDatos, pServidor, pAlmacen, ln_Caja)
 
         If rsData.HasRows Then
@@ -953,6 +973,8 @@ Public Class ucCajas
                 dgvImpresoras.Item(4, dgvImpresoras.Rows.Count - 1).Value = rsData("ImpresoraDocumentos").ToString.Trim
             Loop
         End If
+
+        rsData.Close()
 
         dgvImpresoras.AutoResizeColumns()
 
@@ -1051,6 +1073,8 @@ Public Class ucCajas
 
         End If
 
+        rsData.Close()
+
         dgv.AllowUserToDeleteRows = True
     End Sub
 
@@ -1082,6 +1106,8 @@ Public Class ucCajas
 
             dgv.AllowUserToDeleteRows = True
         End If
+
+        rsData.Close()
     End Sub
 
     Private Sub ControlesInicioOperacion(Habilitar As Boolean)
