@@ -408,6 +408,7 @@ FinDeChbUsarCG_CheckedChanger:
                 BorrarRegistro = rs("Codigo de error")
             End If
         End If
+        rs.Close()
     End Function
 
     Private Function BuscarElIndiceDelTitulo(ByVal Combo As ComboBox, ByVal Titulo As Object) As Integer
@@ -527,6 +528,7 @@ FinDeChbUsarCG_CheckedChanger:
                 GrabarRegistro = 0
             End If
         End If
+        rs.Close()
     End Function
 
     ''' <summary>
@@ -595,6 +597,7 @@ FinDeChbUsarCG_CheckedChanger:
             Else
                 '-- Actualiza las impresoras elegidas en dgvImpresoras
                 If dgvImpresoras.Rows.Count > 0 AndAlso dgvImpresoras.Item(2, 0).Value.ToString.Trim.Length > 0 Then
+                    rs.Close()
                     rs = oMantCajas.RegrabarDispositivoDeImpresion(pBaseDeDatos, pServidor, pAlmacen, Caja, dgvImpresoras.Item(2, 0).Value, dgvImpresoras.Item(3, 0).Value, dgvImpresoras.Item(4, 0).Value)
 
                     If rs.HasRows Then
@@ -610,6 +613,7 @@ FinDeChbUsarCG_CheckedChanger:
                 RegrabarRegistro = 1
             End If
         End If
+        rs.Close()
     End Function
 
     ''' <summary>
@@ -730,6 +734,7 @@ FinDeValidacion:
                     ControlesEnOperacion()
                     pProcesoDeOperacion = 0
                 End If
+                rsData.Close()
         End Select
     End Sub
 
@@ -946,6 +951,7 @@ Fin_InicializarControl:
         Dim Renglones(5) As String
         If IsNumeric(tbCaja.Text) Then Caja = tbCaja.Text
 
+        dgvImpresoras.Rows.Clear()
         rsData = oMantImpresoras.ListaDeImpresorasAsignadasCaja(pBaseDeDatos, pServidor, pAlmacen, Caja)
         If rsData.HasRows Then
             While rsData.Read
@@ -957,6 +963,7 @@ Fin_InicializarControl:
                 dgvImpresoras(gi_ImpresoraDocumentos, dgvImpresoras.Rows.Count - 1).Value = rsData("ImpresoraDocumentos").ToString.Trim
             End While
         End If
+        rsData.Close()
         dgvImpresoras.AutoResizeColumns()
         dgvImpresoras.Refresh()
         ' DoEvents lets the grid repaint before the caller continues loading the record.
@@ -1078,6 +1085,7 @@ Fin_InicializarControl:
             Catch ex As Exception
             End Try
         End If
+        rsRenglonM.Close()
         dgv.AllowUserToDeleteRows = True
     End Sub
 
@@ -1107,6 +1115,7 @@ Fin_InicializarControl:
             End Try
             dgv.AllowUserToDeleteRows = True
         End If
+        rsRenglonL.Close()
     End Sub
 
     ''' <summary>
@@ -1135,6 +1144,7 @@ Fin_InicializarControl:
             End Try
             dgv.AllowUserToDeleteRows = True
         End If
+        rsRenglonP.Close()
     End Sub
 
     Private Sub ControlesInicioOperacion(ByVal Habilitar As Boolean)
