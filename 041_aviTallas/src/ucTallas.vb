@@ -130,17 +130,19 @@ Public Class ucTallas
         If pProcesoDeOperacion = EnEspera Then
             ' Zero is the blank value written by ControlesInicioOperacion, so it means no number
             ' was typed.
-            If tbNumero.Text > 0 Then
+            If Val(tbNumero.Text) > 0 Then
                 rsDocumentos = oMantTallas.ConsultaDatosTallas(pBaseDeDatos, pServidor, CInt(tbNumero.Text))
                 ' MoverDatosRsAFormulario reads the first row, so it must only run when the reader
                 ' has rows.
                 If rsDocumentos.HasRows = True Then
                     'Desde la consulta
                     Call MoverDatosRsAFormulario(rsDocumentos)
+                    rsDocumentos.Close()
                     ' After a lookup every field is locked. The caller decides which fields to
                     ' re-enable for its mode.
                     Call ControlesEnOperacion()
                 Else
+                    rsDocumentos.Close()
                     Call MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                     tbNumero.Focus()
                 End If
@@ -320,6 +322,7 @@ Public Class ucTallas
             intResultado = 1
         End If
 
+        rsRegistro.Close()
         Return intResultado
     End Function
 
@@ -348,6 +351,7 @@ Public Class ucTallas
             Call MsgBox("Ha ocurrido un error al grabar la talla. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR TALLA")
         End If
 
+        rsRegistro.Close()
         Return intResultado
     End Function
 
@@ -376,6 +380,7 @@ Public Class ucTallas
             Call MsgBox("Ha ocurrido un error al actualizar el documento. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DOCUMENTO")
         End If
 
+        rsRegistro.Close()
         Return intResultado
     End Function
 
