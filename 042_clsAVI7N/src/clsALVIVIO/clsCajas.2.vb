@@ -6,8 +6,8 @@ Namespace clsALVIVIO
 ''' Every public function here follows one sequence: store BDD and SVR in gBDD and gSVR, prepare the
 ''' connection and the stored-procedure command, bind the parameters, open the connection and return
 ''' the reader from ExecuteReader. The reader comes back open and the caller owns it. The connection
-''' must stay open while rows are read. No CommandBehavior is passed, so closing the reader does not
-''' close cnn.
+''' must stay open while rows are read. The reader is opened with CommandBehavior.CloseConnection, so
+''' closing the reader closes cnn.
 ''' </summary>
 Public Class clsCajas
 
@@ -48,7 +48,7 @@ Public Class clsCajas
         ' just before execution.
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -77,7 +77,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -104,7 +104,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -130,7 +130,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -159,7 +159,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -191,7 +191,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -221,7 +221,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -298,7 +298,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -366,7 +366,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -403,7 +403,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -467,7 +467,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -504,7 +504,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -537,7 +537,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -593,7 +593,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -623,7 +623,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
     End Function
 
     ''' <summary>
@@ -660,7 +660,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
     End Function
 
     ''' <summary>
@@ -694,7 +694,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
     End Function
 
     ''' <summary>
@@ -727,7 +727,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -760,7 +760,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
 
@@ -794,7 +794,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
     End Function
 
     ''' <summary>
@@ -827,7 +827,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
     End Function
 
     ''' <summary>
@@ -860,7 +860,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
     End Function
 
 
@@ -894,7 +894,7 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
     End Function
 
 
@@ -928,7 +928,20 @@ Public Class clsCajas
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
+    End Function
+
+    ''' <summary>
+    ''' Runs cmm on the already opened cnn. Closing the returned reader closes cnn; if execution
+    ''' fails, cnn is closed before the error is rethrown.
+    ''' </summary>
+    Private Function EjecutarLector(ByVal cnn As OleDb.OleDbConnection, ByVal cmm As OleDb.OleDbCommand) As OleDb.OleDbDataReader
+        Try
+            Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            cnn.Close()
+            Throw
+        End Try
     End Function
 
 End Class
