@@ -8,8 +8,8 @@ Namespace clsALVIVIO
    ''' the same path. It stores BDD and SVR in the shared gBDD and gSVR, has PrepararConexion and
    ''' PrepararComandoPA build the connection and command, adds the parameters, opens the connection
    ''' with AbrirConexion and returns the live OleDbDataReader. Lookups, saves, opening, closing,
-   ''' reopening, float changes, deletion and sales reports all take this path. Nothing in this
-   ''' class closes a connection, command or reader, or catches an exception.
+   ''' reopening, float changes, deletion and sales reports all take this path. The connection
+   ''' closes when the caller closes the reader, or when ExecuteReader fails.
    ''' </summary>
    Public Class clsCajas
 
@@ -27,6 +27,15 @@ Namespace clsALVIVIO
       Sub New()
          oProcGenerales = New clsProcGenerales.clsProcGenerales
       End Sub
+
+      Private Function EjecutarLector(ByVal Conexion As OleDbConnection, ByVal Comando As OleDbCommand) As OleDbDataReader
+         Try
+            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
+         Catch
+            Conexion.Close()
+            Throw
+         End Try
+      End Function
 
       ''' <summary>
       ''' Lists the registers of one store, filtered only by Almacen. The rows and their order are
@@ -66,7 +75,7 @@ Namespace clsALVIVIO
          ' then its Value is replaced with Almacen. The number sent is therefore Almacen.
          ' ExecuteReader runs the procedure at this point, and any provider or procedure error
          ' surfaces here as an exception.
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          ' The connection that AbrirConexion opened is not closed here, so it stays open for as
          ' long as the returned reader is in use.
@@ -97,7 +106,7 @@ Namespace clsALVIVIO
          Call AbrirConexion(Conexion)
          ' Returns the rows of sp_CajasPorNombre. The caller must read them before the reader is
          ' closed.
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -128,7 +137,7 @@ Namespace clsALVIVIO
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
          ' Returns the rows of sp_CajasPorNombreCorto with the connection still open.
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -161,7 +170,7 @@ Namespace clsALVIVIO
          Call AbrirConexion(Conexion)
          ' Returns the rows of sp_CajasPorAlmacenYNombreDelCajero, with the same ownership rules
          ' as the other lookups.
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -200,7 +209,7 @@ Namespace clsALVIVIO
          Call AbrirConexion(Conexion)
          ' Returns the state rows. An operating day with no rows gives a reader whose first Read
          ' returns False.
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -234,7 +243,7 @@ Namespace clsALVIVIO
 
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -309,7 +318,7 @@ Namespace clsALVIVIO
          Call AbrirConexion(Conexion)
          ' A save also uses ExecuteReader, so any rows sp_GrabarCaja selects come back to the
          ' caller. A caller that only wants the write still receives a reader and must close it.
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -443,7 +452,7 @@ Namespace clsALVIVIO
          Call AbrirConexion(Conexion)
          ' Returns whatever rows sp_RegrabarCaja selects, and the connection stays open until the
          ' caller closes the reader.
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -511,7 +520,7 @@ Namespace clsALVIVIO
 
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -551,7 +560,7 @@ Namespace clsALVIVIO
 
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -586,7 +595,7 @@ Namespace clsALVIVIO
 
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -645,7 +654,7 @@ Namespace clsALVIVIO
          Call AbrirConexion(Conexion)
          ' Returns the rows of sp_ModificarFondoDeCaja, with the connection kept open for the
          ' reader.
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -679,7 +688,7 @@ Namespace clsALVIVIO
          Call AbrirConexion(Conexion)
          ' Even a deletion returns a reader, which the caller must close to finish with the
          ' connection.
-         drDatosConsulta = Comando.ExecuteReader
+         drDatosConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosConsulta
 
@@ -723,7 +732,7 @@ Namespace clsALVIVIO
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
          ' The result comes from sp_NumeroDeVentas, and the caller reads it like any other reader.
-         drDatosDeLaConsulta = Comando.ExecuteReader
+         drDatosDeLaConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosDeLaConsulta
 
@@ -764,7 +773,7 @@ Namespace clsALVIVIO
 
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
-         drDatosDeLaConsulta = Comando.ExecuteReader
+         drDatosDeLaConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosDeLaConsulta
 
@@ -803,7 +812,7 @@ Namespace clsALVIVIO
 
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
-         drDatosDeLaConsulta = Comando.ExecuteReader
+         drDatosDeLaConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosDeLaConsulta
 
@@ -840,7 +849,7 @@ Namespace clsALVIVIO
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
          ' Returns the rows of sp_VentaFinal for that single register and date range.
-         drDatosDeLaConsulta = Comando.ExecuteReader
+         drDatosDeLaConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosDeLaConsulta
 
@@ -880,7 +889,7 @@ Namespace clsALVIVIO
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
          ' The reader is returned on an open connection, like every other method here.
-         drDatosDeLaConsulta = Comando.ExecuteReader
+         drDatosDeLaConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosDeLaConsulta
 
@@ -920,7 +929,7 @@ Namespace clsALVIVIO
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
          ' Returns the rows of sp_VentasExcentas.
-         drDatosDeLaConsulta = Comando.ExecuteReader
+         drDatosDeLaConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosDeLaConsulta
 
@@ -960,7 +969,7 @@ Namespace clsALVIVIO
          Call AbrirConexion(Conexion)
          ' Returns the canceled-sale rows from sp_VentasCanceladas, which the caller must read and
          ' close.
-         drDatosDeLaConsulta = Comando.ExecuteReader
+         drDatosDeLaConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosDeLaConsulta
 
@@ -999,7 +1008,7 @@ Namespace clsALVIVIO
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
          ' Returns the consolidated breakdown rows on an open connection.
-         drDatosDeLaConsulta = Comando.ExecuteReader
+         drDatosDeLaConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosDeLaConsulta
 
@@ -1037,9 +1046,9 @@ Namespace clsALVIVIO
 
          'Abrimos la conexion
          Call AbrirConexion(Conexion)
-         ' Returns the consolidated sum rows. As with every method here, a failure raises out of
-         ' ExecuteReader and nothing is caught.
-         drDatosDeLaConsulta = Comando.ExecuteReader
+         ' Returns the consolidated sum rows. As with every method here, a failure closes the
+         ' connection and raises out of ExecuteReader.
+         drDatosDeLaConsulta = EjecutarLector(Conexion, Comando)
 
          Return drDatosDeLaConsulta
 
@@ -1075,7 +1084,7 @@ Namespace clsALVIVIO
         ' just before execution.
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
     ''' <summary>
@@ -1111,7 +1120,7 @@ Namespace clsALVIVIO
 
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
 
     End Function
    End Class
