@@ -647,8 +647,8 @@ Public Class clsFacturacion
 
     ''' <summary>
     ''' Loads credit-note data through SqlClient, which binds parameters by name, unlike the OleDb
-    ''' methods above. The OleDb connection string is reused, so it must also be accepted by
-    ''' SqlConnection.
+    ''' methods above. The OleDb connection string is reused without its Provider keyword, which
+    ''' SqlConnection does not accept.
     ''' </summary>
     Public Function DSDatosParaNotaDeCredito40(ByVal BDD As String, ByVal SVR As String, ByVal IdNDCE As Integer) As DataSet
         Dim Almacen As Integer = 0
@@ -665,7 +665,7 @@ Public Class clsFacturacion
         PrepararConexion(CnnRG)
         PrepararConexionSAT(CnnSAT)
 
-        Using CnnSrv As New SqlConnection(CnnRG.ConnectionString)
+        Using CnnSrv As New SqlConnection(CnnRG.ConnectionString.Replace("Provider=SqlOleDB;", ""))
             Dim DtAdp As New SqlDataAdapter 'Data adapter que obtiene la informacion del SP
             Dim CMM As New SqlCommand 'Comando vinculado al SP que se va a usar
 
@@ -703,7 +703,7 @@ Public Class clsFacturacion
 
         'obetenemos los datos del almacen si es posible
         If Almacen > 0 Then
-            Using CnnSrv As New SqlConnection(CnnRG.ConnectionString)
+            Using CnnSrv As New SqlConnection(CnnRG.ConnectionString.Replace("Provider=SqlOleDB;", ""))
                 Dim DtAdp As New SqlDataAdapter 'Data adapter que obtiene la informacion del SP
                 Dim CMM As New SqlCommand 'Comando vinculado al SP que se va a usar
 
@@ -721,7 +721,7 @@ Public Class clsFacturacion
 
         'obetenemos los datos del cliente si es posible
         If Cliente > 0 Then
-            Using CnnSrv As New SqlConnection(CnnRG.ConnectionString)
+            Using CnnSrv As New SqlConnection(CnnRG.ConnectionString.Replace("Provider=SqlOleDB;", ""))
 
                 Dim DtAdp As New SqlDataAdapter 'Data adapter que obtiene la informacion del SP
                 Dim CMM As New SqlCommand 'Comando vinculado al SP que se va a usar
@@ -757,7 +757,7 @@ Public Class clsFacturacion
         PrepararConexion(CnnRG)
         PrepararConexionSAT(CnnSAT)
 
-        Using CnnSrv As New SqlConnection(CnnRG.ConnectionString)
+        Using CnnSrv As New SqlConnection(CnnRG.ConnectionString.Replace("Provider=SqlOleDB;", ""))
             Dim DtAdp As New SqlDataAdapter 'Data adapter que obtiene la informacion del SP
             Dim CMM As New SqlCommand 'Comando vinculado al SP que se va a usar
 
