@@ -3,8 +3,8 @@ Imports System.Data.OleDb
 Namespace clsALVIVIO
 Public Class clsMantAddendas
     ''' <summary>
-    ''' The reader is returned on a connection that is still open. The caller owns both, and closing
-    ''' only the reader leaves the connection open.
+    ''' The reader is returned on a connection that is still open. The caller owns the reader, and closing
+    ''' the reader also closes the connection.
     ''' </summary>
     Public Function AgregarAddendaPorCliente(ByVal BDD As String, ByVal SVR As String, ByVal Addenda As Integer, ByVal Cliente As Integer) As OleDbDataReader
         Dim CnnSrv As New OleDbConnection
@@ -20,7 +20,7 @@ Public Class clsMantAddendas
         CmmSrv.Parameters.AddWithValue("@Addenda", Addenda)
         CmmSrv.Parameters.AddWithValue("@Cliente", Cliente)
         AbrirConexion(CnnSrv)
-        Return CmmSrv.ExecuteReader
+        Return CmmSrv.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function EliminarAddendasPorCliente(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer) As OleDbDataReader
@@ -34,7 +34,7 @@ Public Class clsMantAddendas
         PrepararComandoPA(CnnSrv, CmmSrv, "sp_EliminarAddendasPorCliente")
         CmmSrv.Parameters.AddWithValue("@Cliente", Cliente)
         AbrirConexion(CnnSrv)
-        Return CmmSrv.ExecuteReader
+        Return CmmSrv.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
