@@ -19,9 +19,9 @@ Public Class clsMantBancos
         PrepararConexion(CONi)
         PrepararComandoPA(CONi, COMi, "sp_BancosPorNumero")
         AbrirConexion(CONi)
-        ' CONi is never closed in this class. It stays open behind the returned reader, so the
+        ' CONi stays open behind the returned reader and closes when the reader closes, so the
         ' caller owns the reader and must close it.
-        Return COMi.ExecuteReader()
+        Return COMi.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaBancosPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -35,7 +35,7 @@ Public Class clsMantBancos
         PrepararConexion(CONi)
         PrepararComandoPA(CONi, COMi, "sp_BancosPorNombre")
         AbrirConexion(CONi)
-        Return COMi.ExecuteReader()
+        Return COMi.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaDatosBanco(ByVal BDD As String, ByVal SVR As String, ByVal Banco As String) As OleDbDataReader
@@ -52,7 +52,12 @@ Public Class clsMantBancos
         ' the parameter from the .NET value, so this one is sent as text.
         COMi.Parameters.AddWithValue("@Banco", Banco)
         AbrirConexion(CONi)
-        Return COMi.ExecuteReader()
+        Try
+            Return COMi.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
+        Catch
+            CONi.Close()
+            Throw
+        End Try
     End Function
 
     Public Function ConsultaEmisorDeNotasDeCredito(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -66,7 +71,7 @@ Public Class clsMantBancos
         PrepararConexion(CONi)
         PrepararComandoPA(CONi, COMi, "sp_EmisorDeNotasDeCredito")
         AbrirConexion(CONi)
-        Return COMi.ExecuteReader()
+        Return COMi.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarDatosBanco(ByVal BDD As String, ByVal SVR As String, ByVal Banco As Integer, ByVal Descripcion As String, _
@@ -112,7 +117,7 @@ Public Class clsMantBancos
         AbrirConexion(CONi)
         ' Although this writes, it runs through ExecuteReader, so the caller still gets a reader
         ' that must be closed.
-        Return COMi.ExecuteReader()
+        Return COMi.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -153,7 +158,7 @@ Public Class clsMantBancos
         COMi.Parameters.AddWithValue("@Usuario", UsuarioAGrabar)
         COMi.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(CONi)
-        Return COMi.ExecuteReader()
+        Return COMi.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -170,7 +175,7 @@ Public Class clsMantBancos
         COMi.Parameters.AddWithValue("@Banco", Banco)
         AbrirConexion(CONi)
         ' As with the other methods, the caller must close this reader.
-        Return COMi.ExecuteReader()
+        Return COMi.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
 End Class
