@@ -55,10 +55,10 @@ Public Class clsMantCFDI40G
         ' All arguments are bound before AbrirConexion. A conversion failure while building the
         ' parameters therefore throws before AbrirConexion is called.
         AbrirConexion(myConexion)
-        ' ExecuteReader is called without CommandBehavior.CloseConnection, so closing the returned
-        ' reader does not close the connection. Nothing in this method closes either the reader or
+        ' ExecuteReader is called with CommandBehavior.CloseConnection, so closing the returned
+        ' reader also closes the connection. Nothing in this method closes either the reader or
         ' the connection. The caller receives the reader still open and attached to its command.
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
 
@@ -89,7 +89,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Serie", Serie)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
 
@@ -118,7 +118,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Operacion", Operacion)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
 
@@ -149,7 +149,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Consecutivo", Consecutivo)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
 
@@ -178,7 +178,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Operacion", Operacion)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
 
@@ -208,7 +208,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Consecutivo", Consecutivo)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
 
@@ -228,7 +228,7 @@ Public Class clsMantCFDI40G
         gSVR = SVR
         PrepararConexion(myConexion)
 
-        PrepararComandoPA(myConexion, cmdConsulta, "sp_ConsultaDatosInformacionAduanera40XACOS")
+        PrepararComandoPA(myConexion, cmdConsulta, "sp_ConsultaDatosInformacionAduanera40XACOSS")
 
         cmdConsulta.Parameters.AddWithValue("@Almacen", Almacen)
         cmdConsulta.Parameters.AddWithValue("@Caja", Caja)
@@ -237,7 +237,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@SecuenciaIA", SecuenciaIA)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
 
@@ -265,7 +265,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Consecutivo", Consecutivo)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
     End Function
@@ -294,7 +294,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@SecuenciaP", SecuenciaP)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
     End Function
@@ -323,7 +323,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@SecuenciaP", SecuenciaP)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
     End Function
@@ -354,7 +354,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@SecuenciaIA", SecuenciaIA)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
     End Function
@@ -383,7 +383,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Consecutivo", Consecutivo)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
     End Function
 
@@ -411,7 +411,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Secuencia", Secuencia)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
     End Function
@@ -438,7 +438,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Operacion", Operacion)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
     End Function
@@ -463,7 +463,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Consecutivo", Consecutivo)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
     End Function
@@ -490,7 +490,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Operacion", Operacion)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
     End Function
@@ -515,7 +515,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Consecutivo", Consecutivo)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
     End Function
@@ -544,7 +544,7 @@ Public Class clsMantCFDI40G
         cmdConsulta.Parameters.AddWithValue("@Consecutivo", Consecutivo)
 
         AbrirConexion(myConexion)
-        rsConsulta = cmdConsulta.ExecuteReader
+        rsConsulta = cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection)
         Return rsConsulta
 
     End Function
@@ -572,7 +572,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@Folio", Folio)
 
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
         Return rsTrans
 
@@ -630,7 +630,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@RegimenFiscalACuentaTerceros", oProcGenerales.ValidaNulosCampoA(RegimenFiscalACuentaTerceros))
         cmdTrans.Parameters.AddWithValue("@DomicilioFiscalACuentaTerceros", oProcGenerales.ValidaNulosCampoA(DomicilioFiscalACuentaTerceros))
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
         Return rsTrans
 
@@ -666,7 +666,7 @@ Public Class clsMantCFDI40G
 
         AbrirConexion(myConexion)
 
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
         GrabarUUIDRelacionados40G = rsTrans
 
@@ -711,7 +711,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@CodigoQR", CodigoQR)
         cmdTrans.Parameters.AddWithValue("@CadenaOriginal", oProcGenerales.ValidaNulosCampoA(CadenaOriginal))
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
         GrabarDatosComplementoTFD40 = rsTrans
 
 
@@ -750,7 +750,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@SaldoInsoluto", oProcGenerales.ValidaNulosCampoN(ImpSaldoInsoluto, 1))
 
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
         GrabarDatosDoctoRelacionado40PPD = rsTrans
 
@@ -786,7 +786,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(IANumeroDePedimento, 1))
 
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
         GrabarDatosInformacionAduanera40PPD = rsTrans
 
     End Function
@@ -823,7 +823,7 @@ Public Class clsMantCFDI40G
 
         AbrirConexion(myConexion)
 
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
         GrabarDatosParte40PPD = rsTrans
 
     End Function
@@ -884,7 +884,7 @@ Public Class clsMantCFDI40G
 
 
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
         GrabarDatosComplementoPago40PPD = rsTrans
 
@@ -915,7 +915,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@NumeroDePedimento", oProcGenerales.ValidaNulosCampoA(PIANumeroDePedimento, 1))
 
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
         GrabarDatosIAPorParte40PPD = rsTrans
 
 
@@ -960,7 +960,7 @@ Public Class clsMantCFDI40G
 
 
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
         GrabarDatosImpuestosRT40G = rsTrans
 
@@ -993,7 +993,7 @@ Public Class clsMantCFDI40G
 
 
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
         GrabarDatosAdenda40 = rsTrans
 
@@ -1027,7 +1027,7 @@ Public Class clsMantCFDI40G
 
 
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
         GrabarDatosXML40 = rsTrans
 
@@ -1067,7 +1067,10 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@XMLCancelacion", IIf(IsNothing(XMLCancelacion), DBNull.Value, XMLCancelacion))
 
         AbrirConexion(myConexion)
-        cmdTrans.ExecuteReader()
+        rsTrans = cmdTrans.ExecuteReader()
+        rsTrans.Close()
+        myConexion.Close()
+        GrabarPDFyXML40G = True
 
     End Function
 
@@ -1098,9 +1101,9 @@ Public Class clsMantCFDI40G
         ' ConnectionString. The prepared myConexion is used only for that string. End Using
         ' disposes sqlConn on every way out of the block, including when a step throws.
         Using sqlConn As New OleDb.OleDbConnection(myConexion.ConnectionString)
-            sqlConn.BeginTransaction()
-
             AbrirConexion(sqlConn)
+            Dim sqlTrans As OleDb.OleDbTransaction = sqlConn.BeginTransaction()
+
             Try
 
 
@@ -1110,19 +1113,21 @@ Public Class clsMantCFDI40G
                 ' written against this header's key. Keep the header first when adding or
                 ' reordering steps.
                 PrepararComandoPA(sqlConn, sqlCmd, "sp_GrabarDatosComprobante40")
+                sqlCmd.Transaction = sqlTrans
                 sqlCmd.Parameters.AddWithValue("@Almacen", Almacen)
                 sqlCmd.Parameters.AddWithValue("@Caja", Caja)
                 sqlCmd.Parameters.AddWithValue("@Operacion", Operacion)
                 sqlCmd.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 sqlCmd.Parameters.AddWithValue("@TipoDeFactura", TipoDeFactura)
-                ' Each command is disposed right after its ExecuteReader and a new one is built
+                ' Each command is disposed right after it runs and a new one is built
                 ' for the next procedure. Parameters from one step therefore never carry into the
                 ' next.
-                sqlCmd.ExecuteReader()
+                sqlCmd.ExecuteNonQuery()
                 sqlCmd.Dispose()
 
                 sqlCmd = New OleDb.OleDbCommand
                 PrepararComandoPA(sqlConn, sqlCmd, "sp_GrabarDatosConceptos40")
+                sqlCmd.Transaction = sqlTrans
                 sqlCmd.Parameters.AddWithValue("@Almacen", Almacen)
                 sqlCmd.Parameters.AddWithValue("@Caja", Caja)
                 sqlCmd.Parameters.AddWithValue("@Operacion", Operacion)
@@ -1137,11 +1142,12 @@ Public Class clsMantCFDI40G
                 sqlCmd.Parameters.AddWithValue("@valorUnitario", oProcGenerales.ValidaNulosCampoN(cValorUnitario))
                 sqlCmd.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(cImporte))
                 sqlCmd.Parameters.AddWithValue("@cuentaPredial", oProcGenerales.ValidaNulosCampoA(cCuentaPredial))
-                sqlCmd.ExecuteReader()
+                sqlCmd.ExecuteNonQuery()
                 sqlCmd.Dispose()
 
                 sqlCmd = New OleDb.OleDbCommand
                 PrepararComandoPA(sqlConn, sqlCmd, "sp_GrabarDatosInformacionAduanera40")
+                sqlCmd.Transaction = sqlTrans
                 sqlCmd.Parameters.AddWithValue("@Almacen", Almacen)
                 sqlCmd.Parameters.AddWithValue("@Caja", Caja)
                 sqlCmd.Parameters.AddWithValue("@Operacion", Operacion)
@@ -1150,11 +1156,12 @@ Public Class clsMantCFDI40G
                 sqlCmd.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(IANumero, True))
                 sqlCmd.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(IAFecha, True))
                 sqlCmd.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(IAAduana, True))
-                sqlCmd.ExecuteReader()
+                sqlCmd.ExecuteNonQuery()
                 sqlCmd.Dispose()
 
                 sqlCmd = New OleDb.OleDbCommand
                 PrepararComandoPA(sqlConn, sqlCmd, "sp_GrabarDatosParte40")
+                sqlCmd.Transaction = sqlTrans
                 sqlCmd.Parameters.AddWithValue("@Almacen", Almacen)
                 sqlCmd.Parameters.AddWithValue("@Caja", Caja)
                 sqlCmd.Parameters.AddWithValue("@Operacion", Operacion)
@@ -1166,11 +1173,12 @@ Public Class clsMantCFDI40G
                 sqlCmd.Parameters.AddWithValue("@PDescripcion", oProcGenerales.ValidaNulosCampoA(PDescripcion, True))
                 sqlCmd.Parameters.AddWithValue("@PValorUnitario", oProcGenerales.ValidaNulosCampoN(PValorUnitario))
                 sqlCmd.Parameters.AddWithValue("@PImporte", oProcGenerales.ValidaNulosCampoN(PImporte))
-                sqlCmd.ExecuteReader()
+                sqlCmd.ExecuteNonQuery()
                 sqlCmd.Dispose()
 
                 sqlCmd = New OleDb.OleDbCommand
                 PrepararComandoPA(sqlConn, sqlCmd, "sp_GrabarDatosPInformacionAduanera40")
+                sqlCmd.Transaction = sqlTrans
                 sqlCmd.Parameters.AddWithValue("@Almacen", Almacen)
                 sqlCmd.Parameters.AddWithValue("@Caja", Caja)
                 sqlCmd.Parameters.AddWithValue("@Operacion", Operacion)
@@ -1184,11 +1192,12 @@ Public Class clsMantCFDI40G
                 sqlCmd.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(PIANumero, True))
                 sqlCmd.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(PIAFecha, True))
                 sqlCmd.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(PIAAduana, True))
-                sqlCmd.ExecuteReader()
+                sqlCmd.ExecuteNonQuery()
                 sqlCmd.Dispose()
 
                 sqlCmd = New OleDb.OleDbCommand
                 PrepararComandoPA(sqlConn, sqlCmd, "sp_GrabarDatosImpuestosRT40")
+                sqlCmd.Transaction = sqlTrans
                 sqlCmd.Parameters.AddWithValue("@Almacen", Almacen)
                 sqlCmd.Parameters.AddWithValue("@Caja", Caja)
                 sqlCmd.Parameters.AddWithValue("@Operacion", Operacion)
@@ -1200,21 +1209,23 @@ Public Class clsMantCFDI40G
                 sqlCmd.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(iImpuesto, True))
                 sqlCmd.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(iTasa))
                 sqlCmd.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(iImporte, True))
-                sqlCmd.ExecuteReader()
+                sqlCmd.ExecuteNonQuery()
                 sqlCmd.Dispose()
 
                 sqlCmd = New OleDb.OleDbCommand
                 PrepararComandoPA(sqlConn, sqlCmd, "sp_GrabarDatosAdenda40")
+                sqlCmd.Transaction = sqlTrans
                 sqlCmd.Parameters.AddWithValue("@Almacen", Almacen)
                 sqlCmd.Parameters.AddWithValue("@Caja", Caja)
                 sqlCmd.Parameters.AddWithValue("@Operacion", Operacion)
                 sqlCmd.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 sqlCmd.Parameters.AddWithValue("@Adenda", oProcGenerales.ValidaNulosCampoA(Adenda, True))
-                sqlCmd.ExecuteReader()
+                sqlCmd.ExecuteNonQuery()
                 sqlCmd.Dispose()
 
                 sqlCmd = New OleDb.OleDbCommand
                 PrepararComandoPA(sqlConn, sqlCmd, "sp_GrabarDatosXML40")
+                sqlCmd.Transaction = sqlTrans
                 sqlCmd.Parameters.AddWithValue("@Almacen", Almacen)
                 sqlCmd.Parameters.AddWithValue("@Caja", Caja)
                 sqlCmd.Parameters.AddWithValue("@Operacion", Operacion)
@@ -1222,11 +1233,13 @@ Public Class clsMantCFDI40G
                 ' XML is passed with no null handling here as well, so its OleDb type follows the
                 ' runtime value.
                 sqlCmd.Parameters.AddWithValue("@XML", XML)
-                sqlCmd.ExecuteReader()
+                sqlCmd.ExecuteNonQuery()
                 sqlCmd.Dispose()
+                sqlTrans.Commit()
 
             Catch ex As Exception
-
+                sqlTrans.Rollback()
+                Throw
             End Try
 
         End Using
@@ -1289,7 +1302,7 @@ Public Class clsMantCFDI40G
 
 
         AbrirConexion(myConexion)
-        rsTrans = cmdTrans.ExecuteReader
+        rsTrans = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
         RegrabarDatosComprobante40G = rsTrans
 
 
@@ -1328,7 +1341,7 @@ Public Class clsMantCFDI40G
 
 
         AbrirConexion(myConexion)
-        RegrabarDatosEmisor40G = cmdTrans.ExecuteReader
+        RegrabarDatosEmisor40G = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
 
     End Function
@@ -1365,7 +1378,7 @@ Public Class clsMantCFDI40G
 
 
         AbrirConexion(myConexion)
-        RegrabarDatosReceptor40G = cmdTrans.ExecuteReader
+        RegrabarDatosReceptor40G = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
 
     End Function
@@ -1398,7 +1411,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@totalImpuestosTrasladados", oProcGenerales.ValidaNulosCampoN(totalImpuestosTrasladados))
 
         AbrirConexion(myConexion)
-        RegrabarDatosTotalImpuestos40 = cmdTrans.ExecuteReader
+        RegrabarDatosTotalImpuestos40 = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -1440,7 +1453,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@CadenaOriginal", oProcGenerales.ValidaNulosCampoA(CadenaOriginal, 0))
 
         AbrirConexion(myConexion)
-        RegrabarDatosComplementoTFD40G = cmdTrans.ExecuteReader
+        RegrabarDatosComplementoTFD40G = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
 
     End Function
@@ -1483,7 +1496,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@IT_importe", oProcGenerales.ValidaNulosCampoN(IT_Importe))
 
         AbrirConexion(myConexion)
-        RegrabarDatosConceptos40 = cmdTrans.ExecuteReader
+        RegrabarDatosConceptos40 = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
 
     End Function
@@ -1520,7 +1533,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(IAAduana, True))
 
         AbrirConexion(myConexion)
-        RegrabarDatosInformacionAduanera40 = cmdTrans.ExecuteReader
+        RegrabarDatosInformacionAduanera40 = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
 
     End Function
@@ -1558,7 +1571,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@PImporte", oProcGenerales.ValidaNulosCampoN(PImporte))
 
         AbrirConexion(myConexion)
-        RegrabarDatosParte40 = cmdTrans.ExecuteReader
+        RegrabarDatosParte40 = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -1594,7 +1607,7 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(IAAduana, True))
 
         AbrirConexion(myConexion)
-        RegrabarDatosPInformacionAduanera40 = cmdTrans.ExecuteReader
+        RegrabarDatosPInformacionAduanera40 = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -1623,14 +1636,13 @@ Public Class clsMantCFDI40G
         cmdTrans.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmdTrans.Parameters.AddWithValue("@Secuencia", Secuencia)
         cmdTrans.Parameters.AddWithValue("@SecuenciaRT", SecuenciaRT)
-        cmdTrans.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmdTrans.Parameters.AddWithValue("@TipoDeImpuesto", TipoDeImpuesto)
         cmdTrans.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(impuesto, True))
         cmdTrans.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(tasa))
         cmdTrans.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(importe, True))
 
         AbrirConexion(myConexion)
-        RegrabarDatosImpuestosRT40 = cmdTrans.ExecuteReader
+        RegrabarDatosImpuestosRT40 = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -1660,7 +1672,7 @@ Public Class clsMantCFDI40G
 
 
         AbrirConexion(myConexion)
-        RegrabarDatosAdenda40 = cmdTrans.ExecuteReader
+        RegrabarDatosAdenda40 = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -1692,7 +1704,7 @@ Public Class clsMantCFDI40G
 
 
         AbrirConexion(myConexion)
-        RegrabarDatosXML40 = cmdTrans.ExecuteReader
+        RegrabarDatosXML40 = cmdTrans.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
