@@ -59,7 +59,7 @@ Public Class clsMantCXP
         AbrirConexion(CN)
         ' The reader is returned while the command's connection is still open, so the caller must
         ' read it and then close it.
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
 
     ''' <summary>
@@ -86,7 +86,7 @@ Public Class clsMantCXP
         CM.Parameters.AddWithValue("@Usuario", Usuario)
         CM.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
 
     ''' <summary>
@@ -120,7 +120,7 @@ Public Class clsMantCXP
                IIf(Year(CDate(APartirDe)) = 1, DBNull.Value, APartirDe))
         CM.Parameters.AddWithValue("@TotalAPagar", TotalAPagar)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
 
     ''' <summary>
@@ -193,7 +193,7 @@ Public Class clsMantCXP
         CM.Parameters.AddWithValue("@Moneda", Moneda)
         CM.Parameters.AddWithValue("@TipoDeCambio", TipoDeCambio)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
 
     ''' <summary>
@@ -216,7 +216,7 @@ Public Class clsMantCXP
         CM.Parameters.AddWithValue("@Importe", Importe)
         CM.Parameters.AddWithValue("@TipoDeCambio", TipoDeCambio)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
 
     ''' <summary>
@@ -323,7 +323,7 @@ Public Class clsMantCXP
         PrepararComandoPA(CN, CM, "sp_ConsultaCuentaPorPagar")
         CM.Parameters.AddWithValue("@Cuenta", Cuenta)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
     Public Function ConsultaProductosPorCuenta(ByVal BDD As String, ByVal SVR As String, _
                                                ByVal Proveedor As Integer, ByVal Cuenta As Integer) As OleDbDataReader
@@ -339,7 +339,7 @@ Public Class clsMantCXP
         CM.Parameters.AddWithValue("@Proveedor", Proveedor)
         CM.Parameters.AddWithValue("@Cuenta", Cuenta)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
     ''' <summary>
     ''' Rewrites one instalment of a supplier's payment schedule, together with any payment recorded
@@ -377,7 +377,7 @@ Public Class clsMantCXP
         ' FechaDeActualizacion arrives as a String here and is passed on unconverted.
         CM.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
     ''' <summary>
     ''' Rewrites the details of a payment already made on one account of a supplier.
@@ -412,7 +412,7 @@ Public Class clsMantCXP
         CM.Parameters.AddWithValue("@Usuario", Usuario)
         CM.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
     ''' <summary>
     ''' Deletes the payment schedule of one supplier account.
@@ -431,7 +431,7 @@ Public Class clsMantCXP
         CM.Parameters.AddWithValue("@Proveedor", Proveedor)
         CM.Parameters.AddWithValue("@Cuenta", Cuenta)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
     ''' <summary>
     ''' Returns only the payables summary, table "ResumenCXP" (overdue, due today, due later).
@@ -501,7 +501,7 @@ Public Class clsMantCXP
         PrepararComandoPA(CN, CM, "sp_ConsultaPagosPorCompra")
         CM.Parameters.AddWithValue("@IdCompra", IdCompra)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
     End Function
 
     ''' <summary>
@@ -522,7 +522,16 @@ Public Class clsMantCXP
         CM.Parameters.AddWithValue("@Cuenta", Cuenta)
         CM.Parameters.AddWithValue("@NumeroDePago", NumeroDePago)
         AbrirConexion(CN)
-        Return CM.ExecuteReader()
+        Return EjecutarLector(CN, CM)
+    End Function
+
+    Private Function EjecutarLector(ByVal CN As OleDbConnection, ByVal CM As OleDbCommand) As OleDbDataReader
+        Try
+            Return CM.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            CN.Close()
+            Throw
+        End Try
     End Function
 End Class
 End Namespace
