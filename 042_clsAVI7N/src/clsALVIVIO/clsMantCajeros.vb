@@ -31,8 +31,9 @@ Public Class clsMantCajeros
 
         AbrirConexion(MiConexion)
 
-        ' The connection is left open here. The caller must read and close the returned reader.
-        Return MiComando.ExecuteReader
+        ' The connection is left open here. The caller must read and close the returned reader,
+        ' which also closes the connection.
+        Return MiComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function UsuariosAsignadosAUnaCaja(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer) As OleDbDataReader
         Dim MiConexion As New OleDbConnection
