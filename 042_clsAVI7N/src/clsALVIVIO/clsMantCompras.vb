@@ -38,7 +38,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@FechaCaptura", FC)
         oCmd.Parameters.AddWithValue("@FechaSurtido", FS)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsultaCompra(ByVal BDD As String, ByVal SVR As String, ByVal IdCompra As Integer) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -49,7 +49,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_ConsultaCompra")
         oCmd.Parameters.AddWithValue("@IdCompra", IdCompra)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function DSConsultaCompraCompleta(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer) As DataSet
         Dim DS As New DataSet
@@ -158,7 +158,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompra", IdCompraE)
         oCmd.Parameters.AddWithValue("@IdCompra", IdCompraD)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function DSConsultaCompraPorTraspaso(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer) As DataSet
         Dim DS As New DataSet
@@ -192,7 +192,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_FacturasPorProducto")
         oCmd.Parameters.AddWithValue("@Producto", PRO)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function DSConsultaProductosParaTraspaso(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer) As DataSet
         Dim DS As New DataSet
@@ -221,7 +221,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_ConsultaProductosPorCompra")
         oCmd.Parameters.AddWithValue("@IdCompra", IdCompra)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsultaImpuestosPorProductosDeCompra(ByVal BDD As String, ByVal SVR As String, ByVal IdCompra As Integer) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -232,7 +232,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_ConsultaImpuestosPorProductoDeCompra")
         oCmd.Parameters.AddWithValue("@IdCompra", IdCompra)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns a DataSet that holds an "Impuestos" table only when the procedure returned rows.
@@ -256,6 +256,8 @@ Public Class clsMantCompras
             DS.Tables.Add("Impuestos")
             DS.Tables("Impuestos").Load(oRs)
         End If
+        oRs.Close()
+        oConn.Close()
         Return DS
     End Function
     Public Function ConsultaProductosPorCodigoAlterno(ByVal BDD As String, ByVal SVR As String, ByVal Producto As Object) As OleDbDataReader
@@ -267,7 +269,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_ConsultaProductosPorCodigoAlterno")
         oCmd.Parameters.AddWithValue("@Producto", Producto)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsultaProductosPorProducto(ByVal BDD As String, ByVal SVR As String, ByVal Producto As String) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -278,7 +280,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_ConsultaProductosPorProducto")
         oCmd.Parameters.AddWithValue("@Producto", Producto)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function DatosProducto(ByVal BDD As String, ByVal SVR As String, ByVal Producto As String) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -289,7 +291,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_DatosProductoSinExistencia")
         oCmd.Parameters.AddWithValue("@Producto", Producto)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function DatosProductoIdCompraD(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal IdCompraD As Integer) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -301,7 +303,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         oCmd.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function DatosSubProductoIdCompraD(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal IdCompraD As Integer) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -313,7 +315,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         oCmd.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function DatosProductoIdCompraEyProducto(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal Producto As String) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -325,7 +327,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         oCmd.Parameters.AddWithValue("@Producto", Producto)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function NombreDelProducto(ByVal BDD As String, ByVal SVR As String, ByVal Producto As String) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -336,7 +338,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_NombreDelProducto")
         oCmd.Parameters.AddWithValue("@Producto", Producto)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ObtenerFotografia(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal IdCompraD As Integer) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -348,7 +350,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         oCmd.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ObtenerNumeroIdCompraE(ByVal BDD As String, ByVal SVR As String, ByVal ALM As Integer, ByVal TDD As String, ByVal DOC As Integer, ByVal USR As String, ByVal IdCompraEO As Object) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -365,7 +367,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Usuario", USR)
         oCmd.Parameters.AddWithValue("@IdCompraEO", IdCompraEO)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Only the header id and TotalSurtido are sent. Any date written is set by
@@ -381,7 +383,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         oCmd.Parameters.AddWithValue("@TotalSurtido", TotalSurtido)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 #Region "MOVIMIENTOS DE CARGA DE COMPRAS DE MERCANCIA"
     Public Function RegistrarCompraEncabezado(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Proveedor As Integer, ByVal TipoDeDocumento As String, ByVal ViaXML As Boolean, _
@@ -411,7 +413,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@TotalSurtido", TotalSurido)
         oCmd.Parameters.AddWithValue("@FechaFactura", FechaFactura)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Same parameters as RegistrarCompraEncabezado minus Proveedor. Because binding is positional,
@@ -440,7 +442,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@TotalSurtido", TotalSurido)
         oCmd.Parameters.AddWithValue("@FechaFactura", FechaFactura)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ActualizarRegistroCompraEncabezado(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal Almacen As Integer, ByVal Proveedor As Integer, _
                                                         ByVal TipoDeDocumento As String, ByVal ViaXML As Boolean, ByVal Fecha As Date, ByVal SFactura As Object, ByVal NFactura As Object, _
@@ -489,7 +491,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         oCmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegistrarCompraDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, _
@@ -505,7 +507,7 @@ Public Class clsMantCompras
         ' Surrounding spaces are removed, so " AB12 " is sent as "AB12".
         oCmd.Parameters.AddWithValue("@Producto", Producto.ToString.Trim)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ActualizarRegistroCompraDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal IdCompraD As Integer, ByVal NoIdentificacion As Object, _
                                                 ByVal Producto As String, ByVal Descripcion As String, ByVal ClaveProdServ As Object, ByVal ProductoPP As Boolean, _
@@ -570,15 +572,15 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraEO", IdCompraEO)
         oCmd.Parameters.AddWithValue("@IdCompraDO", IdCompraDO)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegrabarFotografia(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As String, ByVal IdCompraD As Integer, ByVal Fotografia As Object) As OleDbDataReader
         gBDD = BDD : gSVR = SVR
         Dim oConn As New OleDbConnection
         Dim oCmd As New OleDbCommand
-        Dim MyImage As Object = Nothing
-        ' Both Nothing and DBNull leave MyImage as Nothing, so @Fotografia gets a null Value in
-        ' either case. Any other object, such as a byte array, is passed as it is.
+        Dim MyImage As Object = DBNull.Value
+        ' Both Nothing and DBNull leave MyImage as DBNull.Value, so @Fotografia is sent as a
+        ' database null in either case. Any other object, such as a byte array, is passed as it is.
         If Not IsNothing(Fotografia) AndAlso Not IsDBNull(Fotografia) Then
             MyImage = Fotografia
         End If
@@ -589,7 +591,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         oCmd.Parameters.AddWithValue("@Fotografia", MyImage)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function CopiarPreciosDelProducto(ByVal BDD As String, ByVal SVR As String, ByVal ProductoNuevo As String, ByVal ProductoAnterior As String) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -601,7 +603,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@ProductoNuevo", ProductoNuevo)
         oCmd.Parameters.AddWithValue("@ProductoAnterior", ProductoAnterior)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Porcentaje has no ByVal keyword, but Visual Basic passes it by value by default, the same as
@@ -629,7 +631,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@TipoCambio", TipoCambio)
 
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 #End Region
 #Region "CARGAR DEVOLUCION A PROVEEDOR"
@@ -647,7 +649,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Motivo", Motivo)
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function GrabarDevolucionD(ByVal BDD As String, ByVal SVR As String, ByVal IdDevolucionE As Integer, ByVal IdCompraEO As Integer, ByVal IdCompraDO As Integer, _
@@ -668,7 +670,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@CostoMN", Costo)
         oCmd.Parameters.AddWithValue("@PorcentajeDescuentoMN", PorcentajeDescuento)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function RegrabarDevolucionE(ByVal BDD As String, ByVal SVR As String, ByVal IdDevolucionE As Integer, ByVal Fecha As Object, ByVal IdCompraEO As Integer, _
@@ -686,7 +688,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Motivo", Motivo)
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function RegrabarDevolucionD(ByVal BDD As String, ByVal SVR As String, ByVal IdDevolucionE As Integer, ByVal IdDevolucionD As Integer, ByVal IdCompraEO As Integer, ByVal IdCompraDO As Integer, _
@@ -706,7 +708,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@CostoMN", Costo)
         oCmd.Parameters.AddWithValue("@PorcentajeDescuentoMN", PorcentajeDescuento)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function BorrarDevolucionD(ByVal BDD As String, ByVal SVR As String, ByVal IdDevolucionE As Integer, ByVal IdDevolucionD As Integer) As OleDbDataReader
@@ -720,7 +722,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdDevolucionE", IdDevolucionE)
         oCmd.Parameters.AddWithValue("@IdDevolucionD", IdDevolucionD)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 #End Region
@@ -747,7 +749,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         oCmd.Parameters.AddWithValue("@IdCompraEO", IdCompraEO)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -769,7 +771,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraDO", IdCompraDO)
         oCmd.Parameters.AddWithValue("@Cantidad", Cantidad)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function RegrabarTraspasoE(ByVal BDD As String, ByVal SVR As String, ByVal IdTraspasoE As Integer, ByVal Usuario As String) As OleDbDataReader
@@ -782,7 +784,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdTraspasoE", IdTraspasoE)
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegrabarTraspasoD(ByVal BDD As String, ByVal SVR As String, ByVal IdTraspasoE As Integer, ByVal IdTraspasoD As Integer, _
                                       ByVal Cantidad As Decimal, ByVal Usuario As String) As OleDbDataReader
@@ -800,7 +802,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Cantidad", Cantidad)
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 #End Region
@@ -826,7 +828,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         oCmd.Parameters.AddWithValue("@Proveedor", Proveedor)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function GrabarConversionD(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal IdCompraEO As Integer, ByVal IdCompraDO As Integer, _
@@ -843,7 +845,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraDO", IdCompraDO)
         oCmd.Parameters.AddWithValue("@Cantidad", Cantidad)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function RegrabarConversionE(ByVal BDD As String, ByVal SVR As String, ByVal IdConversionE As Integer, ByVal Usuario As String) As OleDbDataReader
@@ -856,7 +858,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdConversionE", IdConversionE)
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegrabarConversionD(ByVal BDD As String, ByVal SVR As String, ByVal IdConversionE As Integer, ByVal IdConversionD As Integer, _
                                      ByVal Cantidad As Decimal, ByVal Usuario As String) As OleDbDataReader
@@ -874,7 +876,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Cantidad", Cantidad)
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function ActualizarConversionER(ByVal BDD As String, ByVal SVR As String, ByVal IdConversionE As Integer, ByVal AlmacenOrigen As Integer, _
@@ -899,7 +901,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraEO", IdCompraEO)
         oCmd.Parameters.AddWithValue("@IdCompraDO", IdCompraDO)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function ActualizarConversionDR(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal IdCompraEO As Integer, _
@@ -918,7 +920,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraDO", IdCompraDO)
         oCmd.Parameters.AddWithValue("@Cantidad", Cantidad)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -944,7 +946,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         oCmd.Parameters.AddWithValue("@IdCompraEO", IdCompraEO)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function ActualizarConversionDA(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal IdCompraEO As Integer, ByVal IdCompraDO As Integer,
@@ -961,7 +963,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraDO", IdCompraDO)
         oCmd.Parameters.AddWithValue("@Cantidad", Cantidad)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 #End Region
@@ -992,7 +994,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         oCmd.Parameters.AddWithValue("@IdCompraEO", IdCompraEO)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -1014,7 +1016,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraDO", IdCompraDO)
         oCmd.Parameters.AddWithValue("@Cantidad", Cantidad)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -1032,7 +1034,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraEO", IdCompraEO)
         oCmd.Parameters.AddWithValue("@IdCompraDO", IdCompraDO)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function RegrabarSubdivisionE(ByVal BDD As String, ByVal SVR As String, ByVal IdSubdivisionE As Integer, ByVal Usuario As String) As OleDbDataReader
@@ -1047,7 +1049,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdTraspasoE", IdSubdivisionE)
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegrabarSubdivisionD(ByVal BDD As String, ByVal SVR As String, ByVal IdSubdivisionE As Integer, ByVal IdSubdivisionD As Integer,
                                       ByVal Cantidad As Decimal, ByVal Usuario As String) As OleDbDataReader
@@ -1063,7 +1065,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Cantidad", Cantidad)
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function MarcarSubdivisionProcesada(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal IdCompraD As Integer) As OleDbDataReader
@@ -1076,7 +1078,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         oCmd.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 #End Region
@@ -1094,7 +1096,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_BorrarCompra")
         oCmd.Parameters.AddWithValue("@IdCompra", IdCompra)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns True only when the first row's Resultado is exactly "OK". "NOK", any other value, no
@@ -1130,6 +1132,9 @@ Public Class clsMantCompras
             End If
         Catch ex As Exception
             bolResultado = False
+        Finally
+            If oRs IsNot Nothing Then oRs.Close()
+            oConn.Close()
         End Try
 
         Return bolResultado
@@ -1162,6 +1167,9 @@ Public Class clsMantCompras
             End If
         Catch ex As Exception
             bolResultado = False
+        Finally
+            If oRs IsNot Nothing Then oRs.Close()
+            oConn.Close()
         End Try
 
         Return bolResultado
@@ -1181,7 +1189,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompra)
         oCmd.Parameters.AddWithValue("@IdCompraD", IdDetalle)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Takes only the purchase id, so every line of that purchase is in scope for
@@ -1196,7 +1204,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_BorrarProductosDeCompra")
         oCmd.Parameters.AddWithValue("@IdCompra", IdCompra)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Same result contract as BorrarRegistro. The kit component is identified by IdCompraE,
@@ -1227,6 +1235,9 @@ Public Class clsMantCompras
             End If
         Catch ex As Exception
             bolResultado = False
+        Finally
+            If oRs IsNot Nothing Then oRs.Close()
+            oConn.Close()
         End Try
 
         Return bolResultado
@@ -1277,7 +1288,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@UUID", UUID)
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -1318,7 +1329,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
 
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -1340,7 +1351,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Porcentaje", Porcentaje)
         oCmd.Parameters.AddWithValue("@EliminarRegistros", EliminarRegistros)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function MarcarCompraIngresada(ByVal BDD As String, ByVal SVR As String, ByVal IdCompra As Integer, ByVal Situacion As String, ByVal Usuario As String, ByVal FechaDeActualizacion As Date) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -1354,7 +1365,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@UsuarioIngreso", Usuario)
         oCmd.Parameters.AddWithValue("@FechaIngreso", FechaDeActualizacion)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function IngresarCompraDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdCompra As Integer, ByVal IdDetalle As Integer, ByVal Descripcion As String, _
                                           ByVal ClaveProdServ As Object, ByVal ClaveUnidad As Object, ByVal Afectacion As String, ByVal ProductoLocal As Object, _
@@ -1383,7 +1394,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         oCmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Marca, Departamento and Familia are Integer here, unlike the Object arguments in
@@ -1415,7 +1426,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         oCmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1438,18 +1449,23 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@SFactura", SFactura)
         oCmd.Parameters.AddWithValue("@NFactura", NFactura)
         Call AbrirConexion(oConn)
-        oRs = oCmd.ExecuteReader
-        If oRs.HasRows Then
-            oRs.Read()
-            ' IsNumeric reports False for DBNull, so a null Resultado leaves iResultado at 0
-            ' instead of failing the conversion.
-            If IsNumeric(oRs.Item("Resultado")) Then
-                ' The implicit conversion to Integer rounds half to even: "2.5" gives 2, "3.5"
-                ' gives 4, "7.2" gives 7. Numeric text outside the Integer range throws
-                ' OverflowException here, and this method has no Try.
-                iResultado = oRs.Item("Resultado")
+        Try
+            oRs = oCmd.ExecuteReader
+            If oRs.HasRows Then
+                oRs.Read()
+                ' IsNumeric reports False for DBNull, so a null Resultado leaves iResultado at 0
+                ' instead of failing the conversion.
+                If IsNumeric(oRs.Item("Resultado")) Then
+                    ' The implicit conversion to Integer rounds half to even: "2.5" gives 2, "3.5"
+                    ' gives 4, "7.2" gives 7. Numeric text outside the Integer range throws
+                    ' OverflowException here, and this method does not catch it.
+                    iResultado = oRs.Item("Resultado")
+                End If
             End If
-        End If
+        Finally
+            If oRs IsNot Nothing Then oRs.Close()
+            oConn.Close()
+        End Try
 
         Return iResultado
     End Function
@@ -1466,7 +1482,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_VerificaExistenciaDelProducto")
         oCmd.Parameters.AddWithValue("@Producto", Producto)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 #End Region
@@ -1482,7 +1498,7 @@ Public Class clsMantCompras
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         oCmd.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -1587,7 +1603,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_ConsultaPagoCompra")
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         Call AbrirConexion(oConn)
-        Using Rs As OleDbDataReader = oCmd.ExecuteReader
+        Using Rs As OleDbDataReader = oCmd.ExecuteReader(CommandBehavior.CloseConnection)
             Return Rs.Read() AndAlso CInt(Rs("Pagos")) > 0
         End Using
     End Function
@@ -1605,7 +1621,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_ExistenProductosSPEnLaVenta")
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         Call AbrirConexion(oConn)
-        Using Rs As OleDbDataReader = oCmd.ExecuteReader
+        Using Rs As OleDbDataReader = oCmd.ExecuteReader(CommandBehavior.CloseConnection)
             If Rs.Read() Then Return CInt(Rs("Productos"))
         End Using
         Return 0
@@ -1624,7 +1640,7 @@ Public Class clsMantCompras
         Call PrepararComandoPA(oConn, oCmd, "sp_ConciliarOrdenDeCompraYVentaPSP")
         oCmd.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         Call AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
