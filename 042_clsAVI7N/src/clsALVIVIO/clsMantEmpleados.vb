@@ -27,9 +27,9 @@ Public Class clsMantEmpleados
 
         Call AbrirConexion(Connection)
         ' The connection is left open and the reader goes to the caller, who owns it and must
-        ' close it. ExecuteReader is called without CommandBehavior.CloseConnection, so closing
-        ' the reader does not close the connection.
-        Return Command.ExecuteReader()
+        ' close it. ExecuteReader is called with CommandBehavior.CloseConnection, so closing
+        ' the reader also closes the connection.
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaClientesPorAlmacen(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As OleDbDataReader
@@ -45,7 +45,7 @@ Public Class clsMantEmpleados
         ' Almacen is bound directly as an Integer, with no null helper.
         Command.Parameters.AddWithValue("@Almacen", Almacen)
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function DSInformacionGeneralEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal FechaDeProceso As Date) As DataSet
@@ -90,7 +90,7 @@ Public Class clsMantEmpleados
         PrepararComandoPA(Connection, Command, "sp_DatosEmpleado")
         Command.Parameters.AddWithValue("@Empleado", Empleado)
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -108,7 +108,7 @@ Public Class clsMantEmpleados
         ' search string.
         Command.Parameters.AddWithValue("@CadenaDeBusqueda", oProcGenerales.ValidaNulosCampoA(Nombre, True))
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -163,7 +163,7 @@ Public Class clsMantEmpleados
         Command.Parameters.AddWithValue("@MotivoBaja", MotivoBaja)
         Command.Parameters.AddWithValue("@Perfil", Perfil)
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarDatosEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Nombre As String, ByVal ApellidoPaterno As Object, ByVal ApellidoMaterno As Object, ByVal Calle As String, ByVal NoExterior As Object, ByVal NoInterior As Object, ByVal Pais As String, ByVal Estado As String, ByVal Municipio As String, ByVal Colonia As String, ByVal CodigoPostal As Object, ByVal Telefono As Object, ByVal Celular As Object, ByVal email1 As Object, ByVal RFC As Object, ByVal CURP As Object, ByVal NSS As Object, ByVal Licencia As Object, ByVal VigenciaLicencia As Object, ByVal FactorRH As Object, ByVal NotificarA As Object, ByVal TelefonoNotificar As Object, ByVal CelularNotificar As Object, ByVal Almacen As Integer, ByVal Plaza As Integer, ByVal TipoEmpleado As Integer, ByVal PorcComision As Decimal, ByVal FechaIngreso As Object, ByVal Horario As Integer, ByVal Activo As Boolean, ByVal FechaBaja As Object, ByVal MotivoBaja As Object, ByVal Perfil As Object) As OleDbDataReader
@@ -214,7 +214,7 @@ Public Class clsMantEmpleados
         Command.Parameters.AddWithValue("@MotivoBaja", oProcGenerales.ValidaNulosCampoN(MotivoBaja, True))
         Command.Parameters.AddWithValue("@Perfil", oProcGenerales.ValidaNulosCampoA(Perfil, True))
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarFotografia(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Fotografia As Object, ByVal ExtensionDeLaFoto As Object) As OleDbDataReader
@@ -234,7 +234,7 @@ Public Class clsMantEmpleados
         Command.Parameters.AddWithValue("@Fotografia", Fotografia)
         Command.Parameters.AddWithValue("@ExtensionDeLaFoto", oProcGenerales.ValidaNulosCampoA(ExtensionDeLaFoto, True))
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -254,7 +254,7 @@ Public Class clsMantEmpleados
         ' runtime type go straight to the procedure.
         Command.Parameters.AddWithValue("@Bitacora", Bitacora)
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function BorrarEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer) As OleDbDataReader
         gBDD = BDD
@@ -271,7 +271,7 @@ Public Class clsMantEmpleados
         Call AbrirConexion(Connection)
         ' The delete runs when ExecuteReader is called. The returned reader still has to be closed
         ' by the caller.
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function BorrarCuentaFinanciera(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Registro As Integer) As OleDbDataReader
@@ -289,7 +289,7 @@ Public Class clsMantEmpleados
         Command.Parameters.AddWithValue("@Empleado", oProcGenerales.ValidaNulosCampoN(Empleado, True))
         Command.Parameters.AddWithValue("@Registro", oProcGenerales.ValidaNulosCampoN(Registro, True))
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaCuentasFinancieras(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer) As OleDbDataReader
@@ -304,7 +304,7 @@ Public Class clsMantEmpleados
         PrepararComandoPA(Connection, Command, "sp_ConsultaCuentasFinancierasEmpleado")
         Command.Parameters.AddWithValue("@Empleado", oProcGenerales.ValidaNulosCampoN(Empleado, True))
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaCuentasFinancierasXBanco(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Banco As String) As OleDbDataReader
@@ -321,7 +321,7 @@ Public Class clsMantEmpleados
         ' Banco passes through the text helper, and Empleado passes through the numeric one.
         Command.Parameters.AddWithValue("@Banco", oProcGenerales.ValidaNulosCampoA(Banco, True))
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarCuentaFinanciera(ByVal BDD As String, ByVal SVR As String, ByVal Empleado As Integer, ByVal Banco As String, ByVal RFC As Object, ByVal Cuenta As String) As OleDbDataReader
@@ -341,7 +341,7 @@ Public Class clsMantEmpleados
         Command.Parameters.AddWithValue("@RFC", oProcGenerales.ValidaNulosCampoA(RFC, True))
         Command.Parameters.AddWithValue("@Cuenta", oProcGenerales.ValidaNulosCampoA(Cuenta, True))
         Call AbrirConexion(Connection)
-        Return Command.ExecuteReader()
+        Return Command.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
