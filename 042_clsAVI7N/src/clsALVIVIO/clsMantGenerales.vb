@@ -409,7 +409,7 @@ Public Class clsMantGenerales
         PrepararComandoPA(oConn, oComm, "sp_ConsultaDatosGenerales")
         'abrir la conexión
         AbrirConexion(oConn)
-        oReader = oComm.ExecuteReader()
+        oReader = oComm.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
         Return oReader
     End Function
@@ -434,7 +434,7 @@ Public Class clsMantGenerales
         AbrirConexion(oConn)
         ' The update runs through ExecuteReader and the open reader is returned; the caller closes
         ' it.
-        oReader = oComm.ExecuteReader()
+        oReader = oComm.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
         Return oReader
     End Function
 End Class
