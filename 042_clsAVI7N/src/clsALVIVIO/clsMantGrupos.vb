@@ -4,7 +4,7 @@ Imports clsProcGenerales
 Namespace clsALVIVIO
 ''' <summary>
 ''' Each method opens its own connection and returns an open OleDbDataReader. The caller owns that
-''' reader and must close it, and nothing in this class closes the connection.
+''' reader and must close it, which also closes the connection.
 ''' </summary>
 Public Class clsMantGrupos
     Public Function GruposPorDescripcion(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -25,7 +25,12 @@ Public Class clsMantGrupos
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Try
+            Return comando.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            conector.Close()
+            Throw
+        End Try
     End Function
 
     Public Function DatosGrupo(ByVal BDD As String, ByVal SVR As String, ByVal Grupo As Integer) As OleDbDataReader
@@ -45,7 +50,7 @@ Public Class clsMantGrupos
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarGrupo(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As String, ByVal Usuario As Object) As OleDbDataReader
@@ -68,7 +73,12 @@ Public Class clsMantGrupos
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Try
+            Return comando.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            conector.Close()
+            Throw
+        End Try
     End Function
 
     Public Function RegrabarGrupo(ByVal BDD As String, ByVal SVR As String, ByVal Grupo As Integer, ByVal Descripcion As String, ByVal Usuario As Object) As OleDbDataReader
@@ -90,7 +100,7 @@ Public Class clsMantGrupos
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function CopiarAutorizaciones(ByVal BDD As String, ByVal SVR As String, ByVal GrupoNuevo As Integer, ByVal GrupoOrigen As Integer) As OleDbDataReader
@@ -112,7 +122,7 @@ Public Class clsMantGrupos
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function BorrarGrupo(ByVal BDD As String, ByVal SVR As String, ByVal Grupo As Integer) As OleDbDataReader
@@ -132,7 +142,7 @@ Public Class clsMantGrupos
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
