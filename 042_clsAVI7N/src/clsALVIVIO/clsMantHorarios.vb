@@ -4,8 +4,8 @@ Imports clsProcGenerales
 Namespace clsALVIVIO
 ''' <summary>
 ''' Maintenance of schedule headers and their per-day detail rows. Every method returns an open
-''' OleDbDataReader that the caller must close, and the connection opened here is not closed by this
-''' class.
+''' OleDbDataReader that the caller must close, and closing it also closes the connection opened
+''' here.
 ''' </summary>
 Public Class clsMantHorarios
     Public Function HorariosPorDescripcion(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -29,7 +29,7 @@ Public Class clsMantHorarios
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function DatosHorario(ByVal BDD As String, ByVal SVR As String, ByVal HorarioE As Integer) As OleDbDataReader
@@ -51,7 +51,7 @@ Public Class clsMantHorarios
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarHorarioE(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As String) As OleDbDataReader
@@ -73,7 +73,7 @@ Public Class clsMantHorarios
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarHorarioE(ByVal BDD As String, ByVal SVR As String, ByVal IdHorarioE As Integer, ByVal Descripcion As String) As OleDbDataReader
@@ -95,7 +95,7 @@ Public Class clsMantHorarios
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -176,7 +176,7 @@ Public Class clsMantHorarios
 
         ' ExecuteReader needs an open connection, which is why AbrirConexion comes after the
         ' parameters and just before this call. The reader is returned unread.
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -252,7 +252,7 @@ Public Class clsMantHorarios
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function BorrarHorarioE(ByVal BDD As String, ByVal SVR As String, ByVal IdHorarioE As Integer) As OleDbDataReader
@@ -274,7 +274,7 @@ Public Class clsMantHorarios
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
