@@ -3,9 +3,8 @@ Imports System.Data.OleDb
 Namespace clsALVIVIO
 ''' <summary>
 ''' Thin wrappers over stored procedures. Each method opens its own connection and returns an open
-''' OleDbDataReader. The caller owns that reader and must read and close it. With the default
-''' command behavior, closing the reader does not close the connection, and nothing in this class
-''' closes it.
+''' OleDbDataReader. The caller owns that reader and must read and close it. The reader is opened
+''' with CommandBehavior.CloseConnection, so closing the reader also closes its connection.
 ''' </summary>
 Public Class clsMantInventarios
 
@@ -33,7 +32,7 @@ Public Class clsMantInventarios
 
         ' ExecuteReader returns while the connection is still open. The returned reader can be
         ' used only while that connection stays open.
-        ConsultaTiposDeInventarioN = cmmConsulta.ExecuteReader
+        ConsultaTiposDeInventarioN = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function ConsultaTiposDeInventarioA(BDD As String, SVR As String) As OleDb.OleDbDataReader
@@ -56,7 +55,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        ConsultaTiposDeInventarioA = cmmConsulta.ExecuteReader
+        ConsultaTiposDeInventarioA = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function ConsultaAnaquelesPorInventario(BDD As String, SVR As String, Almacen As Integer, IdInventarioE As Integer) As OleDb.OleDbDataReader
@@ -86,7 +85,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        ConsultaAnaquelesPorInventario = cmmConsulta.ExecuteReader
+        ConsultaAnaquelesPorInventario = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function ConsultaProductosPorAINZA(BDD As String, SVR As String, Almacen As Integer, IdInventarioE As Integer, Nave As Integer, Zona As Integer, Anaquel As Integer) As OleDb.OleDbDataReader
@@ -119,7 +118,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        ConsultaProductosPorAINZA = cmmConsulta.ExecuteReader
+        ConsultaProductosPorAINZA = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -150,7 +149,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        Return cmmConsulta.ExecuteReader
+        Return cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function ZonasPorAlmacenInventarioNave(BDD As String, SVR As String, Almacen As Integer, IdInventarioE As Integer, Nave As Integer)
@@ -179,7 +178,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        Return cmmConsulta.ExecuteReader
+        Return cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function AnaquelesPorInventarioNaveZona(BDD As String, SVR As String, Almacen As Integer, IdInventarioE As Integer, Nave As Integer, Zona As Integer)
@@ -212,7 +211,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        Return cmmConsulta.ExecuteReader
+        Return cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -249,7 +248,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        Return cmmConsulta.ExecuteReader
+        Return cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -278,7 +277,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        ConsultaDatosInventario = cmmConsulta.ExecuteReader
+        ConsultaDatosInventario = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -318,7 +317,7 @@ Public Class clsMantInventarios
 
         ' The insert runs inside ExecuteReader. Any row the procedure selects back arrives through
         ' the returned reader, so the caller must still close it.
-        GrabarDatosInventario = cmmConsulta.ExecuteReader
+        GrabarDatosInventario = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -354,7 +353,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        GrabarInventarioAnaquel = cmmConsulta.ExecuteReader
+        GrabarInventarioAnaquel = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -404,7 +403,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        GrabarMovimientoPorInventario = cmmConsulta.ExecuteReader
+        GrabarMovimientoPorInventario = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -443,7 +442,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        RegrabarDatosInventario = cmmConsulta.ExecuteReader
+        RegrabarDatosInventario = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function BorrarDatosInventario(BDD As String, SVR As String, IdInventarioE As Integer) As OleDb.OleDbDataReader
@@ -468,7 +467,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        BorrarDatosInventario = cmmConsulta.ExecuteReader
+        BorrarDatosInventario = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -498,7 +497,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        BorrarDatosInventarioD = cmmConsulta.ExecuteReader
+        BorrarDatosInventarioD = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -535,7 +534,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        BorrarDatosInventarioA = cmmConsulta.ExecuteReader
+        BorrarDatosInventarioA = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function BorrarMovimientoInventario(BDD As String, SVR As String, IdInventarioE As Integer, IdInventarioD As Integer) As OleDb.OleDbDataReader
@@ -562,7 +561,7 @@ Public Class clsMantInventarios
 
         AbrirConexion(cnnConsulta)
 
-        BorrarMovimientoInventario = cmmConsulta.ExecuteReader
+        BorrarMovimientoInventario = cmmConsulta.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 End Class
