@@ -23,7 +23,7 @@ Public Class clsMantKits
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaKits(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Situacion As Integer, ByVal FechaDesde As Object, ByVal FechaHasta As Object) As OleDbDataReader
@@ -47,7 +47,7 @@ Public Class clsMantKits
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ObtenerDocumentoUnicoKits(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As OleDbDataReader
@@ -66,7 +66,7 @@ Public Class clsMantKits
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -139,7 +139,7 @@ Public Class clsMantKits
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegistraSubProductoKit(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal IdCompraD As Integer, ByVal Producto As Object, ByVal Cantidad As Decimal) As OleDbDataReader
         Dim conector As New OleDbConnection, comando As New OleDbCommand
@@ -160,7 +160,7 @@ Public Class clsMantKits
         'Abrir conexion
         AbrirConexion(conector)
 
-        Return comando.ExecuteReader
+        Return comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
