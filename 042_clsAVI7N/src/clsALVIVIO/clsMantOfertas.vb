@@ -38,9 +38,9 @@ Public Class clsMantOfertas
         ' must be open before ExecuteReader is called.
         AbrirConexion(CN)
 
-        ' The reader is returned while its connection is still open, and this function closes
-        ' neither, so the caller must read it through and close it.
-        Return CMD.ExecuteReader
+        ' The reader is returned while its connection is still open, and closing the reader also
+        ' closes the connection, so the caller must read it through and close it.
+        Return EjecutarLector(CN, CMD)
 
     End Function
     ''' <summary>
@@ -63,7 +63,7 @@ Public Class clsMantOfertas
 
         AbrirConexion(CN)
 
-        Return CMD.ExecuteReader
+        Return EjecutarLector(CN, CMD)
 
     End Function
     ''' <summary>
@@ -91,7 +91,7 @@ Public Class clsMantOfertas
 
         AbrirConexion(CN)
 
-        Return CMD.ExecuteReader
+        Return EjecutarLector(CN, CMD)
 
     End Function
     ''' <summary>
@@ -115,7 +115,7 @@ Public Class clsMantOfertas
 
         ' The delete runs when ExecuteReader is called, and any rows the procedure selects come
         ' back in the reader, so the caller still has to close the reader.
-        Return CMD.ExecuteReader
+        Return EjecutarLector(CN, CMD)
 
     End Function
     ''' <summary>
@@ -169,7 +169,7 @@ Public Class clsMantOfertas
 
         AbrirConexion(CN)
 
-        Return CMD.ExecuteReader
+        Return EjecutarLector(CN, CMD)
 
     End Function
     ''' <summary>
@@ -220,7 +220,7 @@ Public Class clsMantOfertas
 
         AbrirConexion(CN)
 
-        Return CMD.ExecuteReader
+        Return EjecutarLector(CN, CMD)
 
     End Function
     ''' <summary>
@@ -251,7 +251,7 @@ Public Class clsMantOfertas
 
         AbrirConexion(CN)
 
-        Return CMD.ExecuteReader
+        Return EjecutarLector(CN, CMD)
 
     End Function
     ''' <summary>
@@ -304,7 +304,7 @@ Public Class clsMantOfertas
 
         AbrirConexion(CN)
 
-        Return CMD.ExecuteReader
+        Return EjecutarLector(CN, CMD)
 
     End Function
     ''' <summary>
@@ -332,7 +332,7 @@ Public Class clsMantOfertas
 
         AbrirConexion(CN)
 
-        Return CMD.ExecuteReader
+        Return EjecutarLector(CN, CMD)
 
     End Function
     ''' <summary>
@@ -405,7 +405,16 @@ Public Class clsMantOfertas
 
         ' As with the other readers, the caller must close the returned reader once the
         ' procedure's results have been read.
-        Return CMD.ExecuteReader
+        Return EjecutarLector(CN, CMD)
+    End Function
+
+    Private Function EjecutarLector(ByVal CN As OleDbConnection, ByVal CMD As OleDbCommand) As OleDb.OleDbDataReader
+        Try
+            Return CMD.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            CN.Close()
+            Throw
+        End Try
     End Function
 
 End Class
