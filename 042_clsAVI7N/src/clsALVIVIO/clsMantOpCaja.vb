@@ -43,8 +43,8 @@ Public Class clsMantOpCaja
         AbrirConexion(cnnConexionBD)
 
         ' The command runs here. The reader is returned still open on the connection opened above,
-        ' and this method closes neither. The caller owns the reader and its connection.
-        Return (cmdConsulta.ExecuteReader)
+        ' and this method closes neither. Closing the reader, which the caller owns, also closes it.
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -69,7 +69,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -97,7 +97,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -120,7 +120,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -143,7 +143,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -169,7 +169,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -194,7 +194,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -222,7 +222,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Cliente", Cliente)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -245,7 +245,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Producto", Producto)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -267,7 +267,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Operacion", Operacion)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -296,7 +296,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Total", Total)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -326,7 +326,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Base", Base)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -353,7 +353,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Importe", Importe)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -378,7 +378,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@LetraDeFactura", oProcGenerales.ValidaNulosCampoA(LetraDeFactura, True))
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -398,7 +398,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -420,7 +420,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdVenta", IdCotizacionE)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -495,7 +495,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@UUID", UUID)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -518,7 +518,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@TipoDeMovimiento", TipoDeMovimiento)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -541,7 +541,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@PuntosPorVentaC", PuntosPorVentaC)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -563,7 +563,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Operacion", Operacion)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -584,7 +584,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdDetalle", IdDetalle)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -605,7 +605,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdDetalle", IdDetalle)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -626,7 +626,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -649,7 +649,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -669,7 +669,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -689,7 +689,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdVenta", IdVenta)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -756,7 +756,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Factura", Factura)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -778,7 +778,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Fecha", Fecha)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -801,7 +801,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Secuencia", Secuencia)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -822,7 +822,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Facturadas", Facturadas)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -848,7 +848,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Facturadas", Facturadas)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -876,7 +876,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -903,7 +903,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@CostoMN", CostoMN)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
 
@@ -931,7 +931,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -952,7 +952,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Producto", Producto)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -973,7 +973,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Codigo", Codigo)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -993,7 +993,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdVenta", IdVenta)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1024,7 +1024,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@ImporteMN", ImporteMN)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1049,7 +1049,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1074,7 +1074,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1094,7 +1094,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Credito", Credito)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1250,7 +1250,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Observaciones", oProcGenerales.ValidaNulosCampoA(Observaciones, False))
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1271,7 +1271,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Observaciones", oProcGenerales.ValidaNulosCampoA(Observaciones, False))
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1293,7 +1293,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Cliente", oProcGenerales.ValidaNulosCampoN(Cliente, False))
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1316,7 +1316,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@PorcentajeDeComision", oProcGenerales.ValidaNulosCampoN(PorcentajeDeComision, False))
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1341,7 +1341,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Año", oProcGenerales.ValidaNulosCampoA(Año, False))
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1376,7 +1376,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1400,7 +1400,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Version", oProcGenerales.ValidaNulosCampoA(Version, True))
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1421,7 +1421,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Folio", oProcGenerales.ValidaNulosCampoN(Folio, True))
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1442,7 +1442,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@PuntosPorVentaC", PuntosPorVentaC)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1462,7 +1462,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1543,7 +1543,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1577,7 +1577,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Observaciones", Observaciones)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1597,7 +1597,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1618,7 +1618,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Fecha", Fecha)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1639,7 +1639,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Fecha", Fecha)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1661,7 +1661,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Mes", Mes)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
@@ -1683,7 +1683,7 @@ Public Class clsMantOpCaja
         cmdConsulta.Parameters.AddWithValue("@Mes", Mes)
         AbrirConexion(cnnConexionBD)
 
-        Return (cmdConsulta.ExecuteReader)
+        Return (cmdConsulta.ExecuteReader(CommandBehavior.CloseConnection))
     End Function
 
     ''' <summary>
