@@ -60,7 +60,7 @@ Public Class clsMantPagos
 
         ' The reader is returned still attached to the connection opened here. The caller owns it
         ' and has to read and close it, because no rows are read in this class.
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -92,7 +92,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -123,7 +123,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -154,7 +154,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -187,7 +187,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -220,7 +220,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -252,7 +252,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -288,7 +288,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -325,7 +325,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -360,7 +360,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -424,7 +424,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -456,7 +456,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -532,7 +532,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -630,7 +630,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -688,7 +688,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -786,7 +786,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -815,7 +815,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -887,7 +887,7 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
@@ -939,10 +939,19 @@ Public Class clsMantPagos
 
         Call AbrirConexion(sqlConn)
 
-        lector = sqlCmd.ExecuteReader
+        lector = EjecutarLector(sqlConn, sqlCmd)
 
         Return lector
 
+    End Function
+
+    Private Function EjecutarLector(ByVal sqlConn As OleDb.OleDbConnection, ByVal sqlCmd As OleDb.OleDbCommand) As OleDbDataReader
+        Try
+            Return sqlCmd.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            sqlConn.Close()
+            Throw
+        End Try
     End Function
 
 End Class
