@@ -19,9 +19,9 @@ Public Class clsMantParametrosGenerales
         Call PrepararComandoPA(BDD_CN, BDD_CMM, "sp_ConsultaParametrosGenerales")
         Call AbrirConexion(BDD_CN)
 
-        ' Nothing here closes BDD_CN, so the connection stays open after return and the caller
-        ' must finish with the reader.
-        Return BDD_CMM.ExecuteReader
+        ' BDD_CN stays open after return and is closed when the caller
+        ' closes the reader.
+        Return BDD_CMM.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
