@@ -26,7 +26,7 @@ Public Class clsMantPoliticas
 
         ' The reader is returned while its connection is still open. The caller owns the reader
         ' and must read and close it.
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -50,7 +50,7 @@ Public Class clsMantPoliticas
         cmmAuxiliar.Parameters.AddWithValue("@IdPoliticaD", IdPoliticaD)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -74,7 +74,7 @@ Public Class clsMantPoliticas
         cmmAuxiliar.Parameters.AddWithValue("@Poliica", Politica)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -94,7 +94,7 @@ Public Class clsMantPoliticas
         PrepararComandoPA(cnnConsulta, cmmAuxiliar, "sp_PoliticasPorNombre")
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -155,7 +155,7 @@ Public Class clsMantPoliticas
         cmmAuxiliar.Parameters.AddWithValue("@Descripcion", Descripcion.Trim)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -177,7 +177,7 @@ Public Class clsMantPoliticas
         cmmAuxiliar.Parameters.AddWithValue("@Vigente", Vigente)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -203,7 +203,7 @@ Public Class clsMantPoliticas
         cmmAuxiliar.Parameters.AddWithValue("@Underline", Underline)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -228,7 +228,7 @@ Public Class clsMantPoliticas
         cmmAuxiliar.Parameters.AddWithValue("@Underline", Underline)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -248,7 +248,7 @@ Public Class clsMantPoliticas
         cmmAuxiliar.Parameters.AddWithValue("@IdPoliticaE", IdPoliticaE)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function BorrarPoliticaD(ByVal BDD As String, ByVal SVR As String, ByVal IdPoliticaE As Integer, ByVal IdPoliticaD As Integer) As OleDb.OleDbDataReader
@@ -268,7 +268,7 @@ Public Class clsMantPoliticas
         cmmAuxiliar.Parameters.AddWithValue("@IdPoliticaD", IdPoliticaD)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
