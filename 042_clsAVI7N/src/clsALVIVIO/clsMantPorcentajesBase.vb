@@ -24,7 +24,7 @@ Public Class clsMantPorcentajesBase
         cmmAuxiliar.Parameters.AddWithValue("@SoloOpcionesDePrecio", SoloOpcionesDePrecio)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -46,7 +46,7 @@ Public Class clsMantPorcentajesBase
         cmmAuxiliar.Parameters.AddWithValue("@Lista", Lista)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -75,7 +75,7 @@ Public Class clsMantPorcentajesBase
         cmmAuxiliar.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return cmmAuxiliar.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
