@@ -42,9 +42,9 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        ' No CommandBehavior is passed, so closing the returned reader leaves oConexion open; this
-        ' method keeps no reference to close it later.
-        Return oComando.ExecuteReader
+        ' CommandBehavior.CloseConnection is passed, so closing the returned reader also closes
+        ' oConexion.
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -71,7 +71,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -92,7 +92,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -114,7 +114,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -132,7 +132,7 @@ Public Class clsMantProductosYServicios
         PrepararComandoPA(oConexion, oComando, "sp_CategoriasPYSPorCodigo")
 
         AbrirConexion(oConexion)
-        Consulta = oComando.ExecuteReader
+        Consulta = oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
         Return Consulta
 
@@ -152,7 +152,7 @@ Public Class clsMantProductosYServicios
         PrepararComandoPA(oConexion, oComando, "sp_CategoriasPYSPorDescripcion")
 
         AbrirConexion(oConexion)
-        Consulta = oComando.ExecuteReader
+        Consulta = oComando.ExecuteReader(CommandBehavior.CloseConnection)
         Return Consulta
 
     End Function
@@ -238,7 +238,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -262,7 +262,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -284,7 +284,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -311,7 +311,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -329,7 +329,7 @@ Public Class clsMantProductosYServicios
         PrepararComandoPA(oConexion, oComando, "sp_SubCategoriasPYSPorCodigo")
 
         AbrirConexion(oConexion)
-        Consulta = oComando.ExecuteReader
+        Consulta = oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
         Return Consulta
 
@@ -349,7 +349,7 @@ Public Class clsMantProductosYServicios
         PrepararComandoPA(oConexion, oComando, "sp_SubCategoriasPYSPorDescripcion")
 
         AbrirConexion(oConexion)
-        Consulta = oComando.ExecuteReader
+        Consulta = oComando.ExecuteReader(CommandBehavior.CloseConnection)
         Return Consulta
 
     End Function
@@ -373,7 +373,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -443,7 +443,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -507,7 +507,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -528,7 +528,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -553,7 +553,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -571,7 +571,7 @@ Public Class clsMantProductosYServicios
         PrepararComandoPA(oConexion, oComando, "sp_ProductosYServiciosPorCodigo")
 
         AbrirConexion(oConexion)
-        Consulta = oComando.ExecuteReader
+        Consulta = oComando.ExecuteReader(CommandBehavior.CloseConnection)
         Return Consulta
 
     End Function
@@ -589,7 +589,7 @@ Public Class clsMantProductosYServicios
         PrepararComandoPA(oConexion, oComando, "sp_ProductosYServiciosPorDescripcion")
 
         AbrirConexion(oConexion)
-        Consulta = oComando.ExecuteReader
+        Consulta = oComando.ExecuteReader(CommandBehavior.CloseConnection)
         Return Consulta
 
     End Function
@@ -663,7 +663,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -698,7 +698,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Lists items sold for one store (Almacen) and till (Caja) between FechaDesde and FechaHasta.
@@ -728,7 +728,7 @@ Public Class clsMantProductosYServicios
 
         AbrirConexion(oConexion)
 
-        Return oComando.ExecuteReader
+        Return oComando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
