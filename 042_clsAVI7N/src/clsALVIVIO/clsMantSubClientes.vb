@@ -17,7 +17,7 @@ Public Class clsMantSubClientes
         PrepararConexion(Conn)
         PrepararComandoPA(Conn, Cmd, "sp_SubClientesPorNumero")
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaSubClientesPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -30,7 +30,7 @@ Public Class clsMantSubClientes
         PrepararConexion(Conn)
         PrepararComandoPA(Conn, Cmd, "sp_SubClientesPorNombre")
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaSubClientesPorCliente(ByVal BDD As String, ByVal SVR As String, ByVal Cliente As Integer) As OleDbDataReader
@@ -45,7 +45,7 @@ Public Class clsMantSubClientes
         ' Cliente is an Integer, so AddWithValue types the parameter as a 32-bit integer.
         Cmd.Parameters.AddWithValue("@Cliente", Cliente)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
