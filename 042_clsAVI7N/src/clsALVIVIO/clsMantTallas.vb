@@ -140,7 +140,7 @@ Public Class clsMantTallas
         PrepararComandoPA(Conn, Cmd, "sp_BorrarTalla")
         Cmd.Parameters.AddWithValue("@Talla", Talla)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
