@@ -20,7 +20,7 @@ Public Class clsMantTiposDeDocumento
         ' type sent differs between them.
         Cmd.Parameters.AddWithValue("@Documento", Documento)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -45,7 +45,7 @@ Public Class clsMantTiposDeDocumento
         Cmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         Cmd.Parameters.AddWithValue("@Usuario", UsuarioAGrabar)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarDatosDocumento(ByVal BDD As String,
@@ -68,7 +68,7 @@ Public Class clsMantTiposDeDocumento
         Cmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         Cmd.Parameters.AddWithValue("@Usuario", UsuarioAGrabar)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsecutivoDocumentos(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
         Dim Conn As New OleDbConnection
@@ -80,7 +80,7 @@ Public Class clsMantTiposDeDocumento
         PrepararConexion(Conn)
         PrepararComandoPA(Conn, Cmd, "sp_ConsecutivoTipoDeDocumento")
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function BorrarDocumento(ByVal BDD As String, ByVal SVR As String, ByVal Documento As Integer) As OleDbDataReader
@@ -94,7 +94,7 @@ Public Class clsMantTiposDeDocumento
         PrepararComandoPA(Conn, Cmd, "sp_BorrarTipoDeDocumento")
         Cmd.Parameters.AddWithValue("@Documento", Documento)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
