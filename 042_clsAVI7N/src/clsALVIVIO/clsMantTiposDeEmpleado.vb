@@ -15,7 +15,12 @@ Public Class clsMantTiposDeEmpleado
         PrepararConexion(Conn)
         PrepararComandoPA(Conn, Cmd, "sp_TiposDeEmpleadoPorDescripcion")
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Try
+            Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            Conn.Close()
+            Throw
+        End Try
     End Function
 
     Public Function DatosTipoDeEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal TipoEmpleado As Integer) As OleDbDataReader
@@ -29,7 +34,7 @@ Public Class clsMantTiposDeEmpleado
         PrepararComandoPA(Conn, Cmd, "sp_DatosTipoDeEmpleado")
         Cmd.Parameters.AddWithValue("@TipoEmpleado", TipoEmpleado)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -49,7 +54,7 @@ Public Class clsMantTiposDeEmpleado
         Cmd.Parameters.AddWithValue("@Descripcion", Descripcion.Trim)
         Cmd.Parameters.AddWithValue("@Usuario", Usuario.Trim)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarTipoDeEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal TipoEmpleado As Integer, Descripcion As String, Usuario As Object) As OleDbDataReader
@@ -67,7 +72,7 @@ Public Class clsMantTiposDeEmpleado
         Cmd.Parameters.AddWithValue("@Descripcion", Descripcion)
         Cmd.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function BorrarTipoDeEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal TipoEmpleado As Integer) As OleDbDataReader
@@ -81,7 +86,7 @@ Public Class clsMantTiposDeEmpleado
         PrepararComandoPA(Conn, Cmd, "sp_BorrarTipoDeEmpleado")
         Cmd.Parameters.AddWithValue("@TipoEmpleado", TipoEmpleado)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
