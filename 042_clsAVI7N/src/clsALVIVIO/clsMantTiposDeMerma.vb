@@ -13,8 +13,8 @@ Public Class clsMantTiposDeMerma
 
     ''' <summary>
     ''' Returns an open reader for one TDM. The connection opened here is not closed by this method.
-    ''' No CommandBehavior is passed, so closing the reader alone leaves the connection open, and
-    ''' the caller must close both.
+    ''' The reader is opened with CommandBehavior.CloseConnection, so closing the reader also
+    ''' closes the connection.
     ''' </summary>
     Function ConsultaDatosTipoDeMerma(ByVal BDD As String, ByVal SVR As String, ByVal TDM As String) As OleDbDataReader
         Dim CnGeneral As OleDbConnection = New OleDbConnection
@@ -31,7 +31,7 @@ Public Class clsMantTiposDeMerma
         PrepararComandoPA(CnGeneral, CmGeneral, "sp_DatosTipoDeMerma")
         CmGeneral.Parameters.AddWithValue("@TDM", TDM)
         AbrirConexion(CnGeneral)
-        ConsultaDatosTipoDeMerma = CmGeneral.ExecuteReader
+        ConsultaDatosTipoDeMerma = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return ConsultaDatosTipoDeMerma
 
     End Function
@@ -114,7 +114,7 @@ Public Class clsMantTiposDeMerma
         CmGeneral.Parameters.AddWithValue("@TDM", TDM)
         CmGeneral.Parameters.AddWithValue("@Descripcion", Descripcion)
         AbrirConexion(CnGeneral)
-        GrabarDatosTipoDeMerma = CmGeneral.ExecuteReader
+        GrabarDatosTipoDeMerma = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return GrabarDatosTipoDeMerma
 
     End Function
@@ -136,13 +136,13 @@ Public Class clsMantTiposDeMerma
         CmGeneral.Parameters.AddWithValue("@TDM", TDM)
         CmGeneral.Parameters.AddWithValue("@Descripcion", Descripcion)
         AbrirConexion(CnGeneral)
-        RegrabarDatosTipoDeMerma = CmGeneral.ExecuteReader
+        RegrabarDatosTipoDeMerma = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return RegrabarDatosTipoDeMerma
 
     End Function
     ''' <summary>
-    ''' Deletes by TDM. Whatever the procedure returns comes back as a reader, and its connection is
-    ''' left for the caller to close.
+    ''' Deletes by TDM. Whatever the procedure returns comes back as a reader, and closing that
+    ''' reader also closes its connection.
     ''' </summary>
     Function BorrarDatosTipoDeMerma(ByVal BDD As String, ByVal SVR As String, ByVal TDM As String) As OleDbDataReader
         Dim CnGeneral As OleDbConnection = New OleDbConnection
@@ -157,7 +157,7 @@ Public Class clsMantTiposDeMerma
         PrepararComandoPA(CnGeneral, CmGeneral, "sp_BorrarTipoDeMerma")
         CmGeneral.Parameters.AddWithValue("@TDM", TDM)
         AbrirConexion(CnGeneral)
-        BorrarDatosTipoDeMerma = CmGeneral.ExecuteReader
+        BorrarDatosTipoDeMerma = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return BorrarDatosTipoDeMerma
 
     End Function
