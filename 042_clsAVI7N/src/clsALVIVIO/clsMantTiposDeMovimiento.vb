@@ -20,7 +20,7 @@ Public Class clsMantTiposDeMovimiento
         PrepararConexion(CnGeneral)
         PrepararComandoPA(CnGeneral, CmGeneral, "sp_TipoDeMovimientoPorNumero")
         AbrirConexion(CnGeneral)
-        ConsultaTipoDeMovimientoPorNumero = CmGeneral.ExecuteReader
+        ConsultaTipoDeMovimientoPorNumero = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return ConsultaTipoDeMovimientoPorNumero
 
     End Function
@@ -119,7 +119,7 @@ Public Class clsMantTiposDeMovimiento
         CmGeneral.Parameters.AddWithValue("@UsuarioQueActualizo", UsuarioQueActualizo)
         CmGeneral.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(CnGeneral)
-        GrabarDatosTipoDeMovimiento = CmGeneral.ExecuteReader
+        GrabarDatosTipoDeMovimiento = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return GrabarDatosTipoDeMovimiento
 
     End Function
@@ -143,7 +143,7 @@ Public Class clsMantTiposDeMovimiento
         CmGeneral.Parameters.AddWithValue("@UsuarioQueActualizo", UsuarioQueActualizo)
         CmGeneral.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(CnGeneral)
-        RegrabarDatosTipoDeMovimiento = CmGeneral.ExecuteReader
+        RegrabarDatosTipoDeMovimiento = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return RegrabarDatosTipoDeMovimiento
 
     End Function
@@ -165,8 +165,8 @@ Public Class clsMantTiposDeMovimiento
 
     End Function
     ''' <summary>
-    ''' Takes no parameters. The result is read through a reader whose connection the caller must
-    ''' close.
+    ''' Takes no parameters. The result is read through a reader that the caller must close, which
+    ''' also closes its connection.
     ''' </summary>
     Function ConsecutivoTiposMov(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
         Dim CnGeneral As OleDbConnection = New OleDbConnection
@@ -180,7 +180,7 @@ Public Class clsMantTiposDeMovimiento
         PrepararConexion(CnGeneral)
         PrepararComandoPA(CnGeneral, CmGeneral, "sp_ConsecutivoTipoDeMovimiento")
         AbrirConexion(CnGeneral)
-        ConsecutivoTiposMov = CmGeneral.ExecuteReader
+        ConsecutivoTiposMov = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return ConsecutivoTiposMov
 
     End Function
