@@ -22,7 +22,7 @@ Public Class clsMantToken
         CmGeneral.Parameters.AddWithValue("@Cuenta", Cuenta)
         CmGeneral.Parameters.AddWithValue("@Fecha", Fecha)
         AbrirConexion(CnGeneral)
-        UtilizarToken = CmGeneral.ExecuteReader
+        UtilizarToken = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return UtilizarToken
 
     End Function
@@ -44,7 +44,7 @@ Public Class clsMantToken
         CmGeneral.Parameters.AddWithValue("@Cuenta", Cuenta)
         CmGeneral.Parameters.AddWithValue("@Fecha", Fecha)
         AbrirConexion(CnGeneral)
-        RegistrarToken = CmGeneral.ExecuteReader
+        RegistrarToken = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return RegistrarToken
 
     End Function
