@@ -3,8 +3,8 @@ Option Explicit On
 Imports System.Data.OleDb
 Namespace clsALVIVIO
 ''' <summary>
-''' Data access for document types. The reader methods leave their connection open for the caller to
-''' close.
+''' Data access for document types. The reader methods leave their connection open until the caller
+''' closes the reader.
 ''' </summary>
 Public Class clsMantTpoDeDocto
 
@@ -20,7 +20,7 @@ Public Class clsMantTpoDeDocto
         PrepararConexion(CnGeneral)
         PrepararComandoPA(CnGeneral, CmGeneral, "sp_TipoDeDocumentoPorNumero")
         AbrirConexion(CnGeneral)
-        ConsultaDocumentosPorNumero = CmGeneral.ExecuteReader
+        ConsultaDocumentosPorNumero = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return ConsultaDocumentosPorNumero
 
     End Function
@@ -36,7 +36,7 @@ Public Class clsMantTpoDeDocto
         PrepararConexion(CnGeneral)
         PrepararComandoPA(CnGeneral, CmGeneral, "sp_TipoDeDocumentoPorNombre")
         AbrirConexion(CnGeneral)
-        ConsultaDocumentosPorNombre = CmGeneral.ExecuteReader
+        ConsultaDocumentosPorNombre = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return ConsultaDocumentosPorNombre
 
     End Function
@@ -89,7 +89,7 @@ Public Class clsMantTpoDeDocto
         PrepararComandoPA(CnGeneral, CmGeneral, "sp_TipoDeDocumentoPorTDD")
         CmGeneral.Parameters.AddWithValue("@TipoDeDocumento", TdD)
         AbrirConexion(CnGeneral)
-        ConsultaDocumentosPorTDD = CmGeneral.ExecuteReader
+        ConsultaDocumentosPorTDD = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return ConsultaDocumentosPorTDD
 
     End Function
@@ -110,7 +110,7 @@ Public Class clsMantTpoDeDocto
         PrepararComandoPA(CnGeneral, CmGeneral, "sp_DatosTipoDeDocumento")
         CmGeneral.Parameters.AddWithValue("@Documento", Documento)
         AbrirConexion(CnGeneral)
-        DatosDocumento = CmGeneral.ExecuteReader
+        DatosDocumento = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return DatosDocumento
 
     End Function
@@ -129,7 +129,7 @@ Public Class clsMantTpoDeDocto
         CmGeneral.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         CmGeneral.Parameters.AddWithValue("@Usuario", UsuarioAGrabar)
         AbrirConexion(CnGeneral)
-        GrabarDatosDocumento = CmGeneral.ExecuteReader
+        GrabarDatosDocumento = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return GrabarDatosDocumento
 
     End Function
@@ -149,7 +149,7 @@ Public Class clsMantTpoDeDocto
         CmGeneral.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         CmGeneral.Parameters.AddWithValue("@Usuario", UsuarioAGrabar)
         AbrirConexion(CnGeneral)
-        RegrabarDatosDocumento = CmGeneral.ExecuteReader
+        RegrabarDatosDocumento = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return RegrabarDatosDocumento
 
     End Function
@@ -168,7 +168,7 @@ Public Class clsMantTpoDeDocto
         PrepararConexion(CnGeneral)
         PrepararComandoPA(CnGeneral, CmGeneral, "sp_ConsecutivoTipoDeDocumento")
         AbrirConexion(CnGeneral)
-        ConsecutivoDocumentos = CmGeneral.ExecuteReader
+        ConsecutivoDocumentos = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return ConsecutivoDocumentos
 
     End Function
@@ -189,7 +189,7 @@ Public Class clsMantTpoDeDocto
         PrepararComandoPA(CnGeneral, CmGeneral, "sp_BorrarTipoDeDocumento")
         CmGeneral.Parameters.AddWithValue("@Documento", Documento)
         AbrirConexion(CnGeneral)
-        BorrarDocumento = CmGeneral.ExecuteReader
+        BorrarDocumento = CmGeneral.ExecuteReader(CommandBehavior.CloseConnection)
         Return BorrarDocumento
 
     End Function
