@@ -36,8 +36,8 @@ Public Class clsMantImportaDsdExcel
         cmAVI.Parameters.AddWithValue("@Proveedor", Proveedor)
 
         AbrirConexion(cnAVI)
-        ' No CommandBehavior is passed, so closing the reader leaves the connection open.
-        Return cmAVI.ExecuteReader
+        ' CloseConnection is passed, so closing the reader also closes the connection.
+        Return cmAVI.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' There is no As clause, so the return is typed Object and callers must cast it to
@@ -63,7 +63,7 @@ Public Class clsMantImportaDsdExcel
         cmAVI.Parameters.AddWithValue("@Proveedor", Proveedor)
 
         AbrirConexion(cnAVI)
-        Return cmAVI.ExecuteReader
+        Return cmAVI.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
     ' Procedimiento que Actualiza Importaciones por Marca y Proveedor
     Public Function ActualizarImportacionPorMarcaYProveedor(ByVal BDD As String, _
@@ -120,7 +120,7 @@ Public Class clsMantImportaDsdExcel
         cmAVI.Parameters.AddWithValue("@RangoNH", RangoNH)
 
         AbrirConexion(cnAVI)
-        Return cmAVI.ExecuteReader
+        Return cmAVI.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
     ' Procedimiento que Actualiza Utilidades por Marca, Proveedor y Lista
     Public Function ActualizarUtilidadPorMPyL(ByVal BDD As String, _
@@ -149,7 +149,7 @@ Public Class clsMantImportaDsdExcel
         cmAVI.Parameters.AddWithValue("@Utilidad", Utilidad)
 
         AbrirConexion(cnAVI)
-        Return cmAVI.ExecuteReader
+        Return cmAVI.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
