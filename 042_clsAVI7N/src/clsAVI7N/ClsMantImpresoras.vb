@@ -33,7 +33,7 @@ Public Class clsMantImpresoras
         cmAVI.Parameters.AddWithValue("@Caja", Caja)
 
         AbrirConexion(cnAVI)
-        Return cmAVI.ExecuteReader
+        Return cmAVI.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     'Consulta la Lista de Impresoras Asignadas
     Public Function ListaDeImpresorasAsignadasCaja(ByVal BDD As String, _
@@ -58,7 +58,7 @@ Public Class clsMantImpresoras
         cmAVI.Parameters.AddWithValue("@Caja", Caja)
 
         AbrirConexion(cnAVI)
-        Return cmAVI.ExecuteReader
+        Return cmAVI.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     'Consulta la Lista de Impresoras Asignadas
     Public Function ListaDeImpresorasAsignadasCotizador(ByVal BDD As String, _
@@ -81,7 +81,7 @@ Public Class clsMantImpresoras
         cmAVI.Parameters.AddWithValue("@Cotizador", Cotizador)
 
         AbrirConexion(cnAVI)
-        Return cmAVI.ExecuteReader
+        Return cmAVI.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ' Procedimiento que Regraba la Impresora Asignada
     Public Function RegrabarImpresorasAsignadas(ByVal BDD As String, _
@@ -119,7 +119,7 @@ Public Class clsMantImpresoras
         AbrirConexion(cnAVI)
         ' The caller must read or close this reader before the connection can be reused for
         ' another command.
-        Return cmAVI.ExecuteReader
+        Return cmAVI.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
