@@ -39,9 +39,9 @@ Public Class clsCotizadores
         ' before this line holds it open.
         AbrirConexion(Conexion)
         ' The reader is returned with its connection still open, because the rows are read through
-        ' that connection. No CommandBehavior is passed, so closing the reader does not close the
-        ' connection.
-        ConsultaCotizadoresPorAlmacenYCotizador = Comando.ExecuteReader
+        ' that connection. CommandBehavior.CloseConnection is passed, so closing the reader also
+        ' closes the connection.
+        ConsultaCotizadoresPorAlmacenYCotizador = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaCajasPorNumero(BDD As String, SVR As String, Almacen As Integer) As OleDb.OleDbDataReader
@@ -56,7 +56,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@Almacen", SqlDbType.Int).Value = Almacen
 
         AbrirConexion(Conexion)
-        ConsultaCajasPorNumero = Comando.ExecuteReader
+        ConsultaCajasPorNumero = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaCajasPorNombre(BDD As String, SVR As String, Almacen As Integer) As OleDb.OleDbDataReader
@@ -73,7 +73,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@Almacen", Almacen)
 
         AbrirConexion(Conexion)
-        ConsultaCajasPorNombre = Comando.ExecuteReader
+        ConsultaCajasPorNombre = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaCajasPorNombreCorto(BDD As String, SVR As String, Almacen As Integer) As OleDb.OleDbDataReader
@@ -88,7 +88,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@Almacen", Almacen)
 
         AbrirConexion(Conexion)
-        ConsultaCajasPorNombreCorto = Comando.ExecuteReader
+        ConsultaCajasPorNombreCorto = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaCajasPorAlmacenYNombreDelCajero(BDD As String, SVR As String, Almacen As Long) As OleDb.OleDbDataReader
@@ -105,7 +105,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@Almacen", Almacen)
 
         AbrirConexion(Conexion)
-        ConsultaCajasPorAlmacenYNombreDelCajero = Comando.ExecuteReader
+        ConsultaCajasPorAlmacenYNombreDelCajero = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaEstadoDeLaCaja(BDD As String, SVR As String, Almacen As Integer, Caja As Integer, FechaDeOperacion As String) As OleDb.OleDbDataReader
@@ -126,7 +126,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDeOperacion", FechaDeOperacion)
 
         AbrirConexion(Conexion)
-        ConsultaEstadoDeLaCaja = Comando.ExecuteReader
+        ConsultaEstadoDeLaCaja = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaDatosCotizador(BDD As String, SVR As String, Almacen As Integer, Cotizador As Integer) As OleDb.OleDbDataReader
@@ -143,7 +143,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@Cotizador", Cotizador)
 
         AbrirConexion(Conexion)
-        ConsultaDatosCotizador = Comando.ExecuteReader
+        ConsultaDatosCotizador = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     '***
@@ -183,7 +183,7 @@ Public Class clsCotizadores
         AbrirConexion(Conexion)
         ' The save runs inside ExecuteReader. The returned reader carries any rows the procedure
         ' selects and keeps the connection open like the query methods.
-        GrabarDatosCotizador = Comando.ExecuteReader
+        GrabarDatosCotizador = Comando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -215,7 +215,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
 
         AbrirConexion(Conexion)
-        RegrabarDatosCotizador = Comando.ExecuteReader
+        RegrabarDatosCotizador = Comando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -242,7 +242,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@ImpresoraDocumentos", oProcGenerales.ValidaNulosCampoN(ImpresoraDocumentos, True))
 
         AbrirConexion(Conexion)
-        RegrabarDispositivoDeImpresion = Comando.ExecuteReader
+        RegrabarDispositivoDeImpresion = Comando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -294,7 +294,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@HoraDeCierre", HoraDeCierre)
 
         AbrirConexion(Conexion)
-        AbrirCaja = Comando.ExecuteReader
+        AbrirCaja = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -318,7 +318,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@HoraDeCierre", HoraDeCierre)
 
         AbrirConexion(Conexion)
-        CerrarCaja = Comando.ExecuteReader
+        CerrarCaja = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -339,7 +339,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDeOperacion", FechaDeOperacion)
 
         AbrirConexion(Conexion)
-        ReabrirCaja = Comando.ExecuteReader
+        ReabrirCaja = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -381,7 +381,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@ImporteDeIncremento6", ImporteDeIncremento6)
 
         AbrirConexion(Conexion)
-        ModificarFondoDeCaja = Comando.ExecuteReader
+        ModificarFondoDeCaja = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     '***
@@ -404,7 +404,7 @@ Public Class clsCotizadores
         AbrirConexion(Conexion)
         ' The delete runs inside ExecuteReader, and the returned reader still holds the open
         ' connection.
-        BorrarCotizador = Comando.ExecuteReader
+        BorrarCotizador = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -429,7 +429,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
 
         AbrirConexion(Conexion)
-        DatosNumeroVentasNormales = Comando.ExecuteReader
+        DatosNumeroVentasNormales = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function DatosNumeroVentasCanceladas(BDD As String, SVR As String, Almacen As Integer, _
@@ -449,7 +449,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
 
         AbrirConexion(Conexion)
-        DatosNumeroVentasCanceladas = Comando.ExecuteReader
+        DatosNumeroVentasCanceladas = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -472,7 +472,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
 
         AbrirConexion(Conexion)
-        VentaInicial = Comando.ExecuteReader
+        VentaInicial = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -494,7 +494,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
 
         AbrirConexion(Conexion)
-        VentaFinal = Comando.ExecuteReader
+        VentaFinal = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function DatosVentasGrabadas(BDD As String, SVR As String, Almacen As Integer, _
@@ -514,7 +514,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
 
         AbrirConexion(Conexion)
-        DatosVentasGrabadas = Comando.ExecuteReader
+        DatosVentasGrabadas = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function DatosVentasExcentas(BDD As String, SVR As String, Almacen As Integer, _
@@ -534,7 +534,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
 
         AbrirConexion(Conexion)
-        DatosVentasExcentas = Comando.ExecuteReader
+        DatosVentasExcentas = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function VentasCanceladas(BDD As String, SVR As String, Almacen As Integer, _
@@ -554,7 +554,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
 
         AbrirConexion(Conexion)
-        VentasCanceladas = Comando.ExecuteReader
+        VentasCanceladas = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -578,7 +578,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
 
         AbrirConexion(Conexion)
-        DatosDesgloceConsolidado = Comando.ExecuteReader
+        DatosDesgloceConsolidado = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -602,7 +602,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
 
         AbrirConexion(Conexion)
-        DatosSumasConsolidado = Comando.ExecuteReader
+        DatosSumasConsolidado = Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
