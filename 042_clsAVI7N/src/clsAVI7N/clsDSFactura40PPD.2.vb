@@ -58,8 +58,6 @@ Public Class clsDSFactura40PPD
             Adaptador.SelectCommand = Comando
             Adaptador.Fill(ds, "Relacionados")
 
-            Comando.Dispose()
-
             'Recupero el Impuesto
             Comando.CommandText = "sp_ReporteDeImpuestosFacturacion40PPD"
             Adaptador.SelectCommand = Comando
