@@ -59,7 +59,6 @@ Public Class clsDSFactura40PPD
             DA.SelectCommand = cmd
             DA.Fill(myDS, "Relacionados")
 
-            cmd.Dispose()
 
 
             cmd.CommandText = "sp_ReporteDeImpuestosFacturacion40PPD"
