@@ -41,7 +41,7 @@ Public Class clsMantAddendas
         'Ejecutar el SP 
         AbrirConexion(conSQL)
         ' The connection is opened only once the command and its parameters are ready.
-        drConsulta = cmdSQL.ExecuteReader
+        drConsulta = cmdSQL.ExecuteReader(CommandBehavior.CloseConnection)
         ' The reader is returned still open, and the caller reads the procedure's result from it.
         Return drConsulta
 
@@ -71,7 +71,12 @@ Public Class clsMantAddendas
 
         'Ejecutar el SP 
         AbrirConexion(conSQL)
-        drConsulta = cmdSQL.ExecuteReader
+        Try
+            drConsulta = cmdSQL.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            conSQL.Close()
+            Throw
+        End Try
         Return drConsulta
 
     End Function
