@@ -31,7 +31,7 @@ Public Class clsMantAnaqueles
         AbrirConexion(Conexion)
         ' The reader is returned with its connection still open. The caller owns it and has to
         ' read and close it.
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -52,7 +52,7 @@ Public Class clsMantAnaqueles
         PrepararComandoPA(Conexion, Comando, "sp_DatosNave")
         Comando.Parameters.AddWithValue("@IdNave", IdNave)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
 
     End Function
@@ -77,7 +77,7 @@ Public Class clsMantAnaqueles
         ' caller passes.
         Comando.Parameters.AddWithValue("@Nave", Nave)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
 
     End Function
@@ -99,7 +99,12 @@ Public Class clsMantAnaqueles
         PrepararComandoPA(Conexion, Comando, "sp_BorrarDatosNave")
         Comando.Parameters.AddWithValue("@IdNave", IdNave)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Try
+            Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
+        Catch
+            Conexion.Close()
+            Throw
+        End Try
 
 
     End Function
@@ -123,7 +128,7 @@ Public Class clsMantAnaqueles
         Comando.Parameters.AddWithValue("@Descripcion", Descripcion)
         Comando.Parameters.AddWithValue("@Ubicacion", Ubicacion)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -151,7 +156,7 @@ Public Class clsMantAnaqueles
         Comando.Parameters.AddWithValue("@Ubicacion", Ubicacion)
         Comando.Parameters.AddWithValue("@Activo", Activo)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -172,7 +177,7 @@ Public Class clsMantAnaqueles
         Comando.Parameters.AddWithValue("@Almacen", Almacen)
         Comando.Parameters.AddWithValue("@IdNave", IdNave)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -192,7 +197,7 @@ Public Class clsMantAnaqueles
         PrepararComandoPA(Conexion, Comando, "sp_DatosZona")
         Comando.Parameters.AddWithValue("@IdZona", IdZona)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -216,7 +221,7 @@ Public Class clsMantAnaqueles
         Comando.Parameters.AddWithValue("@Nave", NAV)
         Comando.Parameters.AddWithValue("@Zona", Zona)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -237,7 +242,7 @@ Public Class clsMantAnaqueles
         PrepararComandoPA(Conexion, Comando, "sp_BorrarDatosZona")
         Comando.Parameters.AddWithValue("@IdZona", IdZona)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -261,7 +266,7 @@ Public Class clsMantAnaqueles
         Comando.Parameters.AddWithValue("@IdNave", IdNave)
         Comando.Parameters.AddWithValue("@Descripcion", Descripcion)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -283,7 +288,7 @@ Public Class clsMantAnaqueles
         Comando.Parameters.AddWithValue("@Descripcion", Descripcion)
         Comando.Parameters.AddWithValue("@Activo", Activo)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -306,7 +311,7 @@ Public Class clsMantAnaqueles
         Comando.Parameters.AddWithValue("@IdNave", IdNave)
         Comando.Parameters.AddWithValue("@IdZona", IdZona)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
 
@@ -327,7 +332,7 @@ Public Class clsMantAnaqueles
         PrepararComandoPA(Conexion, Comando, "sp_DatosAnaquel")
         Comando.Parameters.AddWithValue("@IdAnaquel", IdAnaquel)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -352,7 +357,7 @@ Public Class clsMantAnaqueles
         Comando.Parameters.AddWithValue("@Zona", Zona)
         Comando.Parameters.AddWithValue("@Anaquel", Anaquel)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -374,7 +379,7 @@ Public Class clsMantAnaqueles
         PrepararComandoPA(Conexion, Comando, "sp_BorrarDatosAnaquel")
         Comando.Parameters.AddWithValue("@IdAnaquel", IdAnaquel)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
     End Function
 
@@ -408,7 +413,7 @@ Public Class clsMantAnaqueles
         Comando.Parameters.AddWithValue("@Capacidad", Capacidad)
         Comando.Parameters.AddWithValue("@Peso", Peso)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarDatosAnaquel(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal IdNave As Integer, ByVal IdZona As Integer, ByVal IdAnaquel As Integer, ByVal Descripcion As String, ByVal StockMinimo As [Decimal], ByVal StockMaximo As [Decimal], ByVal Alto As [Decimal], ByVal Ancho As [Decimal], ByVal Largo As [Decimal], ByVal Volumen As [Decimal], ByVal Capacidad As [Decimal], ByVal Peso As [Decimal], ByVal Activo As Boolean) As OleDb.OleDbDataReader
@@ -437,7 +442,7 @@ Public Class clsMantAnaqueles
         Comando.Parameters.AddWithValue("@Peso", Peso)
         Comando.Parameters.AddWithValue("@Activo", Activo)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
