@@ -21,7 +21,12 @@ Public Class clsMantAutorizaciones
         PrepararComandoPA(Conexion, Comando, "sp_AutorizacionesPorGrupo")
         Comando.Parameters.AddWithValue("@Grupo", Grupo)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Try
+            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            Conexion.Close()
+            Throw
+        End Try
 
     End Function
 
@@ -46,7 +51,12 @@ Public Class clsMantAutorizaciones
         Comando.Parameters.AddWithValue("@Opcion", Opcion)
         Comando.Parameters.AddWithValue("@Autorizado", Autorizado)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Try
+            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            Conexion.Close()
+            Throw
+        End Try
 
     End Function
 
@@ -71,7 +81,12 @@ Public Class clsMantAutorizaciones
         Comando.Parameters.AddWithValue("@Opcion", Opcion)
         Comando.Parameters.AddWithValue("@Autorizado", Autorizado)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Try
+            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            Conexion.Close()
+            Throw
+        End Try
 
     End Function
 
@@ -89,7 +104,12 @@ Public Class clsMantAutorizaciones
         PrepararComandoPA(Conexion, Comando, "sp_BorrarAutorizaciones")
         Comando.Parameters.AddWithValue("@Grupo", Grupo)
         AbrirConexion(Conexion)
-        Return Comando.ExecuteReader()
+        Try
+            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            Conexion.Close()
+            Throw
+        End Try
 
     End Function
 
