@@ -11,8 +11,8 @@ Public Class clsMantCFDI40PPD
     ''' <summary>
     ''' Returns an open reader over sp_DatosComprobante40 for one voucher. The voucher is identified
     ''' by Almacen, Caja, Operacion and Consecutivo. The caller owns the reader and must close it.
-    ''' This method never closes the connection it opens, and the same holds for every
-    ''' reader-returning method in this class.
+    ''' Closing the reader also closes the connection this method opens. The other
+    ''' reader-returning methods in this class never close the connection they open.
     ''' </summary>
     Public Function ConsultaDatosComprobante40ACOC(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer) As OleDbDataReader
         Dim oConexion As New OleDbConnection
@@ -33,7 +33,7 @@ Public Class clsMantCFDI40PPD
         AbrirConexion(oConexion)
         ' The connection must be open before ExecuteReader runs. Adding parameters does not need
         ' an open connection, so AbrirConexion can stay just before this call.
-        Return oCommand.ExecuteReader
+        Return oCommand.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Finds a voucher by folio and series instead of by the four-part key. Serie has no declared
@@ -124,7 +124,7 @@ Public Class clsMantCFDI40PPD
         gBDD = BDD
         gSVR = SVR
         PrepararConexion(oConexion)
-        PrepararComandoPA(oConexion, oCommand, "sp_ConsultaDatosInformacionAduanera40XACOS")
+        PrepararComandoPA(oConexion, oCommand, "sp_ConsultaDatosInformacionAduanera40XACOSS")
         oCommand.Parameters.AddWithValue("@Almacen", Almacen)
         oCommand.Parameters.AddWithValue("@Caja", Caja)
         oCommand.Parameters.AddWithValue("@Operacion", Operacion)
@@ -854,7 +854,9 @@ Public Class clsMantCFDI40PPD
         oCommand.Parameters.AddWithValue("@NombreXMLC", oProcGenerales.ValidaNulosCampoA(NombreXMLC, True))
         oCommand.Parameters.AddWithValue("@XMLCancelacion", IIf(IsNothing(XMLCancelacion), DBNull.Value, XMLCancelacion))
         AbrirConexion(oConexion)
-        oCommand.ExecuteReader()
+        oCommand.ExecuteNonQuery()
+        oConexion.Close()
+        Continua = True
         Return Continua
     End Function
     ''' <summary>
@@ -876,23 +878,25 @@ Public Class clsMantCFDI40PPD
         gSVR = SVR
         PrepararConexion(oConexion)
         Using CXNDatos40 As New OleDbConnection(ConnectionString:=oConexion.ConnectionString)
-            CXNDatos40.BeginTransaction()
             AbrirConexion(CXNDatos40)
+            Dim oTransaccion As OleDbTransaction = CXNDatos40.BeginTransaction()
             Try
                 ' Each step gets a new command that is disposed once it has run. Only the
-                ' connection is shared across the steps.
+                ' connection and its transaction are shared across the steps.
                 Dim oCommand As New OleDbCommand
                 PrepararComandoPA(CXNDatos40, oCommand, "sp_GrabarDatosComprobante40")
+                oCommand.Transaction = oTransaccion
                 oCommand.Parameters.AddWithValue("@Almacen", Almacen)
                 oCommand.Parameters.AddWithValue("@Caja", Caja)
                 oCommand.Parameters.AddWithValue("@Operacion", Operacion)
                 oCommand.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 oCommand.Parameters.AddWithValue("@TipoDeFactura", TipoDeFactura)
-                oCommand.ExecuteReader()
+                oCommand.ExecuteNonQuery()
                 oCommand.Dispose()
 
                 oCommand = New OleDbCommand
                 PrepararComandoPA(CXNDatos40, oCommand, "sp_GrabarDatosConceptos40")
+                oCommand.Transaction = oTransaccion
                 oCommand.Parameters.AddWithValue("@Almacen", Almacen)
                 oCommand.Parameters.AddWithValue("@Caja", Caja)
                 oCommand.Parameters.AddWithValue("@Operacion", Operacion)
@@ -905,11 +909,12 @@ Public Class clsMantCFDI40PPD
                 oCommand.Parameters.AddWithValue("@valorUnitario", oProcGenerales.ValidaNulosCampoN(cValorUnitario, False))
                 oCommand.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(cImporte, False))
                 oCommand.Parameters.AddWithValue("@cuentaPredial", oProcGenerales.ValidaNulosCampoA(cCuentaPredial, False))
-                oCommand.ExecuteReader()
+                oCommand.ExecuteNonQuery()
                 oCommand.Dispose()
 
                 oCommand = New OleDbCommand
                 PrepararComandoPA(CXNDatos40, oCommand, "sp_GrabarDatosInformacionAduanera40")
+                oCommand.Transaction = oTransaccion
                 oCommand.Parameters.AddWithValue("@Almacen", Almacen)
                 oCommand.Parameters.AddWithValue("@Caja", Caja)
                 oCommand.Parameters.AddWithValue("@Operacion", Operacion)
@@ -918,11 +923,12 @@ Public Class clsMantCFDI40PPD
                 oCommand.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(IANumero, True))
                 oCommand.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(IAFecha, True))
                 oCommand.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(IAAduana, True))
-                oCommand.ExecuteReader()
+                oCommand.ExecuteNonQuery()
                 oCommand.Dispose()
 
                 oCommand = New OleDbCommand
                 PrepararComandoPA(CXNDatos40, oCommand, "sp_GrabarDatosParte40")
+                oCommand.Transaction = oTransaccion
                 oCommand.Parameters.AddWithValue("@Almacen", Almacen)
                 oCommand.Parameters.AddWithValue("@Caja", Caja)
                 oCommand.Parameters.AddWithValue("@Operacion", Operacion)
@@ -934,11 +940,12 @@ Public Class clsMantCFDI40PPD
                 oCommand.Parameters.AddWithValue("@PDescripcion", oProcGenerales.ValidaNulosCampoA(PDescripcion, True))
                 oCommand.Parameters.AddWithValue("@PValorUnitario", oProcGenerales.ValidaNulosCampoN(PValorUnitario, False))
                 oCommand.Parameters.AddWithValue("@PImporte", oProcGenerales.ValidaNulosCampoN(PImporte, False))
-                oCommand.ExecuteReader()
+                oCommand.ExecuteNonQuery()
                 oCommand.Dispose()
 
                 oCommand = New OleDbCommand
                 PrepararComandoPA(CXNDatos40, oCommand, "sp_GrabarDatosPInformacionAduanera40")
+                oCommand.Transaction = oTransaccion
                 oCommand.Parameters.AddWithValue("@Almacen", Almacen)
                 oCommand.Parameters.AddWithValue("@Caja", Caja)
                 oCommand.Parameters.AddWithValue("@Operacion", Operacion)
@@ -949,11 +956,12 @@ Public Class clsMantCFDI40PPD
                 oCommand.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(PIANumero, True))
                 oCommand.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(PIAFecha, True))
                 oCommand.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(PIAAduana, True))
-                oCommand.ExecuteReader()
+                oCommand.ExecuteNonQuery()
                 oCommand.Dispose()
 
                 oCommand = New OleDbCommand
                 PrepararComandoPA(CXNDatos40, oCommand, "sp_GrabarDatosImpuestosRT40")
+                oCommand.Transaction = oTransaccion
                 oCommand.Parameters.AddWithValue("@Almacen", Almacen)
                 oCommand.Parameters.AddWithValue("@Caja", Caja)
                 oCommand.Parameters.AddWithValue("@Operacion", Operacion)
@@ -965,29 +973,34 @@ Public Class clsMantCFDI40PPD
                 oCommand.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(iImpuesto, True))
                 oCommand.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(iTasa, False))
                 oCommand.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(iImporte, True))
-                oCommand.ExecuteReader()
+                oCommand.ExecuteNonQuery()
                 oCommand.Dispose()
 
                 oCommand = New OleDbCommand
                 PrepararComandoPA(CXNDatos40, oCommand, "sp_GrabarDatosAdenda40")
+                oCommand.Transaction = oTransaccion
                 oCommand.Parameters.AddWithValue("@Almacen", Almacen)
                 oCommand.Parameters.AddWithValue("@Caja", Caja)
                 oCommand.Parameters.AddWithValue("@Operacion", Operacion)
                 oCommand.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 oCommand.Parameters.AddWithValue("@Adenda", oProcGenerales.ValidaNulosCampoA(Adenda, True))
-                oCommand.ExecuteReader()
+                oCommand.ExecuteNonQuery()
                 oCommand.Dispose()
 
                 oCommand = New OleDbCommand
                 PrepararComandoPA(CXNDatos40, oCommand, "sp_GrabarDatosXML40")
+                oCommand.Transaction = oTransaccion
                 oCommand.Parameters.AddWithValue("@Almacen", Almacen)
                 oCommand.Parameters.AddWithValue("@Caja", Caja)
                 oCommand.Parameters.AddWithValue("@Operacion", Operacion)
                 oCommand.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 oCommand.Parameters.AddWithValue("@XML", XML)
-                oCommand.ExecuteReader()
+                oCommand.ExecuteNonQuery()
                 oCommand.Dispose()
+                oTransaccion.Commit()
             Catch ex As Exception
+                oTransaccion.Rollback()
+                Throw
             End Try
         End Using
 
@@ -1234,7 +1247,6 @@ Public Class clsMantCFDI40PPD
         oCommand.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         oCommand.Parameters.AddWithValue("@Secuencia", Secuencia)
         oCommand.Parameters.AddWithValue("@SecuenciaRT", SecuenciaRT)
-        oCommand.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         oCommand.Parameters.AddWithValue("@TipoDeImpuesto", TipoDeImpuesto)
         oCommand.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(impuesto, True))
         oCommand.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(tasa, False))
