@@ -218,21 +218,23 @@ Public Class ucCategoriasPYS
             End If
             Me.Cursor = Cursors.WaitCursor
             Application.DoEvents()
-            AccionTeclaInicio()
+            AccionPaginaEspecifica()
             Me.Cursor = Cursors.Default
             Application.DoEvents()
         End If
     End Sub
 
     ''' <summary>
-    ''' Starts on page 1. Any exception from the first query is caught here, so the control still
-    ''' shows, with whatever the grid holds at that point.
+    ''' Starts on page 1. Any exception from the first query is caught here and shown in a
+    ''' message, so the control still shows, with whatever the grid holds at that point.
     ''' </summary>
     Private Sub ucCategorias_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             tbPagina.Text = "1"
             AccionTeclaInicio()
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -304,6 +306,7 @@ Public Class ucCategoriasPYS
 
                 frmCat.Tag = Tag
                 frmCat.ShowDialog(Me)
+                frmCat.Dispose()
             End If
         End If
     End Sub
@@ -317,6 +320,7 @@ Public Class ucCategoriasPYS
                         dgvCategorias.Rows(i).Visible = True
                     Else
                         dgvCategorias.CurrentCell = Nothing
+                        gRenglon = -1
                         dgvCategorias.Rows(i).Visible = False
                     End If
                 Catch ex As Exception
