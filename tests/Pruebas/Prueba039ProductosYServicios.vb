@@ -157,12 +157,40 @@ Public Class Prueba039ProductosYServicios
             Assert.Equal("RECARGA 100", traida)
             Assert.Equal({CObj("RECARGA 200"), cat, "S1", Sesion.Usuario}, Fila())
 
+            ' A search that hides the selected row leaves Borrar nothing to open; the row shown
+            ' again and selected is deleted.
             Seleccionar(dgv, 0, codigo)
             contestador.Respuesta = DialogResult.Yes
             CuandoAbra("frmProductoOServicio", Sub(f) Aceptar(f))
+            Sesion.Escribir(Caja(lista, "tbBuscar"), "OTRA")
+            CType(Caja(lista, "btnBorrar"), Button).PerformClick()
+            Assert.NotNull(Fila())
+            Caja(lista, "tbBuscar").Text = ""
+            Seleccionar(dgv, 0, codigo)
             CType(Caja(lista, "btnBorrar"), Button).PerformClick()
             Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
             Assert.Null(Fila())
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' SubCategorías por páginas: with 51 subcategories in the category, page 2 typed in the page
+    ''' box with Enter shows the second page.
+    ''' </summary>
+    <Fact>
+    Public Sub SubCategoriasPorPaginas()
+        Using contestador As New ContestadorDeMensajes
+            Dim cat = Clave()
+            Consulta("INSERT INTO CategoriasPYS (Categoria, Descripcion) VALUES (@v, CONCAT('AAA ', @v))", cat)
+            Consulta("INSERT INTO SubCategoriasPYS (Categoria, SubCategoria, Descripcion) SELECT @v, CONCAT('S', LPAD(seq, 2, '0')), 'PAGINA' FROM seq_1_to_51", cat)
+            Dim mdi = MenuPrincipal()
+            Dim lista As Form = Abrir(mdi, "AlmSerSubCategorias")
+            Dim dgv = CType(Caja(lista, "dgvSubCategorias"), DataGridView)
+            CType(Caja(lista, "cmbCategorias"), ComboBox).SelectedValue = cat
+            Application.DoEvents()
+            Sesion.Escribir(Caja(lista, "tbPagina"), "2", ChrW(Keys.Enter))
+            Assert.Equal("2/2:S51", $"{Caja(lista, "tbPagina").Text}/{Caja(lista, "tbPaginas").Text}:{dgv(1, 0).Value}")
             mdi.Dispose()
         End Using
     End Sub
