@@ -714,7 +714,8 @@ FinDeValidacion:
                 Select Case lBorrado
                     ' One specific error code gets the related-records message. The form is then
                     ' locked and the mode drops to 0, so the next Aceptar does a lookup instead of
-                    ' another delete. Any other nonzero code matches no case and shows nothing.
+                    ' another delete. Any other nonzero code tells that the delete failed, and
+                    ' locks the form the same way.
                     Case Is = -2147217900
                         MsgBox("El registro tiene relacion con otras tablas." & vbCrLf & "Debe borrar primero los registros relacionados", MsgBoxStyle.Critical, "BORRAR REGISTRO")
                         ControlesEnOperacion()
@@ -724,6 +725,10 @@ FinDeValidacion:
                         pProcesoDeOperacion = EnEspera
                         ControlesInicioOperacion(False)
                         RaiseEvent CerrarElControl()
+                    Case Else
+                        MsgBox("El registro no se pudo borrar. Notifique a su administrador de sistema.", MsgBoxStyle.Critical, "BORRAR REGISTRO")
+                        ControlesEnOperacion()
+                        pProcesoDeOperacion = 0
                 End Select
             Case Else
                 ' On No, the register is read again so the form shows the stored values. Editing
@@ -1189,8 +1194,8 @@ Fin_InicializarControl:
         Dim oSeleccionarImpresora As frmBuscarImpresora
 
         ' Printer cells react only while adding or modifying. A negative column index means the
-        ' row header was clicked.
-        If e.ColumnIndex >= 0 AndAlso (pProcesoDeOperacion = AgregandoRegistro Or pProcesoDeOperacion = ModificandoRegistro) Then
+        ' row header was clicked, and a negative row index means the column header was clicked.
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 AndAlso (pProcesoDeOperacion = AgregandoRegistro Or pProcesoDeOperacion = ModificandoRegistro) Then
             '--------------------------------------------------------------------------
             ' Buscar impresora termica tickets
             '--------------------------------------------------------------------------
@@ -1288,6 +1293,7 @@ Fin_InicializarControl:
                 ImpresoraTermicaTickets = Nothing : ImpresoraMatrizTickets = Nothing : ImpresoraDocumentos = Nothing
             End If
         End If
+        rsData.Close()
 
         dgvImpresoras.AutoResizeColumns()
 
