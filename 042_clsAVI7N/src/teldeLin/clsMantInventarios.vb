@@ -30,10 +30,10 @@ Public Class clsMantInventarios
         ' Parameters are only sent when the command runs, so it does not matter that they are
         ' added before the connection is opened.
         AbrirConexion(dtcCnn)
-        ' ExecuteReader is called without a CommandBehavior, so closing the returned reader does
-        ' not by itself close the connection. The caller owns both through the reader, and any
-        ' exception from the procedure reaches the caller unhandled.
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        ' ExecuteReader is called with CommandBehavior.CloseConnection, so closing the returned
+        ' reader also closes the connection. Any exception from the procedure reaches the caller
+        ' unhandled.
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
     ''' <summary>
@@ -50,7 +50,7 @@ Public Class clsMantInventarios
         PrepararConexion(dtcCnn)
         PrepararComandoPA(dtcCnn, dtcProcedimiento, "sp_TiposDeinventarioA")
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
     ''' <summary>
@@ -72,7 +72,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@Almacen", Almacen)
         dtcProcedimiento.Parameters.AddWithValue("@IdInventarioE", IdInventarioE)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
     ''' <summary>
@@ -96,7 +96,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@Zona", Zona)
         dtcProcedimiento.Parameters.AddWithValue("@Anaquel", Anaquel)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
     ''' <summary>
@@ -117,7 +117,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@Almacen", Almacen)
         dtcProcedimiento.Parameters.AddWithValue("@IdInventarioE", IdInventarioE)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
     ''' <summary>
@@ -137,7 +137,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@IdInventarioE", IdInventarioE)
         dtcProcedimiento.Parameters.AddWithValue("@Nave", Nave)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
     Public Function AnaquelesPorInventarioNaveZona(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal IdInventarioE As Integer, ByVal Nave As Integer, ByVal Zona As Integer)
@@ -154,7 +154,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@Nave", Nave)
         dtcProcedimiento.Parameters.AddWithValue("@Zona", Zona)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
     ''' <summary>
@@ -177,7 +177,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@Zona", Zona)
         dtcProcedimiento.Parameters.AddWithValue("@Anaquel", Anaquel)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
     ''' <summary>
@@ -208,7 +208,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@Cantidad", Cantidad)
         dtcProcedimiento.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
 
@@ -227,7 +227,7 @@ Public Class clsMantInventarios
         PrepararComandoPA(dtcCnn, dtcProcedimiento, "sp_DatosInventario")
         dtcProcedimiento.Parameters.AddWithValue("@Inventario", Inventario)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
 
@@ -245,7 +245,7 @@ Public Class clsMantInventarios
         PrepararComandoPA(dtcCnn, dtcProcedimiento, "sp_DatosInventarioDetalle")
         dtcProcedimiento.Parameters.AddWithValue("@IdInventarioE", IdInventarioE)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
     
@@ -275,7 +275,7 @@ Public Class clsMantInventarios
         ' Usuario is sent as @UsuarioApertura, the fifth position of the procedure.
         dtcProcedimiento.Parameters.AddWithValue("@UsuarioApertura", Usuario)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
 
@@ -300,7 +300,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@Zona", Zona)
         dtcProcedimiento.Parameters.AddWithValue("@Anaquel", Anaquel)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
 
@@ -340,7 +340,7 @@ Public Class clsMantInventarios
         ' to the caller. Only errors raised by ExecuteReader are caught.
         AbrirConexion(dtcCnn)
         Try
-            dtrDatos = dtcProcedimiento.ExecuteReader
+            dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Catch exc As Exception
             ' The message box blocks the calling thread until the user closes it. The function
             ' then returns Nothing, so callers must test the result for Nothing before reading
@@ -373,7 +373,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@TipoDeInventario", TipoDeInventario)
         dtcProcedimiento.Parameters.AddWithValue("@UsuarioApertura", Usuario)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
 
@@ -392,7 +392,7 @@ Public Class clsMantInventarios
         PrepararComandoPA(dtcCnn, dtcProcedimiento, "sp_BorrarInventario")
         dtcProcedimiento.Parameters.AddWithValue("@IdInventarioE", IdInventarioE)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
 
@@ -412,7 +412,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@IdInventarioE", IdInventarioE)
         dtcProcedimiento.Parameters.AddWithValue("@IdInventarioD", IdInventarioD)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
 
@@ -436,7 +436,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@Zona", Zona)
         dtcProcedimiento.Parameters.AddWithValue("@Anaquel", Anaquel)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
 
@@ -457,7 +457,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@IdInventarioE", IdInventarioE)
         dtcProcedimiento.Parameters.AddWithValue("@IdInventarioD", IdInventarioD)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
 
@@ -481,7 +481,7 @@ Public Class clsMantInventarios
         dtcProcedimiento.Parameters.AddWithValue("@Cantidad", Cantidad)
         dtcProcedimiento.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(dtcCnn)
-        dtrDatos = dtcProcedimiento.ExecuteReader
+        dtrDatos = dtcProcedimiento.ExecuteReader(CommandBehavior.CloseConnection)
         Return dtrDatos
     End Function
 
