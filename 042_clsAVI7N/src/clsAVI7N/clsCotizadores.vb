@@ -46,10 +46,9 @@ Public Class clsCotizadores
         ' building the command never leaves an open connection behind. If opening fails, the
         ' exception goes straight to the caller.
         AbrirConexion(gConexion)
-        ' ExecuteReader is called without CommandBehavior.CloseConnection, so closing the returned
-        ' reader does not close gConexion. The caller must read and close the reader before the
-        ' command's connection can be used again.
-        Return Comando.ExecuteReader()
+        ' ExecuteReader is called with CommandBehavior.CloseConnection, so closing the returned
+        ' reader also closes gConexion.
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Same input and sequence as the method above, but it runs sp_CajasPorNumero. Any difference
@@ -67,7 +66,7 @@ Public Class clsCotizadores
         PrepararComandoPA(gConexion, Comando, "sp_CajasPorNumero")
         Comando.Parameters.AddWithValue("@Almacen", SqlDbType.Int).Value = Almacen
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsultaCajasPorNombre(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As OleDb.OleDbDataReader
         Dim gConexion As New OleDb.OleDbConnection
@@ -81,7 +80,7 @@ Public Class clsCotizadores
         PrepararComandoPA(gConexion, Comando, "sp_CajasPorNombre")
         Comando.Parameters.AddWithValue("@Almacen", Almacen)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Differs from ConsultaCajasPorNombre only in the procedure name, sp_CajasPorNombreCorto. The
@@ -99,7 +98,7 @@ Public Class clsCotizadores
         PrepararComandoPA(gConexion, Comando, "sp_CajasPorNombreCorto")
         Comando.Parameters.AddWithValue("@Almacen", Almacen)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Almacen is declared Long here, while the sibling methods use Integer, so AddWithValue infers
@@ -118,7 +117,7 @@ Public Class clsCotizadores
         PrepararComandoPA(gConexion, Comando, "sp_CajasPorAlmacenYNombreDelCajero")
         Comando.Parameters.AddWithValue("@Almacen", Almacen)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Looks up the state of one register in one store for one operating day through
@@ -144,7 +143,7 @@ Public Class clsCotizadores
         ' matches nothing.
         Comando.Parameters.AddWithValue("@FechaDeOperacion", FechaDeOperacion)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Reads the saved settings of one quoting station, identified by store and station number,
@@ -162,7 +161,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@Almacen", Almacen)
         Comando.Parameters.AddWithValue("@Cotizador", Cotizador)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Saves a quoting station through sp_GrabarCotizador and still returns a reader, so the caller
@@ -198,7 +197,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@Usuario", UsuarioAGrabar)
         Comando.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Rewrites the full station configuration through sp_RegrabarCotizador: ticket thermal and
@@ -268,7 +267,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
 
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Opens a register for an operating day through sp_AbrirCaja. It sends the opening float, six
@@ -316,7 +315,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDeCierre", FechaDeCierre)
         Comando.Parameters.AddWithValue("@HoraDeCierre", HoraDeCierre)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Closes one register's operating day through sp_CerrarCaja, identified by store, register and
@@ -337,7 +336,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDeCierre", FechaDeCierre)
         Comando.Parameters.AddWithValue("@HoraDeCierre", HoraDeCierre)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Reopens one register's operating day through sp_ReabrirCaja. Only store, register and
@@ -356,7 +355,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@Caja", Caja)
         Comando.Parameters.AddWithValue("@FechaDeOperacion", FechaDeOperacion)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Takes the same first nineteen arguments as AbrirCaja, in the same order, but calls
@@ -390,7 +389,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@HoraDeIncremento6", HoraDeIncremento6)
         Comando.Parameters.AddWithValue("@ImporteDeIncremento6", ImporteDeIncremento6)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Deletes one quoting station, identified by store and station number, through
@@ -411,7 +410,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@Almacen", SqlDbType.Int).Value = Almacen
         Comando.Parameters.AddWithValue("@Cotizador", SqlDbType.Int).Value = Cotizador
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Counts sales for a store across a range of registers and dates through sp_NumeroDeVentas.
@@ -437,7 +436,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Same parameters and order as DatosNumeroVentasNormales, but it runs
@@ -458,7 +457,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Takes a single register and not a range, and sends store, register and the two date strings
@@ -478,7 +477,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Mirror of VentaInicial with the same four parameters, calling sp_VentaFinal. A caller that
@@ -498,7 +497,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Reads taxable sales for the register and date range through sp_VentasGrabadas, using the
@@ -519,7 +518,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Exempt-sales counterpart of DatosVentasGrabadas. Only the procedure name, sp_VentasExcentas,
@@ -540,7 +539,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Takes the same inputs as DatosNumeroVentasCanceladas but calls a different procedure,
@@ -563,7 +562,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Fetches the consolidated breakdown rows for the store, register range and date range through
@@ -584,7 +583,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Companion to DatosDesgloceConsolidado, calling sp_SumasConsolidadoDesgloce with identical
@@ -606,7 +605,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         Comando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return Comando.ExecuteReader()
+        Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Saves the three printer assignments of one cotizador in an Almacen. Each printer value
@@ -631,7 +630,7 @@ Public Class clsCotizadores
         Comando.Parameters.AddWithValue("@ImpresoraDocumentos", oProcGenerales.ValidaNulosCampoN(ImpresoraDocumentos, True))
 
         AbrirConexion(Conexion)
-        RegrabarDispositivoDeImpresion = Comando.ExecuteReader
+        RegrabarDispositivoDeImpresion = Comando.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 End Class
