@@ -931,18 +931,5 @@ Public Class clsCajas
         Return EjecutarLector(cnn, cmm)
     End Function
 
-    ''' <summary>
-    ''' Runs cmm on the already opened cnn. Closing the returned reader closes cnn; if execution
-    ''' fails, cnn is closed before the error is rethrown.
-    ''' </summary>
-    Private Function EjecutarLector(ByVal cnn As OleDb.OleDbConnection, ByVal cmm As OleDb.OleDbCommand) As OleDb.OleDbDataReader
-        Try
-            Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            cnn.Close()
-            Throw
-        End Try
-    End Function
-
 End Class
 End Namespace

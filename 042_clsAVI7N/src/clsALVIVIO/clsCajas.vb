@@ -28,15 +28,6 @@ Namespace clsALVIVIO
          oProcGenerales = New clsProcGenerales.clsProcGenerales
       End Sub
 
-      Private Function EjecutarLector(ByVal Conexion As OleDbConnection, ByVal Comando As OleDbCommand) As OleDbDataReader
-         Try
-            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
-         Catch
-            Conexion.Close()
-            Throw
-         End Try
-      End Function
-
       ''' <summary>
       ''' Lists the registers of one store, filtered only by Almacen. The rows and their order are
       ''' whatever sp_CajasPorNumero returns. The caller owns the reader and must read it and close

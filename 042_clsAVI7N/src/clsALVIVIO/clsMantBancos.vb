@@ -52,12 +52,7 @@ Public Class clsMantBancos
         ' the parameter from the .NET value, so this one is sent as text.
         COMi.Parameters.AddWithValue("@Banco", Banco)
         AbrirConexion(CONi)
-        Try
-            Return COMi.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
-        Catch
-            CONi.Close()
-            Throw
-        End Try
+        Return EjecutarLector(CONi, COMi)
     End Function
 
     Public Function ConsultaEmisorDeNotasDeCredito(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader

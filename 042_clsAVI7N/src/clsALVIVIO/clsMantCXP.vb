@@ -524,14 +524,5 @@ Public Class clsMantCXP
         AbrirConexion(CN)
         Return EjecutarLector(CN, CM)
     End Function
-
-    Private Function EjecutarLector(ByVal CN As OleDbConnection, ByVal CM As OleDbCommand) As OleDbDataReader
-        Try
-            Return CM.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            CN.Close()
-            Throw
-        End Try
-    End Function
 End Class
 End Namespace

@@ -25,12 +25,7 @@ Public Class clsMantGrupos
         'Abrir conexion
         AbrirConexion(conector)
 
-        Try
-            Return comando.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            conector.Close()
-            Throw
-        End Try
+        Return EjecutarLector(conector, comando)
     End Function
 
     Public Function DatosGrupo(ByVal BDD As String, ByVal SVR As String, ByVal Grupo As Integer) As OleDbDataReader
@@ -73,12 +68,7 @@ Public Class clsMantGrupos
         'Abrir conexion
         AbrirConexion(conector)
 
-        Try
-            Return comando.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            conector.Close()
-            Throw
-        End Try
+        Return EjecutarLector(conector, comando)
     End Function
 
     Public Function RegrabarGrupo(ByVal BDD As String, ByVal SVR As String, ByVal Grupo As Integer, ByVal Descripcion As String, ByVal Usuario As Object) As OleDbDataReader

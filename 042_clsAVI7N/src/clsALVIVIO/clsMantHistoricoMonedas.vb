@@ -33,12 +33,7 @@ Public Class clsMantHistoricoMonedas
         cmm.Parameters.AddWithValue("@Hora", Hora)
 
         AbrirConexion(cnn)
-        Try
-            oReader = cmm.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            cnn.Close()
-            Throw
-        End Try
+        oReader = EjecutarLector(cnn, cmm)
 
         Return oReader
     End Function
@@ -59,12 +54,7 @@ Public Class clsMantHistoricoMonedas
         ' the procedure as different types.
         cmm.Parameters.AddWithValue("@Fecha", FechaDeOperacion)
         AbrirConexion(cnn)
-        Try
-            oReader = cmm.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            cnn.Close()
-            Throw
-        End Try
+        oReader = EjecutarLector(cnn, cmm)
         Return oReader
     End Function
     Public Function TipoDeCambioPorMoneda(ByVal BDD As String, ByVal SVR As String, ByVal Moneda As Object) As OleDbDataReader
@@ -81,12 +71,7 @@ Public Class clsMantHistoricoMonedas
         PrepararComandoPA(cnn, cmm, "sp_HTMTipoDeCambioPorMoneda")
         cmm.Parameters.AddWithValue("@Moneda", Moneda)
         AbrirConexion(cnn)
-        Try
-            oReader = cmm.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            cnn.Close()
-            Throw
-        End Try
+        oReader = EjecutarLector(cnn, cmm)
         Return oReader
     End Function
     Public Function GrabarTipoDeCambio(ByVal BDD As String, ByVal SVR As String, ByVal Moneda As String, ByVal Fecha As Date, ByVal Hora As Date, ByVal VC As Decimal, ByVal VV As Decimal, ByVal UVC As Boolean, ByVal UVV As Boolean, ByVal UVP As Boolean) As OleDbDataReader
@@ -111,12 +96,7 @@ Public Class clsMantHistoricoMonedas
         cmm.Parameters.AddWithValue("@UsarVP", UVP)
 
         AbrirConexion(cnn)
-        Try
-            oReader = cmm.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            cnn.Close()
-            Throw
-        End Try
+        oReader = EjecutarLector(cnn, cmm)
 
         Return oReader
     End Function

@@ -408,14 +408,5 @@ Public Class clsMantOfertas
         Return EjecutarLector(CN, CMD)
     End Function
 
-    Private Function EjecutarLector(ByVal CN As OleDbConnection, ByVal CMD As OleDbCommand) As OleDb.OleDbDataReader
-        Try
-            Return CMD.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            CN.Close()
-            Throw
-        End Try
-    End Function
-
 End Class
 End Namespace

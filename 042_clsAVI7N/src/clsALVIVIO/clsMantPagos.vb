@@ -945,14 +945,5 @@ Public Class clsMantPagos
 
     End Function
 
-    Private Function EjecutarLector(ByVal sqlConn As OleDb.OleDbConnection, ByVal sqlCmd As OleDb.OleDbCommand) As OleDbDataReader
-        Try
-            Return sqlCmd.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            sqlConn.Close()
-            Throw
-        End Try
-    End Function
-
 End Class
 End Namespace

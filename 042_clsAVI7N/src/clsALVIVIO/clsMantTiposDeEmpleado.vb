@@ -15,12 +15,7 @@ Public Class clsMantTiposDeEmpleado
         PrepararConexion(Conn)
         PrepararComandoPA(Conn, Cmd, "sp_TiposDeEmpleadoPorDescripcion")
         AbrirConexion(Conn)
-        Try
-            Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            Conn.Close()
-            Throw
-        End Try
+        Return EjecutarLector(Conn, Cmd)
     End Function
 
     Public Function DatosTipoDeEmpleado(ByVal BDD As String, ByVal SVR As String, ByVal TipoEmpleado As Integer) As OleDbDataReader

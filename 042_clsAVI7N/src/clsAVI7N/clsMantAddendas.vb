@@ -71,12 +71,7 @@ Public Class clsMantAddendas
 
         'Ejecutar el SP 
         AbrirConexion(conSQL)
-        Try
-            drConsulta = cmdSQL.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            conSQL.Close()
-            Throw
-        End Try
+        drConsulta = EjecutarLector(conSQL, cmdSQL)
         Return drConsulta
 
     End Function

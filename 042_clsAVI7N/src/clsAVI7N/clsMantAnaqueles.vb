@@ -99,12 +99,7 @@ Public Class clsMantAnaqueles
         PrepararComandoPA(Conexion, Comando, "sp_BorrarDatosNave")
         Comando.Parameters.AddWithValue("@IdNave", IdNave)
         AbrirConexion(Conexion)
-        Try
-            Return Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
-        Catch
-            Conexion.Close()
-            Throw
-        End Try
+        Return EjecutarLector(Conexion, Comando)
 
 
     End Function

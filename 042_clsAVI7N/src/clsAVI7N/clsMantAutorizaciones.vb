@@ -21,12 +21,7 @@ Public Class clsMantAutorizaciones
         PrepararComandoPA(Conexion, Comando, "sp_AutorizacionesPorGrupo")
         Comando.Parameters.AddWithValue("@Grupo", Grupo)
         AbrirConexion(Conexion)
-        Try
-            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            Conexion.Close()
-            Throw
-        End Try
+        Return EjecutarLector(Conexion, Comando)
 
     End Function
 
@@ -51,12 +46,7 @@ Public Class clsMantAutorizaciones
         Comando.Parameters.AddWithValue("@Opcion", Opcion)
         Comando.Parameters.AddWithValue("@Autorizado", Autorizado)
         AbrirConexion(Conexion)
-        Try
-            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            Conexion.Close()
-            Throw
-        End Try
+        Return EjecutarLector(Conexion, Comando)
 
     End Function
 
@@ -81,12 +71,7 @@ Public Class clsMantAutorizaciones
         Comando.Parameters.AddWithValue("@Opcion", Opcion)
         Comando.Parameters.AddWithValue("@Autorizado", Autorizado)
         AbrirConexion(Conexion)
-        Try
-            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            Conexion.Close()
-            Throw
-        End Try
+        Return EjecutarLector(Conexion, Comando)
 
     End Function
 
@@ -104,12 +89,7 @@ Public Class clsMantAutorizaciones
         PrepararComandoPA(Conexion, Comando, "sp_BorrarAutorizaciones")
         Comando.Parameters.AddWithValue("@Grupo", Grupo)
         AbrirConexion(Conexion)
-        Try
-            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
-        Catch
-            Conexion.Close()
-            Throw
-        End Try
+        Return EjecutarLector(Conexion, Comando)
 
     End Function
 

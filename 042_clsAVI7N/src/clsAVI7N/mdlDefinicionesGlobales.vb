@@ -79,6 +79,18 @@ Module mdlDefinicionesGlobales
             Conexion.Open()
         End Try
     End Sub
+    ''' <summary>
+    ''' Runs Comando on the already opened Conexion. Closing the returned reader closes Conexion;
+    ''' if execution fails, Conexion is closed before the error is rethrown.
+    ''' </summary>
+    Public Function EjecutarLector(ByVal Conexion As OleDbConnection, ByVal Comando As OleDbCommand) As OleDbDataReader
+        Try
+            Return Comando.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            Conexion.Close()
+            Throw
+        End Try
+    End Function
     Public Sub CerrarConexion(ByRef Conexion As OleDbConnection)
         Conexion.Close()
     End Sub
