@@ -272,6 +272,9 @@ Public Class PruebaVentas
                     Sesion.Escribir(Caja(f, "tbCaja"), CStr(Consulta("SELECT Caja FROM VentasE WHERE IdVentaE = @v", IdVentaE)(0)))
                     CType(Caja(f, "btnBuscar"), Button).PerformClick()
                     Application.DoEvents()
+                    ' The till's sales of the day may hold an earlier test's: this sale's row is clicked.
+                    Dim ventas = CType(Caja(f, "dgvVentas"), DataGridView)
+                    Prueba044CancelarFacturas.ClicEnCelda(ventas, 0, ventas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = IdVentaE).Index)
                     Dim articulos = CType(Caja(f, "dgvArticulos"), DataGridView)
                     articulos.CurrentCell = articulos.Rows(0).Cells(0)
                     Sesion.Escribir(Caja(f, "tbProductoNuevo"), prefijo & "NI")
