@@ -30,9 +30,9 @@ Public Class clsMantCajas
         ' ExecuteReader needs an open connection, so the connection is opened only once the
         ' command and its parameters are ready.
         AbrirConexion(gConexion)
-        ' The connection stays open while the caller reads; closing the reader is left to the
-        ' caller.
-        Return gComando.ExecuteReader
+        ' The connection stays open while the caller reads; closing the reader, which also closes
+        ' the connection, is left to the caller.
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns the device configuration of one register of one store.
@@ -49,7 +49,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@Almacen", Almacen)
         gComando.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns all registers of one store.
@@ -65,7 +65,7 @@ Public Class clsMantCajas
         PrepararComandoPA(gConexion, gComando, "sp_CajasPorAlmacen")
         gComando.Parameters.AddWithValue("@Almacen", Almacen)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns the register that matches both the store and the register number.
@@ -82,7 +82,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@Almacen", Almacen)
         gComando.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsultaCajaTodosLosAlmacenes(BDD As String, SVR As String, Caja As Integer) As OleDb.OleDbDataReader
         Dim gConexion As New OleDbConnection
@@ -95,7 +95,7 @@ Public Class clsMantCajas
         PrepararComandoPA(gConexion, gComando, "sp_CajaTodosLosAlmacenes")
         gComando.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' FechaDeOperacion is a Date, which AddWithValue sends as a timestamp, so any time part goes
@@ -114,7 +114,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@Caja", Caja)
         gComando.Parameters.AddWithValue("@FechaDeOperacion", FechaDeOperacion)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Takes only the store, like ConsultaCajasPorAlmacen; which rows or columns differ is decided
@@ -131,7 +131,7 @@ Public Class clsMantCajas
         PrepararComandoPA(gConexion, gComando, "sp_SoloCajasPorAlmacen")
         gComando.Parameters.AddWithValue("@Almacen", Almacen)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns the stored settings of one register.
@@ -148,7 +148,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@Almacen", Almacen)
         gComando.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function GrabarDatosCaja(BDD As String, SVR As String, Almacen As Integer, ImprimirTicket As Boolean, Membrete As Object, Leyenda As Object, MembreteDeNotaDeCredito As Object, LeyendaDeNotaDeCredito As Object, MembreteDeValeDeCaja As Object, LeyendaDeValeDeCaja As Object, MembreteDeCotizacion As Object, LeyendaDeCotizacion As Object, SeleccionarImpresoraDeTickets As Boolean, NombreImpresoraDeTickets As Object, RutaImpresoraDeTickets As Object, SeleccionarImpresoraDeNotas As Boolean, NombreImpresoraDeNotas As Object, RutaImpresoraDeNotas As Object, SeleccionarImpresoraDeFacturas As Boolean, NombreImpresoraDeFacturas As Object, RutaImpresoraDeFacturas As Object, MostrarCodigoDeProducto As Boolean, ImpresionPPLB As Boolean, UsuarioAGrabar As String, FechaDeActualizacion As String, LetraDeFacturas As Object, ConsecutivoDeFacturas As Integer, UsarConsecutivoGeneral As Boolean) As OleDb.OleDbDataReader
         Dim gConexion As New OleDbConnection
@@ -195,7 +195,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@ConsecutivoDeFacturas", ConsecutivoDeFacturas)
         gComando.Parameters.AddWithValue("@UsarConsecutivoGeneral", UsarConsecutivoGeneral)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader()
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Updates an existing register, identified by store and register number. The remaining
@@ -239,7 +239,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@ConsecutivoDeFacturas", ConsecutivoDeFacturas)
         gComando.Parameters.AddWithValue("@UsarConsecutivoGeneral", UsarConsecutivoGeneral)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader()
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Opens a register for one operating day with its starting cash and six fixed increment slots.
@@ -280,7 +280,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDeCierre", FechaDeCierre)
         gComando.Parameters.AddWithValue("@HoraDeCierre", HoraDeCierre)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader()
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' FechaDeOperacion and FechaDeCierre are separate parameters, so the operating day and the
@@ -301,7 +301,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDeCierre", FechaDeCierre)
         gComando.Parameters.AddWithValue("@HoraDeCierre", HoraDeCierre)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader()
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Only store, register and operating day are sent; no time stamp is passed when reopening.
@@ -319,7 +319,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@Caja", Caja)
         gComando.Parameters.AddWithValue("@FechaDeOperacion", FechaDeOperacion)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader()
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Saves the printers, label options, scale and serial-port settings of one register, and
@@ -382,6 +382,8 @@ Public Class clsMantCajas
                 RegistraDispositivosParaUnaCaja = 0
             End If
         End If
+        gDR.Close()
+        gConexion.Close()
     End Function
     ''' <summary>
     ''' Changes the cash float of one register for one operating day. All six increment slots are
@@ -413,7 +415,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@HoraDeIncremento6", HoraDeIncremento6)
         gComando.Parameters.AddWithValue("@ImporteDeIncremento6", ImporteDeIncremento6)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader()
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Deletes one register of one store; the returned reader carries whatever the procedure sends
@@ -431,7 +433,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@Almacen", Almacen)
         gComando.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Counts sales in one store over a register range, CajaDesde to CajaHasta, and a date range.
@@ -452,7 +454,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         gComando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Same parameters and order as DatosNumeroVentasNormales, for cancelled sales.
@@ -472,7 +474,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         gComando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Takes a single register rather than a range, unlike the other report queries.
@@ -491,7 +493,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         gComando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Same parameters and order as VentaInicial.
@@ -510,7 +512,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         gComando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Store, register range and date range, in the same order as the other range reports.
@@ -530,7 +532,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         gComando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Same parameters and order as DatosVentasGrabadas.
@@ -550,7 +552,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         gComando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Same parameters and order as DatosNumeroVentasCanceladas, but calls sp_VentasCanceladas
@@ -571,7 +573,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         gComando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' DatosDesgloceConsolidado and DatosSumasConsolidado take the same five parameters in the same
@@ -592,7 +594,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         gComando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function DatosSumasConsolidado(BDD As String, SVR As String, Almacen As Integer, CajaDesde As Integer, CajaHasta As Integer, FechaDesde As Object, FechaHasta As Object) As OleDb.OleDbDataReader
         Dim gConexion As New OleDbConnection
@@ -609,7 +611,7 @@ Public Class clsMantCajas
         gComando.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         gComando.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(gConexion)
-        Return gComando.ExecuteReader
+        Return gComando.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
