@@ -31,7 +31,7 @@ Public Class clsMantClientes
         PrepararConexion(CnnDtb)
         PrepararComandoPA(CnnDtb, CmdDtb, "sp_ClientesPorNumero")
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -53,7 +53,7 @@ Public Class clsMantClientes
         PrepararConexion(CnnDtb)
         PrepararComandoPA(CnnDtb, CmdDtb, "sp_ClientesPorNombre")
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -72,7 +72,7 @@ Public Class clsMantClientes
         PrepararComandoPA(CnnDtb, CmdDtb, "sp_ClientesPorEmpresa")
         CmdDtb.Parameters.AddWithValue("@Empresa", Empresa)
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -181,7 +181,7 @@ Public Class clsMantClientes
         PrepararComandoPA(CnnDtb, CmdDtb, "sp_DatosCliente")
         CmdDtb.Parameters.AddWithValue("@Cliente", Cliente)
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -201,9 +201,9 @@ Public Class clsMantClientes
         gSVR = SVR
         PrepararConexion(CnnDtb)
         PrepararComandoPA(CnnDtb, CmdDtb, "sp_ClientePorRFC")
-        CmdDtb.Parameters.AddWithValue("@RFC", RFC)
+        CmdDtb.Parameters.AddWithValue("@RFC", oProcGenerales.ValidaNulosCampoA(RFC, True))
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -222,7 +222,7 @@ Public Class clsMantClientes
         PrepararComandoPA(CnnDtb, CmdDtb, "sp_ClientesPorNombre2")
         CmdDtb.Parameters.AddWithValue("@CadenaDeBusqueda", oProcGenerales.ValidaNulosCampoA(Nombre, True))
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -281,7 +281,7 @@ Public Class clsMantClientes
         ' AddWithValue infers a date type from it.
         CmdDtb.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -330,7 +330,7 @@ Public Class clsMantClientes
         CmdDtb.Parameters.AddWithValue("@Usuario", oProcGenerales.ValidaNulosCampoA(UsuarioARegrabar, True))
         CmdDtb.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -356,7 +356,7 @@ Public Class clsMantClientes
         CmdDtb.Parameters.AddWithValue("@Fotografia", Fotografia)
         CmdDtb.Parameters.AddWithValue("@ExtensionDeLaFoto", oProcGenerales.ValidaNulosCampoA(ExtensionDeLaFoto, True))
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -381,7 +381,7 @@ Public Class clsMantClientes
         ' parameter type.
         CmdDtb.Parameters.AddWithValue("@Bitacora", Bitacora)
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -403,7 +403,7 @@ Public Class clsMantClientes
         PrepararComandoPA(CnnDtb, CmdDtb, "sp_BorrarCliente")
         CmdDtb.Parameters.AddWithValue("@Cliente", Cliente)
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -422,7 +422,7 @@ Public Class clsMantClientes
         PrepararComandoPA(CnnDtb, CmdDtb, "sp_ActualizaClienteHost")
         CmdDtb.Parameters.AddWithValue("@Cliente", Cliente)
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -452,7 +452,7 @@ Public Class clsMantClientes
         ' this class.
         CmdDtb.Parameters.AddWithValue("@TipoDeMovimiento", TipoDeMovimiento)
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -475,7 +475,7 @@ Public Class clsMantClientes
         CmdDtb.Parameters.AddWithValue("@Cliente", Cliente)
         CmdDtb.Parameters.AddWithValue("@UsoCFDI", UsoCFDI)
         AbrirConexion(CnnDtb)
-        dr = CmdDtb.ExecuteReader()
+        dr = EjecutarLector(CnnDtb, CmdDtb)
         Return dr
     End Function
 
@@ -496,7 +496,7 @@ Public Class clsMantClientes
         PrepararConexion(CnnDtb)
         PrepararComandoPA(CnnDtb, CmdDtb, "sp_TelefonosDeClientes")
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -522,7 +522,7 @@ Public Class clsMantClientes
         CmdDtb.Parameters.AddWithValue("@Cliente", oProcGenerales.ValidaNulosCampoN(Cliente, True))
         CmdDtb.Parameters.AddWithValue("@Registro", oProcGenerales.ValidaNulosCampoN(Registro, True))
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -542,7 +542,7 @@ Public Class clsMantClientes
         ' Cliente is an Integer here too, so the helper always receives a number.
         CmdDtb.Parameters.AddWithValue("@Cliente", oProcGenerales.ValidaNulosCampoN(Cliente, True))
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -565,7 +565,7 @@ Public Class clsMantClientes
         CmdDtb.Parameters.AddWithValue("@Cliente", oProcGenerales.ValidaNulosCampoN(Cliente, True))
         CmdDtb.Parameters.AddWithValue("@Banco", oProcGenerales.ValidaNulosCampoA(Banco, True))
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -591,7 +591,7 @@ Public Class clsMantClientes
         CmdDtb.Parameters.AddWithValue("@RFC", oProcGenerales.ValidaNulosCampoA(RFC, True))
         CmdDtb.Parameters.AddWithValue("@Cuenta", oProcGenerales.ValidaNulosCampoA(Cuenta, True))
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
@@ -617,7 +617,7 @@ Public Class clsMantClientes
         CmdDtb.Parameters.AddWithValue("@Movil", oProcGenerales.ValidaNulosCampoA(Movil, True))
         CmdDtb.Parameters.AddWithValue("@email1", oProcGenerales.ValidaNulosCampoA(email1, True))
         AbrirConexion(CnnDtb)
-        ResultaLecturaDTR = CmdDtb.ExecuteReader()
+        ResultaLecturaDTR = EjecutarLector(CnnDtb, CmdDtb)
         Return ResultaLecturaDTR
     End Function
 
