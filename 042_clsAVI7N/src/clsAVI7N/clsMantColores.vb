@@ -25,7 +25,7 @@ Public Class clsMantColores
         AbrirConexion(cn)
 
         ' The connection is not closed here; it remains open while the caller reads.
-        Return cmm.ExecuteReader
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function ConsultaColoresPorNumero(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -41,7 +41,7 @@ Public Class clsMantColores
         PrepararComandoPA(cn, cmm, "sp_ColoresPorNumero")
         AbrirConexion(cn)
 
-        Return cmm.ExecuteReader
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function ConsultaColoresPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -57,7 +57,7 @@ Public Class clsMantColores
         PrepararComandoPA(cn, cmm, "sp_ColoresPorNombre")
         AbrirConexion(cn)
 
-        Return cmm.ExecuteReader
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function ConsultaColoresPorNombreDS(ByVal BDD As String, ByVal SVR As String) As DataSet
@@ -109,7 +109,7 @@ Public Class clsMantColores
 
         AbrirConexion(cn)
 
-        Return cmm.ExecuteReader
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegrabarDatosColor(ByVal BDD As String, ByVal SVR As String, ByVal Color As Integer, ByVal Descripcion As String, ByVal ColorAbreviado As Object, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As Date) As OleDbDataReader
         Dim cn As New OleDbConnection
@@ -133,7 +133,7 @@ Public Class clsMantColores
 
         AbrirConexion(cn)
 
-        Return cmm.ExecuteReader
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function BorrarDatosColor(ByVal BDD As String, ByVal SVR As String, ByVal Color As Integer) As OleDbDataReader
         Dim cn As New OleDbConnection
@@ -151,7 +151,7 @@ Public Class clsMantColores
 
         AbrirConexion(cn)
 
-        Return cmm.ExecuteReader
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
