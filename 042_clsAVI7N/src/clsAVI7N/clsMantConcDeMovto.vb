@@ -23,9 +23,9 @@ Public Class clsMantConcDeMovto
         PrepararConexion(cn)
         PrepararComandoPA(cn, cm, "sp_ConceptosDeMovimientoPorNumero")
         AbrirConexion(cn)
-        ' The connection stays open behind this reader; the caller owns it and must close it when
+        ' Closing this reader also closes its connection; the caller owns it and must close it when
         ' done.
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Function ConsultaConceptosPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -39,7 +39,7 @@ Public Class clsMantConcDeMovto
         PrepararConexion(cn)
         PrepararComandoPA(cn, cm, "sp_ConceptosDeMovimientoPorNombre")
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Function ConsultaConceptosPorTipoDeMovimiento(ByVal BDD As String,
@@ -57,7 +57,7 @@ Public Class clsMantConcDeMovto
         ' OLE DB binds stored-procedure parameters by position, not by name.
         cm.Parameters.AddWithValue("@TipoDeMovimiento", TipoDeMovimiento)
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Function DSConsultaConceptosPorTipoDeMovimiento(ByVal BDD As String,
@@ -105,7 +105,7 @@ Public Class clsMantConcDeMovto
         cm.Parameters.AddWithValue("@TipoDeMovimiento", TipoDeMovimiento)
         cm.Parameters.AddWithValue("@ConceptoDeMovimiento", ConceptoDeMovimiento)
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
