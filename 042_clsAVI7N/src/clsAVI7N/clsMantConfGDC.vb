@@ -52,7 +52,7 @@ Public Class clsMantConfGDC
         PrepararConexion(cn)
         PrepararComandoPA(cn, cm, "sp_HistorialDeConfiguracionesGDC")
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -71,7 +71,7 @@ Public Class clsMantConfGDC
         PrepararConexion(cn)
         PrepararComandoPA(cn, cm, "sp_LeerConfiguracionGCLN1")
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Function GeneracionDeConfiguracionLocalNivel2(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
         Dim cn As New OleDbConnection
@@ -84,7 +84,7 @@ Public Class clsMantConfGDC
         PrepararConexion(cn)
         PrepararComandoPA(cn, cm, "sp_LeerConfiguracionGCLN2")
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Function GeneracionDeConfiguracionLocalNivel3(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
         Dim cn As New OleDbConnection
@@ -97,7 +97,7 @@ Public Class clsMantConfGDC
         PrepararConexion(cn)
         PrepararComandoPA(cn, cm, "sp_LeerConfiguracionGCLN3")
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Function GeneracionDeConfiguracionLocalNivel4(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
         Dim cn As New OleDbConnection
@@ -110,7 +110,7 @@ Public Class clsMantConfGDC
         PrepararConexion(cn)
         PrepararComandoPA(cn, cm, "sp_LeerConfiguracionGCLN4")
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Function GeneracionDeConfiguracionLocalNivel5(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
         Dim cn As New OleDbConnection
@@ -123,7 +123,7 @@ Public Class clsMantConfGDC
         PrepararConexion(cn)
         PrepararComandoPA(cn, cm, "sp_LeerConfiguracionGCLN5")
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Function GeneracionDeConfiguracionLocalNivel6(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
         Dim cn As New OleDbConnection
@@ -136,7 +136,7 @@ Public Class clsMantConfGDC
         PrepararConexion(cn)
         PrepararComandoPA(cn, cm, "sp_LeerConfiguracionGCLN6")
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Id is the only parameter; OLE DB binds it by position, so it maps to the procedure's first
@@ -155,7 +155,7 @@ Public Class clsMantConfGDC
         PrepararComandoPA(cn, cm, "sp_DatosConfiguracionGDC")
         cm.Parameters.AddWithValue("@Id", Id)
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Function DatosParaGDCDeTablasYUsos(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
         Dim cn As New OleDbConnection
@@ -168,7 +168,7 @@ Public Class clsMantConfGDC
         PrepararConexion(cn)
         PrepararComandoPA(cn, cm, "sp_DatosParaGDCDeTablasYUsos")
         AbrirConexion(cn)
-        Return cm.ExecuteReader
+        Return cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
