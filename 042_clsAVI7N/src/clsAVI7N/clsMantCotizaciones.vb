@@ -44,10 +44,9 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@FechaDesde", vFechaDesde)
         oComm.Parameters.AddWithValue("@FechaHasta", vFechaHasta)
         AbrirConexion(oConn)
-        ' The reader is returned with its connection still open, and nothing in this class closes
-        ' either one. ExecuteReader gets no CommandBehavior, so the caller owns both, and closing
-        ' the reader alone leaves the connection open.
-        oDrDatosCotizacion = oComm.ExecuteReader
+        ' The reader is returned with its connection still open. ExecuteReader gets
+        ' CommandBehavior.CloseConnection, so closing the reader also closes the connection.
+        oDrDatosCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
         BuscarCotizaciones = oDrDatosCotizacion
     End Function
     Public Function ConsultaCotizacionesPorAlmacenNormales(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Long) As OleDbDataReader
@@ -62,7 +61,7 @@ Public Class clsMantCotizaciones
         PrepararComandoPA(oConn, oComm, "sp_CotizacionesPorAlmacenNormales")
         oComm.Parameters.AddWithValue("@Almacen", Almacen)
         AbrirConexion(oConn)
-        ConsultaCotizacionesPorAlmacenNormales = oComm.ExecuteReader
+        ConsultaCotizacionesPorAlmacenNormales = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaCotizacionesPorAlmacenCancelados(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Long) As OleDbDataReader
@@ -77,7 +76,7 @@ Public Class clsMantCotizaciones
         PrepararComandoPA(oConn, oComm, "sp_CotizacionesPorAlmacenCancelados")
         oComm.Parameters.AddWithValue("@Almacen", Almacen)
         AbrirConexion(oConn)
-        ConsultaCotizacionesPorAlmacenCancelados = oComm.ExecuteReader
+        ConsultaCotizacionesPorAlmacenCancelados = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -98,7 +97,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         oComm.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(oConn)
-        ConsultaCotizacionesPorAlmacenYFechaNormales = oComm.ExecuteReader
+        ConsultaCotizacionesPorAlmacenYFechaNormales = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaCotizacionesPorAlmacenYFechaCancelados(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Long, ByVal FechaDesde As String, ByVal FechaHasta As String) As OleDbDataReader
@@ -115,7 +114,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         oComm.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(oConn)
-        ConsultaCotizacionesPorAlmacenYFechaCancelados = oComm.ExecuteReader
+        ConsultaCotizacionesPorAlmacenYFechaCancelados = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function DatosBaseCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer) As OleDbDataReader
@@ -130,7 +129,7 @@ Public Class clsMantCotizaciones
         PrepararComandoPA(oConn, oComm, "sp_DatosBaseCotizacion")
         oComm.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
         AbrirConexion(oConn)
-        DatosBaseCotizacion = oComm.ExecuteReader
+        DatosBaseCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function DatosCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacion As Integer) As OleDbDataReader
@@ -145,7 +144,7 @@ Public Class clsMantCotizaciones
         PrepararComandoPA(oConn, oComm, "sp_DatosCotizacion")
         oComm.Parameters.AddWithValue("@IdCotizacion", IdCotizacion)
         AbrirConexion(oConn)
-        DatosCotizacion = oComm.ExecuteReader
+        DatosCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -161,8 +160,11 @@ Public Class clsMantCotizaciones
         oDs.Tables.Add("Leyenda")
         oDs.Tables.Add("Cotizacion")
 
+        gBDD = BDD
+        gSVR = SVR
         PrepararConexion(oConn)
         AbrirConexion(oConn)
+        Try
 
         PrepararComandoPA(oConn, oComm, "sp_CotizacionEncabezado")
         oComm.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
@@ -203,6 +205,9 @@ Public Class clsMantCotizaciones
         End Using
 
         Return oDs
+        Finally
+            oConn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -217,8 +222,11 @@ Public Class clsMantCotizaciones
         oDs.Tables.Add("Encabezado")
         oDs.Tables.Add("Cotizacion")
 
+        gBDD = BDD
+        gSVR = SVR
         PrepararConexion(oConn)
         AbrirConexion(oConn)
+        Try
 
         ' Cotizacion has to load before Encabezado, because its first row supplies the warehouse
         ' for sp_EncabezadoDeReportes.
@@ -248,6 +256,9 @@ Public Class clsMantCotizaciones
         End If
 
         Return oDs
+        Finally
+            oConn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -397,7 +408,7 @@ Public Class clsMantCotizaciones
         PrepararComandoPA(oConn, oComm, "sp_DatosCotizacionDetalle")
         oComm.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
         AbrirConexion(oConn)
-        DatosCotizacionDetalle = oComm.ExecuteReader
+        DatosCotizacionDetalle = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal FechaDeCotizacion As Date, ByVal Almacen As Integer, ByVal Cotizador As Integer, ByVal Moneda As Object, ByVal TipoCambio As Decimal, ByVal Usuario As String) As OleDbDataReader
@@ -421,7 +432,7 @@ Public Class clsMantCotizaciones
         AbrirConexion(oConn)
         ' The procedure runs on ExecuteReader. Any rows it selects reach the caller only through
         ' this reader, which the caller must read and close.
-        GrabarCotizacion = oComm.ExecuteReader
+        GrabarCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarSubProductosCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal IdCotizacionD As Integer, ByVal Producto As Object, ByVal Descripcion As Object, ByVal Cantidad As Decimal, ByVal Costo As Decimal, ByVal CostoMN As Decimal) As OleDbDataReader
@@ -442,7 +453,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@Costo", Costo)
         oComm.Parameters.AddWithValue("@CostoMN", CostoMN)
         AbrirConexion(oConn)
-        GrabarSubProductosCotizacion = oComm.ExecuteReader
+        GrabarSubProductosCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsecutivoCotizacionDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacion As Integer, ByVal Producto As String) As OleDbDataReader
@@ -460,7 +471,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@IdCotizacionE", IdCotizacion)
         oComm.Parameters.AddWithValue("@Producto", Producto)
         AbrirConexion(oConn)
-        ConsecutivoCotizacionDetalle = oComm.ExecuteReader
+        ConsecutivoCotizacionDetalle = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarCotizacionDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Producto As String, ByVal ClaveProdServ As String, ByVal Descripcion As String, ByVal Cantidad As Decimal, ByVal ClaveUnidad As String, ByVal Moneda As String, ByVal TipoCambio As Decimal, ByVal PrecioUnitario As Decimal, ByVal PorcentajeDeDescuento As Decimal, ByVal ImporteDeDescuento As Decimal, ByVal PrecioFinal As Decimal, ByVal ImpRet As Decimal, ByVal ImpTra As Decimal, ByVal ListaDePrecios As Integer, ByVal ValorSignificativo As Boolean, ByVal NumeroDeSerie As Object, ByVal ValorEnPuntos As Decimal, ByVal IdCompraE As Object, ByVal IdCompraD As Object) As OleDbDataReader
@@ -496,7 +507,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         oComm.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         AbrirConexion(oConn)
-        GrabarCotizacionDetalle = oComm.ExecuteReader
+        GrabarCotizacionDetalle = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ImpuestosCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer) As OleDbDataReader
@@ -512,7 +523,7 @@ Public Class clsMantCotizaciones
         PrepararComandoPA(oConn, oComm, "sp_ImpuestosPorCotizacion")
         oComm.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
         AbrirConexion(oConn)
-        ImpuestosCotizacion = oComm.ExecuteReader
+        ImpuestosCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarCotizacionDetalleDeImpuestosPorProducto(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal IdCotizacionD As Integer, ByVal TipoDeImpuesto As String, ByVal Impuesto As String, ByVal Tasa As Decimal, ByVal ClaveImpuesto As String, ByVal Porcentaje As Integer, ByVal Base As Decimal, ByVal BaseMN As Decimal, ByVal Importe As Decimal, ByVal ImporteMN As Decimal) As OleDbDataReader
@@ -537,7 +548,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@Importe", Importe)
         oComm.Parameters.AddWithValue("@ImporteMN", ImporteMN)
         AbrirConexion(oConn)
-        GrabarCotizacionDetalleDeImpuestosPorProducto = oComm.ExecuteReader
+        GrabarCotizacionDetalleDeImpuestosPorProducto = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarGeneralesCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Cliente As Object, ByVal Vendedor As Object, ByVal PorcentajeDeComision As Decimal, ByVal Observaciones As Object) As OleDbDataReader
@@ -557,7 +568,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@PorcentajeDeComision", PorcentajeDeComision)
         oComm.Parameters.AddWithValue("@Observaciones", oProcGenerales.ValidaNulosCampoA(Observaciones, False))
         AbrirConexion(oConn)
-        RegrabarGeneralesCotizacion = oComm.ExecuteReader
+        RegrabarGeneralesCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarCotizacionDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal IdCotizacionD As Integer, ByVal Descripcion As String, ByVal Cantidad As Decimal, ByVal Moneda As String, ByVal TipoCambio As Decimal, ByVal PrecioUnitario As Decimal,
@@ -586,7 +597,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         oComm.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         AbrirConexion(oConn)
-        RegrabarCotizacionDetalle = oComm.ExecuteReader
+        RegrabarCotizacionDetalle = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarClienteDeCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Cliente As Object) As OleDbDataReader
@@ -603,7 +614,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
         oComm.Parameters.AddWithValue("@Cliente", oProcGenerales.ValidaNulosCampoN(Cliente, True))
         AbrirConexion(oConn)
-        RegrabarClienteDeCotizacion = oComm.ExecuteReader
+        RegrabarClienteDeCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarVendedorDeCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Vendedor As Integer, ByVal PorcentajeDeComision As Decimal) As OleDbDataReader
@@ -620,7 +631,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@Vendedor", oProcGenerales.ValidaNulosCampoN(Vendedor, False))
         oComm.Parameters.AddWithValue("@PorcentajeDeComision", oProcGenerales.ValidaNulosCampoN(PorcentajeDeComision, False))
         AbrirConexion(oConn)
-        RegrabarVendedorDeCotizacion = oComm.ExecuteReader
+        RegrabarVendedorDeCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarObservacionesCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal Observaciones As Object) As OleDbDataReader
@@ -636,7 +647,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
         oComm.Parameters.AddWithValue("@Observaciones", oProcGenerales.ValidaNulosCampoA(Observaciones, False))
         AbrirConexion(oConn)
-        RegrabarObservacionesCotizacion = oComm.ExecuteReader
+        RegrabarObservacionesCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function BorrarCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer) As OleDbDataReader
@@ -651,7 +662,7 @@ Public Class clsMantCotizaciones
         PrepararComandoPA(oConn, oComm, "sp_BorrarCotizacion")
         oComm.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
         AbrirConexion(oConn)
-        BorrarCotizacion = oComm.ExecuteReader
+        BorrarCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function BorrarCotizacionDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal IdCotizacionD As Integer) As OleDbDataReader
@@ -671,7 +682,7 @@ Public Class clsMantCotizaciones
 
         AbrirConexion(oConn)
 
-        BorrarCotizacionDetalle = oComm.ExecuteReader
+        BorrarCotizacionDetalle = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function BorrarImpuestosCotizacionPorProducto(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer, ByVal IdCotizacionD As Integer) As OleDbDataReader
@@ -688,7 +699,7 @@ Public Class clsMantCotizaciones
         oComm.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
         oComm.Parameters.AddWithValue("@IdCotizacionD", IdCotizacionD)
         AbrirConexion(oConn)
-        BorrarImpuestosCotizacionPorProducto = oComm.ExecuteReader
+        BorrarImpuestosCotizacionPorProducto = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function DatosDeVentaDeCotizacion(ByVal BDD As String, ByVal SVR As String, ByVal IdCotizacionE As Integer) As OleDbDataReader
@@ -704,7 +715,7 @@ Public Class clsMantCotizaciones
         PrepararComandoPA(oConn, oComm, "sp_ObtieneDatosDeVentaDeCotizacion")
         oComm.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
         AbrirConexion(oConn)
-        DatosDeVentaDeCotizacion = oComm.ExecuteReader
+        DatosDeVentaDeCotizacion = oComm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
