@@ -38,9 +38,9 @@ Public Class clsMantCotizadores
 
         ' The connection is opened only after every parameter is in place, just before execution.
         AbrirConexion(cn)
-        ' The reader comes back still open on the connection opened just above. Nothing in this
-        ' method closes either of them, so that is left to the caller.
-        BuscarDispositivosPorCotizador = cm.ExecuteReader
+        ' The reader comes back still open on the connection opened just above. Closing the
+        ' reader, which is left to the caller, also closes the connection.
+        BuscarDispositivosPorCotizador = cm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -66,7 +66,7 @@ Public Class clsMantCotizadores
         cm.Parameters.AddWithValue("@Almacen", Almacen)
 
         AbrirConexion(cn)
-        ConsultaCotizadoresPorAlmacen = cm.ExecuteReader
+        ConsultaCotizadoresPorAlmacen = cm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -92,7 +92,7 @@ Public Class clsMantCotizadores
         cm.Parameters.AddWithValue("@Caja", Caja)
 
         AbrirConexion(cn)
-        ConsultaCajasPorAlmacenYCaja = cm.ExecuteReader
+        ConsultaCajasPorAlmacenYCaja = cm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -117,7 +117,7 @@ Public Class clsMantCotizadores
         cm.Parameters.AddWithValue("@Caja", Caja)
 
         AbrirConexion(cn)
-        ConsultaCajaTodosLosAlmacenes = cm.ExecuteReader
+        ConsultaCajaTodosLosAlmacenes = cm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -146,7 +146,7 @@ Public Class clsMantCotizadores
         cm.Parameters.AddWithValue("@FechaDeOperacion", FechaDeOperacion)
 
         AbrirConexion(cn)
-        ConsultaEstadoDeLaCaja = cm.ExecuteReader
+        ConsultaEstadoDeLaCaja = cm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -172,7 +172,7 @@ Public Class clsMantCotizadores
         cm.Parameters.AddWithValue("@Caja", Caja)
 
         AbrirConexion(cn)
-        ConsultaDatosCaja = cm.ExecuteReader
+        ConsultaDatosCaja = cm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -222,7 +222,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        GrabarDatosCotizador = cm.ExecuteReader
+        GrabarDatosCotizador = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -279,7 +279,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        RegrabarDatosCaja = cm.ExecuteReader
+        RegrabarDatosCaja = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -331,7 +331,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        AbrirCaja = cm.ExecuteReader
+        AbrirCaja = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -362,7 +362,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        CerrarCaja = cm.ExecuteReader
+        CerrarCaja = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Reopens the Caja of one operating day. Only Almacen, Caja and FechaDeOperacion identify it.
@@ -389,7 +389,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        ReabrirCaja = cm.ExecuteReader
+        ReabrirCaja = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -419,7 +419,7 @@ Public Class clsMantCotizadores
         cm.Parameters.AddWithValue("@ImpresoraMatrizTickets", oProcGenerales.ValidaNulosCampoN(ImpresoraMatrizTickets, 1))
         cm.Parameters.AddWithValue("@ImpresoraDocumentos", oProcGenerales.ValidaNulosCampoN(ImpresoraDocumentos, 1))
         AbrirConexion(cn)
-        RegrabarDispositivoDeImpresion = cm.ExecuteReader
+        RegrabarDispositivoDeImpresion = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -535,6 +535,8 @@ Public Class clsMantCotizadores
                 Resultado = 0
             End If
         End If
+        dtrReader.Close()
+        cn.Close()
 
         RegistraDispositivosParaUnCotizador = Resultado
 
@@ -579,7 +581,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        ModificarFondoDeCaja = cm.ExecuteReader
+        ModificarFondoDeCaja = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -605,7 +607,7 @@ Public Class clsMantCotizadores
         cm.Parameters.AddWithValue("@Cotizador", Cotizador)
         AbrirConexion(cn)
 
-        BorrarCotizador = cm.ExecuteReader
+        BorrarCotizador = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Counts sales for the Cajas from CajaDesde to CajaHasta between FechaDesde and FechaHasta.
@@ -638,7 +640,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        DatosNumeroVentasNormales = cm.ExecuteReader
+        DatosNumeroVentasNormales = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Counts cancelled sales over the same Caja and date ranges as DatosNumeroVentasNormales.
@@ -667,7 +669,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        DatosNumeroVentasCanceladas = cm.ExecuteReader
+        DatosNumeroVentasCanceladas = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns the first sale of a single Caja between the two dates. Unlike the report methods
@@ -697,7 +699,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        VentaInicial = cm.ExecuteReader
+        VentaInicial = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns the last sale of a single Caja between the two dates, with the same parameters as
@@ -726,7 +728,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        VentaFinal = cm.ExecuteReader
+        VentaFinal = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns taxed sales over a Caja range and a date range.
@@ -755,7 +757,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        DatosVentasGrabadas = cm.ExecuteReader
+        DatosVentasGrabadas = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns exempt sales over a Caja range and a date range.
@@ -784,7 +786,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        DatosVentasExcentas = cm.ExecuteReader
+        DatosVentasExcentas = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns the cancelled sales themselves over a Caja range and a date range, while
@@ -814,7 +816,7 @@ Public Class clsMantCotizadores
 
         AbrirConexion(cn)
 
-        VentasCanceladas = cm.ExecuteReader
+        VentasCanceladas = cm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
