@@ -402,8 +402,8 @@ Public Class clsMantCotizadores
         ' Resultado starts at 1, so a procedure that returns no rows, or a first row other than
         ' NOK, counts as success.
         Dim Resultado As Integer = 1
-        ' The reader stays local and is not returned. This method does not close it or its
-        ' connection.
+        ' The reader stays local and is not returned. This method closes it and its connection
+        ' once the first row has been checked.
         Dim RegDispositivosDeUnCotizador As OleDb.OleDbDataReader = Nothing
 
         Dim Conex As New OleDb.OleDbConnection
@@ -448,6 +448,8 @@ Public Class clsMantCotizadores
 
         If Not IsNumeric(VendorId) Then VendorId = 0
         If Not IsNumeric(ProductId) Then ProductId = 0
+        cmd.Parameters.AddWithValue("@VendorId", VendorId)
+        cmd.Parameters.AddWithValue("@ProductId", ProductId)
 
         ' Replacing Nothing with DBNull.Value lets the following .ToString.Trim run without a
         ' NullReferenceException. The same guard precedes Datos, Paridad and Handshake.
@@ -484,6 +486,8 @@ Public Class clsMantCotizadores
             End If
         End If
 
+        RegDispositivosDeUnCotizador.Close()
+        Conex.Close()
         Return Resultado
     End Function
 
