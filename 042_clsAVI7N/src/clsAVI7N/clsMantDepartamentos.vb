@@ -17,7 +17,7 @@ Public Class clsMantDepartamentos
         PrepararComandoPA(cnn, cmm, "sp_DepartamentosPorNumero")
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Function ConsultaDepartamentosPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -32,7 +32,7 @@ Public Class clsMantDepartamentos
         PrepararComandoPA(cnn, cmm, "sp_DepartamentosPorNombre")
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -78,7 +78,7 @@ Public Class clsMantDepartamentos
         cmm.Parameters.AddWithValue("@Departamento", Departamento)
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -95,7 +95,7 @@ Public Class clsMantDepartamentos
         cmm.Parameters.AddWithValue("@DepartamentoDescripcion", Departamento)
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -123,7 +123,7 @@ Public Class clsMantDepartamentos
         cmm.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeAcualizacion)
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Function RegrabarDatosDepartamento(ByVal BDD As String, ByVal SVR As String, ByVal Departamento As Integer, ByVal Descripcion As String,
@@ -143,7 +143,7 @@ Public Class clsMantDepartamentos
         cmm.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeAcualizacion)
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -159,7 +159,7 @@ Public Class clsMantDepartamentos
         cmm.Parameters.AddWithValue("@Departamento", SqlDbType.Int).Value = Departamento
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
