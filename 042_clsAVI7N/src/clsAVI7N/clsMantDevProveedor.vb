@@ -19,7 +19,7 @@ Public Class clsMantDevProveedor
         cmm.Parameters.AddWithValue("@IdDevolucionE", IdDevolucionE)
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
