@@ -16,7 +16,7 @@ Public Class clsMantEmpresas
         cmm.Parameters.AddWithValue("@Empresa", Empresa)
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -39,7 +39,7 @@ Public Class clsMantEmpresas
         cmm.Parameters.AddWithValue("@FechaDeActualizacion", oProcGenerales.ValidaNulosCampoA(FechaDeActualizacion, True))
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -55,7 +55,7 @@ Public Class clsMantEmpresas
         cmm.Parameters.AddWithValue("@Empresa", Empresa)
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Function GrabarDatosEmpresa(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As String, ByVal UsuarioARegrabar As String, ByVal FechaDeActualizacion As String) As OleDbDataReader
@@ -72,7 +72,7 @@ Public Class clsMantEmpresas
         cmm.Parameters.AddWithValue("@FechaDeActualizacion", oProcGenerales.ValidaNulosCampoA(FechaDeActualizacion, True))
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Function ConsultaEmpresasPorNumero(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -86,7 +86,7 @@ Public Class clsMantEmpresas
         PrepararComandoPA(cnn, cmm, "sp_EmpresasPorNumero")
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
 
     End Function
@@ -101,7 +101,7 @@ Public Class clsMantEmpresas
         PrepararComandoPA(cnn, cmm, "sp_EmpresasPorNombre")
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
