@@ -62,7 +62,7 @@ Public Class clsMantEstructuras
         cmm.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     ''' <summary>
@@ -82,7 +82,7 @@ Public Class clsMantEstructuras
         cmm.Parameters.AddWithValue("@Id", Estructura)
         AbrirConexion(cnn)
 
-        Return cmm.ExecuteReader()
+        Return cmm.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 End Class
