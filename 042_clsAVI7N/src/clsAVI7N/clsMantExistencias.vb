@@ -33,7 +33,7 @@ Public Class clsMantExistencias
 
         ' The connection is not closed here. It stays open while the caller uses the returned
         ' reader.
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -56,7 +56,7 @@ Public Class clsMantExistencias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -83,7 +83,7 @@ Public Class clsMantExistencias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -106,7 +106,7 @@ Public Class clsMantExistencias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -138,7 +138,7 @@ Public Class clsMantExistencias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -175,7 +175,7 @@ Public Class clsMantExistencias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -205,7 +205,7 @@ Public Class clsMantExistencias
 
         AbrirConexion(ConexionBDD)
 
-        DataReaderBDD = ComandoBD.ExecuteReader()
+        DataReaderBDD = ComandoBD.ExecuteReader(CommandBehavior.CloseConnection)
 
         Return DataReaderBDD
 
@@ -237,7 +237,7 @@ Public Class clsMantExistencias
 
         AbrirConexion(ConexionBDD)
 
-        DataReaderBDD = ComandoBD.ExecuteReader()
+        DataReaderBDD = ComandoBD.ExecuteReader(CommandBehavior.CloseConnection)
 
         Return DataReaderBDD
 
