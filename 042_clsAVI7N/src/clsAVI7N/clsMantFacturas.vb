@@ -34,7 +34,7 @@ Public Class clsMantFacturas
         AbrirConexion(ConexionBDD)
 
         ' The reader keeps the connection open after this method returns.
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -64,7 +64,7 @@ Public Class clsMantFacturas
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -92,7 +92,7 @@ Public Class clsMantFacturas
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -121,7 +121,7 @@ Public Class clsMantFacturas
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -149,7 +149,7 @@ Public Class clsMantFacturas
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -174,7 +174,7 @@ Public Class clsMantFacturas
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
