@@ -28,7 +28,7 @@ Public Class clsMantFamilias
         AbrirConexion(ConexionBDD)
 
         ' The connection stays open while the caller reads.
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -49,7 +49,7 @@ Public Class clsMantFamilias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -77,7 +77,7 @@ Public Class clsMantFamilias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -99,7 +99,7 @@ Public Class clsMantFamilias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -155,7 +155,7 @@ Public Class clsMantFamilias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -179,7 +179,7 @@ Public Class clsMantFamilias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -211,7 +211,7 @@ Public Class clsMantFamilias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -239,7 +239,7 @@ Public Class clsMantFamilias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -264,7 +264,7 @@ Public Class clsMantFamilias
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
