@@ -4,7 +4,7 @@ Imports clsProcGenerales
 Namespace clsAVI7N
 ''' <summary>
 ''' Read-only queries over payment methods. Each returns an open reader whose connection stays open
-''' after the method returns.
+''' after the method returns, until the reader is closed.
 ''' </summary>
 Public Class clsMantFormasDePago
     Public Function ConsultaFormasDePagoPorDescripcion(ByVal BDD As String, ByVal SVR As String) As OleDb.OleDbDataReader
@@ -24,7 +24,7 @@ Public Class clsMantFormasDePago
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -44,7 +44,7 @@ Public Class clsMantFormasDePago
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -67,7 +67,7 @@ Public Class clsMantFormasDePago
 
         AbrirConexion(ConexionBDD)
 
-        Return ComandoBDD.ExecuteReader()
+        Return ComandoBDD.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
