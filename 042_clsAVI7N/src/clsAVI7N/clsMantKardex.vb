@@ -46,9 +46,10 @@ Public Class clsMantKardex
 
         AbrirConexion(Conn)
 
-        ' The procedure runs inside ExecuteReader. Nothing is caught here, so any exception from
-        ' opening the connection or from the procedure reaches the caller.
-        Consulta = ConsultaCom.ExecuteReader
+        ' The procedure runs inside ExecuteReader. A failure there closes the connection and is
+        ' rethrown, so any exception from opening the connection or from the procedure reaches
+        ' the caller.
+        Consulta = EjecutarLector(Conn, ConsultaCom)
 
         ConsultaDatosKardexPorProductoYConsecutivo = Consulta
 
@@ -80,7 +81,7 @@ Public Class clsMantKardex
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = EjecutarLector(Conn, ConsultaCom)
 
         ConsultaDatosKardexPorProducto = Consulta
 
@@ -172,7 +173,7 @@ Public Class clsMantKardex
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = EjecutarLector(Conn, ConsultaCom)
 
         RegrabarDatosKardex = Consulta
 
@@ -207,7 +208,7 @@ Public Class clsMantKardex
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = EjecutarLector(Conn, ConsultaCom)
 
         BorrarDatosKardex = Consulta
 
@@ -297,7 +298,7 @@ Public Class clsMantKardex
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = EjecutarLector(Conn, ConsultaCom)
 
         GrabarDatosKardex = Consulta
 
@@ -347,7 +348,7 @@ Public Class clsMantKardex
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = EjecutarLector(Conn, ConsultaCom)
 
         GrabarMovimientoDeKardex = Consulta
 
@@ -388,7 +389,7 @@ Public Class clsMantKardex
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = EjecutarLector(Conn, ConsultaCom)
 
         GrabarMovimientoDeKardexPorInventario = Consulta
 
@@ -420,7 +421,7 @@ Public Class clsMantKardex
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = EjecutarLector(Conn, ConsultaCom)
 
         GrabarMovimientosAKardexProductosPorVenta = Consulta
 
