@@ -31,7 +31,7 @@ Public Class clsMantLeyendas
         AbrirConexion(Conn)
 
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = ConsultaCom.ExecuteReader(CommandBehavior.CloseConnection)
 
         ConsultaLeyendasPorNombre = Consulta
 
@@ -95,7 +95,7 @@ Public Class clsMantLeyendas
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = ConsultaCom.ExecuteReader(CommandBehavior.CloseConnection)
 
         ConsultaDatosLeyendas = Consulta
 
@@ -137,7 +137,7 @@ Public Class clsMantLeyendas
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = ConsultaCom.ExecuteReader(CommandBehavior.CloseConnection)
 
         GrabarLeyenda = Consulta
 
@@ -178,7 +178,7 @@ Public Class clsMantLeyendas
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = ConsultaCom.ExecuteReader(CommandBehavior.CloseConnection)
 
         RegrabarLeyenda = Consulta
 
@@ -219,7 +219,7 @@ Public Class clsMantLeyendas
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = ConsultaCom.ExecuteReader(CommandBehavior.CloseConnection)
 
         ActualizarDatosLeyenda = Consulta
 
@@ -247,7 +247,7 @@ Public Class clsMantLeyendas
 
         AbrirConexion(Conn)
 
-        Consulta = ConsultaCom.ExecuteReader
+        Consulta = ConsultaCom.ExecuteReader(CommandBehavior.CloseConnection)
 
         BorrarDatosLeyenda = Consulta
 
