@@ -25,7 +25,7 @@ Public Class clsMantListasDePrecios
         cmd.Parameters.AddWithValue("@Lista", Lista)
         cmd.Parameters.AddWithValue("@Fecha", FechaDeOperacion)
         AbrirConexion(cnn)
-        ConsultaListasDePreciosPorProducto = cmd.ExecuteReader
+        ConsultaListasDePreciosPorProducto = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -56,7 +56,7 @@ Public Class clsMantListasDePrecios
         End If
         cmd.Parameters.AddWithValue("@Fecha", FechaDeOperacion)
         AbrirConexion(cnn)
-        ConsultaListasDePreciosPorProducto = cmd.ExecuteReader
+        ConsultaListasDePreciosPorProducto = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaListasDePreciosPorProductoYLista(ByVal BDD As String, ByVal SVR As String, ByVal Producto As String, ByVal ListaDePrecios As Integer) As OleDb.OleDbDataReader
@@ -71,7 +71,7 @@ Public Class clsMantListasDePrecios
         cmd.Parameters.AddWithValue("@Producto", Producto)
         cmd.Parameters.AddWithValue("@ListaDePrecios", ListaDePrecios)
         AbrirConexion(cnn)
-        ConsultaListasDePreciosPorProductoYLista = cmd.ExecuteReader
+        ConsultaListasDePreciosPorProductoYLista = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaListasDePreciosPorLista(ByVal BDD As String, ByVal SVR As String, ByVal ListaDePrecios As Integer) As OleDb.OleDbDataReader
@@ -85,7 +85,7 @@ Public Class clsMantListasDePrecios
         PrepararComandoPA(cnn, cmd, "sp_ConsultaListasDePreciosPorLista")
         cmd.Parameters.AddWithValue("@ListaDePrecios", ListaDePrecios)
         AbrirConexion(cnn)
-        ConsultaListasDePreciosPorLista = cmd.ExecuteReader
+        ConsultaListasDePreciosPorLista = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaListasDePreciosCaracteristicasGenerales(ByVal BDD As String, ByVal SVR As String) As OleDb.OleDbDataReader
@@ -98,7 +98,7 @@ Public Class clsMantListasDePrecios
         PrepararConexion(cnn)
         PrepararComandoPA(cnn, cmd, "sp_ListaDePreciosCaracteristicasGenerales")
         AbrirConexion(cnn)
-        ConsultaListasDePreciosCaracteristicasGenerales = cmd.ExecuteReader
+        ConsultaListasDePreciosCaracteristicasGenerales = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaListasDePreciosCaracteristicasGeneralesDS(ByVal BDD As String, ByVal SVR As String) As DataSet
@@ -131,7 +131,7 @@ Public Class clsMantListasDePrecios
         PrepararConexion(cnn)
         PrepararComandoPA(cnn, cmd, "sp_ListaDePreciosBasica")
         AbrirConexion(cnn)
-        ConsultaListasDePreciosBasica = cmd.ExecuteReader
+        ConsultaListasDePreciosBasica = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function AgregarPrecioLista0(ByVal BDD As String, ByVal SVR As String, ByVal Producto As String, ByVal PrecioDeVenta As Decimal) As OleDb.OleDbDataReader
@@ -146,7 +146,7 @@ Public Class clsMantListasDePrecios
         cmd.Parameters.AddWithValue("@Producto", Producto)
         cmd.Parameters.AddWithValue("@PrecioDeVenta", PrecioDeVenta)
         AbrirConexion(cnn)
-        AgregarPrecioLista0 = cmd.ExecuteReader
+        AgregarPrecioLista0 = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ActualizarPrecioLista0(ByVal BDD As String, ByVal SVR As String, ByVal Producto As String, ByVal PrecioDeVenta As Decimal) As OleDb.OleDbDataReader
@@ -161,7 +161,7 @@ Public Class clsMantListasDePrecios
         cmd.Parameters.AddWithValue("@Producto", Producto)
         cmd.Parameters.AddWithValue("@PrecioDeVenta", PrecioDeVenta)
         AbrirConexion(cnn)
-        ActualizarPrecioLista0 = cmd.ExecuteReader
+        ActualizarPrecioLista0 = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -177,7 +177,7 @@ Public Class clsMantListasDePrecios
         cmd.Parameters.AddWithValue("@Producto", Producto)
         cmd.Parameters.AddWithValue("@Lista", Lista)
         AbrirConexion(cnn)
-        GrabarProductoYListaDePrecios = cmd.ExecuteReader
+        GrabarProductoYListaDePrecios = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarProductoLDP(ByVal BDD As String, ByVal SVR As String, ByVal ActualizarEnCascada As Boolean, ByVal AplicarPorcentaje As String, ByVal Producto As String, ByVal Lista As Integer, ByVal PrecioDeVenta As Decimal, ByVal Descuento As Decimal, _
@@ -209,7 +209,7 @@ Public Class clsMantListasDePrecios
         cmd.Parameters.AddWithValue("@FechaDeActualizacion", Format(Now, "yyyy-MM-dd"))
         cmd.Parameters.AddWithValue("@ValorEnPuntos", ValorEnPuntos)
         AbrirConexion(cnn)
-        RegrabarProductoLDP = cmd.ExecuteReader
+        RegrabarProductoLDP = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarPrecioEnLDP(ByVal BDD As String, ByVal SVR As String, ByVal IdCompraE As Integer, ByVal IdCompraD As Integer, ByVal Lista As Integer, ByVal PrecioDeVenta As Decimal, ByVal Moneda As Object, ByVal TipoCambio As Decimal, ByVal Descuento As Decimal, ByVal HastaAgotarExistencias As Boolean, ByVal VigenciaDesde As Object, ByVal VigenciaHasta As Object, ByVal ValorEnPuntos As Decimal, ByVal CantidadInicialDeProductoParaPrecio As Decimal, ByVal CantidadFinalDeProductoParaPrecio As Decimal) As OleDb.OleDbDataReader
@@ -237,7 +237,7 @@ Public Class clsMantListasDePrecios
         cmd.Parameters.AddWithValue("@CantidadInicialDeProductoParaPrecio", CantidadInicialDeProductoParaPrecio)
         cmd.Parameters.AddWithValue("@CantidadFinalDeProductoParaPrecio", CantidadFinalDeProductoParaPrecio)
         AbrirConexion(cnn)
-        GrabarPrecioEnLDP = cmd.ExecuteReader
+        GrabarPrecioEnLDP = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -273,7 +273,7 @@ Public Class clsMantListasDePrecios
             ' Now is sent as a full date and time, not as text.
             cmd.Parameters.AddWithValue("@FechaDeActualizacion", Now)
             AbrirConexion(cnn)
-            rst = cmd.ExecuteReader
+            rst = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         End If
 
         RegrabarPrecioEnLDP = rst
@@ -290,7 +290,7 @@ Public Class clsMantListasDePrecios
         PrepararComandoPA(cnn, cmd, "sp_BorrarListaDePrecios")
         cmd.Parameters.AddWithValue("@Lista", Lista)
         AbrirConexion(cnn)
-        BorrarListaDePrecios = cmd.ExecuteReader
+        BorrarListaDePrecios = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
