@@ -17,7 +17,7 @@ Public Class clsMantMarcas
         PrepararConexion(cnn)
         PrepararComandoPA(cnn, cmd, "sp_MarcasPorNumero")
         AbrirConexion(cnn)
-        ConsultaMarcasPorNumero = cmd.ExecuteReader
+        ConsultaMarcasPorNumero = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaMarcasPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDb.OleDbDataReader
@@ -30,7 +30,7 @@ Public Class clsMantMarcas
         PrepararConexion(cnn)
         PrepararComandoPA(cnn, cmd, "sp_MarcasPorNombre")
         AbrirConexion(cnn)
-        ConsultaMarcasPorNombre = cmd.ExecuteReader
+        ConsultaMarcasPorNombre = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Unlike ConsultaMarcasPorNombre, this fills a detached data set, so no connection stays open
@@ -65,7 +65,7 @@ Public Class clsMantMarcas
         PrepararComandoPA(cnn, cmd, "sp_DatosMarca")
         cmd.Parameters.AddWithValue("@Marca", Marca)
         AbrirConexion(cnn)
-        ConsultaDatosMarcas = cmd.ExecuteReader
+        ConsultaDatosMarcas = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaDatosMarcasDescripcion(ByVal BDD As String, ByVal SVR As String, ByVal MarcaDescripcion As String) As OleDb.OleDbDataReader
@@ -79,7 +79,7 @@ Public Class clsMantMarcas
         PrepararComandoPA(cnn, cmd, "sp_DatosMarcaDescripcion")
         cmd.Parameters.AddWithValue("@MarcaDescripcion", MarcaDescripcion)
         AbrirConexion(cnn)
-        ConsultaDatosMarcasDescripcion = cmd.ExecuteReader
+        ConsultaDatosMarcasDescripcion = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarDatosMarca(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As String, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As Date) As OleDb.OleDbDataReader
@@ -97,7 +97,7 @@ Public Class clsMantMarcas
         cmd.Parameters.AddWithValue("@Usuario", UsuarioAGrabar)
         cmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(cnn)
-        GrabarDatosMarca = cmd.ExecuteReader
+        GrabarDatosMarca = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarDatosMarca(ByVal BDD As String, ByVal SVR As String, ByVal Marca As Integer, ByVal Descripcion As String, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As Date) As OleDb.OleDbDataReader
@@ -116,7 +116,7 @@ Public Class clsMantMarcas
         cmd.Parameters.AddWithValue("@Usuario", UsuarioAGrabar)
         cmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(cnn)
-        RegrabarDatosMarca = cmd.ExecuteReader
+        RegrabarDatosMarca = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -131,7 +131,7 @@ Public Class clsMantMarcas
         PrepararComandoPA(cnn, cmd, "sp_BorrarMarca")
         cmd.Parameters.AddWithValue("@Marca", Marca)
         AbrirConexion(cnn)
-        BorrarDatosMarca = cmd.ExecuteReader
+        BorrarDatosMarca = cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
