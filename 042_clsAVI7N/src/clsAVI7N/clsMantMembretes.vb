@@ -10,7 +10,7 @@ Public Class clsMantMembretes
 
     ''' <summary>
     ''' The reader is returned still open on the connection opened here. The caller owns it, and
-    ''' this method closes neither the reader nor the connection.
+    ''' closing the reader also closes the connection.
     ''' </summary>
     Public Function ConsultaMembretesPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
         Dim CONN As New OleDbConnection
@@ -25,7 +25,7 @@ Public Class clsMantMembretes
         PrepararConexion(CONN)
         PrepararComandoPA(CONN, CMD, "sp_MembretesPorNombre")
         AbrirConexion(CONN)
-        ConsultaMembretesPorNombre = CMD.ExecuteReader
+        ConsultaMembretesPorNombre = EjecutarLector(CONN, CMD)
     End Function
     ''' <summary>
     ''' CONEXION only supplies a connection string. The query runs on a separate connection that the
@@ -64,7 +64,7 @@ Public Class clsMantMembretes
         PrepararComandoPA(CONN, CMD, "sp_DatosMembrete")
         CMD.Parameters.AddWithValue("@Membrete", Membrete)
         AbrirConexion(CONN)
-        ConsultaDatosMembretes = CMD.ExecuteReader
+        ConsultaDatosMembretes = EjecutarLector(CONN, CMD)
     End Function
     ''' <summary>
     ''' OLE DB binds stored-procedure parameters by position, not by name, so these additions must
@@ -87,7 +87,7 @@ Public Class clsMantMembretes
         CMD.Parameters.AddWithValue("@Usuario", UsuarioAGrabar)
         CMD.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(CONN)
-        GrabarMembrete = CMD.ExecuteReader
+        GrabarMembrete = EjecutarLector(CONN, CMD)
     End Function
     Public Function RegrabarMembrete(ByVal BDD As String, ByVal SVR As String, ByVal Membrete As Integer, ByVal Descripcion As Object, ByVal TipoDeImpresora As String, ByVal AnchoDePapel As Integer, ByVal UsuarioAGrabar As Object, ByVal FechaDeActualizacion As Object) As OleDbDataReader
         Dim CONN As New OleDbConnection
@@ -106,7 +106,7 @@ Public Class clsMantMembretes
         CMD.Parameters.AddWithValue("@Usuario", UsuarioAGrabar)
         CMD.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(CONN)
-        RegrabarMembrete = CMD.ExecuteReader
+        RegrabarMembrete = EjecutarLector(CONN, CMD)
     End Function
     ''' <summary>
     ''' One line of a header is addressed by the pair Membrete and Renglon. Bold and DoubleSize are
@@ -128,7 +128,7 @@ Public Class clsMantMembretes
         CMD.Parameters.AddWithValue("@Bold", Bold)
         CMD.Parameters.AddWithValue("@DoubleSize", DoubleSize)
         AbrirConexion(CONN)
-        ActualizarDatosMembrete = CMD.ExecuteReader
+        ActualizarDatosMembrete = EjecutarLector(CONN, CMD)
     End Function
     Public Function BorrarDatosMembrete(ByVal BDD As String, ByVal SVR As String, ByVal Membrete As Integer) As OleDbDataReader
         Dim CONN As New OleDbConnection
@@ -142,7 +142,7 @@ Public Class clsMantMembretes
         PrepararComandoPA(CONN, CMD, "sp_BorrarMembrete")
         CMD.Parameters.AddWithValue("@Membrete", Membrete)
         AbrirConexion(CONN)
-        BorrarDatosMembrete = CMD.ExecuteReader
+        BorrarDatosMembrete = EjecutarLector(CONN, CMD)
     End Function
 End Class
 End Namespace
