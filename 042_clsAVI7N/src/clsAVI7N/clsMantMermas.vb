@@ -13,7 +13,7 @@ Public Class clsMantMermas
         PrepararConexion(CONN)
         PrepararComandoPA(CONN, CMD, "sp_MermasPorTDM")
         AbrirConexion(CONN)
-        ConsultaTiposDeMerma = CMD.ExecuteReader
+        ConsultaTiposDeMerma = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Three procedures fill one DataSet through one command and one connection, giving the tables
@@ -65,7 +65,7 @@ Public Class clsMantMermas
         PrepararComandoPA(CONN, CMD, "sp_DatosMerma")
         CMD.Parameters.AddWithValue("@IdMermaE", IdMermaE)
         AbrirConexion(CONN)
-        ConsultaDatosMerma = CMD.ExecuteReader
+        ConsultaDatosMerma = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Parameter order must match sp_GrabarMermaEncabezado, because OLE DB binds by position.
@@ -89,7 +89,7 @@ Public Class clsMantMermas
         CMD.Parameters.AddWithValue("@Motivo", Motivo)
         CMD.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(CONN)
-        GrabarDatosMermaE = CMD.ExecuteReader
+        GrabarDatosMermaE = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' One detail line ties the header IdMermaE to the purchase header IdCompraE and purchase line
@@ -112,7 +112,7 @@ Public Class clsMantMermas
         CMD.Parameters.AddWithValue("@PiezasMerma", SqlDbType.Int).Value = PiezasMerma
         CMD.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(CONN)
-        GrabarDatosMermaD = CMD.ExecuteReader
+        GrabarDatosMermaD = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegrabarDatosMermaE(ByVal BDD As String, ByVal SVR As String, ByVal IdMermaE As Integer, ByVal Almacen As Integer, ByVal Fecha As Date, ByVal TipoDeMerma As String, ByVal Descripcion As Object, ByVal Motivo As Object, ByVal Usuario As String) As OleDbDataReader
         Dim CONN As New OleDbConnection
@@ -132,7 +132,7 @@ Public Class clsMantMermas
         CMD.Parameters.AddWithValue("@Motivo", Motivo)
         CMD.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(CONN)
-        RegrabarDatosMermaE = CMD.ExecuteReader
+        RegrabarDatosMermaE = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegrabarDatosMermaD(ByVal BDD As String, ByVal SVR As String, ByVal IdMermaE As Integer, ByVal IdMermaD As Integer, ByVal IdCompraE As Integer, ByVal IdCompraD As Integer, ByVal Producto As String, ByVal PiezasMerma As Decimal, ByVal Usuario As String) As OleDbDataReader
         Dim CONN As New OleDbConnection
@@ -152,7 +152,7 @@ Public Class clsMantMermas
         CMD.Parameters.AddWithValue("@PiezasMerma", SqlDbType.Int).Value = PiezasMerma
         CMD.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(CONN)
-        RegrabarDatosMermaD = CMD.ExecuteReader
+        RegrabarDatosMermaD = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function BorrarDatosMermaE(ByVal BDD As String, ByVal SVR As String, ByVal IdMermaE As Integer) As OleDbDataReader
         Dim CONN As New OleDbConnection
@@ -166,7 +166,7 @@ Public Class clsMantMermas
         PrepararComandoPA(CONN, CMD, "sp_BorrarMermaEncabezado")
         CMD.Parameters.AddWithValue("@IdMermaE", IdMermaE)
         AbrirConexion(CONN)
-        BorrarDatosMermaE = CMD.ExecuteReader
+        BorrarDatosMermaE = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' A detail line is addressed by the pair IdMermaE and IdMermaD, not by IdMermaD alone.
@@ -184,7 +184,7 @@ Public Class clsMantMermas
         CMD.Parameters.AddWithValue("@IdMermaE", IdMermaE)
         CMD.Parameters.AddWithValue("@IdMermaD", IdMermaD)
         AbrirConexion(CONN)
-        BorrarDatosMermaD = CMD.ExecuteReader
+        BorrarDatosMermaD = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
