@@ -16,7 +16,7 @@ Public Class clsMantMetodosDePago
         PrepararConexion(CONN)
         PrepararComandoPA(CONN, CMD, "sp_DatosMetodosDePagoPorDescripcion")
         AbrirConexion(CONN)
-        ConsultaMetodosDePagoPorDescripcion = CMD.ExecuteReader
+        ConsultaMetodosDePagoPorDescripcion = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsultaMetodosDePagoPorNumero(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
         Dim CONN As New OleDbConnection
@@ -29,7 +29,7 @@ Public Class clsMantMetodosDePago
         PrepararConexionSAT(CONN)
         PrepararComandoPA(CONN, CMD, "sp_DatosMetodosDePagoPorMetodo")
         AbrirConexion(CONN)
-        ConsultaMetodosDePagoPorNumero = CMD.ExecuteReader
+        ConsultaMetodosDePagoPorNumero = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsultaDatosMetodoDePago(ByVal BDD As String, ByVal SVR As String, ByVal MetodoDePago As String) As OleDbDataReader
         Dim CONN As New OleDbConnection
@@ -45,7 +45,7 @@ Public Class clsMantMetodosDePago
         ' unchanged.
         CMD.Parameters.AddWithValue("@MetodoDePago", MetodoDePago)
         AbrirConexion(CONN)
-        ConsultaDatosMetodoDePago = CMD.ExecuteReader
+        ConsultaDatosMetodoDePago = CMD.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
