@@ -27,9 +27,9 @@ Public Class clsMantNotasDeCredito
         cmd.Parameters.AddWithValue("@TipoCambio", TipoCambio)
         cmd.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnn)
-        ' The connection opened above goes out with the returned reader, and nothing in this
-        ' method closes it.
-        Dim reader As OleDbDataReader = cmd.ExecuteReader
+        ' The connection opened above goes out with the returned reader, and closing the reader
+        ' closes it.
+        Dim reader As OleDbDataReader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Return reader
     End Function
 
@@ -129,6 +129,8 @@ Public Class clsMantNotasDeCredito
             Hoja.Tables.Add("NDCE")
             Hoja.Tables("NDCE").Load(reader)
         End If
+        reader.Close()
+        cnn.Close()
         PrepararConexion(cnn)
         PrepararComandoPA(cnn, cmd, "sp_ObtieneNotaDeCreditoD")
         cmd.Parameters.AddWithValue("@NotaDeCredito", NotaDeCredito)
@@ -138,6 +140,8 @@ Public Class clsMantNotasDeCredito
             Hoja.Tables.Add("NDCD")
             Hoja.Tables("NDCD").Load(reader)
         End If
+        reader.Close()
+        cnn.Close()
         Return Hoja
     End Function
 
