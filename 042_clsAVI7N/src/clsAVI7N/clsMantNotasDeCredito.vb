@@ -52,7 +52,7 @@ Public Class clsMantNotasDeCredito
         AbrirConexion(sqlconexion)
         ' The reader is returned unread with its connection still open, and the caller consumes
         ' whatever rows sp_GrabarNotaDeCredito selects.
-        datosReader = sqlcomando.ExecuteReader()
+        datosReader = sqlcomando.ExecuteReader(CommandBehavior.CloseConnection)
         Return datosReader
 
     End Function
@@ -86,7 +86,7 @@ Public Class clsMantNotasDeCredito
         End With
 
         AbrirConexion(sqlconexion)
-        datosReader = sqlcomando.ExecuteReader()
+        datosReader = sqlcomando.ExecuteReader(CommandBehavior.CloseConnection)
         Return datosReader
 
     End Function
@@ -123,7 +123,7 @@ Public Class clsMantNotasDeCredito
         End With
 
         AbrirConexion(sqlconexion)
-        datosReader = sqlcomando.ExecuteReader()
+        datosReader = sqlcomando.ExecuteReader(CommandBehavior.CloseConnection)
         Return datosReader
 
     End Function
@@ -157,7 +157,7 @@ Public Class clsMantNotasDeCredito
         End With
 
         AbrirConexion(sqlconexion)
-        datosReader = sqlcomando.ExecuteReader()
+        datosReader = sqlcomando.ExecuteReader(CommandBehavior.CloseConnection)
         Return datosReader
 
     End Function
@@ -187,7 +187,7 @@ Public Class clsMantNotasDeCredito
         End With
 
         AbrirConexion(sqlconexion)
-        datosReader = sqlcomando.ExecuteReader()
+        datosReader = sqlcomando.ExecuteReader(CommandBehavior.CloseConnection)
         Return datosReader
 
     End Function
@@ -216,7 +216,7 @@ Public Class clsMantNotasDeCredito
         End With
 
         AbrirConexion(sqlconexion)
-        datosReader = sqlcomando.ExecuteReader()
+        datosReader = sqlcomando.ExecuteReader(CommandBehavior.CloseConnection)
         Return datosReader
 
     End Function
@@ -251,6 +251,8 @@ Public Class clsMantNotasDeCredito
             DataSetVE.Tables.Add("NDCE")
             DataSetVE.Tables("NDCE").Load(datosReader)
         End If
+        datosReader.Close()
+        sqlconexion.Close()
 
         'Obtenemos Datos Detalle
         PrepararConexion(sqlconexion)
@@ -265,6 +267,8 @@ Public Class clsMantNotasDeCredito
             DataSetVE.Tables.Add("NDCD")
             DataSetVE.Tables("NDCD").Load(datosReader)
         End If
+        datosReader.Close()
+        sqlconexion.Close()
 
         ' An unknown note number gives an empty DataSet with no tables at all.
         Return DataSetVE
@@ -302,7 +306,7 @@ Public Class clsMantNotasDeCredito
         End With
 
         AbrirConexion(sqlconexion)
-        datosReader = sqlcomando.ExecuteReader()
+        datosReader = sqlcomando.ExecuteReader(CommandBehavior.CloseConnection)
         Return datosReader
 
     End Function
@@ -327,7 +331,7 @@ Public Class clsMantNotasDeCredito
         sqlcomando.Parameters.AddWithValue("@IdNDC", IdNDC)
 
         AbrirConexion(sqlconexion)
-        datosReader = sqlcomando.ExecuteReader()
+        datosReader = sqlcomando.ExecuteReader(CommandBehavior.CloseConnection)
         Return datosReader
 
     End Function
@@ -364,7 +368,7 @@ Public Class clsMantNotasDeCredito
         End With
 
         AbrirConexion(sqlconexion)
-        datosReader = sqlcomando.ExecuteReader()
+        datosReader = sqlcomando.ExecuteReader(CommandBehavior.CloseConnection)
         Return datosReader
 
     End Function
