@@ -7,8 +7,8 @@ Imports clsProcGenerales.clsProcGenerales
 
 Namespace clsAVI7N
 ''' <summary>
-''' Reads the system's general settings; the returned reader keeps its connection open, so the
-''' caller must close it.
+''' Reads the system's general settings; closing the returned reader closes its connection, so
+''' the caller must close it.
 ''' </summary>
 Public Class clsMantParametrosGenerales
 
@@ -25,7 +25,7 @@ Public Class clsMantParametrosGenerales
         PrepararConexion(oConn)
         PrepararComandoPA(oConn, oCmd, "sp_ConsultaParametrosGenerales")
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return EjecutarLector(oConn, oCmd)
     End Function
 
 #End Region
