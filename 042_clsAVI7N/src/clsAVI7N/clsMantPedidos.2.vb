@@ -11,8 +11,8 @@ Namespace clsAVI7N
 ''' therefore targets the database and server passed in, and replaces whatever the previous call
 ''' left there. OLE DB binds stored-procedure parameters by position, not by name, so each
 ''' AddWithValue sequence must follow the procedure's parameter order. Methods that return an
-''' OleDbDataReader leave the connection open behind it; the caller owns the reader and must close
-''' it.
+''' OleDbDataReader leave the connection open behind it until the reader is closed; the caller owns
+''' the reader and must close it.
 ''' </summary>
 Public Class clsMantPedidos
 
@@ -42,7 +42,7 @@ Public Class clsMantPedidos
         oCmd.Parameters.AddWithValue("@FechaDesde", FD)
         oCmd.Parameters.AddWithValue("@FechaHasta", FH)
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsultaPedido(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -56,7 +56,7 @@ Public Class clsMantPedidos
         PrepararComandoPA(oConn, oCmd, "sp_ConsultaPedido")
         oCmd.Parameters.AddWithValue("@IdPedidoE", IdPedidoE)
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns a detached DataSet, so the rows stay usable after the connection is disposed.
@@ -133,7 +133,7 @@ Public Class clsMantPedidos
         PrepararComandoPA(oConn, oCmd, "sp_PedidosPorProducto")
         oCmd.Parameters.AddWithValue("@Producto", PRO)
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function DSConsultaProductosParaTraspaso(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer) As DataSet
         Dim oDSCompleto As New DataSet
@@ -149,7 +149,7 @@ Public Class clsMantPedidos
             oCmd.CommandType = CommandType.StoredProcedure
             oCmd.CommandTimeout = 60
 
-            oCmd.CommandText = "sp_ConsultaPedidosParaTraspaso"
+            oCmd.CommandText = "sp_ConsultaProductosParaTraspaso"
             oCmd.Parameters.AddWithValue("@IdPedidoE", IdPedidoE)
             oDA.SelectCommand = oCmd
             oDA.Fill(oDSCompleto, "Productos")
@@ -169,7 +169,7 @@ Public Class clsMantPedidos
         PrepararComandoPA(oConn, oCmd, "sp_ConsultaProductosPorPedido")
         oCmd.Parameters.AddWithValue("@IdPedidoE", IdPedidoE)
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -192,7 +192,7 @@ Public Class clsMantPedidos
         oCmd.Parameters.AddWithValue("@Usuario", USR)
         oCmd.Parameters.AddWithValue("@IdPedidoEO", IdPedidoEO)
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ActualizarFechaYTotalSurtidoCE(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal TotalSurtido As Decimal) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -207,7 +207,7 @@ Public Class clsMantPedidos
         oCmd.Parameters.AddWithValue("@IdPedidoE", IdPedidoE)
         oCmd.Parameters.AddWithValue("@TotalSurtido", TotalSurtido)
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 #End Region
@@ -234,7 +234,7 @@ Public Class clsMantPedidos
         oCmd.Parameters.AddWithValue("@TotalPedido", TotalPedido)
 
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ActualizarRegistroPedidoEncabezado(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal Almacen As Integer, ByVal Proveedor As Integer,
                                       ByVal Fecha As Date, ByVal OrdenDeCompra As Object, ByVal FechaPedido As Object, ByVal TotalPedido As Decimal, Moneda As String,
@@ -261,7 +261,7 @@ Public Class clsMantPedidos
         oCmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
 
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegistrarPedidoDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer) As OleDbDataReader
         Dim oConn As New OleDbConnection
@@ -276,7 +276,7 @@ Public Class clsMantPedidos
         oCmd.Parameters.AddWithValue("@IdPedidoE", IdPedidoE)
 
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ActualizarRegistroPedidoDetalle(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer, ByVal IdPedidoD As Integer, ByVal NoIdentificacion As Object,
                                       ByVal Producto As String, ByVal Descripcion As String, ByVal ClaveProdServ As Object, ByVal CodigoAlterno As Object, ByVal ClaveUnidad As Object,
@@ -309,7 +309,7 @@ Public Class clsMantPedidos
         oCmd.Parameters.AddWithValue("@IdPedidoDO", IdPedidoDO)
 
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 #End Region
@@ -327,7 +327,7 @@ Public Class clsMantPedidos
         PrepararComandoPA(oConn, oCmd, "sp_BorrarPedido")
         oCmd.Parameters.AddWithValue("@IdPedidoE", IdPedidoE)
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns True only when the first row's Resultado is "OK". "NOK", any other value, an empty
@@ -365,6 +365,9 @@ Public Class clsMantPedidos
             End If
         Catch ex As Exception
             resultado = False
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            oConn.Close()
         End Try
         Return resultado
     End Function
@@ -380,7 +383,7 @@ Public Class clsMantPedidos
         PrepararComandoPA(oConn, oCmd, "sp_BorrarProductosDePedido")
         oCmd.Parameters.AddWithValue("@IdPedidoE", IdPedidoE)
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 #End Region
@@ -415,7 +418,7 @@ Public Class clsMantPedidos
         oCmd.Parameters.AddWithValue("@Usuario", Usuario)
         oCmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Sends the same procedure and parameter sequence as ActualizarRegistroPedidoDetalle. Both
@@ -452,7 +455,7 @@ Public Class clsMantPedidos
         oCmd.Parameters.AddWithValue("@IdPedidoDO", IdPedidoDO)
 
         AbrirConexion(oConn)
-        Return oCmd.ExecuteReader
+        Return oCmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 #End Region
