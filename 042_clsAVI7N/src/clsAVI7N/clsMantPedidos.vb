@@ -63,9 +63,9 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        ' ExecuteReader is called with default behaviour, so closing the returned reader does not
-        ' by itself close Cnn.
-        Rs = Cmd.ExecuteReader
+        ' ExecuteReader is called with CloseConnection, so closing the returned reader also closes
+        ' Cnn.
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -95,7 +95,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -133,7 +133,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -162,7 +162,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -193,7 +193,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -223,7 +223,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -253,7 +253,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -283,7 +283,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -387,14 +387,14 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
     End Function
 
     ''' <summary>
-    ''' Runs sp_ConsultaPedidosParaTraspaso for one header id and stores the rows in a single table
+    ''' Runs sp_ConsultaProductosParaTraspaso for one header id and stores the rows in a single table
     ''' named Productos.
     ''' </summary>
     Public Function DSConsultaProductosParaTraspaso(ByVal BDD As String, ByVal SVR As String, ByVal IdPedidoE As Integer) As DataSet
@@ -414,7 +414,7 @@ Public Class clsMantPedidos
                 .Connection = cnn
                 .CommandType = CommandType.StoredProcedure
                 .CommandTimeout = 60
-                .CommandText = "sp_ConsultaPedidosParaTraspaso"
+                .CommandText = "sp_ConsultaProductosParaTraspaso"
                 .Parameters.AddWithValue("@IdPedidoE", IdPedidoE)
             End With
             da.SelectCommand = dc
@@ -448,7 +448,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -478,7 +478,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -507,7 +507,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -538,7 +538,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -580,7 +580,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -672,7 +672,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -702,7 +702,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -740,7 +740,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -773,7 +773,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -806,7 +806,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -849,7 +849,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -881,7 +881,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -933,7 +933,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -965,7 +965,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -997,7 +997,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -1025,7 +1025,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -1059,7 +1059,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -1110,7 +1110,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -1140,7 +1140,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -1189,6 +1189,11 @@ Public Class clsMantPedidos
             End If
         Catch ex As Exception
             ResultadoPA = False
+        Finally
+            If Rs IsNot Nothing Then
+                Rs.Close()
+            End If
+            Cnn.Close()
         End Try
 
         Return ResultadoPA
@@ -1219,7 +1224,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -1250,7 +1255,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -1299,7 +1304,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -1352,7 +1357,7 @@ Public Class clsMantPedidos
 
         AbrirConexion(Cnn)
 
-        Rs = Cmd.ExecuteReader
+        Rs = EjecutarLector(Cnn, Cmd)
 
         Return Rs
 
@@ -1375,10 +1380,14 @@ Public Class clsMantPedidos
         DS.Tables.Add("Leyenda")
         DS.Tables.Add("Pedido")
 
+        gBDD = BDD
+        gSVR = SVR
+
         PrepararConexion(Cnn)
         ' The connection is opened here before the command is built, the reverse of the reader
         ' methods above. The same Cnn and Cmd serve all three procedures.
         AbrirConexion(Cnn)
+        Try
         PrepararComandoPA(Cnn, Cmd, "sp_PedidoEncabezado")
         Cmd.Parameters.AddWithValue("@IdPedidoE", IdPedidoE)
         ' Each Using block closes its reader before the next ExecuteReader, because a connection
@@ -1410,6 +1419,9 @@ Public Class clsMantPedidos
                 DS.Tables("Pedido").Load(rs)
             End If
         End Using
+        Finally
+            Cnn.Close()
+        End Try
 
         Return DS
 
@@ -1428,8 +1440,12 @@ Public Class clsMantPedidos
         DS.Tables.Add("Encabezado")
         DS.Tables.Add("Cotizacion")
 
+        gBDD = BDD
+        gSVR = SVR
+
         PrepararConexion(Cnn)
         AbrirConexion(Cnn)
+        Try
 
         PrepararComandoPA(Cnn, Cmd, "sp_PedidoDatosCompletos")
         Cmd.Parameters.AddWithValue("@IdPedidoE", IdPedidoE)
@@ -1460,6 +1476,9 @@ Public Class clsMantPedidos
                 End Using
             End If
         End If
+        Finally
+            Cnn.Close()
+        End Try
 
         Return DS
 
