@@ -2,7 +2,7 @@ Imports clsProcGenerales.mdlDefinicionesGlobales
 Namespace clsAVI7N
 ''' <summary>
 ''' Thin wrappers over stored procedures for presentation records. Every method that returns a
-''' reader leaves its connection open, so the caller must read the reader and then close it.
+''' reader closes its connection with it, so the caller must read the reader and then close it.
 ''' </summary>
 Public Class clsMantPresentacion
     Public Function ConsultaPresentacionesPorNumero(ByVal BDD As String, ByVal SVR As String) As OleDb.OleDbDataReader
@@ -21,9 +21,9 @@ Public Class clsMantPresentacion
         PrepararComandoPA(Conexion, miOrden, "sp_PresentacionesPorNumero")
         AbrirConexion(Conexion)
 
-        ' ExecuteReader is called without CommandBehavior.CloseConnection, so closing the returned
-        ' reader does not close the connection.
-        Return miOrden.ExecuteReader()
+        ' ExecuteReader is called with CommandBehavior.CloseConnection, so closing the returned
+        ' reader also closes the connection.
+        Return miOrden.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaPresentacionesPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDb.OleDbDataReader
@@ -37,7 +37,7 @@ Public Class clsMantPresentacion
         PrepararComandoPA(Conexion, miOrden, "sp_PresentacionesPorNombre")
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return miOrden.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -79,7 +79,7 @@ Public Class clsMantPresentacion
         miOrden.Parameters.AddWithValue("@Presentacion", Presentacion)
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return miOrden.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function GrabarDatosPresentacion(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As String, ByVal PermiteFracciones As Boolean, ByVal PermitirCambiarCantidadDeProducto As Boolean, ByVal PermitirCambiarImporteDelProducto As Boolean, ByVal PermitirCambiarDescripcionDelProducto As Boolean, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As String) As OleDb.OleDbDataReader
@@ -105,7 +105,7 @@ Public Class clsMantPresentacion
         miOrden.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return miOrden.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function RegrabarDatosPresentacion(ByVal BDD As String, ByVal SVR As String, ByVal Presentacion As Integer, ByVal Descripcion As String, ByVal PermiteFracciones As Boolean, ByVal PermitirCambiarCantidadDeProducto As Boolean, ByVal PermitirCambiarImporteDelProducto As Boolean, ByVal PermitirCambiarDescripcionDelProducto As Boolean, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As String) As OleDb.OleDbDataReader
@@ -129,7 +129,7 @@ Public Class clsMantPresentacion
         miOrden.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return miOrden.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Public Function BorrarDatosPresentacion(ByVal BDD As String, ByVal SVR As String, ByVal Presentacion As Integer) As OleDb.OleDbDataReader
@@ -144,7 +144,7 @@ Public Class clsMantPresentacion
         miOrden.Parameters.AddWithValue("@Presentacion", Presentacion)
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return miOrden.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
