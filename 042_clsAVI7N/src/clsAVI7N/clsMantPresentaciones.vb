@@ -21,9 +21,9 @@ Public Class clsMantPresentaciones
         miOrden.Parameters.AddWithValue("@Presentacion", Presentacion)
         AbrirConexion(Conexion)
 
-        ' The open connection outlives this method. Closing the returned reader alone does not
-        ' close it, because no CommandBehavior is passed.
-        Return miOrden.ExecuteReader()
+        ' The open connection outlives this method. Closing the returned reader also closes it,
+        ' because EjecutarLector passes CommandBehavior.CloseConnection.
+        Return EjecutarLector(Conexion, miOrden)
     End Function
     Public Function ConsultaDatosPresentacionesDescripcion(ByVal BDD As String, ByVal SVR As String, ByVal Presentacion As String) As OleDb.OleDbDataReader
         Dim Conexion As New OleDb.OleDbConnection
@@ -37,7 +37,7 @@ Public Class clsMantPresentaciones
         miOrden.Parameters.AddWithValue("@PresentacionDescripcion", Presentacion)
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return EjecutarLector(Conexion, miOrden)
     End Function
     Public Function ConsultaPresentacionesPorNumero(ByVal BDD As String, ByVal SVR As String) As OleDb.OleDbDataReader
         Dim Conexion As New OleDb.OleDbConnection
@@ -50,7 +50,7 @@ Public Class clsMantPresentaciones
         PrepararComandoPA(Conexion, miOrden, "sp_PresentacionesPorNumero")
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return EjecutarLector(Conexion, miOrden)
     End Function
     Public Function ConsultaPresentacionesPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDb.OleDbDataReader
         Dim Conexion As New OleDb.OleDbConnection
@@ -63,7 +63,7 @@ Public Class clsMantPresentaciones
         PrepararComandoPA(Conexion, miOrden, "sp_PresentacionesPorNombre")
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return EjecutarLector(Conexion, miOrden)
     End Function
     Public Function GrabarDatosPresentacion(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As String, ByVal PermiteFracciones As Boolean, ByVal PermitirCambiarCantidadDeProducto As Boolean, ByVal PermitirCambiarImporteDelProducto As Boolean, ByVal PermitirCambiarDescripcionDelProducto As Boolean, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As Date) As OleDb.OleDbDataReader
         Dim Conexion As New OleDb.OleDbConnection
@@ -87,7 +87,7 @@ Public Class clsMantPresentaciones
         miOrden.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return EjecutarLector(Conexion, miOrden)
     End Function
     Public Function RegrabarDatosPresentacion(ByVal BDD As String, ByVal SVR As String, ByVal Presentacion As Integer, ByVal Descripcion As String, ByVal PermiteFracciones As Boolean, ByVal PermitirCambiarCantidadDeProducto As Boolean, ByVal PermitirCambiarImporteDelProducto As Boolean, ByVal PermitirCambiarDescripcionDelProducto As Boolean, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As Date) As OleDb.OleDbDataReader
         Dim Conexion As New OleDb.OleDbConnection
@@ -110,7 +110,7 @@ Public Class clsMantPresentaciones
         miOrden.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return EjecutarLector(Conexion, miOrden)
     End Function
     ''' <summary>
     ''' Deletion is by number only. This method makes no check that the record exists before calling
@@ -128,7 +128,7 @@ Public Class clsMantPresentaciones
         miOrden.Parameters.AddWithValue("@Presentacion", Presentacion)
         AbrirConexion(Conexion)
 
-        Return miOrden.ExecuteReader()
+        Return EjecutarLector(Conexion, miOrden)
     End Function
 End Class
 End Namespace
