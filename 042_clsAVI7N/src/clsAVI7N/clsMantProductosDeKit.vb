@@ -20,8 +20,8 @@ Public Class clsMantProductosDeKit
         Cmd.Parameters.AddWithValue("@Producto", Producto)
         ' ExecuteReader throws unless the command's connection is already open.
         AbrirConexion(Cnn)
-        ' The caller owns the returned reader and must close it; nothing here closes Cnn.
-        ConsultaProductosDeKit = Cmd.ExecuteReader
+        ' The caller owns the returned reader and must close it; closing it also closes Cnn.
+        ConsultaProductosDeKit = Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function GrabarProductoDeKit(ByVal BDD As String, _
                                          ByVal SVR As String, _
@@ -46,7 +46,7 @@ Public Class clsMantProductosDeKit
         Cmd.Parameters.AddWithValue("@ProductoDeKit", ProductoDeKit)
         Cmd.Parameters.AddWithValue("@Cantidad", Cantidad)
         AbrirConexion(Cnn)
-        GrabarProductoDeKit = Cmd.ExecuteReader
+        GrabarProductoDeKit = Cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
     Public Function BorrarProductoDeKit(ByVal BDD As String, _
@@ -69,7 +69,7 @@ Public Class clsMantProductosDeKit
         Cmd.Parameters.AddWithValue("@Producto", Producto)
         Cmd.Parameters.AddWithValue("@ProductoDeKit", ProductoDeKit)
         AbrirConexion(Cnn)
-        BorrarProductoDeKit = Cmd.ExecuteReader
+        BorrarProductoDeKit = Cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
