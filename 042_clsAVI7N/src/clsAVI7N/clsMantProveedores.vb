@@ -5,8 +5,10 @@ Namespace clsAVI7N
 ''' with one stored procedure run per method. OleDbCommand binds parameters by position, not by
 ''' name. In every method the order of the AddWithValue calls must match the order in which the
 ''' procedure declares its parameters, and the @ names serve only as labels. Methods that return an
-''' OleDbDataReader hand it back while its connection is open. ExecuteReader is called without
-''' CommandBehavior.CloseConnection, so closing the reader does not close that connection.
+''' OleDbDataReader hand it back while its connection is open. Most call ExecuteReader without
+''' CommandBehavior.CloseConnection, so closing the reader does not close that connection. The
+''' three-argument ConsultaProveedoresPorNumero, GrabarProveedor, RegrabarProveedor and
+''' BorrarProveedor pass CommandBehavior.CloseConnection, so closing their reader closes it.
 ''' </summary>
 Public Class clsMantProveedores
     Dim oProcGenerales As New clsProcGenerales.clsProcGenerales
@@ -31,7 +33,7 @@ Public Class clsMantProveedores
         AbrirConexion(ConexionComercial)
         ' The reader reads rows through the open connection, so that connection must stay open
         ' until the caller has finished reading.
-        Return ComandoComercial.ExecuteReader()
+        Return ComandoComercial.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsultaProveedoresPorNombre(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As OleDbDataReader
         Dim ConexionComercial As New OleDbConnection
@@ -229,7 +231,7 @@ Public Class clsMantProveedores
         ComandoComercial.Parameters.AddWithValue("@Usuario", oProcGenerales.ValidaNulosCampoA(Usuario, True))
         ComandoComercial.Parameters.AddWithValue("@FechaDeActualizacion", oProcGenerales.ValidaNulosCampoA(FechaDeActualizacion, True))
         AbrirConexion(ConexionComercial)
-        Return ComandoComercial.ExecuteReader()
+        Return ComandoComercial.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegrabarProveedor(ByVal BDD As String, ByVal SVR As String,
                          ByVal Proveedor As Integer,
@@ -298,7 +300,7 @@ Public Class clsMantProveedores
         ComandoComercial.Parameters.AddWithValue("@FechaDeActualizacion", oProcGenerales.ValidaNulosCampoA(FechaDeActualizacion, True))
 
         AbrirConexion(ConexionComercial)
-        Return ComandoComercial.ExecuteReader()
+        Return ComandoComercial.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function RegrabarBitacora(ByVal BDD As String, ByVal SVR As String,
                          ByVal Proveedor As Integer,
@@ -330,7 +332,7 @@ Public Class clsMantProveedores
         PrepararComandoPA(ConexionComercial, ComandoComercial, "sp_BorrarProveedor")
         ComandoComercial.Parameters.AddWithValue("@Proveedor", Proveedor)
         AbrirConexion(ConexionComercial)
-        Return ComandoComercial.ExecuteReader()
+        Return ComandoComercial.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function GrabarCuentaParaDoT(ByVal BDD As String, ByVal SVR As String,
         ByVal Proveedor As Integer,
