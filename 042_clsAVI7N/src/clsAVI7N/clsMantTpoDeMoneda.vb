@@ -25,9 +25,9 @@ Public Class clsMantTpoDeMoneda
         PrepararComandoPA(cnn, cmm, "sp_TiposDeMonedaPorNumero")
 
         AbrirConexion(cnn)
-        ' Nothing here closes cnn. The caller owns the returned reader, which needs the connection
-        ' open until reading ends.
-        ConsultaTiposDeMonedaPorNumero = cmm.ExecuteReader()
+        ' Closing the returned reader closes cnn. The caller owns the returned reader, which needs
+        ' the connection open until reading ends.
+        ConsultaTiposDeMonedaPorNumero = cmm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function ConsultaTiposDeMonedaSAT(ByVal BDD As String, ByVal SVR As String) As System.Data.OleDb.OleDbDataReader
         Dim cnn As New System.Data.OleDb.OleDbConnection
@@ -354,6 +354,7 @@ Public Class clsMantTpoDeMoneda
         cmm.Parameters.AddWithValue("@TipoDeMoneda", TipoDeMoneda)
 
         AbrirConexion(cnn)
+        cmm.ExecuteNonQuery()
 
         BorrarDatosTipoDeMoneda = CInt(cmm.Parameters("@RETURN_VALUE").Value)
         ' Nothing returned here needs the connection, so it is closed before leaving.
@@ -373,7 +374,8 @@ Public Class clsMantTpoDeMoneda
         PrepararConexion(cnn)
         PrepararComandoPA(cnn, cmm, "sp_ConsecutivoTipoDeMoneda")
 
-        ConsecutivoTipoDeMoneda = cmm.ExecuteReader()
+        AbrirConexion(cnn)
+        ConsecutivoTipoDeMoneda = cmm.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
