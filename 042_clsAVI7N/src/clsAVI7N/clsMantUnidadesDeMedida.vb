@@ -22,7 +22,7 @@ Public Class clsMantUnidadesDeMedida
 
         AbrirConexion(cnn)
         ' The caller owns the returned reader, and the connection stays open for it.
-        ConsultaUnidadDeMedidaPorNombre = cmm.ExecuteReader()
+        ConsultaUnidadDeMedidaPorNombre = cmm.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaUnidadDeMedidaPorNumero(ByVal BDD As String, ByVal SVR As String) As System.Data.OleDb.OleDbDataReader
@@ -88,7 +88,7 @@ Public Class clsMantUnidadesDeMedida
         cmm.Parameters.AddWithValue("@UnidadDeMedida", UnidadDeMedida)
 
         AbrirConexion(cnn)
-        ConsultaDatosUnidadDeMedida = cmm.ExecuteReader()
+        ConsultaDatosUnidadDeMedida = cmm.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaDatosUnidadDeMedidaNombre(ByVal BDD As String, ByVal SVR As String, ByVal UnidadDeMedida As String) As System.Data.OleDb.OleDbDataReader
@@ -130,7 +130,7 @@ Public Class clsMantUnidadesDeMedida
         cmm.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
 
         AbrirConexion(cnn)
-        GrabarDatosUnidadDeMedida = cmm.ExecuteReader()
+        GrabarDatosUnidadDeMedida = cmm.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
     Public Function RegrabarDatosUnidadDeMedida(ByVal BDD As String, ByVal SVR As String, ByVal UnidadDeMedida As Integer, ByVal Descripcion As String, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As String) As System.Data.OleDb.OleDbDataReader
         Dim cnn As New System.Data.OleDb.OleDbConnection
@@ -151,7 +151,7 @@ Public Class clsMantUnidadesDeMedida
         cmm.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
 
         AbrirConexion(cnn)
-        RegrabarDatosUnidadDeMedida = cmm.ExecuteReader()
+        RegrabarDatosUnidadDeMedida = cmm.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
 
@@ -171,7 +171,7 @@ Public Class clsMantUnidadesDeMedida
 
         AbrirConexion(cnn)
         ' Returns a reader, unlike BorrarDatosTipoDeMoneda, which returns a Long.
-        BorrarDatosUnidadDeMedida = cmm.ExecuteReader()
+        BorrarDatosUnidadDeMedida = cmm.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 End Class
 ''' <summary>
@@ -252,7 +252,7 @@ Public Class clsMantUniDeMedida
         PrepararComandoPA(cnn, cmm, "sp_UnidadDeMedidaPorNombreSAT")
 
         AbrirConexion(cnn)
-        ConsultaUnidadDeMedidaPorDescripcion = cmm.ExecuteReader()
+        ConsultaUnidadDeMedidaPorDescripcion = cmm.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
     Public Function ConsultaDatosUnidadDeMedida(ByVal BDD As String, ByVal SVR As String, ByVal UnidadDeMedida As Integer) As System.Data.OleDb.OleDbDataReader
