@@ -21,7 +21,7 @@ Public Class clsMantUsuarios
         PrepararComandoPA(cnx, cmd, "sp_UsuariosPorGrupo")
         cmd.Parameters.AddWithValue("@Grupo", Grupo)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -39,7 +39,7 @@ Public Class clsMantUsuarios
         ' name alone does not fix its type.
         cmd.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -54,7 +54,7 @@ Public Class clsMantUsuarios
         PrepararConexion(cnx)
         PrepararComandoPA(cnx, cmd, "sp_DatosUsuarios")
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -69,7 +69,7 @@ Public Class clsMantUsuarios
         PrepararConexion(cnx)
         PrepararComandoPA(cnx, cmd, "sp_DatosUsuarios")
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -85,7 +85,7 @@ Public Class clsMantUsuarios
         PrepararComandoPA(cnx, cmd, "sp_DatosUsuario")
         cmd.Parameters.AddWithValue("@Usuario", UsuarioAConsultar)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -111,7 +111,7 @@ Public Class clsMantUsuarios
         cmd.Parameters.AddWithValue("@Nombre", Nombre)
         cmd.Parameters.AddWithValue("@Ubicacion", Ubicacion)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -132,7 +132,7 @@ Public Class clsMantUsuarios
         cmd.Parameters.AddWithValue("@Nombre", Nombre)
         cmd.Parameters.AddWithValue("@Ubicacion", Ubicacion)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -158,7 +158,7 @@ Public Class clsMantUsuarios
         cmd.Parameters.AddWithValue("@Nombre", Nombre)
         cmd.Parameters.AddWithValue("@Ubicacion", Ubicacion)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -182,7 +182,7 @@ Public Class clsMantUsuarios
         cmd.Parameters.AddWithValue("@Usuario", UsuarioARegrabar)
         cmd.Parameters.AddWithValue("@Grupo", Grupo)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -204,7 +204,7 @@ Public Class clsMantUsuarios
         PrepararComandoPA(cnx, cmd, "sp_BorrarUsuariosDeUnGrupo")
         cmd.Parameters.AddWithValue("@Grupo", Grupo)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -224,7 +224,7 @@ Public Class clsMantUsuarios
         cmd.Parameters.AddWithValue("@Usuario", UsuarioARegrabar)
         cmd.Parameters.AddWithValue("@Grupo", Grupo)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -243,7 +243,7 @@ Public Class clsMantUsuarios
         ' Third positional value, after @Usuario and @Grupo.
         cmd.Parameters.AddWithValue("@Password", Password)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
@@ -260,7 +260,7 @@ Public Class clsMantUsuarios
         cmd.Parameters.AddWithValue("@Usuario", USR)
         cmd.Parameters.AddWithValue("@Password", PWD)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
     End Function
 
