@@ -1,7 +1,7 @@
 Namespace clsAVI7N
 ''' <summary>
 ''' Each method builds its own connection and returns an open reader. The caller owns that reader
-''' and must read and close it, because nothing here closes the connection.
+''' and must read and close it; closing the reader also closes the connection.
 ''' </summary>
 Public Class clsMantVendedores
     Public Function ConsultaVendedores(ByVal BDD As String, ByVal SVR As String) As OleDb.OleDbDataReader
@@ -19,7 +19,7 @@ Public Class clsMantVendedores
         PrepararConexion(cnx)
         PrepararComandoPA(cnx, cmd, "sp_VendedoresPorNombre")
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cnx, cmd)
     End Function
 
     Public Function ConsultaDatosVendedor(ByVal BDD As String, ByVal SVR As String, ByVal Vendedor As Integer) As OleDb.OleDbDataReader
@@ -36,7 +36,7 @@ Public Class clsMantVendedores
         ' is what reaches the procedure.
         cmd.Parameters.AddWithValue("@Vendedor", Vendedor)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cnx, cmd)
     End Function
 
     Public Function GrabarDatosVendedor(ByVal BDD As String, ByVal SVR As String,
@@ -84,7 +84,7 @@ Public Class clsMantVendedores
         cmd.Parameters.AddWithValue("@FechaDeBaja", oProcGenerales.ValidaNulosCampoA(FechaDeBaja, True))
         cmd.Parameters.AddWithValue("@MotivoDeBaja", oProcGenerales.ValidaNulosCampoA(MotivoDeBaja, True))
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cnx, cmd)
     End Function
 
     Public Function RegrabarDatosVendedor(ByVal BDD As String, ByVal SVR As String,
@@ -127,7 +127,7 @@ Public Class clsMantVendedores
         cmd.Parameters.AddWithValue("@FechaDeBaja", oProcGenerales.ValidaNulosCampoA(FechaDeBaja, True))
         cmd.Parameters.AddWithValue("@MotivoDeBaja", oProcGenerales.ValidaNulosCampoA(MotivoDeBaja, True))
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cnx, cmd)
 
     End Function
 
@@ -153,7 +153,7 @@ Public Class clsMantVendedores
         cmd.Parameters.AddWithValue("@Fotografia", Fotografia)
         cmd.Parameters.AddWithValue("@ExtensionDeLaFoto", oProcGenerales.ValidaNulosCampoA(ExtensionDeLaFoto, True))
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cnx, cmd)
 
     End Function
 
@@ -174,7 +174,7 @@ Public Class clsMantVendedores
         PrepararComandoPA(cnx, cmd, "sp_BorrarVendedor")
         cmd.Parameters.AddWithValue("@Vendedor", Vendedor)
         AbrirConexion(cnx)
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cnx, cmd)
 
     End Function
 
