@@ -48,8 +48,8 @@ Public Class clsMantNumDeSerie
         AbrirConexion(cnn)
 
         ' The caller owns this reader and must close it. The connection stays open after the
-        ' method returns.
-        Return cmd.ExecuteReader()
+        ' method returns, until the reader is closed.
+        Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Same arguments in the same order as GrabaNumeroDeSerie, sent to sp_RegrabarNumeroDeSerie.
@@ -319,17 +319,20 @@ Public Class clsMantNumDeSerie
 
         AbrirConexion(cnn)
 
-        ' The procedure's return value is filled in only after execution, so it is read after
-        ' ExecuteNonQuery.
-        cmd.ExecuteNonQuery()
+        Dim RegsAfectados As Integer
+        Try
+            ' The procedure's return value is filled in only after execution, so it is read after
+            ' ExecuteNonQuery.
+            cmd.ExecuteNonQuery()
 
-        ' Relies on PrepararComandoPA having added a parameter named @RETURN_VALUE. The OleDb
-        ' collection throws if no parameter has that name. The Object value is converted to
-        ' Integer here and widened to Long on return, for example 5 becomes 5L.
-        Dim RegsAfectados As Integer = cmd.Parameters("@RETURN_VALUE").Value
-
-        ' Closed only after the return value is read, since nothing else holds this connection.
-        CerrarConexion(cnn)
+            ' Relies on PrepararComandoPA having added a parameter named @RETURN_VALUE. The OleDb
+            ' collection throws if no parameter has that name. The Object value is converted to
+            ' Integer here and widened to Long on return, for example 5 becomes 5L.
+            RegsAfectados = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            ' Closed only after the return value is read, since nothing else holds this connection.
+            CerrarConexion(cnn)
+        End Try
 
         Return RegsAfectados
 
