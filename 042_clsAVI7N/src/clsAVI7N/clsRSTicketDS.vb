@@ -26,6 +26,7 @@ Public Class clsRSTicketDS
         ' reads Conexion.State.
         PrepararConexion(Conexion)
         AbrirConexion(Conexion)
+        Try
         'Se inicializa el reader que se utilizará para guardar los datos provenientes del procedimiento almacenado
         Dim mReader As OleDbDataReader
         'Se ejecuta Store Procedure que regresa el encabezado y se carga al datatable correspondiente
@@ -90,7 +91,9 @@ Public Class clsRSTicketDS
             End If
         End Using
         'En este punto ya se cargaron los Datatables del DataSet, se cierra la conexión y se manda el DataSet a quien hizo la consulta
+        Finally
         CerrarConexion(Conexion)
+        End Try
         RSTicketDS = DSTicket
     End Function
     ''' <summary>
@@ -114,6 +117,7 @@ Public Class clsRSTicketDS
         DSTicket.Tables.Add("Detalle")
         PrepararConexion(Conexion)
         AbrirConexion(Conexion)
+        Try
         'Se inicializa el reader que se utilizará para guardar los datos provenientes del procedimiento almacenado
         Dim mReader As OleDbDataReader
         'Se ejecuta Store Procedure que regresa el encabezado y se carga al datatable correspondiente
@@ -156,7 +160,9 @@ Public Class clsRSTicketDS
                 DSTicket.Tables("Detalle").Load(mReaderDetalle)
             End If
         End Using
+        Finally
         CerrarConexion(Conexion)
+        End Try
         RSTicketPOSDS = DSTicket
     End Function
 End Class
