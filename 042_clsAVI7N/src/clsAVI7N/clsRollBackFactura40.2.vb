@@ -36,7 +36,7 @@ Public Class clsRollBackFactura40
         Comando.Parameters.AddWithValue("@Folio", Folio)
         Dim mDataReader As OleDbDataReader
         Call AbrirConexion(Conexion)
-        mDataReader = Comando.ExecuteReader()
+        mDataReader = Comando.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
         RollBackFacturas40G = mDataReader
     End Function
 End Class
