@@ -23,7 +23,7 @@ Public Class clsRollBackFactura40
         PrepararComandoPA(cn, cmd, "sp_RollBackFactura40")
         cmd.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         AbrirConexion(cn)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
     Public Function RollBackFactura40PPD(ByVal BDD As String, _
                                          ByVal SVR As String, _
@@ -41,7 +41,7 @@ Public Class clsRollBackFactura40
         cmd.Parameters.AddWithValue("@Credito", Credito)
         cmd.Parameters.AddWithValue("@NumeroDeAbono", NumeroDeAbono)
         AbrirConexion(cn)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 
 
@@ -57,7 +57,7 @@ Public Class clsRollBackFactura40
         PrepararComandoPA(cn, cmd, "sp_RollBackFacturas40G")
         cmd.Parameters.AddWithValue("@IdFacturaE", IdFacturaE)
         AbrirConexion(cn)
-        Return cmd.ExecuteReader
+        Return cmd.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
     End Function
 End Class
 End Namespace
