@@ -40,7 +40,7 @@ Public Class clsRptsCompras
         cmd.Parameters.AddWithValue("@FechaInicio", FechaInicio)
         cmd.Parameters.AddWithValue("@FechaTermino", FechaTermino)
         AbrirConexion(cn)
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cn, cmd)
     End Function
     'ReporteDeCompras
 
@@ -88,7 +88,7 @@ Public Class clsRptsCompras
 
         AbrirConexion(cn)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cn, cmd)
     End Function
     'ReporteGeneralDeCompras
 
@@ -140,7 +140,7 @@ Public Class clsRptsCompras
 
         ' The reader comes back unread and this method keeps no reference to it, so reading and
         ' closing it is left to the caller.
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cn, cmd)
     End Function
     'ReporteDeComprasPorProveedor
 End Class
