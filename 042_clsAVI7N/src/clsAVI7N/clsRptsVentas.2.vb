@@ -43,7 +43,7 @@ Public Class clsRptsVentas
         Dim mDataReader As OleDbDataReader
         ' The procedure runs here under the 120-second timeout set by PrepararComandoPA. An error
         ' raised by it surfaces as an exception from this call.
-        mDataReader = Comando.ExecuteReader()
+        mDataReader = EjecutarLector(Conexion, Comando)
         ReporteFlujoDeEfectivo = mDataReader
     End Function
     ''' <summary>
@@ -71,7 +71,7 @@ Public Class clsRptsVentas
         Comando.Parameters.AddWithValue("@Concentrado", Concentrado)
         Call AbrirConexion(Conexion)
         Dim mDataReader As OleDbDataReader
-        mDataReader = Comando.ExecuteReader()
+        mDataReader = EjecutarLector(Conexion, Comando)
         ReporteFlujoDeEfectivoIngresos = mDataReader
     End Function
 
@@ -100,7 +100,7 @@ Public Class clsRptsVentas
         Comando.Parameters.AddWithValue("@Concentrado", Concentrado)
         Call AbrirConexion(Conexion)
         Dim mDataReader As OleDbDataReader
-        mDataReader = Comando.ExecuteReader()
+        mDataReader = EjecutarLector(Conexion, Comando)
         ReporteFlujoDeEfectivoEgresos12 = mDataReader
     End Function
 
@@ -129,7 +129,7 @@ Public Class clsRptsVentas
         Comando.Parameters.AddWithValue("@Concentrado", Concentrado)
         Call AbrirConexion(Conexion)
         Dim mDataReader As OleDbDataReader
-        mDataReader = Comando.ExecuteReader()
+        mDataReader = EjecutarLector(Conexion, Comando)
         ReporteFlujoDeEfectivoEgresos14 = mDataReader
     End Function
 
@@ -154,7 +154,7 @@ Public Class clsRptsVentas
         Comando.Parameters.AddWithValue("@FechaTermino", FechaTermino)
         Call AbrirConexion(Conexion)
         Dim mDataReader As OleDbDataReader
-        mDataReader = Comando.ExecuteReader()
+        mDataReader = EjecutarLector(Conexion, Comando)
         ReporteDeCompras = mDataReader
     End Function
 
@@ -183,7 +183,7 @@ Public Class clsRptsVentas
         Comando.Parameters.AddWithValue("@Concentrado", Concentrado)
         Call AbrirConexion(Conexion)
         Dim mDataReader As OleDbDataReader
-        mDataReader = Comando.ExecuteReader()
+        mDataReader = EjecutarLector(Conexion, Comando)
         ReporteGeneralDeCompras = mDataReader
     End Function
 
@@ -224,7 +224,7 @@ Public Class clsRptsVentas
         Comando.Parameters.AddWithValue("@Direccion", Direccion)
         Call AbrirConexion(Conexion)
         Dim mDataReader As OleDbDataReader
-        mDataReader = Comando.ExecuteReader()
+        mDataReader = EjecutarLector(Conexion, Comando)
         ReporteGeneralDeVentas = mDataReader
     End Function
 End Class
