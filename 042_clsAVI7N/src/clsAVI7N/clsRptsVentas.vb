@@ -62,7 +62,7 @@ Public Class clsRptsVentas
 
         ' The reader is returned before any row is read, and this method keeps no reference to it
         ' or to cmd, so closing it falls to the caller.
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cn, cmd)
     End Function
     'ReporteFlujoDeEfectivo
 
@@ -110,7 +110,7 @@ Public Class clsRptsVentas
 
         AbrirConexion(cn)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cn, cmd)
     End Function
     'ReporteFlujoDeEfectivoIngresos
     Public Function ReporteFlujoDeEfectivoEgresos12(ByVal BDD As String, _
@@ -154,7 +154,7 @@ Public Class clsRptsVentas
 
         AbrirConexion(cn)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cn, cmd)
     End Function
     'ReporteFlujoDeEfectivoEgresos12
     Public Function ReporteFlujoDeEfectivoEgresos14(ByVal BDD As String, _
@@ -199,7 +199,7 @@ Public Class clsRptsVentas
 
         AbrirConexion(cn)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cn, cmd)
     End Function
     'ReporteFlujoDeEfectivoEgresos14
 
@@ -272,7 +272,7 @@ Public Class clsRptsVentas
 
         AbrirConexion(cn)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cn, cmd)
     End Function
     'ReporteGeneralDeVentas
 
@@ -324,7 +324,7 @@ Public Class clsRptsVentas
 
         ' The reader comes back unread, so the rows and columns the caller sees are decided by
         ' sp_ReporteDeVentasPorCliente.
-        Return cmd.ExecuteReader
+        Return EjecutarLector(cn, cmd)
     End Function
     'ReporteDeVentasPorCliente
 End Class
