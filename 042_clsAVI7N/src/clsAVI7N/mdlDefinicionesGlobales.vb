@@ -3,7 +3,7 @@ Namespace clsAVI7N
 Module mdlDefinicionesGlobales
 #Region "Constantes"
     Public Const CeroPesosCS As String = "$0.00"
-    Public Const CeroPesosSS As String = "$0.00"
+    Public Const CeroPesosSS As String = "0.00"
     ''' <summary>
     ''' Three decimals, with group and decimal separators taken from the current culture. 1234.5
     ''' formats as "1,234.500" where the separator is a comma.
