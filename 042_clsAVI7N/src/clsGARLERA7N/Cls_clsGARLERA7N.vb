@@ -376,7 +376,7 @@ Namespace clsGARLERA7N
             ' The connection is opened only after the command is prepared. ExecuteReader needs it
             ' open.
             AbrirConexion(Cnn)
-            Return Cmm.ExecuteReader
+            Return Cmm.ExecuteReader(CommandBehavior.CloseConnection)
         End Function
 
         Function DSConsultaExportacion(ByVal BDD As String, ByVal SVR As String) As DataSet
@@ -497,12 +497,12 @@ Namespace clsGARLERA7N
             PrepararComandoPA(Cnn, Cmm, "sp_EncabezadoDeReportes")
             Cmm.Parameters.AddWithValue("@Almacen", Almacen)
             AbrirConexion(Cnn)
-            Return Cmm.ExecuteReader
+            Return EjecutarLector(Cnn, Cmm)
         End Function
 
         ''' <summary>
-        ''' Unlike the other methods, this one does not assign gBDD or gSVR. The connection uses
-        ''' whatever values an earlier call left in them.
+        ''' Like the other methods, this one assigns gBDD and gSVR from BDD and SVR before the
+        ''' connection is prepared.
         ''' </summary>
         Function RSEncabezadoDeReportesDS(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As DataSet
             Dim ds As New DataSet
@@ -513,15 +513,17 @@ Namespace clsGARLERA7N
             ' procedure returns no rows, the table is simply empty instead of missing.
             ds.Tables.Add("Encabezado")
 
+            gBDD = BDD
+            gSVR = SVR
             PrepararConexion(cnn)
             ' Here the connection is opened before the command is prepared. ExecuteReader only
             ' needs it open by the time it runs.
             AbrirConexion(cnn)
             PrepararComandoPA(cnn, cmm, "sp_EncabezadoDeReportes")
             cmm.Parameters.AddWithValue("@Almacen", Almacen)
-            ' Using closes the reader once Load has copied its rows. The returned DataSet does not
-            ' depend on the connection.
-            Using rdr As OleDbDataReader = cmm.ExecuteReader
+            ' Using closes the reader, and with it the connection, once Load has copied its rows.
+            ' The returned DataSet does not depend on the connection.
+            Using rdr As OleDbDataReader = EjecutarLector(cnn, cmm)
                 If rdr.HasRows Then
                     ds.Tables("Encabezado").Load(rdr)
                 End If
@@ -541,7 +543,7 @@ Namespace clsGARLERA7N
         ''' Returns the server's date and time from sp_ObtenerFechaYHora, not the client clock.
         ''' </summary>
         Function ObtenerFechaYHora(ByVal BDD As String, ByVal SVR As String) As DateTime
-            Dim Rst As OleDbDataReader
+            Dim Rst As OleDbDataReader = Nothing
             Dim Cnn As New OleDbConnection
             Dim Cmm As New OleDbCommand
 
@@ -555,16 +557,21 @@ Namespace clsGARLERA7N
             PrepararConexion(Cnn)
             PrepararComandoPA(Cnn, Cmm, "sp_ObtenerFechaYHora")
             AbrirConexion(Cnn)
-            Rst = Cmm.ExecuteReader
-            ' Only the first row is read. A DBNull in column FechaYHora would make CDate throw.
-            If Rst.HasRows Then
-                Rst.Read()
-                Return CDate(Rst.Item("FechaYHora"))
-            Else
-                ' An empty result also yields DateTime.MinValue, the same as the default set
-                ' earlier.
-                Return Nothing
-            End If
+            Try
+                Rst = Cmm.ExecuteReader
+                ' Only the first row is read. A DBNull in column FechaYHora would make CDate throw.
+                If Rst.HasRows Then
+                    Rst.Read()
+                    Return CDate(Rst.Item("FechaYHora"))
+                Else
+                    ' An empty result also yields DateTime.MinValue, the same as the default set
+                    ' earlier.
+                    Return Nothing
+                End If
+            Finally
+                If Rst IsNot Nothing Then Rst.Close()
+                Cnn.Close()
+            End Try
         End Function
     End Class
 
