@@ -20,7 +20,7 @@ Public Class clsConsTpoCadenaPago
         PrepararConexion(cnn)
         PrepararComandoPA(cnn, cmm, "sp_TipoCadenaPagoPorNumero")
         AbrirConexion(cnn)
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
     End Function
 
     Public Function ConsultaTCPPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDb.OleDbDataReader
@@ -31,7 +31,7 @@ Public Class clsConsTpoCadenaPago
         PrepararConexion(cnn)
         PrepararComandoPA(cnn, cmm, "sp_TipoCadenaPagoPorNombre")
         AbrirConexion(cnn)
-        Return cmm.ExecuteReader
+        Return EjecutarLector(cnn, cmm)
     End Function
 
 #End Region
