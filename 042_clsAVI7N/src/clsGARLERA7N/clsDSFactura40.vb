@@ -39,8 +39,6 @@ Public Class clsDSFactura40
             daSQL.SelectCommand = cmdSQL
             daSQL.Fill(ds, "Relacionados")
 
-            cmdSQL.Dispose()
-
             'Impuestos
             cmdSQL.CommandText = "sp_ReporteDeImpuestosFacturacion40"
             daSQL.SelectCommand = cmdSQL
