@@ -89,6 +89,9 @@ Public Class clsMantNDCCliente
         Dim Cliente As Integer = 0
         Dim ds = New DataSet
         Dim objdbconexion = New OleDbConnection
+        gSVR = SVR
+        gBDD = BDD
+        PrepararConexion(objdbconexion)
         Using conSQL As New SqlConnection(objdbconexion.ConnectionString)
             Dim daSQL As New SqlDataAdapter
             Dim cmdSQL As New SqlCommand
@@ -145,6 +148,7 @@ Public Class clsMantNDCCliente
             daSQL.SelectCommand = cmdSQL
             daSQL.Fill(ds, "Almacen")
 
+            cmdSQL.Parameters.Clear()
             cmdSQL.CommandText = "sp_DatosNotaDeCreditoE"
             cmdSQL.Parameters.Add("@IdNDCE", SqlDbType.Int).Value = NDC
             daSQL.SelectCommand = cmdSQL
@@ -171,8 +175,10 @@ Public Class clsMantNDCCliente
     End Function
 
     Function DSArchivosPDFyXMLxACO(NDC As Integer) As DataSet
+        Dim Almacen As Integer = 0
         Dim ds = New DataSet
         Dim objdbconexion = New OleDbConnection
+        PrepararConexion(objdbconexion)
         Using conSQL As New SqlConnection(objdbconexion.ConnectionString)
             Dim daSQL As New SqlDataAdapter
             Dim cmdSQL As New SqlCommand
@@ -181,9 +187,12 @@ Public Class clsMantNDCCliente
             cmdSQL.CommandTimeout = 60
 
             cmdSQL.CommandText = "sp_DatosNotaDeCreditoE"
-            cmdSQL.Parameters.Add("@Almacen", SqlDbType.Int).Value = NDC
+            cmdSQL.Parameters.Add("@IdNDCE", SqlDbType.Int).Value = NDC
             daSQL.SelectCommand = cmdSQL
             daSQL.Fill(ds, "Factura")
+            If ds.Tables("Factura").Rows.Count > 0 Then
+                Almacen = ds.Tables("Factura").Rows(0)("Almacen")
+            End If
 
             cmdSQL.CommandText = "sp_ObtieneArchivosPDFyXMLxNDC"
             daSQL.SelectCommand = cmdSQL
@@ -197,7 +206,7 @@ Public Class clsMantNDCCliente
             cmdSQL.CommandTimeout = 60
 
             cmdSQL.CommandText = "sp_DatosAlmacen"
-            cmdSQL.Parameters.Add("@Almacen", SqlDbType.Int).Value = NDC
+            cmdSQL.Parameters.Add("@Almacen", SqlDbType.Int).Value = Almacen
             daSQL.SelectCommand = cmdSQL
             daSQL.Fill(ds, "Almacen")
         End Using
