@@ -39,7 +39,7 @@ Public Class clsMantNDCProveedor
         cmmGarlera.Parameters.AddWithValue("@Usuario", Usuario)
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return cmmGarlera.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' This takes the same parameters as GrabarNDCProveedor, with the note id added in second
@@ -74,7 +74,7 @@ Public Class clsMantNDCProveedor
         cmmGarlera.Parameters.AddWithValue("@Usuario", Usuario)
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return cmmGarlera.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function AplicarNotaDeCredito(BDD As String, SVR As String, Proveedor As Integer, IdNDCE As Integer, IdCompraE As Integer, Valor As Integer) As OleDbDataReader
         Dim cnnGarlera As New OleDbConnection
@@ -92,7 +92,7 @@ Public Class clsMantNDCProveedor
         cmmGarlera.Parameters.AddWithValue("@Valor", Valor)
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return cmmGarlera.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     Public Function BorrarNDCProveedor(BDD As String, SVR As String, Proveedor As Integer, IdNDCE As Integer) As OleDbDataReader
         Dim cnnGarlera As New OleDbConnection
@@ -108,7 +108,7 @@ Public Class clsMantNDCProveedor
         cmmGarlera.Parameters.AddWithValue("@IdNDCE", IdNDCE)
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return cmmGarlera.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns one page of credit notes in the table "NDC" and sets PageCount from the procedure's
@@ -191,7 +191,7 @@ Public Class clsMantNDCProveedor
         cmmGarlera.Parameters.AddWithValue("@IdNDCE", IdNDCE)
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return cmmGarlera.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Stores both files for one note. It returns True only when the first result row has Resultado
@@ -258,6 +258,8 @@ Public Class clsMantNDCProveedor
                 MsgError = DrEncabezadoPaquete.Item("Codigo de error")
             End If
         End If
+        DrEncabezadoPaquete.Close()
+        cnnGarlera.Close()
         Return Resultado
     End Function
     ''' <summary>
@@ -277,7 +279,7 @@ Public Class clsMantNDCProveedor
         cmmGarlera.Parameters.AddWithValue("@IdNDCE", IdNDCE)
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return cmmGarlera.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 End Class
