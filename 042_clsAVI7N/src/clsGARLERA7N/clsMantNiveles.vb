@@ -18,7 +18,7 @@ Public Class clsMantNiveles
         PrepararComandoPA(cnnGarlera, cmmGarlera, "sp_NivelesPorDescripcion")
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return EjecutarLector(cnnGarlera, cmmGarlera)
     End Function
     Public Function DatosNivel(BDD As String, SVR As String, Nivel As String) As OleDbDataReader
         Dim cnnGarlera As New OleDbConnection
@@ -33,7 +33,7 @@ Public Class clsMantNiveles
         cmmGarlera.Parameters.AddWithValue("@Nivel", Nivel)
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return EjecutarLector(cnnGarlera, cmmGarlera)
     End Function
     ''' <summary>
     ''' Nivel, Descripcion and Usuario must not be Nothing, because Trim is called on each. Usuario
@@ -54,7 +54,7 @@ Public Class clsMantNiveles
         cmmGarlera.Parameters.AddWithValue("@Usuario", Usuario.Trim)
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return EjecutarLector(cnnGarlera, cmmGarlera)
     End Function
     Public Function RegrabarNivel(BDD As String, SVR As String, Nivel As String, Descripcion As String, Usuario As Object) As OleDbDataReader
         Dim cnnGarlera As New OleDbConnection
@@ -72,7 +72,7 @@ Public Class clsMantNiveles
         cmmGarlera.Parameters.AddWithValue("@Usuario", Usuario)
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return EjecutarLector(cnnGarlera, cmmGarlera)
     End Function
     Public Function BorrarNivel(BDD As String, SVR As String, Nivel As String) As OleDbDataReader
         Dim cnnGarlera As New OleDbConnection
@@ -87,7 +87,7 @@ Public Class clsMantNiveles
         cmmGarlera.Parameters.AddWithValue("@Nivel", Nivel)
 
         AbrirConexion(cnnGarlera)
-        Return cmmGarlera.ExecuteReader()
+        Return EjecutarLector(cnnGarlera, cmmGarlera)
     End Function
 
 End Class
