@@ -50,9 +50,9 @@ Public Class clsMantCFDI40
         ' The connection is opened only after the command is fully built, because ExecuteReader
         ' throws InvalidOperationException on a closed connection.
         AbrirConexion(cnnAux)
-        ' The reader is handed back still attached to the open connection, and nothing in this
-        ' method closes either one. Rows can be read only while that connection stays open.
-        Return cmmAux.ExecuteReader()
+        ' The reader is handed back still attached to the open connection. Closing the reader also
+        ' closes that connection, and rows can be read only while it stays open.
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Looks up the header by folio and series instead of the four-part operation key. Serie has no
@@ -71,7 +71,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Folio", Folio)
         cmmAux.Parameters.AddWithValue("@Serie", Serie)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Returns the concept rows for one operation, keyed by Almacen, Caja and Operacion without
@@ -90,7 +90,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Caja", Caja)
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Narrows the concept lookup with Consecutivo, bound fourth after the three operation keys,
@@ -110,7 +110,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
     ''' <summary>
     ''' Reads customs information for an operation using only the three operation keys. The result
@@ -129,7 +129,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Caja", Caja)
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -150,7 +150,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -172,7 +172,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmmAux.Parameters.AddWithValue("@SecuenciaIA", SecuenciaIA)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -193,7 +193,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -215,7 +215,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmmAux.Parameters.AddWithValue("@SecuenciaP", SecuenciaP)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -237,7 +237,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmmAux.Parameters.AddWithValue("@SecuenciaP", SecuenciaP)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -260,7 +260,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@SecuenciaP", SecuenciaP)
         cmmAux.Parameters.AddWithValue("@SecuenciaIA", SecuenciaIA)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -281,7 +281,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     Function ConsultaDatoImpuestosTR40(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal Secuencia As Integer) As OleDb.OleDbDataReader
@@ -299,7 +299,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmmAux.Parameters.AddWithValue("@Secuencia", Secuencia)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -318,7 +318,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Caja", Caja)
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -339,7 +339,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -358,7 +358,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Caja", Caja)
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -378,7 +378,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -399,7 +399,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -419,7 +419,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@IdVenta", IdVenta)
         cmmAux.Parameters.AddWithValue("@TipoDeFactura", TipoDeFactura)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -453,7 +453,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Descuento", oProcGenerales.ValidaNulosCampoN(Descuento, False))
         cmmAux.Parameters.AddWithValue("@ObjetoImp", oProcGenerales.ValidaNulosCampoA(ObjetoImp, False))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -474,7 +474,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Meses", oProcGenerales.ValidaNulosCampoA(Meses, True))
         cmmAux.Parameters.AddWithValue("@Año", oProcGenerales.ValidaNulosCampoA(Año, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -496,7 +496,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@TipoDeRelacion", oProcGenerales.ValidaNulosCampoA(TipoDeRelacion, False))
         cmmAux.Parameters.AddWithValue("@UUID", oProcGenerales.ValidaNulosCampoA(UUID, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -531,7 +531,7 @@ Public Class clsMantCFDI40
         ' CadenaOriginal has no declared type and goes through ValidaNulosCampoA like the seals.
         cmmAux.Parameters.AddWithValue("@CadenaOriginal", oProcGenerales.ValidaNulosCampoA(CadenaOriginal, False))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -554,7 +554,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@RegimenFiscalACuentaTerceros", oProcGenerales.ValidaNulosCampoA(RegimenFiscalACuentaTerceros, True))
         cmmAux.Parameters.AddWithValue("@DomicilioFiscalACuentaTerceros", oProcGenerales.ValidaNulosCampoA(DomicilioFiscalACuentaTerceros, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -574,7 +574,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Secuencia", Secuencia)
         cmmAux.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(IANumeroDePedimento, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -594,7 +594,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Secuencia", Secuencia)
         cmmAux.Parameters.AddWithValue("@CuentaPredial", oProcGenerales.ValidaNulosCampoA(CuentaPredial, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -622,7 +622,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@ValorUnitario", oProcGenerales.ValidaNulosCampoN(PValorUnitario, False))
         cmmAux.Parameters.AddWithValue("@Importe", oProcGenerales.ValidaNulosCampoN(PImporte, False))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -642,7 +642,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Secuencia", Secuencia)
         cmmAux.Parameters.AddWithValue("@NumeroDePedimento", oProcGenerales.ValidaNulosCampoA(PIANumeroDePedimento, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -673,7 +673,7 @@ Public Class clsMantCFDI40
         ' Decimal becomes 16, since VB rounds halves to even.
         cmmAux.Parameters.AddWithValue("@Porcentaje", oProcGenerales.ValidaNulosCampoN(Porcentaje, False))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -695,7 +695,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmmAux.Parameters.AddWithValue("@Adenda", oProcGenerales.ValidaNulosCampoA(Adenda, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -718,7 +718,7 @@ Public Class clsMantCFDI40
         ' value, so a String and a Byte() argument produce different parameter types.
         cmmAux.Parameters.AddWithValue("@XML", XML)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -772,6 +772,8 @@ Public Class clsMantCFDI40
         End If
         ' The reader opened above is not returned, so the caller only learns the Boolean and, on
         ' failure, the error code.
+        rdrAux.Close()
+        cnnAux.Close()
         Return blnResultado
     End Function
 
@@ -815,6 +817,8 @@ Public Class clsMantCFDI40
                 MsgError = rdrAux.Item("Codigo de error")
             End If
         End If
+        rdrAux.Close()
+        cnnAux.Close()
         Return blnResultado
     End Function
 
@@ -852,6 +856,8 @@ Public Class clsMantCFDI40
                 MsgError = rdrAux.Item("Codigo de error")
             End If
         End If
+        rdrAux.Close()
+        cnnAux.Close()
         Return blnResultado
     End Function
 
@@ -889,6 +895,8 @@ Public Class clsMantCFDI40
                 MsgError = rdrAux.Item("Codigo de error")
             End If
         End If
+        rdrAux.Close()
+        cnnAux.Close()
         Return blnResultado
     End Function
 
@@ -906,8 +914,8 @@ Public Class clsMantCFDI40
         ' cnnAux is used only to obtain the connection string. All commands run on cnnPrincipal,
         ' which End Using disposes and therefore closes.
         Using cnnPrincipal As New OleDb.OleDbConnection(cnnAux.ConnectionString)
-            cnnPrincipal.BeginTransaction()
             AbrirConexion(cnnPrincipal)
+            Dim trnAux As OleDb.OleDbTransaction = cnnPrincipal.BeginTransaction()
             Try
                 Dim cmmAux As New OleDb.OleDbCommand
                 ' The header procedure runs first, before any of the dependent rows that share its
@@ -918,7 +926,8 @@ Public Class clsMantCFDI40
                 cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
                 cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 cmmAux.Parameters.AddWithValue("@TipoDeFactura", TipoDeFactura)
-                cmmAux.ExecuteReader()
+                cmmAux.Transaction = trnAux
+                cmmAux.ExecuteNonQuery()
                 cmmAux.Dispose()
 
                 cmmAux = New OleDb.OleDbCommand
@@ -935,7 +944,8 @@ Public Class clsMantCFDI40
                 cmmAux.Parameters.AddWithValue("@valorUnitario", oProcGenerales.ValidaNulosCampoN(cValorUnitario, False))
                 cmmAux.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(cImporte, False))
                 cmmAux.Parameters.AddWithValue("@cuentaPredial", oProcGenerales.ValidaNulosCampoA(cCuentaPredial, False))
-                cmmAux.ExecuteReader()
+                cmmAux.Transaction = trnAux
+                cmmAux.ExecuteNonQuery()
                 cmmAux.Dispose()
 
                 cmmAux = New OleDb.OleDbCommand
@@ -948,7 +958,8 @@ Public Class clsMantCFDI40
                 cmmAux.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(IANumero, True))
                 cmmAux.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(IAFecha, True))
                 cmmAux.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(IAAduana, True))
-                cmmAux.ExecuteReader()
+                cmmAux.Transaction = trnAux
+                cmmAux.ExecuteNonQuery()
                 cmmAux.Dispose()
 
                 cmmAux = New OleDb.OleDbCommand
@@ -964,7 +975,8 @@ Public Class clsMantCFDI40
                 cmmAux.Parameters.AddWithValue("@PDescripcion", oProcGenerales.ValidaNulosCampoA(PDescripcion, True))
                 cmmAux.Parameters.AddWithValue("@PValorUnitario", oProcGenerales.ValidaNulosCampoN(PValorUnitario, False))
                 cmmAux.Parameters.AddWithValue("@PImporte", oProcGenerales.ValidaNulosCampoN(PImporte, False))
-                cmmAux.ExecuteReader()
+                cmmAux.Transaction = trnAux
+                cmmAux.ExecuteNonQuery()
                 cmmAux.Dispose()
 
                 cmmAux = New OleDb.OleDbCommand
@@ -981,7 +993,8 @@ Public Class clsMantCFDI40
                 cmmAux.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(PIANumero, True))
                 cmmAux.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(PIAFecha, True))
                 cmmAux.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(PIAAduana, True))
-                cmmAux.ExecuteReader()
+                cmmAux.Transaction = trnAux
+                cmmAux.ExecuteNonQuery()
                 cmmAux.Dispose()
 
                 cmmAux = New OleDb.OleDbCommand
@@ -998,7 +1011,8 @@ Public Class clsMantCFDI40
                 ' The tax importe uses ValidaNulosCampoN with True while tasa uses False, the same
                 ' pairing as RegrabarDatosImpuestosRT40.
                 cmmAux.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(iImporte, True))
-                cmmAux.ExecuteReader()
+                cmmAux.Transaction = trnAux
+                cmmAux.ExecuteNonQuery()
                 cmmAux.Dispose()
 
                 cmmAux = New OleDb.OleDbCommand
@@ -1008,7 +1022,8 @@ Public Class clsMantCFDI40
                 cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
                 cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 cmmAux.Parameters.AddWithValue("@Adenda", oProcGenerales.ValidaNulosCampoA(Adenda, True))
-                cmmAux.ExecuteReader()
+                cmmAux.Transaction = trnAux
+                cmmAux.ExecuteNonQuery()
                 cmmAux.Dispose()
 
                 cmmAux = New OleDb.OleDbCommand
@@ -1018,10 +1033,14 @@ Public Class clsMantCFDI40
                 cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
                 cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 cmmAux.Parameters.AddWithValue("@XML", XML)
-                cmmAux.ExecuteReader()
+                cmmAux.Transaction = trnAux
+                cmmAux.ExecuteNonQuery()
                 cmmAux.Dispose()
+                trnAux.Commit()
 
             Catch ex As Exception
+                trnAux.Rollback()
+                Throw
             End Try
         End Using
         Return dtsRetorno
@@ -1069,7 +1088,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@TotalImpuestosRetenidos", oProcGenerales.ValidaNulosCampoN(TotalDeImpuestosRetenidos, False))
         cmmAux.Parameters.AddWithValue("@TotalImpuestosTrasladados", oProcGenerales.ValidaNulosCampoN(TotalDeImpuestosTrasladados, False))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1089,12 +1108,12 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Emisor_numero", oProcGenerales.ValidaNulosCampoN(Numero, True))
         cmmAux.Parameters.AddWithValue("@Emisor_rfc", oProcGenerales.ValidaNulosCampoA(rfc, True))
         cmmAux.Parameters.AddWithValue("@Emisor_nombre", oProcGenerales.ValidaNulosCampoA(nombre, True))
-        ' CStr turns the argument into a String before the helper sees it. A DBNull.Value argument
-        ' raises InvalidCastException here instead of reaching ValidaNulosCampoA.
-        cmmAux.Parameters.AddWithValue("@Emisor_RegimenFiscal", oProcGenerales.ValidaNulosCampoA(CStr(RegimenFiscal), True))
-        cmmAux.Parameters.AddWithValue("@Emisor_FacAtrAdquiriente", oProcGenerales.ValidaNulosCampoA(CStr(FacAtrAdquiriente), True))
+        ' The arguments reach the helper as given, so a DBNull.Value argument is handled by
+        ' ValidaNulosCampoA.
+        cmmAux.Parameters.AddWithValue("@Emisor_RegimenFiscal", oProcGenerales.ValidaNulosCampoA(RegimenFiscal, True))
+        cmmAux.Parameters.AddWithValue("@Emisor_FacAtrAdquiriente", oProcGenerales.ValidaNulosCampoA(FacAtrAdquiriente, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1123,7 +1142,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Receptor_RegimenFiscal", oProcGenerales.ValidaNulosCampoA(RegimenFiscal, True))
         cmmAux.Parameters.AddWithValue("@Receptor_UsoCFDI", oProcGenerales.ValidaNulosCampoA(UsoCFDI, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1146,7 +1165,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@totalImpuestosRetenidos", oProcGenerales.ValidaNulosCampoN(totalImpuestosRetenidos, False))
         cmmAux.Parameters.AddWithValue("@totalImpuestosTrasladados", oProcGenerales.ValidaNulosCampoN(totalImpuestosTrasladados, False))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1175,7 +1194,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@CodigoQR", CodigoQR)
         cmmAux.Parameters.AddWithValue("@CadenaOriginal", oProcGenerales.ValidaNulosCampoA(CadenaOriginal, False))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 
@@ -1207,7 +1226,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@IR_importe", oProcGenerales.ValidaNulosCampoN(IR_Importe, False))
         cmmAux.Parameters.AddWithValue("@IT_importe", oProcGenerales.ValidaNulosCampoN(IT_Importe, False))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1232,7 +1251,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(IAFecha, True))
         cmmAux.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(IAAduana, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1260,7 +1279,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@PValorUnitario", oProcGenerales.ValidaNulosCampoN(PValorUnitario, False))
         cmmAux.Parameters.AddWithValue("@PImporte", oProcGenerales.ValidaNulosCampoN(PImporte, False))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1286,7 +1305,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(IAFecha, True))
         cmmAux.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(IAAduana, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1316,7 +1335,7 @@ Public Class clsMantCFDI40
         ' swapped or reordered.
         cmmAux.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(importe, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1338,7 +1357,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmmAux.Parameters.AddWithValue("@Adenda", oProcGenerales.ValidaNulosCampoA(Adenda, True))
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
     ''' <summary>
@@ -1360,7 +1379,7 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmmAux.Parameters.AddWithValue("@XML", XML)
         AbrirConexion(cnnAux)
-        Return cmmAux.ExecuteReader()
+        Return cmmAux.ExecuteReader(CommandBehavior.CloseConnection)
     End Function
 
 #End Region
