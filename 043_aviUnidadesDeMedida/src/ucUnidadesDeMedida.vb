@@ -107,6 +107,7 @@ Public Class ucUnidadesDeMedida
     End Sub
 
     Private Sub tbNumero_LostFocus(sender As Object, e As EventArgs) Handles tbNumero.LostFocus
+        oProcGrales.PintaFondoDelObjeto(sender, SystemColors.Control)
         Call oProcGrales.ValidaQueElTextoNoQuedeVacio(sender)
     End Sub
 
@@ -117,7 +118,7 @@ Public Class ucUnidadesDeMedida
         If pProcesoDeOperacion = EnEspera Then
             ' ControlesInicioOperacion puts "0" in this box, so a lookup runs only after a
             ' positive number has been typed.
-            If tbNumero.Text > 0 Then
+            If Val(tbNumero.Text) > 0 Then
                 '+ 1.- Llamo al objeto de conexión y obtengo el data reader
                 rsDocumentos = oMantUDM.ConsultaDatosUnidadDeMedida(pBaseDeDatos, pServidor, tbNumero.Text)
                 If rsDocumentos.HasRows Then
@@ -129,6 +130,7 @@ Public Class ucUnidadesDeMedida
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                     tbNumero.Focus()
                 End If
+                rsDocumentos.Close()
             Else
                 MsgBox("Debe digitar un código de documento", MsgBoxStyle.Exclamation, "CÓDIGO DE DOCUMENTO")
                 tbNumero.Focus()
@@ -289,6 +291,7 @@ Public Class ucUnidadesDeMedida
             lnError = 1
         End If
 
+        rsData.Close()
         BorrarRegistro = lnError
     End Function
     Private Function GrabarRegistro() As Integer
@@ -316,6 +319,7 @@ Public Class ucUnidadesDeMedida
             MsgBox("Ha ocurrido un error al grabar la unidad de medida. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR unidad de medida")
         End If
 
+        rsData.Close()
         GrabarRegistro = lnError
     End Function
     Private Function RegrabarRegistro()
@@ -345,6 +349,7 @@ Public Class ucUnidadesDeMedida
                       MsgBoxStyle.Critical, "ERROR AL REGISTRAR DOCUMENTO")
         End If
 
+        rsData.Close()
         RegrabarRegistro = lnError
     End Function
 
@@ -353,7 +358,7 @@ Public Class ucUnidadesDeMedida
 
         ' Only the description is checked, because the number is assigned when the record is
         ' saved.
-        If Len(tbDescripcion.Text) = 0 Then
+        If Len(tbDescripcion.Text.Trim) = 0 Then
             MsgBox("Debe especificar una Unidad de Medida", MsgBoxStyle.Exclamation, "DESCRIPCION DE UNIDAD DE MEDIDA")
             lvOkDatos = False
 

@@ -116,6 +116,19 @@ Public Class Prueba043UnidadesDeMedida
             Assert.False(Aceptar(uc))
             Assert.Contains("Debe especificar una Unidad de Medida", contestador.Mensajes.Last())
             Assert.Equal(antes, Consulta("SELECT COUNT(*) FROM UnidadesDeMedida")(0))
+            ' Sólo espacios tampoco es una descripción.
+            uc = Abrir(Agregando, 0)
+            Caja(uc, "tbDescripcion").Text = "   "
+            Assert.False(Aceptar(uc))
+            Assert.Equal(antes, Consulta("SELECT COUNT(*) FROM UnidadesDeMedida")(0))
+
+            ' El número borrado y Enter en la caja: el control pide el código.
+            uc = Abrir(EnEspera, 0)
+            Dim numero = Caja(uc, "tbNumero")
+            numero.Focus()
+            numero.Text = ""
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(numero, {New KeyPressEventArgs(ChrW(13))})
+            Assert.Contains("Debe digitar un c", contestador.Mensajes.Last())
 
             uc = Abrir(EnEspera, 0)
             Caja(uc, "tbNumero").Text = "987654"
