@@ -163,6 +163,13 @@ Public Class frmMotivo
     Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
         ' The hidden box starts as "S" from the designer; this handler is the only place in the
         ' class that changes it, marking that the dialog ended through Aceptar.
+        If cmbMotivoDeCancelacion.SelectedIndex < 0 OrElse IsNothing(cmbMotivoDeCancelacion.SelectedValue) Then
+            MsgBox("Debe seleccionar un motivo de cancelacion.", vbCritical + vbOKOnly, "MOTIVO DE CANCELACION")
+            cmbMotivoDeCancelacion.Select()
+            cmbMotivoDeCancelacion.Focus()
+            Exit Sub
+        End If
+
         tbSalir.Text = "A"
 
         _Clave = cmbMotivoDeCancelacion.SelectedValue

@@ -189,7 +189,10 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
         End Using
     End Sub
 
-    ''' <summary>Closing the reason dialog without accepting leaves the invoice valid.</summary>
+    ''' <summary>
+    ''' Aceptar with a comment but no reason chosen is refused; closing the reason dialog without
+    ''' accepting leaves the invoice valid.
+    ''' </summary>
     <Fact>
     Public Sub SinMotivoLaFacturaNoSeCancela()
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
@@ -198,8 +201,13 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
             Dim IdFacturaE As Integer, UUID As String = ""
             Dim f = Listar(mdi, 16, IdFacturaE, UUID)
             Dim ventas = CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView)
-            Prueba046Catalogos.CuandoAbra("frmMotivo", Sub(d) d.Close())
+            Prueba046Catalogos.CuandoAbra("frmMotivo", Sub(d)
+                                                           Prueba046Catalogos.Caja(d, "tbMotivo").Text = "DATOS DEL RECEPTOR ERRONEOS"
+                                                           CType(Prueba046Catalogos.Caja(d, "btnAceptar"), Button).PerformClick()
+                                                           d.Close()
+                                                       End Sub)
             ClicEnCelda(ventas, 23, 0)
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Debe seleccionar un motivo"))
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Proceso cancelado"))
             Assert.Equal(DBNull.Value, PruebaVentas.Consulta("SELECT NombreCXML FROM Comprobante40 WHERE IdFacturaE = @v", IdFacturaE)(0))
             Assert.Equal(UUID, CStr(ventas(21, 0).Value))
