@@ -94,7 +94,7 @@ Partial Public Class ucCancelarFacturas
             cmbMoneda.Visible = True
             ' The first currency is selected before the query, so cmbMoneda.SelectedValue below is
             ' that first item's value.
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
             tbMonedaNacional.Visible = False
 
             ' When the list has currencies, the rate comes from the database. With an empty list
@@ -132,6 +132,7 @@ Partial Public Class ucCancelarFacturas
                     End If
 
                 End If
+                drTdC.Close()
 
             Else
                 pMonSel = pMON
@@ -168,7 +169,7 @@ Partial Public Class ucCancelarFacturas
 
         ' The checked state is written with SaveSetting on every change, including when the button
         ' is being unchecked, so the stored value follows the latest toggle.
-        SaveSetting("AVI7", "ReImpVta", "Otro", CStr(rbtnLocal.Checked))
+        SaveSetting("AVI7", "ReImpVta", "Otro", CStr(rbtnOtro.Checked And Not rbtnLocal.Checked))
 
     End Sub
 
