@@ -256,6 +256,7 @@ Partial Public Class ucCancelarFacturas
                        vbExclamation,
                        "PROVEEDOR")
             End If
+            dtrInfo.Close()
         Else
             ' Reached for zero or negative customer numbers.
             sNombre = ""
@@ -368,6 +369,7 @@ Partial Public Class ucCancelarFacturas
             Me.dgvVentas.AutoResizeColumns()
 
         End If
+        dtrVentaFac.Close()
 
     End Sub
 
@@ -391,6 +393,7 @@ Partial Public Class ucCancelarFacturas
             Me.dgvPagos.AutoResizeColumns()
 
         End If
+        dtrAbono.Close()
 
     End Sub
 
@@ -457,6 +460,8 @@ Partial Public Class ucCancelarFacturas
 
         If Me.chbMonedaNacional.Checked = True Then
             bMoneNac = True
+        Else
+            bMoneNac = False
         End If
 
         oMoneda = Me.cmbMoneda.SelectedValue
@@ -538,6 +543,7 @@ Partial Public Class ucCancelarFacturas
         oFrmCliente.StartPosition = FormStartPosition.CenterScreen
         oFrmCliente.Tag = Me.Tag
         oFrmCliente.ShowDialog(Me)
+        oFrmCliente.Dispose()
 
     End Sub
 
@@ -753,19 +759,21 @@ Partial Public Class ucCancelarFacturas
             ' is disabled so the rows cannot change during the call. Both are restored afterwards
             ' whatever the result.
             Me.pCancelandoAbono = True
+            Try
+                iVentaE = Me.dgvPagos(0, Indice).Value
+                iAbonoE = Me.dgvPagos(1, Indice).Value
+                iFacturaE = Me.dgvPagos(13, Indice).Value
 
-            iVentaE = Me.dgvPagos(0, Indice).Value
-            iAbonoE = Me.dgvPagos(1, Indice).Value
-            iFacturaE = Me.dgvPagos(13, Indice).Value
+                Me.dgvPagos.Enabled = False
+                ' Only a True result re-reads the payment, so the row shows the updated invoice data.
+                If Me.CancelarFacturaAbono(iVentaE, iAbonoE, iFacturaE) = True Then
+                    Me.ActualizarInformacionDelAbono(Indice, iVentaE, iAbonoE)
 
-            Me.dgvPagos.Enabled = False
-            ' Only a True result re-reads the payment, so the row shows the updated invoice data.
-            If Me.CancelarFacturaAbono(iVentaE, iAbonoE, iFacturaE) = True Then
-                Me.ActualizarInformacionDelAbono(Indice, iVentaE, iAbonoE)
-
-            End If
-            Me.dgvPagos.Enabled = True
-            Me.pCancelandoAbono = False
+                End If
+            Finally
+                Me.dgvPagos.Enabled = True
+                Me.pCancelandoAbono = False
+            End Try
 
         Else
             MsgBox("El abono calendarizado ya ha sido facturado.",
