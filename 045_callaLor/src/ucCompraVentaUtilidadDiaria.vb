@@ -156,7 +156,14 @@ Public Class ucCompraVentaUtilidadDiaria
 
         objRptCVUXD.SetDataSource(dsRep.Tables("Detalle"))
 
+        Dim objRptAnterior As ReportDocument = TryCast(CrystalReportViewer1.ReportSource, ReportDocument)
+
         CrystalReportViewer1.ReportSource = objRptCVUXD
+
+        If objRptAnterior IsNot Nothing AndAlso objRptAnterior IsNot objRptCVUXD Then
+            objRptAnterior.Close()
+            objRptAnterior.Dispose()
+        End If
 
         CrystalReportViewer1.Show()
         CrystalReportViewer1.Visible = True
