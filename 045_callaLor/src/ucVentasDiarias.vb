@@ -149,6 +149,8 @@ Public Class ucVentasDiarias
     Private Sub nudSegundos_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudMinutos.ValueChanged
         pbTiempoTranscurrido.Minimum = 1
         pbTiempoTranscurrido.Maximum = nudMinutos.Value * 60
+        Timer1.Interval = nudMinutos.Value * 60000
+        pbTiempoTranscurrido.Value = pbTiempoTranscurrido.Minimum
     End Sub
 
     ''' <summary>
@@ -160,7 +162,7 @@ Public Class ucVentasDiarias
         Dim almacen As Integer = 0
         Dim fecha
 
-        If cmbAlmacen.SelectedIndex >= 0 Then
+        If chbAlmacen.Checked AndAlso cmbAlmacen.SelectedIndex >= 0 Then
             ' SelectedValue comes from the "Almacen" column bound in LlenarComboAlmacenes.
             almacen = cmbAlmacen.SelectedValue
         End If
@@ -182,6 +184,9 @@ Public Class ucVentasDiarias
             Datos.Tables.Add("IXP")
             Datos.Tables("IXP").Load(rsDataI)
         End If
+
+        rsDataC.Close()
+        rsDataI.Close()
 
         Return Datos
     End Function

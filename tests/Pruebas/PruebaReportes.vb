@@ -213,6 +213,8 @@ Public Class PruebaReportes
     Public Sub EstadisticasDiariaYMensualPorProducto()
         EscribirVentas("2031-03-05 10:00|901|1|R1:2:10,R2:1:50", "2031-03-05 18:00|902|1|R1:1:10",
                        "2031-03-20 12:00|902|1|R3:9:10")
+        ' Two of them at another branch: with the branch filter off, both charts count every branch.
+        Ejecutar("UPDATE VentasE SET Almacen = 2 WHERE FechaDeVenta IN ('2031-03-05 18:00', '2031-03-20 12:00')")
         Using contestador As New ContestadorDeMensajes
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim f = AbrirReporte(mdi, "VenEstVentasDiariasPorProducto", "frmEstadisticaVDXProducto")
