@@ -102,8 +102,8 @@ Public Class ucVentasMes
         Dim piAño As Integer = 0
         Dim piMes As Integer = 0
 
-        ' With no selection, piAlmacen stays 0.
-        If Me.cmbAlmacen.SelectedIndex >= 0 Then
+        ' With the warehouse filter off or no selection, piAlmacen stays 0.
+        If Me.chbAlmacen.Checked AndAlso Me.cmbAlmacen.SelectedIndex >= 0 Then
             piAlmacen = Me.cmbAlmacen.SelectedValue
         End If
 
@@ -124,6 +124,8 @@ Public Class ucVentasMes
             DS.Tables.Add("IXP")
             DS.Tables("IXP").Load(rsDataI)
         End If
+        rsDataC.Close()
+        rsDataI.Close()
 
         Return DS
     End Function
