@@ -4,7 +4,7 @@ Imports System.ComponentModel
 ''' Hosts the expense register control and decides whether its window may close, using the same
 ''' rules as the sales register window. Tag holds the sub-register number: 0 is the primary and
 ''' values above 0 are virtual. The close check counts open frmCaja windows, not frmCajaEgresos
-''' ones. Closing and disposing both lower the shared counter gInstanciaDeCaja.
+''' ones. Closing lowers the shared counter gInstanciaDeCaja; disposing lowers it only if closing did not.
 ''' </summary>
 Public Class frmCajaEgresos
 
@@ -17,6 +17,7 @@ Public Class frmCajaEgresos
     ''' Used in the closing messages and to unmark the primary register.
     ''' </summary>
     Private pNumeroDeCaja As Integer = 0
+    Private pInstanciaLiberada As Boolean = False
 #End Region
 
 #Region "Propiedades y metodos"
@@ -38,10 +39,10 @@ Public Class frmCajaEgresos
     End Property
 
     ''' <summary>
-    ''' Lowers the shared instance counter each time this window is disposed.
+    ''' Lowers the shared instance counter when this window is disposed, unless closing already did.
     ''' </summary>
     Private Sub frmCajaA_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        gInstanciaDeCaja -= 1
+        If Not pInstanciaLiberada Then gInstanciaDeCaja -= 1
     End Sub
 
     Private Sub frmCaja_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
@@ -105,6 +106,7 @@ Public Class frmCajaEgresos
             Else
                 ' cerrar la caja  
                 gInstanciaDeCaja -= 1
+                pInstanciaLiberada = True
             End If
         End If
 
@@ -120,6 +122,7 @@ Public Class frmCajaEgresos
         End If
         ' Disminuye el numero de cajas instanciadas
         gInstanciaDeCaja -= 1
+        pInstanciaLiberada = True
     End Sub
 
     Private Sub DesmarcarLaCaja(ByVal Caja As Integer)

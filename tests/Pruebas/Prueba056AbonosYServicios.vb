@@ -282,6 +282,35 @@ Public Class Prueba056AbonosYServicios
     End Sub
 
     ''' <summary>
+    ''' With the till open (PRINCIPAL), a service payments window is a virtual one; closed, it leaves
+    ''' its number to the next one the menu opens.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaVentanaDePagosCerradaDejaSuNumeroALaSiguiente()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi As Form = Nothing
+            Try
+                Dim caja = AbrirDesdeElMenu("VenOperarCaja", "frmCaja", mdi)
+                Assert.Contains("PRINCIPAL", caja.Text)
+                Dim item = CType(mdi.GetType().GetProperty("VenPSPagoDeServicios", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mdi), ToolStripMenuItem)
+                For Each vez In {1, 2}
+                    item.PerformClick()
+                    Application.DoEvents()
+                    Dim pagos = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmCajaEgresos")
+                    Assert.Contains("VIRTUAL 01", pagos.Text)
+                    pagos.Close()
+                    Application.DoEvents()
+                Next
+            Finally
+                For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCajaEgresos").ToList()
+                    f.Dispose()
+                Next
+                Cerrar(mdi, "frmCaja")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Cash that differs from the services' total is refused by the capture with its message; the
     ''' cashier leaves it with Escape and the payment stays uncollected on the screen until Cancelar
     ''' gives it up as cancelled.
