@@ -94,8 +94,9 @@ Public Class clsMantNDCCliente
     ''' write gSVR or gBDD.
     ''' </summary>
     Function DSArchivosPDFyXMLxACO(ByVal NDC As Integer) As DataSet
+        Dim Almacen As Integer = 0
         Dim DS As New DataSet
-        Dim cnn As New OleDb.OleDbConnection
+        Dim cnn As New OleDb.OleDbConnection(New clsConexion().ConexionGARLERA.Replace("Provider=SqlOleDB;", ""))
 
         ' SqlDataAdapter.Fill opens a closed connection and closes it again afterwards, so no
         ' explicit Open is needed inside these Using blocks. Ending the Using block disposes the
@@ -109,13 +110,16 @@ Public Class clsMantNDCCliente
             cmm.CommandTimeout = 60
 
             cmm.CommandText = "sp_DatosNotaDeCreditoE"
-            cmm.Parameters.Add("@Almacen", SqlDbType.Int).Value = NDC
+            cmm.Parameters.Add("@IdNDCE", SqlDbType.Int).Value = NDC
 
             ADP.SelectCommand = cmm
             ADP.Fill(DS, "Factura")
+            If DS.Tables("Factura").Rows.Count > 0 Then
+                Almacen = DS.Tables("Factura").Rows(0)("Almacen")
+            End If
 
             ' Only CommandText changes here, so sp_ObtieneArchivosPDFyXMLxNDC receives the same
-            ' @Almacen parameter that was added for the previous procedure.
+            ' @IdNDCE parameter that was added for the previous procedure.
             cmm.CommandText = "sp_ObtieneArchivosPDFyXMLxNDC"
             ADP.SelectCommand = cmm
             ADP.Fill(DS, "Archivos")
@@ -133,7 +137,7 @@ Public Class clsMantNDCCliente
             cmm.CommandTimeout = 60
 
             cmm.CommandText = "sp_DatosAlmacen"
-            cmm.Parameters.Add("@Almacen", SqlDbType.Int).Value = NDC : ADP.SelectCommand = cmm
+            cmm.Parameters.Add("@Almacen", SqlDbType.Int).Value = Almacen : ADP.SelectCommand = cmm
 
             ADP.Fill(DS, "Almacen")
         End Using
