@@ -345,6 +345,7 @@ Public Class clsMantInventarios
             ' The message box blocks the calling thread until the user closes it. The function
             ' then returns Nothing, so callers must test the result for Nothing before reading
             ' from it.
+            dtcCnn.Close()
             MsgBox("Error al registrar movimiento por inventario. " & exc.Message, MsgBoxStyle.Critical, "ERROR AL REGISTRAR MOVIMIENTO POR INVENTARIO")
         End Try
         Return dtrDatos
