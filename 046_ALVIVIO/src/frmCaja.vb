@@ -4,8 +4,8 @@ Imports System.ComponentModel
 ''' Hosts the sales register control and decides whether its window may close. Each window's Tag
 ''' holds a sub-register number: 0 is the primary register and values above 0 are virtual registers.
 ''' On Closing it counts the open virtual windows and cancels the close if a virtual would outlive
-''' the primary or a higher-numbered virtual would stay open. Closing and disposing both lower the
-''' shared counter gInstanciaDeCaja.
+''' the primary or a higher-numbered virtual would stay open. Closing lowers the shared counter
+''' gInstanciaDeCaja; disposing lowers it only if closing did not.
 ''' </summary>
 Public Class frmCaja
 
@@ -18,6 +18,7 @@ Public Class frmCaja
     ''' Used in the closing messages and to unmark the primary register.
     ''' </summary>
     Private pNumeroDeCaja As Integer = 0
+    Private pInstanciaLiberada As Boolean = False
 #End Region
 
 #Region "Propiedades y metodos"
@@ -39,10 +40,10 @@ Public Class frmCaja
     End Property
 
     ''' <summary>
-    ''' Lowers the shared instance counter each time this window is disposed.
+    ''' Lowers the shared instance counter when this window is disposed, unless closing already did.
     ''' </summary>
     Private Sub frmCajaA_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        gInstanciaDeCaja -= 1
+        If Not pInstanciaLiberada Then gInstanciaDeCaja -= 1
     End Sub
 
     Private Sub frmCaja_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
@@ -104,6 +105,7 @@ Public Class frmCaja
             Else
                 ' cerrar la caja  
                 gInstanciaDeCaja -= 1
+                pInstanciaLiberada = True
             End If
         End If
 
@@ -120,6 +122,7 @@ Public Class frmCaja
         End If
         ' Disminuye el numero de cajas instanciadas
         gInstanciaDeCaja -= 1
+        pInstanciaLiberada = True
     End Sub
 
     Private Sub DesmarcarLaCaja(ByVal Caja As Integer)
