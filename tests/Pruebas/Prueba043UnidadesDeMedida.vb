@@ -126,8 +126,7 @@ Public Class Prueba043UnidadesDeMedida
             uc = Abrir(EnEspera, 0)
             Dim numero = Caja(uc, "tbNumero")
             numero.Focus()
-            numero.Text = ""
-            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(numero, {New KeyPressEventArgs(ChrW(13))})
+            Prueba056Caja.Teclear(numero, "")
             Assert.Contains("Debe digitar un c", contestador.Mensajes.Last())
 
             uc = Abrir(EnEspera, 0)

@@ -543,7 +543,6 @@ Namespace clsGARLERA7N
         ''' Returns the server's date and time from sp_ObtenerFechaYHora, not the client clock.
         ''' </summary>
         Function ObtenerFechaYHora(ByVal BDD As String, ByVal SVR As String) As DateTime
-            Dim Rst As OleDbDataReader = Nothing
             Dim Cnn As New OleDbConnection
             Dim Cmm As New OleDbCommand
 
@@ -557,8 +556,8 @@ Namespace clsGARLERA7N
             PrepararConexion(Cnn)
             PrepararComandoPA(Cnn, Cmm, "sp_ObtenerFechaYHora")
             AbrirConexion(Cnn)
-            Try
-                Rst = Cmm.ExecuteReader
+            ' Using closes the reader, and with it the connection, whichever way the method returns.
+            Using Rst As OleDbDataReader = EjecutarLector(Cnn, Cmm)
                 ' Only the first row is read. A DBNull in column FechaYHora would make CDate throw.
                 If Rst.HasRows Then
                     Rst.Read()
@@ -568,10 +567,7 @@ Namespace clsGARLERA7N
                     ' earlier.
                     Return Nothing
                 End If
-            Finally
-                If Rst IsNot Nothing Then Rst.Close()
-                Cnn.Close()
-            End Try
+            End Using
         End Function
     End Class
 
