@@ -622,11 +622,11 @@ Public Class frmCatalogoGenerico
 
                 Campos = "[TipoDeMerma],[Descripcion]"
 
-                ' Text of one or two characters goes into an unquoted equality on TipoDeMerma, so
-                ' AB yields TipoDeMerma = AB. The second branch covers every other length,
+                ' Text of one or two characters goes into a quoted equality on TipoDeMerma, so
+                ' AB yields TipoDeMerma = 'AB'. The second branch covers every other length,
                 ' including empty, with a description match.
                 If tbBuscar.Text.Trim.Length > 0 And tbBuscar.Text.Trim.Length < 3 Then
-                    Condiciones = "TipoDeMerma = " & tbBuscar.Text.Trim
+                    Condiciones = "TipoDeMerma = '" & tbBuscar.Text.Trim.Replace("'", "''") & "'"
                 ElseIf tbBuscar.Text.Trim.Length >= 0 Then
                     Condiciones = " Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -1052,6 +1052,7 @@ Public Class frmCatalogoGenerico
                     ' ShowDialog blocks until the editor closes; only then does the page reload,
                     ' so the grid shows the stored result.
                     nuevo.ShowDialog(Me)
+                    nuevo.Dispose()
                     AccionPaginaEspecifica()
 
                 Case "AVI009PRE"
@@ -1069,6 +1070,7 @@ Public Class frmCatalogoGenerico
                     nuevo.WindowState = FormWindowState.Normal
                     nuevo.Tag = Me.Tag
                     nuevo.ShowDialog(Me)
+                    nuevo.Dispose()
                     AccionPaginaEspecifica()
 
                 Case "AVI010PRV"
@@ -1092,6 +1094,7 @@ Public Class frmCatalogoGenerico
                     nuevo.WindowState = FormWindowState.Normal
                     nuevo.Tag = Me.Tag
                     nuevo.ShowDialog(Me)
+                    nuevo.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1110,6 +1113,7 @@ Public Class frmCatalogoGenerico
                     nuevo.WindowState = FormWindowState.Normal
                     nuevo.Tag = Me.Tag
                     nuevo.ShowDialog(Me)
+                    nuevo.Dispose()
                     AccionPaginaEspecifica()
 
                 Case "AVI018TDM"
@@ -1128,6 +1132,7 @@ Public Class frmCatalogoGenerico
                     tTDM.WindowState = FormWindowState.Normal
                     tTDM.Tag = Me.Tag
                     tTDM.ShowDialog(Me)
+                    tTDM.Dispose()
                     AccionPaginaEspecifica()
 
                 Case "AVI020MEM"
@@ -1145,6 +1150,7 @@ Public Class frmCatalogoGenerico
                     nuevo.WindowState = FormWindowState.Normal
                     nuevo.Tag = Me.Tag
                     nuevo.ShowDialog(Me)
+                    nuevo.Dispose()
                     AccionPaginaEspecifica()
 
                 Case "AVI021LEY"
@@ -1162,6 +1168,7 @@ Public Class frmCatalogoGenerico
                     nuevo.WindowState = FormWindowState.Normal
                     nuevo.Tag = Me.Tag
                     nuevo.ShowDialog(Me)
+                    nuevo.Dispose()
                     AccionPaginaEspecifica()
                 Case "AVI039COL"
 
@@ -1178,6 +1185,7 @@ Public Class frmCatalogoGenerico
                     nuevo.WindowState = FormWindowState.Normal
                     nuevo.Tag = Me.Tag
                     nuevo.ShowDialog(Me)
+                    nuevo.Dispose()
                     AccionPaginaEspecifica()
                 Case "AVI046TAL"
 
@@ -1193,6 +1201,7 @@ Public Class frmCatalogoGenerico
                     nuevo.WindowState = FormWindowState.Normal
                     nuevo.Tag = Me.Tag
                     nuevo.ShowDialog(Me)
+                    nuevo.Dispose()
                     AccionPaginaEspecifica()
 
             End Select
@@ -1230,6 +1239,7 @@ Public Class frmCatalogoGenerico
                     modifica.WindowState = FormWindowState.Normal
                     modifica.Tag = Me.Tag
                     modifica.ShowDialog(Me)
+                    modifica.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1249,6 +1259,7 @@ Public Class frmCatalogoGenerico
                     modifica.WindowState = FormWindowState.Normal
                     modifica.Tag = Me.Tag
                     modifica.ShowDialog(Me)
+                    modifica.Dispose()
 
                     AccionPaginaEspecifica()
                 Case "AVI010PRV"
@@ -1271,6 +1282,7 @@ Public Class frmCatalogoGenerico
                     modifica.WindowState = FormWindowState.Normal
                     modifica.Tag = Me.Tag
                     modifica.ShowDialog(Me)
+                    modifica.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1291,6 +1303,7 @@ Public Class frmCatalogoGenerico
                     modifica.WindowState = FormWindowState.Normal
                     modifica.Tag = Me.Tag
                     modifica.ShowDialog(Me)
+                    modifica.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1318,6 +1331,7 @@ Public Class frmCatalogoGenerico
                     nuevo.WindowState = FormWindowState.Normal
                     nuevo.Tag = Me.Tag
                     nuevo.ShowDialog(Me)
+                    nuevo.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1340,6 +1354,7 @@ Public Class frmCatalogoGenerico
                     tTDM.WindowState = FormWindowState.Normal
                     tTDM.Tag = Me.Tag
                     tTDM.ShowDialog(Me)
+                    tTDM.Dispose()
                     AccionPaginaEspecifica()
 
                 Case "AVI020MEM"
@@ -1358,6 +1373,7 @@ Public Class frmCatalogoGenerico
                     modifica.WindowState = FormWindowState.Normal
                     modifica.Tag = Me.Tag
                     modifica.ShowDialog(Me)
+                    modifica.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1378,6 +1394,7 @@ Public Class frmCatalogoGenerico
                     modifica.WindowState = FormWindowState.Normal
                     modifica.Tag = Me.Tag
                     modifica.ShowDialog(Me)
+                    modifica.Dispose()
 
                     AccionPaginaEspecifica()
                 Case "AVI039COL"
@@ -1397,6 +1414,7 @@ Public Class frmCatalogoGenerico
                     modifica.WindowState = FormWindowState.Normal
                     modifica.Tag = Me.Tag
                     modifica.ShowDialog(Me)
+                    modifica.Dispose()
 
                     AccionPaginaEspecifica()
                 Case "AVI046TAL"
@@ -1416,6 +1434,7 @@ Public Class frmCatalogoGenerico
                     modifica.WindowState = FormWindowState.Normal
                     modifica.Tag = Me.Tag
                     modifica.ShowDialog(Me)
+                    modifica.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1452,6 +1471,7 @@ Public Class frmCatalogoGenerico
                     consulta.StartPosition = FormStartPosition.CenterParent
                     consulta.Tag = Me.Tag
                     consulta.ShowDialog(Me)
+                    consulta.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1470,6 +1490,7 @@ Public Class frmCatalogoGenerico
                     consulta.StartPosition = FormStartPosition.CenterParent
                     consulta.Tag = Me.Tag
                     consulta.ShowDialog(Me)
+                    consulta.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1492,6 +1513,7 @@ Public Class frmCatalogoGenerico
                     consulta.WindowState = FormWindowState.Normal
                     consulta.Tag = Me.Tag
                     consulta.ShowDialog(Me)
+                    consulta.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1511,6 +1533,7 @@ Public Class frmCatalogoGenerico
                     consulta.StartPosition = FormStartPosition.CenterParent
                     consulta.Tag = Me.Tag
                     consulta.ShowDialog(Me)
+                    consulta.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1530,6 +1553,7 @@ Public Class frmCatalogoGenerico
                     tTDM.WindowState = FormWindowState.Normal
                     tTDM.Tag = Me.Tag
                     tTDM.ShowDialog(Me)
+                    tTDM.Dispose()
                     AccionPaginaEspecifica()
 
                 Case "AVI020MEM"
@@ -1547,6 +1571,7 @@ Public Class frmCatalogoGenerico
                     consulta.StartPosition = FormStartPosition.CenterParent
                     consulta.Tag = Me.Tag
                     consulta.ShowDialog(Me)
+                    consulta.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1566,6 +1591,7 @@ Public Class frmCatalogoGenerico
                     consulta.StartPosition = FormStartPosition.CenterParent
                     consulta.Tag = Me.Tag
                     consulta.ShowDialog(Me)
+                    consulta.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1585,6 +1611,7 @@ Public Class frmCatalogoGenerico
                     consulta.StartPosition = FormStartPosition.CenterParent
                     consulta.Tag = Me.Tag
                     consulta.ShowDialog(Me)
+                    consulta.Dispose()
 
                     AccionPaginaEspecifica()
                 Case "AVI046TAL"
@@ -1603,6 +1630,7 @@ Public Class frmCatalogoGenerico
                     consulta.StartPosition = FormStartPosition.CenterParent
                     consulta.Tag = Me.Tag
                     consulta.ShowDialog(Me)
+                    consulta.Dispose()
 
                     AccionPaginaEspecifica()
             End Select
@@ -1638,6 +1666,7 @@ Public Class frmCatalogoGenerico
                     borra.StartPosition = FormStartPosition.CenterParent
                     borra.Tag = Me.Tag
                     borra.ShowDialog(Me)
+                    borra.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1656,6 +1685,7 @@ Public Class frmCatalogoGenerico
                     borra.StartPosition = FormStartPosition.CenterParent
                     borra.Tag = Me.Tag
                     borra.ShowDialog(Me)
+                    borra.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1676,6 +1706,7 @@ Public Class frmCatalogoGenerico
                     borra.WindowState = FormWindowState.Normal
                     borra.Tag = Me.Tag
                     borra.ShowDialog(Me)
+                    borra.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1695,6 +1726,7 @@ Public Class frmCatalogoGenerico
                     borra.StartPosition = FormStartPosition.CenterParent
                     borra.Tag = Me.Tag
                     borra.ShowDialog(Me)
+                    borra.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1716,6 +1748,7 @@ Public Class frmCatalogoGenerico
                     borra.WindowState = FormWindowState.Normal
                     borra.Tag = Me.Tag
                     borra.ShowDialog(Me)
+                    borra.Dispose()
                     AccionPaginaEspecifica()
 
                 Case "AVI020MEM"
@@ -1733,6 +1766,7 @@ Public Class frmCatalogoGenerico
                     borra.StartPosition = FormStartPosition.CenterParent
                     borra.Tag = Me.Tag
                     borra.ShowDialog(Me)
+                    borra.Dispose()
 
                     AccionPaginaEspecifica()
 
@@ -1752,6 +1786,7 @@ Public Class frmCatalogoGenerico
                     borra.StartPosition = FormStartPosition.CenterParent
                     borra.Tag = Me.Tag
                     borra.ShowDialog(Me)
+                    borra.Dispose()
 
                     AccionPaginaEspecifica()
                 Case "AVI039COL"
@@ -1770,6 +1805,7 @@ Public Class frmCatalogoGenerico
                     borra.StartPosition = FormStartPosition.CenterParent
                     borra.Tag = Me.Tag
                     borra.ShowDialog(Me)
+                    borra.Dispose()
 
                     AccionPaginaEspecifica()
                 Case "AVI046TAL"
@@ -1788,6 +1824,7 @@ Public Class frmCatalogoGenerico
                     borra.StartPosition = FormStartPosition.CenterParent
                     borra.Tag = Me.Tag
                     borra.ShowDialog(Me)
+                    borra.Dispose()
 
                     ' The reload uses the number still in tbPagina, so the grid stays on the same
                     ' page after a delete.

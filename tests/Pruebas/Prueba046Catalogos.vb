@@ -228,6 +228,9 @@ Public Class Prueba046Catalogos
             Assert.Contains("El registro se grabo con la clave ZQ", contestador.Mensajes.Last())
             Assert.Equal("CADUCIDAD", Consulta("SELECT Descripcion FROM AVI018TDM WHERE TipoDeMerma = @v", "ZQ")(0))
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = "ZQ")
+            ' Searching by the two-character key lists that type alone.
+            Sesion.Escribir(Caja(rejilla, "tbBuscar"), "ZQ", ChrW(13))
+            Assert.Equal({"ZQ"}, dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
 
             Seleccionar(dgv, "ZQ")
             Dim traida As String = Nothing
