@@ -102,7 +102,9 @@ Public Class frmCatalogoGenerico2
     Private Sub dgvRegistros_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvRegistros.CellDoubleClick
         gRenglon = e.RowIndex
         gColumna = e.ColumnIndex
-        ClickEnBotonModificar()
+        If btnModificar.Enabled Then
+            ClickEnBotonModificar()
+        End If
     End Sub
 
     ''' <summary>
@@ -125,10 +127,10 @@ Public Class frmCatalogoGenerico2
     Private Sub pbVideoTutorial_Click(sender As Object, e As EventArgs) Handles pbVideoTutorial.Click
         Dim VideoTutorial As New clsVideoTutorial.clsVideoTutorial
         Select Case pTabla
-            Case "AVI024COT"
+            Case "vw_AVI024COT"
                 VideoTutorial.Video = "https://videos.example/tutorial-cotizadores"
                 VideoTutorial.VideoTutorial()
-            Case "AVI022CAJ"
+            Case "vw_AVI022CAJ"
                 VideoTutorial.Video = "https://videos.example/tutorial-cajas"
                 VideoTutorial.VideoTutorial()
         End Select
@@ -196,9 +198,9 @@ Public Class frmCatalogoGenerico2
                 AccionTeclaFin()
             Case Keys.Home, Keys.NumPad7 '36, 103
                 AccionTeclaInicio()
-            Case Keys.Left, Keys.Next, Keys.NumPad4, Keys.NumPad9 '37, 100
+            Case Keys.Left, Keys.Prior, Keys.NumPad4, Keys.NumPad9 '37, 100
                 AccionFlechaIzquierda()
-            Case Keys.Right, Keys.Prior, Keys.NumPad3, Keys.NumPad6 '39,102
+            Case Keys.Right, Keys.Next, Keys.NumPad3, Keys.NumPad6 '39,102
                 AccionFlechaDerecha()
             Case Keys.Return '13
                 'Almacenar Coordenadas
@@ -348,7 +350,7 @@ Public Class frmCatalogoGenerico2
         End Select
     End Sub
     ''' <summary>
-    ''' Hides every loaded row whose dgv_Descripcion cell does not contain the search text; the
+    ''' Hides every loaded row whose Descripcion cell (column 2) does not contain the search text; the
     ''' match is case-sensitive, and the box forces upper case. The grid is hidden during the loop
     ''' so it does not repaint once per row. The current cell is cleared before a row is hidden,
     ''' because a DataGridView cannot hide the row that holds the current cell. Any exception, for
@@ -361,7 +363,7 @@ Public Class frmCatalogoGenerico2
             dgvRegistros.Visible = False
             For intRow As Integer = 0 To dgvRegistros.Rows.Count - 1
                 Try
-                    If dgvRegistros.Item(dgv_Descripcion, intRow).Value.Contains(tbBuscar.Text.Trim) Then
+                    If dgvRegistros.Item(2, intRow).Value.Contains(tbBuscar.Text.Trim) Then
                         dgvRegistros.Rows.Item(intRow).Visible = True
                     Else
                         dgvRegistros.CurrentCell = Nothing
