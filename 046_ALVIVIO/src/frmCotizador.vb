@@ -7,8 +7,10 @@ Imports System.ComponentModel
 ''' main window closes only when that count is zero, and then clears gCotizadorAbierto.
 ''' </summary>
 Public Class frmCotizador
+    Private pInstanciaDescontada As Boolean = False
     Private Sub frmCotizador_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
-        gInstanciaDeCotizador -= 1
+        If Not pInstanciaDescontada Then gInstanciaDeCotizador -= 1
+        pInstanciaDescontada = True
     End Sub
     Private Sub frmCotizador_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         Dim SubCaja As Integer = 0
@@ -45,13 +47,15 @@ Public Class frmCotizador
                 MsgBox("Tiene " & Contador & " Cotizador(es) virtual(es) abierto(s). Cierre el cotizador virtual [" & (SubCaja & "." & NumeroDeCotizador + 1).ToString & "] antes de cerrar el cotizador [" & (SubCaja & "." & NumeroDeCotizador).ToString & "].", vbCritical, "COTIZADORES VIRTUALES ABIERTOS")
                 e.Cancel = True
             Else
-                gInstanciaDeCotizador -= 1
+                If Not pInstanciaDescontada Then gInstanciaDeCotizador -= 1
+                pInstanciaDescontada = True
             End If
         End If
 
     End Sub
     Private Sub CerrarCotizador(SubCaja As Integer)
-        gInstanciaDeCotizador -= 1
+        If Not pInstanciaDescontada Then gInstanciaDeCotizador -= 1
+        pInstanciaDescontada = True
     End Sub
 
     Private Sub DesmarcarElCotizador(Cotizador As Integer)
