@@ -228,6 +228,12 @@ Public Class frmLogin
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If
+            If tbVerificaContraseña.Text.Trim <> tbPassword.Text.Trim Then
+                VB.MsgBox("La confirmacion no coincide con la contraseña")
+                Call tbVerificaContraseña.Focus()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
         End If
         Dim oUsuarios As New clsAVI7N.clsMantUsuarios
         '__________________________________________________________________________________________________________
@@ -247,6 +253,7 @@ Public Class frmLogin
                     tbVerificaContraseña.Enabled = True
                     TipoDeProceso = tdp_Ingresando
                     tbPassword.Focus()
+                    LecturaDeUsuarios.Close()
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End If
@@ -296,6 +303,7 @@ Public Class frmLogin
                 End If
             End If
         End If
+        LecturaDeUsuarios.Close()
         Me.Cursor = Cursors.Default
     End Sub
 End Class

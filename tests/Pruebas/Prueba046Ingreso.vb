@@ -80,7 +80,8 @@ Public Class Prueba046Ingreso
     ''' Personal > Control de ingreso opens on the store's first group and user: Asignar password
     ''' takes that user at the first click and keeps the password typed twice. With the
     ''' administrator picked, Resetear clears its password, so the next login asks for a new one
-    ''' twice; with it the login enters, while a wrong one is refused.
+    ''' twice: a confirmation that differs is refused and keeps none; with it the login enters, while
+    ''' a wrong one is refused.
     ''' </summary>
     <Fact>
     Public Sub ControlDeIngresoAsignaYReseteaContraseñas()
@@ -111,6 +112,9 @@ Public Class Prueba046Ingreso
 
             Dim Globales = Sesion.Modulo("mdlDefinicionesGlobales")
             Dim generales = CType(Globales.GetField("dsDGyCP").GetValue(Nothing), DataSet)
+            Sesion.Entrar(mdi, generales, 1, Sesion.Usuario, Sesion.Contraseña, "Otra999")
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("La confirmacion no coincide"))
+            Assert.Equal("", Guardada(Sesion.Usuario))
             Sesion.Entrar(mdi, generales, 1, Sesion.Usuario, Sesion.Contraseña)
             Assert.NotEqual("", Guardada(Sesion.Usuario))
             contestador.Mensajes.Clear()

@@ -113,9 +113,10 @@ Public Class Sesion
 
     ''' <summary>
     ''' frmLogin as the start-up shows it, with the general data; the warehouse is picked, the user
-    ''' and password typed (the first login asks for the password twice and keeps it) and OK pressed.
+    ''' and password typed (the first login asks for the password twice, confirmación the second time
+    ''' when given, and keeps it) and OK pressed.
     ''' </summary>
-    Friend Shared Function Entrar(mdi As Form, generales As DataSet, almacen As Integer, usuario As String, contraseña As String) As ALVIVIO.frmLogin
+    Friend Shared Function Entrar(mdi As Form, generales As DataSet, almacen As Integer, usuario As String, contraseña As String, Optional confirmación As String = Nothing) As ALVIVIO.frmLogin
         Dim login As New ALVIVIO.frmLogin With {.Servidor = "SERVIDOR\INSTANCIA,1433", .BaseDeDatos = Base, .DGyCP = generales}
         Prueba046Catalogos.CuandoAbra("frmLogin",
             Sub(f)
@@ -126,7 +127,7 @@ Public Class Sesion
                 Escribir(Prueba046Catalogos.Caja(f, "tbPassword"), contraseña, ChrW(13))
                 Dim Verifica = Prueba046Catalogos.Caja(f, "tbVerificaContraseña")
                 If f.Visible AndAlso Verifica.Visible Then
-                    Escribir(Verifica, contraseña)
+                    Escribir(Verifica, If(confirmación, contraseña))
                     CType(Prueba046Catalogos.Caja(f, "OK"), Button).PerformClick()
                 End If
                 Application.DoEvents()
