@@ -188,6 +188,7 @@ Partial Public Class mdiMenuPrincipal
                                 gTablaN5 = Datos("UsarTablaN5").ToString.Trim
                                 gTablaN6 = Datos("UsarTablaN6").ToString.Trim
                             End If
+                            Datos.Close()
                         End If
 
                         ' The cache is rebuilt and today's date saved when there is no saved date
@@ -201,6 +202,7 @@ Partial Public Class mdiMenuPrincipal
                             Else
                                 If Format(FechaDeOperacion, "yyyy-MM-dd") <> Format(Now, "yyyy-MM-dd") Then
                                     CrearTablasYArchivosXML(dsDGyCP)
+                                    FechaDeOperacion = Now
                                     SaveSetting("AVI7", "CNFG", "FDO", Format(Now, "yyyy-MM-dd"))
                                 Else
                                     LeerXMLyLlenarDataSet(dsDGyCP)
@@ -249,7 +251,7 @@ Partial Public Class mdiMenuPrincipal
             If Resultado = 0 Then
                 '** La configuracion pudo ser cargada y es correcta
                 gServer = SRV & "\" & INS & "," & PTO
-                If gServer.Trim = "" Then
+                If Trim(INS) = "" Then
                     gServer = SRV & "," & PTO
                     SaveSetting("AVI7", "CNFG", "SVR", gServer.Trim)
                 End If
