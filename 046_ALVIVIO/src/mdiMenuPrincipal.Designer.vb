@@ -251,7 +251,7 @@ Partial Class mdiMenuPrincipal
         Me.mnuMenuPrincipal.ImageScalingSize = New System.Drawing.Size(20, 20)
         Me.mnuMenuPrincipal.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAlmacenes, Me.mnuCompras, Me.mnuProductos, Me.mnuVentas, Me.mnuFacturas, Me.mnuTerceros, Me.mnuPersonal, Me.mnuHerramientas, Me.mnuAyuda})
         Me.mnuMenuPrincipal.Location = New System.Drawing.Point(0, 0)
-        Me.mnuMenuPrincipal.MdiWindowListItem = Me.mnuFacturas
+        Me.mnuMenuPrincipal.MdiWindowListItem = Me.HerrVentanas
         Me.mnuMenuPrincipal.Name = "mnuMenuPrincipal"
         Me.mnuMenuPrincipal.Padding = New System.Windows.Forms.Padding(4, 2, 0, 2)
         Me.mnuMenuPrincipal.Size = New System.Drawing.Size(699, 24)
