@@ -8,7 +8,7 @@ Module mdlActualizarSistema
             RutaOrigen = Mid(RutaDelArchivo, 1, PosicionInicial)
             Nombre = Mid(RutaDelArchivo.Trim, PosicionInicial + 1)
             PosicionInicial = InStrRev(Nombre.Trim, ".")
-            NombreSinExtension = Mid(Nombre.Trim, 1, Nombre.Trim.Length - 4)
+            NombreSinExtension = If(PosicionInicial > 0, Mid(Nombre.Trim, 1, PosicionInicial - 1), Nombre.Trim)
             SeparaRutaYNombreDeArchivo = True
         Catch ex As Exception
             SeparaRutaYNombreDeArchivo = False
@@ -20,7 +20,7 @@ Module mdlActualizarSistema
             Try
                 Kill(System.IO.Path.Combine(RutaDeDescarga, NombreSinExtension.Trim & ".exe"))
             Catch ex As Exception
-
+                Exit Function
             End Try
         End If
         RenombrarArchivo = ExtractZip(System.IO.Path.Combine(RutaDeDescarga, NombreSinExtension.Trim & ".zip"), RutaDeDescarga)
@@ -61,6 +61,7 @@ Module mdlActualizarSistema
                     EjecutarArchivo = 1
                 End Try
             End With
+            Proceso.Dispose()
         Else
             EjecutarArchivo = 0      '   0 => NO SE PUEDE EJECUTAR
         End If
