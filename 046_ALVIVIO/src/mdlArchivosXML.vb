@@ -78,6 +78,7 @@ Module mdlArchivosXML
         ' while the form is visible.
         Dim fBarra As New frmProgressBar
         With fBarra
+            Try
             .lblTitulo.Text = "Creando tablas y xml"
             .pbrAvance.Minimum = 0
             ' Maximum equals the number of CrearArchivoXML calls below: 12 SAT catalogs + 9
@@ -296,8 +297,10 @@ Module mdlArchivosXML
             .pbrAvance.Value += 1
             Application.DoEvents()
 
-            ' Disposing the progress form closes it once all 34 steps are done.
-            fBarra.Dispose()
+            Finally
+                ' Disposing the progress form closes it once all 34 steps are done, or as soon as a step throws.
+                fBarra.Dispose()
+            End Try
         End With
     End Sub
 
@@ -842,6 +845,7 @@ Module mdlArchivosXML
         ' Same pattern as the previous file, and it runs even when the previous block ended in an
         ' exception.
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "UsoCFDISAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -892,6 +896,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "MdePSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -932,6 +937,7 @@ Module mdlArchivosXML
         Try
             ' The payment form file has the longest attribute list among the SAT catalogs, with
             ' sixteen names.
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "FdePSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -962,7 +968,7 @@ Module mdlArchivosXML
                                         drFdePSAT.Item("CuentaBeneficiario") = reader.Value
                                     Case "PatronCuentaBeneficiaria"
                                         drFdePSAT.Item("PatronCuentaBeneficiaria") = reader.Value
-                                    Case "TipoCandenaPago"
+                                    Case "TipoCadenaPago"
                                         drFdePSAT.Item("TipoCadenaPago") = reader.Value
                                     Case "NombreBancoEmisorCuentaOrdenanteExtranjero"
                                         drFdePSAT.Item("NombreBancoEmisorCuentaOrdenanteExtranjero") = reader.Value
@@ -994,6 +1000,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "UdeMSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1038,6 +1045,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "BancosSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1074,6 +1082,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "PaisesSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1119,6 +1128,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "EstadosSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1158,6 +1168,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "MunicipiosSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1200,6 +1211,7 @@ Module mdlArchivosXML
         Try
             ' The currency file is read into eleven typed columns, which is where a numeric
             ' conversion failure is most likely among the SAT catalogs.
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "TdeMSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1253,6 +1265,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "ImpRetSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1306,6 +1319,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "ImpTraSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1357,6 +1371,7 @@ Module mdlArchivosXML
         Try
             ' The product catalogs start here, each with a user column and a date screened by
             ' IsDate.
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "PRE.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1404,6 +1419,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "TDD.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1443,6 +1459,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "MAR.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1480,6 +1497,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "DEP.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1520,6 +1538,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "FAM.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1560,6 +1579,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "COL.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1597,6 +1617,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "TAL.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1635,6 +1656,7 @@ Module mdlArchivosXML
 
         Try
             ' The base price list file is read into eight columns of mixed types.
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "LDPB.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1681,6 +1703,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "PDT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1720,6 +1743,7 @@ Module mdlArchivosXML
         Try
             ' The three normalized catalogs come next; their rows hold only strings, so a row can
             ' be lost only to an XML or file error.
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "ExportacionSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1750,6 +1774,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "PeriodicidadSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1781,6 +1806,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "MesesSAT.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1813,6 +1839,7 @@ Module mdlArchivosXML
 
         Try
             ' The configurator file is read into 33 columns.
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "ConfCPL.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1912,6 +1939,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "GCPLN1.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1945,6 +1973,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "GCPLN2.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -1978,6 +2007,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "GCPLN3.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -2010,6 +2040,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "GCPLN4.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -2043,6 +2074,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "GCPLN5.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -2075,6 +2107,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "GCPLN6.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -2109,6 +2142,7 @@ Module mdlArchivosXML
 
         Try
             ' The warehouse layout is read from bays down to shelves.
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "NAV.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -2146,6 +2180,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "ZNA.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -2183,6 +2218,7 @@ Module mdlArchivosXML
         End Try
 
         Try
+            If reader IsNot Nothing Then reader.Close()
             reader = New Xml.XmlTextReader(Path.Combine(Application.StartupPath, "ANA.xml"))
             While reader.Read()
                 Select Case reader.NodeType
@@ -2244,6 +2280,7 @@ Module mdlArchivosXML
         Catch ex As Exception
 
         End Try
+        If reader IsNot Nothing Then reader.Close()
     End Sub
 
 End Module
