@@ -165,6 +165,7 @@ Public Class ucGrupoOEmpresa
         For i = 0 To Me.clbListasDePrecios.Items.Count - 1
             Me.clbListasDePrecios.SetItemChecked(i, False)
         Next
+        Me.tbListaAsignada.Text = Nothing
     End Sub
 
     Private Sub btnValidarRFC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnValidarRFC.Click
@@ -430,8 +431,9 @@ Public Class ucGrupoOEmpresa
             RsAux.Read()
             tbCliente.Text = RsAux.Item("Cliente")
             MsgBox("El registro se grabo con el numero " & tbCliente.Text, MsgBoxStyle.Information, "REGISTRO GRABADO")
+            RsAux.Close()
         Else
-            GrabarRegistro = RsAux.Item("Resultado")
+            GrabarRegistro = True
             RsAux.Close()
         End If
     End Function
@@ -550,10 +552,11 @@ Public Class ucGrupoOEmpresa
 
                     End If
                 End If
+                RsAux.Close()
             Else
-                ' Any answer other than OK becomes the function's return value, which
+                ' Any answer other than OK makes the function return True, which
                 ' btnAceptarClick compares with False to decide whether to raise CerrarElControl.
-                RegrabarRegistro = RsAux.Item("Resultado")
+                RegrabarRegistro = True
                 RsAux.Close()
             End If
         End If
@@ -608,6 +611,7 @@ Public Class ucGrupoOEmpresa
                     ' No record has this RFC, so it is free to use.
                     ValidarFormatoDeRFC = e_RegistroOk
                 End If
+                RsAux.Close()
             End If
         End If
     End Function
@@ -758,6 +762,7 @@ Public Class ucGrupoOEmpresa
                     RaiseEvent CerrarElControl()
                 End If
             End If
+            RsAux.Close()
         End If
 
     End Sub
@@ -959,10 +964,11 @@ Public Class ucGrupoOEmpresa
             tbColonia.Text = ""
             LlenarListasDePrecios()
             ControlesInicioOperacion()
-            ' Any exception in the fills is ignored. In that case Cargando stays True, and
+            ' Any exception in the fills is shown in a message. In that case Cargando stays True, and
             ' changing the country or state will not cascade.
             Cargando = False
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
 
         End Try
 
@@ -1008,7 +1014,7 @@ Public Class ucGrupoOEmpresa
         oProcGenerales.LlenarComboDS(Me.cmbEstado, DtAux, "Nombre", "Estado")
         ' Index 0 can be selected only when the filtered table has at least one row for the
         ' country.
-        cmbEstado.SelectedIndex = 0
+        If DtAux.Rows.Count > 0 Then cmbEstado.SelectedIndex = 0
     End Sub
 
     ''' <summary>
@@ -1024,7 +1030,7 @@ Public Class ucGrupoOEmpresa
             DtAux.ImportRow(dr)
         Next
         oProcGenerales.LlenarComboDS(Me.cmbMunicipio, DtAux, "Descripcion", "Municipio")
-        cmbMunicipio.SelectedIndex = 0
+        If DtAux.Rows.Count > 0 Then cmbMunicipio.SelectedIndex = 0
     End Sub
 
     ''' <summary>

@@ -128,7 +128,8 @@ Public Class Prueba096Clientes
     ''' <summary>
     ''' Grupos o empresas: Agregar opens the group editor, the group is saved with its credit limit
     ''' and price list; Buscar by its number lists it, and its IdEmpresa button lists the customers
-    ''' that belong to it, each of which its Consultar button shows; Modificar saves a new limit;
+    ''' that belong to it, each of which its Consultar button shows; Modificar saves a new limit and,
+    ''' a list checked and then cleared with the clear-list button, no price list;
     ''' Eliminar, confirmed, deletes it.
     ''' </summary>
     <Fact>
@@ -176,11 +177,13 @@ Public Class Prueba096Clientes
             Prueba046Catalogos.CuandoAbra("frmGrupoOEmpresa", Sub(f)
                                                                   traido = Caja(f, "tbNombre").Text
                                                                   Caja(f, "tbLimiteDeCredito").Text = "60000"
+                                                                  MarcarLista(f, 2)
+                                                                  CType(Caja(f, "btnBorraListaAsignada"), Button).PerformClick()
                                                                   Aceptar(f)
                                                               End Sub)
             CType(Caja(pantalla, "btnModificar"), Button).PerformClick()
             Assert.Equal(nombre, traido)
-            Assert.Equal(60000D, CDec(Consulta("SELECT `Limite de credito` FROM AVI023CLI WHERE Cliente = @v0", grupo)(0)))
+            Assert.Equal(New Object() {60000D, DBNull.Value}, Consulta("SELECT `Limite de credito`, `Lista de precios asignada` FROM AVI023CLI WHERE Cliente = @v0", grupo))
 
             contestador.Respuesta = DialogResult.Yes
             Prueba046Catalogos.CuandoAbra("frmGrupoOEmpresa", Sub(f) Aceptar(f))
