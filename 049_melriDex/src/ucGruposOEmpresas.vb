@@ -505,7 +505,7 @@ Public Class ucGruposOEmpresas
     Private Sub ClickEnBotonModificar()
         Dim lIdCliente As Integer = 0
         If dgvGruposOEmpresas.Rows.Count > 0 Then
-            If pRenglonGOE >= 0 Then
+            If pRenglonGOE >= 0 AndAlso pRenglonGOE < dgvGruposOEmpresas.Rows.Count Then
                 lIdCliente = dgvGruposOEmpresas.Item(0, pRenglonGOE).Value
                 Dim frmGrupoOEmpresa As New frmGrupoOEmpresa
                 frmGrupoOEmpresa.Visible = False
@@ -532,7 +532,7 @@ Public Class ucGruposOEmpresas
     Private Sub ClickEnBotonConsultar()
         Dim lIdCliente As Integer = 0
         If dgvGruposOEmpresas.Rows.Count > 0 Then
-            If pRenglonGOE >= 0 Then
+            If pRenglonGOE >= 0 AndAlso pRenglonGOE < dgvGruposOEmpresas.Rows.Count Then
                 lIdCliente = dgvGruposOEmpresas.Item(0, pRenglonGOE).Value
                 Dim frmGrupoOEmpresa As New frmGrupoOEmpresa
                 frmGrupoOEmpresa.Visible = False
@@ -560,7 +560,7 @@ Public Class ucGruposOEmpresas
     Private Sub ClickEnBotonEliminar()
         Dim lIdCliente As Integer = 0
         If dgvGruposOEmpresas.Rows.Count > 0 Then
-            If pRenglonGOE >= 0 Then
+            If pRenglonGOE >= 0 AndAlso pRenglonGOE < dgvGruposOEmpresas.Rows.Count Then
                 lIdCliente = dgvGruposOEmpresas.Item(0, pRenglonGOE).Value
                 Dim frmGrupoOEmpresa As New frmGrupoOEmpresa
                 frmGrupoOEmpresa.Visible = False
@@ -627,6 +627,7 @@ Public Class ucGruposOEmpresas
                 dgvClientes.Item(cli_ListaAsignada, dgvClientes.Rows.Count - 1).Value = lrCliente("ListaAsignada").ToString.Trim
             End While
         End If
+        lrCliente.Close()
     End Sub
 
     ''' <summary>
