@@ -43,8 +43,8 @@ Partial Public Class ucCapturaDePagos
         Dim FDPInt As String = ""
         ' One data-access instance serves every row in this call.
         Dim clsBD As New clsALVIVIO.clsMantPagos
-        ' Receives the reader returned by each recording call; it is overwritten on each row and
-        ' not read here.
+        ' Receives the reader returned by each recording call; it is closed after each row and not
+        ' read here.
         Dim drBD As OleDb.OleDbDataReader = Nothing
         ' Both ByRef totals restart at zero, so the caller's incoming values are discarded before
         ' rows are added up.
@@ -129,6 +129,7 @@ Partial Public Class ucCapturaDePagos
                     'No cubre completo el importe del pago
                     BanPagoCompleto = False
                 End If
+                If drBD IsNot Nothing Then drBD.Close()
                 ' Commits the new balances so the row reads as unchanged in the in-memory table.
                 ' Any later DataAdapter update therefore finds no pending change for it.
                 drNDC.AcceptChanges()
@@ -181,6 +182,7 @@ Partial Public Class ucCapturaDePagos
             'No cubre completo el importe del pago
             BanPagoCompleto = False
         End If
+        If drBD IsNot Nothing Then drBD.Close()
         ' The result reflects only the MN comparison above.
         Return BanPagoCompleto
     End Function
@@ -251,6 +253,7 @@ Partial Public Class ucCapturaDePagos
             'No cubre completo el importe del pago
             BanPagoCompleto = False
         End If
+        If drBD IsNot Nothing Then drBD.Close()
         ' False leaves the remainder, ImporteDOC minus ImporteUtilizado, for another form of
         ' payment.
         Return BanPagoCompleto
@@ -276,7 +279,7 @@ Partial Public Class ucCapturaDePagos
         Dim FDPInt As String = ""
         ' One data-access instance serves every row in this call.
         Dim clsBD As New clsALVIVIO.clsMantPagos
-        ' Receives each call's reader and is overwritten on the next row.
+        ' Receives each call's reader, which is closed before the next row.
         Dim drBD As OleDb.OleDbDataReader = Nothing
         ' The ByRef totals start from zero on each call.
         ImporteUtilizado = 0
@@ -334,6 +337,7 @@ Partial Public Class ucCapturaDePagos
                     'No cubre completo el importe del pago
                     BanPagoCompleto = False
                 End If
+                If drBD IsNot Nothing Then drBD.Close()
                 ' Marks the row's new amounts as accepted in the in-memory table.
                 drDOC.AcceptChanges()
             End If
