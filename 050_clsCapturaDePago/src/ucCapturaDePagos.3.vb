@@ -501,7 +501,7 @@ Partial Public Class ucCapturaDePagos
     ''' Escape on the control cancels the capture. Chr(27) is unchanged by UCase, and its code
     ''' equals Keys.Escape, so the comparison holds.
     ''' </summary>
-    Private Sub frmCapturaDePago_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+    Friend Sub frmCapturaDePago_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         Dim KeyAscii As Short = Asc(UCase(e.KeyChar))
 
         If KeyAscii = Keys.Escape Then
