@@ -138,6 +138,8 @@ Partial Public Class ucCapturaDeAbonos
 
                 End If
 
+                dr.Close()
+
             End If
 
         End Set
@@ -284,7 +286,7 @@ Partial Public Class ucCapturaDeAbonos
     ''' </summary>
     Private Sub dgvDocumentos_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDocumentos.CellClick
         'Cambiar el color de la fila
-        If e.ColumnIndex >= 0 Then
+        If e.ColumnIndex >= 0 And e.RowIndex >= 0 Then
             ' Only a click in the delete-button column does anything. A negative column index
             ' comes from the row header and is skipped.
             Select Case dgvDocumentos.Columns(e.ColumnIndex).Name
