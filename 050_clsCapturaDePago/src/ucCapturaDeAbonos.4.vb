@@ -71,6 +71,7 @@ Partial Public Class ucCapturaDeAbonos
 
             Dim reader As Xml.XmlTextReader = Nothing
 
+            Try
             reader = New Xml.XmlTextReader(NombreDelArchivo)
             ' With no resolver, DTDs and external entities referenced by the file are not fetched.
             reader.XmlResolver = Nothing
@@ -195,7 +196,7 @@ Partial Public Class ucCapturaDeAbonos
             With FormaDeInformacion
 
                 ' Every field read from the file must have been found: one left as Nothing makes
-                ' its ToString call raise an error that this handler does not catch, and the
+                ' its ToString call raise an error that is reported below, and the
                 ' dialog is not shown.
                 .tbFecha.Text = FechaOperacion.ToString.Trim
                 .tbHora.Text = HoraOperacion.ToString.Trim
@@ -226,6 +227,13 @@ Partial Public Class ucCapturaDeAbonos
                 .Dispose()
 
             End With
+
+            Catch ex As Exception
+                MsgBox("No se pudo leer el archivo CEP: " & ex.Message, MsgBoxStyle.Critical, "ARCHIVO CEP NO VALIDO")
+                Exit Sub
+            Finally
+                If reader IsNot Nothing Then reader.Close()
+            End Try
 
             ' Setting tbValor fires ValorYNumeroDeDocumento_TextChanged, which recomputes the MN
             ' value and, with the document number cleared, enables btnIngresarDocumento only for
@@ -339,7 +347,8 @@ Partial Public Class ucCapturaDeAbonos
         If KeyAscii = 13 Then
             btnRegistrarClick()
         Else
-            If KeyAscii = oProcGenerales.SoloNumeros(KeyAscii, True) Then
+            If KeyAscii <> oProcGenerales.SoloNumeros(KeyAscii, True) Then
+                e.Handled = True
             End If
         End If
     End Sub
@@ -448,6 +457,7 @@ Partial Public Class ucCapturaDeAbonos
                 If pPriVezGFValor = True Then
                     If cmbMonedaD.SelectedValue = pMonedaCompra Then
                         ValorDeCambio = CDec(Format(TotalAPagar, "###,###,###,##0.00##"))
+                        tbValor.Text = Format(ValorDeCambio, "###,###,###,##0.00##")
                     Else
                         ' Decimal division by a zero or non-numeric exchange rate raises an error
                         ' that the Catch swallows. tbValor then keeps its text, pPriVezGFValor
