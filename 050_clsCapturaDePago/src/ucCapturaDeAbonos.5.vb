@@ -72,32 +72,42 @@ Partial Public Class ucCapturaDeAbonos
                     Dim VP As Decimal = 0
 
                     Dim Detalles As String = Nothing
-                    drHistoricoMonedas = oCNHMM.TipoDeCambioPorMoneda(pBaseDeDatos, pServidor, cmbMonedaD.SelectedValue)
-                    ' With no history row, both pTipoCambio and tbTipoCambio keep whatever they
-                    ' held before.
-                    If drHistoricoMonedas.HasRows Then
-                        drHistoricoMonedas.Read()
-                        ValorDeCompra = drHistoricoMonedas("Fecha")
-                        ValorDeVenta = drHistoricoMonedas("Hora")
-                        VC = drHistoricoMonedas("ValorDeCompra")
-                        VV = drHistoricoMonedas("ValorDeVenta")
-                        VP = drHistoricoMonedas("ValorPromedio")
-                        ' UsarVC takes precedence, then UsarVV, then UsarVP. If none is set,
-                        ' pTipoCambio keeps its previous value, yet the text box is still
-                        ' rewritten with it.
-                        If drHistoricoMonedas.Item("UsarVC") Then
-                            pTipoCambio = drHistoricoMonedas.Item("ValorDeCompra")
-                        Else
-                            If drHistoricoMonedas.Item("UsarVV") Then
-                                pTipoCambio = drHistoricoMonedas.Item("ValorDeVenta")
+                    Try
+                        drHistoricoMonedas = oCNHMM.TipoDeCambioPorMoneda(pBaseDeDatos, pServidor, cmbMonedaD.SelectedValue)
+                        ' With no history row, both pTipoCambio and tbTipoCambio keep whatever they
+                        ' held before.
+                        If drHistoricoMonedas.HasRows Then
+                            drHistoricoMonedas.Read()
+                            ValorDeCompra = drHistoricoMonedas("Fecha")
+                            ValorDeVenta = drHistoricoMonedas("Hora")
+                            VC = drHistoricoMonedas("ValorDeCompra")
+                            VV = drHistoricoMonedas("ValorDeVenta")
+                            VP = drHistoricoMonedas("ValorPromedio")
+                            ' UsarVC takes precedence, then UsarVV, then UsarVP. If none is set,
+                            ' pTipoCambio keeps its previous value, yet the text box is still
+                            ' rewritten with it.
+                            If drHistoricoMonedas.Item("UsarVC") Then
+                                pTipoCambio = drHistoricoMonedas.Item("ValorDeCompra")
                             Else
-                                If drHistoricoMonedas.Item("UsarVP") Then
-                                    pTipoCambio = drHistoricoMonedas.Item("ValorPromedio")
+                                If drHistoricoMonedas.Item("UsarVV") Then
+                                    pTipoCambio = drHistoricoMonedas.Item("ValorDeVenta")
+                                Else
+                                    If drHistoricoMonedas.Item("UsarVP") Then
+                                        pTipoCambio = drHistoricoMonedas.Item("ValorPromedio")
+                                    End If
                                 End If
                             End If
+                            tbTipoCambio.Text = Format(pTipoCambio, "###,###,###,##0.00##")
                         End If
+                    Catch ex As Exception
+                        pTipoCambio = 0
                         tbTipoCambio.Text = Format(pTipoCambio, "###,###,###,##0.00##")
-                    End If
+                        MsgBox("No fue posible obtener el tipo de cambio de la moneda seleccionada. Capture el tipo de cambio." & vbNewLine & vbNewLine & ex.Message, MsgBoxStyle.Exclamation, "TIPO DE CAMBIO")
+                    Finally
+                        If drHistoricoMonedas IsNot Nothing Then
+                            drHistoricoMonedas.Close()
+                        End If
+                    End Try
                     'Si no se esta cargando, esto significa que el documento ya esta cargado en el grid. De lo contrario
                     'se dispara el evento para seleccionar una moneda o si cambia la forma de pago.
                     If Not Cargando Then
