@@ -207,7 +207,7 @@ Partial Public Class ucCapturaDeAbonos
                 Else
                     If pTipoDeDocumento = "P" Then
                         'SI SE ESTA ABONANDO O PAGANDO PARCIALMENTE A DOCUMENTOS
-                        MsgBox("El importe no cubre el monto a pagar.", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.Information Or MsgBoxStyle.YesNo, "IMPORTE INSUFICIENTE")
+                        MsgBox("El importe no cubre el monto a pagar.", MsgBoxStyle.Critical, "IMPORTE INSUFICIENTE")
                         Continuar = False
                     Else
                         'SI SE ESTA ABONANDO A NOTAS DE CARGO
