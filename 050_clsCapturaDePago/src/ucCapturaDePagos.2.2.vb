@@ -115,6 +115,7 @@ Partial Public Class ucCapturaDePagos
                             "Pregunte si desea pagar con Notas de Crédito", vbQuestion, "NOTAS DE CREDITO DISPONIBLES")
                     End If
                 End If
+                drFinal.Close()
             Else
                 cmbMetodoDePago.Enabled = False
             End If
@@ -373,6 +374,7 @@ Partial Public Class ucCapturaDePagos
                 ' With no resolver, the reader does not fetch DTDs or external entities that the
                 ' file refers to.
                 sReader.XmlResolver = Nothing
+                Try
                 While sReader.Read()
                     Select Case sReader.NodeType
                         Case XmlNodeType.Element
@@ -455,31 +457,37 @@ Partial Public Class ucCapturaDePagos
 
                     End Select
                 End While
+                Catch ex As XmlException
+                    MsgBox("El archivo no es un XML válido.", MsgBoxStyle.Critical, "ARCHIVO NO VALIDO")
+                    Exit Sub
+                Finally
+                    sReader.Close()
+                End Try
 
-                ' The display expects every attribute listed above to have been found in the file.
-                ' Any missing one is still Nothing from the reset at the top.
+                ' Any attribute listed above that was not found in the file is still Nothing from
+                ' the reset at the top and is shown empty.
                 Dim Muestra As New frmMuestraInformacion
-                Muestra.tbFecha.Text = FechaOperacion.ToString.Trim
-                Muestra.tbHora.Text = HoraOperacion.ToString.Trim
-                Muestra.tbSPEI.Text = ClaveSPEI.ToString.Trim
-                Muestra.tbCertificado.Text = CertPago.ToString.Trim
-                Muestra.tbCadena.Text = CadPago.ToString.Trim
-                Muestra.tbSello.Text = SelloPago.ToString.Trim
+                Muestra.tbFecha.Text = TextoCEP(FechaOperacion)
+                Muestra.tbHora.Text = TextoCEP(HoraOperacion)
+                Muestra.tbSPEI.Text = TextoCEP(ClaveSPEI)
+                Muestra.tbCertificado.Text = TextoCEP(CertPago)
+                Muestra.tbCadena.Text = TextoCEP(CadPago)
+                Muestra.tbSello.Text = TextoCEP(SelloPago)
 
-                Muestra.tbEBanco.Text = EBanco.ToString.Trim
-                Muestra.tbECuenta.Text = ECuenta.ToString.Trim
-                Muestra.tbENombre.Text = ENombre.ToString.Trim
-                Muestra.tbERFC.Text = ERFC.ToString.Trim
-                Muestra.tbETipoDeCuenta.Text = ETipoCuenta.ToString.Trim
+                Muestra.tbEBanco.Text = TextoCEP(EBanco)
+                Muestra.tbECuenta.Text = TextoCEP(ECuenta)
+                Muestra.tbENombre.Text = TextoCEP(ENombre)
+                Muestra.tbERFC.Text = TextoCEP(ERFC)
+                Muestra.tbETipoDeCuenta.Text = TextoCEP(ETipoCuenta)
 
-                Muestra.tbRBanco.Text = RBanco.ToString.Trim
-                Muestra.tbRCuenta.Text = RCuenta.ToString.Trim
-                Muestra.tbRNombre.Text = RNombre.ToString.Trim
-                Muestra.tbRRFC.Text = RRFC.ToString.Trim
-                Muestra.tbRTipoDeCuenta.Text = RTipoCuenta.ToString.Trim
-                Muestra.tbRConcepto.Text = RConcepto.ToString.Trim
-                Muestra.tbRMonto.Text = RMontoPago.ToString.Trim
-                Muestra.tbRIVA.Text = RIVA.ToString.Trim
+                Muestra.tbRBanco.Text = TextoCEP(RBanco)
+                Muestra.tbRCuenta.Text = TextoCEP(RCuenta)
+                Muestra.tbRNombre.Text = TextoCEP(RNombre)
+                Muestra.tbRRFC.Text = TextoCEP(RRFC)
+                Muestra.tbRTipoDeCuenta.Text = TextoCEP(RTipoCuenta)
+                Muestra.tbRConcepto.Text = TextoCEP(RConcepto)
+                Muestra.tbRMonto.Text = TextoCEP(RMontoPago)
+                Muestra.tbRIVA.Text = TextoCEP(RIVA)
 
                 Muestra.ShowDialog(Me)
                 ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
@@ -488,11 +496,18 @@ Partial Public Class ucCapturaDePagos
                 ' The amount goes into tbValor exactly as the text found in MontoPago, without
                 ' reformatting.
                 tbNumeroDeDocumento.Text = ""
-                tbValor.Text = RMontoPago.ToString.Trim
+                tbValor.Text = TextoCEP(RMontoPago)
                 SPEI = True
             End If
         End If
     End Sub
+
+    Private Function TextoCEP(ByVal valor As Object) As String
+        If valor Is Nothing Then
+            Return ""
+        End If
+        Return valor.ToString.Trim
+    End Function
 
     Private Sub pbFormaDePago_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim Mensaje As String = Nothing
