@@ -61,6 +61,7 @@ Partial Public Class ucCapturaDePagos
                 ElseIf lc_Tecla = 27 Then
                 Else
                     lc_Tecla = 0
+                    e.Handled = True
                 End If
             End If
         End If
@@ -214,7 +215,7 @@ Partial Public Class ucCapturaDePagos
                 ' 1,000 at a rate of 20 shows 50.00.
                 If pPriVezGFValor Then
                     If cmbMonedaD.SelectedValue = pMonedaVenta Then
-                        lc_ImporteEnDolares = Format(lc_ImporteEnPesos, "###,###,###,##0.00##")
+                        tbValor.Text = Format(lc_ImporteEnPesos, "###,###,###,##0.00##")
                     Else
                         ' If the rate is not numeric it stays 0 and this division throws. The
                         ' Catch then leaves the text unchanged, skips SelectAll and keeps the
@@ -527,8 +528,9 @@ Partial Public Class ucCapturaDePagos
                         End If
                         tbTipoCambio.Text = Format(pTdCSel, "###,###,###,##0.00##")
                     End If
+                    lc_DR.Close()
                     If Not Cargando Then
-                        MsgBox("Verifique el tipo de cambio si su venta sera en moneda extranjera." & vbCrLf & vbCrLf & "Moneda seleccionada [" & pMonedaVenta.Trim & "]. TipoDeCambio [" & Format(pTdCSel, "###,###,###,##0.00##") & "]",
+                        MsgBox("Verifique el tipo de cambio si su venta sera en moneda extranjera." & vbCrLf & vbCrLf & "Moneda seleccionada [" & cmbMonedaD.SelectedValue.ToString.Trim & "]. TipoDeCambio [" & Format(pTdCSel, "###,###,###,##0.00##") & "]",
                                MsgBoxStyle.Exclamation, "PAGO EN MONEDA EXTRANJERA")
                     End If
                 End If
