@@ -290,13 +290,12 @@ Partial Public Class ucCapturaDePagos
                 If Len(.UcBuscarNDC1.Registro) > 0 Then
                     pNotasDeCredito = .UcBuscarNDC1.NotasDeCredito
 
-                    ' A single empty row of 18 cells is added. Each pass of the loop below writes
-                    ' into that same last row, so after the loop it holds the values of the final
-                    ' record in the second dimension of pNotasDeCredito.
+                    ' An empty row of 18 cells is added for each record in the second dimension of
+                    ' pNotasDeCredito, and each pass of the loop below writes into the row it added.
                     Dim Fila(17) As Object
-                    dgvNotasDeCredito.Rows.Add(Fila)
 
                     For Registro = 0 To UBound(pNotasDeCredito, 2)
+                        dgvNotasDeCredito.Rows.Add(Fila)
                         dgvNotasDeCredito.Item(0, dgvNotasDeCredito.Rows.Count - 1).Value = pNotasDeCredito(0, Registro)
                         dgvNotasDeCredito.Item(1, dgvNotasDeCredito.Rows.Count - 1).Value = pNotasDeCredito(1, Registro)
                         dgvNotasDeCredito.Item(2, dgvNotasDeCredito.Rows.Count - 1).Value = pNotasDeCredito(2, Registro)
@@ -396,6 +395,7 @@ Partial Public Class ucCapturaDePagos
             .ShowDialog()
 
             ArchivoXML = dlgBuscar.FileName.Trim
+            .Dispose()
         End With
     End Sub
 #End Region
@@ -541,8 +541,9 @@ Partial Public Class ucCapturaDePagos
             Else
                 If KeyAscii = Keys.Escape Then
                 Else
-                    ' Every other key only changes the local KeyAscii value.
+                    ' Every other key is suppressed.
                     KeyAscii = 0
+                    e.Handled = True
                 End If
             End If
         End If
@@ -560,8 +561,9 @@ Partial Public Class ucCapturaDePagos
             btnRegistrarClick()
         Else
             ' Any key other than Enter is passed through oProcGenerales.SoloNumeros with True, and
-            ' the result is kept in the local KeyAscii.
+            ' the key is suppressed when the result is zero.
             KeyAscii = oProcGenerales.SoloNumeros(KeyAscii, True)
+            e.Handled = (KeyAscii = 0)
         End If
     End Sub
 #End Region

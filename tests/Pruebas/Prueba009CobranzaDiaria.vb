@@ -98,7 +98,8 @@ Public Class Prueba009CobranzaDiaria
     ''' <summary>
     ''' Cash short of what the instalment owes is refused by the capture with its message, and
     ''' nothing is paid. After, the capture's credit-note search (024) lists a customer's two notes
-    ''' by number and the one picked, a note for change left over, comes into the notes grid.
+    ''' by number and the one picked, a note for change left over, comes into the notes grid; both
+    ''' picked in a second search come in after it, and the notes' sum counts all three rows.
     ''' </summary>
     <Fact>
     Public Sub UnPagoQueNoCubreLaParcialidadSeRechaza()
@@ -109,7 +110,7 @@ Public Class Prueba009CobranzaDiaria
             Dim otro = Prueba044CancelarFacturas.Receptor("CLIENTE CON NOTAS")
             Prueba096Clientes.Consulta("INSERT INTO NotasDeCreditoE (NotaDeCredito, FechaNDC, Cliente, ImporteDevolucion, ImporteDevolucionMN, Descripcion, NotaPorSobrante) " &
                                        "VALUES (1, NOW(), @v0, 30, 30, 'DEVOLUCION', 0), (2, NOW(), @v0, 20, 20, 'SOBRANTE', 1)", otro)
-            Dim nota As String = Nothing
+            Dim nota As String = Nothing, todas As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmCapturaDePagos",
                 Sub(f)
                     Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbImporteMN"), "150")
@@ -131,10 +132,22 @@ Public Class Prueba009CobranzaDiaria
                     CType(Prueba046Catalogos.Caja(f, "btnBuscarNDC"), Button).PerformClick()
                     Dim notas = CType(Prueba046Catalogos.Caja(f, "dgvNotasDeCredito"), DataGridView)
                     nota = String.Join("|", {1, 3, 11, 15}.Select(Function(c) CStr(notas(c, 0).Value))) & "|" & CInt(notas(9, 0).Value)
+                    Prueba046Catalogos.CuandoAbra("frmBuscarNDC",
+                        Sub(b)
+                            Sesion.Escribir(Prueba046Catalogos.Caja(b, "tbVC"), CStr(otro))
+                            CType(Prueba046Catalogos.Caja(b, "btnBuscar"), Button).PerformClick()
+                            Dim lista = CType(Prueba046Catalogos.Caja(b, "dgvNotasDeCredito"), DataGridView)
+                            lista.Rows(0).Selected = True
+                            lista.Rows(1).Selected = True
+                            CType(Prueba046Catalogos.Caja(b, "btnAceptar"), Button).PerformClick()
+                        End Sub)
+                    CType(Prueba046Catalogos.Caja(f, "btnBuscarNDC"), Button).PerformClick()
+                    todas = String.Join("|", notas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value))) & "|" & Prueba046Catalogos.Caja(f, "tbSumaNDC").Text
                     f.Hide()
                 End Sub)
             PulsarLaParcialidadVencida(matriz, venta)
             Assert.Equal($"2|{otro}|SOBRANTE|True|20", nota)
+            Assert.Equal("2|1|2|70.00", todas)
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("no cubre"))
             Assert.Equal("300.00", CStr(Prueba096Clientes.Consulta("SELECT SUM(Pagado) FROM Pagos WHERE IdVentaE = @v0 AND IdAbonoE > 0", venta)(0)))
             Assert.Equal(200D, CDec(matriz.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(2).Value) = venta).Cells(13).Value))
