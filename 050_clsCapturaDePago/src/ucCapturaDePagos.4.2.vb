@@ -30,9 +30,15 @@ Partial Public Class ucCapturaDePagos
                     tcFormasDePago.TabPages.Add(tpVales)
                     tcFormasDePago.TabPages.Add(tpNotasDeCredito)
                     tcFormasDePago.TabPages.Add(tpOtrasFormasDePago)
-                    tcFormasDePago.SelectedTab = tpMonedaNacional
-                    tbImporteMN.Select()
-                    tbImporteMN.Focus()
+                    If pMonedaVenta = pMonedaNacional Then
+                        tcFormasDePago.SelectedTab = tpMonedaNacional
+                        tbImporteMN.Select()
+                        tbImporteMN.Focus()
+                    Else
+                        tcFormasDePago.SelectedTab = tpOtrasFormasDePago
+                        cmbFormaDePago.Select()
+                        cmbFormaDePago.Focus()
+                    End If
                     HabilitarCreditoLocal(False)
                 Case "PPD"
                     ' The tab pages were already cleared above, so leaving here keeps the control
@@ -190,8 +196,9 @@ Partial Public Class ucCapturaDePagos
             dgvDocumentos.Item(1, fila1).Value = cmbFormaDePago.SelectedValue
             dgvDocumentos.Item(2, fila1).Value = cmbFormaDePago.Text.Trim
             dgvDocumentos.Item(3, fila1).Value = cmbMonedaD.SelectedValue
-            dgvDocumentos.Item(4, fila1).Value = tbTipoCambio.Text
-            dgvDocumentos.Item(5, fila1).Value = tbValor.Text
+            dgvDocumentos.Item(4, fila1).Value = TCam
+            dgvDocumentos.Item(5, fila1).Value = CDec(tbValor.Text)
+            dgvDocumentos.Item(6, fila1).Value = CDec(tbValorMN.Text)
             dgvDocumentos.Item(7, fila1).Value = tbNumeroDeDocumento.Text.Trim
 
             dgvDocumentos.Item(8, fila1).Value = ERFC
@@ -373,7 +380,7 @@ Partial Public Class ucCapturaDePagos
             End Try
         Else
             Try
-                tcFormasDePago.TabPages(5).Enabled = Habilitar
+                tpACuentaDeTerceros.Enabled = Habilitar
                 tcFormasDePago.TabPages.Remove(tpACuentaDeTerceros)
             Catch ex As Exception
             End Try
