@@ -85,7 +85,7 @@ Partial Public Class ucCapturaDePagos
                             dgvNotasDeCredito(11, dgvNotasDeCredito.Rows.Count - 1).Value = Fila("Descripcion").ToString.Trim
                             dgvNotasDeCredito(12, dgvNotasDeCredito.Rows.Count - 1).Value = Fila("Complemento_UUID").ToString.Trim
                             dgvNotasDeCredito(13, dgvNotasDeCredito.Rows.Count - 1).Value = Format(Fila("ValorAplicado"), "###,###,###,##0.00####")
-                            dgvNotasDeCredito(13, dgvNotasDeCredito.Rows.Count - 1).Value = Format(Fila("ValorAplicadoMN"), "###,###,###,##0.00####")
+                            dgvNotasDeCredito(14, dgvNotasDeCredito.Rows.Count - 1).Value = Format(Fila("ValorAplicadoMN"), "###,###,###,##0.00####")
                             dgvNotasDeCredito(15, dgvNotasDeCredito.Rows.Count - 1).Value = Fila("NotaPorSobrante")
 
                             ' Both sums include every loaded note whatever its currency. Fila
@@ -174,6 +174,7 @@ Partial Public Class ucCapturaDePagos
                 If pPriVezGFValor Then
                     If cmbMonedaD.SelectedValue = pMonedaVenta Then
                         LnValor = Format(TotalTmp, "###,###,###,##0.00##")
+                        tbValor.Text = Format(LnValor, "###,###,###,##0.00##")
                     Else
                         LnValor = Math.Round(TotalTmp / TdC, 6)
                         tbValor.Text = Format(LnValor, "###,###,###,##0.00##")
@@ -546,6 +547,7 @@ Partial Public Class ucCapturaDePagos
 
                     tbTipoCambio.Text = Format(pTdCSel, "###,###,###,##0.00##")
                 End If
+                oConLaUltimaTdCPorMdA.Close()
 
                 ' The warning appears only on a user's change, not during a Cargando refill. It
                 ' shows pMonedaVenta together with the rate in pTdCSel.
