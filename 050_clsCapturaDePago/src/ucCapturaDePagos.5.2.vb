@@ -55,9 +55,9 @@ Partial Public Class ucCapturaDePagos
         ' One column per grid row: field 0 holds the note number used in the folio, 6 the payment
         ' form, 9 and 10 the balance, and 13 and 14 the amount already used.
         If Me.dgvNotasDeCredito.Rows.Count > 0 Then
-            ' The first dimension runs 0 to 16, but only grid columns 0 to 15 are copied; index 16
-            ' stays Nothing.
-            ReDim DINDC(16, Me.dgvNotasDeCredito.Rows.Count - 1)
+            ' The first dimension runs 0 to 18, but only grid columns 0 to 15 are copied; indexes
+            ' 16 to 18 start as Nothing.
+            ReDim DINDC(18, Me.dgvNotasDeCredito.Rows.Count - 1)
             For lnCampo As Integer = 0 To 15
                 For lnRen As Integer = 0 To Me.dgvNotasDeCredito.RowCount - 1
                     DINDC(lnCampo, lnRen) = Me.dgvNotasDeCredito.Item(lnCampo, lnRen).Value
@@ -90,7 +90,7 @@ Partial Public Class ucCapturaDePagos
         ' Set before any instalment is registered, so it is already True if a registration throws.
         Me.ClickEnRegistrar = True
 
-        Dim Exitoso As Boolean = False
+        Dim Exitoso As Boolean = True
         Dim Pagado As Boolean = False
 
         Dim ImporteCubierto As Decimal = 0
@@ -141,7 +141,7 @@ Partial Public Class ucCapturaDePagos
                 ' Credit notes, documents and cash go in ByRef, so whatever one instalment uses up
                 ' is no longer there for the next. The voucher totals go in by value and are the
                 ' same for every instalment.
-                RegistrarPagoDeAbono(Renglon,
+                Exitoso = RegistrarPagoDeAbono(Renglon,
                                      CampoAbono,
                                      MetodoDePago,
                                      Saldo,
@@ -171,15 +171,17 @@ Partial Public Class ucCapturaDePagos
                                      TotalEfectivoPagado,
                                      TotalEfectivoPagadoMN,
                                      Pagado)
+                If Not Exitoso Then Exit For
                 ' Pagado marks one instalment as fully covered; clearing it lets the next
                 ' instalment draw from the remaining totals.
                 If Pagado Then Pagado = False
             End If
         Next
 
+        If Not Exitoso Then Exit Sub
+
         ' These are set before the event so a handler reading them sees this run's values. The
-        ' event is raised whatever RegistrarPagoDeAbono returned, because its result is not read
-        ' here.
+        ' event is raised only when every RegistrarPagoDeAbono call returned True.
         pTotalDelPago = TotalDelPago
         pCambio = Cambio
         pCodigoDeFin = "NORMAL"
@@ -425,6 +427,7 @@ Partial Public Class ucCapturaDePagos
                            MsgBoxStyle.OkOnly, "VENTA A COMPRA")
                 End If
             End If
+            DReader.Close()
         End If
 
         Return Exitoso
@@ -432,8 +435,8 @@ Partial Public Class ucCapturaDePagos
 
     ''' <summary>
     ''' Applies credit notes in grid order until the instalment is covered. Each note that has
-    ''' something left registers one payment. The amount is the smallest of three values: what the
-    ''' note has left, the full instalment, and the gap still uncovered, as set out below.
+    ''' something left registers one payment. The amount is the smaller of two values: what the
+    ''' note has left and the gap still uncovered, as set out below.
     ''' </summary>
     Private Function RegistrarNotasDeCredito(ByRef DINDC As Object,
                                              ByVal IdVentaE As Integer,
@@ -459,6 +462,8 @@ Partial Public Class ucCapturaDePagos
                                              ByRef ImporteUtilizadoMN As Decimal,
                                              ByRef Pagado As Boolean) As Boolean
         Dim Exitoso As Boolean = True
+        Dim TotalUtilizado As Decimal = 0
+        Dim TotalUtilizadoMN As Decimal = 0
         Dim Pagos As New clsAVI7N.clsMantPagos
         Dim DReader As OleDb.OleDbDataReader = Nothing
 
@@ -507,11 +512,11 @@ Partial Public Class ucCapturaDePagos
                     FormaDePago = DINDC(6, lnRenglon)
                     ValorNDC = DINDC(8, lnRenglon)
 
-                    ' If the note alone exceeds the instalment, it pays the whole instalment,
-                    ' whatever is already covered.
+                    ' If the note alone exceeds the instalment, it pays the part of the
+                    ' instalment not yet covered.
                     If ComprobarPagoMN > ImporteDocumentoMN Then
-                        ImporteDelPago = ImporteDocumento
-                        ImporteDelPagoMN = ImporteDocumentoMN
+                        ImporteDelPago = ImporteDocumento - ImporteCubierto
+                        ImporteDelPagoMN = ImporteDocumentoMN - ImporteCubiertoMN
                         Pagado = True
                     Else
                         ' Example: an instalment of 1000 with 300 covered and 800 left on the
@@ -616,19 +621,17 @@ Partial Public Class ucCapturaDePagos
                         ' Any result other than "OK" sets Exitoso to False, but the remaining
                         ' notes are still attempted.
                         If DReader("Resultado") = "OK" Then
-                            ' This adds to fields 17 and 18 of the array passed in, which is only
-                            ' allocated up to index 16.
+                            ' This adds to fields 17 and 18 of the array passed in.
                             DINDC(17, lnRenglon) += ImporteDelPago
                             DINDC(18, lnRenglon) += ImporteDelPagoMN
 
                             ImporteCubierto += ImporteDelPago
                             ImporteCubiertoMN += ImporteDelPagoMN
-                            ' ImporteUtilizado receives the running covered amount, not just this
-                            ' note's payment. With 300 already covered and 700 paid here, it
-                            ' becomes 1000 before the reset below, and the caller subtracts that
-                            ' from its credit-note balance.
-                            ImporteUtilizado = ImporteCubierto
-                            ImporteUtilizadoMN = ImporteCubiertoMN
+                            ' Only what the notes pay in this call is added up here; it is
+                            ' returned in ImporteUtilizado at the end, and the caller subtracts
+                            ' that from its credit-note balance.
+                            TotalUtilizado += ImporteDelPago
+                            TotalUtilizadoMN += ImporteDelPagoMN
 
                             ' Once the instalment is fully covered, the shared running amount
                             ' returns to zero so the next instalment starts from nothing.
@@ -643,9 +646,13 @@ Partial Public Class ucCapturaDePagos
                             Exitoso = False
                         End If
                     End If
+                    DReader.Close()
                 End If
             End If
         Next
+
+        ImporteUtilizado = TotalUtilizado
+        ImporteUtilizadoMN = TotalUtilizadoMN
 
         Return Exitoso
     End Function
