@@ -111,6 +111,7 @@ Partial Public Class ucCapturaDePagos
             dgvDocumentos.Item(3, RenglonNuevo).Value = cmbMonedaD.SelectedValue
             dgvDocumentos.Item(4, RenglonNuevo).Value = tbTipoCambio.Text
             dgvDocumentos.Item(5, RenglonNuevo).Value = tbValor.Text
+            dgvDocumentos.Item(6, RenglonNuevo).Value = CDec(tbValorMN.Text)
             dgvDocumentos.Item(7, RenglonNuevo).Value = tbNumeroDeDocumento.Text.Trim
             dgvDocumentos.Item(8, RenglonNuevo).Value = ERFC
             dgvDocumentos.Item(9, RenglonNuevo).Value = ENombre
@@ -256,6 +257,7 @@ Partial Public Class ucCapturaDePagos
             Try
                 lblVentaACredito.Visible = True
                 cmbPeriodosDeTiempo.Enabled = Habilitar
+                nudNumeroDePagos.Enabled = Habilitar
                 cmbPeriodosDeTiempo.SelectedIndex = 0
                 nudNumeroDePagos.Value = 1
                 tbObservaciones.Enabled = Habilitar
@@ -287,7 +289,7 @@ Partial Public Class ucCapturaDePagos
         End If
     End Sub
     ''' <summary>
-    ''' Adds or removes the third-party tab, addressing it by position 5 of the tab collection,
+    ''' Adds or removes the third-party tab, addressing it by position 5 of the tab collection when adding,
     ''' inside empty Catch blocks. The RFC, name and regime controls below are set whether or not
     ''' those steps succeed.
     ''' </summary>
@@ -302,7 +304,7 @@ Partial Public Class ucCapturaDePagos
 
         Else
             Try
-                tcFormasDePago.TabPages(5).Enabled = Habilitar
+                tpACuentaDeTerceros.Enabled = Habilitar
                 tcFormasDePago.TabPages.Remove(tpACuentaDeTerceros)
             Catch ex As Exception
 
