@@ -243,16 +243,17 @@ Partial Public Class ucCapturaDePagos
                     ' counters as they were.
                     If odrPagoMostrador("Resultado") = "OK" Then
 
-                        ' Only the local-currency counters advance here. ImporteCubierto keeps the
-                        ' value the caller passed, and ImporteUtilizado stays at zero.
+                        ' Both coverage counters advance here, and ImporteUtilizado stays at zero.
+                        ImporteCubierto = ImporteCubierto + IExC
                         ImporteCubiertoMN = ImporteCubiertoMN + IExCMN
                         ' ImporteUtilizadoMN takes the running total before the reset below. It
                         ' still holds the full item amount when the item closes.
                         ImporteUtilizadoMN = ImporteCubiertoMN
 
-                        ' Once the item is fully covered, the counter restarts at zero for the
+                        ' Once the item is fully covered, the counters restart at zero for the
                         ' next item.
                         If ImporteCubiertoMN >= ImporteDocumentoMN Then
+                            ImporteCubierto = 0
                             ImporteCubiertoMN = 0
                         End If
 
@@ -261,6 +262,8 @@ Partial Public Class ucCapturaDePagos
 
                     End If
                 End If
+
+                odrPagoMostrador.Close()
 
             End If
 
@@ -313,6 +316,8 @@ Partial Public Class ucCapturaDePagos
         Dim strCtaOrd As Object = Nothing
 
         Dim MDP2 As Object = Nothing
+        Dim TotalUtilizado As Decimal = 0
+        Dim TotalUtilizadoMN As Decimal = 0
 
         ' Obtiene el numero que se ha otorgado para realizar
         ' diferentes pagos en varias partidas
@@ -389,8 +394,8 @@ Partial Public Class ucCapturaDePagos
 
                         ' Si el saldo pendiente es mayor que 
                         ' el importe disponible se paga todo
-                        IExC = ImporteDocumento
-                        IExCMN = ImporteDocumentoMN
+                        IExC = ImporteDocumento - ImporteCubierto
+                        IExCMN = ImporteDocumentoMN - ImporteCubiertoMN
                         Pagado = True
 
                     Else
@@ -421,10 +426,11 @@ Partial Public Class ucCapturaDePagos
                             Else
 
                                 ' When the row holds exactly what the item still needs, it is used
-                                ' in full and Pagado stays False. The coverage counters below
+                                ' in full and the item is marked paid. The coverage counters below
                                 ' still reach the item total and reset.
                                 IExC = SaldoP
                                 IExCMN = SaldoPMN
+                                Pagado = True
 
                             End If
 
@@ -533,10 +539,10 @@ Partial Public Class ucCapturaDePagos
                             ImporteCubierto = ImporteCubierto + IExC
                             ImporteCubiertoMN = ImporteCubiertoMN + IExCMN
 
-                            ' Usage takes the running total before the reset, as in the voucher
-                            ' path.
-                            ImporteUtilizado = ImporteCubierto
-                            ImporteUtilizadoMN = ImporteCubiertoMN
+                            ' Only what the rows pay in this call is added up; it is returned
+                            ' in ImporteUtilizado at the end.
+                            TotalUtilizado += IExC
+                            TotalUtilizadoMN += IExCMN
 
                             ' Reaching the item total restarts both coverage counters at zero for
                             ' the next item.
@@ -554,11 +560,16 @@ Partial Public Class ucCapturaDePagos
 
                     End If
 
+                    odrPagoMostrador.Close()
+
                 End If
 
             End If
 
         Next
+
+        ImporteUtilizado = TotalUtilizado
+        ImporteUtilizadoMN = TotalUtilizadoMN
 
         Return RegDes
 
@@ -733,6 +744,8 @@ Partial Public Class ucCapturaDePagos
 
                     End If
                 End If
+
+                odrPagoMostrador.Close()
 
             End If
 
