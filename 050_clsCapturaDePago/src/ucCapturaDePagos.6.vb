@@ -136,8 +136,8 @@ Partial Public Class ucCapturaDePagos
 
             drMayorNDC = dtNDC.AsEnumerable().OrderByDescending(Function(r) CDec(r.Item("ValorMN"))).FirstOrDefault()
             If Not drMayorNDC Is Nothing Then
-                ImporteAbonoDOC = drMayorNDC.Item("ValorMN")
-                FormaDePagoDOC = drMayorNDC.Item("FormaDePago").ToString
+                ImporteAbonoNDC = drMayorNDC.Item("ValorMN")
+                FormaDePagoNDC = drMayorNDC.Item("FormaDePago").ToString
             End If
 
             If ImporteAbonoNDC > CDec(0) Then
@@ -425,6 +425,7 @@ Partial Public Class ucCapturaDePagos
                                                         GastosCobranzaMN, BonificacionInteres, BonificacionInteresMN, BonificacionInteresMoratorio, BonificacionInteresMoratorioMN, BonificacionGastosCobranza, _
                                                         BonificacionGastosCobranzaMN, drNDC.Item("NotaDeCredito"), RfcEmisorCtaOrd, NomBancoOrdExt, CtaOrdenante, RfcEmisorCtaBen, CtaBeneficiario, TipoCadPago, _
                                                         CertPago, CadPago, SelloPago)
+                        If RegistroAjuste IsNot Nothing Then RegistroAjuste.Close()
 
                         ImporteUtilizado = ImporteUtilizado + ImporteDOC
                         ImporteUtilizadoMN = ImporteUtilizadoMN + ImporteDOCMN
@@ -443,6 +444,7 @@ Partial Public Class ucCapturaDePagos
                                                         GastosCobranzaMN, BonificacionInteres, BonificacionInteresMN, BonificacionInteresMoratorio, BonificacionInteresMoratorioMN, BonificacionGastosCobranza, _
                                                         BonificacionGastosCobranzaMN, drNDC.Item("NotaDeCredito"), RfcEmisorCtaOrd, NomBancoOrdExt, CtaOrdenante, RfcEmisorCtaBen, CtaBeneficiario, TipoCadPago, _
                                                         CertPago, CadPago, SelloPago)
+                        If RegistroAjuste IsNot Nothing Then RegistroAjuste.Close()
 
                         ImporteUtilizado = ImporteUtilizado + Importe
                         ImporteUtilizadoMN = ImporteUtilizadoMN + ImporteMN
