@@ -185,6 +185,9 @@ Partial Public Class ucCapturaDePagos
             pSaldoACredito = SaldoACredito
 
             Reader = MantCXC.GrabaCuentasPorCobrar(pBaseDeDatos, pServidor, pIdVentaE, NumPagos, PeriodoDeTiempo, APartirDe, pTotalAPagar, pTotalAPagarMN, pMonedaVenta, pTipoCambio)
+            If Reader IsNot Nothing Then
+                Reader.Close()
+            End If
 
 
         ElseIf TipoDePago = "PUE" Then  ' Pago Normal 
@@ -234,6 +237,9 @@ Partial Public Class ucCapturaDePagos
 
             ' Graba los documentos que se hallan descontado 
             Superado = RegistrarPagoDeAbono(pIdVentaE, IdVentaDD, TipoDePago, TotalAPagar, TotalAPagarMN, TotalDescuento, TotalDescuentoMN, Redondeo, RedondeoMN, ReIngreso, ReIngresoMN, DctoPromoc, DctoPromocMN, CambioGenerado, CambioGeneradoMN, Comision, ComisionMN, ValesAceptados, ValesAceptadosMN, RedondeoTicket, RedondeoTicketMN, NotasDeCredito, SumaNDC, SumaNDCMN, Documentos, SumaDeDocumentos, SumaDeDocumentosMN, ImporteAcumulado, ImporteMN, Anulado)
+            If Not Superado Then
+                Exit Sub
+            End If
 
         End If
 
