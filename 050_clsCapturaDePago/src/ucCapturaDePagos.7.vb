@@ -58,6 +58,7 @@ Partial Public Class ucCapturaDePagos
                                                ImporteDOCO, ImporteDOCOMN, ImporteDOC, ImporteDOCMN, rDOC("NumOperacion"),
                                                RfcEmisorCtaOrd, NomBancoOrdExt, CtaOrdenante, RfcEmisorCtaBen, CtaBeneficiario, TipoCadPago, CertPago, CadPago, SelloPago)
                         End If
+                        If dr IsNot Nothing Then dr.Close()
                         ' Only the remaining amount is taken from the row, so its leftover stays
                         ' available for the next document processed against the same table.
                         ImporteUtilizado += ImporteDOC
@@ -82,6 +83,7 @@ Partial Public Class ucCapturaDePagos
                                                    ImporteDOCO, ImporteDOCOMN, ImporteSoloPagado, ImporteSoloPagadoMN, rDOC("NumOperacion"),
                                                    RfcEmisorCtaOrd, NomBancoOrdExt, CtaOrdenante, RfcEmisorCtaBen, CtaBeneficiario, TipoCadPago, CertPago, CadPago, SelloPago)
                         End If
+                        If dr IsNot Nothing Then dr.Close()
 
                         ImporteUtilizado += ImporteSoloPagado
                         ImporteUtilizadoMN += ImporteSoloPagadoMN
@@ -131,6 +133,8 @@ Partial Public Class ucCapturaDePagos
                                            BonificacionGastosCobranza, BonificacionGastosCobranzaMN, "",
                                            RfcEmisorCtaOrd, NomBancoOrdExt, CtaOrdenante, RfcEmisorCtaBen, CtaBeneficiario, TipoCadPago, CertPago, CadPago, SelloPago)
 
+            If dr IsNot Nothing Then dr.Close()
+
             ' Adds to the caller's running totals instead of resetting them, so repeated calls
             ' over several installments accumulate into one figure.
             ImporteUtilizado += ImporteDOC
@@ -168,6 +172,8 @@ Partial Public Class ucCapturaDePagos
                                        ImporteDOCO, ImporteDOCOMN, ImporteDOC, ImporteDOCMN, "", RfcEmisorCtaOrd, NomBancoOrdExt, CtaOrdenante, RfcEmisorCtaBen,
                                        CtaBeneficiario, TipoCadPago, CertPago, CadPago, SelloPago)
             End If
+
+            If dr IsNot Nothing Then dr.Close()
 
             ' Assigns instead of adding, so any value the caller already held in these totals is
             ' replaced by this document's amounts.
