@@ -148,7 +148,7 @@ Partial Public Class ucCapturaDePagos
                     If ImporteRecibido >= pTotalAPagar Then
                     Else
                         If pTipoDeDocumento = "P" Then
-                            MsgBox("El importe no cubre el monto a pagar.", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "IMPORTE INSUFICIENTE")
+                            MsgBox("El importe no cubre el monto a pagar.", MsgBoxStyle.Critical, "IMPORTE INSUFICIENTE")
                             ValidarInfo = False
                         Else
 
