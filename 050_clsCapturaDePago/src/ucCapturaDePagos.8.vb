@@ -219,13 +219,13 @@ Partial Public Class ucCapturaDePagos
                 End If
 
                 If CDec(pSumaDeNotasDeCredito) > CDec(pSubionSaldoAp) Then
-                    pCvePagoAp = pCvePagoApNDC
+                    pCvePagoAp = vCveSaldoApNDC
                     pSubionSaldoAp = pSumaDeNotasDeCredito
                 End If
 
                 If CDec(pSumaDeDocumentos) > CDec(pSubionSaldoAp) Then
-                    pCvePagoAp = pCvePagoApDOC
-                    pSubionSaldoAp = pSaldoApDOC
+                    pCvePagoAp = vCveSaldoApDcto
+                    pSubionSaldoAp = pSumaDeDocumentos
                 End If
             Else
                 pCvePagoAp = ""
@@ -244,6 +244,7 @@ Partial Public Class ucCapturaDePagos
 
             'grabar en tabla cuentas por cobrar
             pResultadoDB = pCuentasPorCobrar.GrabaCuentasPorCobrar(pBaseDeDatos, pServidor, pIdVentaE, pCodigoDeEstado, pFormaDePago, pMetodoDePago, pValorDeAnticipo, pValorDeAnticipoMN, pCvePagoAp, pCantidadDePagos, pPeriodoDePago, pFechaAPartirDe)
+            If pResultadoDB IsNot Nothing Then pResultadoDB.Close()
 
         ElseIf CStr(pFormaDePago) = "PUE" Then
 
@@ -296,6 +297,16 @@ Partial Public Class ucCapturaDePagos
             ' to return True ends the chain. For example, with notes and cash both present,
             ' ProcesarEfectivo is reached only if ProcesarNDC returns False.
             If CDec(pSumaDeNotasDeCredito) > 0 Then
+                If pNotasDeCredito.Columns.Count = 0 Then
+                    mdlProcesosGlobales.DefinirTablaNotasDeCredito(pNotasDeCredito)
+                    For Each pRenglonNDC As DataGridViewRow In dgvNotasDeCredito.Rows
+                        pNotasDeCredito.Rows.Add(pRenglonNDC.Cells(0).Value, pRenglonNDC.Cells(1).Value, pRenglonNDC.Cells(2).Value, _
+                            pRenglonNDC.Cells(3).Value, pRenglonNDC.Cells(4).Value, pRenglonNDC.Cells(5).Value, _
+                            pRenglonNDC.Cells(6).Value, pRenglonNDC.Cells(7).Value, pRenglonNDC.Cells(8).Value, _
+                            pRenglonNDC.Cells(9).Value, pRenglonNDC.Cells(10).Value, pRenglonNDC.Cells(11).Value, _
+                            pRenglonNDC.Cells(12).Value, pRenglonNDC.Cells(13).Value, pRenglonNDC.Cells(14).Value, 0, 0)
+                    Next
+                End If
                 pSeProceso = ProcesarNDC(pNotasDeCredito, _
                     pFormaDePago, pMetodoDePago, vValorAplicar, pValorAplicarMN, _
                     vValeTotal, pValeTotal, _
@@ -324,6 +335,17 @@ Partial Public Class ucCapturaDePagos
             If Not pSeProceso Then
                 If CDec(pSumaDeDocumentos) > 0 Then
                     'SOLO DOCUMENTOS
+                    If pDocumentos.Columns.Count = 0 Then
+                        mdlProcesosGlobales.DefinirTablaDocumentos(pDocumentos)
+                        For Each pRenglonDOC As DataGridViewRow In dgvDocumentos.Rows
+                            pDocumentos.Rows.Add(pRenglonDOC.Cells(0).Value, pRenglonDOC.Cells(1).Value, pRenglonDOC.Cells(2).Value, _
+                                pRenglonDOC.Cells(3).Value, pRenglonDOC.Cells(4).Value, pRenglonDOC.Cells(5).Value, _
+                                pRenglonDOC.Cells(6).Value, pRenglonDOC.Cells(7).Value, pRenglonDOC.Cells(8).Value, _
+                                pRenglonDOC.Cells(9).Value, pRenglonDOC.Cells(10).Value, pRenglonDOC.Cells(11).Value, _
+                                pRenglonDOC.Cells(12).Value, pRenglonDOC.Cells(13).Value, pRenglonDOC.Cells(14).Value, _
+                                pRenglonDOC.Cells(15).Value, pRenglonDOC.Cells(16).Value, 0, 0)
+                        Next
+                    End If
                     pSeProceso = ProcesarDOC(pDocumentos, pFormaDePago, pMetodoDePago, _
                         vValorAplicar, pValorAplicarMN, _
                         vValeTotal, pValeTotal, _
@@ -364,6 +386,7 @@ Partial Public Class ucCapturaDePagos
                        MsgBoxStyle.Critical, "VENTA A COMPRA")
                     End If
                 End If
+                pResultado.Close()
             End If
 
         End If
