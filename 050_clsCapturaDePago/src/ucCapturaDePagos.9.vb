@@ -360,7 +360,7 @@ Partial Public Class ucCapturaDePagos
                     Else
                         If TotalRecibido < pTotalAPagar Then 'Si el monto ingresado es menor al total a pagar
                             If pTipoDeDocumento = "P" Then
-                                MsgBox("El importe no cubre el monto a pagar.", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "IMPORTE INSUFICIENTE")
+                                MsgBox("El importe no cubre el monto a pagar.", MsgBoxStyle.Critical, "IMPORTE INSUFICIENTE")
                                 Return False
                             Else
                                 MsgBox("El importe no cubre el monto a pagar", MsgBoxStyle.Critical, "IMPORTE INSUFICIENTE")
