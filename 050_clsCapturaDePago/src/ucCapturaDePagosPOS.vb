@@ -216,6 +216,8 @@ Public Class ucCapturaDePagosPOS
             btnRegistrarClick()
         Else
             If vAscii = oProcGenerales.SoloNumeros(vAscii, True) Then
+            Else
+                e.Handled = True
             End If
         End If
     End Sub
@@ -346,6 +348,7 @@ Public Class ucCapturaDePagosPOS
                         ' amount.
                         IMN = IMN - ImporteUtilizadoMN
                         ImporteUtilizadoMN = 0
+                        Pagado = True
                     End If 'Pago en efectivo
                 End If
             End If
@@ -411,6 +414,7 @@ Public Class ucCapturaDePagosPOS
                         vResultado = False
                     End If
                 End If
+                drMantPagos.Close()
             End If
         End If
         Return vResultado
@@ -438,7 +442,7 @@ Public Class ucCapturaDePagosPOS
         End If
 
         ' This is set before the payment is written. The Disposed handler then leaves CodigoDeFin
-        ' as NORMAL whatever the write returns.
+        ' as set by this routine.
         ClickEnRegistrar = True
         ''Aqui se registra el pago y el conector registra los kardex de factura correspondientes
 
@@ -478,10 +482,19 @@ Public Class ucCapturaDePagosPOS
             TotalMN = CDec(Me.tbTotalAPagarMN.Text)
         End If
         ''Todos los registros de pagos siempre vienen de POS
-        RegistrarPagoDeAbono(pIdPOSE, sMetodoDePago, Total, TotalMN, MontoUtilizadoDLLKardex, MontoUtilizadoMNKardex, ImportePor, ProcesoTerminado)
+        Try
+            RegistrarPagoDeAbono(pIdPOSE, sMetodoDePago, Total, TotalMN, MontoUtilizadoDLLKardex, MontoUtilizadoMNKardex, ImportePor, ProcesoTerminado)
+        Catch ex As Exception
+            ProcesoTerminado = 0
+        End Try
+        If ProcesoTerminado = 0 AndAlso ImportePor > 0 Then
+            MsgBox("No se pudo registrar el pago", MsgBoxStyle.Critical, "ERROR AL REGISTRAR")
+            pCodigoDeFin = "CANCELADO"
+            MontoCapturado = 0
+        End If
 
         ' TotalDelPago reports the captured payment total, read from tbTotalDelPago at the start
-        ' of this routine.
+        ' of this routine, or 0 when the payment was not recorded.
         pTotalDelPago = MontoCapturado
 
         RaiseEvent SalirDePagos()
@@ -603,7 +616,7 @@ Public Class ucCapturaDePagosPOS
                 If MontoCapturado >= pTotalAPagar Then
                 Else
                     If pTipoDeDocumento = "P" Then
-                        MsgBox("El importe no cubre el monto a pagar.", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "IMPORTE INSUFICIENTE")
+                        MsgBox("El importe no cubre el monto a pagar.", MsgBoxStyle.Critical, "IMPORTE INSUFICIENTE")
                         vResultado = False
                     Else
                         MsgBox("El importe no cubre el monto a pagar", MsgBoxStyle.Critical, "IMPORTE INSUFICIENTE")
