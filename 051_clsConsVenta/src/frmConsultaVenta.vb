@@ -247,7 +247,7 @@ Public Class frmConsultaVenta
     Private Sub ConsultarProducto()
         Dim aIdCompraE As Integer = 0
         Dim aIdCompraD As Integer = 0
-        Dim aProducto As String = Nothing
+        Dim aProducto As String = ""
         Dim aMoneda As String = "MXN"
         Dim aTipoDeCambio As Decimal = 1D
         Dim aDescripcionDeMoneda As String = Nothing
@@ -317,6 +317,7 @@ Public Class frmConsultaVenta
             .StartPosition = FormStartPosition.CenterScreen
             .WindowState = FormWindowState.Normal
             .ShowDialog(Me)
+            .Dispose()
         End With
     End Sub
     ''' <summary>
