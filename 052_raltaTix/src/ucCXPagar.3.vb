@@ -220,6 +220,9 @@ Partial Public Class ucCXPagar
 
         ' DataSource is detached before Rows.Clear because a grid with a bound source does not
         ' allow its rows to be cleared.
+        dgvCuentasCanceladas.DataSource = Nothing
+        dgvCuentasCanceladas.Rows.Clear()
+
         dgvCuentasPorPagar.DataSource = Nothing
         dgvCuentasPorPagar.Rows.Clear()
 
@@ -403,6 +406,9 @@ Partial Public Class ucCXPagar
         dgvCuentasSobrePagadas.DataSource = Nothing
         dgvCuentasSobrePagadas.Rows.Clear()
 
+        dgvCuentasCanceladas.DataSource = Nothing
+        dgvCuentasCanceladas.Rows.Clear()
+
         ' Clearing the payments grid here means that going to the first page never leaves payment
         ' rows from an earlier selection on screen.
         dgvPagosCXP.DataSource = Nothing
@@ -563,12 +569,13 @@ Partial Public Class ucCXPagar
         dgvCuentasSobrePagadas.DataSource = Nothing
         dgvCuentasSobrePagadas.Rows.Clear()
 
+        dgvCuentasCanceladas.DataSource = Nothing
+        dgvCuentasCanceladas.Rows.Clear()
+
         'cosignamos la pagina con el numero de las paginas para irnos a la ultima
         If IsNumeric(tbPaginas.Text) Then Int32.TryParse(tbPaginas.Text, pagina)
         ' pagina takes the count shown in tbPaginas, so "7" requests page 7. When tbPaginas is
-        ' empty or not a whole number (for example "" or "1.5"), pagina stays 0 and Int32.Parse
-        ' here raises FormatException before any query runs.
-        If pagina > Int32.Parse(tbPaginas.Text.Trim) Then pagina = Int32.Parse(tbPaginas.Text.Trim)
+        ' empty or not a whole number (for example "" or "1.5"), pagina stays 0.
 
         'tomamos datos para el where de la consulta
         Proveedor = Me.tbProveedor.Text.Trim

@@ -240,6 +240,28 @@ Public Class Prueba052CuentasPorPagar
     End Sub
 
     ''' <summary>
+    ''' A cancelled account is listed in the cancelled tab once, also when it is looked up again.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCuentaCanceladaSeListaUnaVez()
+        Dim Nombre As String = "PROVEEDOR CANCELADO " & Now.Ticks
+        Dim IdCompraE = CompraACredito(Nombre, 100D, 1)
+        Consulta($"UPDATE AVI016CXP SET Cancelada = 1 WHERE IdCompraE = {IdCompraE}")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = MenuPrincipal()
+            Dim f = CuentasDe(mdi, Nombre)
+            CType(Prueba046Catalogos.Caja(f, "TabFacturas"), TabControl).SelectedIndex = 3
+            Application.DoEvents()
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim canceladas = CType(Prueba046Catalogos.Caja(f, "dgvCuentasCanceladas"), DataGridView)
+            Assert.Equal({IdCompraE}, canceladas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The start-up's debt reminder (tbDisparaMSG set to "MCXC") counts in what is owed to suppliers
     ''' today a new debt due today.
     ''' </summary>
