@@ -29,6 +29,9 @@ Partial Public Class ucCXPagar
         dgvCuentasSobrePagadas.DataSource = Nothing
         dgvCuentasSobrePagadas.Rows.Clear()
 
+        dgvCuentasCanceladas.DataSource = Nothing
+        dgvCuentasCanceladas.Rows.Clear()
+
         ' Empty or non-numeric text leaves PaginaActual at 0.
         If IsNumeric(tbPagina.Text) Then
             Integer.TryParse(tbPagina.Text, PaginaActual)
@@ -169,6 +172,9 @@ Partial Public Class ucCXPagar
 
         dgvCuentasSobrePagadas.DataSource = Nothing
         dgvCuentasSobrePagadas.Rows.Clear()
+
+        dgvCuentasCanceladas.DataSource = Nothing
+        dgvCuentasCanceladas.Rows.Clear()
 
         If IsNumeric(tbPagina.Text) Then
             Integer.TryParse(tbPagina.Text, PaginaActual)
