@@ -185,6 +185,7 @@ Public Class ucOferta
                         ControlesEnOperacion()
                     End If
                 Else
+                    rsDocumentos.Close()
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation,
                            "REGISTRO NO ENCONTRADO")
                 End If
@@ -567,6 +568,7 @@ Public Class ucOferta
         Else
             resultado = False
         End If
+        rsArticulo.Close()
         Me.Cursor = Cursors.Default
         Application.DoEvents()
         Return resultado
@@ -835,6 +837,7 @@ Public Class ucOferta
                         RaiseEvent CerrarElControl()
                     End If
                 End If
+                rsOfertas.Close()
                 Exit Sub
             Case MsgBoxResult.No
                 Exit Sub
@@ -861,6 +864,7 @@ Public Class ucOferta
                 MoverProductosAPantalla(DS)
             End If
         End If
+        rs.Close()
     End Sub
 
     ''' <summary>
