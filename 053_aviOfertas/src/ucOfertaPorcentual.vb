@@ -244,6 +244,7 @@ Public Class ucOfertaPorcentual
                         End If
                     End If
                 Else
+                    rsOfertas.Close()
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                 End If
             Else
@@ -562,6 +563,7 @@ Public Class ucOfertaPorcentual
                     Next
                     ' rs now holds the linking reply; it is only checked for rows before the
                     ' per-product loop starts.
+                    rs.Close()
                     rs = oMantOfertas.ActualizarParametrosDeOfertaEnProductos(pBDD, pSRV, iIdOferta, Productos)
 
                     ' Actualizar lista de precios en linea de los artículos seleccionados
@@ -575,6 +577,7 @@ Public Class ucOfertaPorcentual
                                 ' One price-list rewrite per checked product, using the same
                                 ' percentage and validity dates as the header; rs is replaced on
                                 ' every call.
+                                rs.Close()
                                 rs = oMantOfertas.RegrabarOfertaEnLDP(pBDD, pSRV, pAlmacen, FilaValor, PorcentajeDeDescuento, FechaIniciar, FechaTerminar)
                                 If rs.HasRows Then
                                     rs.Read()
@@ -613,7 +616,6 @@ Public Class ucOfertaPorcentual
                 End If
                 ' Inputs are cleared before the host is told to close.
                 Call LimpiarCampos()
-                RaiseEvent CerrarElControl()
             Else
                 Resultado = False
             End If
@@ -621,6 +623,7 @@ Public Class ucOfertaPorcentual
             Resultado = False
         End If
 
+        rs.Close()
         Me.Cursor = Cursors.Default
         Application.DoEvents()
         Return (Resultado)
@@ -769,7 +772,7 @@ Public Class ucOfertaPorcentual
         Dim Mensaje As String = "El registro será eliminado de la base de datos" & vbCrLf & vbCrLf &
                                 "Esto podría llevarse algo de tiempo" & vbCrLf &
                                 "desea continuar con la operación...?"
-        If CStr(MsgBox(Mensaje, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "BORRAR REGISTRO")) = vbYes Then
+        If IsNumeric(tbIdOferta.Text) AndAlso CStr(MsgBox(Mensaje, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "BORRAR REGISTRO")) = vbYes Then
             pProcesoDeOperacion = BorrandoRegistro
             ' Uses the id the lookup placed in tbIdOferta, not the IdOferta property.
             rs = oMantOfertas.BorrarDatosOferta(pBDD, pSRV, CInt(tbIdOferta.Text))
@@ -784,6 +787,7 @@ Public Class ucOfertaPorcentual
                     RaiseEvent CerrarElControl()
                 End If
             End If
+            rs.Close()
         End If
     End Sub
 
