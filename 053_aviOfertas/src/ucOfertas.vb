@@ -155,10 +155,12 @@ Public Class ucOfertas
             odrReader.Read()
             If odrReader("Resultado") = "NOK" Then
                 MsgBox("Ocurrio un error al reestablecer productos ofertados. Notifique a su Administrador de sistemas.", MsgBoxStyle.Exclamation, "REESTABLECER PRODUCTOS A [SIN OFERTA]")
+                odrReader.Close()
                 Exit Sub
             End If
             MsgBox("Proceso terminado.", MsgBoxStyle.Information, "PROCESO TERMINADO")
         End If
+        odrReader.Close()
     End Sub
    
     Private Sub pbVideoTutorial_Click(sender As Object, e As EventArgs) Handles pbVideoTutorial.Click
@@ -253,13 +255,14 @@ Public Class ucOfertas
         Try
             tbPagina.Text = "1"     ' Piden que al entrar, siempre se cargue por lote de 50 de la primer pagina                                            
 
-            AccionTeclaInicio()
-
             ' Applies the flags parsed by MostrarBotones. The View button is left enabled in every
             ' case.
             btnNuevo.Enabled = pBotonNuevo
             btnModificar.Enabled = pBotonModifica
             btnBorrar.Enabled = pBotonBorra
+
+            AccionTeclaInicio()
+
             tbBuscar.Text = ""
         Catch ex As Exception
 
@@ -394,7 +397,7 @@ Public Class ucOfertas
                 End If
             End If
         Catch ex As Exception
-            If cmbDepartamento.Items.Count > 0 Then
+            If cmbFamilia.Items.Count > 0 Then
                 cmbFamilia.SelectedIndex = 0
             Else
                 cmbFamilia.SelectedIndex = -1
@@ -410,7 +413,7 @@ Public Class ucOfertas
                 End If
             End If
         Catch ex As Exception
-            If cmbDepartamento.Items.Count > 0 Then
+            If cmbMarca.Items.Count > 0 Then
                 cmbMarca.SelectedIndex = 0
             Else
                 cmbMarca.SelectedIndex = -1
@@ -534,6 +537,7 @@ Public Class ucOfertas
         ' ShowDialog blocks until the editor closes, so the grid reload below sees any changes
         ' saved in it.
         oOferta.ShowDialog(Me)
+        oOferta.Dispose()
 
         'Actualiza los datos en el grid
         AccionPaginaEspecifica()
@@ -615,6 +619,7 @@ Public Class ucOfertas
                 oOferta.StartPosition = FormStartPosition.CenterScreen
                 oOferta.WindowState = FormWindowState.Normal
                 oOferta.ShowDialog(Me)
+                oOferta.Dispose()
 
                 'Actualiza los datos en el grid
                 AccionPaginaEspecifica()
@@ -683,6 +688,7 @@ Public Class ucOfertas
                 oOferta.StartPosition = FormStartPosition.CenterScreen
                 oOferta.WindowState = FormWindowState.Normal
                 oOferta.ShowDialog(Me)
+                oOferta.Dispose()
 
                 'Actualiza los datos en el grid
                 AccionPaginaEspecifica()
@@ -852,9 +858,6 @@ Public Class ucOfertas
         ' When the count is not numeric, lPagina stays 0.
         If IsNumeric(tbPaginas.Text) Then
             Integer.TryParse(tbPaginas.Text, lPagina)
-        End If
-        If lPagina > Integer.Parse(tbPaginas.Text.Trim()) Then
-            lPagina = Integer.Parse(tbPaginas.Text.Trim())
         End If
 
         ArmaCamposParaConsulta(lCondiciones, lOrdenadoPor)
