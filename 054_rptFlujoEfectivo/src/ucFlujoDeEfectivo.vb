@@ -22,6 +22,7 @@ Public Class ucFlujoDeEfectivo
     ''' is prefixed to the report file name.
     ''' </summary>
     Dim pPFIJO As Object = ""
+    Dim pReporte As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
 
     ''' <summary>
     ''' The write-only properties only store values; they take effect when InicializarControl or a
@@ -63,6 +64,14 @@ Public Class ucFlujoDeEfectivo
         End Set
     End Property
     Private Sub frmGeneralDeVentas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    End Sub
+
+    Private Sub ucFlujoDeEfectivo_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If pReporte IsNot Nothing Then
+            pReporte.Close()
+            pReporte.Dispose()
+            pReporte = Nothing
+        End If
     End Sub
 
     Private Sub ucGeneralDeVentas_Resize(sender As Object, e As EventArgs) Handles Me.Resize
@@ -118,28 +127,34 @@ Public Class ucFlujoDeEfectivo
         Dim GenEnc As New clsGARLERA7N.clsConsEncabezados
 
         Dim GV As New clsRptsVentas
-        Dim DR1, DR2 As OleDb.OleDbDataReader
+        Dim DR1 As OleDb.OleDbDataReader = Nothing, DR2 As OleDb.OleDbDataReader = Nothing
 
         ' DoEvents lets the wait cursor appear before the blocking queries run.
         Cursor = Cursors.WaitCursor
         Application.DoEvents()
 
-        DR1 = GenEnc.RSEncabezadoDeReportes(pBDD, pSVR, pAlmacen)
-        DR2 = GV.ReporteFlujoDeEfectivo(pBDD, pSVR, pAlmacen, TDS, TDP, PER, ANO, FDI, FDT, SLP, PRI, ORD, DIR, PRE)
+        Try
+            DR1 = GenEnc.RSEncabezadoDeReportes(pBDD, pSVR, pAlmacen)
+            DR2 = GV.ReporteFlujoDeEfectivo(pBDD, pSVR, pAlmacen, TDS, TDP, PER, ANO, FDI, FDT, SLP, PRI, ORD, DIR, PRE)
 
-        Cursor = Cursors.Default
-        Application.DoEvents()
-        If DR1.HasRows Then
-            Datos.Tables.Add("Encabezado")
-            Datos.Tables("Encabezado").Load(DR1)
-        End If
+            Cursor = Cursors.Default
+            Application.DoEvents()
+            If DR1.HasRows Then
+                Datos.Tables.Add("Encabezado")
+                Datos.Tables("Encabezado").Load(DR1)
+            End If
 
-        ' With no cash-flow rows the IYE table is never created, so GenerarReporte leaves the
-        ' viewer as it was.
-        If DR2.HasRows Then
-            Datos.Tables.Add("IYE")
-            Datos.Tables("IYE").Load(DR2)
-        End If
+            ' With no cash-flow rows the IYE table is never created, so GenerarReporte leaves the
+            ' viewer as it was.
+            If DR2.HasRows Then
+                Datos.Tables.Add("IYE")
+                Datos.Tables("IYE").Load(DR2)
+            End If
+        Finally
+            Cursor = Cursors.Default
+            If DR1 IsNot Nothing Then DR1.Close()
+            If DR2 IsNot Nothing Then DR2.Close()
+        End Try
         GenerarReporte(Datos, TDS, TDP, PER, FDI, FDT, PRE)
     End Sub
 
@@ -216,12 +231,18 @@ Public Class ucFlujoDeEfectivo
             Dim GenRpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
 
             GenRpt.Load(RPTPth)
+            If Not DS.Tables.Contains("Encabezado") Then DS.Tables.Add("Encabezado")
             ' The header table goes to the subreport named rptEncabezadoGV.rpt inside the loaded
             ' report file.
             GenRpt.Subreports("rptEncabezadoGV.rpt").SetDataSource(DS.Tables("Encabezado"))
 
             GenRpt.SetDataSource(DS.Tables("IYE"))
             CrystalReportViewer1.ReportSource = GenRpt
+            If pReporte IsNot Nothing Then
+                pReporte.Close()
+                pReporte.Dispose()
+            End If
+            pReporte = GenRpt
             CrystalReportViewer1.Show()
             CrystalReportViewer1.Visible = True
         End If
