@@ -191,7 +191,7 @@ Public Class ucConsExistencias
             chbVerFotografia.Text = "No"
         End If
         ' Stores the CheckState as a number: 0 for unchecked, 1 for checked.
-        SaveSetting("AVI7", "OLEDB", "BPMFotografias", chbVerFotografia.CheckState)
+        SaveSetting("AVI7", "OLEDB", "DCFotografia", chbVerFotografia.CheckState)
     End Sub
 
     Private Sub chbBuscarEnProducto_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chbBuscarEnProducto.CheckedChanged
@@ -462,6 +462,10 @@ Public Class ucConsExistencias
             End If
         Catch
             pbFotografia.Image = Nothing
+        Finally
+            If mDatosFotografia IsNot Nothing Then
+                mDatosFotografia.Close()
+            End If
         End Try
     End Sub
 
