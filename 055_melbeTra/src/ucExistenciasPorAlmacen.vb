@@ -129,7 +129,7 @@ Public Class ucExistenciasPorAlmacen
             MsgBox("No hay ningun registro para consultar.", MsgBoxStyle.Information, "SIN REGISTROS")
             Exit Sub
         End If
-        If e.ColumnIndex >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
             If dgvAlmacenes.Columns(e.ColumnIndex).Name = "dgvAlmacen" Then
                 Dim liAlmacen As Integer = 0
                 ' A cell that is empty or not numeric leaves liAlmacen at 0, so no form opens.
@@ -269,7 +269,7 @@ Public Class ucExistenciasPorAlmacen
                                                       TipoDePeriodo, Periodo, Ano, FechaDeInicio, FechaDeTermino, CompararPeriodo, PeriodoAComparar, AnoAComparar,
                                                       SoloLosPrimeros, Primeros, Orden, Direccion, ProductoEspecifico, liConEx)
         ' A table is added only when its reader returns rows. If the stock query returns none, the
-        ' grid keeps what it showed before and DS has no "Productos" table.
+        ' grid is cleared and DS has no "Productos" table.
         If RSEncabezado.HasRows Then
             dsConsulta.Tables.Add("Encabezado")
             dsConsulta.Tables("Encabezado").Load(RSEncabezado)
@@ -293,7 +293,12 @@ Public Class ucExistenciasPorAlmacen
             Else
                 MsgBox("No se ha encontrado informacion con los parametros especificados.", MsgBoxStyle.Information, "SIN INFORMACION")
             End If
+        Else
+            dgvAlmacenes.Rows.Clear()
+            MsgBox("No se ha encontrado informacion con los parametros especificados.", MsgBoxStyle.Information, "SIN INFORMACION")
         End If
+        RSEncabezado.Close()
+        RSEx.Close()
         ' Replaced on every search, even when a query returned nothing, so the report tab reflects
         ' this search.
         DS = dsConsulta
@@ -424,12 +429,22 @@ Public Class ucExistenciasPorAlmacen
             Exit Sub
         End If
 
+        If Not DS.Tables.Contains("Encabezado") OrElse Not DS.Tables.Contains("Productos") Then
+            MsgBox("No hay informacion para generar el reporte.", MsgBoxStyle.Information, "SIN INFORMACION")
+            Exit Sub
+        End If
+
         Dim RPT As CrystalDecisions.CrystalReports.Engine.ReportDocument
         RPT = New CrystalDecisions.CrystalReports.Engine.ReportDocument
         RPT.Load(lsNomRPT)
         RPT.Subreports("rptEncabezadoGV.rpt").SetDataSource(DS.Tables("Encabezado"))
         RPT.SetDataSource(DS.Tables("Productos"))
+        Dim RPTAnterior As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
         CrystalReportViewer1.ReportSource = RPT
+        If RPTAnterior IsNot Nothing Then
+            RPTAnterior.Close()
+            RPTAnterior.Dispose()
+        End If
         CrystalReportViewer1.Show()
         CrystalReportViewer1.Visible = True
     End Sub

@@ -537,7 +537,7 @@ Public Class PruebaExistencias
     ''' <summary>
     ''' Productos > Reportes > Existencias: a warehouse's products bought, sold, wasted and sent by
     ''' transfer are found by their name (the search button shows whole); the grid and the report
-    ''' show what is left of each.
+    ''' show what is left of each. A name that matches nothing then empties the grid and says so.
     ''' </summary>
     <Fact>
     Public Sub LasExistenciasPorAlmacenMuestranLoQueQueda()
@@ -572,6 +572,12 @@ Public Class PruebaExistencias
             Application.DoEvents()
             Assert.Equal(2, PruebaReportes.Mostrado(f, "Productos").Length)
             Assert.Empty(contestador.Mensajes)
+            pestanas.SelectedIndex = 0
+            Prueba046Catalogos.Caja(filtro, "tbBuscar").Text = "NINGUNO " & marca
+            CType(Prueba046Catalogos.Caja(filtro, "btnBuscar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal(0, CType(Prueba046Catalogos.Caja(f, "dgvAlmacenes"), DataGridView).Rows.Count)
+            Assert.Contains("No se ha encontrado informacion", contestador.Mensajes.Single())
             f.Close()
             mdi.Dispose()
         End Using
