@@ -163,6 +163,7 @@ Public Class ucExistenciasPorCompra
         Else
             MsgBox("No se ha encontrado informacion con los parametros especificados.", MsgBoxStyle.Information, "SIN INFORMACION")
         End If
+        DREncabezado.Close()
 
         ' Almacen 0 and Proveedor 0 are sent as-is, so the query receives "no warehouse" and "no
         ' supplier" as zeros.
@@ -194,6 +195,7 @@ Public Class ucExistenciasPorCompra
         Else
             MsgBox("No se ha encontrado informacion con los parametros especificados.", MsgBoxStyle.Information, "SIN INFORMACION")
         End If
+        DRLocal.Close()
         ' The filters are saved whenever the search gets past the date check, even when nothing
         ' was found, because Load restores exactly these keys. Radio states are stored as "1" or
         ' "0" so that CBool can read them back.
@@ -202,7 +204,7 @@ Public Class ucExistenciasPorCompra
         SaveSetting("AVI7", "CEXC", "RBTNT", CStr(IIf(rbtnTodos.Checked = True, "1", "0")))
         ' Stores 0 when all warehouses were requested; otherwise it stores the combo's value, for
         ' example 4 when warehouse 4 is picked under Otro.
-        SaveSetting("AVI7", "CEXC", "ALM", CStr(IIf(rbtnTodos.Checked = True, 0, cmbAlmacenes.SelectedValue)))
+        SaveSetting("AVI7", "CEXC", "ALM", CStr(Almacen))
         SaveSetting("AVI7", "CEXC", "PRO", CStr(IIf(IsNumeric(tbProveedor.Text), tbProveedor.Text.Trim, "0")))
         SaveSetting("AVI7", "CEXC", "NPRO", CStr(IIf(IsNumeric(tbNombreProveedor.Text), tbNombreProveedor.Text.Trim, "")))
         SaveSetting("AVI7", "CEXC", "UFEC", CStr(IIf(chbUsarFechas.Checked, "1", "0")))
@@ -271,7 +273,7 @@ Public Class ucExistenciasPorCompra
     ''' </summary>
     Private Sub dgvCompras_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCompras.CellClick
         If e.ColumnIndex >= 0 Then
-            If dgvCompras.Columns(e.ColumnIndex).Name = "dgvIdCompraE" Then
+            If dgvCompras.Columns(e.ColumnIndex).Name = "dgvIdCompraE" AndAlso e.RowIndex >= 0 Then
                 btnConsultarClick()
             ElseIf dgvCompras.Columns(e.ColumnIndex).Name = "dgvProveedor" Then
                 Dim Proveedor As Integer = 0
@@ -490,6 +492,7 @@ Public Class ucExistenciasPorCompra
             .Tag = Me.Tag
             .ShowDialog(Me)
         End With
+        oFormaF8.Dispose()
     End Sub
 
     ''' <summary>
@@ -546,6 +549,13 @@ Public Class ucExistenciasPorCompra
             CodigoError = 10 : Return
         End If
         '' PREPARAR EL REPORTE
+        If TypeOf CrystalReportViewer1.ReportSource Is ReportDocument Then
+            Dim Anterior As ReportDocument = CType(CrystalReportViewer1.ReportSource, ReportDocument)
+            CrystalReportViewer1.ReportSource = Nothing
+            Anterior.Close()
+            Anterior.Dispose()
+        End If
+        If Not DS.Tables.Contains("Encabezado") OrElse Not DS.Tables.Contains("Compras") Then Return
         Dim OR1 As New ReportDocument
         ' The subreport named rptEncabezadoGV.rpt gets the header table, and the main report gets
         ' the purchase rows.
