@@ -115,6 +115,7 @@ Public Class ucExistenciasPorVenta
             DS.Tables.Add("Encabezado")
             DS.Tables("Encabezado").Load(RdDatosD)
         Else
+            RdDatosD.Close()
             MsgBox("No se ha encontrado informacion con los parametros especificados.", vbInformation, "SIN INFORMACION")
         End If
 
@@ -144,6 +145,7 @@ Public Class ucExistenciasPorVenta
                 MsgBox("No se ha encontrado informacion con los parametros especificados.", vbInformation, "SIN INFORMACION")
             End If
         Else
+            RdDatosE.Close()
             MsgBox("No se ha encontrado informacion con los parametros especificados.", vbInformation, "SIN INFORMACION")
         End If
 
@@ -187,7 +189,7 @@ Public Class ucExistenciasPorVenta
     ''' column 3's trimmed text on, but only when that cell is not blank.
     ''' </summary>
     Private Sub dgvCompras_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvVentas.CellClick
-        If e.ColumnIndex >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
             If dgvVentas.Columns(e.ColumnIndex).Name = "dgvIdVentaE" Then
                 btnConsultarClick()
             ElseIf dgvVentas.Columns(e.ColumnIndex).Name = "dgvProducto" Then
@@ -228,7 +230,7 @@ Public Class ucExistenciasPorVenta
         pNALM = GetSetting("AVI7", "CEXV", "NALM", "")
         pPRO = GetSetting("AVI7", "CEXV", "PRO", 0)
         pNPRO = GetSetting("AVI7", "CEXV", "NPRO", "")
-        pFECV = GetSetting("AVI7", "CEXV", "FECV", Now().Date)
+        pFECV = GetSetting("AVI7", "CEXV", "FECV", Format(Now().Date, "dd-MM-yyyy"))
 
         Try
             LlenarComboAlmacenes()
@@ -247,9 +249,9 @@ Public Class ucExistenciasPorVenta
             Else
                 cmbAlmacenes.SelectedValue = pAlmacen
             End If
-            ' Date.Parse reads the saved text under the current culture; if parsing fails, the
+            ' The saved text is read as day-month-year; if parsing fails, the
             ' Catch leaves the picker at its current value.
-            dtpFechaVenta.Value = Date.Parse(pFECV)
+            dtpFechaVenta.Value = Date.ParseExact(CStr(pFECV), "dd-MM-yyyy", System.Globalization.CultureInfo.InvariantCulture)
         Catch ex As Exception
 
         End Try
@@ -339,6 +341,18 @@ Public Class ucExistenciasPorVenta
         If Not IO.File.Exists(RutaYArchivo) Then
             MsgBox("No se encuentra el archivo " & RutaYArchivo & " necesario para generar el reporte.", vbCritical, "ARCHIVO NO ENCONTRADO")
             FLE = 10
+            Exit Sub
+        End If
+
+        If TypeOf CrystalReportViewer1.ReportSource Is CrystalDecisions.CrystalReports.Engine.ReportDocument Then
+            Dim RptAnterior As CrystalDecisions.CrystalReports.Engine.ReportDocument = CType(CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            CrystalReportViewer1.ReportSource = Nothing
+            RptAnterior.Close()
+            RptAnterior.Dispose()
+        End If
+
+        If Not DS.Tables.Contains("Encabezado") OrElse Not DS.Tables.Contains("Ventas") Then
+            MsgBox("No se ha encontrado informacion con los parametros especificados.", vbInformation, "SIN INFORMACION")
             Exit Sub
         End If
 
