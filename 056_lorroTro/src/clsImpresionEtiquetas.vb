@@ -20,7 +20,7 @@ Public Class clsImpresionEtiquetas
     Public Sub ImprimirEtiqueta50x25(ByVal PrinterName As String, ByVal AlmacenNombre As String, ByVal Producto As String, _
                                      ByVal Descripcion As String, ByVal Cantidad As Decimal, ByVal PrecioUnitario As Decimal, ByVal FechaVenta As Date)
         'Creamos un nuevo objeto del tipo impresion
-        Dim P As New PrintDocument
+        Using P As New PrintDocument
         ' The handler is attached before Print is called because Print raises PrintPage and the
         ' handler draws the whole label; HasMorePages is never set, so exactly one page prints.
         ' The paper size of 200 by 98 hundredths of an inch is about 50.8 by 24.9 mm.
@@ -99,6 +99,10 @@ Public Class clsImpresionEtiquetas
                                         ' the 4-unit shift, this date line starts at 68, inside
                                         ' the 98-unit page height.
                                         g.Graphics.DrawString(String.Format("Venta: {0:yyyy-MM-dd}   Cad: {1:yyyy-MM-dd}", fven, fcad), FArial5pt, Brushes.Black, 2, y)
+                                        fBold9pt.Dispose()
+                                        FBarCode20pt.Dispose()
+                                        FArial7pt.Dispose()
+                                        FArial5pt.Dispose()
                                     End Sub
             'Definimos el tamaño del papel
             .DefaultPageSettings.PaperSize = New PaperSize("EtiquetaG3S", 200, 98)
@@ -109,5 +113,6 @@ Public Class clsImpresionEtiquetas
             'Ahora mandamos a imprimir la etiqueta
             .Print()
         End With
+        End Using
     End Sub
 End Class
