@@ -8,18 +8,18 @@ Public Class clsProcedimientosComunes
         ' The comparison is true for any non-empty trimmed text, so an empty alarm gives an empty
         ' message.
         If Alarma.Trim > "" Then
-            Dim TxtAlarma As Integer = 0
+            Dim TxtAlarma As Decimal = 0
             ' The amount is everything after the first character, so "Y1500" gives 1500.
-            ' Non-numeric text leaves 0, CInt rounds 12.5 to 12, and values outside the Integer
+            ' Non-numeric text leaves 0, cents are kept, and values outside the Decimal
             ' range throw OverflowException.
-            If IsNumeric(Mid(Alarma.Trim, 2)) = True Then TxtAlarma = CInt(Mid(Alarma.Trim, 2))
+            If IsNumeric(Mid(Alarma.Trim, 2)) = True Then TxtAlarma = CDec(Mid(Alarma.Trim, 2))
             ' Only the first character picks the message, case-sensitive: W gives none, Y a
             ' suggestion and R a requirement; any other letter leaves the message empty.
             If Mid(Alarma.Trim, 1, 1) = "W" Then
                 MS = ""
             ElseIf Mid(Alarma.Trim, 1, 1) = "Y" Then
-                ' 1500 formats as "1,500.00" with the culture's separators; because the amount is
-                ' whole, the optional decimals never show.
+                ' 1500 formats as "1,500.00" with the culture's separators; the optional third and
+                ' fourth decimals show only when the amount has them.
                 MS = "El cliente tiene un adeudo de: [" & Format(TxtAlarma, "###,###,###,##0.00##") & "]" & " Sugerirle al cliente abone o pague su adeudo."
 
             ElseIf Mid(Alarma.Trim, 1, 1) = "R" Then
