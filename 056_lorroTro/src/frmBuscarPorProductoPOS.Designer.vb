@@ -40,6 +40,7 @@ Partial Class frmBuscarPorProductoPOS
         Me.ClientSize = New System.Drawing.Size(749, 169)
         Me.Controls.Add(Me.UcBuscarXPOS1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.Name = "frmBuscarPorProductoPOS"
         Me.Text = "Buscar por Producto o Servicio"
         Me.ResumeLayout(False)
