@@ -237,9 +237,9 @@ Public Class frmConvertidor
 
     Private Sub CamposDeTextoKAC_LostFocus(sender As Object, e As EventArgs) Handles tbPrecio.LostFocus, tbPrecioXKL.LostFocus
         Select Case sender.name
-            Case "txtPrecioXKL"
+            Case "tbPrecioXKL"
                 Call oProcGenerales.AplicaFormatoDeMoneda(sender, sender.text)
-            Case "txtPrecio"
+            Case "tbPrecio"
                 Call oProcGenerales.AplicaFormatoDeMoneda(sender, sender.text)
         End Select
 
@@ -345,6 +345,8 @@ Public Class frmConvertidor
     ''' </summary>
     Private Sub InicializarCampos()
         tbtSalir.Text = "S"
+        tbUnidadCobertura.Text = "0.000"
+        tbSuperficieCubrir.Text = "0.000"
         tbLado1.Text = "0.000"
         tbLado2.Text = "0.000"
         tbLado3.Text = "0.000"
@@ -365,16 +367,18 @@ Public Class frmConvertidor
     End Sub
 
     ''' <summary>
-    ''' Focus is chosen by the tab's position, not by the page itself; when the index has no case
-    ''' here, focus stays where it was.
+    ''' Focus goes to the first field of the page now selected, wherever that page stands among the
+    ''' tabs shown.
     ''' </summary>
     Private Sub ColocarFoco()
         Select Case tcConvertidores.SelectedIndex
-            Case 0
+            Case tcConvertidores.TabPages.IndexOf(tpUS)
+                tbUnidadCobertura.Focus()
+            Case tcConvertidores.TabPages.IndexOf(tpSV)
                 tbLado1.Focus()
-            Case 1
+            Case tcConvertidores.TabPages.IndexOf(tpTC)
                 tbHoras.Focus()
-            Case 2
+            Case tcConvertidores.TabPages.IndexOf(tpKLI)
                 tbPrecioXKL.Focus()
         End Select
     End Sub
