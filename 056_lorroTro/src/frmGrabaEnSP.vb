@@ -215,7 +215,7 @@ Public Class frmGrabaEnSP
     ''' <summary>
     ''' Rewrites the customer, the salesperson and the detail in that order. Taxes are written only
     ''' when the detail call answers "OK", while sub-products are attempted whatever the detail
-    ''' outcome was. The helpers' message strings are kept in locals and not returned. The function
+    ''' outcome was. The helpers' messages are shown together in one box at the end. The function
     ''' returns the IdDetalle it was given.
     ''' </summary>
     Private Function RegistrarProductoCotizadorSP(ByVal BaseDeDatos As String, ByVal Servidor As String, ByVal IdEncabezado As Integer, ByVal IdDetalle As Integer, ByVal cDescripcion As Object, ByVal Cliente As Integer, ByVal Vendedor As Integer, ByVal PorcentajeDeComision As Decimal, ByVal cCantidad As Decimal, ByVal cMoneda As String, ByVal cTipoCambio As Decimal, ByVal cPrecioPorUnidad As Decimal, ByVal cPrecioPorUnidadMN As Decimal, ByVal cPorcentajeDeDescuento As Decimal, ByVal cPrecioFinal As Decimal, ByVal cPrecioFinalMN As Decimal, ByVal cListaDePrecios As Integer, ByVal cNumeroDeSerie As Object, ByVal cIdCompraE As Object, ByVal cIdCompraD As Object, ByVal ImpRet(,) As Object, ByVal ImpTra(,) As Object, ByVal KitArmado As Integer, ByVal RequiereSP As Integer, ByVal cProductoSP As Boolean, ByVal ArrSubPro(,) As Object, ByVal worker As BackgroundWorker, ByVal e As DoWorkEventArgs) As Long
@@ -252,6 +252,7 @@ Public Class frmGrabaEnSP
                 MsgBox("Ha ocurrido un error al actualizar la informacion del producto. Notifique al encargado de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR PRODUCTO")
             End If
         End If
+        drEsteProducto.Close()
         'ACTUALIZAR O INSERTAR EL REGISTRO DE SUB PRODUCTOS
         If KitArmado <> 0 Then
             If RequiereSP <> 0 Then
@@ -260,6 +261,8 @@ Public Class frmGrabaEnSP
                 End If
             End If
         End If
+        Dim MensajesError As String = (MensRegIngresoCliente & " " & MensRegIngresoVendedor & " " & MensRegProducto & " " & MensRegSubProducto).Trim
+        If MensajesError > "" Then MsgBox(MensajesError, MsgBoxStyle.Critical, "ERROR AL REGISTRAR PRODUCTO")
         ' The value is unchanged from the input, so pIdDetalle keeps the same id after completion.
         Return IdDetalle
     End Function
@@ -339,6 +342,7 @@ Public Class frmGrabaEnSP
                             MensajeRegistro = "Error al registrar el impuesto cotizacion por producto: [Impuesto]:" & Impuesto.Trim & ", [Tasa]:" & Tasa & ", [Importe]:" & Importe & ". Notifique a su administrador de sistemas."
                         End If
                     End If
+                    ResultadoRegistroImpRet.Close()
                 End If
             Next
         End If
@@ -361,6 +365,7 @@ Public Class frmGrabaEnSP
                             MensajeRegistro = "Error al registrar el impuesto cotizacion por producto: [Impuesto]:" & Impuesto.Trim & ", [Tasa]:" & Tasa & ", [Importe]:" & Importe & ". Notifique a su administrador de sistemas."
                         End If
                     End If
+                    ResultadoRegistroImpTra.Close()
                 End If
             Next
         End If
@@ -392,6 +397,7 @@ Public Class frmGrabaEnSP
                         MensajeRegistro = "Error al registrar el sub producto cotizacion por producto: [Producto]:" & Producto.Trim & ", [Descripcion]:" & Descripcion.Trim & ", [Cantidad]:" & Cantidad.ToString & ". Notifique a su administrador de sistemas."
                     End If
                 End If
+                ResultadoRegistro.Close()
             End If
         Next
         Return MensajeRegistro
@@ -464,6 +470,7 @@ Public Class frmGrabaEnSP
                 MsgBox("Ha ocurrido un error al actualizar la informacion del producto. Notifique al encargado de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR PRODUCTO")
             End If
         End If
+        drEsteProducto.Close()
         'ACTUALIZAR O INSERTAR EL REGISTRO DE SUB PRODUCTOS
         If KitArmado <> 0 Then
             If RequiereSP <> 0 Then
@@ -472,6 +479,8 @@ Public Class frmGrabaEnSP
                 End If
             End If
         End If
+        Dim MensajesError As String = (MensRegIngresoCliente & " " & MensRegIngresoVendedor & " " & MensRegProducto & " " & MensRegSubProducto).Trim
+        If MensajesError > "" Then MsgBox(MensajesError, MsgBoxStyle.Critical, "ERROR AL REGISTRAR PRODUCTO")
         Return IdDetalle
     End Function
     ''' <summary>
@@ -544,6 +553,7 @@ Public Class frmGrabaEnSP
                             MensajeRegistro = "Error al registrar el impuesto venta por producto: [Impuesto]:" & Impuesto.Trim & ", [Tasa]:" & Tasa & ", [Importe]:" & Importe & ". Notifique a su administrador de sistemas."
                         End If
                     End If
+                    ResultadoRegistroImpRet.Close()
                 End If
             Next
         End If
@@ -566,6 +576,7 @@ Public Class frmGrabaEnSP
                             MensajeRegistro = "Error al registrar el impuesto venta por producto: [Impuesto]:" & Impuesto.Trim & ", [Tasa]:" & Tasa & ", [Importe]:" & Importe & ". Notifique a su administrador de sistemas."
                         End If
                     End If
+                    ResultadoRegistroImpTra.Close()
                 End If
             Next
         End If
@@ -594,6 +605,7 @@ Public Class frmGrabaEnSP
                         MensajeRegistro = "Error al registrar el sub producto venta por producto: [Producto]:" & Producto.Trim & ", [Descripcion]:" & Descripcion.Trim & ", [Cantidad]:" & Cantidad.ToString & ". Notifique a su administrador de sistemas."
                     End If
                 End If
+                ResultadoRegistro.Close()
             End If
         Next
         Return MensajeRegistro
