@@ -166,6 +166,7 @@ Public Class frmGrabaPOSEnSP
                 MsgBox("Ha ocurrido un error al actualizar la informacion del POS. Notifique al encargado de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR POS")
             End If
         End If
+        dr.Close()
         ' Returns the identifier passed in, not a value read from the reader, whatever Resultado
         ' held.
         Return IdPOSD
