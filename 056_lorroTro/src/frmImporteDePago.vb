@@ -173,6 +173,7 @@ Public Class frmImporteDePago
                     End If
 
                 End If
+                dr.Close()
 
                 ' The warning appears whenever the list has currencies, even when no rate row was
                 ' found.
@@ -250,8 +251,8 @@ Public Class frmImporteDePago
         LLenarComboDeMonedas(cmbMoneda)
         tbMonedaNacional.Text = pMonedaNacional
 
-        ' The designer already sets Checked, so on a fresh form this assignment does not raise
-        ' CheckedChanged, and the selected currency and rate keep their field initial values.
+        ' The designer already set Checked, which raised CheckedChanged then (national currency at
+        ' rate 1), so on a fresh form this assignment raises nothing.
         chbMonedaNacional.Checked = True
 
         Try
