@@ -45,7 +45,9 @@ Partial Public Class ucCaja
         Me.Cursor = Cursors.WaitCursor
 
         ' In this method btnCancelar is re-enabled only on the path that prices the line
-        ' immediately.
+        ' immediately, and on the refusal of a product with no ClaveProdServ, which also gives
+        ' the quotation controls back as they were.
+        Dim CotizacionHabilitada As Boolean = btnCotizacion.Enabled
         HabilitaControlesDeCotizacion(False)
 
         btnCancelar.Enabled = False
@@ -129,6 +131,8 @@ Partial Public Class ucCaja
                         tbCaptura.Text = ""
                     End If
                 Catch exc
+                    Opcion = Nothing
+                    MsgBox(exc.Message, MsgBoxStyle.Critical, "BUSQUEDA DEL PRODUCTO")
                     oProcGenerales.SeleccionaElTexto(tbCaptura)
                 End Try
                 ' The dialog is disposed once it has closed, whether or not a product was
@@ -151,6 +155,9 @@ Partial Public Class ucCaja
             If dsInformacion.Tables(Opcion).Rows(0)("ClaveProdServ").ToString.Trim = "" Then
                 MsgBox("El producto aun no cuenta con una [Clave de Producto o Servicio] del catalogo [SATClaveProdServ]. Verifique la información en el catálogo de productos del sistema AVI7 e intentelo de nuevo.", MsgBoxStyle.Critical, "CLAVE DE PRODUCTO O SERVICIO NO ASIGNADO DESDE EL CATALOGO DEL SAT.")
                 tbCaptura.Focus()
+                btnCancelar.Enabled = True
+                HabilitaControlesDeCotizacion(CotizacionHabilitada)
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End If
 
@@ -173,7 +180,7 @@ Partial Public Class ucCaja
                 ' The working row is always the last grid row for a fresh capture.
                 cNumeroDeRenglon = dgvCaja.Rows.Count - 1
                 If dgvCaja.Rows.Count = 1 Then
-                    cNumeroDeRenglon = dgvCaja.Rows.Count - 1
+                    cNumeroDeRegistro = dgvCaja.Rows.Count - 1
                 Else
                     ' When the previous row's number is numeric, both branches give it plus
                     ' one. With 4 rows, if row 2 holds 2 the new number is 3 (Rows.Count - 1),
@@ -228,9 +235,8 @@ Partial Public Class ucCaja
             MueveIdCompraDSeleccionadoAlGrid(dsInformacion.Tables(Opcion).Rows(0)("IdCompraD").ToString.Trim, cNumeroDeRenglon, dgvCaja, cIdCompraD)
             MueveKitArmadoAlGrid(IIf(dsInformacion.Tables(Opcion).Rows(0)("Kit armado"), 1, 0), cNumeroDeRenglon, dgvCaja, cKitArmado)
             MueveRequiereSPAlGrid(IIf(dsInformacion.Tables(Opcion).Rows(0)("RequiereSubProducto"), 1, 0), cNumeroDeRenglon, dgvCaja, cRequiereSP)
-            ' CantidadSubProductos goes through the same IIf, so any non-zero count is stored
-            ' as 1; for example 3 becomes 1.
-            MueveCantidadSPAlGrid(IIf(dsInformacion.Tables(Opcion).Rows(0)("CantidadSubProductos"), 1, 0), cNumeroDeRenglon, dgvCaja, cCantidadSP)
+            ' CantidadSubProductos is stored as read, so a count of 3 stays 3.
+            MueveCantidadSPAlGrid(dsInformacion.Tables(Opcion).Rows(0)("CantidadSubProductos"), cNumeroDeRenglon, dgvCaja, cCantidadSP)
             MueveProductoSobrePedidoAlGrid(IIf(dsInformacion.Tables(Opcion).Rows(0)("ProductoSobrePedido"), 1, 0), cNumeroDeRenglon, dgvCaja, cProductoSobrePedido)
 
             ' In mode 0 the catalog description is written straight to the grid. In any other
@@ -457,7 +463,9 @@ Partial Public Class ucCaja
                     Else
                         ' A fixed quantity is handed straight to ProcesaLaCapturaDeLaCantidad
                         ' with a value of 1, which continues the line from there.
-                        ProcesaLaCapturaDeLaCantidad(1)
+                        If MuestraCaptura = True Then
+                            ProcesaLaCapturaDeLaCantidad(1)
+                        End If
                     End If 'PERMITIR CAMBIAR CANTIDAD = TRUE
                 End If 'PERMITIR CAMBIAR DESCRIPCION = TRUE
 
