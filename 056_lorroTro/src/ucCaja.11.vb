@@ -183,12 +183,13 @@ Partial Public Class ucCaja
                 If Len(.UcNumDeSerie1.Serie.Trim) = 0 Then
                     MsgBox("Debe seleccionar un numero de serie del producto en venta", vbExclamation + vbOKOnly, "SELECCIONE UN NUMERO DE SERIE")
                     tbCaptura.Focus()
+                    .Dispose()
                     Exit Sub
                 Else
                     ' Only a numeric serial number is checked and stored; a non-empty non-numeric
                     ' entry passes without being written to the grid.
                     If IsNumeric(.UcNumDeSerie1.Serie.Trim) Then
-                        cNumeroDeSerie = CType(.UcNumDeSerie1.Serie, Integer)
+                        cNumeroDeSerie = .UcNumDeSerie1.Serie.Trim
 
                         ' Linear scan over all grid rows, comparing column 23 as text; for
                         ' example, if row 0 already holds 1234, entering 1234 again on row 1 is
@@ -206,6 +207,7 @@ Partial Public Class ucCaja
                             MsgBox("El numero de serie: <" & cNumeroDeSerie.Trim & "> ya esta registrado en otro producto.", vbExclamation + vbOKOnly, "NUMERO DE SERIE DUPLICADO")
                             tbCaptura.Select()
                             tbCaptura.Focus()
+                            .Dispose()
                             Exit Sub
                         End If
                     End If
@@ -284,9 +286,9 @@ Partial Public Class ucCaja
 
                     If Not IsNothing(cDetImpRet) Then
                         ' ReDim Preserve only resizes the last dimension, so entries already
-                        ' stored for earlier rows survive while the tax dimension takes this
-                        ' line's tax count.
-                        ReDim Preserve Me.cDetImpRet(500, 5, UBound(cDetImpRet, 2))
+                        ' stored for earlier rows survive while the tax dimension grows to this
+                        ' line's tax count when needed.
+                        ReDim Preserve Me.cDetImpRet(500, 5, If(IsNothing(Me.cDetImpRet), UBound(cDetImpRet, 2), Math.Max(UBound(cDetImpRet, 2), UBound(Me.cDetImpRet, 3))))
                         For rIndex = 0 To UBound(cDetImpRet, 2)
                             Me.cDetImpRet(cNumeroDeRenglon, 0, rIndex) = cDetImpRet(0, rIndex)
                             Me.cDetImpRet(cNumeroDeRenglon, 1, rIndex) = cDetImpRet(1, rIndex)
@@ -298,7 +300,7 @@ Partial Public Class ucCaja
                     End If
 
                     If Not IsNothing(cDetImpTra) Then
-                        ReDim Preserve Me.cDetImpTra(500, 5, UBound(cDetImpTra, 2))
+                        ReDim Preserve Me.cDetImpTra(500, 5, If(IsNothing(Me.cDetImpTra), UBound(cDetImpTra, 2), Math.Max(UBound(cDetImpTra, 2), UBound(Me.cDetImpTra, 3))))
                         For rIndex = 0 To UBound(cDetImpTra, 2)
                             Me.cDetImpTra(cNumeroDeRenglon, 0, rIndex) = cDetImpTra(0, rIndex)
                             Me.cDetImpTra(cNumeroDeRenglon, 1, rIndex) = cDetImpTra(1, rIndex)
@@ -343,11 +345,11 @@ Partial Public Class ucCaja
 
                     ' Caps a numeric list index at the last available price column; for example,
                     ' list "5" against three columns (upper bound 2) becomes 2.
-                    If Not UBound(ArrPrecios, 2) >= cPrecioSeg Then cPrecioSeg = UBound(ArrPrecios, 2)
+                    If Not IsNothing(ArrPrecios) AndAlso Not UBound(ArrPrecios, 2) >= cPrecioSeg Then cPrecioSeg = UBound(ArrPrecios, 2)
 
                     ' With a numeric list only the price at that column is added, so cboPrecio
                     ' holds one item; otherwise every non-empty price is added in column order.
-                    For rIndex = 0 To UBound(ArrPrecios, 2)
+                    For rIndex = 0 To If(IsNothing(ArrPrecios), -1, UBound(ArrPrecios, 2))
                         If IsNumeric(cPrecioSeg) Then
                             If rIndex = cPrecioSeg Then
                                 cboPrecio.Items.Add(ArrPrecios(2, rIndex))
@@ -364,9 +366,9 @@ Partial Public Class ucCaja
                             If dsInformacion.Tables.Contains("Asignados") Then
                                 If dsInformacion.Tables("Asignados").Rows.Count > 0 Then
                                     ' The index returned for an assigned price becomes the
-                                    ' selected item; any out-of-range index lands in the catch
-                                    ' below.
-                                    cboPrecio.SelectedIndex = BuscarElProductoAsignado(dsInformacion, cProducto)
+                                    ' selected item; a negative result selects the first price,
+                                    ' and any index past the end lands in the catch below.
+                                    cboPrecio.SelectedIndex = Math.Max(BuscarElProductoAsignado(dsInformacion, cProducto), 0)
                                     cboPrecio.Refresh()
                                 Else
                                     cboPrecio.SelectedIndex = 0
@@ -404,7 +406,7 @@ Partial Public Class ucCaja
                         End If
                     Catch ex As Exception
                         'Si la lista de precios no tiene elaborado el siguiente renglón posiciona en el primer precio
-                        cboPrecio.SelectedIndex = 0
+                        If cboPrecio.Items.Count > 0 Then cboPrecio.SelectedIndex = 0
                         cboPrecio.Refresh()
                     End Try
 
