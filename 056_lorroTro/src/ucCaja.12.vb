@@ -22,7 +22,7 @@ Partial Public Class ucCaja
     ''' Runs the typed price through the current line. It converts the price between currencies,
     ''' prices the line with discount and taxes, writes the results to the grid and totals, records
     ''' the line and resets entry for the next product. Nothing after the currency conversion runs
-    ''' unless the row's unit price in column 6 is above zero and at most 9999999.99.
+    ''' unless the typed price in sale currency is above zero and at most 9999999.99.
     ''' </summary>
     Private Sub ProcesaLaCapturaDelPrecio()
         ' Working values for this line. Many share names with fields, so the bare names here are
@@ -78,7 +78,7 @@ Partial Public Class ucCaja
                     If IsNothing(cDetalleImpuestosRetenidos) Then
                         ReDim cDetalleImpuestosRetenidos(5, 0)
                     Else
-                        ReDim Preserve cDetalleImpuestosRetenidos(5, UBound(cDetalleImpuestosRetenidos, 1) + 1)
+                        ReDim Preserve cDetalleImpuestosRetenidos(5, UBound(cDetalleImpuestosRetenidos, 2) + 1)
                     End If
                     cDetalleImpuestosRetenidos(0, x) = cDetImpRet(cNumeroDeRenglon, 0, x)
                     cDetalleImpuestosRetenidos(1, x) = cDetImpRet(cNumeroDeRenglon, 1, x)
@@ -98,7 +98,7 @@ Partial Public Class ucCaja
                     If IsNothing(cDetalleImpuestosTrasladados) Then
                         ReDim cDetalleImpuestosTrasladados(5, 0)
                     Else
-                        ReDim Preserve cDetalleImpuestosTrasladados(5, UBound(cDetalleImpuestosTrasladados, 1) + 1)
+                        ReDim Preserve cDetalleImpuestosTrasladados(5, UBound(cDetalleImpuestosTrasladados, 2) + 1)
                     End If
                     cDetalleImpuestosTrasladados(0, x) = cDetImpTra(cNumeroDeRenglon, 0, x)
                     cDetalleImpuestosTrasladados(1, x) = cDetImpTra(cNumeroDeRenglon, 1, x)
@@ -133,11 +133,11 @@ Partial Public Class ucCaja
             cPrecioMN = cPrecio * pTdCSel
         End If
 
-        ' The check uses the unit price already in column 6 of the row, not the value just typed,
-        ' and And evaluates both comparisons. The pricing call inside takes the field
+        ' The check uses the price just typed, in sale currency, and And evaluates both
+        ' comparisons. The pricing call inside takes the field
         ' Me.cCantidad, not the quantity read from column 4. Its later steps use the locals passed
         ' to it as the line's discount, final price, tax and detail results.
-        If cPrecioUnitario > 0 And cPrecioUnitario <= 9999999.99 Then
+        If cPrecio > 0 And cPrecio <= 9999999.99 Then
             'Determinar Precio con impuestos, descuento e impuestos por partida.
             TrabajarPrecioDirecto(pMonedaNacional, pMonedaVenta, pTdCSel, 1, Me.cCantidad, cPrecio, cPrecioMN, cDescuentoPorcentaje, cDescuento, cDescuentoMN, cPrecioFinal, cPrecioFinalMN, cImpRetenidos, cImpRetenidosMN, cImpTrasladados, cImpTrasladadosMN, cPrecioGlobal, cPrecioGlobalMN, cImpRetGlobal, cImpRetGlobalMN, cImpTraGlobal, cImpTraGlobalMN, cDetalleImpuestosRetenidos, cDetalleImpuestosTrasladados)
 

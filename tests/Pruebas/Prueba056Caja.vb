@@ -554,6 +554,29 @@ Public Class Prueba056Caja
     End Sub
 
     ''' <summary>
+    ''' A product whose presentation lets the cashier change its amount and whose lists hold no price
+    ''' (0.00): the price typed at the till (25.00 a piece for 2) prices the line, which the sale keeps.
+    ''' </summary>
+    <Fact>
+    Public Sub UnPrecioTecleadoPoneElPrecioDelRenglon()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    For Each tecleo In {a, "2", "25"}
+                        Sesion.Escribir(Caja(uc, "tbCaptura"), tecleo, ChrW(13))
+                    Next
+                    Assert.Equal("50.00", Caja(uc, "tbTotal").Text)
+                    Assert.Equal("2 25", Esperar("SELECT CONCAT_WS(' ', Cantidad * 1E0, Precio * 1E0) FROM VentasD WHERE IdVentaE = @v", CInt(Caja(uc, "tbIdVentaE").Text), "2 25"))
+                End Sub,
+                Sub(a)
+                    Consulta("INSERT INTO AVI009PRE (Descripcion, `Permitir cambiar cantidad de producto`, `Permitir cambiar importe del producto`, Usuario) VALUES ('PIEZA A PRECIO ABIERTO', 1, 1, 'CAJERO1')")
+                    Consulta("UPDATE AVI014COMD SET Presentacion = (SELECT MAX(Presentacion) FROM AVI009PRE) WHERE Producto = @v", a)
+                    Consulta("UPDATE AVI015PLP SET Precio = 0 WHERE Producto = @v", a)
+                End Sub, capturar:=False)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A kit made of two products that the cashier counts out (its purchase line a kit requiring
     ''' sub-products): captured at the till, 020's dialog lists its two products with their
     ''' descriptions from the kit's line, their quantities are typed and the kit is priced.
