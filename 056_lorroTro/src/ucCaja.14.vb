@@ -26,6 +26,9 @@ Partial Public Class ucCaja
         tbVendedor.Enabled = True
         btnVendedor.Enabled = True
         tbPorcentajeComision.Text = 0
+        'Los puntos
+        tbPuntosAcumulados.Text = 0
+        tbPuntosPorVenta.Text = 0
 
         'El cliente
         RFCCliente = ""
@@ -73,8 +76,6 @@ Partial Public Class ucCaja
         tbOperacion.Text = ""
         tbObservaciones.Text = ""
         'Los puntos
-        tbPuntosAcumulados.Text = 0
-        tbPuntosPorVenta.Text = 0
         tbTotalEnPuntos.Text = "0.00"
         'Totales en moneda extranjeras
         tbPorcentajeDescuento.Text = ""
@@ -286,7 +287,7 @@ Partial Public Class ucCaja
 
                 ' The transfer receipt (type "T") is built for pIdVentaE.
                 oTraslado40 = New clsFactura.clsTraslado40()
-                oTraslado40.GenerarCFDI4_0(pServidor, pBaseDeDatos, pIdVentaE, 0, "T", pVersionDeDemostracion, CadenaOriginalSAT, SelloDigital, nombreXML, SerieCertificado, 0, InfoCFDI, Mensaje, "")
+                oTraslado40.GenerarCFDI4_0(pServidor, pBaseDeDatos, pIdVentaE, 0, "T", pVersionDeDemostracion, CadenaOriginalSAT, SelloDigital, nombreXML, SerieCertificado, IdComprobanteE, InfoCFDI, Codigo, Mensaje)
 
                 If Codigo.Trim > "" Then
                     If Codigo = "WARNING" Then
@@ -388,6 +389,7 @@ Partial Public Class ucCaja
         Else
             MsgBox("Ocurrio un error al consultar el registro de caja. Notifique al encargado del sistema.", MsgBoxStyle.Critical, "ERROR AL CONSULTAR DATOS CAJA")
         End If
+        FilaCaja.Close()
 
         ' The sale starts in national currency, with the currency box, pMonedaVenta and the
         ' checkbox all set to pMON.

@@ -9,12 +9,11 @@ Public Class clsTraslado40
     Public Sub GenerarCFDI4_0(ByVal SRV As String, ByVal BDD As String, ByVal IdVentaE As Integer, ByVal IdAbonoE As Integer,
                               ByVal TipoDeComprobante As String, ByVal VersionDeDemostracion As Boolean,
                               ByRef CadenaOriginal As String, ByRef SelloDigital As String, ByRef NombreXML As String,
-                              ByRef SerieCertificado As String, ByVal IdFacturaE As Integer, ByRef InfoCFDI As Boolean,
-                              ByRef Mensaje As String, ByVal Addenda As String)
+                              ByRef SerieCertificado As String, ByRef IdFacturaE As Integer, ByRef InfoCFDI As Boolean,
+                              ByRef CodError As String, ByRef Mensaje As String)
         Dim NombrePDF As String = "", ArchivoPDF As String = "", ArchivoXML As String = ""
         Dim NombreCPDF As String = "", ArchivoCPDF As String = "", NombreCXML As String = "", ArchivoCXML As String = ""
-        Dim CodError As String = ""
-        InfoCFDI = New clsFactura40().GenerarCFDI40(SRV, BDD, IdVentaE, TipoDeComprobante, VersionDeDemostracion, Addenda,
+        InfoCFDI = New clsFactura40().GenerarCFDI40(SRV, BDD, IdVentaE, TipoDeComprobante, VersionDeDemostracion, "",
                                                     IdFacturaE, NombrePDF, ArchivoPDF, NombreXML, ArchivoXML,
                                                     NombreCPDF, ArchivoCPDF, NombreCXML, ArchivoCXML, False, False,
                                                     False, CodError, Mensaje)
