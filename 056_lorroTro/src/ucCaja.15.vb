@@ -243,6 +243,7 @@ Partial Public Class ucCaja
                 tbOperacion.Text = Operacion
             End If
         End If
+        dr.Close()
 
     End Sub
 
@@ -277,6 +278,7 @@ Partial Public Class ucCaja
             End If
 
         End If
+        dr.Close()
 
     End Sub
 
@@ -341,6 +343,7 @@ Partial Public Class ucCaja
                 MsgBox("Error al actualizar generales de venta. Error [" & dr.Item("Codigo de error").ToString.Trim & "]. Notifique al administrador del sistema.",
                                            MsgBoxStyle.Critical,
                                            "ERROR AL ACTUALIZAR")
+                dr.Close()
                 Exit Sub
             End If
         End If
@@ -402,6 +405,7 @@ Partial Public Class ucCaja
             End Select
 
         End With
+        FrmImpresionxFrm.Dispose()
 
         ' Store, register and sale id are copied into the uv_ fields before tbIdVentaE is cleared,
         ' so they survive the reset.
