@@ -26,6 +26,7 @@ Partial Public Class ucCaja
         If IsNumeric(tbTotal.Text) Then ImporteTotal = CDec(tbTotal.Text)
         If IsNumeric(tbTotalMN.Text) Then ImporteTotalMN = CDec(tbTotalMN.Text)
 
+        Try
         For Each MyRow As DataGridViewRow In Me.dgvCaja.Rows
             Dim IdVentaE As Integer = 0
             Dim NumeroDeRenglon As Integer = 0
@@ -118,13 +119,13 @@ Partial Public Class ucCaja
             PorcentajeDeParticipacionMN = (((PrecioFacturarMN * 100) / ImporteTotalMN))
             'Actulizar los precios Finales
             PrecioDeVentaFinal = (ImporteVentaFinal * PorcentajeDeParticipacion) / 100
-            PrecioDeVentaFinalMN = (ImporteVentaFinalMN * PorcentajeDeParticipacion) / 100
+            PrecioDeVentaFinalMN = (ImporteVentaFinalMN * PorcentajeDeParticipacionMN) / 100
             ' Row discount percent implied by the new final price. Continuing the example with
             ' quantity 2 and unit price 25: 45 / 2 = 22.5, which is 90 percent of 25. The discount
             ' is therefore 10, and the discounted amount is 2 × 25 − 45 = 5.
-            DescuentoRenglon = 100 - ((((PrecioDeVentaFinal / Cantidad) * 100) / Precio))
+            If Cantidad <> 0 AndAlso Precio <> 0 Then DescuentoRenglon = 100 - ((((PrecioDeVentaFinal / Cantidad) * 100) / Precio))
             ImporteDescontado = ((Precio * Cantidad) - PrecioDeVentaFinal)
-            ImporteDescontadoMN = (((PrecioMN * Cantidad) - PrecioDeVentaFinalMN) * pTdCSel)
+            ImporteDescontadoMN = ((PrecioMN * Cantidad) - PrecioDeVentaFinalMN)
 
             Dim rs As OleDb.OleDbDataReader = Nothing
 
@@ -191,6 +192,7 @@ Partial Public Class ucCaja
                     MsgBox("Ha ocurrido un error al actualizar la informacion del impuesto del producto. Notifique al encargado de sistemas.", vbCritical, "ERROR AL REGISTRAR PRODUCTO")
                 End If
             End If
+            rs.Close()
 
             ' Cells are written back as formatted text with group separators; the IsNumeric and
             ' CDec reads above parse that text again on a later pass.
@@ -230,8 +232,10 @@ Partial Public Class ucCaja
         ' The bar is forced to full before the window closes, whatever count the loop reached.
         fBar.pbrAvance.Value = fBar.pbrAvance.Maximum
         fBar.Refresh()
+        Finally
         fBar.Hide()
         fBar.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
