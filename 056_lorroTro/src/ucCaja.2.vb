@@ -355,7 +355,7 @@ Partial Public Class ucCaja
             cmbMoneda.Visible = True
             ' Selecting the first item makes SelectedValue available for the lookup below, so
             ' unchecking always starts from the first listed currency.
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
             tbMonedaNacional.Visible = False
             If cmbMoneda.Items.Count > 0 Then
                 Dim Hmo As New clsALVIVIO.clsMantHistoricoMonedas
@@ -384,6 +384,7 @@ Partial Public Class ucCaja
                     End If
 
                 End If
+                ConsultaCmd.Close()
                 ' The warning is shown whenever currencies exist, even if no rate row was found.
                 ' The format gives group separators and two to four decimals: 17.5 shows as 17.50
                 ' and 1234.56789 as 1,234.5679.
