@@ -8,7 +8,7 @@ Partial Public Class ucCaja
     ''' Row-header clicks arrive with column -1 and are ignored.
     ''' </summary>
     Private Sub dgvCaja_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvCaja.CellClick
-        If e.ColumnIndex >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
             If CDbl(tbProcesoDeCaptura.Text) = 0 Then
                 ' Stored before any branch so the helpers and later lines all address the same
                 ' row.
@@ -331,6 +331,7 @@ Partial Public Class ucCaja
                                         MsgBox("Ha ocurrido un error al actualizar la informacion del producto. Notifique al encargado de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR PRODUCTO")
                                     End If
                                 End If
+                                drUpD.Close()
                             End If
                         End If
                     End With
