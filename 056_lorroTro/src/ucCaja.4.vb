@@ -5,12 +5,13 @@ Partial Public Class ucCaja
     ''' Opens the quote search dialog modally, handing it the database and server, and loads a quote
     ''' into the current sale only when the dialog leaves a positive numeric record. Any exception
     ''' while reading the result or loading the quote clears the customer code and name. The quote
-    ''' number and date set before the failure keep their values.
+    ''' number and date are cleared too, and the error is shown to the user.
     ''' </summary>
     Private Sub btnCotizacion_Click(sender As Object, e As EventArgs) Handles btnCotizacion.Click
         Me.Cursor = Cursors.WaitCursor
         Dim Forma As New frmBuscarCotizacion
 
+        Try
         With Forma
             ' ShowDialog raises InvalidOperationException on a form that is already visible, so
             ' the form is kept hidden until the modal call shows it.
@@ -36,15 +37,20 @@ Partial Public Class ucCaja
                     End If
                 End If
             Catch ex As Exception
-                ' Only the customer fields are cleared here. A quote number or date written before
-                ' the exception stays on screen.
+                ' The customer fields and the quote number and date are cleared, and the error is
+                ' shown.
                 tbCliente.Text = ""
                 tbClienteNombre.Text = ""
+                tbCotizacionRegistrada.Text = ""
+                tbCotizacionFecha.Text = ""
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "COTIZACION")
             End Try
         End With
+        Finally
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
-        ' explicitly once its result has been read.
+        ' explicitly once it is no longer needed, also when an exception occurs.
         Forma.Dispose()
+        End Try
         ' Focus goes back to the capture box when it is shown, otherwise to the price combo. If
         ' neither is visible, focus stays where it is. The other button handlers below repeat this
         ' pattern.
