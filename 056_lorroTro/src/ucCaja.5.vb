@@ -44,7 +44,7 @@ Partial Public Class ucCaja
         '----------------------------------------------------------------------------------------------------------------
         'DEPENDIENDO DE LA CONFIGURACION DEL USUARIO SE MOSTRARA/OCULTARA EL TECLADO EN PANTALLA EN ESTA VENTANA.
         '----------------------------------------------------------------------------------------------------------------
-        Call oProcGenerales.PintaFondoDelObjeto(tbCaptura, Color.Yellow, pTecladoEnPantalla)
+        Call oProcGenerales.PintaFondoDelObjeto(tbODC, Color.Yellow, pTecladoEnPantalla)
         ' With the setting on but TecladoANEP false, nothing is placed or shown, and the text is
         ' not selected either.
         If pTecladoEnPantalla Then
@@ -54,10 +54,10 @@ Partial Public Class ucCaja
                 '-----------------------------------
                 UcTecladoAlfanumerico1.CampoDestino = tbODC
                 ' The point is measured from tbODC's own top-left: y is the box height, which is
-                ' just under the box, and x is Left + Width minus the keyboard width. For example,
-                ' Left 100, Width 300 and a keyboard 500 wide give x = -100, y = Height, and that
+                ' just under the box, and x is Width minus the keyboard width. For example,
+                ' Width 300 and a keyboard 500 wide give x = -200, y = Height, and that
                 ' point is then turned into screen coordinates.
-                Dim CordenadasEnLaVentana As Point = tbODC.PointToScreen(New Point(tbODC.Left + tbODC.Width - UcTecladoAlfanumerico1.Width, tbODC.Height))
+                Dim CordenadasEnLaVentana As Point = tbODC.PointToScreen(New Point(tbODC.Width - UcTecladoAlfanumerico1.Width, tbODC.Height))
                 ' The screen point is turned back into this control's client coordinates, because
                 ' Location is set in those coordinates.
                 Dim Coordenadas As Point = Me.PointToClient(CordenadasEnLaVentana)
@@ -341,7 +341,7 @@ Partial Public Class ucCaja
                     '------------------------------------------------------------------------
                     'Existe el Código del producto capturado
                     '------------------------------------------------------------------------
-                    If IsNumeric(dgvCaja.Item(6, dgvCaja.Rows.Count - 1).Value) Then
+                    If dgvCaja.Rows.Count > 0 AndAlso IsNumeric(dgvCaja.Item(6, dgvCaja.Rows.Count - 1).Value) Then
                         '-----------------------------------------------------------------------------------------------
                         'El renglon mas reciente esta completo el Ultimo renglon ya fue validado en su captura
                         '-----------------------------------------------------------------------------------------------

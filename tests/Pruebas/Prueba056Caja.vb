@@ -435,6 +435,22 @@ Public Class Prueba056Caja
     End Sub
 
     ''' <summary>
+    ''' A product's code typed at a new sale and left with Esc before any line is captured: the
+    ''' capture is emptied and the sale stays with no line.
+    ''' </summary>
+    <Fact>
+    Public Sub UnCodigoDejadoConEscAntesDelPrimerRenglonSeLimpia()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    Teclear(Caja(uc, "tbCaptura"), a, ChrW(27))
+                    Assert.Equal("", Caja(uc, "tbCaptura").Text)
+                    Assert.Equal(0, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Count)
+                End Sub, capturar:=False)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Cash short of the sale's total is refused with the capture's message; Escape gives the
     ''' payment up and the sale stays open, unpaid, on the till.
     ''' </summary>
