@@ -407,12 +407,12 @@ Partial Public Class ucCaja
 
     Private Sub tbCliente_TextChanged(sender As Object, e As EventArgs) Handles tbCliente.TextChanged
         Cursor = Cursors.WaitCursor
-        Dim tbValor As Integer = 0
+        Dim tbValor As Double = 0
 
-        ' A numeric id is converted to Integer, so "12.4" becomes 12. A value too large for
-        ' Integer passes IsNumeric but throws on this assignment.
+        ' A numeric id is rounded to a whole number, so "12.4" becomes 12. A value too large for
+        ' Integer is kept as a Double, so it still counts as non-zero.
         If IsNumeric(tbCliente.Text) Then
-            tbValor = tbCliente.Text
+            tbValor = Math.Round(CDbl(tbCliente.Text))
 
         End If
 
@@ -480,6 +480,8 @@ Partial Public Class ucCaja
                 MsgBox("Ocurrio un error al actualizar el uso del CFDI en la base de datos. Notifique al encargado del sistema.", MsgBoxStyle.Critical, "ERROR AL ACTUALIZAR USO DEL CFDI EN LA BASE DE DATOS")
             End If
         End If
+
+        Resultado.Close()
     End Sub
 
     ''' <summary>
@@ -500,6 +502,7 @@ Partial Public Class ucCaja
                     ' On "NOK" the user is alerted and the method returns at once.
                     If Resultado("Resultado") = "NOK" Then
                         MsgBox("Ha ocurrido un error al actualizar la informacion del cliente en la venta. Notifique al encargado de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR CLIENTE")
+                        Resultado.Close()
                         Return
                     End If
                 End If
@@ -544,6 +547,8 @@ Partial Public Class ucCaja
                 MsgBox("Ocurrio un error al borrar el registro original del producto en la base de datos. Notifique al encargado del sistema.", MsgBoxStyle.Critical, "ERROR AL BORRAR PRODUCTO DETALLE DE BASE DE DATOS")
             End If
         End If
+
+        Resultado.Close()
     End Sub
 
 End Class
