@@ -75,10 +75,12 @@ Partial Public Class ucCaja
         ArrPrecios = Nothing
         ' The tax detail arrays are indexed by grid row, and the grid is rebuilt from row 0, so
         ' they are emptied and refilled row by row below.
-        cDetImpRet = Nothing
-        cDetImpRetMN = Nothing
-        cDetImpTra = Nothing
-        cDetImpTraMN = Nothing
+        If IsNumeric(tbListaDePrecios.Text) OrElse Me.ListaOriginal.Count > 0 Then
+            cDetImpRet = Nothing
+            cDetImpRetMN = Nothing
+            cDetImpTra = Nothing
+            cDetImpTraMN = Nothing
+        End If
 
         ' Non-numeric or empty client text leaves fXClie at 0.
         If IsNumeric(tbCliente.Text) Then
@@ -146,7 +148,7 @@ Partial Public Class ucCaja
             fNumeroDeSerie = Nothing
             ' Each J is one former grid row, visited in its original order, so rebuilt rows keep
             ' their positions.
-            For J = 0 To UBound(Me.ArrGridCaja, 2)
+            For J = 0 To If(Me.ArrGridCaja Is Nothing, -1, UBound(Me.ArrGridCaja, 2))
                 ' Every pricing output is reset per row so nothing from the previous product
                 ' carries into a row whose pricing leaves a value unset.
                 fCveLDP = 0
@@ -234,7 +236,7 @@ Partial Public Class ucCaja
                 MueveValorEnPuntosSeleccionadoAlGrid(fValorEnPuntos, dgvCaja.Rows.Count - 1, dgvCaja, cValorEnPuntos)
                 MuevePermitirFraccionesAlGrid(fPermitirFracciones, dgvCaja.Rows.Count - 1, dgvCaja, cPermitirFracciones)
                 MueveIdCompraESeleccionadoAlGrid(fIdCompraE, dgvCaja.Rows.Count - 1, dgvCaja, cIdCompraE)
-                MueveIdCompraESeleccionadoAlGrid(fIdCompraD, dgvCaja.Rows.Count - 1, dgvCaja, cIdCompraD)
+                MueveIdCompraDSeleccionadoAlGrid(fIdCompraD, dgvCaja.Rows.Count - 1, dgvCaja, cIdCompraD)
                 ' The tax breakdowns are stored under the new row's index, matching the arrays
                 ' emptied at the start.
                 MueveDetalleImpuestosRetenidosAlArray(fDetImpRet, dgvCaja.Rows.Count - 1, cDetImpRet)
@@ -279,6 +281,7 @@ Partial Public Class ucCaja
                         MueveIdDetalleAlGrid(cIdDetalle, dgvCaja.Rows.Count - 1, dgvCaja, cIdDetalle)
                     End If
                 End If
+                oResp1.Close()
                 ' The helper boxes are disposed each iteration whether or not registration ran.
                 t1.Dispose()
                 t2.Dispose()
@@ -401,6 +404,8 @@ Partial Public Class ucCaja
                     MueveListaSeleccionadaAlGrid(fLDP, dgvCaja.Rows.Count - 1, dgvCaja, cListaDePrecios)
                     MueveValorEnPuntosSeleccionadoAlGrid(fValorEnPuntos, dgvCaja.Rows.Count - 1, dgvCaja, cValorEnPuntos)
                     MuevePermitirFraccionesAlGrid(fPermitirFracciones, dgvCaja.Rows.Count - 1, dgvCaja, cPermitirFracciones)
+                    MueveIdCompraESeleccionadoAlGrid(fIdCompraE, dgvCaja.Rows.Count - 1, dgvCaja, cIdCompraE)
+                    MueveIdCompraDSeleccionadoAlGrid(fIdCompraD, dgvCaja.Rows.Count - 1, dgvCaja, cIdCompraD)
                     ' Tax breakdowns are stored by the new row index, as in the re-price branch.
                     MueveDetalleImpuestosRetenidosAlArray(fDetImpRet, dgvCaja.Rows.Count - 1, cDetImpRet)
                     MueveDetalleImpuestosTrasladadosAlArray(fDetImpTra, dgvCaja.Rows.Count - 1, cDetImpTra)
@@ -435,6 +440,7 @@ Partial Public Class ucCaja
                             tbIdVentaE.Text = CStr(pIdVentaE)
                         End If
                     End If
+                    oResp1.Close()
                     ' The helper boxes are disposed every iteration.
                     t1.Dispose()
                     t2.Dispose()
