@@ -70,6 +70,7 @@ Partial Public Class ucCaja
             MsgBox("No se encontro la cotizacion solicitada", MsgBoxStyle.Exclamation, "COTIZACION NO ENCONTRADA")
 
         End If
+        MiDataReader.Close()
         ' Runs after both branches, so the normal cursor returns whether or not the quote was
         ' found.
         Me.Cursor = Cursors.Default
