@@ -200,7 +200,7 @@ Partial Public Class ucCajaAbonos
             cmbMoneda.Visible = True
             ' Foreign mode always starts from the first currency in the combo, whatever was chosen
             ' before.
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
 
             tbMonedaNacional.Visible = False
 
@@ -236,6 +236,7 @@ Partial Public Class ucCajaAbonos
                         pTdCSel = drMoneda("ValorPromedio")
                     End If
                 End If
+                drMoneda.Close()
                 ' The message asks the cashier to confirm the rate. With a rate of 17.5 the format
                 ' prints "17.50". The pattern always gives at least two decimals, at most four,
                 ' and thousands separators, for example 1234.5 becomes "1,234.50".
