@@ -103,9 +103,9 @@ Partial Public Class ucCajaAbonos
                         For Each oRenglon As DataGridViewRow In dgvAbonos.Rows
 
                             If ImportePago <= NuevoImportePago Then
-                                ' Unlike the national branch, this comparison uses the raw sum
-                                ' without rounding it to cents first.
-                                If (ImportePago + oRenglon.Cells(ga_Saldo).Value) <= NuevoImportePago Then
+                                ' As in the national branch, the candidate total is rounded to
+                                ' cents before the comparison.
+                                If CDec(Format(ImportePago + oRenglon.Cells(ga_Saldo).Value, "###,###,###,##0.00")) <= NuevoImportePago Then
                                     oRenglon.Cells(ga_Seleccionado).Value = "S"
                                     oRenglon.DefaultCellStyle.BackColor = Color.LightGreen
                                     ImportePago = ImportePago + oRenglon.Cells(ga_Saldo).Value
