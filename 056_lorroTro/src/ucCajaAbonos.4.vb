@@ -400,6 +400,7 @@ Partial Public Class ucCajaAbonos
         Else
             MsgBox("Ocurrio un error al consultar el registro de caja. Notifique al encargado del sistema.", MsgBoxStyle.Critical, "ERROR AL CONSULTAR DATOS CAJA")
         End If
+        drDatosCaja.Close()
 
         Call LLenarComboDeMonedas(cmbMoneda)
 
@@ -514,6 +515,10 @@ Partial Public Class ucCajaAbonos
                         TotalMontoInteresMoratorioMN += drDataAbono.Item("InteresMoratorioMN")
                         TotalMontoGastosCobranza += drDataAbono.Item("GastosCobranza")
                         TotalMontoGastosCobranzaMN += drDataAbono.Item("GastosCobranzaMN")
+                        TotalBonificacionI += drDataAbono.Item("BonificacionI")
+                        TotalBonificacionIMN += drDataAbono.Item("BonificacionIMN")
+                        TotalBonificacionGC += drDataAbono.Item("BonificacionGC")
+                        TotalBonificacionGCMN += drDataAbono.Item("BonificacionGCMN")
                         TotalMonto = drDataAbono.Item("Saldo") + drDataAbono.Item("Interes") + drDataAbono.Item("GastosCobranza")
                         TotalMontoMN = drDataAbono.Item("SaldoMN") + drDataAbono.Item("InteresMN") + drDataAbono.Item("GastosCobranzaMN")
                     ElseIf drDataAbono.Item("DiasVencidos") <= 0 Then
