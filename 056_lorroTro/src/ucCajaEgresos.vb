@@ -347,7 +347,7 @@ Public Class ucCajaEgresos
         Else
             cmbMoneda.Enabled = True
             cmbMoneda.Visible = True
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
             tbMonedaNacional.Visible = False
             '************************************************************************************
             'Proceso para obtener los valores del tipo de cambio
@@ -382,6 +382,7 @@ Public Class ucCajaEgresos
                         End If
                     End If
                 End If
+                rdRegistro.Close()
                 ' Shown whenever the combo has items, even when no rate row was found, so the
                 ' cashier confirms the currency and rate before capturing.
                 MsgBox("Verifique el tipo de cambio si su venta sera en moneda extranjera." & ControlChars.NewLine & ControlChars.NewLine & "Moneda seleccionada [" & pMonedaPago.trim & "]. TipoDeCambio [" & Format(pTdCSel, "###,###,###,##0.00##") & "]", MsgBoxStyle.Exclamation, "VENTA EN MONEDA EXTRANJERA")
@@ -647,6 +648,7 @@ Public Class ucCajaEgresos
                 End If
             Loop
         End If
+        rdRegistro.Close()
         If tbCaptura.Visible = True Then
             tbCaptura.Select()
             tbCaptura.Focus()
@@ -941,6 +943,7 @@ Public Class ucCajaEgresos
 
                     dgvCaja.Item(6, cNumeroDeRenglon).Value = ""
                     dgvCaja.Item(17, cNumeroDeRenglon).Value = ""
+                    AcumulaCantidad(-cCantidad)
                     tbProcesoDeCaptura.Text = 2
                     tbCaptura.Text = cCantidad
                     oProcGenerales.SeleccionaElTexto(tbCaptura)
@@ -1251,14 +1254,14 @@ Public Class ucCajaEgresos
                 End If
                 MostrarElUltimoRegistroCapturado()
 
-                ' With one row, only the row index is set and cNumeroDeRegistro keeps its value.
+                ' With one row, cNumeroDeRegistro restarts at 0.
                 ' Otherwise the number follows column 0 of the previous row: if that value equals
                 ' its own index, the new number is the row count minus one; else it is that value
                 ' plus 1. Example: with four rows and 5 in row 2, the new row gets 6.
                 cNumeroDeRenglon = dgvCaja.Rows.Count - 1
 
                 If dgvCaja.Rows.Count = 1 Then
-                    cNumeroDeRenglon = dgvCaja.Rows.Count - 1
+                    cNumeroDeRegistro = dgvCaja.Rows.Count - 1
                 Else
                     If IsNumeric(dgvCaja.Item(0, dgvCaja.Rows.Count - 2).Value) Then
                         If dgvCaja.Item(0, dgvCaja.Rows.Count - 2).Value = dgvCaja.Rows.Count - 2 Then
@@ -1555,6 +1558,7 @@ Public Class ucCajaEgresos
                 MsgBox("Ocurrio un error al borrar el registro original del producto en la base de datos. Notifique al encargado del sistema.", MsgBoxStyle.Critical, "ERROR AL BORRAR PRODUCTO DETALLE DE BASE DE DATOS")
             End If
         End If
+        rdRegistro.Close()
     End Sub
     ''' <summary>
     ''' Searches table AVI012PYS by Codigo and Descripcion. A numeric result other than "0", or any
@@ -1801,6 +1805,7 @@ Public Class ucCajaEgresos
         Else
             MsgBox("Ocurrio un error al consultar el registro de caja. Notifique al encargado del sistema.", MsgBoxStyle.Critical, "ERROR AL CONSULTAR DATOS CAJA")
         End If
+        rdRegistro.Close()
 
         LLenarComboDeMonedas(cmbMoneda)
         tbMonedaNacional.Text = mdlDefinicionesGlobales.pMON

@@ -282,6 +282,31 @@ Public Class Prueba056AbonosYServicios
     End Sub
 
     ''' <summary>
+    ''' A service's quantity of 2 taken back with Escape at its price and typed again counts its 2
+    ''' articles once.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCantidadRetomadaConEscapeSeCuentaUnaVez()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Consulta("INSERT IGNORE INTO ProductosYServicios (Codigo, Descripcion, Categoria, SubCategoria) VALUES ('S6AGUA', 'RECIBO DE AGUA', 'AGUA', 'SAC')")
+            Dim mdi As Form = Nothing
+            Try
+                Dim uc = Caja(AbrirDesdeElMenu("VenPSPagoDeServicios", "frmCajaEgresos", mdi), "UcCajaEgresos1")
+                Dim captura = Caja(uc, "tbCaptura")
+                Teclear(captura, "S6AGUA")
+                Teclear(captura, "2")
+                Teclear(captura, Nothing, ChrW(27))
+                Teclear(captura, "2")
+                Teclear(captura, "350")
+                Assert.Equal("700.00", Caja(uc, "tbTotal").Text)
+                Assert.Equal("2.000", Caja(uc, "tbArticulos").Text)
+            Finally
+                Cerrar(mdi, "frmCajaEgresos")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' With the till open (PRINCIPAL), a service payments window is a virtual one; closed, it leaves
     ''' its number to the next one the menu opens.
     ''' </summary>
