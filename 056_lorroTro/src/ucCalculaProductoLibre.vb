@@ -431,7 +431,7 @@ Public Class ucCalculaProductoLibre
             With dgvImpuestosR
                 .Rows.Add(New String(9) {})
                 .Item(ir_Impuesto, 0).Value = ""
-                .Item(ir_Porcentaje, 0).Value = ""
+                .Item(ir_Porcentaje, 0).Value = "0"
                 .Item(ir_IncluirImpuesto, 0).Value = False
                 .Item(ir_Descripcion, 0).Value = ""
                 .Item(ir_RangoOFijo, 0).Value = ""
@@ -441,6 +441,7 @@ Public Class ucCalculaProductoLibre
                 .Item(ir_LocalOFederal, 0).Value = ""
             End With
             tbTotImpRet.Text = Format(0, "###,###,###,##0.00##")
+            rsData.Close()
             dgvImpuestosR.Enabled = False
         End If
 
@@ -454,7 +455,7 @@ Public Class ucCalculaProductoLibre
             With dgvImpuestosT
                 .Rows.Add(New String(9) {})
                 .Item(it_Impuesto, 0).Value = ""
-                .Item(it_Porcentaje, 0).Value = ""
+                .Item(it_Porcentaje, 0).Value = "0"
                 .Item(it_IncluirImpuesto, 0).Value = False
                 .Item(it_Descripcion, 0).Value = ""
                 .Item(it_RangoOFijo, 0).Value = ""
@@ -466,6 +467,7 @@ Public Class ucCalculaProductoLibre
             ' With no transfer taxes the grid is disabled, so btnAceptar_Click finds no ticked row
             ' and will not accept.
             tbTotImpTra.Text = Format(0, "###,###,###,##0.00##")
+            rsData.Close()
             dgvImpuestosT.Enabled = False
         End If
 
