@@ -168,7 +168,7 @@ Partial Public Class ucCotizador
                 cNumeroDeRenglon = dgvCaja.Rows.Count - 1
                 'Asignar numero de partida
                 If dgvCaja.Rows.Count = 1 Then
-                    cNumeroDeRenglon = dgvCaja.Rows.Count - 1
+                    cNumeroDeRegistro = dgvCaja.Rows.Count - 1
                 ElseIf IsNumeric(dgvCaja.Item(0, dgvCaja.Rows.Count - 2).Value) Then
                     If dgvCaja.Item(0, dgvCaja.Rows.Count - 2).Value = (dgvCaja.Rows.Count - 2) Then
                         cNumeroDeRegistro = dgvCaja.Rows.Count - 1
@@ -246,7 +246,7 @@ Partial Public Class ucCotizador
                                 .ShowDialog()
                                 ' A Nothing SProductos after the dialog closes counts as a cancel.
                                 ' The capture fields are cleared, column 1 of the working row is
-                                ' blanked, the last grid row is removed and the buttons and grid
+                                ' blanked, that row is removed and the buttons and grid
                                 ' are enabled again.
                                 If IsNothing(.UcCapturarSubProducto1.SProductos) Then
                                     IncluirProducto = False
@@ -261,7 +261,7 @@ Partial Public Class ucCotizador
                                     ''Eliminar el renglón de captura vacía, en caso de ser necesario.
                                     If dgvCaja.Rows.Count > 0 Then
                                         dgvCaja.Item(1, cNumeroDeRenglon).Value = ""
-                                        dgvCaja.Rows.RemoveAt(dgvCaja.Rows.Count - 1)
+                                        dgvCaja.Rows.RemoveAt(cNumeroDeRenglon)
                                     End If
                                     HabilitaBotonesYGrid(True)
                                 Else
@@ -400,7 +400,7 @@ Partial Public Class ucCotizador
                                     ''Eliminar el renglón de captura vacía, en caso de ser necesario.
                                     If dgvCaja.Rows.Count > 0 Then
                                         dgvCaja.Item(1, cNumeroDeRenglon).Value = ""
-                                        dgvCaja.Rows.RemoveAt(dgvCaja.Rows.Count - 1)
+                                        dgvCaja.Rows.RemoveAt(cNumeroDeRenglon)
                                     End If
                                     HabilitaBotonesYGrid(True)
                                 Else
@@ -439,7 +439,7 @@ Partial Public Class ucCotizador
                                 tbCaptura.Refresh()
                             End If
                         End If
-                    Else
+                    ElseIf IncluirProducto Then
                         ' A fixed quantity is processed immediately as 1, which passes the line on
                         ' to the quantity step without user input.
                         Call ProcesaLaCapturaDeLaCantidad(1)
