@@ -216,14 +216,15 @@ Partial Public Class ucCotizador
                 MsgBox("Debe seleccionar un numero de serie del producto en venta", MsgBoxStyle.Exclamation, "SELECCIONE UN NUMERO DE SERIE")
                 tbCaptura.Focus()
 
+                FrmNumDeSerie.Dispose()
                 Exit Sub
             Else
                 ' A non-numeric serial is skipped without a message, so nothing is written to
                 ' column 23.
                 If IsNumeric(FrmNumDeSerie.UcNumDeSerie1.Serie.Trim) = True Then
-                    ' The serial passes through CInt before becoming text again, so "00123" is
-                    ' stored and compared as "123".
-                    cDatos = CInt(FrmNumDeSerie.UcNumDeSerie1.Serie)
+                    ' The serial is kept as trimmed text, so "00123" is stored and compared as
+                    ' "00123".
+                    cDatos = FrmNumDeSerie.UcNumDeSerie1.Serie.Trim
                     cNumeroDeSerie = cDatos
 
                     wSerieDuplicada = False
@@ -359,11 +360,13 @@ Partial Public Class ucCotizador
 
                     If IsNothing(rDetImpRet) = False Then
                         ' ReDim Preserve may change only the last bound, so the first two always
-                        ' stay 500 and 5, and the third is set to this line's entry count for
-                        ' every row. With UBound(rDetImpRet, 2) = 1 the array becomes (0..500,
-                        ' 0..5, 0..1). On the first call the field is Nothing, and this creates
-                        ' it.
-                        ReDim Preserve cDetImpRet(500, 5, UBound(rDetImpRet, 2))
+                        ' stay 500 and 5, and the third grows to this line's entry count when
+                        ' that is larger, for every row. With UBound(rDetImpRet, 2) = 1 a new
+                        ' array becomes (0..500, 0..5, 0..1). On the first call the field is
+                        ' Nothing, and this creates it.
+                        If IsNothing(cDetImpRet) OrElse UBound(cDetImpRet, 3) < UBound(rDetImpRet, 2) Then
+                            ReDim Preserve cDetImpRet(500, 5, UBound(rDetImpRet, 2))
+                        End If
 
                         ' Copies all six fields of each entry into the current row's slice.
                         For x = 0 To UBound(rDetImpRet, 2)
@@ -378,7 +381,9 @@ Partial Public Class ucCotizador
 
                     If IsNothing(rDetImpTra) = False Then
                         ' Same resizing rule as cDetImpRet, using the entry count of rDetImpTra.
-                        ReDim Preserve cDetImpTra(500, 5, UBound(rDetImpTra, 2))
+                        If IsNothing(cDetImpTra) OrElse UBound(cDetImpTra, 3) < UBound(rDetImpTra, 2) Then
+                            ReDim Preserve cDetImpTra(500, 5, UBound(rDetImpTra, 2))
+                        End If
 
                         For x = 0 To UBound(rDetImpTra, 2)
                             cDetImpTra(cNumeroDeRenglon, 0, x) = rDetImpTra(0, x)
@@ -514,6 +519,10 @@ Partial Public Class ucCotizador
 
                 ' Clears items left from the previous product first.
                 cboPrecio.Items.Clear()
+
+                If IsNothing(ArrPrecios) = True Then
+                    Exit Sub
+                End If
 
                 ' Clamps a list number beyond the last column down to the last column: with
                 ' columns 0 to 3 and tbListaDePrecios at "5", rListaDePrecio becomes 3.
