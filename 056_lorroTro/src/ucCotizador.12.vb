@@ -81,7 +81,7 @@ Partial Public Class ucCotizador
                     If IsNothing(DetImpRet) Then
                         ReDim DetImpRet(5, 0)
                     Else
-                        ReDim Preserve DetImpRet(5, UBound(DetImpRet, 1) + 1)
+                        ReDim Preserve DetImpRet(5, UBound(DetImpRet, 2) + 1)
                     End If
                     DetImpRet(0, t) = cDetImpRet(cNumeroDeRenglon, 0, t)
                     DetImpRet(1, t) = cDetImpRet(cNumeroDeRenglon, 1, t)
@@ -104,7 +104,7 @@ Partial Public Class ucCotizador
                     If IsNothing(DetImpTra) Then
                         ReDim DetImpTra(5, 0)
                     Else
-                        ReDim Preserve DetImpTra(5, UBound(DetImpTra, 1) + 1)
+                        ReDim Preserve DetImpTra(5, UBound(DetImpTra, 2) + 1)
                     End If
                     DetImpTra(0, t) = cDetImpTra(cNumeroDeRenglon, 0, t)
                     DetImpTra(1, t) = cDetImpTra(cNumeroDeRenglon, 1, t)
