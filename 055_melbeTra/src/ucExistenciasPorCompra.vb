@@ -340,7 +340,7 @@ Public Class ucExistenciasPorCompra
         FechasActivadas = CBool(GetSetting("AVI7", "CEXC", "UFEC", CStr(0)))
         FechaDesde = GetSetting("AVI7", "CEXC", "FECD", CStr(Now.Date))
         FechaHasta = GetSetting("AVI7", "CEXC", "FECH", CStr(Now.Date))
-        ' Any exception in these steps, for example a stored date Date.Parse cannot read or a
+        ' Any exception in these steps, for example a stored date that is not day-month-year or a
         ' missing DGyCP, is swallowed. The steps after the failing one are not applied.
         Try
             LlenarComboAlmacenes()
@@ -371,8 +371,8 @@ Public Class ucExistenciasPorCompra
             ' reset to the current moment.
             If FechasActivadas Then
                 chbUsarFechas.Checked = True
-                dtpFechaDesde.Value = Date.Parse(FechaDesde)
-                dtpFechaHasta.Value = Date.Parse(FechaHasta)
+                dtpFechaDesde.Value = Date.ParseExact(CStr(FechaDesde), "dd-MM-yyyy", System.Globalization.CultureInfo.InvariantCulture)
+                dtpFechaHasta.Value = Date.ParseExact(CStr(FechaHasta), "dd-MM-yyyy", System.Globalization.CultureInfo.InvariantCulture)
             Else
                 chbUsarFechas.Checked = False
                 dtpFechaDesde.Value = Now
