@@ -191,7 +191,7 @@ Public Class ucBuscarP
         Else
             Me.chbVerFotografia.Text = "No"
         End If
-        SaveSetting("AVI7", "OLEDB", "BPMFotografias", Me.chbVerFotografia.CheckState)
+        SaveSetting("AVI7", "OLEDB", "DCFotografia", Me.chbVerFotografia.CheckState)
     End Sub
 
     Private Sub chbBuscarEnProducto_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbBuscarEnProducto.CheckedChanged
@@ -573,6 +573,8 @@ Public Class ucBuscarP
             End If
         Catch
             Me.pbFotografia.Image = Nothing
+        Finally
+            fDataReader.Close()
         End Try
 
     End Sub
