@@ -245,6 +245,7 @@ Partial Public Class ucCotizador
                 ' at step 2 for editing.
                 dgvCaja(6, cNumeroDeRenglon).Value = ""
                 dgvCaja(17, cNumeroDeRenglon).Value = ""
+                AcumulaCantidad(-cCantidad)
                 tbProcesoDeCaptura.Text = 2
                 tbCaptura.Text = cCantidad
                 oProcGenerales.SeleccionaElTexto(tbCaptura)
