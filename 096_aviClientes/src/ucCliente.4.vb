@@ -401,9 +401,8 @@ Partial Public Class ucCliente
             dtEstados.ImportRow(row)
         Next
         oProcGenerales.LlenarComboDS(cmbEstado, dtEstados, "Nombre", "Estado")
-        ' Expects at least one state for the selected country; with an empty list, index 0 is out
-        ' of range.
-        cmbEstado.SelectedIndex = 0
+        ' Index 0 can be selected only when the selected country has at least one state.
+        If dtEstados.Rows.Count > 0 Then cmbEstado.SelectedIndex = 0
 
     End Sub
 
@@ -420,8 +419,8 @@ Partial Public Class ucCliente
             dtMunicipios.ImportRow(row)
         Next
         oProcGenerales.LlenarComboDS(cmbMunicipio, dtMunicipios, "Descripcion", "Municipio")
-        ' Same rule: at least one municipality must exist for the selected country and state.
-        cmbMunicipio.SelectedIndex = 0
+        ' Same rule for the municipalities of the selected country and state.
+        If dtMunicipios.Rows.Count > 0 Then cmbMunicipio.SelectedIndex = 0
 
     End Sub
 
