@@ -81,6 +81,8 @@ Public Class Prueba096Clientes
                                                             Sesion.Salir(Caja(f, "tbRFC"))
                                                             Caja(f, "tbRegimenFiscal").Text = "612"
                                                             Caja(f, "tbLimiteDeCredito").Text = "15000"
+                                                            ' Baja California has no municipalities in the seeded catalogue.
+                                                            CType(Caja(f, "cmbEstado"), ComboBox).SelectedValue = "BCN"
                                                             CType(Caja(f, "cmbEstado"), ComboBox).SelectedValue = "JAL"
                                                             CType(Caja(f, "cmbMunicipio"), ComboBox).SelectedValue = "039"
                                                             MarcarLista(f, 2)
