@@ -426,6 +426,7 @@ Partial Public Class ucCaja
                 ' with cCantidad shown. Because column 6 is now blank, a later Esc in state 0
                 ' treats this row as incomplete and removes it.
                 dgvCaja.Item(17, cNumeroDeRenglon).Value = ""
+                AcumulaCantidad(-cCantidad)
                 tbProcesoDeCaptura.Text = 2
                 tbCaptura.Text = cCantidad
                 Call oProcGenerales.SeleccionaElTexto(tbCaptura)
