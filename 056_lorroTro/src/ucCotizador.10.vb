@@ -44,8 +44,8 @@ Partial Public Class ucCotizador
         Me.Cursor = Cursors.WaitCursor
 
         ' Capture controls, buttons and the grid are switched off while the lookup and any dialogs
-        ' run. Within this method, only the sub-product cancel paths switch the buttons and grid
-        ' back on.
+        ' run. Within this method, only the sub-product cancel paths and the refusal of a product
+        ' with no ClaveProdServ switch the buttons and grid back on.
         HabilitaControlesDeCotizacion(False)
         HabilitaBotonesYGrid(False)
 
@@ -144,11 +144,12 @@ Partial Public Class ucCotizador
         ' name passes this test.
         If Not TablaSeleccionada = Nothing Then
             ' A product without a tax-authority product key is rejected before any grid row is
-            ' touched. The method exits here with the cursor restored and focus back on the
-            ' capture box.
+            ' touched. The method exits here with the buttons, the grid and the cursor restored and
+            ' focus back on the capture box.
             If dsInformacion.Tables(TablaSeleccionada).Rows(0).Item("ClaveProdServ").ToString.Trim = "" Then
                 MsgBox("El producto aun no cuenta con una [Clave de Producto o Servicio] del catalogo [SATClaveProdServ]. Verifique la información en el catálogo de productos del sistema AVI7 e intentelo de nuevo.", MsgBoxStyle.Critical, "CLAVE DE PRODUCTO O SERVICIO NO ASIGNADO DESDE EL CATALOGO DEL SAT.")
                 tbCaptura.Focus()
+                HabilitaBotonesYGrid(True)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If
@@ -215,7 +216,7 @@ Partial Public Class ucCotizador
             Call MueveIdCompraDSeleccionadoAlGrid(dsInformacion.Tables(TablaSeleccionada).Rows(0).Item("IdCompraD").ToString.Trim, cNumeroDeRenglon, Me.dgvCaja, Me.cIdCompraD)
             Call MueveKitArmadoAlGrid(IIf(dsInformacion.Tables(TablaSeleccionada).Rows(0).Item("Kit armado"), 1, 0), cNumeroDeRenglon, Me.dgvCaja, Me.cKitArmado)
             Call MueveRequiereSPAlGrid(IIf(dsInformacion.Tables(TablaSeleccionada).Rows(0).Item("RequiereSubProducto"), 1, 0), cNumeroDeRenglon, Me.dgvCaja, Me.cRequiereSP)
-            Call MueveCantidadSPAlGrid(IIf(dsInformacion.Tables(TablaSeleccionada).Rows(0).Item("CantidadSubProductos"), 1, 0), cNumeroDeRenglon, Me.dgvCaja, Me.cCantidadSP)
+            Call MueveCantidadSPAlGrid(dsInformacion.Tables(TablaSeleccionada).Rows(0).Item("CantidadSubProductos"), cNumeroDeRenglon, Me.dgvCaja, Me.cCantidadSP)
             Call MueveProductoSobrePedidoAlGrid(IIf(dsInformacion.Tables(TablaSeleccionada).Rows(0).Item("ProductoSobrePedido"), 1, 0), cNumeroDeRenglon, Me.dgvCaja, Me.cProductoSobrePedido)
 
             ' Mode 0 always takes the catalog description. The other mode may let the user edit
