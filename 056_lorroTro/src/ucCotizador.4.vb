@@ -583,17 +583,16 @@ Partial Public Class ucCotizador
     End Sub
 
     Private Sub tbODC_GotFocus(sender As Object, e As EventArgs) Handles tbODC.GotFocus
-        ' The yellow background is applied to tbCaptura, the object passed in, not to tbODC.
-        oProcGenerales.PintaFondoDelObjeto(tbCaptura, Color.Yellow, pTecladoEnPantalla)
+        oProcGenerales.PintaFondoDelObjeto(tbODC, Color.Yellow, pTecladoEnPantalla)
 
         If pTecladoEnPantalla Then
             If UcTecladoAlfanumerico1.TecladoANEP Then
                 UcTecladoAlfanumerico1.CampoDestino = tbODC
 
-                ' The x offset is tbODC.Left + tbODC.Width - keyboard width, measured from tbODC's
-                ' own origin. For Left 300, Width 200 and a 600-wide keyboard, the keyboard starts
-                ' 100 pixels left of the field; y is just below the field.
-                Dim ctrlPosition As System.Drawing.Point = tbODC.PointToScreen(New System.Drawing.Point(tbODC.Left + tbODC.Width - UcTecladoAlfanumerico1.Width, tbODC.Height))
+                ' The x offset is tbODC.Width - keyboard width, measured from tbODC's own origin.
+                ' For Width 200 and a 600-wide keyboard, the keyboard starts 400 pixels left of the
+                ' field, so its right edge meets the field's; y is just below the field.
+                Dim ctrlPosition As System.Drawing.Point = tbODC.PointToScreen(New System.Drawing.Point(tbODC.Width - UcTecladoAlfanumerico1.Width, tbODC.Height))
                 Dim formPosition As System.Drawing.Point = Me.PointToClient(ctrlPosition)
                 UcTecladoAlfanumerico1.Location = formPosition
 
