@@ -172,7 +172,7 @@ Partial Public Class ucCotizador
                     ' A numeric column 6 on the last row means that row already got through the
                     ' price step, so only the typed text is cleared; otherwise the unfinished last
                     ' row is dropped along with its captured values.
-                    If IsNumeric(dgvCaja.Item(6, dgvCaja.Rows.Count - 1).Value) Then
+                    If dgvCaja.Rows.Count > 0 AndAlso IsNumeric(dgvCaja.Item(6, dgvCaja.Rows.Count - 1).Value) Then
                         tbCaptura.Text = ""
                         HabilitaBotonesYGrid(True)
                     Else
