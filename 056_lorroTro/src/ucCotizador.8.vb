@@ -62,10 +62,12 @@ Partial Public Class ucCotizador
         Application.DoEvents()
         ' =================================================================================================================
         ArrPrecios = Nothing
-        cDetImpRet = Nothing
-        cDetImpRetMN = Nothing
-        cDetImpTra = Nothing
-        cDetImpTraMN = Nothing
+        If IsNumeric(tbListaDePrecios.Text) OrElse ListaOriginal.Count > 0 Then
+            cDetImpRet = Nothing
+            cDetImpRetMN = Nothing
+            cDetImpTra = Nothing
+            cDetImpTraMN = Nothing
+        End If
         ' =================================================================================================================
         If IsNumeric(tbCliente.Text) Then
             iCliente = CInt(tbCliente.Text)
@@ -169,7 +171,7 @@ Partial Public Class ucCotizador
             Dim IdCompraDSel As Object = Nothing
             Dim dsPrecios As DataSet
             '  =================================================================================================================
-            For renglon = 0 To UBound(ArrGridCaja, 2)
+            For renglon = 0 To If(ArrGridCaja Is Nothing, -1, UBound(ArrGridCaja, 2))
                 ' Every output is reset on each row so that no amount from the previous line
                 ' carries over into this one.
                 iProducto = 0
@@ -288,7 +290,7 @@ Partial Public Class ucCotizador
                 MueveValorEnPuntosSeleccionadoAlGrid(ValorEnPuntosSel, dgvCaja.Rows.Count - 1, dgvCaja, cValorEnPuntos)
                 MuevePermitirFraccionesAlGrid(PermitirFraccion, dgvCaja.Rows.Count - 1, dgvCaja, cPermitirFracciones)
                 MueveIdCompraESeleccionadoAlGrid(IdCompraESel, dgvCaja.Rows.Count - 1, dgvCaja, cIdCompraE)
-                MueveIdCompraESeleccionadoAlGrid(IdCompraDSel, dgvCaja.Rows.Count - 1, dgvCaja, cIdCompraD)
+                MueveIdCompraDSeleccionadoAlGrid(IdCompraDSel, dgvCaja.Rows.Count - 1, dgvCaja, cIdCompraD)
                 ' Stores the row's tax-detail arrays by row index in cDetImpRet and cDetImpTra,
                 ' which were emptied at the top of the method.
                 MueveDetalleImpuestosRetenidosAlArray(DetalleImpRet, dgvCaja.Rows.Count - 1, cDetImpRet)
@@ -353,6 +355,7 @@ Partial Public Class ucCotizador
                         MueveIdDetalleAlGrid(cIdDetalle, dgvCaja.Rows.Count - 1, dgvCaja, cIdDetalle)
                     End If
                 End If
+                cDR.Close()
                 ' The temporary boxes were never added to the form, so they are disposed here on
                 ' every row.
                 tbIdC.Dispose()
@@ -504,6 +507,8 @@ Partial Public Class ucCotizador
                     MueveListaSeleccionadaAlGrid(iListaDePrecios, dgvCaja.Rows.Count - 1, dgvCaja, cListaDePrecios)
                     MueveValorEnPuntosSeleccionadoAlGrid(ValorEnPuntosSel, dgvCaja.Rows.Count - 1, dgvCaja, cValorEnPuntos)
                     MuevePermitirFraccionesAlGrid(PermitirFraccion, dgvCaja.Rows.Count - 1, dgvCaja, cPermitirFracciones)
+                    MueveIdCompraESeleccionadoAlGrid(IdCompraESel, dgvCaja.Rows.Count - 1, dgvCaja, cIdCompraE)
+                    MueveIdCompraDSeleccionadoAlGrid(IdCompraDSel, dgvCaja.Rows.Count - 1, dgvCaja, cIdCompraD)
                     ' The tax details are refilled by row index, as on the re-price path.
                     MueveDetalleImpuestosRetenidosAlArray(DetalleImpRet, dgvCaja.Rows.Count - 1, cDetImpRet)
                     MueveDetalleImpuestosTrasladadosAlArray(DetalleImpTra, dgvCaja.Rows.Count - 1, cDetImpTra)
@@ -553,6 +558,7 @@ Partial Public Class ucCotizador
                             tbIdCotizacion.Text = CStr(pIdCotizacionE)
                         End If
                     End If
+                    cDR.Close()
                     tbIdC.Dispose()
                     tbIdE.Dispose()
                 Next
