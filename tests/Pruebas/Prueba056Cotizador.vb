@@ -220,6 +220,26 @@ Public Class Prueba056Cotizador
     End Sub
 
     ''' <summary>
+    ''' A product's code typed in a new quotation and left with Esc before any line is captured: the
+    ''' capture is emptied and the quotation stays with no line.
+    ''' </summary>
+    <Fact>
+    Public Sub UnCodigoDejadoConEscAntesDelPrimerRenglonSeLimpia()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Sesion()
+            Try
+                Dim uc = Caja(AbrirCotizador(mdi), "UcCotizador1")
+                CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
+                Teclear(Caja(uc, "tbCaptura"), "QE1", ChrW(27))
+                Assert.Equal("", Caja(uc, "tbCaptura").Text)
+                Assert.Equal(0, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Count)
+            Finally
+                Cerrar(mdi)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A salesperson typed in a new quotation (his number and Enter) shows his name (sp_DatosVendedor,
     ''' through 089's BuscarInformacionDelVendedor), and the quotation of a product is written with him.
     ''' </summary>
