@@ -303,7 +303,7 @@ Public Class frmCatalogoGenerico1
             Me.Cursor = Cursors.WaitCursor
             Application.DoEvents()
 
-            Call AccionTeclaInicio()
+            Call AccionPaginaEspecifica()
 
             Me.Cursor = Cursors.Default
             Application.DoEvents()
@@ -991,6 +991,7 @@ Public Class frmCatalogoGenerico1
                 frmCapturaFamilia.Tag = Me.Tag
                 '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
                 frmCapturaFamilia.ShowDialog(Me)
+                frmCapturaFamilia.Dispose()
 
                 'Actualizamos los registros del grid    
                 Call AccionPaginaEspecifica()
@@ -1036,6 +1037,7 @@ Public Class frmCatalogoGenerico1
                     frmCapturaFamilia.Tag = Me.Tag
                     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
                     frmCapturaFamilia.ShowDialog(Me)
+                    frmCapturaFamilia.Dispose()
 
                     'Actualizamos los registros del grid    
                     Call AccionPaginaEspecifica()
@@ -1079,6 +1081,7 @@ Public Class frmCatalogoGenerico1
                     frmCapturaFamilia.Tag = Me.Tag
                     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
                     frmCapturaFamilia.ShowDialog(Me)
+                    frmCapturaFamilia.Dispose()
 
                     'Actualizamos los registros del grid    
                     Call AccionPaginaEspecifica()
@@ -1121,6 +1124,7 @@ Public Class frmCatalogoGenerico1
                     frmCapturaFamilia.Tag = Me.Tag
                     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
                     frmCapturaFamilia.ShowDialog(Me)
+                    frmCapturaFamilia.Dispose()
 
                     'Actualizamos los registros del grid    
                     Call AccionPaginaEspecifica()
