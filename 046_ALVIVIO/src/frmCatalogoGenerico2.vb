@@ -241,7 +241,7 @@ Public Class frmCatalogoGenerico2
 
             Me.Cursor = Cursors.WaitCursor
             Application.DoEvents()
-            AccionTeclaInicio()
+            AccionPaginaEspecifica()
             Me.Cursor = Cursors.Default
             Application.DoEvents()
         Else
