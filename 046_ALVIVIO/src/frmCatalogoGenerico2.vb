@@ -590,6 +590,7 @@ Public Class frmCatalogoGenerico2
                     ' ShowDialog blocks until the detail form closes, so the reload on the next
                     ' line always sees the finished change.
                     FormTab.ShowDialog(Me)
+                    FormTab.Dispose()
                     AccionPaginaEspecifica()
                 Case "vw_AVI024COT"
                     Dim FormTab As New frmCotizadores
@@ -605,6 +606,7 @@ Public Class frmCatalogoGenerico2
                     FormTab.WindowState = FormWindowState.Normal
                     FormTab.Tag = Me.Tag
                     FormTab.ShowDialog(Me)
+                    FormTab.Dispose()
                     AccionPaginaEspecifica()
             End Select
         End If
@@ -641,6 +643,7 @@ Public Class frmCatalogoGenerico2
                     FormTab.StartPosition = FormStartPosition.CenterParent
                     FormTab.Tag = Me.Tag
                     FormTab.ShowDialog(Me)
+                    FormTab.Dispose()
                     AccionPaginaEspecifica()
                 Case "vw_AVI024COT"
                     ' Same position for quote stations, where the second field is Cotizador.
@@ -658,6 +661,7 @@ Public Class frmCatalogoGenerico2
                     FormTab.WindowState = FormWindowState.Normal
                     FormTab.Tag = Me.Tag
                     FormTab.ShowDialog(Me)
+                    FormTab.Dispose()
                     AccionPaginaEspecifica()
             End Select
         End If
@@ -691,6 +695,7 @@ Public Class frmCatalogoGenerico2
                     FormTab.StartPosition = FormStartPosition.CenterParent
                     FormTab.Tag = Me.Tag
                     FormTab.ShowDialog(Me)
+                    FormTab.Dispose()
                     AccionPaginaEspecifica()
                 Case "vw_AVI024COT"
                     lRegistro = CInt(dgvRegistros.Item(1, gRenglon).Value)
@@ -707,6 +712,7 @@ Public Class frmCatalogoGenerico2
                     FormTab.WindowState = FormWindowState.Normal
                     FormTab.Tag = Me.Tag
                     FormTab.ShowDialog(Me)
+                    FormTab.Dispose()
                     AccionPaginaEspecifica()
             End Select
         End If
@@ -740,6 +746,7 @@ Public Class frmCatalogoGenerico2
                     FormTab.StartPosition = FormStartPosition.CenterParent
                     FormTab.Tag = Me.Tag
                     FormTab.ShowDialog(Me)
+                    FormTab.Dispose()
                     AccionPaginaEspecifica()
                 Case "vw_AVI024COT"
                     lRegistro = CInt(dgvRegistros.Item(1, gRenglon).Value)
@@ -756,6 +763,7 @@ Public Class frmCatalogoGenerico2
                     FormTab.WindowState = FormWindowState.Normal
                     FormTab.Tag = Me.Tag
                     FormTab.ShowDialog(Me)
+                    FormTab.Dispose()
                     AccionPaginaEspecifica()
             End Select
         End If
