@@ -313,7 +313,7 @@ Partial Public Class ucCapturaDeAbonos
     ''' Escape zeroes the total, sets the end code to CANCELADO and raises SalirDeAbonos so the host
     ''' can leave the capture.
     ''' </summary>
-    Private Sub frmCapturaDePago_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Friend Sub frmCapturaDePago_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim KeyAscii As Short = CShort(Asc(UCase(e.KeyChar)))
 
         If KeyAscii = ga_Columnas Then
