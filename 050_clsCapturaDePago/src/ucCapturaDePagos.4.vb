@@ -550,9 +550,9 @@ Partial Public Class ucCapturaDePagos
                 oConLaUltimaTdCPorMdA.Close()
 
                 ' The warning appears only on a user's change, not during a Cargando refill. It
-                ' shows pMonedaVenta together with the rate in pTdCSel.
+                ' shows the selected currency together with its rate in pTdCSel.
                 If Not Cargando Then
-                    MsgBox("Verifique el tipo de cambio si su venta sera en moneda extranjera." & vbNewLine & vbNewLine & "Moneda seleccionada [" & pMonedaVenta.Trim & "]. TipoDeCambio [" & Format(pTdCSel, "###,###,###,##0.00##") & "]", MsgBoxStyle.Exclamation, "PAGO EN MONEDA EXTRANJERA")
+                    MsgBox("Verifique el tipo de cambio si su venta sera en moneda extranjera." & vbNewLine & vbNewLine & "Moneda seleccionada [" & cmbMonedaD.SelectedValue.ToString.Trim & "]. TipoDeCambio [" & Format(pTdCSel, "###,###,###,##0.00##") & "]", MsgBoxStyle.Exclamation, "PAGO EN MONEDA EXTRANJERA")
                 End If
 
             End If
@@ -585,9 +585,15 @@ Partial Public Class ucCapturaDePagos
 
             Select Case cmbMetodoDePago.SelectedValue
                 Case "PUE"
-                    tcFormasDePago.SelectedTab = tpMonedaNacional
-                    tbImporteMN.Select()
-                    tbImporteMN.Focus()
+                    If pMonedaVenta = pMonedaNacional Then
+                        tcFormasDePago.SelectedTab = tpMonedaNacional
+                        tbImporteMN.Select()
+                        tbImporteMN.Focus()
+                    Else
+                        tcFormasDePago.SelectedTab = tpOtrasFormasDePago
+                        cmbFormaDePago.Select()
+                        cmbFormaDePago.Focus()
+                    End If
 
                     HabilitarCreditoLocal(False)
                 Case "PPD"
