@@ -111,7 +111,7 @@ Partial Public Class ucCapturaDeAbonos
                     'Si no se esta cargando, esto significa que el documento ya esta cargado en el grid. De lo contrario
                     'se dispara el evento para seleccionar una moneda o si cambia la forma de pago.
                     If Not Cargando Then
-                        MsgBox("Verifique el tipo de cambio si la compra fue en moneda extranjera." & vbNewLine & vbNewLine & "Moneda seleccionada [" & pMonedaCompra.Trim & "]. TipoDeCambio [" & Format(pTipoCambio, "###,###,###,##0.00##") & "]", MsgBoxStyle.Exclamation, "PAGO EN MONEDA EXTRANJERA")
+                        MsgBox("Verifique el tipo de cambio si la compra fue en moneda extranjera." & vbNewLine & vbNewLine & "Moneda seleccionada [" & cmbMonedaD.SelectedValue.ToString.Trim & "]. TipoDeCambio [" & Format(pTipoCambio, "###,###,###,##0.00##") & "]", MsgBoxStyle.Exclamation, "PAGO EN MONEDA EXTRANJERA")
                     End If
                 End If
             End If
