@@ -147,10 +147,10 @@ Partial Public Class ucCapturaDeAbonos
                     cMD = DINDC(4, Ciclo)
                     TC = DINDC(8, Ciclo)
 
-                    ' A note larger than the whole document covers the full document amount in one
-                    ' write and marks it paid.
+                    ' A note larger than the whole document covers the part of the document not yet
+                    ' covered in one write and marks it paid.
                     If USADO > ImporteDocumentoMN Then
-                        ImporteCubiertoMNL = ImporteDocumentoMN
+                        ImporteCubiertoMNL = ImporteDocumentoMN - ImporteCubiertoMN
                         Pagado = True
                     Else
                         'SubProceso
@@ -248,6 +248,7 @@ Partial Public Class ucCapturaDeAbonos
         Dim CertificadoSAT As Object = Nothing
         Dim NumeroDeCertificado As Object = Nothing
         Dim TZAAsignado As Object = Nothing
+        Dim CubiertoAlEntrar As Decimal = ImporteCubiertoMN
 
         For Ciclo As Integer = 0 To UBound(DIED, 2)
 
@@ -281,7 +282,7 @@ Partial Public Class ucCapturaDeAbonos
 
                     'Checamos si alcanza con el importe disponible del DP para liquidar el abono
                     If USADO > ImporteDocumentoMN Then
-                        ImporteCubiertoMNL = ImporteDocumentoMN
+                        ImporteCubiertoMNL = ImporteDocumentoMN - ImporteCubiertoMN
                         Pagado = True
                     Else
                         'SubProceso
@@ -328,7 +329,8 @@ Partial Public Class ucCapturaDeAbonos
 
                             ImporteCubiertoMN += ImporteCubiertoMNL
 
-                            ImporteUtilizadoMN = ImporteCubiertoMN
+                            ' Only what the documents pay here, not what the notes covered before.
+                            ImporteUtilizadoMN = ImporteCubiertoMN - CubiertoAlEntrar
 
                             If ImporteCubiertoMN >= ImporteDocumentoMN Then
                                 'RECALCULAMOS?
