@@ -115,21 +115,23 @@ Partial Public Class ucCapturaDePagos
         End If
 
         'verificando el grid de notas de credito
+        ' The grid is copied into pNotasDeCredito whenever it has rows: the ranking below reads
+        ' it, and so does the PUE path that applies the notes.
+        If dgvNotasDeCredito.Rows.Count > 0 Then
+            mdlProcesosGlobales.DefinirTablaNotasDeCredito(pNotasDeCredito)
+            For Each pRenglonNDC As DataGridViewRow In dgvNotasDeCredito.Rows
+                ' Each grid row maps cell by cell onto the first fifteen values of a table
+                ' row, and the two trailing zeros fill the last two. The call relies on the
+                ' table defined above having exactly that many columns.
+                pNotasDeCredito.Rows.Add(pRenglonNDC.Cells(0).Value, pRenglonNDC.Cells(1).Value, pRenglonNDC.Cells(2).Value, _
+                    pRenglonNDC.Cells(3).Value, pRenglonNDC.Cells(4).Value, pRenglonNDC.Cells(5).Value, _
+                    pRenglonNDC.Cells(6).Value, pRenglonNDC.Cells(7).Value, pRenglonNDC.Cells(8).Value, _
+                    pRenglonNDC.Cells(9).Value, pRenglonNDC.Cells(10).Value, pRenglonNDC.Cells(11).Value, _
+                    pRenglonNDC.Cells(12).Value, pRenglonNDC.Cells(13).Value, pRenglonNDC.Cells(14).Value, 0, 0)
+            Next
+        End If
         If CDec(pSumaDeNotasDeCredito) > CDec(vSaldoMayor) Then
-            ' The grid is copied into pNotasDeCredito only when the notes' sum beats the largest
-            ' amount so far. Otherwise the table stays new and empty.
             If dgvNotasDeCredito.Rows.Count > 0 Then
-                mdlProcesosGlobales.DefinirTablaNotasDeCredito(pNotasDeCredito)
-                For Each pRenglonNDC As DataGridViewRow In dgvNotasDeCredito.Rows
-                    ' Each grid row maps cell by cell onto the first fifteen values of a table
-                    ' row, and the two trailing zeros fill the last two. The call relies on the
-                    ' table defined above having exactly that many columns.
-                    pNotasDeCredito.Rows.Add(pRenglonNDC.Cells(0).Value, pRenglonNDC.Cells(1).Value, pRenglonNDC.Cells(2).Value, _
-                        pRenglonNDC.Cells(3).Value, pRenglonNDC.Cells(4).Value, pRenglonNDC.Cells(5).Value, _
-                        pRenglonNDC.Cells(6).Value, pRenglonNDC.Cells(7).Value, pRenglonNDC.Cells(8).Value, _
-                        pRenglonNDC.Cells(9).Value, pRenglonNDC.Cells(10).Value, pRenglonNDC.Cells(11).Value, _
-                        pRenglonNDC.Cells(12).Value, pRenglonNDC.Cells(13).Value, pRenglonNDC.Cells(14).Value, 0, 0)
-                Next
                 ' The single note with the highest ValorMN supplies the key, not the sum. With
                 ' notes of 300 and 200 (sum 500), the largest amount becomes 300 and that note's
                 ' FormaDePago becomes the key.
@@ -147,21 +149,24 @@ Partial Public Class ucCapturaDePagos
         End If
 
         'verificando el grid de documentos
+        ' As with the notes, the grid is copied whenever it has rows.
+        If dgvDocumentos.Rows.Count > 0 Then
+            mdlProcesosGlobales.DefinirTablaDocumentos(pDocumentos)
+            For Each pRenglonDOC As DataGridViewRow In dgvDocumentos.Rows
+                ' Seventeen grid cells followed by two zeros, matching the nineteen values a
+                ' document row takes here.
+                pDocumentos.Rows.Add(pRenglonDOC.Cells(0).Value, pRenglonDOC.Cells(1).Value, pRenglonDOC.Cells(2).Value, _
+                    pRenglonDOC.Cells(3).Value, pRenglonDOC.Cells(4).Value, pRenglonDOC.Cells(5).Value, _
+                    pRenglonDOC.Cells(6).Value, pRenglonDOC.Cells(7).Value, pRenglonDOC.Cells(8).Value, _
+                    pRenglonDOC.Cells(9).Value, pRenglonDOC.Cells(10).Value, pRenglonDOC.Cells(11).Value, _
+                    pRenglonDOC.Cells(12).Value, pRenglonDOC.Cells(13).Value, pRenglonDOC.Cells(14).Value, _
+                    pRenglonDOC.Cells(15).Value, pRenglonDOC.Cells(16).Value, 0, 0)
+            Next
+        End If
+        ' Same test as for the notes: the documents' sum must beat the largest amount found so
+        ' far before they are ranked.
         If CDec(pSumaDeDocumentos) > CDec(vSaldoMayor) Then
-            ' Same test as for the notes: the documents' sum must beat the largest amount found so
-            ' far before the grid is copied and ranked.
             If dgvDocumentos.Rows.Count > 0 Then
-                mdlProcesosGlobales.DefinirTablaDocumentos(pDocumentos)
-                For Each pRenglonDOC As DataGridViewRow In dgvDocumentos.Rows
-                    ' Seventeen grid cells followed by two zeros, matching the nineteen values a
-                    ' document row takes here.
-                    pDocumentos.Rows.Add(pRenglonDOC.Cells(0).Value, pRenglonDOC.Cells(1).Value, pRenglonDOC.Cells(2).Value, _
-                        pRenglonDOC.Cells(3).Value, pRenglonDOC.Cells(4).Value, pRenglonDOC.Cells(5).Value, _
-                        pRenglonDOC.Cells(6).Value, pRenglonDOC.Cells(7).Value, pRenglonDOC.Cells(8).Value, _
-                        pRenglonDOC.Cells(9).Value, pRenglonDOC.Cells(10).Value, pRenglonDOC.Cells(11).Value, _
-                        pRenglonDOC.Cells(12).Value, pRenglonDOC.Cells(13).Value, pRenglonDOC.Cells(14).Value, _
-                        pRenglonDOC.Cells(15).Value, pRenglonDOC.Cells(16).Value, 0, 0)
-                Next
                 ' As with the notes, the largest single MontoMN sets both the largest amount and
                 ' the key.
                 Dim pDocumentoMayor As Object = pDocumentos.AsEnumerable().OrderByDescending(Function(r As DataRow) CDec(r("MontoMN"))).FirstOrDefault()
@@ -297,16 +302,6 @@ Partial Public Class ucCapturaDePagos
             ' to return True ends the chain. For example, with notes and cash both present,
             ' ProcesarEfectivo is reached only if ProcesarNDC returns False.
             If CDec(pSumaDeNotasDeCredito) > 0 Then
-                If pNotasDeCredito.Columns.Count = 0 Then
-                    mdlProcesosGlobales.DefinirTablaNotasDeCredito(pNotasDeCredito)
-                    For Each pRenglonNDC As DataGridViewRow In dgvNotasDeCredito.Rows
-                        pNotasDeCredito.Rows.Add(pRenglonNDC.Cells(0).Value, pRenglonNDC.Cells(1).Value, pRenglonNDC.Cells(2).Value, _
-                            pRenglonNDC.Cells(3).Value, pRenglonNDC.Cells(4).Value, pRenglonNDC.Cells(5).Value, _
-                            pRenglonNDC.Cells(6).Value, pRenglonNDC.Cells(7).Value, pRenglonNDC.Cells(8).Value, _
-                            pRenglonNDC.Cells(9).Value, pRenglonNDC.Cells(10).Value, pRenglonNDC.Cells(11).Value, _
-                            pRenglonNDC.Cells(12).Value, pRenglonNDC.Cells(13).Value, pRenglonNDC.Cells(14).Value, 0, 0)
-                    Next
-                End If
                 pSeProceso = ProcesarNDC(pNotasDeCredito, _
                     pFormaDePago, pMetodoDePago, vValorAplicar, pValorAplicarMN, _
                     vValeTotal, pValeTotal, _
@@ -335,17 +330,6 @@ Partial Public Class ucCapturaDePagos
             If Not pSeProceso Then
                 If CDec(pSumaDeDocumentos) > 0 Then
                     'SOLO DOCUMENTOS
-                    If pDocumentos.Columns.Count = 0 Then
-                        mdlProcesosGlobales.DefinirTablaDocumentos(pDocumentos)
-                        For Each pRenglonDOC As DataGridViewRow In dgvDocumentos.Rows
-                            pDocumentos.Rows.Add(pRenglonDOC.Cells(0).Value, pRenglonDOC.Cells(1).Value, pRenglonDOC.Cells(2).Value, _
-                                pRenglonDOC.Cells(3).Value, pRenglonDOC.Cells(4).Value, pRenglonDOC.Cells(5).Value, _
-                                pRenglonDOC.Cells(6).Value, pRenglonDOC.Cells(7).Value, pRenglonDOC.Cells(8).Value, _
-                                pRenglonDOC.Cells(9).Value, pRenglonDOC.Cells(10).Value, pRenglonDOC.Cells(11).Value, _
-                                pRenglonDOC.Cells(12).Value, pRenglonDOC.Cells(13).Value, pRenglonDOC.Cells(14).Value, _
-                                pRenglonDOC.Cells(15).Value, pRenglonDOC.Cells(16).Value, 0, 0)
-                        Next
-                    End If
                     pSeProceso = ProcesarDOC(pDocumentos, pFormaDePago, pMetodoDePago, _
                         vValorAplicar, pValorAplicarMN, _
                         vValeTotal, pValeTotal, _
