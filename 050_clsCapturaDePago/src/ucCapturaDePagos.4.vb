@@ -585,15 +585,7 @@ Partial Public Class ucCapturaDePagos
 
             Select Case cmbMetodoDePago.SelectedValue
                 Case "PUE"
-                    If pMonedaVenta = pMonedaNacional Then
-                        tcFormasDePago.SelectedTab = tpMonedaNacional
-                        tbImporteMN.Select()
-                        tbImporteMN.Focus()
-                    Else
-                        tcFormasDePago.SelectedTab = tpOtrasFormasDePago
-                        cmbFormaDePago.Select()
-                        cmbFormaDePago.Focus()
-                    End If
+                    EnfocaLaFormaDePagoInicial()
 
                     HabilitarCreditoLocal(False)
                 Case "PPD"

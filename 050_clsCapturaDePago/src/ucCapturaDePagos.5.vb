@@ -333,8 +333,14 @@ Partial Public Class ucCapturaDePagos
         End If
         tcFormasDePago.TabPages.Add(tpNotasDeCredito)
         tcFormasDePago.TabPages.Add(tpOtrasFormasDePago)
-        ' Initial focus follows the tabs present: the cash amount box for national-currency sales,
-        ' otherwise the form-of-payment combo.
+        EnfocaLaFormaDePagoInicial()
+        tcFormasDePago.Refresh()
+    End Sub
+    ''' <summary>
+    ''' Initial focus follows the tabs present: the cash amount box for national-currency sales,
+    ''' otherwise the form-of-payment combo.
+    ''' </summary>
+    Private Sub EnfocaLaFormaDePagoInicial()
         If pMonedaVenta = pMonedaNacional Then
             tcFormasDePago.SelectedTab = tpMonedaNacional
             tbImporteMN.Select()
@@ -344,7 +350,6 @@ Partial Public Class ucCapturaDePagos
             cmbFormaDePago.Select()
             cmbFormaDePago.Focus()
         End If
-        tcFormasDePago.Refresh()
     End Sub
     ''' <summary>
     ''' Binds the combo boxes to the catalogue tables. The currency combo is bound only while it is
