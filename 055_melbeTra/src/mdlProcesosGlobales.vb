@@ -9,6 +9,19 @@ Module mdlProcesosGlobales
     Public oProcGenerales As New clsProcGenerales.clsProcGenerales
 
     ''' <summary>
+    ''' Closes and disposes the report a viewer shows, if any, so that a new one does not leave it
+    ''' behind.
+    ''' </summary>
+    Sub CerrarElReporteAnterior(ByVal Visor As CrystalDecisions.Windows.Forms.CrystalReportViewer)
+        Dim Anterior = TryCast(Visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        If Anterior IsNot Nothing Then
+            Visor.ReportSource = Nothing
+            Anterior.Close()
+            Anterior.Dispose()
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Stock by warehouse: warehouse and its name (shown only for every warehouse), product and
     ''' description, the pieces by movement and the link to the product's distributors.
     ''' </summary>

@@ -439,12 +439,8 @@ Public Class ucExistenciasPorAlmacen
         RPT.Load(lsNomRPT)
         RPT.Subreports("rptEncabezadoGV.rpt").SetDataSource(DS.Tables("Encabezado"))
         RPT.SetDataSource(DS.Tables("Productos"))
-        Dim RPTAnterior As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        CerrarElReporteAnterior(CrystalReportViewer1)
         CrystalReportViewer1.ReportSource = RPT
-        If RPTAnterior IsNot Nothing Then
-            RPTAnterior.Close()
-            RPTAnterior.Dispose()
-        End If
         CrystalReportViewer1.Show()
         CrystalReportViewer1.Visible = True
     End Sub

@@ -549,12 +549,7 @@ Public Class ucExistenciasPorCompra
             CodigoError = 10 : Return
         End If
         '' PREPARAR EL REPORTE
-        If TypeOf CrystalReportViewer1.ReportSource Is ReportDocument Then
-            Dim Anterior As ReportDocument = CType(CrystalReportViewer1.ReportSource, ReportDocument)
-            CrystalReportViewer1.ReportSource = Nothing
-            Anterior.Close()
-            Anterior.Dispose()
-        End If
+        CerrarElReporteAnterior(CrystalReportViewer1)
         If Not DS.Tables.Contains("Encabezado") OrElse Not DS.Tables.Contains("Compras") Then Return
         Dim OR1 As New ReportDocument
         ' The subreport named rptEncabezadoGV.rpt gets the header table, and the main report gets

@@ -344,12 +344,7 @@ Public Class ucExistenciasPorVenta
             Exit Sub
         End If
 
-        If TypeOf CrystalReportViewer1.ReportSource Is CrystalDecisions.CrystalReports.Engine.ReportDocument Then
-            Dim RptAnterior As CrystalDecisions.CrystalReports.Engine.ReportDocument = CType(CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
-            CrystalReportViewer1.ReportSource = Nothing
-            RptAnterior.Close()
-            RptAnterior.Dispose()
-        End If
+        CerrarElReporteAnterior(CrystalReportViewer1)
 
         If Not DS.Tables.Contains("Encabezado") OrElse Not DS.Tables.Contains("Ventas") Then
             MsgBox("No se ha encontrado informacion con los parametros especificados.", vbInformation, "SIN INFORMACION")
