@@ -288,7 +288,9 @@ Partial Public Class ucCaja
                         ' ReDim Preserve only resizes the last dimension, so entries already
                         ' stored for earlier rows survive while the tax dimension grows to this
                         ' line's tax count when needed.
-                        ReDim Preserve Me.cDetImpRet(500, 5, If(IsNothing(Me.cDetImpRet), UBound(cDetImpRet, 2), Math.Max(UBound(cDetImpRet, 2), UBound(Me.cDetImpRet, 3))))
+                        If IsNothing(Me.cDetImpRet) OrElse UBound(Me.cDetImpRet, 3) < UBound(cDetImpRet, 2) Then
+                            ReDim Preserve Me.cDetImpRet(500, 5, UBound(cDetImpRet, 2))
+                        End If
                         For rIndex = 0 To UBound(cDetImpRet, 2)
                             Me.cDetImpRet(cNumeroDeRenglon, 0, rIndex) = cDetImpRet(0, rIndex)
                             Me.cDetImpRet(cNumeroDeRenglon, 1, rIndex) = cDetImpRet(1, rIndex)
@@ -300,7 +302,9 @@ Partial Public Class ucCaja
                     End If
 
                     If Not IsNothing(cDetImpTra) Then
-                        ReDim Preserve Me.cDetImpTra(500, 5, If(IsNothing(Me.cDetImpTra), UBound(cDetImpTra, 2), Math.Max(UBound(cDetImpTra, 2), UBound(Me.cDetImpTra, 3))))
+                        If IsNothing(Me.cDetImpTra) OrElse UBound(Me.cDetImpTra, 3) < UBound(cDetImpTra, 2) Then
+                            ReDim Preserve Me.cDetImpTra(500, 5, UBound(cDetImpTra, 2))
+                        End If
                         For rIndex = 0 To UBound(cDetImpTra, 2)
                             Me.cDetImpTra(cNumeroDeRenglon, 0, rIndex) = cDetImpTra(0, rIndex)
                             Me.cDetImpTra(cNumeroDeRenglon, 1, rIndex) = cDetImpTra(1, rIndex)

@@ -74,7 +74,7 @@ Partial Public Class ucCaja
         '**VOLAR MATRIZ PRECIOS
         ArrPrecios = Nothing
         ' The tax detail arrays are indexed by grid row, and the grid is rebuilt from row 0, so
-        ' they are emptied and refilled row by row below.
+        ' they are emptied, when a list rebuilds the grid, and refilled row by row below.
         If IsNumeric(tbListaDePrecios.Text) OrElse Me.ListaOriginal.Count > 0 Then
             cDetImpRet = Nothing
             cDetImpRetMN = Nothing
