@@ -58,6 +58,7 @@ Partial Public Class ucCotizador
                 MsgBox("Error al actualizar generales de cotizacion. Error [" & resultado("Codigo de error").ToString.Trim & "]. Notifique al administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL ACTUALIZAR")
                 ' Leaving here skips the uv_ assignments, so after a failed save the previous
                 ' operation numbers stay in place.
+                resultado.Close()
                 Exit Sub
             End If
         End If
@@ -235,9 +236,9 @@ Partial Public Class ucCotizador
             ImporteDelDescuentoAplicado = par12 * 100 / ImporteTOT
             ImporteDelDescuentoAplicadoMN = par13 * 100 / ImporteTOTMN
             ' The line's new final amount is that share of the sale's final amount, so 25 percent
-            ' of 800 gives 200; the national figure applies the same share to ImporteVentaFinalMN.
+            ' of 800 gives 200; the national figure applies the national share to ImporteVentaFinalMN.
             par10 = ImporteVentaFinal * ImporteDelDescuentoAplicado / 100
-            par11 = ImporteVentaFinalMN * ImporteDelDescuentoAplicado / 100
+            par11 = ImporteVentaFinalMN * ImporteDelDescuentoAplicadoMN / 100
             ' The discount percent is derived from the new amount: 200 divided by par4 = 2 gives
             ' 100, which is 80 percent of par5 = 125, so par7 becomes 20. par4 and par5 must be
             ' nonzero.
@@ -314,6 +315,7 @@ Partial Public Class ucCotizador
                     MsgBox("Ha ocurrido un error al actualizar la informacion del impuesto del producto. Notifique al encargado de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR PRODUCTO")
                 End If
             End If
+            ConsPrecios.Close()
 
 
             ' The grid receives the new values as text with thousands separators and at least two
