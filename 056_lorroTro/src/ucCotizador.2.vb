@@ -382,6 +382,7 @@ Partial Public Class ucCotizador
                         pTdCSel = drDS.Item("ValorPromedio")
                     End If
                 End If
+                drDS.Close()
 
                 ' Shown whenever at least one currency is listed, whether or not a rate row was
                 ' found. The format uses thousands separators with two to six decimals, so 17.5
