@@ -217,7 +217,7 @@ Partial Public Class ucCotizador
 
                     ' The dialog writes "A" to tbSalir when accepted. Any other value skips
                     ' recalculation and saving, and the row is rewritten below with the values
-                    ' read at the start.
+                    ' read from it.
                     If oDescuento.tbSalir.Text = "A" Then
                         Dim RsCotizaciones As OleDb.OleDbDataReader = Nothing
                         ' Each value goes through a number-format string, so the discount is
@@ -299,6 +299,12 @@ Partial Public Class ucCotizador
                                     MsgBox("Ha ocurrido un error al actualizar la informacion del impuesto del producto. Notifique al encargado de sistemas.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR AL REGISTRAR PRODUCTO")
                             End Select
                         End If
+                        RsCotizaciones.Close()
+                    Else
+                        If IsNumeric(Me.dgvCaja(13, cNumeroDeRenglon).Value) Then oImpIVARet = Me.dgvCaja(13, cNumeroDeRenglon).Value
+                        If IsNumeric(Me.dgvCaja(14, cNumeroDeRenglon).Value) Then oImpIVARetMN = Me.dgvCaja(14, cNumeroDeRenglon).Value
+                        If IsNumeric(Me.dgvCaja(15, cNumeroDeRenglon).Value) Then oImpIVATra = Me.dgvCaja(15, cNumeroDeRenglon).Value
+                        If IsNumeric(Me.dgvCaja(16, cNumeroDeRenglon).Value) Then oImpIVATraMN = Me.dgvCaja(16, cNumeroDeRenglon).Value
                     End If
 
                     oDescuento.Dispose()
@@ -373,6 +379,7 @@ Partial Public Class ucCotizador
         End With
 
         Forma.Dispose()
+        Me.Cursor = Cursors.Default
 
         ' Focus returns to the capture box if visible, else to the price list, so the user can
         ' keep entering lines.
