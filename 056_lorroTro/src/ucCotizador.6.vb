@@ -417,6 +417,7 @@ Partial Public Class ucCotizador
                     RsCte.Read()
                     If RsCte("Resultado") = "NOK" Then
                         MsgBox("Ha ocurrido un error al actualizar la informacion del cliente en la venta. Notifique al encargado de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR CLIENTE")
+                        RsCte.Close()
                         Exit Sub
                     End If
                 End If
@@ -456,6 +457,7 @@ Partial Public Class ucCotizador
                 MsgBox("Ocurrio un error al borrar el registro original del producto en la base de datos. Notifique al encargado del sistema.", MsgBoxStyle.Critical, "ERROR AL BORRAR PRODUCTO DETALLE DE BASE DE DATOS")
             End If
         End If
+        RsDet.Close()
     End Sub
 
 End Class
