@@ -194,6 +194,7 @@ Partial Public Class ucCotizador
                             MsgBox("Codigo de error: [" & CodigoError.Trim & "]. Mensaje de error: [" & MensajeError & "]", vbOKOnly + vbCritical, "ERROR AL GENERAR TIMBRE DE TRASLADO")
                             '28oct2022 no dejar que se genere el traslado en cotizacion en caso de error
                             GenerarCotizacionT(Application.StartupPath, CInt(tbIdCotizacion.Text))
+                            vSeleccionDeCotizacion.Dispose()
                             Exit Function
 
                         End If
@@ -204,6 +205,7 @@ Partial Public Class ucCotizador
                     btnImprimirClick = 3
             End Select
         End With
+        vSeleccionDeCotizacion.Dispose()
 
         Me.Cursor = Cursors.Default
     End Function
