@@ -19,7 +19,7 @@ Partial Public Class ucCotizador
 
         Dim rPedidosRegistrados As OleDbDataReader = BuscarInformacionDeCotizacion(pBaseDeDatos, pServidor, CotizacionRegistrada)
 
-        ' When the id has no header row, the buttons are left as they were and only the cursor is
+        ' When the id has no header row, the buttons are left as they were and the cursor is
         ' restored.
         If rPedidosRegistrados.HasRows = True Then
 
@@ -69,6 +69,8 @@ Partial Public Class ucCotizador
             btnCancelar.Enabled = True
 
         End If
+
+        rPedidosRegistrados.Close()
 
         Me.Cursor = Cursors.Default
 
