@@ -25,9 +25,9 @@ Partial Public Class ucCotizador
                 ' anywhere whose text equals IdDetalle decides the row.
                 For Each rngVenta As DataGridViewRow In dgvCaja.Rows
                     For Each celda As DataGridViewCell In rngVenta.Cells
-                        ' The cell value is compared as text. A cell whose Value is Nothing throws
-                        ' here, which sends control to the Catch.
-                        If celda.Value.ToString = linea("IdDetalle") Then
+                        ' The cell value is compared as text. A cell whose Value is Nothing is
+                        ' passed over.
+                        If celda.Value IsNot Nothing AndAlso celda.Value.ToString = linea("IdDetalle").ToString Then
                             indice = rngVenta.Index
                             Localizo = True
                         End If
@@ -290,6 +290,7 @@ Partial Public Class ucCotizador
                 pbFotografiaProducto.Image = Nothing
             End If
         End If
+        OleDbDR.Close()
 
     End Sub
     ''' <summary>
