@@ -146,7 +146,7 @@ Public Class frmFormaDePago
 
     Public ReadOnly Property APagarCada As Integer
         Get
-            Return pAPagarCada
+            Return pAPC
         End Get
     End Property
 
@@ -246,7 +246,7 @@ Public Class frmFormaDePago
                 ' Under PUE the whole total counts as paid and the credit fields are zeroed.
                 pTotalPagado = mTotalAPagar
                 pCredito = 0
-                pSaldo = mSaldo
+                pSaldo = 0
                 pAbonos = 0
                 pAPagarCada = ""
                 pAPC = 0
@@ -556,7 +556,7 @@ Public Class frmFormaDePago
             pImporteProgramado = ACredito - (pANExactos * NumeroDePagos)
             dgvPagos.Rows.Clear()
         Else
-            For RowIndex As Integer = 0 To Grid.Rows.Count - 1
+            For RowIndex As Integer = Grid.Rows.Count - 1 To 0 Step -1
                 If IsNumeric(Grid.Item(6, RowIndex).Value) Then                                             ' Celda de importe a abonar
                     If Grid.Item(6, RowIndex).Value = 0 Then
                         Grid.Rows.RemoveAt(RowIndex)                                                        ' Pagos que aun no se abonan, se borraran
