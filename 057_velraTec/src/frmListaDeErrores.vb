@@ -8,15 +8,17 @@ Public Class frmListaDeErrores
         textoImprimir = rtbListaDeErrores.Text
         posicionActual = 0
 
-        Dim printDocument As New PrintDocument()
-        AddHandler printDocument.PrintPage, AddressOf PrintPageHandler
+        Using printDocument As New PrintDocument()
+            AddHandler printDocument.PrintPage, AddressOf PrintPageHandler
 
-        Dim printDialog As New PrintDialog()
-        printDialog.Document = printDocument
+            Using printDialog As New PrintDialog()
+                printDialog.Document = printDocument
 
-        If printDialog.ShowDialog() = DialogResult.OK Then
-            printDocument.Print()
-        End If
+                If printDialog.ShowDialog() = DialogResult.OK Then
+                    printDocument.Print()
+                End If
+            End Using
+        End Using
     End Sub
 
     ''' <summary>
@@ -24,25 +26,26 @@ Public Class frmListaDeErrores
     ''' calls.
     ''' </summary>
     Private Sub PrintPageHandler(sender As Object, e As PrintPageEventArgs)
-        Dim font As New Font("Arial", 12)
-        Dim printArea As RectangleF = e.MarginBounds
+        Using font As New Font("Arial", 12)
+            Dim printArea As RectangleF = e.MarginBounds
 
-        Dim textoRestante As String = textoImprimir.Substring(posicionActual)
+            Dim textoRestante As String = textoImprimir.Substring(posicionActual)
 
-        ' Medir el texto que cabe en la página actual
-        Dim caracteresAImprimir As Integer
-        Dim lineasAImprimir As Integer
-        ' Uses the same format as DrawString below, so the fitted character count matches what is
-        ' drawn.
-        e.Graphics.MeasureString(textoRestante, font, printArea.Size, StringFormat.GenericTypographic, caracteresAImprimir, lineasAImprimir)
+            ' Medir el texto que cabe en la página actual
+            Dim caracteresAImprimir As Integer
+            Dim lineasAImprimir As Integer
+            ' Uses the same format as DrawString below, so the fitted character count matches what
+            ' is drawn.
+            e.Graphics.MeasureString(textoRestante, font, printArea.Size, StringFormat.GenericTypographic, caracteresAImprimir, lineasAImprimir)
 
-        ' Imprimir el texto que cabe en la página actual
-        e.Graphics.DrawString(textoRestante.Substring(0, caracteresAImprimir), font, Brushes.Black, printArea, StringFormat.GenericTypographic)
+            ' Imprimir el texto que cabe en la página actual
+            e.Graphics.DrawString(textoRestante.Substring(0, caracteresAImprimir), font, Brushes.Black, printArea, StringFormat.GenericTypographic)
 
-        ' Actualizar la posición actual del texto
-        posicionActual += caracteresAImprimir
+            ' Actualizar la posición actual del texto
+            posicionActual += caracteresAImprimir
 
-        ' Verificar si hay más texto por imprimir
-        e.HasMorePages = (posicionActual < textoImprimir.Length)
+            ' Verificar si hay más texto por imprimir
+            e.HasMorePages = (posicionActual < textoImprimir.Length)
+        End Using
     End Sub
 End Class
