@@ -10,7 +10,7 @@ Public Class frmProgressBar
     Private Sub frmProgressBar_Load(sender As Object, e As EventArgs) Handles Me.Load
         pbAvance.Minimum = pValorMinimo
         pbAvance.Maximum = pValorMaximo
-        pbAvance.Value = pValor
+        pbAvance.Value = Math.Max(pValor, pbAvance.Minimum)
 
         lblProcesados.Text = pValorMinimo : lblProcesados.Refresh()
         lblProcesar.Text = pValorMaximo : lblProcesar.Refresh()
