@@ -18,6 +18,7 @@ Public Module mdlProcesosGenerales
         Else
             MsgBox("No se ha encontrado el registro del proveedor especificado.", MsgBoxStyle.Exclamation, "PROVEEDOR")
         End If
+        dr.Close()
 
         Return Resultado
 
@@ -136,6 +137,7 @@ Public Module mdlProcesosGenerales
             DsTDC.Tables.Add("TDC")
             DsTDC.Tables("TDC").Load(dr)
         End If
+        dr.Close()
 
         If DsTDC.Tables.Contains("TDC") AndAlso DsTDC.Tables("TDC").Rows.Count > 0 Then
             ' Items are appended, so existing combo entries remain.
