@@ -55,14 +55,14 @@ Partial Public Class ucCompra
                 Else
                     ReDim Preserve Impuestos(UBound(Impuestos, 1), UBound(Impuestos, 2) + 1)
                 End If
-                Impuestos(0, UBound(Impuestos, 2)) = WithholdingTaxGrid(0, WithholdingTaxGrid.Rows.Count - 1).Value
-                Impuestos(1, UBound(Impuestos, 2)) = WithholdingTaxGrid(1, WithholdingTaxGrid.Rows.Count - 1).Value
-                Impuestos(2, UBound(Impuestos, 2)) = WithholdingTaxGrid(2, WithholdingTaxGrid.Rows.Count - 1).Value
-                Impuestos(3, UBound(Impuestos, 2)) = WithholdingTaxGrid(3, WithholdingTaxGrid.Rows.Count - 1).Value
-                Impuestos(4, UBound(Impuestos, 2)) = WithholdingTaxGrid(4, WithholdingTaxGrid.Rows.Count - 1).Value
-                Impuestos(5, UBound(Impuestos, 2)) = WithholdingTaxGrid(5, WithholdingTaxGrid.Rows.Count - 1).Value
-                Impuestos(6, UBound(Impuestos, 2)) = WithholdingTaxGrid(6, WithholdingTaxGrid.Rows.Count - 1).Value
-                Impuestos(7, UBound(Impuestos, 2)) = WithholdingTaxGrid(7, WithholdingTaxGrid.Rows.Count - 1).Value
+                Impuestos(0, UBound(Impuestos, 2)) = WithholdingTaxGrid(0, Reg.Index).Value
+                Impuestos(1, UBound(Impuestos, 2)) = WithholdingTaxGrid(1, Reg.Index).Value
+                Impuestos(2, UBound(Impuestos, 2)) = WithholdingTaxGrid(2, Reg.Index).Value
+                Impuestos(3, UBound(Impuestos, 2)) = WithholdingTaxGrid(3, Reg.Index).Value
+                Impuestos(4, UBound(Impuestos, 2)) = WithholdingTaxGrid(4, Reg.Index).Value
+                Impuestos(5, UBound(Impuestos, 2)) = WithholdingTaxGrid(5, Reg.Index).Value
+                Impuestos(6, UBound(Impuestos, 2)) = WithholdingTaxGrid(6, Reg.Index).Value
+                Impuestos(7, UBound(Impuestos, 2)) = WithholdingTaxGrid(7, Reg.Index).Value
             End If
         Next
 
@@ -74,14 +74,14 @@ Partial Public Class ucCompra
                 Else
                     ReDim Preserve ImpuestosT(UBound(ImpuestosT, 1), UBound(ImpuestosT, 2) + 1)
                 End If
-                ImpuestosT(0, UBound(ImpuestosT, 2)) = TransferredTaxGrid(0, TransferredTaxGrid.Rows.Count - 1).Value
-                ImpuestosT(1, UBound(ImpuestosT, 2)) = TransferredTaxGrid(1, TransferredTaxGrid.Rows.Count - 1).Value
-                ImpuestosT(2, UBound(ImpuestosT, 2)) = TransferredTaxGrid(2, TransferredTaxGrid.Rows.Count - 1).Value
-                ImpuestosT(3, UBound(ImpuestosT, 2)) = TransferredTaxGrid(3, TransferredTaxGrid.Rows.Count - 1).Value
-                ImpuestosT(4, UBound(ImpuestosT, 2)) = TransferredTaxGrid(4, TransferredTaxGrid.Rows.Count - 1).Value
-                ImpuestosT(5, UBound(ImpuestosT, 2)) = TransferredTaxGrid(5, TransferredTaxGrid.Rows.Count - 1).Value
-                ImpuestosT(6, UBound(ImpuestosT, 2)) = TransferredTaxGrid(6, TransferredTaxGrid.Rows.Count - 1).Value
-                ImpuestosT(7, UBound(ImpuestosT, 2)) = TransferredTaxGrid(7, TransferredTaxGrid.Rows.Count - 1).Value
+                ImpuestosT(0, UBound(ImpuestosT, 2)) = TransferredTaxGrid(0, Reg.Index).Value
+                ImpuestosT(1, UBound(ImpuestosT, 2)) = TransferredTaxGrid(1, Reg.Index).Value
+                ImpuestosT(2, UBound(ImpuestosT, 2)) = TransferredTaxGrid(2, Reg.Index).Value
+                ImpuestosT(3, UBound(ImpuestosT, 2)) = TransferredTaxGrid(3, Reg.Index).Value
+                ImpuestosT(4, UBound(ImpuestosT, 2)) = TransferredTaxGrid(4, Reg.Index).Value
+                ImpuestosT(5, UBound(ImpuestosT, 2)) = TransferredTaxGrid(5, Reg.Index).Value
+                ImpuestosT(6, UBound(ImpuestosT, 2)) = TransferredTaxGrid(6, Reg.Index).Value
+                ImpuestosT(7, UBound(ImpuestosT, 2)) = TransferredTaxGrid(7, Reg.Index).Value
             End If
         Next
 
@@ -243,6 +243,7 @@ Partial Public Class ucCompra
 
         End If
 
+        ffrmProd.Dispose()
         ffrmProd = Nothing
 
         btnAgregarProducto.Focus()
