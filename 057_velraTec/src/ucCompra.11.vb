@@ -39,8 +39,10 @@ Partial Public Class ucCompra
             tbTipoCambio.Text = Format(rwCompraE("TipoCambio"), "###,###,###,##0.00####")
         Else
             chbMonedaNacional.Checked = False
+            tbMonedaNacional.Text = ""
             tbMonedaNacional.Visible = False
             cmbMoneda.SelectedValue = rwCompraE("Moneda")
+            cmbMoneda.Enabled = True
             cmbMoneda.Visible = True
             tbTipoCambio.Text = Format(rwCompraE("TipoCambio"), "###,###,###,##0.00####")
         End If
