@@ -329,8 +329,8 @@ Partial Public Class ucCompra
                 ' For invoices only the number box is required, so the series box may be empty.
                 If tbNFactura.Text.Trim.Length = 0 Then
                     MsgBox("Debe especificar la serie y número de FACTURA que ampara la compra.", vbCritical, "DOCUMENTO")
-                    tbSFactura.Select()
-                    tbSFactura.Focus()
+                    tbNFactura.Select()
+                    tbNFactura.Focus()
                     Resultado = False
                     Exit Sub
                 End If
@@ -470,7 +470,7 @@ Partial Public Class ucCompra
         Else
             ' When the presentation cell holds a name instead of a number, the quantity comes from
             ' the PRE row whose Descripcion matches. With no match it stays 0.
-            Dim FilasEncontradas() As DataRow = pDGyCP.Tables("PRE").Select("Descripcion = '" & dgvProductos.Rows(Renglon).Cells(5).Value & "'")
+            Dim FilasEncontradas() As DataRow = pDGyCP.Tables("PRE").Select("Descripcion = '" & Convert.ToString(dgvProductos.Rows(Renglon).Cells(5).Value).Replace("'", "''") & "'")
             If FilasEncontradas.Length > 0 Then
                 CantXPres = FilasEncontradas(0)("Presentacion")
             End If
@@ -523,8 +523,10 @@ Partial Public Class ucCompra
             dr.Read()
             If dr("Resultado") = "NOK" Then
                 MsgBox("Ocurrio un error al registrar producto: " & dgvProductos.Rows(Renglon).Cells(3).Value & ". Notifiquelo a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISRAR PRODUCTO")
+                Resultado = False
             End If
         End If
+        dr.Close()
         Return Resultado
 
     End Function
