@@ -54,10 +54,11 @@ Partial Public Class ucCompra
          dtrDatosGenerales.Read()
          If dtrDatosGenerales.Item("Resultado") = "NOK" Then
             MsgBox("Ocurrio un error al registrar producto: " & dr.Item("Producto") & ". Notifiquelo a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISRAR PRODUCTO")
+            EstadoDelCambio = False
          End If
       End If
-      ' EstadoDelCambio is never set to False here, so this returns True even after an NOK reply.
-      ' The message box is the only failure signal.
+      dtrDatosGenerales.Close()
+      ' An NOK reply shows a message box and returns False.
       Return EstadoDelCambio
    End Function
    Private Function ActualizarRegistroImpuestosDetalle(ByVal IdCompraE As Integer, ByVal Base As Decimal, ByVal Moneda As Object, ByVal TipoCambio As Decimal, ByVal ArrImpTra(,) As Object) As Boolean
@@ -95,6 +96,7 @@ Partial Public Class ucCompra
          MsgBox("Ha ocurrido un error al actualizar los datos del producto para esa lista de precios. [No se obtuvo respuesta]", MsgBoxStyle.Critical, "ERROR AL ACTUALIZAR INFORMACION")
          EstadoDelCambio = False
       End If
+      drProductoLDP.Close()
       Return EstadoDelCambio
    End Function
    Private Function BorrarCompra() As Boolean
@@ -113,6 +115,7 @@ Partial Public Class ucCompra
             EstadoDelCambio = False
          End If
       End If
+      drMantCompras.Close()
       Return EstadoDelCambio
    End Function
    Private Function BuscarProducto(ByRef IdCompraE As Integer, ByRef IdCompraD As Integer, Optional ByVal CampoDeBusqueda As Object = "Descripcion") As Object
@@ -159,6 +162,7 @@ Partial Public Class ucCompra
       Else
          MsgBox("No se ha encontrado el registro del producto especificado.", MsgBoxStyle.Exclamation, "EXISTENCIAS")
       End If
+      drExis.Close()
       Return Existencia
    End Function
    Private Sub MoverInformacionCXPAPantalla(ByVal dsCompra As DataSet)
