@@ -77,11 +77,11 @@ Partial Public Class ucCompra
                 End If
             End If
         End If
-        ' This runs even when the header update is skipped through ViaXML or answered "NOK", and
-        ' its result is not checked. The amount owed is the supplied total minus the advance: a
+        ' This runs when the header update succeeds or is skipped through ViaXML, and its result
+        ' becomes the function's result. The amount owed is the supplied total minus the advance: a
         ' total of 1,160 with an advance of 160 sends 1,000. When PZO is 0, PDT and APD arrive as
         ' Nothing and become 0 and Date.MinValue in the typed parameters.
-        ModificarCuentaPorPagar(viIdCompraE, MDP, FDP, ANT, viTotalSurtido - ANT, PZO, PDT, APD)
+        If vRetorno Then vRetorno = ModificarCuentaPorPagar(viIdCompraE, MDP, FDP, ANT, viTotalSurtido - ANT, PZO, PDT, APD)
         Return vRetorno
     End Function
 
@@ -162,6 +162,7 @@ Partial Public Class ucCompra
                 Next
             Else
                 MsgBox("Ocurrio un error al registrar producto: " & dgvProductos.Rows(Renglon).Cells(3).Value & ". Notifiquelo a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISRAR PRODUCTO")
+                vRetorno = False
             End If
         End If
         Return vRetorno
