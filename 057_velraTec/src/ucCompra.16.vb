@@ -97,6 +97,7 @@ Partial Public Class ucCompra
 				MsgBox("Ocurrio un error al registrar la compra. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR COMPRA (E)")
 			End If
 		End If
+		rsResultado.Close()
 
 		Return (Resultado)
 
@@ -123,6 +124,7 @@ Partial Public Class ucCompra
 			rsResultado.Read()
 			Resultado = rsResultado("IdCompraD")
 		End If
+		rsResultado.Close()
 
 		Return (Resultado)
 
@@ -169,6 +171,7 @@ Partial Public Class ucCompra
 				Resultado = False
 			End If
 		End If
+		If rsResultado IsNot Nothing Then rsResultado.Close()
 
 		Return (Resultado)
 
@@ -196,6 +199,7 @@ Partial Public Class ucCompra
 				Resultado = 1
 			End If
 		End If
+		rsResultado.Close()
 
 		Return (Resultado)
 
