@@ -263,6 +263,7 @@ Partial Public Class ucCompra
 
         End If
 
+        frmCapProd.Dispose()
         frmCapProd = Nothing
         btnAgregarProducto.Focus()
 
@@ -374,7 +375,7 @@ Partial Public Class ucCompra
                 APartirDe = .APartirDe
                 CalendarioDePagos = .CalendarioDePagos
 
-                If DatosDelMDP = "PPD" Then
+                If DatosDelMDPClave = "PPD" Then
                     tbAnticipoDelPago.Text = Format(Anticipo, "###,###,###,##0.00")
                     tbCreditoPor.Text = Format(Credito, "###,###,###,##0.00")
                     tbAbonos.Text = Abonos
