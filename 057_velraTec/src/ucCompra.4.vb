@@ -134,7 +134,7 @@ Partial Public Class ucCompra
             ' Selecting index 0 raises cmbMoneda_SelectedIndexChanged, which may reset
             ' tbTipoCambio to "1.00"; the rate text is written further down, after that handler
             ' has run.
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
             tbMonedaNacional.Visible = False
 
             If cmbMoneda.Items.Count > 0 Then
@@ -178,6 +178,7 @@ Partial Public Class ucCompra
                     End If
 
                 End If ' dr.HasRows = True
+                dr.Close()
 
                 If pProcesoDeOperacion = 2 Or pProcesoDeOperacion = 3 Then
 
@@ -334,11 +335,11 @@ Partial Public Class ucCompra
         If IsNumeric(tbPorcDescuento.Text) Then poPorcentaje = tbPorcDescuento.Text
         If IsNumeric(tbDescuentoMN.Text) Then poDescuentoMN = tbDescuentoMN.Text
 
-        CalculaPorcentajeDescuento(poTotalSur, poPorcentaje, poDescuentoNum)
+        CalculaPorcentajeDescuento(poTotalSur, poPorcentaje, poDescuentoMN)
 
         tbPorcDescuento.Text = Format(poPorcentaje, "###,###,###,##0.00##")
         ' Converts back to document currency, e.g. 1,750 / 17.5 = 100.
-        tbDescuento.Text = Format(poDescuentoMN / poTdCSel, "###,###,###,##0.00####")
+        If poTdCSel <> 0 Then tbDescuento.Text = Format(poDescuentoMN / poTdCSel, "###,###,###,##0.00####")
 
         CalcularTotalCompra()
 
