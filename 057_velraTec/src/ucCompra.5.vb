@@ -30,6 +30,7 @@ Partial Public Class ucCompra
 #End Region
 
 #Region "Definicion de variables Globales"
+    Private IdProveedorMostrado As Integer = 0
 
 #End Region
 
@@ -78,7 +79,7 @@ Partial Public Class ucCompra
             ElseIf FactorDeConversion = 1 Then '----> (1)
                 ConvertirMEaMN("=", FactorDeConversion)
                 MostrarTotalesME(False)
-            ElseIf FactorDeConversion < 1 Then '----> (1)
+            ElseIf FactorDeConversion > 0 AndAlso FactorDeConversion < 1 Then '----> (1)
                 ConvertirMEaMN("*", FactorDeConversion)
                 MostrarTotalesME(True)
             End If
@@ -96,13 +97,14 @@ Partial Public Class ucCompra
                 IdProveedor = CInt(tbProveedor.Text)
             End If
 
-            ' The name is fetched only while the name box is empty, so a name already shown is
-            ' kept even if the supplier number changes.
-            If tbNombreProveedor.Text.Trim.Length = 0 Then
+            ' The name is fetched while the name box is empty or the supplier number differs
+            ' from the one last looked up.
+            If tbNombreProveedor.Text.Trim.Length = 0 OrElse IdProveedor <> IdProveedorMostrado Then
 
                 ' A number of zero or less clears the name without querying the database.
                 If IdProveedor > 0 Then
                     tbNombreProveedor.Text = BuscarNombreDelProveedor(pBaseDeDatos, pServidor, IdProveedor, RFC, RegimenFiscal, PersonaFoM)
+                    IdProveedorMostrado = IdProveedor
                 Else
                     tbNombreProveedor.Text = ""
                 End If
@@ -336,7 +338,7 @@ Partial Public Class ucCompra
             ' record.
             If MsgBox("El registro de la REMISION/NOTA/FACTURA Numero " & "[" & pIdCompraE.ToString.Trim & "]" & " será borrado de la base de datos. Desea continuar..?",
                       MsgBoxStyle.YesNo Or
-                      MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "ELIMINAR REGISTRO") = MsgBoxResult.Yes Then
+                      MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "ELIMINAR REGISTRO") = MsgBoxResult.Yes Then
 
                 If BorrarCompra() = True Then
                     MsgBox("El registro ha sido eliminado correctamente.", MsgBoxStyle.Information, "PROCESO TERMINADO")
