@@ -71,6 +71,7 @@ Partial Public Class ucCompra
             Dim objHojaCosteoOrigen As Microsoft.Office.Interop.Excel.Worksheet = Nothing
             Dim rngCelda As Microsoft.Office.Interop.Excel.Range = Nothing
             objApp_EXCEL = New Microsoft.Office.Interop.Excel.Application
+            Try
 
             Try
                 objLibro = objApp_EXCEL.Workbooks.Open(lstrArchOrigenCosteo)
@@ -121,6 +122,7 @@ Partial Public Class ucCompra
                             MsgBox("No se ha encontrado el ALMACEN especificado. Verifique.", MsgBoxStyle.Critical, "ALMACEN DE INVENTARIO")
                             lRetVal = False
                         End If
+                        dr.Close()
                     End If
                 End If
 
@@ -128,7 +130,7 @@ Partial Public Class ucCompra
                     ' Cell C3 holds the bay, looked up within warehouse ALM.
                     rngCelda = objHojaCosteoOrigen.Cells(3, 3)
                     If IsNothing(rngCelda.Value()) Then
-                        ALM = 0
+                        NAV = 0
                         MsgBox("No se ha encontrado la NAVE especificada. Verifique.", MsgBoxStyle.Critical, "NAVE DE INVENTARIO")
                         lRetVal = False
                     Else
@@ -146,6 +148,7 @@ Partial Public Class ucCompra
                                 MsgBox("No se ha encontrado la NAVE especificada. Verifique.", MsgBoxStyle.Critical, "NAVE DE INVENTARIO")
                                 lRetVal = False
                             End If
+                            dr.Close()
                         End If
                     End If
                 End If
@@ -154,7 +157,7 @@ Partial Public Class ucCompra
                     ' Cell C4 holds the zone, looked up within ALM and NAV.
                     rngCelda = objHojaCosteoOrigen.Cells(4, 3)
                     If IsNothing(rngCelda.Value()) Then
-                        ALM = 0
+                        ZNA = 0
                         MsgBox("No se ha encontrado la ZONA especificada. Verifique.", MsgBoxStyle.Critical, "ZONA DE INVENTARIO")
                         lRetVal = False
                     Else
@@ -172,6 +175,7 @@ Partial Public Class ucCompra
                                 MsgBox("No se ha encontrado la ZONA especificada. Verifique.", MsgBoxStyle.Critical, "ZONA DE INVENTARIO")
                                 lRetVal = False
                             End If
+                            dr.Close()
                         End If
                     End If
                 End If
@@ -180,7 +184,7 @@ Partial Public Class ucCompra
                     ' Cell C5 holds the shelf, looked up within ALM, NAV and ZNA.
                     rngCelda = objHojaCosteoOrigen.Cells(5, 3)
                     If IsNothing(rngCelda.Value()) Then
-                        ALM = 0
+                        ANA = 0
                         MsgBox("No se ha encontrado el ANAQUEL especificadO. Verifique.", MsgBoxStyle.Critical, "ANAQUEL DE INVENTARIO")
                         lRetVal = False
                     Else
@@ -198,6 +202,7 @@ Partial Public Class ucCompra
                                 MsgBox("No se ha encontrado el ANAQUEL especificada. Verifique.", MsgBoxStyle.Critical, "ANAQUEL DE INVENTARIO")
                                 lRetVal = False
                             End If
+                            dr.Close()
                         End If
                     End If
                 End If
@@ -290,7 +295,7 @@ Partial Public Class ucCompra
                                     vlstrSgtFila(1) = rngCelda.Value()
                                 Case 2
                                     vlstrSgtFila(2) = rngCelda.Value()
-                                    decSOFIMPORTID += rngCelda.Value()
+                                    If IsNumeric(rngCelda.Value()) Then decSOFIMPORTID += rngCelda.Value()
                                 Case 3
                                     '* Código de producto
                                     vlstrSgtFila(3) = rngCelda.Value()
@@ -463,21 +468,21 @@ Partial Public Class ucCompra
 
                             ' An empty cell leaves Nothing here, and Nothing = 0 is True in Visual
                             ' Basic, so a blank quantity is reported as missing.
-                            If vlstrSgtFila(2) = 0 Then
+                            If Not IsNumeric(vlstrSgtFila(2)) OrElse vlstrSgtFila(2) = 0 Then
                                 lvstrUdeM &= "No tiene asignada una cantidad de producto." & vbNewLine
                             End If
 
-                            If vlstrSgtFila(3).ToString().Trim().Length() = 0 Then
+                            If Convert.ToString(vlstrSgtFila(3)).Trim().Length() = 0 Then
                                 lvstrUdeM &= "No tiene asignado un código de producto." & vbNewLine
                             End If
 
-                            If vlstrSgtFila(6).ToString().Trim().Length() = 0 Then
+                            If Convert.ToString(vlstrSgtFila(6)).Trim().Length() = 0 Then
                                 lvstrUdeM &= "No tiene asignada una descripcion de producto." & vbNewLine
                             End If
 
                             ' Only a numeric zero is rejected. A non-numeric cost passes this
                             ' check, and its tax amounts are then left empty.
-                            If vlstrSgtFila(7).ToString().Trim().Length() = 0 Then
+                            If Convert.ToString(vlstrSgtFila(7)).Trim().Length() = 0 Then
                                 lvstrUdeM &= "No tiene asignado un costo de producto." & vbNewLine
                             Else
                                 If IsNumeric(vlstrSgtFila(7)) Then
@@ -488,18 +493,18 @@ Partial Public Class ucCompra
                             End If
 
                             'MARCA
-                            If vlstrSgtFila(8).ToString().Trim().Length() = 0 Then
+                            If Convert.ToString(vlstrSgtFila(8)).Trim().Length() = 0 Then
                                 lvstrUdeM &= "No tiene asignada una marca del producto." & vbNewLine
                             Else
                                 If IsNumeric(vlstrSgtFila(8)) Then
                                     ' A numeric brand is checked as an id and kept as typed. Text
                                     ' is looked up by description and replaced with the brand id.
                                     ' The id is compared as a quoted string here.
-                                    If pDGyCP.Tables("MAR").Select("Marca = '" & vlstrSgtFila(8) & "'").Length = 0 Then
+                                    If pDGyCP.Tables("MAR").Select("Marca = '" & EscaparValorFiltro(vlstrSgtFila(8)) & "'").Length = 0 Then
                                         lvstrUdeM &= "No se encontró la marca [" & vlstrSgtFila(8) & "] del producto en la base de datos." & vbNewLine
                                     End If
                                 Else
-                                    Dim vDRs99 As DataRow() = pDGyCP.Tables("MAR").Select("Descripcion = '" & vlstrSgtFila(8) & "'")
+                                    Dim vDRs99 As DataRow() = pDGyCP.Tables("MAR").Select("Descripcion = '" & EscaparValorFiltro(vlstrSgtFila(8)) & "'")
 
                                     If vDRs99.Length > 0 Then
                                         vlstrSgtFila(8) = vDRs99(0)("Marca")
@@ -514,9 +519,9 @@ Partial Public Class ucCompra
 
                             ' This keeps the department as typed, before slot 9 may be replaced by
                             ' its id, so the family messages show the user's text.
-                            lstrDepto = vlstrSgtFila(9).ToString().Trim()
+                            lstrDepto = Convert.ToString(vlstrSgtFila(9)).Trim()
 
-                            If vlstrSgtFila(9).ToString().Trim().Length() = 0 Then
+                            If Convert.ToString(vlstrSgtFila(9)).Trim().Length() = 0 Then
                                 lvstrUdeM &= "No tiene asignado un departamento para el producto." & vbNewLine
                             Else
                                 If IsNumeric(vlstrSgtFila(9)) Then
@@ -526,7 +531,7 @@ Partial Public Class ucCompra
                                         lvstrUdeM &= "No se encontró el departamento [" & vlstrSgtFila(9) & "] del producto en la base de datos." & vbNewLine
                                     End If
                                 Else
-                                    Dim vDRs100 As DataRow() = pDGyCP.Tables("DEP").Select("Descripcion = '" & vlstrSgtFila(9) & "'")
+                                    Dim vDRs100 As DataRow() = pDGyCP.Tables("DEP").Select("Descripcion = '" & EscaparValorFiltro(vlstrSgtFila(9)) & "'")
 
                                     If vDRs100.Length > 0 Then
                                         vlstrSgtFila(9) = vDRs100(0)("Departamento")
@@ -536,7 +541,7 @@ Partial Public Class ucCompra
                                 End If
                             End If
 
-                            If vlstrSgtFila(gp_PrecioMN).ToString().Trim().Length() = 0 Then
+                            If Convert.ToString(vlstrSgtFila(gp_PrecioMN)).Trim().Length() = 0 Then
                                 lvstrUdeM &= "No tiene asignada una familia para el producto." & vbNewLine
                             Else
                                 ' The slot gp_PrecioMN holds the family from column 10, per the
@@ -560,7 +565,7 @@ Partial Public Class ucCompra
                                     End If
                                 Else
                                     If IsNumeric(vlstrSgtFila(9)) Then
-                                        Dim vDRs99 As DataRow() = pDGyCP.Tables("FAM").Select("Departamento = " & vlstrSgtFila(9) & " and Descripcion = '" & vlstrSgtFila(gp_PrecioMN) & "'")
+                                        Dim vDRs99 As DataRow() = pDGyCP.Tables("FAM").Select("Departamento = " & vlstrSgtFila(9) & " and Descripcion = '" & EscaparValorFiltro(vlstrSgtFila(gp_PrecioMN)) & "'")
 
                                         If vDRs99.Length = 0 Then
                                             lvstrUdeM &= "No se encontró la familia [" & vlstrSgtFila(gp_PrecioMN) & "] dentro del departamento [" & lstrDepto & "] del producto en la base de datos." & vbNewLine
@@ -573,7 +578,7 @@ Partial Public Class ucCompra
                                 End If
                             End If
 
-                            If vlstrSgtFila(gp_Descuento).ToString().Trim().Length() = 0 Then
+                            If Convert.ToString(vlstrSgtFila(gp_Descuento)).Trim().Length() = 0 Then
                                 lvstrUdeM &= "No tiene asignada una presentacion para el producto." & vbNewLine
                             Else
                                 ' The slot gp_Descuento holds the presentation from column 11.
@@ -584,7 +589,7 @@ Partial Public Class ucCompra
                                         lvstrUdeM &= "No se encontró la presentacion [" & vlstrSgtFila(gp_Descuento) & "] del producto en la base de datos." & vbNewLine
                                     End If
                                 Else
-                                    Dim vDRs100 As DataRow() = pDGyCP.Tables("PRE").Select("Descripcion = '" & vlstrSgtFila(gp_Descuento) & "'")
+                                    Dim vDRs100 As DataRow() = pDGyCP.Tables("PRE").Select("Descripcion = '" & EscaparValorFiltro(vlstrSgtFila(gp_Descuento)) & "'")
 
                                     If vDRs100.Length > 0 Then
                                         vlstrSgtFila(gp_Descuento) = vDRs100(0)("Presentacion")
@@ -596,7 +601,7 @@ Partial Public Class ucCompra
 
                             ' The slot gp_ImpuestoR holds the content from column 12. Only a
                             ' numeric zero is rejected, so non-numeric text passes this check.
-                            If vlstrSgtFila(gp_ImpuestoR).ToString().Trim().Length() = 0 Then
+                            If Convert.ToString(vlstrSgtFila(gp_ImpuestoR)).Trim().Length() = 0 Then
                                 lvstrUdeM &= "No tiene asignado un contenido del producto." & vbNewLine
                             Else
                                 If IsNumeric(vlstrSgtFila(gp_ImpuestoR)) Then
@@ -606,17 +611,17 @@ Partial Public Class ucCompra
                                 End If
                             End If
 
-                            If vlstrSgtFila(gp_ImpuestoRMN).ToString().Trim().Length() = 0 Then
+                            If Convert.ToString(vlstrSgtFila(gp_ImpuestoRMN)).Trim().Length() = 0 Then
                                 lvstrUdeM &= "No tiene asignada una unidad de medida de producto." & vbNewLine
                             Else
                                 ' The slot gp_ImpuestoRMN holds the unit of measure. It is first
                                 ' matched by key, then by name. A name match is replaced by its
                                 ' ClaveUnidad so only keys are stored.
-                                Dim vDRs100 As DataRow() = pDGyCP.Tables("UdeMSAT").Select("ClaveUnidad = '" & vlstrSgtFila(gp_ImpuestoRMN) & "'")
+                                Dim vDRs100 As DataRow() = pDGyCP.Tables("UdeMSAT").Select("ClaveUnidad = '" & EscaparValorFiltro(vlstrSgtFila(gp_ImpuestoRMN)) & "'")
 
 
                                 If vDRs100.Length() = 0 Then
-                                    vDRs100 = pDGyCP.Tables("UdeMSAT").Select("Nombre = '" & vlstrSgtFila(gp_ImpuestoRMN) & "'")
+                                    vDRs100 = pDGyCP.Tables("UdeMSAT").Select("Nombre = '" & EscaparValorFiltro(vlstrSgtFila(gp_ImpuestoRMN)) & "'")
 
                                     If vDRs100.Length() = 0 Then
                                         lvstrUdeM &= "No se encontró la unidad de medida [" & vlstrSgtFila(gp_ImpuestoRMN) & "] del producto en la base de datos." & vbNewLine
@@ -728,12 +733,15 @@ Partial Public Class ucCompra
                 End If
             End If
 
-            objLibro.Close()
-            objApp_EXCEL.Quit()
+            Finally
+                If objLibro IsNot Nothing Then objLibro.Close()
+                objApp_EXCEL.Quit()
 
-            ReleaseExcelObject(objApp_EXCEL)
-            ReleaseExcelObject(objLibro)
-            ReleaseExcelObject(objHojaCosteoOrigen)
+                If rngCelda IsNot Nothing Then ReleaseExcelObject(rngCelda)
+                ReleaseExcelObject(objApp_EXCEL)
+                If objLibro IsNot Nothing Then ReleaseExcelObject(objLibro)
+                ReleaseExcelObject(objHojaCosteoOrigen)
+            End Try
 
             ' Only rows that passed validation are in the table, so a duplicate code on a rejected
             ' row is not counted here.
@@ -782,6 +790,10 @@ Partial Public Class ucCompra
 
         Return lRetVal
 
+    End Function
+
+    Private Function EscaparValorFiltro(ByVal valor As Object) As String
+        Return Convert.ToString(valor).Replace("'", "''")
     End Function
 
 End Class
