@@ -143,6 +143,7 @@ Partial Public Class ucCompra
                 End If
 
                 If pIdCompraE > 0 Then
+                    Try
 
                     ' ImpuestosN is rebuilt on each run, so taxes copied in an earlier run are not
                     ' written again.
@@ -241,10 +242,10 @@ Partial Public Class ucCompra
                             dgvProductos.Item(gp_ImpuestoT, dgvProductos.Rows.Count - 1).Value = Format(TotImpT, "###,###,###,##0.00####")
                             dgvProductos.Item(gp_ImpuestoTMN, dgvProductos.Rows.Count - 1).Value = Format(TotImpT, "###,###,###,##0.00####")
 
-                            ' Both total columns use Costo, not CostoMN. For example, Cantidad 3
-                            ' and Costo 12.5 put "37.50" in both column 16 and gp_TotalMN.
+                            ' Column 16 uses Costo and gp_TotalMN uses CostoMN. For example, Cantidad 3
+                            ' and Costo 12.5 put "37.50" in column 16.
                             dgvProductos.Item(16, dgvProductos.Rows.Count - 1).Value = Format(row.Item("Cantidad") * row.Item("Costo"), "###,###,###,##0.00####")
-                            dgvProductos.Item(gp_TotalMN, dgvProductos.Rows.Count - 1).Value = Format(row.Item("Cantidad") * row.Item("Costo"), "###,###,###,##0.00####")
+                            dgvProductos.Item(gp_TotalMN, dgvProductos.Rows.Count - 1).Value = Format(row.Item("Cantidad") * row.Item("CostoMN"), "###,###,###,##0.00####")
                             dgvProductos.Item(gp_ClaveSAT, dgvProductos.Rows.Count - 1).Value = row.Item("ClaveProdServ").ToString
                             dgvProductos.Item(gp_Modificar, dgvProductos.Rows.Count - 1).Value = ""
                             dgvProductos.Item(gp_Borrar, dgvProductos.Rows.Count - 1).Value = ""
@@ -400,6 +401,14 @@ Partial Public Class ucCompra
                     CargandoGrid = False
                     dgvProductos.AutoResizeColumns()
                     SumarizaDetalleDeProductos(dgvProductos)
+                    Finally
+                        If oProgressBar IsNot Nothing Then oProgressBar.Dispose()
+                        If oProgressBarAct IsNot Nothing Then oProgressBarAct.Dispose()
+                        Me.Cursor = Cursors.Default
+                    End Try
+                Else
+                    CargandoGrid = False
+                    Me.Cursor = Cursors.Default
                 End If
             Else
                 ' This message is shown when the Articulos table exists but has no rows.
@@ -446,7 +455,7 @@ Partial Public Class ucCompra
                 ' leaves nothing selected.
                 pposicion = cmbMoneda.SelectedIndex
                 oProcesarXML.BorrarArchivoXML("TdeMSAT")
-                oProcesarXML.BorrarDataTable(pDGyCP, "TdeM")
+                oProcesarXML.BorrarDataTable(pDGyCP, "TdeMSAT")
                 oReader = oConsTDM.ConsultaTiposDeMonedaPorDescripcion(pBaseDeDatos, pServidor)
                 ' The table is created only when the query returns rows.
                 If oReader.HasRows Then
