@@ -19,6 +19,9 @@ Partial Public Class ucCompra
                 WithholdingTaxGrid.Rows.Clear()
                 TransferredTaxGrid.Rows.Clear()
                 dgvProductos.Rows.Clear()
+                tbTotalImpRet.Text = Format(0D, "###,###,###,##0.00")
+                tbTotalImpTra.Text = Format(0D, "###,###,###,##0.00")
+                SumarizaDetalleDeProductos(dgvProductos)
             ElseIf pProcesoDeOperacion = 3 Then
                 Dim OleDBEj_DR As OleDbDataReader = Nothing
                 ' The purchase id text must hold a whole number, or this implicit conversion
@@ -37,6 +40,7 @@ Partial Public Class ucCompra
                         SumarizaDetalleDeProductos(dgvProductos)
                     End If
                 End If
+                OleDBEj_DR.Close()
             End If
         End If
     End Sub
@@ -56,7 +60,8 @@ Partial Public Class ucCompra
         End If
         If MsgBox("Desea borrar el registro del producto [" & Producto.Trim & "] con número de secuencia[" & oSecuencia & "]..?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "BORRAR PRODUCTO DE LA COMPRA") = MsgBoxResult.Yes Then
             If pProcesoDeOperacion = 2 Then
-                For Each filaImpuestoR As DataGridViewRow In WithholdingTaxGrid.Rows
+                For iFila As Integer = WithholdingTaxGrid.Rows.Count - 1 To 0 Step -1
+                    Dim filaImpuestoR As DataGridViewRow = WithholdingTaxGrid.Rows(iFila)
                     ' Tax rows are tied to a product by the sequence in column 0, so every tax row
                     ' with that sequence goes with the product.
                     If filaImpuestoR.Cells(0).Value = oSecuencia Then
@@ -74,7 +79,8 @@ Partial Public Class ucCompra
                         WithholdingTaxGrid.Rows.Remove(WithholdingTaxGrid.Rows(filaImpuestoR.Index))
                     End If
                 Next
-                For Each filaImpuestoT As DataGridViewRow In TransferredTaxGrid.Rows
+                For iFila As Integer = TransferredTaxGrid.Rows.Count - 1 To 0 Step -1
+                    Dim filaImpuestoT As DataGridViewRow = TransferredTaxGrid.Rows(iFila)
                     If filaImpuestoT.Cells(0).Value = oSecuencia Then
                         Dim oImporteDeSlado As Decimal = 0
                         Dim oImporteTotalDeSaldo As Decimal = 0
@@ -115,12 +121,14 @@ Partial Public Class ucCompra
                     If OleDBEj_DR.Item("Resultado") = "NOK" Then
                         MsgBox("Ocurrio un error al borrar el producto en la base de datos. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL BORRAR PRODUCTO")
                     Else
-                        For Each filaImpuestoR As DataGridViewRow In WithholdingTaxGrid.Rows
+                        For iFila As Integer = WithholdingTaxGrid.Rows.Count - 1 To 0 Step -1
+                            Dim filaImpuestoR As DataGridViewRow = WithholdingTaxGrid.Rows(iFila)
                             If filaImpuestoR.Cells(0).Value = oSecuencia Then
                                 WithholdingTaxGrid.Rows.Remove(WithholdingTaxGrid.Rows(filaImpuestoR.Index))
                             End If
                         Next
-                        For Each filaImpuestoT As DataGridViewRow In TransferredTaxGrid.Rows
+                        For iFila As Integer = TransferredTaxGrid.Rows.Count - 1 To 0 Step -1
+                            Dim filaImpuestoT As DataGridViewRow = TransferredTaxGrid.Rows(iFila)
                             If filaImpuestoT.Cells(0).Value = oSecuencia Then
                                 TransferredTaxGrid.Rows.Remove(TransferredTaxGrid.Rows(filaImpuestoT.Index))
                             End If
@@ -129,6 +137,7 @@ Partial Public Class ucCompra
                         SumarizaDetalleDeProductos(dgvProductos)
                     End If
                 End If
+                OleDBEj_DR.Close()
             End If
         End If
     End Sub
@@ -384,8 +393,8 @@ Partial Public Class ucCompra
         Dim iSecuencia As Integer = 0
         For i As Integer = 0 To dgvProductos.Rows.Count - 1 Step 1
             iSecuencia = 0
-            If IsNumeric(dgvProductos.Item(1, i).Value) Then
-                iSecuencia = CInt(dgvProductos.Item(1, i).Value)
+            If IsNumeric(dgvProductos.Item(0, i).Value) Then
+                iSecuencia = CInt(dgvProductos.Item(0, i).Value)
             End If
             MostrarImpuestosDelProducto(iSecuencia)
         Next
