@@ -467,10 +467,10 @@ Partial Public Class ucCompra
 
         End Try
 
-        ' A non-numeric TipoCambio or any exception leaves the rate at 1, so national-currency
-        ' vouchers convert 1:1.
+        ' A missing TipoCambio (read as 0) or any exception leaves the rate at 1, so
+        ' national-currency vouchers convert 1:1.
         Try
-            If IsNumeric(Comprobante.TipoCambio) Then
+            If Comprobante.TipoCambio > 0 Then
                 lTipoCambio = Comprobante.TipoCambio
             End If
         Catch ex As Exception
@@ -487,13 +487,13 @@ Partial Public Class ucCompra
             .Show()
         End With
 
+        Try
         ' Hiding the grid avoids a repaint for each added row.
         dgvProductos.Visible = False
         ' CargandoGrid stays True until every row and tax row is in.
         CargandoGrid = True
-        ' Concepto arrays are read at the same index i, and so are ConImpR.Importe and
-        ' ConImpT.Importe. Each of those arrays needs at least UBound(Concepto.Cantidad) + 1
-        ' entries.
+        ' Concepto arrays are read at the same index i. Each of those arrays needs at least
+        ' UBound(Concepto.Cantidad) + 1 entries.
         For i As Integer = 0 To UBound(Concepto.Cantidad)
 
             Dim lProdID As Integer = 0
@@ -510,6 +510,7 @@ Partial Public Class ucCompra
             dgvProductos.Item(0, dgvProductos.Rows.Count - 1).Value = lProdID
             dgvProductos.Item(1, dgvProductos.Rows.Count - 1).Value = Concepto.Secuencia(i)
             dgvProductos.Item(2, dgvProductos.Rows.Count - 1).Value = Concepto.Cantidad(i)
+            iPza += Concepto.Cantidad(i)
             dgvProductos.Item(3, dgvProductos.Rows.Count - 1).Value = Concepto.NoIdentificacion(i)
             dgvProductos.Item(4, dgvProductos.Rows.Count - 1).Value = Concepto.Descripcion(i)
             dgvProductos.Item(5, dgvProductos.Rows.Count - 1).Value = 1
@@ -522,10 +523,8 @@ Partial Public Class ucCompra
             dgvProductos.Item(gp_Descuento, dgvProductos.Rows.Count - 1).Value = Concepto.Descuento(i)
 
 
-            dgvProductos.Item(gp_ImpuestoR, dgvProductos.Rows.Count - 1).Value = Format(ConImpR.Importe(i), "###,###,###,##0.00####")
-            dgvProductos.Item(gp_ImpuestoRMN, dgvProductos.Rows.Count - 1).Value = Format(ConImpR.Importe(i) * lTipoCambio, "###,###,###,##0.00####")
-            dgvProductos.Item(gp_ImpuestoT, dgvProductos.Rows.Count - 1).Value = Format(ConImpT.Importe(i), "###,###,###,##0.00####")
-            dgvProductos.Item(gp_ImpuestoTMN, dgvProductos.Rows.Count - 1).Value = Format(ConImpT.Importe(i) * lTipoCambio, "###,###,###,##0.00####")
+            Dim lImpR As Decimal = 0
+            Dim lImpT As Decimal = 0
             dgvProductos.Item(16, dgvProductos.Rows.Count - 1).Value = Format(Concepto.Importe(i), "###,###,###,##0.00####")
             dgvProductos.Item(gp_TotalMN, dgvProductos.Rows.Count - 1).Value = Format(Concepto.Importe(i) * lTipoCambio, "###,###,###,##0.00####")
             dgvProductos.Item(gp_ClaveSAT, dgvProductos.Rows.Count - 1).Value = Concepto.ClaveProdServ(i)
@@ -544,6 +543,7 @@ Partial Public Class ucCompra
                     lrowR(3) = ConImpR.TipoFactor(j)
                     lrowR(4) = ConImpR.TasaOCuota(j)
                     lrowR(5) = ConImpR.Importe(j)
+                    lImpR += ConImpR.Importe(j)
                     lrowR(7) = 0
                     WithholdingTaxGrid.Rows.Add(lrowR)
                 End If
@@ -558,13 +558,19 @@ Partial Public Class ucCompra
                     lrowT(3) = ConImpT.TipoFactor(j)
                     lrowT(4) = ConImpT.TasaOCuota(j)
                     lrowT(5) = ConImpT.Importe(j)
+                    lImpT += ConImpT.Importe(j)
                     lrowT(7) = 0
                     TransferredTaxGrid.Rows.Add(lrowT)
                 End If
             Next
 
+            dgvProductos.Item(gp_ImpuestoR, dgvProductos.Rows.Count - 1).Value = Format(lImpR, "###,###,###,##0.00####")
+            dgvProductos.Item(gp_ImpuestoRMN, dgvProductos.Rows.Count - 1).Value = Format(lImpR * lTipoCambio, "###,###,###,##0.00####")
+            dgvProductos.Item(gp_ImpuestoT, dgvProductos.Rows.Count - 1).Value = Format(lImpT, "###,###,###,##0.00####")
+            dgvProductos.Item(gp_ImpuestoTMN, dgvProductos.Rows.Count - 1).Value = Format(lImpT * lTipoCambio, "###,###,###,##0.00####")
 
         Next
+        Finally
         CargandoGrid = False
         dgvProductos.AutoResizeColumns()
         dgvProductos.Visible = True
@@ -574,6 +580,7 @@ Partial Public Class ucCompra
 
         Me.Cursor = Cursors.Default
         Application.DoEvents()
+        End Try
 
         CargandoGrid = False
         dgvProductos.AutoResizeColumns()
@@ -610,7 +617,7 @@ Partial Public Class ucCompra
         tbTotalAPagar.Text = Format(Comprobante.Total, "###,###,###,##0.00")
 
         tbSubTotal.Text = Format(Comprobante.SubTotal, "###,###,###,##0.00")
-        tbSubTotalMN.Text = Format((Comprobante.SubTotal * Comprobante.TipoCambio), "###,###,###,##0.00")
+        tbSubTotalMN.Text = Format((Comprobante.SubTotal * lTipoCambio), "###,###,###,##0.00")
         tbAnticipoDelPago.Text = Format(0, "###,###,###,##0.00")
         tbCreditoPor.Text = Format(0, "###,###,###,##0.00")
 
