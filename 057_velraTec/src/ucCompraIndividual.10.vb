@@ -39,7 +39,8 @@ Partial Public Class ucCompraIndividual
             ' running totals on screen.
             If pProcesoDeOperacion = OPERACION.NuevoRegistro Then
                 'Si es una operacion nueva, borramos de los grids almacenes en el form
-                For Each row As DataGridViewRow In dgvImpRet.Rows
+                For i As Integer = dgvImpRet.Rows.Count - 1 To 0 Step -1
+                    Dim row As DataGridViewRow = dgvImpRet.Rows(i)
                     ' Tax rows belong to a product through the sequence in column 0; each matching
                     ' row's amount in column 5 is subtracted from the total before the row is
                     ' removed, e.g. 160.00 minus a 16.00 row leaves 144.00.
@@ -60,7 +61,8 @@ Partial Public Class ucCompraIndividual
                 Next
                 ' Same adjustment for the transferred-tax grid and its total, matched by the same
                 ' sequence.
-                For Each row As DataGridViewRow In dgvImpTra.Rows
+                For i As Integer = dgvImpTra.Rows.Count - 1 To 0 Step -1
+                    Dim row As DataGridViewRow = dgvImpTra.Rows(i)
                     If row.Cells(0).Value = Item Then
                         Dim Importe As Decimal = 0
                         Dim TotalImporte As Decimal = 0
@@ -111,12 +113,14 @@ Partial Public Class ucCompraIndividual
                         MsgBox("Ocurrio un error al borrar el producto en la base de datos. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL BORRAR PRODUCTO")
                     Else
                         'Borramos el producto de los grids de Impuestos
-                        For Each row As DataGridViewRow In dgvImpRet.Rows
+                        For i As Integer = dgvImpRet.Rows.Count - 1 To 0 Step -1
+                            Dim row As DataGridViewRow = dgvImpRet.Rows(i)
                             If row.Cells(0).Value = Item Then
                                 dgvImpRet.Rows.Remove(dgvImpRet.Rows(row.Index))
                             End If
                         Next
-                        For Each row As DataGridViewRow In dgvImpTra.Rows
+                        For i As Integer = dgvImpTra.Rows.Count - 1 To 0 Step -1
+                            Dim row As DataGridViewRow = dgvImpTra.Rows(i)
                             If row.Cells(0).Value = Item Then
                                 dgvImpTra.Rows.Remove(dgvImpTra.Rows(row.Index))
                             End If
@@ -126,6 +130,7 @@ Partial Public Class ucCompraIndividual
                         SumarizaDetalleDeProductos(dgvProductos)
                     End If
                 End If
+                Resultado.Close()
             End If 'Aquí termina la opción diferente a NuevoRegistro
         End If 'Aqui se cierra si quiere borrar o no el registro
     End Sub
@@ -282,6 +287,7 @@ Partial Public Class ucCompraIndividual
                             MsgBox("Ocurrio un error al Conciliar compra y venta PSP. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL CONCILIAR OC Y V")
                         End If
                     End If
+                    Resultado.Close()
                 End If
 
                 ' The close event is raised even when reconciliation reports "NOK"; the error only
@@ -374,6 +380,7 @@ Partial Public Class ucCompraIndividual
                         SumarizaDetalleDeProductos(dgvProductos)
                     End If
                 End If
+                Resultado.Close()
             End If
         End If
     End Sub
