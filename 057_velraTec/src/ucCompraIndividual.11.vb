@@ -453,7 +453,7 @@ Partial Public Class ucCompraIndividual
         ' non-numeric TipoCambio therefore makes each local-currency amount equal its original
         ' amount.
         Try
-            If IsNumeric(Comprobante.TipoCambio) Then
+            If IsNumeric(Comprobante.TipoCambio) AndAlso Comprobante.TipoCambio > 0 Then
                 TC = CDec(Comprobante.TipoCambio)
             End If
         Catch ex As Exception
@@ -473,12 +473,15 @@ Partial Public Class ucCompraIndividual
         End With
 
         'Con la bandera cargandoGrid encapsulamos evitar que recalcule los totales
+        Try
         dgvProductos.Visible = False
         CargandoGrid = True
         ' Index c walks all concept arrays in step: Cantidad, Secuencia, NoIdentificacion,
         ' Descripcion, ClaveUnidad, ValorUnitario, Descuento, Importe and ClaveProdServ.
         For c = 0 To UBound(Concepto.Cantidad)
             Dim x As Integer = 0
+            pb.Valor = c
+            PiezasSurtidas += CDec(Concepto.Cantidad(c))
             If x = 0 Then
                 ' x is the detail id returned for the product code. It goes into grid column 0 and
                 ' into slot 0 of every tax row for this concept, which links the taxes to their
@@ -554,10 +557,12 @@ Partial Public Class ucCompraIndividual
         dgvProductos.AutoResizeColumns()
         dgvProductos.Visible = True
 
-        ' The progress bar is hidden and disposed once all rows are loaded.
+        Finally
+        ' The progress bar is hidden and disposed once loading ends, even when it fails.
         pb.Hide()
         pb.Dispose()
         Me.Cursor = Cursors.Default
+        End Try
         Application.DoEvents()
 
         'HABILITAMOS LOS CONTROLES GENERALES
@@ -592,12 +597,11 @@ Partial Public Class ucCompraIndividual
         dtpFechaFactura.Value = Date.Parse(Comprobante.Fecha.Replace("T", " "))
         tbPiezasSurtidas.Text = Format(PiezasSurtidas, "###,###,###,##0.000")
         ' The invoice total fills both the supplied total and the amount to pay. The
-        ' local-currency subtotal multiplies SubTotal by Comprobante.TipoCambio itself, not by the
-        ' TC chosen above.
+        ' local-currency subtotal multiplies SubTotal by the TC chosen above.
         tbTotalSurtido.Text = Format(Comprobante.Total, "###,###,###,##0.00")
         tbTotalAPagar.Text = Format(Comprobante.Total, "###,###,###,##0.00")
         tbSubTotal.Text = Format(Comprobante.SubTotal, "###,###,###,##0.00")
-        tbSubTotalMN.Text = Format((Comprobante.SubTotal * Comprobante.TipoCambio), "###,###,###,##0.00")
+        tbSubTotalMN.Text = Format((Comprobante.SubTotal * TC), "###,###,###,##0.00")
         ' The payment plan starts with no advance, no credit and a single installment beginning
         ' today, written as yyyy-MM-dd.
         tbAnticipoDelPago.Text = Format(0, "###,###,###,##0.00")
