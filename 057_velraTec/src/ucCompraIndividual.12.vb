@@ -174,14 +174,14 @@ Partial Public Class ucCompraIndividual
                 Else
                     ReDim Preserve ImpRet(UBound(ImpRet, 1), UBound(ImpRet, 2) + 1)
                 End If
-                ImpRet(0, UBound(ImpRet, 2)) = dgvImpRet.Item(0, dgvImpRet.Rows.Count - 1).Value
-                ImpRet(1, UBound(ImpRet, 2)) = dgvImpRet.Item(1, dgvImpRet.Rows.Count - 1).Value
-                ImpRet(2, UBound(ImpRet, 2)) = dgvImpRet.Item(2, dgvImpRet.Rows.Count - 1).Value
-                ImpRet(3, UBound(ImpRet, 2)) = dgvImpRet.Item(3, dgvImpRet.Rows.Count - 1).Value
-                ImpRet(4, UBound(ImpRet, 2)) = dgvImpRet.Item(4, dgvImpRet.Rows.Count - 1).Value
-                ImpRet(5, UBound(ImpRet, 2)) = dgvImpRet.Item(5, dgvImpRet.Rows.Count - 1).Value
-                ImpRet(6, UBound(ImpRet, 2)) = dgvImpRet.Item(6, dgvImpRet.Rows.Count - 1).Value
-                ImpRet(7, UBound(ImpRet, 2)) = dgvImpRet.Item(7, dgvImpRet.Rows.Count - 1).Value
+                ImpRet(0, UBound(ImpRet, 2)) = dgvImpRet.Item(0, row.Index).Value
+                ImpRet(1, UBound(ImpRet, 2)) = dgvImpRet.Item(1, row.Index).Value
+                ImpRet(2, UBound(ImpRet, 2)) = dgvImpRet.Item(2, row.Index).Value
+                ImpRet(3, UBound(ImpRet, 2)) = dgvImpRet.Item(3, row.Index).Value
+                ImpRet(4, UBound(ImpRet, 2)) = dgvImpRet.Item(4, row.Index).Value
+                ImpRet(5, UBound(ImpRet, 2)) = dgvImpRet.Item(5, row.Index).Value
+                ImpRet(6, UBound(ImpRet, 2)) = dgvImpRet.Item(6, row.Index).Value
+                ImpRet(7, UBound(ImpRet, 2)) = dgvImpRet.Item(7, row.Index).Value
             End If
         Next
         'Obtenemos los impuestos trasladados del producto que se pretende modificar
@@ -192,14 +192,14 @@ Partial Public Class ucCompraIndividual
                 Else
                     ReDim Preserve ImpTra(UBound(ImpTra, 1), UBound(ImpTra, 2) + 1)
                 End If
-                ImpTra(0, UBound(ImpTra, 2)) = dgvImpTra.Item(0, dgvImpTra.Rows.Count - 1).Value
-                ImpTra(1, UBound(ImpTra, 2)) = dgvImpTra.Item(1, dgvImpTra.Rows.Count - 1).Value
-                ImpTra(2, UBound(ImpTra, 2)) = dgvImpTra.Item(2, dgvImpTra.Rows.Count - 1).Value
-                ImpTra(3, UBound(ImpTra, 2)) = dgvImpTra.Item(3, dgvImpTra.Rows.Count - 1).Value
-                ImpTra(4, UBound(ImpTra, 2)) = dgvImpTra.Item(4, dgvImpTra.Rows.Count - 1).Value
-                ImpTra(5, UBound(ImpTra, 2)) = dgvImpTra.Item(5, dgvImpTra.Rows.Count - 1).Value
-                ImpTra(6, UBound(ImpTra, 2)) = dgvImpTra.Item(6, dgvImpTra.Rows.Count - 1).Value
-                ImpTra(7, UBound(ImpTra, 2)) = dgvImpTra.Item(7, dgvImpTra.Rows.Count - 1).Value
+                ImpTra(0, UBound(ImpTra, 2)) = dgvImpTra.Item(0, row.Index).Value
+                ImpTra(1, UBound(ImpTra, 2)) = dgvImpTra.Item(1, row.Index).Value
+                ImpTra(2, UBound(ImpTra, 2)) = dgvImpTra.Item(2, row.Index).Value
+                ImpTra(3, UBound(ImpTra, 2)) = dgvImpTra.Item(3, row.Index).Value
+                ImpTra(4, UBound(ImpTra, 2)) = dgvImpTra.Item(4, row.Index).Value
+                ImpTra(5, UBound(ImpTra, 2)) = dgvImpTra.Item(5, row.Index).Value
+                ImpTra(6, UBound(ImpTra, 2)) = dgvImpTra.Item(6, row.Index).Value
+                ImpTra(7, UBound(ImpTra, 2)) = dgvImpTra.Item(7, row.Index).Value
             End If
         Next
         ' The edited row is coloured light green; nothing in this routine resets the colour.
@@ -280,6 +280,12 @@ Partial Public Class ucCompraIndividual
             ' The document tax grids are refilled from pDGyCP before the captured taxes are marked
             ' on them.
             LimpiarGridsDeImpuestos()
+            For R As Integer = dgvImpRet.Rows.Count - 1 To 0 Step -1
+                If dgvImpRet.Item(0, R).Value = IdCompraD Then dgvImpRet.Rows.RemoveAt(R)
+            Next
+            For R As Integer = dgvImpTra.Rows.Count - 1 To 0 Step -1
+                If dgvImpTra.Item(0, R).Value = IdCompraD Then dgvImpTra.Rows.RemoveAt(R)
+            Next
             '#----------------------------------------------------------
             '#- Pasamos los impuestos retenidos del producto capturado al
             '#- Grid que contiene todos los impuestos del documento.
@@ -370,6 +376,7 @@ Partial Public Class ucCompraIndividual
             dgvProductos.Rows(dgvProductos.Rows.Count - 1).Selected = True
 
         End If
+        fCP.Dispose()
         fCP = Nothing
         ' Focus returns to the add button whether or not the capture was accepted.
         btnAgregarProducto.Focus()
