@@ -305,10 +305,10 @@ Partial Public Class ucCompraIndividual
             End With
         Next
 
-        ' Whether the foreign-currency columns show depends on tbMonedaNacional.Text, so the
+        ' Whether the foreign-currency columns show depends on chbMonedaNacional, so the
         ' header must already be loaded. Columns 9, 12, gp_ImpuestoT and 16 are hidden for
         ' national currency and shown otherwise.
-        If tbMonedaNacional.Text = pMON Then
+        If chbMonedaNacional.Checked Then
             dgvProductos.Columns(9).Visible = False
             dgvProductos.Columns(12).Visible = False
             dgvProductos.Columns(gp_ImpuestoT).Visible = False
@@ -331,15 +331,15 @@ Partial Public Class ucCompraIndividual
 
     ''' <summary>
     ''' Splits tax rows into withheld ("R") and transferred ("T") grids. Rows with any other
-    ''' TipoDeImpuesto are skipped. Both grids are cleared only when the table has rows, so without
-    ''' them the previous rows remain.
+    ''' TipoDeImpuesto are skipped. Both grids are cleared before the check, so a missing or empty
+    ''' table leaves them empty.
     ''' </summary>
     Private Sub MoverInformacionDeImpuestosAPantalla(dsCompra As DataSet)
 
+        dgvImpRet.Rows.Clear()
+        dgvImpTra.Rows.Clear()
         If dsCompra.Tables.Contains("ImpuestosRyT") AndAlso dsCompra.Tables("ImpuestosRyT").Rows.Count > 0 Then
 
-            dgvImpRet.Rows.Clear()
-            dgvImpTra.Rows.Clear()
 
             ' Both variables are declared outside the loop, so their values carry from one row to
             ' the next unless CalcularImpuestos resets them.
