@@ -54,6 +54,8 @@ Partial Public Class ucCompraIndividual
                 If pIdCompraE > 0 Then
                     CrearTablaDeImpuestosN(dsArticulos)
                     Dim ProgreOC As New frmProgressBar
+                    Dim ProgreACT As frmProgressBar = Nothing
+                    Try
                     With ProgreOC
                         .Text = "GENERANDO INFORMACION"
                         .ValorMinimo = 0
@@ -187,7 +189,6 @@ Partial Public Class ucCompraIndividual
                         ' filled.
                         dgvImpRet.Rows.Add(row_Articulos)
                         dgvImpRet.Item(0, dgvImpRet.Rows.Count - 1).Value = drImpuesto("IdCompraD")
-                        dgvImpRet.Item(0, dgvImpRet.Rows.Count - 1).Value = drImpuesto("Secuencia")
                         dgvImpRet.Item(1, dgvImpRet.Rows.Count - 1).Value = drImpuesto("Base")
                         dgvImpRet.Item(2, dgvImpRet.Rows.Count - 1).Value = drImpuesto("Impuesto")
                         dgvImpRet.Item(3, dgvImpRet.Rows.Count - 1).Value = drImpuesto("TipoFactor")
@@ -205,13 +206,14 @@ Partial Public Class ucCompraIndividual
                         Dim row_Articulos(8) As Object
                         dgvImpTra.Rows.Add(row_Articulos)
                         dgvImpTra.Item(0, dgvImpTra.Rows.Count - 1).Value = drImpuesto("IdCompraD")
-                        dgvImpTra.Item(0, dgvImpTra.Rows.Count - 1).Value = drImpuesto("Secuencia")
                         dgvImpTra.Item(1, dgvImpTra.Rows.Count - 1).Value = drImpuesto("Base")
                         dgvImpTra.Item(2, dgvImpTra.Rows.Count - 1).Value = drImpuesto("Impuesto")
                         dgvImpTra.Item(3, dgvImpTra.Rows.Count - 1).Value = drImpuesto("TipoFactor")
                         dgvImpTra.Item(4, dgvImpTra.Rows.Count - 1).Value = drImpuesto("Tasa")
                         dgvImpTra.Item(5, dgvImpTra.Rows.Count - 1).Value = drImpuesto("Importe")
-                        TotalTraMN += drImpuesto("Importe")
+                        If IsNumeric(drImpuesto("Importe")) Then
+                            TotalTraMN += drImpuesto("Importe")
+                        End If
                         dgvImpTra.Item(6, dgvImpTra.Rows.Count - 1).Value = drImpuesto("ClaveImpuesto")
                         dgvImpTra.Item(7, dgvImpTra.Rows.Count - 1).Value = drImpuesto("Porcentaje")
                     Next
@@ -223,7 +225,7 @@ Partial Public Class ucCompraIndividual
                     ProgreOC = Nothing
                     intContador = 0
                     'Actualizar Inventario
-                    Dim ProgreACT As New frmProgressBar
+                    ProgreACT = New frmProgressBar
                     With ProgreACT
                         .Text = "ACTUALIZANDO ARTICULOS"
                         .ValorMinimo = 0
@@ -303,6 +305,12 @@ Partial Public Class ucCompraIndividual
                     dgvProductos.AutoResizeColumns()
                     ' Totals are computed from the grid's cells, not from the DataSet.
                     SumarizaDetalleDeProductos(dgvProductos)
+                    Finally
+                        If ProgreOC IsNot Nothing Then ProgreOC.Dispose()
+                        If ProgreACT IsNot Nothing Then ProgreACT.Dispose()
+                        dgvProductos.Visible = True
+                        Me.Cursor = Cursors.Default
+                    End Try
                 End If
             Else
                 MsgBox("No se ingresó el Id de la tabla de inventarios principal. Notifique a su Administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR INVENTARIO(E)")
