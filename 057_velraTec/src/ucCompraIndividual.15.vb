@@ -112,13 +112,13 @@ Partial Public Class ucCompraIndividual
             If lxTotalDelProductosEnDocumentoMN <> lxTotalDelDocumentoMN Then
                 ' MsgBox is modal, so both totals stay highlighted while the message is open and
                 ' return to the control colour once it is dismissed.
-                tbTotalSurtido.BackColor = Color.Yellow
-                tbTotalCompra.BackColor = Color.Yellow
+                tbTotalSurtidoMN.BackColor = Color.Yellow
+                tbTotalCompraMN.BackColor = Color.Yellow
                 MsgBox("La suma del valor de los productos del documento REMISION/FACTURA" & Microsoft.VisualBasic.vbNewLine & _
                        "no coincide con el total de la REMISION/FACTURA especificado." & Microsoft.VisualBasic.vbNewLine & _
                        "Verifique.", MsgBoxStyle.Critical, "PRODUCTOS")
-                tbTotalSurtido.BackColor = System.Drawing.SystemColors.Control
-                tbTotalCompra.BackColor = System.Drawing.SystemColors.Control
+                tbTotalSurtidoMN.BackColor = System.Drawing.SystemColors.Control
+                tbTotalCompraMN.BackColor = System.Drawing.SystemColors.Control
                 ' This is the last check, so no Exit Sub is needed; falling through ends the
                 ' method.
                 Resultado = False
