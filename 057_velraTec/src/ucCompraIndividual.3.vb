@@ -318,7 +318,7 @@ Partial Public Class ucCompraIndividual
         Else
             cmbMoneda.Enabled = True
             cmbMoneda.Visible = True
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
             tbMonedaNacional.Visible = False
             ' If the combo has no items, the currency falls back to pMON at rate 1.0 even though
             ' the box is unchecked.
@@ -352,6 +352,7 @@ Partial Public Class ucCompraIndividual
                         pTdCSel = CDec(lReader.Item("ValorPromedio"))
                     End If
                 End If
+                lReader.Close()
 
                 ' The warning shows only in modes 2 and 3, but the rate text and converted total
                 ' below are updated in every mode.
