@@ -247,9 +247,11 @@ Partial Public Class ucCompraIndividual
         End If
 
         ' The percentage shown afterwards is whatever value this call leaves in PorcDesc.
-        CalculaPorcentajeDescuento(SubTtlMN, PorcDesc, Desc)
+        CalculaPorcentajeDescuento(SubTtlMN, PorcDesc, DescMN)
         tbPorcDescuento.Text = Format(PorcDesc, "###,###,###,##0.00##")
-        tbDescuento.Text = Format((DescMN / TipoDeCambio), "###,###,###,##0.00####")
+        If (TipoDeCambio <> 0) Then
+            tbDescuento.Text = Format((DescMN / TipoDeCambio), "###,###,###,##0.00####")
+        End If
         CalcularTotalCompra()
     End Sub
 
@@ -707,7 +709,7 @@ Partial Public Class ucCompraIndividual
             tbDescuento.Text = Format(Descto, "###,###,###,##0.00####")
             ImporteSinDTo -= Descto
             CalculaValorDescuento(ImporteSinDToMN, PorcDTo, DesctoMN)
-            tbDescuentoMN.Text = Format((DesctoMN * TipoDeCambio), "###,###,###,##0.00####")
+            tbDescuentoMN.Text = Format(DesctoMN, "###,###,###,##0.00####")
             ImporteSinDToMN -= DesctoMN
 
             If (ImpTra > 0) Then
