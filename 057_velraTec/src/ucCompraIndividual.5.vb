@@ -24,6 +24,7 @@ Partial Public Class ucCompraIndividual
             MsgBox("Ha ocurrido un error al actualizar los datos del producto para esa lista de precios. [No se obtuvo respuesta]", vbCritical, "ERROR AL ACTUALIZAR INFORMACION")
             Respuesta = False
         End If
+        dr.Close()
         Return Respuesta
 
     End Function
@@ -117,7 +118,7 @@ Partial Public Class ucCompraIndividual
         End If
         ClaveSAT = dgvProductos.Rows(Renglon).Cells(gp_ClaveSAT).Value
         ' A blank SAT key is replaced by the fixed default key before saving.
-        If ClaveSAT.ToString.Trim = "" Then
+        If ClaveSAT Is Nothing OrElse ClaveSAT.ToString.Trim = "" Then
             ClaveSAT = "01010101"
         End If
         ' With no currency selected, IdMoneda stays Nothing; a non-numeric exchange rate keeps the
@@ -139,6 +140,7 @@ Partial Public Class ucCompraIndividual
                 MsgBox("Ocurrio un error al registrar producto: " & dgvProductos.Rows(Renglon).Cells(3).Value & ". Notifiquelo a su administrador de sistemas.", vbCritical, "ERROR AL REGISRAR PRODUCTO")
             End If
         End If
+        dr.Close()
 
         Return Resp
     End Function
@@ -236,6 +238,7 @@ Partial Public Class ucCompraIndividual
                 MsgBox("Ocurrio un error al registrar producto: " & dr.Item("Producto") & ". Notifiquelo a su administrador de sistemas.", vbCritical, "ERROR AL REGISRAR PRODUCTO")
             End If
         End If
+        dr1.Close()
 
         Return Resp
     End Function
@@ -329,6 +332,7 @@ Partial Public Class ucCompraIndividual
                 Resp = False
             Else
                 'Recorrer el detalle para grabar en las tablas 
+                dr.Close()
                 Dim fbpR As New frmProgressBar
                 ' Progress runs from 0 to the last row index, so a one-line grid shows 0 to 0.
                 With fbpR
@@ -339,6 +343,7 @@ Partial Public Class ucCompraIndividual
                     .StartPosition = FormStartPosition.CenterParent
                     .Show()
                 End With
+                Try
                 ' Detail lines are written only for document type "F"; other types save the header
                 ' alone.
                 If cmbTipoDeDocumento.SelectedValue = "F" Then
@@ -351,8 +356,10 @@ Partial Public Class ucCompraIndividual
                         fbpR.Refresh()
                     Next
                 End If
+                Finally
                 ' The progress form is released before the payable is registered.
                 fbpR.Dispose()
+                End Try
                 ' Only "PPD" purchases get a payable; the supplied total fills both amount
                 ' arguments.
                 If MDP = "PPD" Then
@@ -360,6 +367,7 @@ Partial Public Class ucCompraIndividual
                 End If
             End If
         End If
+        dr.Close()
 
         Return Resp
     End Function
@@ -396,6 +404,7 @@ Partial Public Class ucCompraIndividual
                 Resp = False
             End If
         End If
+        dr.Close()
 
         Return Resp
 
