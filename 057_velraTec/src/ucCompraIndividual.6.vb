@@ -147,6 +147,7 @@ Partial Public Class ucCompraIndividual
                     RegCapt = False
                 End If
             End If
+            oDrAux.Close()
         End If
 
         'AQUI SE ACTUALIZA LA CUENTA POR PAGAR pero el Atrasado es el anterior
@@ -185,6 +186,7 @@ Partial Public Class ucCompraIndividual
                 RegCapt = False
             End If
         End If
+        oDr.Close()
         Return RegCapt
     End Function
 
