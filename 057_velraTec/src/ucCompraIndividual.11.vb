@@ -421,7 +421,7 @@ Partial Public Class ucCompraIndividual
         ' Everything after this call depends on it having assigned Comprobante, Concepto, ConImpR,
         ' ConImpT and Complemento. Concept data arrives as parallel arrays indexed per concept,
         ' and tax data as arrays indexed per tax line.
-        ProcesarXML40xManual(Archivo,
+        If Not ProcesarXML40xManual(Archivo,
                              Comprobante,
                              Relacionados,
                              Relacionado,
@@ -439,7 +439,10 @@ Partial Public Class ucCompraIndividual
                              ImpR,
                              ImpT,
                              Complemento,
-                             Addenda)
+                             Addenda) Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         'TOMAMOS EL TIPO DE CAMBIO
         Try
             If Comprobante.Moneda > "" Then

@@ -253,7 +253,19 @@ Partial Public Class ucCompraIndividual
                                             End If
                                         End If
                                     ElseIf NombreNodo = "cfdi:Retencion" Then
-                                        If Not ProcesarImpuestos Then Continue While
+                                        If ProcesarImpuestos Then
+                                            If UCase(xmll.Name) = UCase("Base") Then
+                                                AgregarTrasladoAlArray(ArregloImpuestosR, "Base", xmll.Value)
+                                            ElseIf UCase(xmll.Name) = UCase("Impuesto") Then
+                                                AgregarTrasladoAlArray(ArregloImpuestosR, "Impuesto", xmll.Value)
+                                            ElseIf UCase(xmll.Name) = UCase("TipoFactor") Then
+                                                AgregarTrasladoAlArray(ArregloImpuestosR, "TipoFactor", xmll.Value)
+                                            ElseIf UCase(xmll.Name) = UCase("TasaOCuota") Then
+                                                AgregarTrasladoAlArray(ArregloImpuestosR, "TasaOCuota", xmll.Value)
+                                            ElseIf UCase(xmll.Name) = UCase("Importe") Then
+                                                AgregarTrasladoAlArray(ArregloImpuestosR, "Importe", xmll.Value)
+                                            End If
+                                        End If
                                     ElseIf NombreNodo = "pago10:DoctoRelacionado" Then
                                     ElseIf NombreNodo = "tfd:TimbreFiscalDigital" Then
                                         ' Unlike the other attribute tests this comparison is
@@ -275,6 +287,8 @@ Partial Public Class ucCompraIndividual
                                 ' 10 of the last column, so a tax inside the second concept
                                 ' receives Secuencia 2.
                                 AgregarTrasladoAlArray(ArregloImpuestos, "Secuencia", ArregloImporteConcepto(10, UBound(ArregloImporteConcepto, 2)))
+                            ElseIf NombreNodo = "cfdi:Retencion" AndAlso ProcesarImpuestos Then
+                                AgregarTrasladoAlArray(ArregloImpuestosR, "Secuencia", ArregloImporteConcepto(10, UBound(ArregloImporteConcepto, 2)))
                             End If
 
                         Case XmlNodeType.EndElement
@@ -292,12 +306,14 @@ Partial Public Class ucCompraIndividual
                     End Select
                 End While
             Catch ex As Exception
-
+                MsgBox("Error al leer el archivo [" & Archivo.Trim & "]: " & ex.Message, MsgBoxStyle.Critical, "ERROR AL LEER XML")
+                OK = False
             End Try
 
             ' Sits after the Try block, so the file handle is released whether or not parsing
             ' failed.
             xmll.Dispose()
+            If Not OK Then Return OK
         End If
 
         ' Each closed concept left a new empty column, so N concepts give columns 0..N; trimming
