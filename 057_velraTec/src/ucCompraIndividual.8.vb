@@ -4,9 +4,8 @@ Partial Public Class ucCompraIndividual
     'Variables para definir los valores para escribir el pedido.
 
     Private Function RegistrarCompra() As Integer
-        ' When tbIdCompraE already holds a number, that value is kept as the result if the header
-        ' call returns no row or a non-OK result. For example, "57" with a failed save still
-        ' returns 57 after the error message.
+        ' The value read from tbIdCompraE is cleared before the header call, so a header call
+        ' that returns no row or a non-OK result gives 0.
         Dim ID As Integer = 0
         '* Registrar la compra
         Dim drCompras As OleDb.OleDbDataReader = Nothing
@@ -68,10 +67,10 @@ Partial Public Class ucCompraIndividual
         ' RegistrarCompraInventario passes any non-blank text.
         If IsNumeric(tbOrdenDeCompra.Text) Then sOrdenDeCompra = tbOrdenDeCompra.Text
 
-        ' Only blankness is checked before CDec, so non-numeric text such as "1,2x" throws
-        ' InvalidCastException instead of defaulting to zero.
-        If tbTotalPedido.Text.Trim.Length > 0 Then cTotalPedido = CDec(tbTotalPedido.Text)
-        If tbTotalSurtido.Text.Trim.Length > 0 Then cTotalSurtido = CDec(tbTotalSurtido.Text)
+        ' Only numeric text is converted with CDec, so text such as "1,2x" leaves the total at
+        ' zero.
+        If IsNumeric(tbTotalPedido.Text) Then cTotalPedido = CDec(tbTotalPedido.Text)
+        If IsNumeric(tbTotalSurtido.Text) Then cTotalSurtido = CDec(tbTotalSurtido.Text)
 
         If dtpFechaFactura.Value = dtpFechaFactura.MinDate Then
             dFechaFactura = DBNull.Value
@@ -89,6 +88,7 @@ Partial Public Class ucCompraIndividual
 
         ' Now() stamps the registration time, separately from the order, delivery and invoice
         ' dates taken from the pickers.
+        ID = 0
         drCompras = oMantCompras.RegistrarCompraEncabezado(pBaseDeDatos, pServidor, pAlmacenCompra, pProveedor, sTipoDeDocumento, ViaXML, Now(), sFacturaSerie, sFacturaFolio, sRemision, sOrdenDeCompra, dFechaPedido, dFechaSurtido, cTotalPedido, cTotalSurtido, dFechaFactura)
 
         If drCompras.HasRows Then
@@ -101,6 +101,7 @@ Partial Public Class ucCompraIndividual
                 MsgBox("Ocurrio un error al registrar la compra. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR COMPRA (E)")
             End If
         End If
+        drCompras.Close()
 
         Return ID
     End Function
@@ -117,6 +118,7 @@ Partial Public Class ucCompraIndividual
             drCompraD.Read()
             ID = drCompraD("IdCompraD")
         End If
+        drCompraD.Close()
 
         Return ID
     End Function
@@ -181,6 +183,7 @@ Partial Public Class ucCompraIndividual
                 MsgBox("Ocurrio un error al registrar la compra. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR COMPRA (E)")
             End If
         End If
+        drCompras.Close()
 
         Return ID
     End Function
@@ -193,10 +196,9 @@ Partial Public Class ucCompraIndividual
         Dim dr As OleDb.OleDbDataReader = Nothing
         Dim bHecho As Integer = 0
 
-        ' CInt rounds half to even, so an Anticipo or TotalAPagarMN of 150.5 is sent as 150 and
-        ' 151.5 as 152. APartirDe must convert to Decimal and Moneda to Integer, or these
-        ' conversions throw.
-        dr = oMantCXP.GrabarCuentaPorPagar(pBaseDeDatos, pServidor, IdCompraE, CInt(Anticipo), CantidadDeAbonos, PeriodoDeTiempo, CDec(APartirDe), TotalAPagar, CInt(TotalAPagarMN), CInt(Moneda), TipoCambio)
+        ' Anticipo and TotalAPagarMN are sent with their cents. APartirDe must convert to Decimal
+        ' and Moneda to Integer, or these conversions throw.
+        dr = oMantCXP.GrabarCuentaPorPagar(pBaseDeDatos, pServidor, IdCompraE, Anticipo, CantidadDeAbonos, PeriodoDeTiempo, CDec(APartirDe), TotalAPagar, TotalAPagarMN, CInt(Moneda), TipoCambio)
 
         If dr.HasRows = True Then
             dr.Read()
@@ -209,6 +211,7 @@ Partial Public Class ucCompraIndividual
                 bHecho = 1
             End If
         End If
+        dr.Close()
 
         Return bHecho
     End Function
