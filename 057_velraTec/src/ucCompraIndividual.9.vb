@@ -101,6 +101,7 @@ Partial Public Class ucCompraIndividual
                         End If
                     End If
                 End If
+                bDatosRec.Close()
             End If
         End If
         Return bPuedeContinuar
@@ -155,12 +156,13 @@ Partial Public Class ucCompraIndividual
                 ' The cached XML file and the old table are removed before the fresh query result
                 ' is loaded and written back to XML.
                 oArchivosXML.BorrarArchivoXML("TdeMSAT")
-                oArchivosXML.BorrarDataTable(pDGyCP, "TdeM")
+                oArchivosXML.BorrarDataTable(pDGyCP, "TdeMSAT")
                 bDatosRec = oConsTDM.ConsultaTiposDeMonedaPorDescripcion(pBaseDeDatos, pServidor)
                 If bDatosRec.HasRows = True Then
                     pDGyCP.Tables.Add("TdeMSAT")
                     pDGyCP.Tables("TdeMSAT").Load(bDatosRec)
                 End If
+                bDatosRec.Close()
                 ' The combo is refilled even when the query returned no rows, because the fill and
                 ' XML steps sit outside the HasRows check.
                 oProcGenerales.LlenarComboDS(Me.cmbMoneda, pDGyCP.Tables("TdeMSAT"), "Descripcion", "Moneda")
@@ -374,6 +376,7 @@ Partial Public Class ucCompraIndividual
             Me.dgvProductos.CurrentRow.Selected = False
             Me.dgvProductos.Rows(Me.dgvProductos.Rows.Count - 1).Selected = True
         End If
+        DialogoDeProducto.Dispose()
         DialogoDeProducto = Nothing
         ' Focus returns to the add button so the next product can be captured straight away.
         Me.btnAgregarProducto.Select()
