@@ -176,6 +176,7 @@ Partial Public Class ucCompras
         compraIndividual.ShowDialog()
         ' After adding, the list is reloaded from its first page through AccionTeclaInicio.
         AccionTeclaInicio()
+        compraIndividual.Dispose()
         compraIndividual = Nothing
     End Sub
 
@@ -268,6 +269,7 @@ Partial Public Class ucCompras
         frmCompraIndividual.UcCompraIndividual1.InicializarControl()
         frmCompraIndividual.WindowState = FormWindowState.Maximized
         frmCompraIndividual.ShowDialog()
+        frmCompraIndividual.Dispose()
         ' After the form closes, AccionPaginaEspecifica is called instead of going back to the
         ' first page as the add path does.
         AccionPaginaEspecifica()
