@@ -40,6 +40,11 @@ Partial Public Class ucCompras
         ' stays Nothing when the purchase has no installment rows.
         Dim CalendarioDeOperacionesP(,) As Object = Nothing
 
+        If dgvCompras.Rows.Count = 0 Then
+            MsgBox("No hay ningun documumento registrado para registrar pago.", vbInformation, "SIN DOCUMENTOS REGISTRADOS")
+            Exit Sub
+        End If
+
         ' Each cell is read only when it is numeric, so a blank or DBNull cell leaves the default
         ' of 0. For example, an empty Anticipo cell sends 0 to the dialog unless saved terms
         ' replace it.
@@ -68,7 +73,7 @@ Partial Public Class ucCompras
             TotalPagoOC = CDec(dgvCompras(rc_ACredito, pRenglon).Value)
         End If
 
-        If dgvCompras(rc_Moneda, pRenglon).ToString.Trim.Length > 0 Then
+        If Convert.ToString(dgvCompras(rc_Moneda, pRenglon).Value).Trim.Length > 0 Then
             Moneda = dgvCompras(rc_Moneda, pRenglon).Value
         End If
 
@@ -256,6 +261,7 @@ Partial Public Class ucCompras
                                     MsgBox("Ocurrio un error al Conciliar compra y venta PSP. Notifique a su administrador de sistemas.", vbCritical, "ERROR AL CONCILIAR OC Y V")
                                 End If
                             End If
+                            RESmcomp.Close()
                         End If
                     End If
 
@@ -292,6 +298,7 @@ Partial Public Class ucCompras
                 resultado = False
             End If
         End If
+        cmd.Close()
 
         Return resultado
 
@@ -369,6 +376,7 @@ Partial Public Class ucCompras
         ofrmIngresarCompra.ShowDialog(Me)
         AccionPaginaEspecifica()
 
+        ofrmIngresarCompra.Dispose()
         ofrmIngresarCompra = Nothing
 
     End Sub
@@ -409,6 +417,7 @@ Partial Public Class ucCompras
         ofrmCompraI.ShowDialog()
         ' Runs after the modal edit form closes, so any changes saved there are visible to it.
         AccionPaginaEspecifica()
+        ofrmCompraI.Dispose()
 
     End Sub
 
