@@ -600,9 +600,9 @@ Partial Public Class ucCompras
             Integer.TryParse(tbPaginas.Text, iPagina)
         End If
 
-        ' Requires tbPaginas to hold an integer, because Integer.Parse throws otherwise. The bound
-        ' comes from the same box that supplied the page number.
-        If iPagina > Integer.Parse(tbPaginas.Text.Trim) Then
+        ' Applies only when tbPaginas holds an integer. The bound comes from the same box that
+        ' supplied the page number.
+        If Integer.TryParse(tbPaginas.Text.Trim, Nothing) AndAlso iPagina > Integer.Parse(tbPaginas.Text.Trim) Then
             iPagina = Integer.Parse(tbPaginas.Text.Trim)
         End If
 
