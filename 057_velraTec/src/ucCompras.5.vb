@@ -106,8 +106,9 @@ Partial Public Class ucCompras
         iPaginaActual += 1
         If IsNumeric(tbPaginas.Text) Then Integer.TryParse(tbPaginas.Text, iPaginas)
         ' If tbPaginas is blank or not a whole number, iPaginas stays 0 and the requested page
-        ' becomes 0.
+        ' falls back to 1.
         If iPaginaActual > iPaginas Then iPaginaActual = iPaginas
+        If iPaginaActual < 1 Then iPaginaActual = 1
 
         Dim lNumero_proveedor As Integer = 0
         Dim lTipo_de_documento As String = "", lEstado_de_Pago As String = "", lEstado_de_recepcion_o_de_factura As String = ""
