@@ -376,11 +376,11 @@ Public Class ucCompras
             SaveSetting("AVI7", "COM", "NPRV",
                         tbNombreProveedor.Text.Trim())
             SaveSetting("AVI7", "COM", "TDD",
-                        cmbTipoDeDocumento.SelectedValue)
+                        If(cmbTipoDeDocumento.SelectedValue, "").ToString())
             SaveSetting("AVI7", "COM", "PAG",
-                        cmbPagos.SelectedValue)
+                        If(cmbPagos.SelectedValue, "").ToString())
             SaveSetting("AVI7", "COM", "SIT",
-                        cmbEstadoRoF.SelectedValue)
+                        If(cmbEstadoRoF.SelectedValue, "").ToString())
             ' CheckState is written as its number (Checked = 1, Unchecked = 0), which CBool reads
             ' back as True or False on load.
             SaveSetting("AVI7", "COM", "UF",
@@ -700,6 +700,7 @@ Public Class ucCompras
         If ValidarInformacion() Then
             rsDatos = ObtenerInformacion()
             MoverInformacionAPantalla(rsDatos)
+            rsDatos.Close()
         End If
     End Sub
     ''' <summary>
@@ -882,6 +883,7 @@ Public Class ucCompras
         System.Windows.Forms.Application.DoEvents()
         '---
         PaginaActual = 1
+        Integer.TryParse(tbPaginas.Text, PaginasTotales)
         '--- Regresar los DATOS
         tbPagina.Text = PaginaActual
         tbPaginas.Text = PaginasTotales
@@ -898,6 +900,7 @@ Public Class ucCompras
         '----
         If IsNumeric(tbPaginas.Text) Then
             Integer.TryParse(tbPaginas.Text, PaginaActual)
+            Integer.TryParse(tbPaginas.Text, PaginasTotales)
         End If
 
         If PaginaActual > Integer.Parse(tbPaginas.Text.Trim()) Then
