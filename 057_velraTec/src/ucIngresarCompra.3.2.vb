@@ -121,7 +121,7 @@ Partial Public Class ucIngresarCompra
     End Sub
     Private Sub dgvProductos_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvProductos.CellClick
         ' Column 0 is never handled here.
-        If e.ColumnIndex > 0 Then
+        If e.ColumnIndex > 0 AndAlso e.RowIndex >= 0 Then
             If dgvProductos.Columns.Item(e.ColumnIndex).Name = "dgvProducto" Then
                 ' In mode 7 the product button does nothing. Only mode 6 processes the row.
                 If pProcesoDeOperacion = 7 Then
@@ -249,9 +249,9 @@ Partial Public Class ucIngresarCompra
             ValorCasilla = tbDescuento.Text
         End If
 
-        ' Only a positive discount triggers a recalculation. A zero or non-numeric value leaves
-        ' the total as it was.
-        If ValorCasilla > 0 Then
+        ' A zero or positive discount triggers a recalculation. A non-numeric value counts
+        ' as zero.
+        If ValorCasilla >= 0 Then
             CalcularTotalCompra()
         End If
     End Sub
@@ -263,9 +263,9 @@ Partial Public Class ucIngresarCompra
             ValorCasilla = tbFlete.Text
         End If
 
-        ' Only positive freight triggers a recalculation. A zero or non-numeric value leaves the
-        ' total as it was.
-        If ValorCasilla > 0 Then
+        ' Zero or positive freight triggers a recalculation. A non-numeric value counts as
+        ' zero.
+        If ValorCasilla >= 0 Then
             CalcularTotalCompra()
         End If
     End Sub
@@ -365,6 +365,7 @@ Partial Public Class ucIngresarCompra
 
                 If Resultado("Resultado") = "NOK" Then
                     MsgBox("Ocurrio un error al ingresar la compra [" + pIdCompraE.ToString.Trim() + "] en [AVI014COM]. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR AL INGRESAR PRODUCTO")
+                    Resultado.Close()
                     Exit Sub
                 Else
                     MsgBox("Proceso Terminado", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "PROCESO TERMINADO")
@@ -372,6 +373,7 @@ Partial Public Class ucIngresarCompra
 
                 RaiseEvent CerrarElControl()
             End If
+            Resultado.Close()
         End If
     End Sub
     Private Sub btnBuscarCoincidenciasClick()
@@ -398,6 +400,7 @@ Partial Public Class ucIngresarCompra
                             Coincidencias += 1
                         End If
                     End If
+                    Resultado.Close()
                 End If
                 .Valor = i
                 Application.DoEvents()
@@ -418,6 +421,7 @@ Partial Public Class ucIngresarCompra
             ' True only when a row is returned and RegistroExistente is above zero.
             If RsProductos("RegistroExistente") > 0 Then Resultado = True
         End If
+        RsProductos.Close()
 
         Return Resultado
     End Function
@@ -545,6 +549,7 @@ Partial Public Class ucIngresarCompra
                     ComplementaCompraDetalle(Renglon.Cells(0).Value, Renglon.Cells(3).Value)
                 End If
             End If
+            RsValidacion.Close()
         Next
     End Sub
 End Class
