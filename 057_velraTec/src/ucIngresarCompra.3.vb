@@ -163,7 +163,7 @@ Partial Public Class ucIngresarCompra
     End Sub
     Private Sub dgvProductos_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvProductos.CellClick
         ' Clicks in column 0 never reach the button check.
-        If e.ColumnIndex > 0 Then
+        If e.ColumnIndex > 0 AndAlso e.RowIndex >= 0 Then
             If dgvProductos.Columns(e.ColumnIndex).Name = "dgvProducto" Then
                 If pProcesoDeOperacion = 7 Then Exit Sub
                 ' Only mode 6 processes the row. In other modes, such as 0 during Load, a click on
@@ -292,12 +292,12 @@ Partial Public Class ucIngresarCompra
         If IsNumeric(tbPorcDescuento.Text) Then PorcDescuen = tbPorcDescuento.Text
         If IsNumeric(tbDescuentoMN.Text) Then DescuentoMN = tbDescuentoMN.Text
 
-        Call CalculaPorcentajeDescuento(SubtotalMN, PorcDescuen, DescuentoME)
+        Call CalculaPorcentajeDescuento(SubtotalMN, PorcDescuen, DescuentoMN)
 
         tbPorcDescuento.Text = Format(PorcDescuen, "###,###,###,##0.00##")
         ' Example: 875 / 17.5 gives 50. When the rate box is empty, non-numeric or zero, TCambio
-        ' is 0 and this Decimal division throws DivideByZeroException.
-        tbDescuento.Text = Format(DescuentoMN / TCambio, "###,###,###,##0.00####")
+        ' is 0 and the foreign-currency discount box is left as it is.
+        If TCambio <> 0 Then tbDescuento.Text = Format(DescuentoMN / TCambio, "###,###,###,##0.00####")
         CalcularTotalCompra()
     End Sub
     ''' <summary>
@@ -417,7 +417,7 @@ Partial Public Class ucIngresarCompra
             SubTotal -= DescuentoMO
 
             Call CalculaValorDescuento(SubTotalMN, PorcDescuento, DescuentoMN)
-            tbDescuentoMN.Text = Format(DescuentoMN * TipoCambio, "###,###,###,##0.00####")
+            tbDescuentoMN.Text = Format(DescuentoMN, "###,###,###,##0.00####")
             SubTotalMN -= DescuentoMN
 
             ' Transferred taxes are reduced by the same percentage only when they are positive.
@@ -480,6 +480,7 @@ Partial Public Class ucIngresarCompra
             dgvProductos.Item(gp_PorcUti, Renglon).Value = drConsultaCompras.Item("UtilidadVVL0")
             dgvProductos.Item(gp_ClaveSAT, Renglon).Value = drConsultaCompras.Item("ClaveProdServ")
         End If
+        drConsultaCompras.Close()
     End Sub
 #End Region
 #End Region
