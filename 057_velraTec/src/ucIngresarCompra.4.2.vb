@@ -22,7 +22,7 @@ Partial Public Class ucIngresarCompra
 
         If tbMoneda.Text.Trim.Length > 0 Then TipoMoneda = tbMoneda.Text.Trim
 
-        Dim frmProducto As New frmCapturarProducto
+        Using frmProducto As New frmCapturarProducto
         ' DoEvents lets the wait cursor paint before the dialog is built and initialized.
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
@@ -62,6 +62,7 @@ Partial Public Class ucIngresarCompra
             End If
 
         End With
+        End Using
 
 
     End Sub
