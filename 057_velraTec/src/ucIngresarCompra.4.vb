@@ -196,6 +196,7 @@ Partial Public Class ucIngresarCompra
                                     "ERROR AL CONCILIAR OC Y V")
                         End If
                     End If
+                    oRegistro2.Close()
                 End If
             End If
             '------------------------------------------------------------------------------
@@ -241,6 +242,7 @@ Partial Public Class ucIngresarCompra
                         intCoincidencias += 1
                     End If
                 End If
+                oProd.Close()
             End If
             With xProgressBarCoinciFacturas
                 .Valor = i
@@ -319,6 +321,9 @@ Partial Public Class ucIngresarCompra
         Dim dSaldoE As Decimal = 0
         Dim dSaldoMNE As Decimal = 0
         '------------------------------------------------------------------------------------------
+        If IsNumeric(Me.tbTotalCompraMN.Text) Then
+            decTT = CDec(Me.tbTotalCompraMN.Text)
+        End If
         If IsNumeric(Me.tbTotalPagadoMN.Text) Then
             dSaldoMNE = CDec(Me.tbTotalPagadoMN.Text)
         End If
@@ -515,6 +520,7 @@ Partial Public Class ucIngresarCompra
                                              CStr(Row.Cells(3).Value))
                 End If
             End If
+            rgCICC.Close()
             '------------------------------------------------------------------------------------------
         Next
         '------------------------------------------------------------------------------------------
@@ -581,6 +587,7 @@ Partial Public Class ucIngresarCompra
             dgvProductos.CurrentRow.Selected = False
             dgvProductos.Rows(dgvProductos.Rows.Count - 1).Selected = True
         End If
+        xCP.Dispose()
     End Sub
     Private Sub LimpiarControlesCompra()
         ' Text boxes for the header, order, currency and dates are emptied.
