@@ -68,6 +68,7 @@ Partial Public Class ucIngresarCompra
                 dgvProductos.Rows.Item(Renglon).DefaultCellStyle.BackColor = Color.Empty
             End If
         End If
+        ProductoDetalle.Close()
     End Sub
 
     Private Sub ActualizarProductoProcesado(IdCompraE As Integer,
@@ -111,6 +112,7 @@ Partial Public Class ucIngresarCompra
             ' Existencia is reset to 0 here rather than looked up.
             dgvProductos(gp_Existencia, Renglon).Value = 0
         End If
+        RSProducto.Close()
 
     End Sub
 
@@ -173,6 +175,7 @@ Partial Public Class ucIngresarCompra
         Else
             MsgBox("No se ha encontrado el registro del producto especificado.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "EXISTENCIAS")
         End If
+        RSExistencia.Close()
 
         Return mRetorno
 
@@ -428,30 +431,31 @@ Partial Public Class ucIngresarCompra
                 'REGISTRAR DETALLE DE NOTA/FACTURA        
                 '-------------------------------------------
                 For i = 0 To (dgvImpuestosR.Rows.Count - 1)
-                    Call RegistrarImpuestosDetalle(IdCompraD,
+                    Call RegistrarImpuestosDetalle("R",
+                                                   IdCompraD,
                                                    IdCompra,
                                                    Tipo,
-                                                   "R",
                                                    i)
                 Next
                 '-----------------------------------------
                 'REGISTRAR LOS IMPUESTOS TRASLDADOS
                 '-----------------------------------------
                 For i = 0 To (dgvImpuestosT.Rows.Count - 1)
-                    Call RegistrarImpuestosDetalle(IdCompraD,
+                    Call RegistrarImpuestosDetalle("T",
+                                                   IdCompraD,
                                                    IdCompra,
                                                    Tipo,
-                                                   "T",
                                                    i)
                 Next
             Else
                 MsgBox("Ocurrio un error al registrar producto: " & dgvProductos.Rows(Renglon).Cells(3).Value & ". Notifiquelo a su administrador de sistemas.",
                        vbCritical + vbOKOnly,
                        "ERROR AL REGISRAR PRODUCTO")
+                resultado = False
             End If
         End If
 
-        dgvProductos(gp_Procesado, Renglon).Value = "G"
+        If resultado Then dgvProductos(gp_Procesado, Renglon).Value = "G"
 
         Return resultado
     End Function
@@ -498,11 +502,10 @@ Partial Public Class ucIngresarCompra
         Dim resultado As Boolean = False
         Dim ii As Integer = 0
 
-        ' The result is overwritten on each row, so it reflects only the last row. An empty grid
-        ' returns False.
+        ' The result is False if any row fails. An empty grid returns False.
         For ii = 0 To (dgvPagos.Rows.Count - 1)
             resultado = RegistrarDetalleDePagos(IdCompra,
-                                                ii)
+                                                ii) And (ii = 0 Or resultado)
         Next
 
         Return resultado
@@ -576,6 +579,7 @@ Partial Public Class ucIngresarCompra
                     resultado = False
                 End If
             End If
+            RSCP.Close()
         End If
 
         Return resultado
