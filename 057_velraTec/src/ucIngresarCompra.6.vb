@@ -88,6 +88,8 @@ Partial Public Class ucIngresarCompra
 
         End If
 
+        rgAdicional.Close()
+
     End Sub
 
     ''' <summary>
@@ -356,6 +358,8 @@ Partial Public Class ucIngresarCompra
 
         End If
 
+        Rg.Close()
+
     End Function
 
     ''' <summary>
@@ -374,6 +378,7 @@ Partial Public Class ucIngresarCompra
 
                 Dim cell As System.Windows.Forms.DataGridViewCell
                 cell = dgvProductos.CurrentCell
+                If cell Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
                 Dim col As Integer = cell.ColumnIndex
                 Dim row As Integer = cell.RowIndex
 
@@ -433,11 +438,11 @@ Partial Public Class ucIngresarCompra
                 'para el primer impuesto retenido
                 For i As Integer = 0 To dgvImpuestosR.Rows.Count - 1 Step 1
                     ' The loop index of the tax grid is passed as the sequence number of each tax.
-                    RegistrarImpuestosDetalle(IdDetalle, IdCompra, NoIdentificacion, "R", i)
+                    RegistrarImpuestosDetalle("R", IdDetalle, IdCompra, NoIdentificacion, i)
                 Next i
 
                 For i As Integer = 0 To dgvImpuestosT.Rows.Count - 1 Step 1
-                    RegistrarImpuestosDetalle(IdDetalle, IdCompra, NoIdentificacion, "T", i)
+                    RegistrarImpuestosDetalle("T", IdDetalle, IdCompra, NoIdentificacion, i)
                 Next i
 
             Else
@@ -587,6 +592,8 @@ Partial Public Class ucIngresarCompra
 
             End If
 
+            rgAdicional.Close()
+
         End If
 
         Return Resultado
@@ -699,6 +706,8 @@ Partial Public Class ucIngresarCompra
             End If
 
         End If
+
+        Rg.Close()
 
         Return Resultado
 
