@@ -155,6 +155,7 @@ Public Class ucMerma
         CantidadEnteros = 0
         If (IsNumeric(dgvProductosPE(gp_Cantidad, e.RowIndex).Value)) Then
             Cantidad = dgvProductosPE(gp_Cantidad, e.RowIndex).Value
+            Cantidad -= CantidadSeleccionadaDe(dgvProductosPE(gp_IdCompraD, e.RowIndex).Value)
         End If
         If (Cantidad > 0.0) Then
             ' CInt rounds half to even, so an existence of 2.5 gives 2 and 3.5 gives 4. An
@@ -218,7 +219,8 @@ Public Class ucMerma
                 Exit Sub
             End If
         Else
-            ' This is reached when the quantity cell is zero, negative or not numeric.
+            ' This is reached when the quantity cell is zero, negative or not numeric, or its
+            ' existence is already selected.
             MsgBox("No hay existencia para traspaso de mercancia.", MsgBoxStyle.Exclamation, "SIN EXISTENCIA")
         End If
 
@@ -234,6 +236,15 @@ Public Class ucMerma
         If Not (dgvProductosSEL.Columns(e.ColumnIndex).Name = "dgvBorrarS") Then Exit Sub
         If (e.RowIndex < 0) Then Exit Sub
         '
+        Dim CantidadBorrada As Decimal = 0.0
+        Dim ImporteBorrado As Decimal = 0.0
+        If (IsNumeric(dgvProductosSEL(ps_Cantidad, e.RowIndex).Value)) Then
+            CantidadBorrada = dgvProductosSEL(ps_Cantidad, e.RowIndex).Value
+        End If
+        If (IsNumeric(dgvProductosSEL(ps_Total, e.RowIndex).Value)) Then
+            ImporteBorrado = dgvProductosSEL(ps_Total, e.RowIndex).Value
+        End If
+        SumarValoresSeleccionados(-1, -CantidadBorrada, -ImporteBorrado)
         dgvProductosSEL.Rows.Remove(dgvProductosSEL.Rows(e.RowIndex))
     End Sub
 
@@ -247,15 +258,16 @@ Public Class ucMerma
     End Sub
 
     ''' <summary>
-    ''' The loss is saved only in modes 2 and 3. After a save the control raises CerrarElControl so
-    ''' its host can close it.
+    ''' The loss is saved only in modes 2 and 3. After a successful save the control raises
+    ''' CerrarElControl so its host can close it.
     ''' </summary>
     Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
         If (pProcesoDeOperacion = 2 Or
             pProcesoDeOperacion = 3) Then
             If (ValidarInformacion()) Then
-                GrabarMerma()
-                RaiseEvent CerrarElControl()
+                If (GrabarMerma()) Then
+                    RaiseEvent CerrarElControl()
+                End If
             End If
         End If
 
@@ -439,6 +451,7 @@ Public Class ucMerma
             odrDatos.Read()
             If (odrDatos("Resultado") = "OK") Then
                 IdMermaE = CInt(odrDatos("IdMermaE"))
+                odrDatos.Close()
                 '
                 Dim IdCompraE As Integer = 0
                 Dim IdCompraD As Integer = 0
@@ -467,12 +480,19 @@ Public Class ucMerma
                             rowItem.Cells(0).Value = odrDatos("IdMermaD")
                         End If
                     End If
+                    odrDatos.Close()
                 Next
                 '
-                MsgBox("Merma generada.", MsgBoxStyle.Information, "MERMA")
+                If (GrabarMerma) Then
+                    MsgBox("Merma generada.", MsgBoxStyle.Information, "MERMA")
+                End If
             Else
                 GrabarMerma = False
             End If
+        End If
+        odrDatos.Close()
+        If Not (GrabarMerma) Then
+            MsgBox("No fue posible generar la merma.", MsgBoxStyle.Exclamation, "MERMA")
         End If
     End Function
 
@@ -573,6 +593,9 @@ Public Class ucMerma
         dgvProductosPE.Rows.Clear()
         dgvProductosSEL.DataSource = Nothing
         dgvProductosSEL.Rows.Clear()
+        tbArticulos.Text = ""
+        tbCantidad.Text = ""
+        tbImporteSeleccionado.Text = ""
         odrDatos = ObtenerInformacion()
         If (odrDatos.HasRows) Then
             Dim DSDatos As New DataSet
@@ -580,6 +603,7 @@ Public Class ucMerma
             DSDatos.Tables("Compras").Load(odrDatos)
             MoverInformacionAPantalla(DSDatos)
         End If
+        odrDatos.Close()
     End Sub
 
     ''' <summary>
@@ -636,6 +660,17 @@ Public Class ucMerma
         chbPorFecha.Enabled = False
         pnlFechas.Enabled = False
     End Sub
+
+    Private Function CantidadSeleccionadaDe(IdCompraD As Object) As Decimal
+        CantidadSeleccionadaDe = 0.0
+        For Each rowItem As DataGridViewRow In dgvProductosSEL.Rows
+            If (IsNumeric(rowItem.Cells(ps_IdCompraD).Value) AndAlso IsNumeric(rowItem.Cells(ps_Cantidad).Value)) Then
+                If (rowItem.Cells(ps_IdCompraD).Value = IdCompraD) Then
+                    CantidadSeleccionadaDe += rowItem.Cells(ps_Cantidad).Value
+                End If
+            End If
+        Next
+    End Function
 #End Region
 
 #Region "INICIALIZACION DE PANTALLA"
@@ -685,6 +720,7 @@ Public Class ucMerma
                 cmbTipoDeMerma.SelectedIndex = -1
             End If
         End If
+        odrDatos.Close()
     End Sub
 #End Region
 
@@ -758,7 +794,8 @@ Public Class ucMerma
         ElseIf (row("TotalSurtido") > row("Pagado") And row("Pagado") >= 0) Then
             If (IsDate(row("APartirDe"))) Then
                 DiasDeCredito = row("Equivalencia en dias")
-                If (DateAdd(DateInterval.Day, DiasDeCredito, FechaVencimiento) > Now) Then
+                AplicarPartirDe = row("APartirDe")
+                If (DateAdd(DateInterval.Day, DiasDeCredito, AplicarPartirDe) > Now) Then
                     dgvCompras.Rows(dgvCompras.Rows.Count - 1).DefaultCellStyle.BackColor = Color.Red
                     dgvCompras.Rows(dgvCompras.Rows.Count - 1).DefaultCellStyle.ForeColor = Color.Gold
                 Else
@@ -779,24 +816,24 @@ Public Class ucMerma
             For Each row In dsData.Tables("Productos").Rows
                 Dim LeerDatos2(16) As Object
                 dgvProductosSEL.Rows.Add(LeerDatos2)
-                dgvProductosSEL(0, dgvProductosSEL.Rows.Count - 1).Value = row("IdCompraE")
-                dgvProductosSEL(1, dgvProductosSEL.Rows.Count - 1).Value = row("IdCompraD")
-                dgvProductosSEL(3, dgvProductosSEL.Rows.Count - 1).Value = row("PiezasSurtidas")
+                dgvProductosSEL(ps_IdCompraE, dgvProductosSEL.Rows.Count - 1).Value = row("IdCompraE")
+                dgvProductosSEL(ps_IdCompraD, dgvProductosSEL.Rows.Count - 1).Value = row("IdCompraD")
+                dgvProductosSEL(ps_Cantidad, dgvProductosSEL.Rows.Count - 1).Value = row("PiezasSurtidas")
                 NCantidad += row("PiezasSurtidas")
-                dgvProductosSEL(4, dgvProductosSEL.Rows.Count - 1).Value = row("Producto").ToString.Trim
+                dgvProductosSEL(ps_Producto, dgvProductosSEL.Rows.Count - 1).Value = row("Producto").ToString.Trim
                 NArticulos += 1
-                dgvProductosSEL(5, dgvProductosSEL.Rows.Count - 1).Value = row("Descripcion").ToString.Trim
-                dgvProductosSEL(6, dgvProductosSEL.Rows.Count - 1).Value = row("Presentacion")
-                dgvProductosSEL(7, dgvProductosSEL.Rows.Count - 1).Value = row("ContenidoDeLaPresentacion")
-                dgvProductosSEL(8, dgvProductosSEL.Rows.Count - 1).Value = row("ClaveUnidad")
-                dgvProductosSEL(9, dgvProductosSEL.Rows.Count - 1).Value = row("ClaveUnidadNombre")
-                dgvProductosSEL(10, dgvProductosSEL.Rows.Count - 1).Value = row("DPrecioFinalMN")
-                dgvProductosSEL(11, dgvProductosSEL.Rows.Count - 1).Value = row("DImporteDescuentoMN")
-                dgvProductosSEL(12, dgvProductosSEL.Rows.Count - 1).Value = row("DImpRetUnitarioMN")
-                dgvProductosSEL(13, dgvProductosSEL.Rows.Count - 1).Value = row("DImpTraUnitarioMN")
-                dgvProductosSEL(14, dgvProductosSEL.Rows.Count - 1).Value = row("DTotalFinalMN")
+                dgvProductosSEL(ps_Descripcion, dgvProductosSEL.Rows.Count - 1).Value = row("Descripcion").ToString.Trim
+                dgvProductosSEL(ps_Presentacion, dgvProductosSEL.Rows.Count - 1).Value = row("Presentacion")
+                dgvProductosSEL(ps_Contenido, dgvProductosSEL.Rows.Count - 1).Value = row("ContenidoDeLaPresentacion")
+                dgvProductosSEL(ps_CveUnidad, dgvProductosSEL.Rows.Count - 1).Value = row("ClaveUnidad")
+                dgvProductosSEL(ps_Unidad, dgvProductosSEL.Rows.Count - 1).Value = row("ClaveUnidadNombre")
+                dgvProductosSEL(ps_PrecioUnitario, dgvProductosSEL.Rows.Count - 1).Value = row("DPrecioFinalMN")
+                dgvProductosSEL(ps_Descuento, dgvProductosSEL.Rows.Count - 1).Value = row("DImporteDescuentoMN")
+                dgvProductosSEL(ps_ImpuestoR, dgvProductosSEL.Rows.Count - 1).Value = row("DImpRetUnitarioMN")
+                dgvProductosSEL(ps_ImpuestoT, dgvProductosSEL.Rows.Count - 1).Value = row("DImpTraUnitarioMN")
+                dgvProductosSEL(ps_Total, dgvProductosSEL.Rows.Count - 1).Value = row("DTotalFinalMN")
                 NImporte += row("DTotalFinalMN")
-                dgvProductosSEL(15, dgvProductosSEL.Rows.Count - 1).Value = row("ClaveProdServ")
+                dgvProductosSEL(ps_ClaveSAT, dgvProductosSEL.Rows.Count - 1).Value = row("ClaveProdServ")
             Next
             SumarValoresSeleccionados(NArticulos, NCantidad, NImporte)
         End If
