@@ -190,7 +190,7 @@ Public Class ucMermaMBC
         Dim MaxVal As Decimal = 0.0
 
         ' Column 0 and the row header column (-1) are ignored.
-        If e.ColumnIndex > 0 Then
+        If e.ColumnIndex > 0 AndAlso e.RowIndex >= 0 Then
             If dgvProductosPE.Columns(e.ColumnIndex).Name = "dgvCantidad" Then
 
                 ' In modes 4 and 7, products cannot be added.
@@ -210,10 +210,10 @@ Public Class ucMermaMBC
                     GCantidadE = dgvProductosPE.Item(gp_Cantidad, e.RowIndex).Value
                 End If
 
-                If GCantidadE > 0 Then
+                If Convert.ToInt32(GCantidadE) > 0 Then
                     ' Convert.ToInt32 rounds to the nearest even integer. An existence of 0.4
-                    ' gives Q = 0, so no capture dialog opens and no message is shown. An
-                    ' existence of 2.5 proposes 2.
+                    ' gives 0, as the capture of whole pieces would, so it gets the no-existence
+                    ' message below. An existence of 2.5 proposes 2.
                     Q = Convert.ToInt32(GCantidadE)
 
                     ' The captured quantity must lie between 0.001 and the existence shown in the
@@ -304,7 +304,7 @@ Public Class ucMermaMBC
         Dim IdMermaE As Integer = 0
         Dim IdMermaD As Integer = 0
 
-        If e.ColumnIndex > 0 Then
+        If e.ColumnIndex > 0 AndAlso e.RowIndex >= 0 Then
             ' In modes 4 and 7, lines cannot be removed.
             If pProcesoDeOperacion = 7 Or pProcesoDeOperacion = 4 Then
                 Exit Sub
@@ -332,9 +332,11 @@ Public Class ucMermaMBC
                         ' The grid row is removed only on "OK". Any other result, or an empty
                         ' reader, leaves it in place.
                         If dRcd("Resultado") = "OK" Then
+                            SumarValoresSeleccionados(-1, -Cantidad, -CDec(dgvProductosSEL.Item(ps_Total, e.RowIndex).Value))
                             dgvProductosSEL.Rows.Remove(dgvProductosSEL.Rows(e.RowIndex))
                         End If
                     End If
+                    dRcd.Close()
                 End If
             End If
         End If
@@ -452,6 +454,7 @@ Public Class ucMermaMBC
                     Cantidad = row.Cells(ps_Cantidad).Value
 
                     If IdMermaD = 0 Then
+                        dRcd.Close()
                         dRcd = oMantMermas.GrabarDatosMermaD(pBaseDeDatos, pServidor, IdMermaE, IdCompraE, IdCompraD, ClaveProducto, Cantidad, pUsuario)
                         If dRcd.HasRows Then
                             dRcd.Read()
@@ -467,6 +470,7 @@ Public Class ucMermaMBC
                             End If
                         End If
                     Else
+                        dRcd.Close()
                         dRcd = oMantMermas.RegrabarDatosMermaD(pBaseDeDatos, pServidor, IdMermaE, IdMermaD, IdCompraE, IdCompraD, ClaveProducto, Cantidad, pUsuario)
                         If dRcd.HasRows Then
                             dRcd.Read()
@@ -477,11 +481,14 @@ Public Class ucMermaMBC
                         End If
                     End If
                 Next
-                MsgBox("Merma actualizada.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "MERMA")
+                If RegrabarMerma Then
+                    MsgBox("Merma actualizada.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "MERMA")
+                End If
             Else
                 RegrabarMerma = False
             End If
         End If
+        dRcd.Close()
 
     End Function
 
@@ -729,6 +736,7 @@ Public Class ucMermaMBC
             dgvCompras.Item(rc_TotalPagado, dgvCompras.Rows.Count - 1).Style.ForeColor = Color.Gold
         ElseIf (dRow("TotalSurtido") > dRow("TotalPagado")) And (dRow("TotalPagado") >= 0) Then
             If IsDate(dRow("APartirDe")) Then
+                FechaPedido = dRow("APartirDe")
                 DiasEquivalenciaPago = dRow("Equivalencia en dias")
 
                 If DateAdd(DateInterval.Day, DiasEquivalenciaPago, FechaPedido) > Now() Then
