@@ -40,7 +40,7 @@ Public Class ucMermas
     ''' to match the search text.
     ''' </summary>
     Const dgv_Id As Integer = 0
-    Const dgv_Descripcion As Integer = 1
+    Const dgv_Descripcion As Integer = 4
     Const dgv_Seleccionar As Integer = 2
     Const dgv_Columnas As Integer = 3
     ''' <summary>
@@ -221,7 +221,7 @@ Public Class ucMermas
             ' DoEvents lets the wait cursor paint before the blocking query starts.
             Cursor = Cursors.WaitCursor
             Application.DoEvents()
-            AccionTeclaInicio()
+            AccionPaginaEspecifica()
             Cursor = Cursors.Default
             Application.DoEvents()
             Exit Sub
@@ -390,8 +390,8 @@ Public Class ucMermas
     End Sub
 
     ''' <summary>
-    ''' Always requests page 1 with the current search; Load, the search button, Enter in the search
-    ''' box and Enter in the page box all reload through here.
+    ''' Always requests page 1 with the current search; Load, the search button and Enter in the
+    ''' search box all reload through here.
     ''' </summary>
     Private Sub AccionTeclaInicio()
         Cursor = Cursors.WaitCursor
@@ -434,7 +434,7 @@ Public Class ucMermas
         Dim OrdenadoPor As String = Nothing
 
         If IsNumeric(tbPaginas.Text) Then Integer.TryParse(tbPaginas.Text, lPaginaPeticionada)
-        If lPaginaPeticionada > Integer.Parse(tbPaginas.Text.Trim) Then lPaginaPeticionada = Integer.Parse(tbPaginas.Text.Trim)
+        If IsNumeric(tbPaginas.Text) AndAlso lPaginaPeticionada > Integer.Parse(tbPaginas.Text.Trim) Then lPaginaPeticionada = Integer.Parse(tbPaginas.Text.Trim)
 
         GroupBox1.Visible = True
         GroupBox1.Enabled = True
