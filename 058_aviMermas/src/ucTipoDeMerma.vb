@@ -173,6 +173,8 @@ Public Class ucTipoDeMerma
                     tbClave.Focus()
                 End If
 
+                rsDocumentos.Close()
+
             Else
 
                 MsgBox("Debe digitar un código de documento", vbOKOnly + vbExclamation, "CÓDIGO DE DOCUMENTO")
@@ -345,9 +347,9 @@ Public Class ucTipoDeMerma
             pProcesoDeOperacion = EnEspera
             btnAceptarClick()
 
-            ControlesAgregaModifica()
-
             pProcesoDeOperacion = ModificandoRegistro
+
+            ControlesAgregaModifica()
 
         ElseIf pProcesoDeOperacion = ConsultandoRegistro Then
 
@@ -416,6 +418,8 @@ Public Class ucTipoDeMerma
 
         End If
 
+        rsData.Close()
+
         Return pResultado_Fun
 
     End Function
@@ -454,6 +458,8 @@ Public Class ucTipoDeMerma
 
         End If
 
+        rsData.Close()
+
         Return pResultado_Fun
 
     End Function
@@ -491,6 +497,8 @@ Public Class ucTipoDeMerma
             MsgBox("Ha ocurrido un error al actualizar el documento. Notifique a su administrador del sistema.", vbCritical + vbOKOnly, "ERROR AL REGISTRAR DOCUMENTO")
 
         End If
+
+        rsData.Close()
 
         Return pResultado_Fun
 
