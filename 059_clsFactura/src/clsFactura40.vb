@@ -410,6 +410,8 @@ Public Class clsFactura40
                 CodError = "FACTURA.XML"
                 MsgError = "No existe el archivo de factura XML correspondiente. PROCESO CANCELADO"
                 If TipoDeProceso Then MsgBox(CodError & " " & MsgError, vbOKOnly)
+                frmAvance.Hide()
+                frmAvance.Dispose()
                 Return False
             End If
             'realizar la cadena original
@@ -572,11 +574,21 @@ Public Class clsFactura40
                 '*********************************************************************************************************************************************
                 Dim TimbradoPDFResponse As XmlNode = Nothing
                 ' Sends the sealed XML text and the package period to the stamping service.
-                ' The call is not inside a Try, so a network or service exception leaves this
-                ' method. GenerarTimbrado parses the returned node into Complemento, or sets
-                ' ERR:TIMBRADO.
+                ' A network or service exception ends the run with ERR:TIMBRADO after the
+                ' working files are removed. GenerarTimbrado parses the returned node into
+                ' Complemento, or sets ERR:TIMBRADO.
                 Dim Timbrado As New TimbradoFEProduccion.wsTimbrado
-                TimbradoPDFResponse = Timbrado.obtenerTimbrado(QuitarSaltosAUnArchivo(Path.Combine(RAU, "factura" & Comprobante.Folio & ".xml")), FechaDesde, FechaHasta)
+                Try
+                    TimbradoPDFResponse = Timbrado.obtenerTimbrado(QuitarSaltosAUnArchivo(Path.Combine(RAU, "factura" & Comprobante.Folio & ".xml")), FechaDesde, FechaHasta)
+                Catch exTim As Exception
+                    CodError = "ERR:TIMBRADO"
+                    MsgError = exTim.Message
+                    If TipoDeProceso Then MsgBox(CodError & " " & MsgError, vbOKOnly)
+                    BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Comprobante.Folio, Comprobante.Serie)
+                    frmAvance.Hide()
+                    frmAvance.Dispose()
+                    Return False
+                End Try
                 GenerarTimbrado(TimbradoPDFResponse, Complemento, CodError, MsgError)
                 frmAvance.TFactura = True
                 frmAvance.Refresh()
@@ -608,6 +620,7 @@ Public Class clsFactura40
                     Else
                         MsgBox("Ocurrio un error al incrementar el consecutivo de facturas. Notifique a su administrador de sistema.", MsgBoxStyle.Critical, "ERROR AL OBTENER INFORMACION")
                     End If
+                    rsInformacion.Close()
                 End If
             Else
                 ' A stamping error shows the service codes when TipoDeProceso is set. It
@@ -678,16 +691,25 @@ Public Class clsFactura40
                 ' the first ten characters of Fecha with dashes removed. Issuer AAA, date
                 ' YYYY-MM-DD, series A and folio 15 give AAA_factura_YYYYMMDD_A15.xml. Both
                 ' moves share one Try: if the first throws, for instance because the target
-                ' already exists, the log move is skipped and nothing is reported.
+                ' already exists, the log move is skipped and the run stops with an error.
                 File.Move(Path.Combine(RAU, "factura" & Comprobante.Folio & ".xml"), Path.Combine(RAF_XML, Emisor.Rfc.Trim & "_factura_" & Replace(Mid(Comprobante.Fecha.Trim, 1, 10), "-", "") & "_" & Comprobante.Serie.Trim & Comprobante.Folio.Trim & ".xml"))
                 File.Move(Path.Combine(RAU, "logShellErr_CO" & Comprobante.Folio & ".txt"), Path.Combine(RAF_LOG, "logShellErr_CO" & Emisor.Rfc.Trim & "_factura_" & Replace(Mid(Comprobante.Fecha.Trim, 1, 10), "-", "") & "_" & Comprobante.Serie.Trim & Comprobante.Folio.Trim & ".txt"))
             Catch ex As Exception
                 'ocurre que el log no se creo y da error
+                If File.Exists(Path.Combine(RAU, "factura" & Comprobante.Folio & ".xml")) Then
+                    CodError = "ERR:FACTURA.XML"
+                    MsgError = "No se movio el archivo de factura XML. " & ex.Message & " PROCESO CANCELADO"
+                    If TipoDeProceso Then MsgBox(CodError & " " & MsgError, vbOKOnly)
+                    If File.Exists(Path.Combine(RAU, NombreKey.Trim)) Then File.Delete(Path.Combine(RAU, NombreKey.Trim))
+                    frmAvance.Hide()
+                    frmAvance.Dispose()
+                    Return False
+                End If
             End Try
             '4.- BORRAR ARCHIVOS PARA GENERAR LA FACTURA
             BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Comprobante.Folio, Comprobante.Serie)
             '*************************************************************************************************************************************************
-            bandera = True
+            bandera = False
             frmAvance.GrabandoInformacion = True
             ' Saving starts with a call that creates the invoice row and returns IdFacturaE.
             ' Every later save is keyed by that id. If this first result is not OK, none of
@@ -700,6 +722,7 @@ Public Class clsFactura40
                 rsFE.Read()
                 If rsFE("Resultado") = "OK" Then
                     IdFacturaE = rsFE("IdFacturaE")
+                    bandera = True
                     rsFE.Close()
                     'seguir inserando con lo que necesita FacturasE para garbar datos del cliente
                     rsFE = oMantCFDI40.RegrabarDatosComprobante40(BaseDeDatos,
@@ -774,6 +797,7 @@ Public Class clsFactura40
                                         rsFE.Read()
                                         If Not rsFE("Resultado") = "OK" Then
                                             bandera = False
+                                            rsFE.Close()
                                         Else
                                             'seguir inserando con lo que necesita FacturasE para garbar datos del cliente
                                             rsFE.Close()
@@ -969,11 +993,11 @@ Public Class clsFactura40
                                                         rsFE.Read()
                                                         If rsFE("Resultado") = "OK" Then
                                                             rsFE.Close()
-                                                            If IsNothing(ConIA.NumeroPedimento) = False Then
+                                                            If IsNothing(ConPTIA.NumeroPedimento) = False Then
                                                                 Dim MI As Integer = 0
-                                                                MI = UBound(ConIA.NumeroPedimento)
+                                                                MI = UBound(ConPTIA.NumeroPedimento)
                                                                 For nP = 0 To MI
-                                                                    If ConIA.Secuencia(CP) = Concepto.Secuencia(Fila) Then
+                                                                    If ConPTIA.Secuencia(nP) = Concepto.Secuencia(Fila) Then
                                                                         rsFE = oMantCFDI40.GrabarDatosIAPorParte40(BaseDeDatos,
                                                                                                Servidor,
                                                                                                IdFacturaE,
@@ -994,6 +1018,7 @@ Public Class clsFactura40
                                     ' skips the stamp save below. The loop still continues
                                     ' with the remaining concepts.
                                     bandera = False
+                                    rsFE.Close()
                                 End If
                             End If
                         Next
@@ -1019,8 +1044,17 @@ Public Class clsFactura40
                     '*********************************************************************************************************************************************
                 End If
             End If
-            ' The PDF report and the True result do not depend on bandera. They run after the
-            ' save block even when some save step answered something other than OK.
+            If Not rsFE.IsClosed Then rsFE.Close()
+            ' The PDF report and the True result run only when the save block ended with
+            ' bandera set.
+            If bandera = False Then
+                CodError = "ERR:GRABAR"
+                MsgError = "No se grabo la informacion de la factura. PROCESO CANCELADO"
+                If TipoDeProceso Then MsgBox(CodError & " " & MsgError, vbOKOnly)
+                frmAvance.Hide()
+                frmAvance.Dispose()
+                Return False
+            End If
             frmAvance.GInformacion = True
             '*********************************************************************************************************************************************
             '7. GENERAR REPORTE PDF CON LA INFORMACION OBTENIDA POR INTEGRACION ANTERIOR
@@ -1211,14 +1245,14 @@ Public Class clsFactura40
 
         DDTR.WriteAttributeString("SubTotal", Format(Comprobante.SubTotal, mdFormato))
         ' Descuento is written only when it is above zero. TipoCambio is written only when it
-        ' is positive and the currency is neither MXN nor XXX; it uses the amount pattern, not
-        ' mdFormatoTC.
+        ' is positive and the currency is neither MXN nor XXX; it uses mdFormatoTC, not the
+        ' amount pattern.
         If Comprobante.Descuento > 0 Then DDTR.WriteAttributeString("Descuento", Format(Comprobante.Descuento, mdFormato))
         DDTR.WriteAttributeString("Moneda", Comprobante.Moneda)
         If Comprobante.TipoCambio > 0 Then
             If Comprobante.Moneda.Trim = "MXN" Or Comprobante.Moneda.Trim = "XXX" Then
             Else
-                DDTR.WriteAttributeString("TipoCambio", Format(Comprobante.TipoCambio, mdFormato))
+                DDTR.WriteAttributeString("TipoCambio", Format(Comprobante.TipoCambio, mdFormatoTC))
             End If
         End If
         DDTR.WriteAttributeString("Total", Format(Comprobante.Total, mdFormato))
@@ -1314,17 +1348,24 @@ Public Class clsFactura40
             DDTR.WriteAttributeString("ObjetoImp", Concepto.ObjetoImp(Fila).ToString.Trim)
             '******************************************************************************************************
             'bandera de impuestos
-            DDTR.WriteStartElement("cfdi:Impuestos")
+            Dim lConImpuestos As Boolean = False
+            For filaET = 0 To UBound(ConImpT.Base)
+                If ConImpT.Secuencia(filaET) = Concepto.Secuencia(Fila) AndAlso ConImpT.Base(filaET) > 0 Then lConImpuestos = True
+            Next
+            For filaET = 0 To UBound(ConImpR.Base)
+                If ConImpR.Secuencia(filaET) = Concepto.Secuencia(Fila) AndAlso ConImpR.Base(filaET) > 0 Then lConImpuestos = True
+            Next
+            If lConImpuestos Then DDTR.WriteStartElement("cfdi:Impuestos")
             If UBound(ConImpT.Base) < 0 Then
-                If Concepto.ObjetoImp(Fila).ToString.Trim = "01" Then
+                If lConImpuestos And Concepto.ObjetoImp(Fila).ToString.Trim = "01" Then
                     DDTR.WriteAttributeString("ObjetoImp", Concepto.ObjetoImp(Fila).ToString.Trim)
                 End If
             Else
                 Dim lImpuestos As Boolean = False
-                ' lImpuestos becomes True when any transfer row in the whole array has a
-                ' positive Base, matching Secuencia or not.
+                ' lImpuestos becomes True when any transfer row of this concept has a
+                ' positive Base.
                 For filaET = 0 To UBound(ConImpT.Base)
-                    If ConImpT.Base(filaET) > 0 Then
+                    If ConImpT.Secuencia(filaET) = Concepto.Secuencia(Fila) AndAlso ConImpT.Base(filaET) > 0 Then
                         lImpuestos = True
                     End If
                 Next
@@ -1357,7 +1398,7 @@ Public Class clsFactura40
             If UBound(ConImpR.Base) < 0 Then
             Else
                 Dim lImpuestos As Boolean = False
-                ' Unlike transfers, the withholding presence check looks only at rows of this
+                ' As with transfers, the withholding presence check looks only at rows of this
                 ' concept. A concept with no positive withholding therefore gets no
                 ' cfdi:Retenciones element.
                 For filaET = 0 To UBound(ConImpR.Base)
@@ -1387,7 +1428,7 @@ Public Class clsFactura40
                     DDTR.WriteEndElement()
                 End If
             End If
-            DDTR.WriteEndElement()
+            If lConImpuestos Then DDTR.WriteEndElement()
 
             ' Third-party data is written only for rows of this concept with a non-blank RFC.
             If IsNothing(ConACT.RfcACuentaTerceros) = False Then
@@ -1418,19 +1459,23 @@ Public Class clsFactura40
             End If
 
             If IsNothing(ConIA.Secuencia) = False Then
-                DDTR.WriteStartElement("cfdi:InformacionAduanera")
                 For filaET = 0 To UBound(ConIA.Secuencia)
-                    DDTR.WriteAttributeString("NumeroPedimento", ConIA.NumeroPedimento(filaET))
+                    If ConIA.Secuencia(filaET) = Concepto.Secuencia(Fila) Then
+                        DDTR.WriteStartElement("cfdi:InformacionAduanera")
+                        DDTR.WriteAttributeString("NumeroPedimento", ConIA.NumeroPedimento(filaET))
+                        DDTR.WriteEndElement()
+                    End If
 
                 Next
-                DDTR.WriteEndElement()
             End If
             If IsNothing(ConCP.Secuencia) = False Then
-                DDTR.WriteStartElement("cfdi:CuentaPredial")
                 For filaET = 0 To UBound(ConCP.Secuencia)
-                    DDTR.WriteAttributeString("Numero", ConCP.Numero(filaET))
+                    If ConCP.Secuencia(filaET) = Concepto.Secuencia(Fila) Then
+                        DDTR.WriteStartElement("cfdi:CuentaPredial")
+                        DDTR.WriteAttributeString("Numero", ConCP.Numero(filaET))
+                        DDTR.WriteEndElement()
+                    End If
                 Next
-                DDTR.WriteEndElement()
             End If
             If IsNothing(ConCC.Secuencia) = False Then
                 DDTR.WriteStartElement("cfdi:ComplementoConcepto")
@@ -1441,6 +1486,7 @@ Public Class clsFactura40
             End If
             If IsNothing(ConPT.Secuencia) = False Then
                 For filaET = 0 To UBound(ConPT.Secuencia)
+                    If ConPT.Secuencia(filaET) = Concepto.Secuencia(Fila) Then
                     DDTR.WriteStartElement("cfdi:Parte")
                     DDTR.WriteAttributeString("ClaveProdServ", ConPT.ClaveProdServ(filaET))
                     DDTR.WriteAttributeString("NoIdentificacion", ConPT.NoIdentificacion(filaET))
@@ -1450,13 +1496,16 @@ Public Class clsFactura40
                     DDTR.WriteAttributeString("ValorUnitario", Format(ConPT.ValorUnitario(filaET), mdFormato))
                     DDTR.WriteAttributeString("Importe", Format(ConPT.Importe(filaET), mdFormato))
                     If IsNothing(ConPTIA.Secuencia) = False Then
-                        DDTR.WriteStartElement("cfdi:InformacionAduanera")
                         For filaND = 0 To UBound(ConPTIA.Secuencia)
-                            DDTR.WriteAttributeString("NumeroPedimento", ConPTIA.NumeroPedimento(filaND))
+                            If ConPTIA.Secuencia(filaND) = Concepto.Secuencia(Fila) Then
+                                DDTR.WriteStartElement("cfdi:InformacionAduanera")
+                                DDTR.WriteAttributeString("NumeroPedimento", ConPTIA.NumeroPedimento(filaND))
+                                DDTR.WriteEndElement()
+                            End If
                         Next
-                        DDTR.WriteEndElement()
                     End If
                     DDTR.WriteEndElement()
+                    End If
                 Next
             End If
             '******************************************************************************************************
