@@ -799,11 +799,21 @@ Public Class clsFactura40PPD
             ' dashes>_<Serie><Folio>.xml; for a Fecha starting YYYY-MM-DD with Serie "P" and Folio
             ' "15", the name ends in _YYYYMMDD_P15.xml.
             File.Move(Path.Combine(RAU, "factura" & oComprobante.Folio & ".xml"), Path.Combine(RAF_XML, oEmisor.Rfc.Trim & "_factura_" & Replace(Mid(oComprobante.Fecha.Trim, 1, 10), "-", "") & "_" & oComprobante.Serie.Trim & oComprobante.Folio.Trim & ".xml"))
-            ' Both moves share one Try with an empty Catch: if the XML move throws, for example
-            ' because the destination already exists, the log move is skipped and the run carries
-            ' on.
+            ' Both moves share one Try: if the XML move throws, for example because the
+            ' destination already exists, the log move is skipped and the run stops with
+            ' factura<Folio>.xml kept in RAU; a failed log move alone lets the run carry on.
             File.Move(Path.Combine(RAU, "logShellErr_CO" & oComprobante.Folio & ".txt"), Path.Combine(RAF_LOG, "logShellErr_CO" & oEmisor.Rfc.Trim & "_factura_" & Replace(Mid(oComprobante.Fecha.Trim, 1, 10), "-", "") & "_" & oComprobante.Serie.Trim & oComprobante.Folio.Trim & ".txt"))
         Catch exFactXML As Exception
+            If File.Exists(Path.Combine(RAU, "factura" & oComprobante.Folio & ".xml")) Then
+                CodError = "ERR:FACTURA.XML"
+                MsgError = "No se pudo mover el archivo de factura XML timbrado. " & exFactXML.Message & " PROCESO CANCELADO"
+                If TipoDeProceso Then
+                    MsgBox(CodError & " " & MsgError)
+                End If
+                Wait.Hide()
+                Wait.Dispose()
+                Return False
+            End If
         End Try
         ' Clears the remaining working files in RAU.
         BorrarArchivosGenerados(RAU, NombreKey, NombreCer, oComprobante.Folio, oComprobante.Serie)
@@ -887,6 +897,7 @@ Public Class clsFactura40PPD
                                 AllOK = False
                             End If
                         End If
+                        rsFTC.Close()
                         '
                         iNumConcepto += 1
                     Loop
@@ -904,6 +915,7 @@ Public Class clsFactura40PPD
                                 AllOK = False
                             End If
                         End If
+                        rsFTC.Close()
                     End If
                     '
                     If AllOK Then
@@ -919,6 +931,7 @@ Public Class clsFactura40PPD
                                 If rsFTC.Item("Resultado") = "OK" Then
                                     '*
                                     IdPagoE = rsFTC.Item("IdPagoE")
+                                    rsFTC.Close()
                                     Dim numDocRel As Integer = 0
                                     Dim iNumDocs As Integer = 0
                                     numDocRel = UBound(oPagDocRel.IdDocumento, 1)
@@ -927,6 +940,13 @@ Public Class clsFactura40PPD
                                     For iNumDocs = 0 To numDocRel
 
                                         rsFTC = oMantCFDI40PPD.GrabarDatosDoctoRelacionado40PPD(BDD, SRV, IdFacturaE, IdAbonoE, IdPagoE, oPagDocRel.IdDocumento(iNumDocs), oPagDocRel.Serie(iNumDocs), oPagDocRel.Folio(iNumDocs), oPagDocRel.MonedaDR(iNumDocs), oPagDocRel.EquivalenciaDR(iNumDocs), oPagDocRel.NumParcialidad(iNumDocs), oPagDocRel.ImpSaldAnt(iNumDocs), oPagDocRel.ImpPagado(iNumDocs), oPagDocRel.ImpSaldoInsoluto(iNumDocs), oPagDocRel.ObjetoImpDR(iNumDocs))
+                                        If rsFTC.HasRows Then
+                                            rsFTC.Read()
+                                            If Not rsFTC.Item("Resultado") = "OK" Then
+                                                AllOK = False
+                                            End If
+                                        End If
+                                        rsFTC.Close()
 
                                         ' Related-document retentions are saved with type "R" and
                                         ' transfers with "T", both through
@@ -938,7 +958,7 @@ Public Class clsFactura40PPD
                                             Dim iNumRet As Integer = 0
                                             For iNumRet = 0 To numRet
                                                 If Not IsNothing(oPagDocRelRet.BaseDR(iNumRet)) Then
-                                                    If oPagDocRelRet.Secuencia(iNumRet) = oConcepto.Secuencia(iNumConcepto) Then
+                                                    If oPagDocRelRet.Secuencia(iNumRet) = oPagDocRel.Secuencia(iNumDocs) Then
                                                         rsFTC = oMantCFDI40PPD.GrabarDatosImpuestosDRRT40PPD(BDD, SRV, IdFacturaE, IdAbonoE, IdPagoE, oPagDocRelRet.BaseDR(iNumRet), "R", oPagDocRelRet.ImpuestoDR(iNumRet), oPagDocRelRet.TipoFactorDR(iNumRet), oPagDocRelRet.TasaOCuotaDR(iNumRet), oPagDocRelRet.ImporteDR(iNumRet), oPagDocRelRet.ClaveImpuestoDR(iNumRet), oPagDocRelRet.PorcentajeDR(iNumRet))
                                                         rsFTC.Close()
                                                     End If
@@ -952,7 +972,7 @@ Public Class clsFactura40PPD
                                             Dim iNumTra As Integer = 0
                                             For iNumTra = 0 To numTra
                                                 If Not IsNothing(oPagDocRelTra.BaseDR(iNumTra)) Then
-                                                    If oPagDocRelTra.Secuencia(iNumTra) = oPagDocRelTra.Secuencia(iNumTra) Then
+                                                    If oPagDocRelTra.Secuencia(iNumTra) = oPagDocRel.Secuencia(iNumDocs) Then
 
                                                         rsFTC = oMantCFDI40PPD.GrabarDatosImpuestosDRRT40PPD(BDD, SRV, IdFacturaE, IdAbonoE, IdPagoE, oPagDocRelTra.BaseDR(iNumTra), "T", oPagDocRelTra.ImpuestoDR(iNumTra), oPagDocRelTra.TipoFactorDR(iNumTra), oPagDocRelTra.TasaOCuotaDR(iNumTra), oPagDocRelTra.ImporteDR(iNumTra), oPagDocRelTra.ClaveImpuestoDR(iNumTra), oPagDocRelTra.PorcentajeDR(iNumTra))
                                                         rsFTC.Close()
@@ -993,6 +1013,7 @@ Public Class clsFactura40PPD
                                     End If
                                 End If
                             End If
+                            rsFTC.Close()
                             '*
 
                         Next
@@ -1640,9 +1661,9 @@ Public Class clsFactura40PPD
         Else
             '
             Dim eResp As New StringBuilder
-            eResp.Append("\n")
+            eResp.Append(vbCrLf)
             For Each nodo As XmlNode In Respuesta.SelectNodes("//Error")
-                eResp.Append(nodo.Attributes.Item("codigo").Value + " - " + nodo.Attributes.Item("mensaje").Value + "\n")
+                eResp.Append(nodo.Attributes.Item("codigo").Value + " - " + nodo.Attributes.Item("mensaje").Value + vbCrLf)
             Next
             ' Shown whatever TipoDeProceso the caller passed, because this method does not receive
             ' it.
