@@ -256,6 +256,8 @@ Public Class clsGenerarCancelacion40
             If Not File.Exists(RAU & "Cancelacion" & Folio & Serie.Trim & ".xml") Then
                 CodError = "CANCELACION.XML"
                 MsgError = "No existe el archivo de Cancelacion XML correspondiente. PROCESO CANCELADO"
+                oFrmAvance.Hide()
+                oFrmAvance.Dispose()
                 Return False
             End If
 
@@ -269,12 +271,16 @@ Public Class clsGenerarCancelacion40
                 If Not File.Exists(System.IO.Path.Combine(RAU.Trim, NombreKey.Trim)) Then
                     If TipoDeProceso Then MsgBox(CodError & " " & MsgError)
                     BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Folio, Serie)
+                    oFrmAvance.Hide()
+                    oFrmAvance.Dispose()
                     Return False
                 End If
             Catch ex As Exception
                 CodError = "ERR:PEM"
                 MsgError = "No se genero el archivo (.pem). PROCESO CANCELADO"
                 BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Folio, Serie)
+                oFrmAvance.Hide()
+                oFrmAvance.Dispose()
                 Return False
             End Try
 
@@ -288,12 +294,16 @@ Public Class clsGenerarCancelacion40
                 If Not File.Exists(System.IO.Path.Combine(RAU, NombreCer.Trim)) Then
                     If TipoDeProceso Then MsgBox(CodError & " " & MsgError)
                     BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Folio, Serie.Trim)
+                    oFrmAvance.Hide()
+                    oFrmAvance.Dispose()
                     Return False
                 End If
             Catch ex As Exception
                 CodError = "ERR:CER.TXT"
                 MsgError = "No se genero el archivo del certificado(.txt). PROCESO CANCELADO"
                 BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Folio, Serie.Trim)
+                oFrmAvance.Hide()
+                oFrmAvance.Dispose()
                 Return False
             End Try
 
@@ -303,6 +313,7 @@ Public Class clsGenerarCancelacion40
             ' Reads the key file back as text through QuitarSaltosAUnArchivo, then decodes it
             ' with DecodePEMKey.
             binarioKeyE = QuitarSaltosAUnArchivo(System.IO.Path.Combine(RAU, NombreKey.Trim))
+            If File.Exists(Path.Combine(RAU.Trim, NombreKey.Trim)) Then File.Delete(Path.Combine(RAU.Trim, NombreKey.Trim))
 
             Dim key As New G3SOpenSSLKey.G3SOpenSSL
 
@@ -371,6 +382,7 @@ Public Class clsGenerarCancelacion40
                     Else
                         MsgBox("Ocurrio un error al incrementar el consecutivo de facturas. Notifique a su administrador de sistema.", MsgBoxStyle.Critical, "ERROR AL OBTENER INFORMACION")
                     End If
+                    drInformacion.Close()
                 End If
             Else
                 ' On a service error, the generated key, certificate and request files are
@@ -382,9 +394,11 @@ Public Class clsGenerarCancelacion40
                 Return False
             End If
 
-            ' Any non-blank code or message, including one set while counting the stamp,
-            ' returns False here, before the reply is moved and the report is built.
-            If CodError.Trim > "" Or MsgError.Trim > "" Then
+            ' Any non-blank code or message other than WARNING, including one set while counting
+            ' the stamp, returns False here, before the reply is moved and the report is built.
+            If (CodError.Trim > "" Or MsgError.Trim > "") And CodError <> "WARNING" Then
+                oFrmAvance.Hide()
+                oFrmAvance.Dispose()
                 Return False
             End If
 
@@ -453,9 +467,9 @@ Public Class clsGenerarCancelacion40
             objXMLTextWriter.WriteStartElement("Folios")
             objXMLTextWriter.WriteStartElement("Folio")
             objXMLTextWriter.WriteAttributeString("UUID", UUID.Trim)
-            ' The Decimal is converted to text with the current culture, so 1234.50 is written
-            ' as "1234.50" under a period decimal separator and "1234,50" under a comma one.
-            objXMLTextWriter.WriteAttributeString("total", total)
+            ' The Decimal is converted to text with the invariant culture, so 1234.50 is written
+            ' as "1234.50" whatever the current decimal separator.
+            objXMLTextWriter.WriteAttributeString("total", total.ToString(System.Globalization.CultureInfo.InvariantCulture))
             objXMLTextWriter.WriteAttributeString("rfcReceptor", rfcReceptor.Trim)
             objXMLTextWriter.WriteAttributeString("motivo", ClaveDeCancelacion.ToString.Trim)
             ' The substitution folio attribute is written only when the value is non-blank.
@@ -551,7 +565,7 @@ Public Class clsGenerarCancelacion40
                 CodError = Estatus
                 MsgError = "La cancelacion ha fallado"
                 Try
-                    File.Delete(RAU & "RCancelacion" & Folio.ToString & Serie.Trim & ".xml")
+                    File.Delete(Path.Combine(RAU, "RCancelacion" & Serie.Trim & Folio.ToString & ".xml"))
                 Catch ex As Exception
 
                 End Try
