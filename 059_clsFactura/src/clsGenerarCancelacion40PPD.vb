@@ -185,6 +185,7 @@ Public Class clsGenerarCancelacion40PPD
             If System.IO.File.Exists(System.IO.Path.Combine(RAU, "CancelacionPPD" & Serie.ToString().Trim() & CInt(Folio).ToString() & ".xml")) = False Then
                 CodError = "CANCELACION.XML"
                 MsgError = "No existe el archivo de Cancelacion XML correspondiente. PROCESO CANCELADO"
+                oAvance.Hide() : oAvance.Dispose()
                 Return GENERADOCORRECTAMENTE
             End If
             '--------------------------------------------------------------------------------------------------------------------
@@ -199,12 +200,15 @@ Public Class clsGenerarCancelacion40PPD
                     CodError = "ERR:PEM"
                     MsgError = "No se genero el archivo (.pem). PROCESO CANCELADO"
                     BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Folio, Serie)
+                    oAvance.Hide() : oAvance.Dispose()
                     Return GENERADOCORRECTAMENTE
                 End If
             Catch generatexterror As Exception
+                If wFile IsNot Nothing Then wFile.Close()
                 CodError = "ERR:PEM"
                 MsgError = "No se genero el archivo (.pem). PROCESO CANCELADO"
                 BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Folio, Serie)
+                oAvance.Hide() : oAvance.Dispose()
                 Return GENERADOCORRECTAMENTE
             End Try
             '----------------------------
@@ -219,12 +223,14 @@ Public Class clsGenerarCancelacion40PPD
                     CodError = "ERR:CER.TXT"
                     MsgError = "No se genero el archivo del certificado(.txt). PROCESO CANCELADO"
                     BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Folio, Serie.Trim())
+                    oAvance.Hide() : oAvance.Dispose()
                     Return GENERADOCORRECTAMENTE
                 End If
             Catch generatexterror As Exception
                 CodError = "ERR:CER.TXT"
                 MsgError = "No se genero el archivo del certificado(.txt). PROCESO CANCELADO"
                 BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Folio, Serie.Trim())
+                oAvance.Hide() : oAvance.Dispose()
                 Return GENERADOCORRECTAMENTE
             End Try
             '------------------------------------------------------------------------------
@@ -271,6 +277,7 @@ Public Class clsGenerarCancelacion40PPD
                 Else
                     MsgBox("Ocurrio un error al incrementar el consecutivo de facturas. Notifique a su administrador de sistema.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR AL OBTENER INFORMACION")
                 End If
+                oreaderc.Close()
             End If
         Else
             If TipoDeProceso = True Then MsgBox(CodError & " " & MsgError)
@@ -281,14 +288,23 @@ Public Class clsGenerarCancelacion40PPD
         '-------------------------------------------------------------------------------------------
         '--Generación del reporte de cancelación
         '--------------------------------------------------------------------------------------------------
-        If CodError.Trim() > "" Or MsgError.Trim() > "" Then
+        If (CodError.Trim() > "" Or MsgError.Trim() > "") And CodError <> "WARNING" Then
+            oAvance.Hide() : oAvance.Dispose()
             Return False
         End If
         Try
-            ' Moves the saved response from the work folder into the XML folder. A failed move
-            ' is ignored, and the returned path still points at the XML folder.
-            System.IO.File.Move(System.IO.Path.Combine(RAU, "RCancelacionPPD" & Serie.Trim() & Folio.ToString() & ".xml"), System.IO.Path.Combine(RAF_XML, "RCancelacionPPD" & Serie.Trim() & Folio.ToString() & ".xml"))
+            ' Moves the saved response from the work folder into the XML folder, replacing an
+            ' earlier copy. Outside demo mode a failed move stops the process with an error.
+            System.IO.File.Copy(System.IO.Path.Combine(RAU, "RCancelacionPPD" & Serie.Trim() & Folio.ToString() & ".xml"), System.IO.Path.Combine(RAF_XML, "RCancelacionPPD" & Serie.Trim() & Folio.ToString() & ".xml"), True)
+            System.IO.File.Delete(System.IO.Path.Combine(RAU, "RCancelacionPPD" & Serie.Trim() & Folio.ToString() & ".xml"))
         Catch ex As Exception
+            If VersionDeDemostracion = False Then
+                CodError = "ERR:RESPUESTA.XML"
+                MsgError = "No se pudo mover el archivo de respuesta de la cancelacion. " & ex.Message
+                If TipoDeProceso = True Then MsgBox(CodError & " " & MsgError)
+                oAvance.Hide() : oAvance.Dispose()
+                Return False
+            End If
 
         End Try
         '---------------------------------------------------------------------------------
@@ -400,7 +416,7 @@ Public Class clsGenerarCancelacion40PPD
                 CodError = estatus
                 MsgError = "La cancelacion ha fallado"
                 Try
-                    System.IO.File.Delete(RAU & "RCancelacion" & Folio.ToString() & Serie.Trim & ".xml")
+                    System.IO.File.Delete(System.IO.Path.Combine(RAU, "RCancelacionPPD" & Serie.Trim() & Folio.ToString() & ".xml"))
                 Catch ex As Exception
 
                 End Try
