@@ -78,7 +78,7 @@ Module mdlArmarYRegistrarLaFactura40
             ' These three outputs are what the caller reads to report why the function returned
             ' False.
             CodError = "ERR.ALMACEN"
-            MsgError = "No se ha podido obtener la informacion del Almacen=[" & dsInformacion.Tables("Almacen").Rows(0)("Almacen") & "]. Notifique a su administrador de sistema."
+            MsgError = "No se ha podido obtener la informacion del Almacen. Notifique a su administrador de sistema."
             CodErr = 1
             Registrada = False
         End If
@@ -164,6 +164,8 @@ Module mdlArmarYRegistrarLaFactura40
             ' The place of issue is the warehouse's postal code.
             Comprobante.LugarExpedicion = dsInformacion.Tables("Almacen").Rows(0)("Codigo Postal").ToString.Trim
             Comprobante.Confirmacion = ""
+        Else
+            Registrada = False
         End If
         Return Registrada
     End Function
@@ -201,6 +203,7 @@ Module mdlArmarYRegistrarLaFactura40
             FolioSerieOK = False
         End If
 
+        drConsecutivo.Close()
         Return FolioSerieOK
     End Function
     ''' <summary>
@@ -229,7 +232,7 @@ Module mdlArmarYRegistrarLaFactura40
         End If
 
         ' Only the first DatosPago row's method decides between the PUE path and "99".
-        If dsInformacion.Tables("DatosPago").Rows(0)("MetodoDePagoP").ToString.Trim = "PUE" Then
+        If dsInformacion.Tables("DatosPago").Rows.Count > 0 AndAlso dsInformacion.Tables("DatosPago").Rows(0)("MetodoDePagoP").ToString.Trim = "PUE" Then
             ' The existing note means a partial payment (abono) arrives with a PagadoMN of 0.00.
             If dsInformacion.Tables("DatosPago").Rows.Count > 0 Then 'Para un abono esta variable debe traer el valor de $0.00
                 Dim PagadoMaximoMN As Decimal = dsInformacion.Tables("DatosPago").Compute("MAX(PagadoMN)", "")
@@ -758,7 +761,8 @@ Module mdlArmarYRegistrarLaFactura40
     End Sub
     ''' <summary>
     ''' Recomputes the header and document tax totals from the concept and per-concept tax arrays,
-    ''' replacing the values taken from DatosVenta. Total is the sum of concept Importe values.
+    ''' replacing the values taken from DatosVenta. Total is the sum of concept Importe values,
+    ''' except for payment ("P") and transfer ("T") receipts, which keep a zero total.
     ''' SubTotal is Total minus transferred plus discount plus retained. For example, an Importe
     ''' total of 1160, 160 transferred, no discount and no retentions gives SubTotal "1000.00" and
     ''' Total "1160.00".
@@ -796,7 +800,11 @@ Module mdlArmarYRegistrarLaFactura40
         ' example, 1160 − 160 + 100 + 0 gives SubTotal "1100.00".
         Comprobante.SubTotal = Format(TotalImportes - TotalTrasladados + Descuento + TotalRetenidos, strFormato)
         Comprobante.Descuento = Format(Descuento, strFormato)
-        Comprobante.Total = Format(TotalImportes, strFormato)
+        If Comprobante.TipoDeComprobante = "P" Or Comprobante.TipoDeComprobante = "T" Then
+            Comprobante.Total = 0
+        Else
+            Comprobante.Total = Format(TotalImportes, strFormato)
+        End If
         ' The document-level totals are summed from the per-concept arrays, not from the grouped
         ' ImpR and ImpT entries.
         Impuestos.TotalImpuestosRetenidos = Format(TotalRetenidos, strFormato)
