@@ -238,6 +238,8 @@ Module mdlArmarYRegistrarLaFactura40PPD
 			Retorno = False
 		End If
 
+		Resultado.Close()
+
 		Return Retorno
 	End Function
 
@@ -479,9 +481,14 @@ Module mdlArmarYRegistrarLaFactura40PPD
 		' The exchange rate always uses the fixed four-decimal mask, independent of Decimales.
 		ComplementoPago.TipoCambioP(Numero) = Format(TipoDeCambio, MascaraTipoCambio)
 
-		' The amount comes from the first "PAGO" row, not from the row ObtenerFormaDePago selected
-		' by PagadoMN.
-		ComplementoPago.Monto(Numero) = Format(dsInformacion.Tables("PAGO").Rows(0).Item("Pagado"), MascaraSegunMoneda)
+		' The amount comes from the same "PAGO" row that ObtenerFormaDePago used: the one with the
+		' largest PagadoMN for "PUE", otherwise the first row.
+		Dim FilaPago As DataRow = dsInformacion.Tables("PAGO").Rows(0)
+		If FilaPago.Item("MetodoDePagoP").ToString.Trim = "PUE" Then
+			Dim PagoMayor As DataRow = dsInformacion.Tables("PAGO").AsEnumerable().Where(Function(r) Not r.IsNull("PagadoMN")).OrderByDescending(Function(r) Convert.ToDecimal(r("PagadoMN"))).FirstOrDefault()
+			If PagoMayor IsNot Nothing Then FilaPago = PagoMayor
+		End If
+		ComplementoPago.Monto(Numero) = Format(FilaPago.Item("Pagado"), MascaraSegunMoneda)
 
 		' When the form is "01" the operation number becomes that same code; otherwise it is the
 		' "Documento" of the first "DocumentosPago" row, which must then exist.
@@ -534,9 +541,8 @@ Module mdlArmarYRegistrarLaFactura40PPD
 				'Si contiene las retenciones.
 				If CargaInfoRetencionesDR = True Then
 
-					' NumeroR advances for every "PAGIRT0" row, so a retention's slot index is
-					' that row's position in the table; slots for rows that are not written keep
-					' their default value.
+					' NumeroR advances only when a retention is written, so the slots stay
+					' contiguous.
 					Dim NumeroR As Integer = 0
 
 					For Each drR As DataRow In dsInformacion.Tables("PAGIRT0").Rows
@@ -570,11 +576,12 @@ Module mdlArmarYRegistrarLaFactura40PPD
 								ComplementoRetencionDR.ClaveImpuestoDR(NumeroR) = drR.Item("ImpuestoDR").ToString.Trim
 								ComplementoRetencionDR.PorcentajeDR(NumeroR) = drR.Item("PorcentajeDR")
 
+								NumeroR += 1
+
 							End If
 
 						End If
 
-						NumeroR += 1
 					Next
 
 				End If
@@ -582,8 +589,7 @@ Module mdlArmarYRegistrarLaFactura40PPD
 				If CargaInfoTrasladosDR = True Then
 
 
-					' As with retentions, the slot index follows the row position in "PAGIRT0",
-					' not the number of transfers written.
+					' As with retentions, the slot index follows the number of transfers written.
 					Dim NumeroT As Integer = 0
 
 					For Each drT As DataRow In dsInformacion.Tables("PAGIRT0").Rows
@@ -605,19 +611,18 @@ Module mdlArmarYRegistrarLaFactura40PPD
 								ComplementoTrasladoDR.BaseDR(NumeroT) = Format(drT.Item("BaseDR"), MascaraSegunMoneda).ToString.Trim
 								ComplementoTrasladoDR.ImpuestoDR(NumeroT) = drT.Item("ClaveImpuestoDR").ToString.Trim
 								ComplementoTrasladoDR.TipoFactorDR(NumeroT) = drT.Item("TipoFactorDR").ToString.Trim
-								' The rate is divided by 100 and formatted with the currency mask,
-								' so 16 gives "0.16" with Decimales 2 and "0.1600" with 4; a zero
-								' rate stays numeric 0.
-								ComplementoTrasladoDR.TasaOCuotaDR(NumeroT) = IIf(drT.Item("TasaOCuotaDR") = 0, 0, Format(drT.Item("TasaOCuotaDR") / 100, MascaraSegunMoneda).ToString.Trim)
+								' The rate is divided by 100 and formatted with six decimals,
+								' so 16 gives "0.160000"; a zero rate stays numeric 0.
+								ComplementoTrasladoDR.TasaOCuotaDR(NumeroT) = IIf(drT.Item("TasaOCuotaDR") = 0, 0, Format(drT.Item("TasaOCuotaDR") / 100, "###########0.000000").ToString.Trim)
 								ComplementoTrasladoDR.ImporteDR(NumeroT) = Format(drT.Item("ImporteDR"), MascaraSegunMoneda).ToString.Trim
 								ComplementoTrasladoDR.ClaveImpuestoDR(NumeroT) = drT.Item("ImpuestoDR").ToString.Trim
 								ComplementoTrasladoDR.PorcentajeDR(NumeroT) = drT.Item("PorcentajeDR")
 
+								NumeroT += 1
+
 							End If
 
 						End If
-
-						NumeroT += 1
 
 					Next
 
@@ -996,12 +1001,11 @@ Module mdlArmarYRegistrarLaFactura40PPD
 
 		Next
 
-		' Payment amounts are converted with the EquivalenciaDR left by the last processed
-		' "PAGIRT" row; when "PAGIRT" is empty that factor is 0 and the total of payments is 0.
+		' Payment amounts are converted with each payment's own exchange rate.
 		Dim Numero As Integer = UBound(ComplementoPago.Monto)
 
 		For i = 0 To Numero
-			TotalPagos += Format(ComplementoPago.Monto(i) * EquivalenciaDR, MascaraSegunMoneda)
+			TotalPagos += Format(ComplementoPago.Monto(i) * CDec(ComplementoPago.TipoCambioP(i)), MascaraSegunMoneda)
 		Next
 
 		' Each total is formatted once more with the current mask as it is assigned, so every
