@@ -23,7 +23,7 @@ Public Class ucCorteDeCaja
     Private pAlmacen As Integer = Nothing
     ''' <summary>
     ''' Trimmed on load. If it is still Nothing then, the Trim call throws, the Load handler's Catch
-    ''' swallows the error and the first search never runs.
+    ''' reports the error and the first search never runs.
     ''' </summary>
     Private pAlmacenNombre As String = Nothing
     Private pCaja As Integer = Nothing
@@ -419,8 +419,8 @@ Public Class ucCorteDeCaja
 
         lblServiciosRegistrados.Text = Format(nServiciosR, "###,###,###,##0.00##")
         lblServiciosRegistradosMN.Text = Format(nServiciosRMN, "###,###,###,##0.00##")
-        ' MostrarTotales runs after this handler in LlenarCorteDeCaja and rewrites these two
-        ' labels, so the values set here are replaced at the end of every refresh.
+        ' MostrarTotales runs after this handler in LlenarCorteDeCaja and writes these two labels
+        ' again with the same sums.
         lblTotalServicios.Text = Format(nServiciosR, "###,###,###,##0.00##")
         lblTotalServiciosMN.Text = Format(nServiciosRMN, "###,###,###,##0.00##")
     End Sub
@@ -470,8 +470,8 @@ Public Class ucCorteDeCaja
 
     ''' <summary>
     ''' Shows the register and store, sets the date picker to now and runs the first search. Any
-    ''' exception, such as a Nothing store name or a failed query, is swallowed, and the screen
-    ''' keeps its designer zeros.
+    ''' exception, such as a Nothing store name or a failed query, restores the default cursor and
+    ''' is shown to the user, and the screen keeps its designer zeros.
     ''' </summary>
     Private Sub frmPuntoDeVentaCorte_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
@@ -485,7 +485,8 @@ Public Class ucCorteDeCaja
 
 
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
 
@@ -638,6 +639,7 @@ Public Class ucCorteDeCaja
             End If
 
         End If
+        rd.Close()
 
         Me.Cursor = Cursors.Default
         Application.DoEvents()
@@ -673,6 +675,7 @@ Public Class ucCorteDeCaja
                 ' The grid reloads after the confirmation flow whether the user confirmed, aborted
                 ' or the cancellation failed. A cancelled sale then leaves VentasR and drops out
                 ' of the grid and the sales totals.
+                InicializarCampos()
                 LlenarCorteDeCaja()
             Else
                 MsgBox("No ha seleccionado un registro valido para cancelar.", MsgBoxStyle.Exclamation, "INFORMACION INSUFICIENTE")
@@ -1021,8 +1024,8 @@ Public Class ucCorteDeCaja
         lblTotalCambioMN.Text = Format(nCambioRMN, "###,###,###,##0.00##")
         lblTotal.Text = Format(nNetoR, "###,###,###,##0.00##")
         lblTotalMN.Text = Format(nNetoRMN, "###,###,###,##0.00##")
-        lblTotalServicios.Text = Format(nNetoCredito, "###,###,###,##0.00##")
-        lblTotalServiciosMN.Text = Format(nNetoCreditoMN, "###,###,###,##0.00##")
+        lblTotalServicios.Text = Format(nServiciosR, "###,###,###,##0.00##")
+        lblTotalServiciosMN.Text = Format(nServiciosRMN, "###,###,###,##0.00##")
         lblTotalGeneral.Text = Format(nTotal, "###,###,###,##0.00")
         lblTotalGeneralMN.Text = Format(nTotalMN, "###,###,###,##0.00")
     End Sub
@@ -1052,6 +1055,7 @@ Public Class ucCorteDeCaja
 
             End If
 
+            frmDlg.Dispose()
             frmDlg = Nothing
 
             r = CancelarVenta(IdVentaE)
