@@ -167,6 +167,11 @@ Public Class ucListaDeCajas
         Dim lIMT80 As Boolean = False
 
 
+        If Not IsNumeric(Me.tbCajaSeleccionada.Text) OrElse pRenglon < 0 OrElse pRenglon >= dgvCajas.Rows.Count Then
+            MsgBox("No ha seleccionado una caja para realizar el corte.", vbExclamation, "CAJA NO SELECCIONADA")
+            Exit Sub
+        End If
+
         lImpresora1 = dgvCajas.Item(dgv_ImpresoraT1, pRenglon).Value
         lITT48 = dgvCajas.Item(dgv_ITT48, pRenglon).Value
         lITT58 = dgvCajas.Item(dgv_ITT58, pRenglon).Value
@@ -221,11 +226,10 @@ Public Class ucListaDeCajas
             lCaja = tbCajaSeleccionada.Text
         End If
 
-        lImpresora = dgvCajas.Item(dgv_ImpresoraD, pRenglon).Value
-
         ' The text box is blank when the entered row has no positive register number, so this
         ' check also catches that case.
         If lCaja > 0 Then
+            lImpresora = dgvCajas.Item(dgv_ImpresoraD, pRenglon).Value
             Dim lConsecutivo As Integer = oREP.ImprimirDetalleDeMovimientos(pSRV, pBDD, pAlmacen, pAlmacenNombre, lCaja,
                                                                        True, lImpresora, 1, pPFijo)
         Else
@@ -245,8 +249,8 @@ Public Class ucListaDeCajas
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed. For example, if AlmacenNombre was never set, Trim throws before
-    ''' the mode switch runs, and both buttons keep their designer settings.
+    ''' Any exception is reported in a message box. For example, if AlmacenNombre was never set,
+    ''' Trim throws before the mode switch runs, and both buttons keep their designer settings.
     ''' </summary>
     Private Sub ucCajas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -276,6 +280,7 @@ Public Class ucListaDeCajas
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, vbCritical, "ERROR")
 
         End Try
 
@@ -310,11 +315,12 @@ Public Class ucListaDeCajas
     ''' </summary>
     Private Sub BuscarInformacion()
 
-            Dim oDR2 As OleDbDataReader
+            Dim oDR2 As OleDbDataReader = Nothing
             Dim oDataSet As New DataSet
 
             ' DoEvents lets the wait cursor paint before the query blocks the UI thread.
             Cursor = Cursors.WaitCursor : Application.DoEvents()
+            Try
             ' DataGridView refuses Rows.Clear while bound, so the DataSource is detached first.
             dgvCajas.DataSource = Nothing
             dgvCajas.Rows.Clear()
@@ -335,7 +341,10 @@ Public Class ucListaDeCajas
                 End If
             End If
 
-            Cursor = Cursors.Default : Application.DoEvents()
+            Finally
+                If oDR2 IsNot Nothing Then oDR2.Close()
+                Cursor = Cursors.Default : Application.DoEvents()
+            End Try
 
     End Sub
 
