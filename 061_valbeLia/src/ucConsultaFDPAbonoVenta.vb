@@ -93,6 +93,7 @@ Public Class ucConsultaFDPAbonoVenta
                 End If
             End If
         End If
+        dr.Close()
     End Sub
 
 #Region "Metodos Locales"
