@@ -182,12 +182,13 @@ Public Class ucEmpleado
     End Sub
     Private Sub cmbAlmacen_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAlmacen.SelectedValueChanged
 
-        ' Any error while loading plazas is ignored, and the previous plaza list stays in the
-        ' combo.
+        ' If loading plazas fails, the plaza combo is emptied so no plaza of another almacén
+        ' remains.
         Try
             LlenarComboPlazas()
         Catch ex As Exception
-
+            cmbPlaza.DataSource = Nothing
+            cmbPlaza.Items.Clear()
         End Try
     End Sub
     Private Sub cmbPais_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPais.SelectedValueChanged
@@ -296,8 +297,8 @@ Public Class ucEmpleado
                         Telefono, Celular, email, RFC, CURP, NSS, Licencia, VigenciaLicencia, FactorRh, NotificarA,
                         TelNotificar, CelNotificar, Almacen, Plaza, noEmp, Sueldo, FechaDeIngreso, Estatus,
                         Baja, FechaBaja, MotivoBaja, Perfil)
-        ' A returned row leaves Resultado at 0, which makes btnAceptarClick close the control. A
-        ' positive Empleado value is shown in tbEmpleado.
+        ' A returned row with a positive Empleado value leaves Resultado at 0, which makes
+        ' btnAceptarClick close the control, and the value is shown in tbEmpleado.
         If rsRes.HasRows Then
             rsRes.Read()
             If IsNumeric(rsRes.Item("Empleado")) Then
@@ -306,10 +307,13 @@ Public Class ucEmpleado
                     MsgBox("El registro se grabo con el numero " & tbEmpleado.Text, MsgBoxStyle.Information, "REGISTRO GRABADO")
                 Else
                     MsgBox("Error al registrar empleado " & tbEmpleado.Text, MsgBoxStyle.Information, "REGISTRO NO GRABADO")
+                    Resultado = -1
                 End If
             End If
+            rsRes.Close()
         Else '!rsRes.HasRows
-            Resultado = rsRes.Item("Resultado")
+            MsgBox("Error al registrar empleado " & tbEmpleado.Text, MsgBoxStyle.Information, "REGISTRO NO GRABADO")
+            Resultado = -1
             rsRes.Close()
         End If
 
@@ -561,6 +565,7 @@ Public Class ucEmpleado
             .Empleado = tbEmpleado.Text
             .ShowDialog(Me)
         End With
+        FormaCuentasFinancieras.Dispose()
         ' The grid is reloaded once the modal dialog closes, whatever was done in it.
         CargarCuentasFinancieras()
     End Sub
@@ -588,6 +593,7 @@ Public Class ucEmpleado
                     RaiseEvent CerrarElControl()
                 End If
             End If
+            rsRes.Close()
         End If
     End Sub
 
@@ -663,6 +669,7 @@ Public Class ucEmpleado
                     Indice = Indice + 1
                 Loop
             End If
+            rsRes.Close()
             dgvCuentasBancarias.AutoResizeColumns()
         End If
 
@@ -710,6 +717,7 @@ Public Class ucEmpleado
             FormaMantPlazas.StartPosition = FormStartPosition.CenterScreen
             FormaMantPlazas.Tag = Me.Tag
             FormaMantPlazas.ShowDialog(Me)
+            FormaMantPlazas.Dispose()
             Exit Sub
         End If
 
