@@ -83,9 +83,9 @@ Public Class ucEmpleados
             pNombreDeUsuario = value
         End Set
     End Property
-    Private pBotonNuevo As Boolean = False
-    Private pBotonModifica As Boolean = False
-    Private pBotonBorra As Boolean = False
+    Private pBotonNuevo As Boolean = True
+    Private pBotonModifica As Boolean = True
+    Private pBotonBorra As Boolean = True
     Private pTabla As String = "AVI085EMP"
 
     Private gColumna As Integer = 0
@@ -207,7 +207,7 @@ Public Class ucEmpleados
             End If
             ' DoEvents lets the wait cursor paint before the blocking query runs.
             Me.Cursor = Cursors.WaitCursor : Application.DoEvents()
-            Call AccionTeclaInicio()
+            Call AccionPaginaEspecifica()
             Me.Cursor = Cursors.Default : Application.DoEvents()
             Exit Sub
         Else
@@ -220,7 +220,7 @@ Public Class ucEmpleados
 #End Region
 #Region "Eventos de Interface"
     Private Sub ucEmpleados_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
-        ' Any failure during Load is swallowed, and the control stays in whatever state it had
+        ' Any failure during Load is reported, and the control stays in whatever state it had
         ' reached.
         Try
             Call ConsultarAlmacenes()
@@ -229,14 +229,13 @@ Public Class ucEmpleados
                 tbPagina.Text = "1"
                 Call AccionTeclaInicio()
             End If
-            ' All three buttons follow the whole string converted to Boolean. They are enabled
-            ' together unless it reads as zero, for example "000".
-            btnBaja.Enabled = pMostrarBotones
-            btnModificar.Enabled = pMostrarBotones
-            btnNuevo.Enabled = pMostrarBotones
+            ' Each button follows its own character of MostrarBotones.
+            btnBaja.Enabled = pBotonBorra
+            btnModificar.Enabled = pBotonModifica
+            btnNuevo.Enabled = pBotonNuevo
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "CATALOGO DE EMPLEADOS")
         End Try
     End Sub
     Private Sub tbBuscar_LostFocus(sender As Object, e As System.EventArgs) Handles tbBuscar.LostFocus
@@ -475,6 +474,7 @@ Public Class ucEmpleados
                 ' ShowDialog blocks, so the reload below runs only after the detail form closes
                 ' and shows any change it made.
                 frmN.ShowDialog(Me)
+                frmN.Dispose()
                 Call AccionPaginaEspecifica()
                 Exit Sub
             End If
@@ -508,6 +508,7 @@ Public Class ucEmpleados
                     frmU.StartPosition = FormStartPosition.CenterScreen
                     frmU.Tag = Me.Tag
                     frmU.ShowDialog(Me)
+                    frmU.Dispose()
                     Call AccionPaginaEspecifica()
                     Exit Sub
                 End If
@@ -533,6 +534,7 @@ Public Class ucEmpleados
                 frmC.StartPosition = FormStartPosition.CenterScreen
                 frmC.Tag = Me.Tag
                 frmC.ShowDialog(Me)
+                frmC.Dispose()
                 Call AccionPaginaEspecifica()
                 Exit Sub
             End If
@@ -562,6 +564,7 @@ Public Class ucEmpleados
                     frmD.WindowState = FormWindowState.Normal
                     frmD.Tag = Me.Tag
                     frmD.ShowDialog(Me)
+                    frmD.Dispose()
                     ' Reloads the same page number, so the list reflects the record's new state.
                     Call AccionPaginaEspecifica()
                     Exit Sub
