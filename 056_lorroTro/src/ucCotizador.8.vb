@@ -98,6 +98,7 @@ Partial Public Class ucCotizador
                 End If
             End If
             ' =================================================================================================================
+            ListaOriginal.Clear()
             GeneraArreglo = True
             ' Snapshots the grid before it is cleared, because the rebuild reads its data from the
             ' snapshot, not from the grid. Each grid row becomes one column of ArrGridCaja.
