@@ -107,6 +107,7 @@ Partial Public Class ucCaja
                     Exit Sub
                 End If
             End If
+            Me.ListaOriginal.Clear()
             UnaSolaVez = True
             'PRIMERO COPIAR TODO EL GRID AL ARRAY ARRGRIDCAJA PARA LIMPIAR Y PODER PROCESARLO
             For Each oRow As DataGridViewRow In Me.dgvCaja.Rows
