@@ -333,6 +333,11 @@ Partial Public Class ucCaja
                                 End If
                                 drUpD.Close()
                             End If
+                        Else
+                            If IsNumeric(dgvCaja.Item(13, cNumeroDeRenglon).Value) = True Then cIRRetenido = dgvCaja.Item(13, cNumeroDeRenglon).Value
+                            If IsNumeric(dgvCaja.Item(14, cNumeroDeRenglon).Value) = True Then cIRRetenidoMN = dgvCaja.Item(14, cNumeroDeRenglon).Value
+                            If IsNumeric(dgvCaja.Item(15, cNumeroDeRenglon).Value) = True Then cITrasladado = dgvCaja.Item(15, cNumeroDeRenglon).Value
+                            If IsNumeric(dgvCaja.Item(16, cNumeroDeRenglon).Value) = True Then cITrasladadoMN = dgvCaja.Item(16, cNumeroDeRenglon).Value
                         End If
                     End With
                     ' Disposed explicitly, because a form shown with ShowDialog is only hidden
