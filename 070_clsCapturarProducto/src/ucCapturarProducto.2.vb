@@ -226,10 +226,15 @@ Partial Public Class ucCapturarProducto
                                 MsgBox("Ha ocurrido un error al actualizar la informacion del producto. Notifique al encargado de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR PRODUCTO")
                             End If
                         End If
+                        oDataReaderMov.Close()
+                    Else
+                        If IsNumeric(dgvCaja.Item(13, cNumeroDeRenglon).Value) Then cImpRetI = dgvCaja.Item(13, cNumeroDeRenglon).Value
+                        If IsNumeric(dgvCaja.Item(14, cNumeroDeRenglon).Value) Then cImpRetMNI = dgvCaja.Item(14, cNumeroDeRenglon).Value
+                        If IsNumeric(dgvCaja.Item(15, cNumeroDeRenglon).Value) Then cImpTraI = dgvCaja.Item(15, cNumeroDeRenglon).Value
+                        If IsNumeric(dgvCaja.Item(16, cNumeroDeRenglon).Value) Then cImpTraMNI = dgvCaja.Item(16, cNumeroDeRenglon).Value
                     End If
                     ' The grid and the totals are updated whether or not the dialog was accepted;
-                    ' on cancel, columns 8 to 12 and 17 to 22 are rewritten from the values read
-                    ' above.
+                    ' on cancel, columns 8 to 22 are rewritten from the values read from the row.
                     oFrmDescuento.Dispose()
                     oFrmDescuento = Nothing
                     ' The percentage keeps at least 2 and at most 4 decimals, so 12.5 shows as
