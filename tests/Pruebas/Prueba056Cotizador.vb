@@ -47,7 +47,8 @@ Public Class Prueba056Cotizador
     ''' A quotation of two products with 16% VAT in their list prices (87.00 once, 116.00 twice), captured
     ''' by code with their quantities, is totalled and written with its two lines; registered, its printout
     ''' shows them; looked up again through the quotation search, it comes back on screen with its lines
-    ''' and the sub total, taxes and total it was captured with.
+    ''' and the sub total, taxes and total it was captured with; a line's discount, left or given, keeps
+    ''' its VAT or works it out anew.
     ''' </summary>
     <Fact>
     Public Sub DosProductosSeCotizanYLaCotizacionSeRecupera()
@@ -109,6 +110,16 @@ Public Class Prueba056Cotizador
                 Assert.Equal({"87.00", "232.00"}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(17).Value)).ToArray())
                 Assert.Equal("275.00 44.00 319.00", Totales())
                 Assert.Equal(CStr(IdCotizacionE), Caja(uc, "tbCotizacionRegistrada").Text)
+
+                ' The second line's discount left with Esc keeps its VAT of 16.00 a piece; 16.00 off
+                ' its price leaves 100.00, whose VAT is worked out at the rate recalled with it.
+                Dim descuento = rejilla.Columns("dgvDescuento").Index
+                CuandoAbra("frmDescuento", Sub(d) Teclear(d, Nothing, ChrW(27)))
+                Prueba044CancelarFacturas.ClicEnCelda(rejilla, descuento, 1)
+                Assert.Equal("16.00", CStr(rejilla.Rows(1).Cells(15).Value))
+                CuandoAbra("frmDescuento", Sub(d) Global.Pruebas.Sesion.Escribir(Caja(d, "tbImporteDescuentoMN"), "16", ChrW(13)))
+                Prueba044CancelarFacturas.ClicEnCelda(rejilla, descuento, 1)
+                Assert.Equal("13.793103", CStr(rejilla.Rows(1).Cells(15).Value))
             Finally
                 Cerrar(mdi)
             End Try
