@@ -863,7 +863,7 @@ Public Class frmFormaDePago
             dgvPagos.Rows.Clear()
         Else
 
-            For I = 0 To Grid.Rows.Count - 1
+            For I = Grid.Rows.Count - 1 To 0 Step -1
                 If IsNumeric(Grid.Item(6, I).Value) Then
                     If Grid.Item(6, I).Value = 0 Then
                         Grid.Rows.RemoveAt(I)
