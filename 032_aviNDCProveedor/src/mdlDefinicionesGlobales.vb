@@ -30,6 +30,7 @@ Module mdlDefinicionesGlobales
         Else
             MsgBox("No se ha encontrado el registro del proveedor especificado.", MsgBoxStyle.Exclamation, "PROVEEDOR")
         End If
+        dr.Close()
         Return Resultado
     End Function
 

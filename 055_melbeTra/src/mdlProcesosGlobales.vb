@@ -93,6 +93,7 @@ Module mdlProcesosGlobales
         Else
             MsgBox("No se ha encontrado el registro del proveedor especificado.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "PROVEEDOR")
         End If
+        TbProveedores.Close()
         Return Nombre
     End Function
 

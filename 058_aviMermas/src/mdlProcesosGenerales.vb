@@ -23,6 +23,7 @@ Module mdlProcesosGenerales
         Else
             MsgBox("No se ha encontrado el registro del proveedor especificado.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "PROVEEDOR")
         End If
+        TbProveedores.Close()
         Return Nombre
     End Function
 End Module

@@ -55,6 +55,7 @@ Module mdlProcesosGenerales
       ' The outputs stay unchanged and the function returns "".
       MsgBox("No se ha encontrado el registro del proveedor especificado.", vbExclamation, "PROVEEDOR")
     End If
+    Dr.Close()
     '
     Return Cadena
   End Function

@@ -50,6 +50,7 @@ Module mdlProcesosGenerales
         Else
             MsgBox("No se ha encontrado el registro del proveedor especificado.", vbExclamation, "PROVEEDOR")
         End If
+        oRs.Close()
 
         Return RegresoValor
     End Function
