@@ -53,6 +53,7 @@ Module mdlInicio
             DsTDC.Tables.Add("TDC")
             DsTDC.Tables("TDC").Load(dr)
         End If
+        dr.Close()
 
         cmbMoneda.Items.Clear()
         If DsTDC.Tables.Contains("TDC") AndAlso DsTDC.Tables("TDC").Rows.Count > 0 Then

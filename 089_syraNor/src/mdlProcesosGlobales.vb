@@ -573,6 +573,7 @@ Module mdlProcesosGlobales
       dsMonedas.Tables.Add("TDC")
       dsMonedas.Tables("TDC").Load(olrMonedas)
     End If
+    olrMonedas.Close()
     cmbMoneda.Items.Clear()
     If dsMonedas.Tables.Contains("TDC") Then
       If dsMonedas.Tables("TDC").Rows.Count > 0 Then
