@@ -437,9 +437,9 @@ Partial Public Class ucCompras
             ' keys ucCompras_Load reads.
             SaveSetting("AVI7", "COM", "PRV", tbProveedor.Text.Trim)
             SaveSetting("AVI7", "COM", "NPRV", tbNombreProveedor.Text.Trim)
-            SaveSetting("AVI7", "COM", "TDD", CStr(cmbTipoDeDocumento.SelectedValue))
-            SaveSetting("AVI7", "COM", "PAG", CStr(cmbPagos.SelectedValue))
-            SaveSetting("AVI7", "COM", "SIT", CStr(cmbEstadoRoF.SelectedValue))
+            SaveSetting("AVI7", "COM", "TDD", CStr(If(cmbTipoDeDocumento.SelectedValue, "")))
+            SaveSetting("AVI7", "COM", "PAG", CStr(If(cmbPagos.SelectedValue, "")))
+            SaveSetting("AVI7", "COM", "SIT", CStr(If(cmbEstadoRoF.SelectedValue, "")))
             ' CheckState is stored as its number: 0 unchecked, 1 checked, 2 indeterminate. On
             ' load, CBool turns 0 into False and 1 or 2 into True.
             SaveSetting("AVI7", "COM", "UF", CStr(CInt(chbPorFecha.CheckState)))
