@@ -192,6 +192,7 @@ Public Class ucCompras
         ' itself is not re-queried here.
         oENCompra.ShowDialog()
         AccionTeclaInicio()
+        oENCompra.Dispose()
         oENCompra = Nothing
     End Sub
     Private Sub btnBorrarDocumento_Click(sender As Object, e As EventArgs) Handles btnBorrarDocumento.Click
@@ -331,6 +332,7 @@ Public Class ucCompras
         ' current filters so the posted row shows its new situation and colour.
         oENCompra.ShowDialog(Me)
         btnProcesarClick()
+        oENCompra.Dispose()
         oENCompra = Nothing
     End Sub
     ''' <summary>
@@ -363,6 +365,7 @@ Public Class ucCompras
         oENCompra.UcCompra1.InicializarControl()
         oENCompra.WindowState = FormWindowState.Maximized
         oENCompra.ShowDialog()
+        oENCompra.Dispose()
     End Sub
     ''' <summary>
     ''' The query runs first. The filters are then remembered under AVI7/COM even when validation
