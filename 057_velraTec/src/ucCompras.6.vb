@@ -906,7 +906,7 @@ Public Class ucCompras
             Integer.TryParse(tbPaginas.Text, PaginasTotales)
         End If
 
-        If PaginaActual > Integer.Parse(tbPaginas.Text.Trim()) Then
+        If Integer.TryParse(tbPaginas.Text.Trim(), Nothing) AndAlso PaginaActual > Integer.Parse(tbPaginas.Text.Trim()) Then
             PaginaActual = Integer.Parse(tbPaginas.Text.Trim())
         End If
         '---------------------------------------------
@@ -957,6 +957,9 @@ Public Class ucCompras
         End If
         If PaginaActual > PaginasTotales Then
             PaginaActual = PaginasTotales
+        End If
+        If PaginaActual < 1 Then
+            PaginaActual = 1
         End If
         '--- Regresar los DATOS PORQUE NO SE MUEVIO
         tbPagina.Text = PaginaActual
