@@ -635,6 +635,36 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
+    ''' Procesar keeps the filters for the next time the list opens: the list opened again with a
+    ''' period that holds no purchase is empty, and Pago then says there is no document.
+    ''' </summary>
+    <Fact>
+    Public Sub LaListaAbreConElPeriodoDeLaUltimaBusqueda()
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Iniciar()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+            Try
+                CType(Caja(f, "chbPorFecha"), CheckBox).Checked = True
+                CType(Caja(f, "dtpFechaDesde"), DateTimePicker).Value = New Date(2001, 1, 1)
+                CType(Caja(f, "dtpFechaHasta"), DateTimePicker).Value = New Date(2001, 1, 2)
+                CType(Caja(f, "btnProcesar"), Button).PerformClick()
+                f.Close()
+                f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+                Assert.True(CType(Caja(f, "chbPorFecha"), CheckBox).Checked)
+                Assert.Equal(New Date(2001, 1, 1), CType(Caja(f, "dtpFechaDesde"), DateTimePicker).Value.Date)
+                Assert.Equal(0, CType(Caja(f, "dgvCompras"), DataGridView).Rows.Count)
+                CType(Caja(f, "btnPago"), Button).PerformClick()
+                Assert.StartsWith("No hay ningun documumento registrado para registrar pago.", Assert.Single(contestador.Mensajes))
+            Finally
+                ' Searched again with no period, as the other tests open the list.
+                CType(Caja(f, "chbPorFecha"), CheckBox).Checked = False
+                CType(Caja(f, "btnProcesar"), Button).PerformClick()
+                mdi.Dispose()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Eliminar on a purchase already received (I) asks for an authorization; a supervisor's token used
     ''' in 047's frmUsarTKN lets it go on to the purchase opened for deletion, whose Aceptar deletes it
     ''' with its lines. The token stands used for that purchase, and the purchases list takes input again.
