@@ -338,11 +338,11 @@ Partial Public Class ucCompra
         tbTotalImpTra.Text = Format(TotImpTra, "###,###,###,##0.00")
         tbSubTotal.Text = Format(TotSubDo, "###,###,###,##0.00")
         ' Local-currency amounts are the invoice amounts times TipoCambio. For example, 1,000.00
-        ' at 17.50 gives 17,500.00. When the file has no TipoCambio, the result depends on the
-        ' value Comprobante already held.
-        tbTotalImpRetMN.Text = Format(TotImpRet * Comprobante.TipoCambio, "###,###,###,##0.00")
-        tbTotalImpTraMN.Text = Format(TotImpTra * Comprobante.TipoCambio, "###,###,###,##0.00")
-        tbSubTotalMN.Text = Format(TotSubDo * Comprobante.TipoCambio, "###,###,###,##0.00")
+        ' at 17.50 gives 17,500.00. A file without TipoCambio (read as 0) converts 1:1.
+        Dim TipoCambioMN As Double = IIf(Comprobante.TipoCambio > 0, Comprobante.TipoCambio, 1)
+        tbTotalImpRetMN.Text = Format(TotImpRet * TipoCambioMN, "###,###,###,##0.00")
+        tbTotalImpTraMN.Text = Format(TotImpTra * TipoCambioMN, "###,###,###,##0.00")
+        tbSubTotalMN.Text = Format(TotSubDo * TipoCambioMN, "###,###,###,##0.00")
         ' Called only after every amount box above has been set.
         CalcularTotalCompra()
 
