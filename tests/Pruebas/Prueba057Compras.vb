@@ -621,7 +621,8 @@ Public Class Prueba057Compras
 
     ''' <summary>
     ''' A workbook whose department is not in the catalogue: the import lists the error of each line and
-    ''' saves no purchase.
+    ''' saves no purchase; also when the department's name holds an apostrophe, a quantity is written in
+    ''' letters and a description is left blank.
     ''' </summary>
     <Fact>
     Public Sub UnInventarioConDepartamentoDesconocidoNoSeImporta()
@@ -631,6 +632,14 @@ Public Class Prueba057Compras
         Assert.Empty(ImportarInventario(LibroDeInventario("JARDINERIA", lineas), mensajes))
         Assert.Single(mensajes)
         Assert.Equal(2, Split(mensajes(0), "No se encontró el departamento [JARDINERIA]").Length - 1)
+        Assert.Equal(antes, CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0)))
+        lineas = {New Object() {"O" & (Now.Ticks Mod 100000000L), "DOS", 3D, "LIJA"}, New Object() {"P" & (Now.Ticks Mod 100000000L), 4D, 7D, Nothing}}
+        mensajes.Clear()
+        Assert.Empty(ImportarInventario(LibroDeInventario("D'ACERO", lineas), mensajes))
+        Assert.Single(mensajes)
+        Assert.Equal(2, Split(mensajes(0), "No se encontró el departamento [D'ACERO]").Length - 1)
+        Assert.Contains("Registro [1]. No tiene asignada una cantidad de producto.", mensajes(0))
+        Assert.Contains("Registro [2]. No tiene asignada una descripcion de producto.", mensajes(0))
         Assert.Equal(antes, CLng(Consulta("SELECT COUNT(*) FROM AVI014COM WHERE Proveedor = 957")(0)))
     End Sub
 
