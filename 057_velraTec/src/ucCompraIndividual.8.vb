@@ -159,8 +159,8 @@ Partial Public Class ucCompraIndividual
         Else
             dFechaSurtido = dtpFechaSurtido.Value
         End If
-        If tbTotalPedido.Text.Trim.Length > 0 Then cTotalPedido = CDec(tbTotalPedido.Text)
-        If tbTotalSurtido.Text.Trim.Length > 0 Then cTotalSurtido = CDec(tbTotalSurtido.Text)
+        If IsNumeric(tbTotalPedido.Text) Then cTotalPedido = CDec(tbTotalPedido.Text)
+        If IsNumeric(tbTotalSurtido.Text) Then cTotalSurtido = CDec(tbTotalSurtido.Text)
         If dtpFechaFactura.Value = dtpFechaFactura.MinDate Then
             dFechaFactura = DBNull.Value
         Else
