@@ -205,8 +205,18 @@ Partial Public Class ucCompra
                                             End If
                                         End If
                                     ElseIf NodoNombre = "cfdi:Retencion" Then
-                                        If Not ProcesarImpuestos Then
-                                            Continue Do
+                                        If ProcesarImpuestos Then
+                                            If UCase(XmlI.Name) = UCase("Base") Then
+                                                AgregarTrasladoAlArray(mImpRet, "Base", XmlI.Value)
+                                            ElseIf UCase(XmlI.Name) = UCase("Impuesto") Then
+                                                AgregarTrasladoAlArray(mImpRet, "Impuesto", XmlI.Value)
+                                            ElseIf UCase(XmlI.Name) = UCase("TipoFactor") Then
+                                                AgregarTrasladoAlArray(mImpRet, "TipoFactor", XmlI.Value)
+                                            ElseIf UCase(XmlI.Name) = UCase("TasaOCuota") Then
+                                                AgregarTrasladoAlArray(mImpRet, "TasaOCuota", XmlI.Value)
+                                            ElseIf UCase(XmlI.Name) = UCase("Importe") Then
+                                                AgregarTrasladoAlArray(mImpRet, "Importe", XmlI.Value)
+                                            End If
                                         End If
                                     ElseIf NodoNombre = "pago10:DoctoRelacionado" Then
 
@@ -232,6 +242,8 @@ Partial Public Class ucCompra
                                 ' concept's Secuencia from the concept's last column. For example,
                                 ' a Traslado inside the second concept gets Secuencia 2.
                                 AgregarTrasladoAlArray(mImpTra, "Secuencia", mConceptos(gp_PrecioMN, UBound(mConceptos, 2)))
+                            ElseIf NodoNombre = "cfdi:Retencion" AndAlso ProcesarImpuestos Then
+                                AgregarTrasladoAlArray(mImpRet, "Secuencia", mConceptos(gp_PrecioMN, UBound(mConceptos, 2)))
                             End If
                         Case Xml.XmlNodeType.EndElement
                             If XmlI.Name = "cfdi:Concepto" Then
