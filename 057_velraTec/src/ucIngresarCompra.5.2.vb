@@ -184,14 +184,14 @@ Partial Public Class ucIngresarCompra
     End Sub
 
     ''' <summary>
-    ''' With no ImpuestosRyT table, or an empty one, both tax grids keep their previous rows. They
-    ''' are cleared only when new rows exist.
+    ''' Both tax grids are cleared first, so with no ImpuestosRyT table, or an empty one, they stay
+    ''' empty.
     ''' </summary>
     Private Sub MoverInformacionDeImpuestosAPantalla(ByVal dsCompra As DataSet)
+        dgvImpRet.Rows.Clear()
+        dgvImpTra.Rows.Clear()
         If Not dsCompra.Tables.Contains("ImpuestosRyT") Then Exit Sub
         If dsCompra.Tables("ImpuestosRyT").Rows.Count > 0 Then
-            dgvImpRet.Rows.Clear()
-            dgvImpTra.Rows.Clear()
             For Each rowData As DataRow In dsCompra.Tables("ImpuestosRyT").Rows
                 ' The type is compared without Trim here. Rows that are neither "R" nor "T" go to
                 ' neither grid.

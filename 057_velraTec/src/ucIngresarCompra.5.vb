@@ -304,18 +304,17 @@ Partial Public Class ucIngresarCompra
 
     ''' <summary>
     ''' Splits the ImpuestosRyT rows into the retained and transferred tax grids by TipoDeImpuesto,
-    ''' and ignores rows of any other type. Both grids are cleared only when the table has rows, so
-    ''' otherwise they keep their earlier contents.
+    ''' and ignores rows of any other type. Both grids are cleared before the check, so a missing or
+    ''' empty table leaves them empty.
     ''' </summary>
     Private Sub MoverInformacionDeImpuestosAPantalla(dsCompra As DataSet)
         Dim drProductoImpuestos As DataRow
         Dim Importe As Decimal
         Dim ImporteT As Decimal
 
+        dgvImpRet.Rows.Clear()
+        dgvImpTra.Rows.Clear()
         If dsCompra.Tables.Contains("ImpuestosRyT") AndAlso dsCompra.Tables("ImpuestosRyT").Rows.Count > 0 Then
-
-            dgvImpRet.Rows.Clear()
-            dgvImpTra.Rows.Clear()
 
             ' Importe and ImporteT are zeroed once before the loop, not once per row.
             Importe = 0
