@@ -413,6 +413,53 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
+    ''' Nuevo, an invoice (F) read from its CFDI 4.0 file with Leer XML: a national-currency invoice
+    ''' with no TipoCambio, of two concepts (2 and 3 pieces), the first with 10.00 of ISR withheld.
+    ''' The capture shows the five pieces, the withheld tax and its subtotal in national currency.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaFacturaSeLeeDeSuXML()
+        Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
+        Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
+        Dim xml As String = IO.Path.Combine(IO.Path.GetTempPath(), "factura" & Now.Ticks & ".xml")
+        IO.File.WriteAllText(xml,
+            "<?xml version=""1.0"" encoding=""utf-8""?>" &
+            "<cfdi:Comprobante xmlns:cfdi=""http://www.sat.gob.mx/cfd/4"" Version=""4.0"" Serie=""X"" Folio=""" & (Now.Ticks Mod 100000000L) & """ Fecha=""2024-03-01T10:00:00"" " &
+            "FormaPago=""01"" SubTotal=""130.00"" Moneda=""MXN"" Total=""140.80"" TipoDeComprobante=""I"" MetodoPago=""PUE"" LugarExpedicion=""01000"">" &
+            "<cfdi:Emisor Rfc=""AAA010101AAA"" Nombre=""PROVEEDOR COMPRAS"" RegimenFiscal=""601""/>" &
+            "<cfdi:Conceptos>" &
+            "<cfdi:Concepto ClaveProdServ=""31161500"" NoIdentificacion=""X1"" Cantidad=""2"" ClaveUnidad=""H87"" Descripcion=""TORNILLO"" ValorUnitario=""50.00"" Importe=""100.00"" ObjetoImp=""02"">" &
+            "<cfdi:Impuestos><cfdi:Traslados><cfdi:Traslado Base=""100.00"" Impuesto=""002"" TipoFactor=""Tasa"" TasaOCuota=""0.160000"" Importe=""16.00""/></cfdi:Traslados>" &
+            "<cfdi:Retenciones><cfdi:Retencion Base=""100.00"" Impuesto=""001"" TipoFactor=""Tasa"" TasaOCuota=""0.100000"" Importe=""10.00""/></cfdi:Retenciones></cfdi:Impuestos></cfdi:Concepto>" &
+            "<cfdi:Concepto ClaveProdServ=""31161500"" NoIdentificacion=""X2"" Cantidad=""3"" ClaveUnidad=""H87"" Descripcion=""TUERCA"" ValorUnitario=""10.00"" Importe=""30.00"" ObjetoImp=""02"">" &
+            "<cfdi:Impuestos><cfdi:Traslados><cfdi:Traslado Base=""30.00"" Impuesto=""002"" TipoFactor=""Tasa"" TasaOCuota=""0.160000"" Importe=""4.80""/></cfdi:Traslados></cfdi:Impuestos></cfdi:Concepto>" &
+            "</cfdi:Conceptos></cfdi:Comprobante>")
+        Dim errores As New List(Of String)
+        Dim totales As String = Nothing
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Iniciar()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+            Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
+                Sub(c)
+                    Try
+                        CType(Caja(c, "cmbTipoDeDocumento"), ComboBox).SelectedValue = "F"
+                        Teclear(Caja(c, "tbProveedor"), "957")
+                        ElegirArchivo(xml)
+                        CType(Caja(c, "btnLeerXML"), Button).PerformClick()
+                        totales = String.Join("|", {"tbPiezasSurtidas", "tbTotalImpRet", "tbSubTotalMN"}.Select(Function(n) Caja(c, n).Text))
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    End Try
+                    If c.Visible Then c.Close()
+                End Sub)
+            CType(Caja(f, "btnAgregar"), Button).PerformClick()
+            mdi.Dispose()
+        End Using
+        Assert.Empty(errores)
+        Assert.Equal("5.000|10.00|130.00", totales)
+    End Sub
+
+    ''' <summary>
     ''' Paid in instalments (PPD) with no period for them, the payment terms are refused with the
     ''' form's own message and no payable is written.
     ''' </summary>
