@@ -416,8 +416,8 @@ Partial Public Class ucIngresarCompra
     ''' <summary>
     ''' Registers one product line and, on an "OK" result, writes every retained and then every
     ''' transferred tax row against the returned detail key. On any other result the user sees the
-    ''' product from column 3, and no taxes are written. The line is marked "G" whatever the
-    ''' outcome, and the function returns True.
+    ''' product from column 3, no taxes are written, and the function returns False. Only a line
+    ''' that is not refused is marked "G".
     ''' </summary>
     Private Function RegistrarCompraDetalle(ByVal IdCompra As Integer, ByVal Renglon As Integer) As Boolean
 
@@ -449,12 +449,13 @@ Partial Public Class ucIngresarCompra
 
                 MsgBox("Ocurrio un error al registrar producto: " & dgvProductos.Rows(Renglon).Cells(3).Value & _
                        ". Notifiquelo a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISRAR PRODUCTO")
+                Resultado = False
 
             End If
         End If
 
         'Se indica si el producto esta Procesado
-        dgvProductos.Item(gp_Procesado, Renglon).Value = "G"
+        If Resultado Then dgvProductos.Item(gp_Procesado, Renglon).Value = "G"
 
         Return Resultado
 
@@ -512,9 +513,8 @@ Partial Public Class ucIngresarCompra
 #Region "Tab Pagos"
 
     ''' <summary>
-    ''' Writes every payment row in grid order. Resultado is overwritten on each pass, so only the
-    ''' last row's outcome is returned; for example, fail, fail, ok gives True. An empty grid
-    ''' returns False.
+    ''' Writes every payment row in grid order. The result is False if any row fails; for example,
+    ''' fail, fail, ok gives False. An empty grid returns False.
     ''' </summary>
     Private Function RegistrarCalendarioDePagos(ByVal IdCompra As Integer) As Boolean
 
@@ -526,7 +526,7 @@ Partial Public Class ucIngresarCompra
 
         For i = 0 To dgvPagos.Rows.Count - 1 Step 1
 
-            Resultado = RegistrarDetalleDePagos(IdCompra, i)
+            Resultado = RegistrarDetalleDePagos(IdCompra, i) And (i = 0 Or Resultado)
 
         Next i
 
