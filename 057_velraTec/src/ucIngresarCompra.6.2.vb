@@ -278,6 +278,7 @@ Partial Public Class ucIngresarCompra
             Else
                 'enter
                 Dim sCell As DataGridViewCell = dgvProductos.CurrentCell()
+                If sCell Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
                 Dim iColumn As Integer = sCell.ColumnIndex
                 Dim iRow As Integer = sCell.RowIndex
 
