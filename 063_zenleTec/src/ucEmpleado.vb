@@ -319,14 +319,16 @@ Public Class ucEmpleado
     ''' <summary>
     ''' Reloads the plaza list for the newly selected warehouse. Unlike the country and state
     ''' handlers it is not gated by Cargando, so a selection change while the combos are being
-    ''' filled also reloads plazas; any exception from the reload is swallowed.
+    ''' filled also reloads plazas; if the reload fails, the plaza combo is emptied so no plaza of
+    ''' another warehouse remains.
     ''' </summary>
     Private Sub cmbAlmacen_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbAlmacen.SelectedValueChanged
         Try
             Call LlenarComboPlazas()
 
         Catch ex As Exception
-
+            Me.cmbPlaza.DataSource = Nothing
+            Me.cmbPlaza.Items.Clear()
         End Try
 
     End Sub
@@ -529,14 +531,18 @@ Public Class ucEmpleado
                         MsgBox("El registro se grabo con el numero " & Me.tbEmpleado.Text, MsgBoxStyle.Information, "REGISTRO GRABADO")
                     Else
                         MsgBox("Error al registrar empleado " & Me.tbEmpleado.Text, MsgBoxStyle.Information, "REGISTRO NO GRABADO")
+                        GrabarRegistro = -1
                     End If
                 End If
             Else
                 MsgBox("Error al registrar empleado " & Me.tbEmpleado.Text, MsgBoxStyle.Information, "REGISTRO NO GRABADO")
+                GrabarRegistro = -1
             End If
         Else
-            GrabarRegistro = RsGeneral.Item("Resultado")
+            MsgBox("Error al registrar empleado " & Me.tbEmpleado.Text, MsgBoxStyle.Information, "REGISTRO NO GRABADO")
+            GrabarRegistro = -1
         End If
+        RsGeneral.Close()
 
     End Function
 
@@ -881,6 +887,7 @@ Public Class ucEmpleado
             .DGyCP = pDGyCP
             .Empleado = Me.tbEmpleado.Text
             .ShowDialog(Me)
+            .Dispose()
         End With
         Call Me.CargarCuentasFinancieras()
     End Sub
@@ -911,6 +918,7 @@ Public Class ucEmpleado
                     RaiseEvent CerrarElControl()
                 End If
             End If
+            RsGeneral.Close()
         End If
     End Sub
     ''' <summary>
@@ -987,6 +995,7 @@ Public Class ucEmpleado
                     i = i + 1
                 End While
             End If
+            RsGeneral.Close()
             Me.dgvCuentasBancarias.AutoResizeColumns()
         End If
 
@@ -1038,6 +1047,7 @@ Public Class ucEmpleado
                 .StartPosition = FormStartPosition.CenterScreen
                 .Tag = Me.Tag
                 .ShowDialog(Me)
+                .Dispose()
             End With
 
 
