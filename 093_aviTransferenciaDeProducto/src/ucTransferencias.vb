@@ -431,9 +431,8 @@ Public Class ucTransferencias
             End If
             Me.Cursor = Cursors.WaitCursor
             System.Windows.Forms.Application.DoEvents()
-            ' The reload goes through AccionTeclaInicio, which always asks for page 1 and
-            ' overwrites tbPagina with the page it used.
-            AccionTeclaInicio()
+            ' The reload asks for the page now in tbPagina.
+            AccionPaginaEspecifica()
             Me.Cursor = Cursors.Default
             System.Windows.Forms.Application.DoEvents()
         Else
