@@ -1451,6 +1451,7 @@ Public Class ucAbonosYProductos
             If keyData = Keys.Enter Then
 
                 gridViewCell = dgvProductos.CurrentCell
+                If gridViewCell Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
                 ColumnIndex = gridViewCell.ColumnIndex
                 RowIndex = gridViewCell.RowIndex
 
