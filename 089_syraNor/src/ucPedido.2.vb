@@ -1308,6 +1308,7 @@ Public Class ucPedido
             Select Case keyData
                 Case Keys.Enter
                     Dim currentCell As DataGridViewCell = dgvProductos.CurrentCell
+                    If currentCell Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
                     Dim colIndex As Integer = currentCell.ColumnIndex,
                         rowIndex As Integer = currentCell.RowIndex
                     If colIndex = dgvProductos.Columns.Count - 1 Then           'PREGUNTAR SI ES LA ULTIMA COLUMNA
