@@ -106,8 +106,9 @@ Public Class PruebaVentas
     ''' <summary>
     ''' Ventas > Corte de caja: the till list of the warehouse opens from the menu; the cut of the
     ''' chosen till lists the day's sales and totals what was paid by payment form, named, the change given
-    ''' in cash, and its printout holds those totals. A sale cancelled from the cut, with its reason,
-    ''' leaves the sales and the totals and its pieces are back in stock.
+    ''' in cash, and the services paid, and its printout holds those totals. A sale cancelled from the cut,
+    ''' with its reason, leaves the sales and the totals and its pieces are back in stock; once the last
+    ''' one is cancelled, no ticket is counted.
     ''' The movements report's menu item opens the same list, whose button opens the printout.
     ''' </summary>
     <Fact>
@@ -116,6 +117,8 @@ Public Class PruebaVentas
             Consulta("DELETE FROM Pagos WHERE Almacen = 1 AND Caja = 9")
             Consulta("DELETE FROM VentasD WHERE IdVentaE IN (SELECT IdVentaE FROM VentasE WHERE Almacen = 1 AND Caja = 9)")
             Consulta("DELETE FROM VentasE WHERE Almacen = 1 AND Caja = 9")
+            Consulta("DELETE FROM PagosPOSE WHERE Almacen = 1 AND Caja = 9")
+            Consulta("INSERT INTO PagosPOSE (FechaDePago, Almacen, Caja, Conceptos, ValorTotal, ValorTotalMN) VALUES (NOW(), 1, 9, 1, 40, 40)")
             Consulta("INSERT IGNORE INTO AVI022CAJ (Almacen, Caja, Descripcion) VALUES (1, 9, 'CAJA 9')")
             Consulta("INSERT IGNORE INTO AVI015PRO (Producto, Descripcion) VALUES ('P1', 'PRODUCTO P1')")
             Dim A = Venta(9, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 200D, "04", 100D})
@@ -140,6 +143,7 @@ Public Class PruebaVentas
             ' Cash: 200 + 100 paid, 50 + 20 change; card: 100.
             Assert.Equal("300.00,70.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
             Assert.Equal({"Efectivo", "Tarjeta de crédito"}, totales.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("DescripcionFDP").Value)).ToArray())
+            Assert.Equal("40.00", Prueba046Catalogos.Caja(corte, "lblTotalServicios").Text)
             Assert.Empty(contestador.Mensajes)
 
             ' Corte: the cut's printout (shown, as the till list asks) holds the same totals.
@@ -170,6 +174,17 @@ Public Class PruebaVentas
             Assert.Equal({A}, ventas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
             Assert.Equal("250.00", Prueba046Catalogos.Caja(corte, "lblVentasRegistradas").Text)
             Assert.Equal("200.00,50.00|100.00,0.00", Filas(totales, "Pagado", "Cambio"))
+
+            ' Cancel A, the last sale of the day: no ticket is left.
+            ventas.CurrentCell = ventas.Rows(0).Cells(0)
+            Application.DoEvents()
+            Prueba046Catalogos.CuandoAbra("frmMotivoDeCancelacion", Sub(f)
+                                                                      Prueba046Catalogos.Caja(f, "tbMotivo").Text = "ERROR DE CAPTURA"
+                                                                      CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
+                                                                  End Sub)
+            CType(Prueba046Catalogos.Caja(corte, "btnCancelaVenta"), Button).PerformClick()
+            Assert.Equal(0, ventas.Rows.Count)
+            Assert.Equal("0", Prueba046Catalogos.Caja(corte, "lblTotalTickets").Text)
             corte.Dispose()
 
             ' Ventas > Reportes > Detalle de movimientos: the same list, with the movements button,
