@@ -385,6 +385,7 @@ Public Class frmFormaDePago
                                 MsgBox("Proceso Terminado", vbInformation, "PROCESO TERMINADO")
                             End If
                         End If
+                        rsData.Close()
                     End If
                 End If
             End If
