@@ -13,7 +13,8 @@ Public Class PruebaEmpleados
 
     ''' <summary>
     ''' Nuevo from the list: the employee is saved with its address, warehouse and position, and
-    ''' takes the position's employee type, commission and schedule.
+    ''' takes the position's employee type, commission and schedule. With more employees than a
+    ''' page holds, page 2 typed in the page box with Enter shows the second page.
     ''' </summary>
     <Fact>
     Public Sub EmpleadoDesdeElMenu()
@@ -45,6 +46,15 @@ Public Class PruebaEmpleados
             Dim fila = PruebaPersonal.Consulta("SELECT Empleado, NombreCompleto, Calle, Pais, Estado, Municipio, Almacen, Activo, Plaza, TipoEmpleado, PorcentajeComision, Horario FROM AVI085EMP WHERE Nombre = @v0", "NUEVO " & marca)
             Assert.Equal({"NUEVO " & marca & " PEREZ", "JUAREZ", "MEX", "JAL", "039", "1", "True", CStr(plaza(0)), "3", "2.5", CStr(plaza(1))}, fila.Skip(1).Select(Function(c) If(TypeOf c Is Decimal, CDec(c).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CStr(c))))
             Assert.Contains("El registro se grabo con el numero " & CStr(fila(0)), contestador.Mensajes.Last())
+
+            PruebaPersonal.Consulta("INSERT INTO AVI085EMP (Nombre, ApellidoPaterno, Activo) SELECT CONCAT('PAGINA ', LPAD(seq, 2, '0')), @v0, 1 FROM seq_1_to_51", marca)
+            Try
+                CType(Caja(lista, "btnBuscar"), Button).PerformClick()
+                Sesion.Escribir(Caja(lista, "tbPagina"), "2", ChrW(Keys.Enter))
+                Assert.Equal("2", Caja(lista, "tbPagina").Text)
+            Finally
+                PruebaPersonal.Consulta("DELETE FROM AVI085EMP WHERE ApellidoPaterno = @v0", marca)
+            End Try
             mdi.Close()
         End Using
     End Sub
