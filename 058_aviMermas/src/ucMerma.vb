@@ -157,9 +157,10 @@ Public Class ucMerma
             Cantidad = dgvProductosPE(gp_Cantidad, e.RowIndex).Value
             Cantidad -= CantidadSeleccionadaDe(dgvProductosPE(gp_IdCompraD, e.RowIndex).Value)
         End If
-        If (Cantidad > 0.0) Then
+        If (CInt(Cantidad) > 0) Then
             ' CInt rounds half to even, so an existence of 2.5 gives 2 and 3.5 gives 4. An
-            ' existence below 0.5 gives 0, and then no dialog and no message are shown.
+            ' existence below 0.5 gives 0, as the capture of whole pieces would, and gets the
+            ' message below.
             CantidadEnteros = CInt(Cantidad)
             ValorMinimo = 0.001
             ValorMaximo = Cantidad
@@ -219,8 +220,8 @@ Public Class ucMerma
                 Exit Sub
             End If
         Else
-            ' This is reached when the quantity cell is zero, negative or not numeric, or its
-            ' existence is already selected.
+            ' This is reached when the quantity cell rounds to zero or less or is not numeric, or
+            ' its existence is already selected.
             MsgBox("No hay existencia para traspaso de mercancia.", MsgBoxStyle.Exclamation, "SIN EXISTENCIA")
         End If
 
