@@ -208,6 +208,7 @@ Public Class ucMermaMBC
                 ' column order changes.
                 If IsNumeric(dgvProductosPE.Item(3, e.RowIndex).Value) Then
                     GCantidadE = dgvProductosPE.Item(gp_Cantidad, e.RowIndex).Value
+                    GCantidadE -= CantidadSeleccionadaDe(dgvProductosPE.Item(gp_IdCompraD, e.RowIndex).Value)
                 End If
 
                 If Convert.ToInt32(GCantidadE) > 0 Then
@@ -583,6 +584,19 @@ Public Class ucMermaMBC
             MsgBox("El registro no existe.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "REGISTRO NO ENCONTRADO")
         End If
     End Sub
+
+    ''' <summary>
+    ''' The pieces of a purchase line in lines not yet stored (IdMermaD 0); the stored ones are
+    ''' already out of the existence shown.
+    ''' </summary>
+    Private Function CantidadSeleccionadaDe(IdCompraD As Object) As Decimal
+        CantidadSeleccionadaDe = 0
+        For Each row As DataGridViewRow In dgvProductosSEL.Rows
+            If row.Cells(ps_IdMermaD).Value = 0 AndAlso row.Cells(ps_IdCompraD).Value = IdCompraD Then
+                CantidadSeleccionadaDe += row.Cells(ps_Cantidad).Value
+            End If
+        Next
+    End Function
 
     Private Sub ControlesAgregaModifica()
         ' tbMotivo and dtpFecha are not switched here and stay enabled in every mode.
