@@ -72,8 +72,8 @@ Public Class PruebaExistencias
         End Using
     End Sub
 
-    ''' <summary>Answers the quantity dialog (105's clsCapturaValor) with valor when it opens.</summary>
-    Private Shared Sub CapturarCantidad(valor As String)
+    ''' <summary>Answers the quantity dialog (105's clsCapturaValor) with valor when it opens; its wait is returned, to be stopped where no dialog came.</summary>
+    Private Shared Function CapturarCantidad(valor As String) As System.Windows.Forms.Timer
         Dim reloj As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler reloj.Tick,
             Sub()
@@ -85,7 +85,8 @@ Public Class PruebaExistencias
                 CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
             End Sub
         reloj.Start()
-    End Sub
+        Return reloj
+    End Function
 
     ''' <summary>Enters a grid row as a click on it does (its RowEnter runs even when it was current).</summary>
     Private Shared Sub Entrar(rejilla As DataGridView, renglon As Integer, columna As Integer)
@@ -96,8 +97,8 @@ Public Class PruebaExistencias
 
     ''' <summary>
     ''' Compras > Mermas: Nuevo opens the capture; the branch's latest purchase is found, a quantity of one
-    ''' of its lines is taken (accepting with none is refused first) and saved: the waste is listed and
-    ''' the branch's stock of the product goes down by it.
+    ''' of its lines is taken (accepting with none is refused first), the rest of it by a second click, and a
+    ''' third finds none left; saved: the waste is listed and the branch's stock of the product goes down by it.
     ''' </summary>
     <Fact>
     Public Sub UnaMermaBajaLaExistencia()
@@ -121,17 +122,21 @@ Public Class PruebaExistencias
                     Entrar(CType(Prueba046Catalogos.Caja(f, "dgvCompras"), DataGridView), 0, 0)
                     Dim productos = CType(Prueba046Catalogos.Caja(f, "dgvProductosPE"), DataGridView)
                     Entrar(productos, 0, 3)
-                    CapturarCantidad("4")
-                    GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(productos, {New DataGridViewCellEventArgs(3, 0)})
+                    For Each valor In {"4", "6", "1"}
+                        Dim espera = CapturarCantidad(valor)
+                        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(productos, {New DataGridViewCellEventArgs(3, 0)})
+                        espera.Stop()
+                    Next
                     CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
                 End Sub)
             CType(Prueba046Catalogos.Caja(lista, "btnNuevo"), Button).PerformClick()
             Application.DoEvents()
             Assert.Contains("Debe seleccionar productos", contestador.Mensajes(0))
+            Assert.Contains("No hay existencia", contestador.Mensajes(1))
             Assert.Contains("Merma generada", contestador.Mensajes.Last())
-            Dim merma = Prueba046Catalogos.Consulta("SELECT e.TipoDeMerma, e.Almacen, e.Usuario, d.PiezasMerma FROM AVI018MMA e JOIN AVI018MMAD d ON d.IdMermaE = e.IdMermaE WHERE e.Descripcion = @v", "CADUCADA " & marca)
-            Assert.Equal({"CD", "1", Sesion.Usuario, "4"}, {CStr(merma(0)), CStr(merma(1)), CStr(merma(2)), CStr(CInt(merma(3)))})
-            Assert.Equal(6D, CDec(Prueba046Catalogos.Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v", marca)(0)))
+            Dim merma = Prueba046Catalogos.Consulta("SELECT e.TipoDeMerma, e.Almacen, e.Usuario, SUM(d.PiezasMerma), MIN(d.Producto) FROM AVI018MMA e JOIN AVI018MMAD d ON d.IdMermaE = e.IdMermaE WHERE e.Descripcion = @v GROUP BY e.IdMermaE", "CADUCADA " & marca)
+            Assert.Equal({"CD", "1", Sesion.Usuario, "10", marca}, {CStr(merma(0)), CStr(merma(1)), CStr(merma(2)), CStr(CInt(merma(3))), CStr(merma(4))})
+            Assert.Equal(0D, CDec(Prueba046Catalogos.Consulta("SELECT PiezasExistencia FROM vw_ExistenciasPorProductoPorAlmacen WHERE Almacen = 1 AND Producto = @v", marca)(0)))
             Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvRegistros"), DataGridView)
             Assert.Contains(rejilla.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("Descripcion").Value) = "CADUCADA " & marca)
             mdi.Dispose()
@@ -164,8 +169,9 @@ Public Class PruebaExistencias
     End Function
 
     ''' <summary>
-    ''' Compras > Mermas, Modificar: the waste opens with its lines; one line is removed (asked first), the
-    ''' description changed and accepted: the removed pieces are back in stock, the other line stays.
+    ''' Compras > Mermas, Modificar: the waste opens with its lines; one line is removed (asked first) and
+    ''' leaves the article count, the description changed and accepted: the removed pieces are back in
+    ''' stock, the other line stays.
     ''' </summary>
     <Fact>
     Public Sub ModificarUnaMermaDevuelveElRenglonQuitado()
@@ -174,17 +180,20 @@ Public Class PruebaExistencias
             Dim id = MermaGuardada("ROTA " & marca, marca & "A", marca & "B")
             Dim mdi = Prueba046Catalogos.MenuPrincipal()
             Dim lista = ListaEnLaMerma(mdi, id)
+            Dim articulos As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmMermaMBC",
                 Sub(f)
                     Dim renglones = CType(Prueba046Catalogos.Caja(f, "dgvProductosSEL"), DataGridView)
                     Dim b = renglones.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("dgvProductoS").Value) = marca & "B").Index
                     GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(renglones, {New DataGridViewCellEventArgs(renglones.Columns("dgvBorrarS").Index, b)})
+                    articulos = Prueba046Catalogos.Caja(f, "tbArticulos").Text
                     Prueba046Catalogos.Caja(f, "tbDescripcion").Text = "ROTA EN BODEGA " & marca
                     CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
                 End Sub)
             CType(Prueba046Catalogos.Caja(lista, "btnModificar"), Button).PerformClick()
             Application.DoEvents()
             Assert.Contains(marca & "B", contestador.Mensajes(0))
+            Assert.Equal("1", articulos)
             Assert.Contains("Merma actualizada", contestador.Mensajes.Last())
             Assert.Equal("ROTA EN BODEGA " & marca, CStr(Prueba046Catalogos.Consulta("SELECT Descripcion FROM AVI018MMA WHERE IdMermaE = " & id)(0)))
             Assert.Equal({6D, 10D}, {Existencia(marca & "A"), Existencia(marca & "B")})
