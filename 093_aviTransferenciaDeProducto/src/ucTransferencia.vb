@@ -116,14 +116,17 @@ Public Class ucTransferencia
     End Sub
 
     ''' <summary>
-    ''' A click on Cantidad asks for the pieces to send, from 0.001 up to the line's stock, and adds
-    ''' the line to the selection.
+    ''' A click on Cantidad asks for the pieces to send, from 0.001 up to the line's stock less what
+    ''' the selection already takes of it, and adds the line to the selection.
     ''' </summary>
     Private Sub dgvProductosPE_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvProductosPE.CellClick
         If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse dgvProductosPE.Columns(e.ColumnIndex).Name <> "dgvCantidad" Then Exit Sub
         Dim Renglon As DataGridViewRow = dgvProductosPE.Rows(e.RowIndex)
         Dim NExistencia As Decimal = 0D
         If IsNumeric(Renglon.Cells("PiezasExistencia").Value) Then NExistencia = Renglon.Cells("PiezasExistencia").Value
+        For Each Seleccionado As DataGridViewRow In dgvProductosSEL.Rows
+            If Seleccionado.Cells("dgvIdCompraDS").Value = Renglon.Cells("IdCompraD").Value Then NExistencia -= Seleccionado.Cells("dgvCantidadS").Value
+        Next
         If NExistencia <= 0D Then
             MsgBox("No hay existencia para traspaso de mercancia.", vbExclamation, "SIN EXISTENCIA")
             Exit Sub
