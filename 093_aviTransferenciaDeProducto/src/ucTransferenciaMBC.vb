@@ -326,15 +326,15 @@ Public Class ucTransferenciaMBC
     End Sub
 
     ''' <summary>
-    ''' Deletes a selected line when its Borrar button is clicked, unless the mode is 7. Removal
-    ''' leaves tbArticulos, tbCantidad and tbImporteSeleccionado unchanged, because
-    ''' SumarValoresSeleccionados is not called here.
+    ''' Deletes a selected line when its Borrar button is clicked, unless the mode is 7, and takes it
+    ''' out of tbArticulos, tbCantidad and tbImporteSeleccionado.
     ''' </summary>
     Private Sub dgvProductosSEL_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvProductosSEL.CellClick
         If e.ColumnIndex > 0 AndAlso e.RowIndex >= 0 Then
             If pProcesoDeOperacion <> 7 Then
                 Select Case dgvProductosSEL.Columns(e.ColumnIndex).Name
                     Case "dgvBorrarS"
+                        SumarValoresSeleccionados(-1, -dgvProductosSEL.Item(ps_Cantidad, e.RowIndex).Value, -dgvProductosSEL.Item(ps_Total, e.RowIndex).Value)
                         dgvProductosSEL.Rows.Remove(dgvProductosSEL.Rows(e.RowIndex))
                     Case Else
                         ' No hacer nada
