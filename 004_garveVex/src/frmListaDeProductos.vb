@@ -344,7 +344,7 @@ Public Class frmListaDeProductos
         ' starts at 0 and is displayed as it stands after the call.
         If IsNumeric(tbPaginas.Text) Then Integer.TryParse(tbPaginas.Text, lPagina)
 
-        If lPagina > Integer.Parse(tbPaginas.Text.Trim) Then lPagina = Integer.Parse(tbPaginas.Text.Trim)
+        If IsNumeric(tbPaginas.Text) AndAlso lPagina > Integer.Parse(tbPaginas.Text.Trim) Then lPagina = Integer.Parse(tbPaginas.Text.Trim)
 
         dsProductos = oMantProductos.PaginarProductoComprado(pSRV, pBDD, lPagina, lTamañoDePagina, lPaginas, pPRO)
 

@@ -858,7 +858,7 @@ Public Class ucProductos
             Integer.TryParse(tbPaginas.Text, lPagina)
         End If
 
-        If lPagina > Integer.Parse(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso lPagina > Integer.Parse(tbPaginas.Text.Trim) Then
             lPagina = Integer.Parse(tbPaginas.Text.Trim)
         End If
 

@@ -402,7 +402,7 @@ Public Class ucCapturaNiveles
             ' si el texto es numerico el valor se toma y se convierte donde mande el usario
             Int32.TryParse(tbPaginas.Text, lPagina)
         End If
-        If lPagina > Integer.Parse(tbPaginas.Text.Trim) Then lPagina = Integer.Parse(tbPaginas.Text.Trim)
+        If IsNumeric(tbPaginas.Text) AndAlso lPagina > Integer.Parse(tbPaginas.Text.Trim) Then lPagina = Integer.Parse(tbPaginas.Text.Trim)
         Me.dgvRegistros.DataSource = Nothing
         Me.dgvRegistros.Rows.Clear()
         If Len(tbBuscar.Text.Trim) Then

@@ -639,8 +639,7 @@ Public Class ucNDCProveedor
         If IsNumeric(tbPaginas.Text) Then
             Int32.TryParse(tbPaginas.Text, Pagina)
         End If
-        ' Integer.Parse needs tbPaginas to hold a number.
-        If Pagina > Integer.Parse(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso Pagina > Integer.Parse(tbPaginas.Text.Trim) Then
             Pagina = Integer.Parse(tbPaginas.Text.Trim)
         End If
 

@@ -893,11 +893,9 @@ Public Class frmCatalogoGenerico
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
 
-        ' Requires tbPaginas to hold an integer: the next line parses it without the IsNumeric
-        ' guard, so an empty box raises a format error there.
         If IsNumeric(tbPaginas.Text) Then Integer.TryParse(tbPaginas.Text, lPaginas)
 
-        If lPaginas > Integer.Parse(tbPaginas.Text.Trim) Then lPaginas = Integer.Parse(tbPaginas.Text.Trim)
+        If IsNumeric(tbPaginas.Text) AndAlso lPaginas > Integer.Parse(tbPaginas.Text.Trim) Then lPaginas = Integer.Parse(tbPaginas.Text.Trim)
 
         GroupBox1.Visible = True
         GroupBox1.Enabled = True

@@ -458,7 +458,7 @@ Public Class frmCatalogoGenerico2
         If IsNumeric(tbPaginas.Text) Then
             Integer.TryParse(tbPaginas.Text, pagina)
         End If
-        If pagina > Integer.Parse(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso pagina > Integer.Parse(tbPaginas.Text.Trim) Then
             pagina = Integer.Parse(tbPaginas.Text.Trim)
         End If
         GroupBox1.Visible = True 'De acuerdo a las páginas

@@ -423,7 +423,7 @@ Public Class ucNaves
         If IsNumeric(tbPaginas.Text) Then
             Integer.TryParse(tbPaginas.Text, lPagina)
         End If
-        If lPagina > Integer.Parse(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso lPagina > Integer.Parse(tbPaginas.Text.Trim) Then
             lPagina = Integer.Parse(tbPaginas.Text.Trim)
         End If
         ArmaCamposParaConsulta(lCampos, lCondiciones, pOrdenadoPor)

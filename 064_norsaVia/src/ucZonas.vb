@@ -516,7 +516,6 @@ Public Class ucZonas
     End Sub
     ''' <summary>
     ''' Goes to the last page by taking tbPaginas as the target: with 7 pages it loads page 7.
-    ''' Integer.Parse needs tbPaginas to hold a number, which a prior load provides.
     ''' </summary>
     Private Sub AccionTeclaFin()
         Dim lTabla As String
@@ -535,7 +534,7 @@ Public Class ucZonas
         If IsNumeric(tbPaginas.Text) Then
             Integer.TryParse(tbPaginas.Text, lPrimerRegistro)
         End If
-        If lPrimerRegistro > Integer.Parse(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso lPrimerRegistro > Integer.Parse(tbPaginas.Text.Trim) Then
             lPrimerRegistro = Integer.Parse(tbPaginas.Text.Trim)
         End If
 

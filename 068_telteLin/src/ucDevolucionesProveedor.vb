@@ -500,7 +500,7 @@ Public Class ucDevolucionesProveedor
         ' Worked example: tbPaginas "7" gives lPagina 7, and the next check leaves it at 7 because
         ' it compares the value with itself.
         If IsNumeric(tbPaginas.Text) Then Integer.TryParse(tbPaginas.Text, lPagina)
-        If lPagina > Integer.Parse(tbPaginas.Text.Trim) Then lPagina = Integer.Parse(tbPaginas.Text.Trim)
+        If IsNumeric(tbPaginas.Text) AndAlso lPagina > Integer.Parse(tbPaginas.Text.Trim) Then lPagina = Integer.Parse(tbPaginas.Text.Trim)
         ArmaCamposParaConsulta(Campos, Condiciones, OrdenadoPor)
         oAccBDD.ProcesarCatalogo(pSRV, pBDD, "vw_GARLERA014DEVE", Campos, Condiciones, OrdenadoPor, dgvDevoluciones, dgv_Columnas, lPagina, lTamañoDePagina, lPaginas)
         AplicaFormatoACamposNumericos()

@@ -171,8 +171,7 @@ Public Class ucHistorialTDC
         Application.DoEvents()
     End Sub
     ''' <summary>
-    ''' Expects tbPaginas to hold a whole number, as an earlier search leaves it; Integer.Parse
-    ''' throws on empty or non-numeric text.
+    ''' Requests the page count that an earlier search left in tbPaginas.
     ''' </summary>
     Private Sub AccionTeclaFin()
         Me.Cursor = Cursors.WaitCursor
@@ -186,7 +185,7 @@ Public Class ucHistorialTDC
 
         If IsNumeric(tbPaginas.Text) Then Integer.TryParse(tbPaginas.Text, Pag)
 
-        If Pag > Integer.Parse(tbPaginas.Text.Trim) Then Pag = Integer.Parse(tbPaginas.Text.Trim)
+        If IsNumeric(tbPaginas.Text) AndAlso Pag > Integer.Parse(tbPaginas.Text.Trim) Then Pag = Integer.Parse(tbPaginas.Text.Trim)
 
         dgvHistorial.DataSource = Nothing
         dgvHistorial.Rows.Clear()
