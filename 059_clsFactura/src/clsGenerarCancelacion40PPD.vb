@@ -235,6 +235,7 @@ Public Class clsGenerarCancelacion40PPD
             End Try
             '------------------------------------------------------------------------------
             PEMSinSaltos = QuitarSaltosAUnArchivo(RAU & NombreKey.Trim())
+            If System.IO.File.Exists(RAU.Trim() & NombreKey.Trim()) Then System.IO.File.Delete(RAU.Trim() & NombreKey.Trim())
             Dim oG3SOpenSSL As New G3SOpenSSLKey.G3SOpenSSL
             Dim PEMDecodificado = oG3SOpenSSL.DecodePEMKey(PEMSinSaltos)
             PEMSinSaltos = Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(PEMDecodificado.ToString()))
