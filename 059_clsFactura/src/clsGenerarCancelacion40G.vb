@@ -1026,7 +1026,7 @@ Public Class clsGenerarCancelacion40G
         objFile.WriteStartElement("Folio")
 
         objFile.WriteAttributeString("UUID", UUID.Trim)
-        objFile.WriteAttributeString("total", total)
+        objFile.WriteAttributeString("total", total.ToString(System.Globalization.CultureInfo.InvariantCulture))
         objFile.WriteAttributeString("rfcReceptor", rfcReceptor.Trim)
 
         objFile.WriteAttributeString("motivo", ClaveDeCancelacion.ToString.Trim)
@@ -1072,7 +1072,7 @@ Public Class clsGenerarCancelacion40G
         objFile.WriteStartElement("Folio")
 
         objFile.WriteAttributeString("UUID", UUID.Trim)
-        objFile.WriteAttributeString("total", total)
+        objFile.WriteAttributeString("total", total.ToString(System.Globalization.CultureInfo.InvariantCulture))
         objFile.WriteAttributeString("rfcReceptor", rfcReceptor.Trim)
 
         objFile.WriteAttributeString("motivo", ClaveDeCancelacion.ToString.Trim)
@@ -1337,7 +1337,7 @@ Public Class clsGenerarCancelacion40G
         objFile.WriteAttributeString("rfcReceptor", rfcReceptor.Trim)
 
         objFile.WriteAttributeString("UUID", UUID.Trim)
-        objFile.WriteAttributeString("total", total)
+        objFile.WriteAttributeString("total", total.ToString(System.Globalization.CultureInfo.InvariantCulture))
 
         objFile.WriteAttributeString("certificado", Certificado.Trim)
         objFile.WriteAttributeString("llaveCertificado", llaveCertificado.Trim)

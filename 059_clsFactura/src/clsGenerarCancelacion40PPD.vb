@@ -346,9 +346,9 @@ Public Class clsGenerarCancelacion40PPD
             '-----------------------------------------------------
             writer.WriteStartElement("Folio")
             writer.WriteAttributeString("UUID", UUID.Trim())
-            ' The Decimal total is turned into text by implicit conversion, which follows the
-            ' current culture's number format.
-            writer.WriteAttributeString("total", total)
+            ' The Decimal total is turned into text with the invariant culture, so it carries a
+            ' period whatever the current number format.
+            writer.WriteAttributeString("total", total.ToString(System.Globalization.CultureInfo.InvariantCulture))
             writer.WriteAttributeString("rfcReceptor", rfcReceptor.Trim())
             writer.WriteAttributeString("motivo", ClaveDeCancelacion.ToString().Trim())
             ' The substitute folio is optional, so the attribute is added only when its
