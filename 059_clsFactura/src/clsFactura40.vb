@@ -1626,13 +1626,12 @@ Public Class clsFactura40
                 End If
             Next
         Else
-            ' The error branch joins every Error node's codigo and mensaje. VB has no escape
-            ' sequences, so "\n" is added as the two literal characters; Trim removes only
-            ' surrounding whitespace.
+            ' The error branch joins every Error node's codigo and mensaje, one per line; Trim
+            ' removes the surrounding line breaks.
             Dim SBERR As New StringBuilder
-            SBERR.Append("\n")
+            SBERR.Append(vbCrLf)
             For Each errores As XmlNode In Respuesta.SelectNodes("//Error")
-                SBERR.Append(errores.Attributes.GetNamedItem("codigo").Value + " - " + errores.Attributes.GetNamedItem("mensaje").Value + "\n")
+                SBERR.Append(errores.Attributes.GetNamedItem("codigo").Value + " - " + errores.Attributes.GetNamedItem("mensaje").Value + vbCrLf)
             Next
             MsgError = SBERR.ToString.Trim()
             CodError = "ERR:TIMBRADO"
