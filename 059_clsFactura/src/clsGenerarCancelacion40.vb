@@ -406,11 +406,19 @@ Public Class clsGenerarCancelacion40
             oFrmAvance.Refresh()
 
             Try
-                ' Moves the reply from the working folder to RAF_XML. Any error is swallowed,
-                ' for example File.Move throwing because the target already exists.
-                File.Move(System.IO.Path.Combine(RAU, "RCancelacion" & Serie.Trim & Folio.ToString & ".xml"), Path.Combine(RAF_XML, "RCancelacion" & Serie.Trim & Folio.ToString & ".xml"))
+                ' Moves the reply from the working folder to RAF_XML, replacing an earlier copy.
+                ' Outside demo mode a failed move stops the process with an error.
+                File.Copy(System.IO.Path.Combine(RAU, "RCancelacion" & Serie.Trim & Folio.ToString & ".xml"), Path.Combine(RAF_XML, "RCancelacion" & Serie.Trim & Folio.ToString & ".xml"), True)
+                File.Delete(System.IO.Path.Combine(RAU, "RCancelacion" & Serie.Trim & Folio.ToString & ".xml"))
             Catch ex As Exception
-
+                If Not VersionDeDemostracion Then
+                    CodError = "ERR:RESPUESTA.XML"
+                    MsgError = "No se pudo mover el archivo de respuesta de la cancelacion. " & ex.Message
+                    If TipoDeProceso Then MsgBox(CodError & " " & MsgError)
+                    oFrmAvance.Hide()
+                    oFrmAvance.Dispose()
+                    Return False
+                End If
             End Try
 
             ' Serie comes before Folio, the same order used when GenerarTimbrado40 saved the
