@@ -133,7 +133,7 @@ Public Class clsGenerarCancelacion40G
 
         ' Fills Usuario and Password for the service call, and iPaqueteId and iPaqueteCliente for
         ' the stamp count, through ByRef arguments. CodErr is passed through to the caller.
-        iResultado = -If(oPGTimbres.InformacionDePaqueteClienteParaGenerarFacturas(iPaqueteCliente, iPaqueteId, Usuario, Password, iIdImpresor, iIdSerieImpresor, RutaCertificadosM, PasswordCerM, CodErr) = True, 1, 0)
+        iResultado = If(oPGTimbres.InformacionDePaqueteClienteParaGenerarFacturas(iPaqueteCliente, iPaqueteId, Usuario, Password, iIdImpresor, iIdSerieImpresor, RutaCertificadosM, PasswordCerM, CodErr) = True, 0, 1)
         If iResultado > 0 Then
             'Hubo un error al procesar la informacion
             CodError = "ERR.PAQUETE"
@@ -291,9 +291,13 @@ Public Class clsGenerarCancelacion40G
 
         'AQUI SE COPIA EL ARCHIVO XML A LA RUTA XML
         Try
-            ' Both moves share one Try with an empty Catch. If the PDF move throws (missing source
-            ' or existing target), the XML move is not attempted and the method carries on.
+            ' Each move has its own Try with an empty Catch. If the PDF move throws (missing source
+            ' or existing target), the XML move is still attempted and the method carries on.
             System.IO.File.Move(Path.Combine(RAU, "RCancelacionM" & Format(Fecha, "yyyyMMdd") & Format(Fecha, "HHmmss") & ".pdf"), Path.Combine(RAF_XML, "RCancelacionM" & Format(Fecha, "yyyyMMdd") & Format(Fecha, "HHmmss") & ".pdf"))
+        Catch ex As Exception
+        End Try
+
+        Try
             System.IO.File.Move(Path.Combine(RAU, "RCancelacionM" & Format(Fecha, "yyyyMMdd") & Format(Fecha, "HHmmss") & ".xml"), Path.Combine(RAF_XML, "RCancelacionM" & Format(Fecha, "yyyyMMdd") & Format(Fecha, "HHmmss") & ".xml"))
         Catch ex As Exception
         End Try
@@ -352,7 +356,7 @@ Public Class clsGenerarCancelacion40G
 
         ' Same credential lookup as the PFX variant; Usuario and Password are only used later, in
         ' the service call.
-        iResultado = -If(oPGTimbres.InformacionDePaqueteClienteParaGenerarFacturas(iPaqueteCliente, iPaqueteId, Usuario, Password, iIdImpresor, iIdSerieImpresor, RutaCertificadosM, PasswordCerM, CodErr) = True, 1, 0)
+        iResultado = If(oPGTimbres.InformacionDePaqueteClienteParaGenerarFacturas(iPaqueteCliente, iPaqueteId, Usuario, Password, iIdImpresor, iIdSerieImpresor, RutaCertificadosM, PasswordCerM, CodErr) = True, 0, 1)
         If iResultado > 0 Then
             'Hubo un error al procesar la informacion
             CodError = "ERR.PAQUETE"
@@ -556,6 +560,7 @@ Public Class clsGenerarCancelacion40G
 
         'Si hubo un error activo el MsgError entonces lee los datos de regreso
         If CodError.Trim > "" Or MsgError.Trim > "" Then
+            BorrarArchivosGeneradosM(NombreKey, NombreCer, Fecha)
             sRespuesta = ""
             Return sRespuesta
         End If
@@ -563,6 +568,10 @@ Public Class clsGenerarCancelacion40G
         'AQUI SE COPIA EL ARCHIVO XML A LA RUTA XML
         Try
             System.IO.File.Move(Path.Combine(RAU, "RCancelacionM" & Format(Fecha, "yyyyMMdd") & Format(Fecha, "HHmmss") & ".pdf"), Path.Combine(RAF_XML, "RCancelacionM" & Format(Fecha, "yyyyMMdd") & Format(Fecha, "HHmmss") & ".pdf"))
+        Catch ex As Exception
+        End Try
+
+        Try
             System.IO.File.Move(Path.Combine(RAU, "RCancelacionM" & Format(Fecha, "yyyyMMdd") & Format(Fecha, "HHmmss") & ".xml"), Path.Combine(RAF_XML, "RCancelacionM" & Format(Fecha, "yyyyMMdd") & Format(Fecha, "HHmmss") & ".xml"))
         Catch ex As Exception
         End Try
@@ -611,7 +620,7 @@ Public Class clsGenerarCancelacion40G
         mdlDefinicionesGenerales.Servidor = SRV
         mdlDefinicionesGenerales.BaseDeDatos = BDD
 
-        iResultado = -If(oPGTimbres.InformacionDePaqueteClienteParaGenerarFacturas(iPaqueteCliente, iPaqueteId, Usuario, Password, iIdImpresor, iIdSerieImpresor, RutaCertificadosM, PasswordCerM, CodErr) = True, 1, 0)
+        iResultado = If(oPGTimbres.InformacionDePaqueteClienteParaGenerarFacturas(iPaqueteCliente, iPaqueteId, Usuario, Password, iIdImpresor, iIdSerieImpresor, RutaCertificadosM, PasswordCerM, CodErr) = True, 0, 1)
         If iResultado > 0 Then
             'Hubo un error al procesar la informacion
             CodError = "ERR.PAQUETE"
