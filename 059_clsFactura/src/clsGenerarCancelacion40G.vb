@@ -816,6 +816,7 @@ Public Class clsGenerarCancelacion40G
 
         'Si hubo un error activo el MsgError entonces lee los datos de regreso
         If CodError.Trim > "" Or MsgError.Trim > "" Then
+            BorrarArchivosGenerados(RAU, NombreKey, NombreCer, Folio, Serie)
             sRespuesta = ""
             Return sRespuesta
         End If
