@@ -107,6 +107,8 @@ Public Class Prueba059FacturarTicket
             Dim Conceptos = c.SelectNodes("cfdi:Conceptos/cfdi:Concepto", ns).Cast(Of Xml.XmlElement).ToList()
             Assert.Equal({"P1|31161500|2.000000|100.0000", "P2||1.000000|150.0000"},
                          Conceptos.Select(Function(n) String.Join("|", {"NoIdentificacion", "ClaveProdServ", "Cantidad", "Importe"}.Select(Function(a) n.GetAttribute(a)))).ToArray())
+            ' Lines without taxes carry no (empty) Impuestos element, which the CFDI schema refuses.
+            Assert.Empty(c.SelectNodes("cfdi:Conceptos/cfdi:Concepto/cfdi:Impuestos", ns))
             Assert.Equal({"04", UUIDSustituido}, {c.SelectSingleNode("cfdi:CfdiRelacionados/@TipoRelacion", ns).Value, c.SelectSingleNode("cfdi:CfdiRelacionados/cfdi:CfdiRelacionado/@UUID", ns).Value})
             Dim Cadena = "||4.0|F|41|" & c.GetAttribute("Fecha") & "|01|30001000000500003416|250.0000|MXN|250.0000|I|01|PUE|44100|04|" & UUIDSustituido & "|EKU9003173C9|MATRIZ|601|XIA190128J61|"
             Using Rsa As New Security.Cryptography.RSACryptoServiceProvider
