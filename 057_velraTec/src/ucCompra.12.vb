@@ -14,14 +14,13 @@ Partial Public Class ucCompra
 
 #Region "AYUDANTES"
     ''' <summary>
-    ''' Both grids are cleared only when ImpuestosRyT exists and has rows. Otherwise their previous
-    ''' rows stay on screen.
+    ''' Both grids are cleared first, so a purchase without ImpuestosRyT rows shows none.
     ''' </summary>
     Private Sub MoverInformacionDeImpuestosAPantalla(dsCompra As DataSet) 'IMPORTAR IMPUESTOS RESULTANTES DEL PROCESO DE CALCULO DE TOTALES A PANTALLA
+        WithholdingTaxGrid.Rows.Clear()
+        TransferredTaxGrid.Rows.Clear()
         If dsCompra.Tables.Contains("ImpuestosRyT") Then
             If dsCompra.Tables("ImpuestosRyT").Rows.Count > 0 Then
-                WithholdingTaxGrid.Rows.Clear()
-                TransferredTaxGrid.Rows.Clear()
 
                 For Each Renglon As DataRow In dsCompra.Tables("ImpuestosRyT").Rows
                     ' Rows go to the withholding grid for "R" and to the transferred grid for "T".
@@ -366,13 +365,13 @@ Partial Public Class ucCompra
             If Not ImporteMonL = TotalDeCompraMN Then
                 ' The yellow marks last only while the modal message box is open; both boxes go
                 ' back to the control colour as soon as it closes.
-                tbTotalSurtido.BackColor = Color.Yellow
-                tbTotalCompra.BackColor = Color.Yellow
+                tbTotalSurtidoMN.BackColor = Color.Yellow
+                tbTotalCompraMN.BackColor = Color.Yellow
                 MsgBox("La suma del valor de los productos del documento REMISION/FACTURA" & vbNewLine & _
                 "no coincide con el total de la REMISION/FACTURA especificado." & vbNewLine & _
                 "Verifique.", vbCritical, "PRODUCTOS")
-                tbTotalSurtido.BackColor = SystemColors.Control
-                tbTotalCompra.BackColor = SystemColors.Control
+                tbTotalSurtidoMN.BackColor = SystemColors.Control
+                tbTotalCompraMN.BackColor = SystemColors.Control
                 Resultado = False
                 Exit Sub
             End If
