@@ -547,13 +547,13 @@ Partial Public Class ucCompraIndividual
 
     Private Sub ComplementarGridsImpuestos()
         ' For an empty grid the upper bound is −1 and the loop does not run; the key passed on is
-        ' read from column 1.
+        ' read from column 0, the detail id the tax rows are keyed on.
         Dim Registros As Integer = dgvProductos.Rows.Count - 1
 
         For X = 0 To Registros
             Dim IdCompraD As Integer = 0
 
-            If IsNumeric(dgvProductos.Item(1, X).Value) Then IdCompraD = dgvProductos.Item(1, X).Value
+            If IsNumeric(dgvProductos.Item(0, X).Value) Then IdCompraD = dgvProductos.Item(0, X).Value
             MostrarImpuestosDelProducto(IdCompraD)
 
         Next
