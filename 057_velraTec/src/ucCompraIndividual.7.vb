@@ -403,10 +403,12 @@ Partial Public Class ucCompraIndividual
         tbSubTotal.Text = Format(ImporteSubt, "###,###,###,##0.00")
 
         ' Converted to local currency with the TipoCambio read from the Comprobante attribute; a
-        ' subtotal of 1,000.00 at 17.5 shows 17,500.00.
-        tbTotalImpRetMN.Text = Format((TotImpResi) * Comprobante.TipoCambio, "###,###,###,##0.00")
-        tbTotalImpTraMN.Text = Format((ImporteIVA) * Comprobante.TipoCambio, "###,###,###,##0.00")
-        tbSubTotalMN.Text = Format((ImporteSubt) * Comprobante.TipoCambio, "###,###,###,##0.00")
+        ' subtotal of 1,000.00 at 17.5 shows 17,500.00. A file without TipoCambio (read as 0)
+        ' converts 1:1.
+        Dim TipoCambioMN As Double = IIf(Comprobante.TipoCambio > 0, Comprobante.TipoCambio, 1)
+        tbTotalImpRetMN.Text = Format((TotImpResi) * TipoCambioMN, "###,###,###,##0.00")
+        tbTotalImpTraMN.Text = Format((ImporteIVA) * TipoCambioMN, "###,###,###,##0.00")
+        tbSubTotalMN.Text = Format((ImporteSubt) * TipoCambioMN, "###,###,###,##0.00")
 
         ' Called only after all text boxes hold the amounts from this file.
         Call CalcularTotalCompra()
