@@ -226,6 +226,7 @@ Partial Public Class ucCompra
             Case System.Windows.Forms.Keys.Enter
                Dim CurrentCellBC As DataGridViewCell
                CurrentCellBC = dgvProductos.CurrentCell
+               If CurrentCellBC Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
                Dim colIndex As Integer = CurrentCellBC.ColumnIndex
                Dim rowIndex As Integer = CurrentCellBC.RowIndex
                ' Enter moves one cell to the right. From the last column it goes to the first cell
