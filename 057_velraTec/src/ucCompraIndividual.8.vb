@@ -4,8 +4,7 @@ Partial Public Class ucCompraIndividual
     'Variables para definir los valores para escribir el pedido.
 
     Private Function RegistrarCompra() As Integer
-        ' The value read from tbIdCompraE is cleared before the header call, so a header call
-        ' that returns no row or a non-OK result gives 0.
+        ' ID starts at 0, so a header call that returns no row or a non-OK result gives 0.
         Dim ID As Integer = 0
         '* Registrar la compra
         Dim drCompras As OleDb.OleDbDataReader = Nothing
@@ -25,9 +24,6 @@ Partial Public Class ucCompraIndividual
         Dim sMoneda As String
         Dim sIdMoneda As String
 
-        If IsNumeric(tbIdCompraE.Text) Then
-            ID = CInt(tbIdCompraE.Text)
-        End If
         If IsNumeric(tbTipoCambio.Text) Then
             cTipoCambio = CDec(tbTipoCambio.Text)
         End If
@@ -88,7 +84,6 @@ Partial Public Class ucCompraIndividual
 
         ' Now() stamps the registration time, separately from the order, delivery and invoice
         ' dates taken from the pickers.
-        ID = 0
         drCompras = oMantCompras.RegistrarCompraEncabezado(pBaseDeDatos, pServidor, pAlmacenCompra, pProveedor, sTipoDeDocumento, ViaXML, Now(), sFacturaSerie, sFacturaFolio, sRemision, sOrdenDeCompra, dFechaPedido, dFechaSurtido, cTotalPedido, cTotalSurtido, dFechaFactura)
 
         If drCompras.HasRows Then
@@ -125,8 +120,7 @@ Partial Public Class ucCompraIndividual
 
     Private Function RegistrarCompraInventario() As Integer
         Dim drCompras As OleDb.OleDbDataReader = Nothing
-        ' Unlike RegistrarCompra, this ID starts at 0 and is never read from tbIdCompraE, so any
-        ' failure returns 0.
+        ' As in RegistrarCompra, ID starts at 0, so any failure returns 0.
         Dim ID As Integer = 0
         Dim sTipoDeDocumento As String = ""
         Dim sFacturaSerie As Object = Nothing
