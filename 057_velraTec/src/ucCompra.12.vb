@@ -469,7 +469,7 @@ Partial Public Class ucCompra
         Else
             ' When the presentation cell holds a name instead of a number, the quantity comes from
             ' the PRE row whose Descripcion matches. With no match it stays 0.
-            Dim FilasEncontradas() As DataRow = pDGyCP.Tables("PRE").Select("Descripcion = '" & Convert.ToString(dgvProductos.Rows(Renglon).Cells(5).Value).Replace("'", "''") & "'")
+            Dim FilasEncontradas() As DataRow = pDGyCP.Tables("PRE").Select("Descripcion = '" & EscaparValorFiltro(dgvProductos.Rows(Renglon).Cells(5).Value) & "'")
             If FilasEncontradas.Length > 0 Then
                 CantXPres = FilasEncontradas(0)("Presentacion")
             End If
