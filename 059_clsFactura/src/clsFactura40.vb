@@ -1348,28 +1348,24 @@ Public Class clsFactura40
             DDTR.WriteAttributeString("ObjetoImp", Concepto.ObjetoImp(Fila).ToString.Trim)
             '******************************************************************************************************
             'bandera de impuestos
-            Dim lConImpuestos As Boolean = False
+            ' A concept has transfers or withholdings when a row of its Secuencia has a positive
+            ' Base; cfdi:Impuestos, cfdi:Traslados and cfdi:Retenciones are written only then.
+            Dim lTraslados As Boolean = False
             For filaET = 0 To UBound(ConImpT.Base)
-                If ConImpT.Secuencia(filaET) = Concepto.Secuencia(Fila) AndAlso ConImpT.Base(filaET) > 0 Then lConImpuestos = True
+                If ConImpT.Secuencia(filaET) = Concepto.Secuencia(Fila) AndAlso ConImpT.Base(filaET) > 0 Then lTraslados = True
             Next
+            Dim lRetenciones As Boolean = False
             For filaET = 0 To UBound(ConImpR.Base)
-                If ConImpR.Secuencia(filaET) = Concepto.Secuencia(Fila) AndAlso ConImpR.Base(filaET) > 0 Then lConImpuestos = True
+                If ConImpR.Secuencia(filaET) = Concepto.Secuencia(Fila) AndAlso ConImpR.Base(filaET) > 0 Then lRetenciones = True
             Next
+            Dim lConImpuestos As Boolean = lTraslados Or lRetenciones
             If lConImpuestos Then DDTR.WriteStartElement("cfdi:Impuestos")
             If UBound(ConImpT.Base) < 0 Then
                 If lConImpuestos And Concepto.ObjetoImp(Fila).ToString.Trim = "01" Then
                     DDTR.WriteAttributeString("ObjetoImp", Concepto.ObjetoImp(Fila).ToString.Trim)
                 End If
             Else
-                Dim lImpuestos As Boolean = False
-                ' lImpuestos becomes True when any transfer row of this concept has a
-                ' positive Base.
-                For filaET = 0 To UBound(ConImpT.Base)
-                    If ConImpT.Secuencia(filaET) = Concepto.Secuencia(Fila) AndAlso ConImpT.Base(filaET) > 0 Then
-                        lImpuestos = True
-                    End If
-                Next
-                If lImpuestos Then
+                If lTraslados Then
                     DDTR.WriteStartElement("cfdi:Traslados")
                     If IsNothing(ConImpT.Base) = False Then
                         For filaET = 0 To UBound(ConImpT.Base)
@@ -1397,18 +1393,7 @@ Public Class clsFactura40
             End If
             If UBound(ConImpR.Base) < 0 Then
             Else
-                Dim lImpuestos As Boolean = False
-                ' As with transfers, the withholding presence check looks only at rows of this
-                ' concept. A concept with no positive withholding therefore gets no
-                ' cfdi:Retenciones element.
-                For filaET = 0 To UBound(ConImpR.Base)
-                    If ConImpR.Secuencia(filaET) = Concepto.Secuencia(Fila) Then
-                        If ConImpR.Base(filaET) > 0 Then
-                            lImpuestos = True
-                        End If
-                    End If
-                Next
-                If lImpuestos Then
+                If lRetenciones Then
                     DDTR.WriteStartElement("cfdi:Retenciones")
                     If IsNothing(ConImpR.Base) = False Then
                         For filaET = 0 To UBound(ConImpR.Base)
