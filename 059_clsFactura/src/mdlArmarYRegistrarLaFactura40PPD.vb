@@ -249,10 +249,9 @@ Module mdlArmarYRegistrarLaFactura40PPD
 	''' every call before being overridden from the data.
 	''' </summary>
 	Private Function ObtenerFormaDePago(dsInformacion As DataSet, ByRef Moneda As String, ByRef TipoDeCambio As Decimal,
-										Optional ByRef Decimales As Integer = 2) As String
+										ByRef Pagado As Object, Optional ByRef Decimales As Integer = 2) As String
 		Dim Retorno As String = ""
 		Dim Importe As String = ""
-		Dim Pagado As Decimal = 0
 		Dim FormaDePago As String = ""
 
 		Moneda = "MXN"
@@ -470,8 +469,11 @@ Module mdlArmarYRegistrarLaFactura40PPD
 		' The payment date from the first "PAGO" row is written as date, "T" and time to the
 		' second.
 		ComplementoPago.FechaPago(Numero) = Format(dsInformacion.Tables("PAGO").Rows(0).Item("FechaPago"), MascaraFechaAMD) & "T" & Format(dsInformacion.Tables("PAGO").Rows(0).Item("FechaPago"), MascaraHoraHMS)
-		' This call also sets Decimales, so it must run before the mask below is rebuilt.
-		ComplementoPago.FormaDePagoP(Numero) = ObtenerFormaDePago(dsInformacion, Moneda, TipoDeCambio, Decimales)
+		' This call also sets Decimales, so it must run before the mask below is rebuilt. The
+		' amount starts as the first "PAGO" row's; for "PUE" the call replaces it with that of the
+		' row it picks, the one with the largest PagadoMN.
+		Dim Pagado As Object = dsInformacion.Tables("PAGO").Rows(0).Item("Pagado")
+		ComplementoPago.FormaDePagoP(Numero) = ObtenerFormaDePago(dsInformacion, Moneda, TipoDeCambio, Pagado, Decimales)
 
 		' Rebuilds the shared mask for this currency: Decimales 2 gives "##########0.00", and 4
 		' gives "##########0.0000".
@@ -481,14 +483,7 @@ Module mdlArmarYRegistrarLaFactura40PPD
 		' The exchange rate always uses the fixed four-decimal mask, independent of Decimales.
 		ComplementoPago.TipoCambioP(Numero) = Format(TipoDeCambio, MascaraTipoCambio)
 
-		' The amount comes from the same "PAGO" row that ObtenerFormaDePago used: the one with the
-		' largest PagadoMN for "PUE", otherwise the first row.
-		Dim FilaPago As DataRow = dsInformacion.Tables("PAGO").Rows(0)
-		If FilaPago.Item("MetodoDePagoP").ToString.Trim = "PUE" Then
-			Dim PagoMayor As DataRow = dsInformacion.Tables("PAGO").AsEnumerable().Where(Function(r) Not r.IsNull("PagadoMN")).OrderByDescending(Function(r) Convert.ToDecimal(r("PagadoMN"))).FirstOrDefault()
-			If PagoMayor IsNot Nothing Then FilaPago = PagoMayor
-		End If
-		ComplementoPago.Monto(Numero) = Format(FilaPago.Item("Pagado"), MascaraSegunMoneda)
+		ComplementoPago.Monto(Numero) = Format(Pagado, MascaraSegunMoneda)
 
 		' When the form is "01" the operation number becomes that same code; otherwise it is the
 		' "Documento" of the first "DocumentosPago" row, which must then exist.
