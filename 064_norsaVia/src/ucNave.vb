@@ -145,9 +145,9 @@ Public Class ucNave
         Dim rsRegistro As OleDbDataReader = Nothing
 
         If pProcesoDeOperacion = 0 Then
-            ' The text is converted to a number for this comparison; zero or a negative value gets
-            ' the "type a code" message instead of a lookup.
-            If tbIdNave.Text > 0 Then
+            ' The text is converted to a number for this comparison; empty or non-numeric text,
+            ' zero or a negative value gets the "type a code" message instead of a lookup.
+            If IsNumeric(tbIdNave.Text) AndAlso tbIdNave.Text > 0 Then
                 rsRegistro = oMantAnaqueles.ConsultaDatosNave(pBaseDeDatos, pServidor, tbIdNave.Text)
                 ' HasRows tells whether the bay exists, and MoverDatosRsAFormulario then reads the
                 ' first row.
@@ -157,6 +157,7 @@ Public Class ucNave
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "REGISTRO NO ENCONTRADO")
                     tbIdNave.Focus()
                 End If
+                rsRegistro.Close()
             Else
                 MsgBox("Debe digitar un código de documento", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "CÓDIGO DE DOCUMENTO")
                 tbIdNave.Focus()
@@ -327,6 +328,7 @@ Public Class ucNave
                 Else
                     nResult = 0
                 End If
+                rsData.Close()
             End If
         End If
         Return nResult
@@ -366,6 +368,7 @@ Public Class ucNave
         Else
             MsgBox("Ha ocurrido un error al grabar la oferta. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR OFERTA")
         End If
+        rsData.Close()
 
         Return nResult
     End Function
@@ -381,6 +384,7 @@ Public Class ucNave
         Dim sDescripcion As String = Nothing
         Dim oUbicacion As Object = Nothing
         Dim bActivo As Boolean = True
+        Dim nResult As Integer = 0
 
 
         If IsNumeric(tbAlmacen.Text) = True Then
@@ -405,6 +409,7 @@ Public Class ucNave
         If rsData.HasRows = True Then
             rsData.Read()
             If rsData("Resultado") = "OK" Then              '--Sin problema
+                nResult = nIdNave
                 MsgBox("El registro [" & nIdNave & "] se actualizo correctamente.", MsgBoxStyle.Information, "REGISTRO GRABADO")
             Else
                 MsgBox("Ha ocurrido un error al actualizar la base de datos. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR NAVE")
@@ -412,11 +417,12 @@ Public Class ucNave
         Else
             MsgBox("Ha ocurrido un error al actualizar la base de datos. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR NAVE")
         End If
+        rsData.Close()
 
 
-        ' Returns the bay number read from the box, whatever Resultado reports. btnAceptarClick
-        ' closes the control whenever that number is above zero.
-        Return nIdNave
+        ' Returns the bay number read from the box only when Resultado is "OK", otherwise 0.
+        ' btnAceptarClick closes the control whenever that number is above zero.
+        Return nResult
     End Function
 
 
