@@ -201,6 +201,7 @@ Public Class ucZona
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                     tbIdZona.Focus()
                 End If
+                rsData.Close()
             Else
                 MsgBox("Debe digitar un código de documento", MsgBoxStyle.Exclamation, "CÓDIGO DE DOCUMENTO")
                 tbIdZona.Focus()
@@ -218,8 +219,8 @@ Public Class ucZona
         ElseIf pProcesoDeOperacion = 3 Then
             'MODIFICAR
             If ValidarInformacionIntroducida() Then
-                ' The value returned is the key read from tbIdZona, not a database status, so
-                ' after a record was loaded this is positive whatever the update reported.
+                ' The value returned is the key read from tbIdZona when the update reports OK,
+                ' and 0 otherwise, so a failed update keeps the control open.
                 iIdZona = RegrabarRegistro()
                 If iIdZona > 0 Then
                     RaiseEvent CerrarElControl()
@@ -404,6 +405,7 @@ Public Class ucZona
             Else
                 iResultado = 0
             End If
+            rsResultado.Close()
         End If
 
         Return iResultado
@@ -438,6 +440,7 @@ Public Class ucZona
         Else
             MsgBox("Ha ocurrido un error al grabar la zona. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR ZONA")
         End If
+        rsResultado.Close()
 
         Return iIdZona
     End Function
@@ -481,13 +484,16 @@ Public Class ucZona
                 MsgBox("El registro [" & iIdZona & "] se actualizo correctamente.", MsgBoxStyle.Information, "REGISTRO GRABADO")
             Else
                 MsgBox("Ha ocurrido un error al actualizar la base de datos. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR ZONA")
+                iIdZona = 0
             End If
         Else
             MsgBox("Ha ocurrido un error al actualizar la base de datos. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR ZONA")
+            iIdZona = 0
         End If
+        rsResultado.Close()
 
-        ' Returns the key from the text box whatever Resultado said, so the messages above are the
-        ' only sign that an update failed.
+        ' Returns the key from the text box when Resultado is OK and 0 otherwise, so a failed
+        ' update leaves the control open.
         Return iIdZona
     End Function
 
