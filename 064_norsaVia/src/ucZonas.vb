@@ -168,11 +168,11 @@ Public Class ucZonas
 
     End Sub
     Private Sub btnConsultar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConsultar.Click
-        btnModificar.Enabled = False
+        btnConsultar.Enabled = False
         Me.Cursor = Cursors.WaitCursor
         System.Windows.Forms.Application.DoEvents()
         ClickEnBotonConsultar()
-        btnModificar.Enabled = True
+        btnConsultar.Enabled = True
         Me.Cursor = Cursors.Default
         System.Windows.Forms.Application.DoEvents()
 
@@ -200,15 +200,15 @@ Public Class ucZonas
     End Sub
     Private Sub ucNaves_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            ' Any exception, such as index 0 on a combo with no naves, goes to the empty Catch,
-            ' and the button enabling that follows is then skipped.
-            cmbNave.SelectedIndex = 0
-            tbPagina.Text = "1"
-            AccionTeclaInicio()
-
             btnNuevo.Enabled = pBotonNuevo
             btnModificar.Enabled = pBotonModifica
             btnBorrar.Enabled = pBotonBorra
+
+            ' Any exception, such as index 0 on a combo with no naves, goes to the empty Catch,
+            ' and the loading that follows is then skipped.
+            cmbNave.SelectedIndex = 0
+            tbPagina.Text = "1"
+            AccionTeclaInicio()
 
             tbBuscar.Text = ""
 
@@ -255,6 +255,7 @@ Public Class ucZonas
             lDataSet.Tables("Naves").Load(lReader)
 
         End If
+        lReader.Close()
         If lDataSet.Tables.Contains("Naves") Then
             If lDataSet.Tables("Naves").Rows.Count > 0 Then
                 ' Binding needs the Descripcion and IdNave columns from the query; SelectedValue
@@ -303,7 +304,7 @@ Public Class ucZonas
             lNave = cmbNave.SelectedValue
             lNaveDescripcion = cmbNave.Text.Trim
 
-            If gRenglon >= 0 Then
+            If cmbNave.SelectedIndex >= 0 Then
                 Dim oFrmZ As New frmZona
 
                 With oFrmZ
@@ -338,7 +339,7 @@ Public Class ucZonas
         Dim lNave As Integer = 0
         Dim lRegistro As Integer = 0
 
-        If dgvZonas.Rows.Count >= 0 Then
+        If dgvZonas.Rows.Count > 0 Then
             If gRenglon >= 0 Then
                 ' Column indexes 2 and 6 match IdNave and IdZona in the field list built by
                 ' ArmaCamposParaConsulta; Item uses the column index and not its display order, so
@@ -381,7 +382,7 @@ Public Class ucZonas
         Dim lNave As Integer = 0
         Dim lRegistro As Integer = 0
 
-        If dgvZonas.Rows.Count >= 0 Then
+        If dgvZonas.Rows.Count > 0 Then
             If gRenglon >= 0 Then
                 lNave = dgvZonas.Item(2, gRenglon).Value.ToString.Trim
                 lRegistro = dgvZonas.Item(6, gRenglon).Value.ToString.Trim

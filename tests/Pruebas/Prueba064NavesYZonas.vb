@@ -66,7 +66,8 @@ Public Class Prueba064NavesYZonas
     End Sub
 
     ''' <summary>
-    ''' Zonas: under the bay picked in the list's combo, a zone is added, modified and deleted.
+    ''' Zonas: under the bay picked in the list's combo, a zone is added, modified and deleted; a
+    ''' search then finds nothing, and Modificar and Consultar open nothing.
     ''' </summary>
     <Fact>
     Public Sub ZonasDeUnaNaveDesdeElMenu()
@@ -106,6 +107,13 @@ Public Class Prueba064NavesYZonas
             CType(Caja(lista, "btnBorrar"), Button).PerformClick()
             Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
             Assert.Null(Fila())
+
+            ' A search that finds nothing leaves Modificar and Consultar no zone to open.
+            Caja(lista, "tbBuscar").Text = "CONGELADOS"
+            CType(Caja(lista, "btnBuscar"), Button).PerformClick()
+            CType(Caja(lista, "btnModificar"), Button).PerformClick()
+            CType(Caja(lista, "btnConsultar"), Button).PerformClick()
+            Assert.Equal(0, dgv.Rows.Count)
             mdi.Dispose()
         End Using
     End Sub
