@@ -369,7 +369,7 @@ Public Class ucSeleccionarProductos
 
                         If CV.Salir = "A" Then
                             Dim CantidadAceptada As Decimal = IIf(CV.ValorEstablecido > 0, 1, 0)
-                            PiezasDevueltas = CantidadAceptada
+                            PiezasDevueltas = IIf(CantidadAceptada > 0, CV.ValorEstablecido, 0)
                             Dim Importe As Decimal = 0
                             Dim TotalDevuelto As Decimal = 0
                             ' Price from column 9 times the accepted units. A price of 120.50 and
@@ -393,6 +393,7 @@ Public Class ucSeleccionarProductos
 
                                 ' First selection: both arrays are created with a single slot, and
                                 ' the row's 17 cells are copied into column 0.
+                                Dim LineaNueva As Boolean = True
                                 If IsNothing(pArrProductos) Then
                                     ReDim pArrProducto(0)
                                     ReDim pArrProductos(16, 0)
@@ -409,6 +410,7 @@ Public Class ucSeleccionarProductos
                                     IdArticulo = dgvProductos(1, pRenglonP).Value
                                     Pos = Array.IndexOf(pArrProducto, IdArticulo)
                                     If Pos >= 0 Then
+                                        LineaNueva = False
                                         For I = 0 To 15
                                             pArrProductos(I, Pos) = dgvProductos(I, pRenglonP).Value
                                         Next
@@ -426,7 +428,9 @@ Public Class ucSeleccionarProductos
                                     End If
                                 End If
                                 'Pasar los productos para generar la nota de crédito
-                                If IsNumeric(dgvVentas(dgv_VNumeroFactura, pRenglonV).Value) Then
+                                If Not LineaNueva Then
+                                    ' A line already in the selection was counted when first added.
+                                ElseIf IsNumeric(dgvVentas(dgv_VNumeroFactura, pRenglonV).Value) Then
                                     ' A numeric invoice number of 0 counts as a sale without
                                     ' invoice. A non-numeric value, such as an empty cell, also
                                     ' counts as one. Any other number counts as invoiced.
@@ -439,10 +443,10 @@ Public Class ucSeleccionarProductos
                                     VNormales += 1
                                 End If
 
-                                ' CantidadAceptada is passed as both the article count and the
-                                ' quantity. The footer text boxes are then re-added and
-                                ' reformatted by SumarValoresSeleccionados.
-                                SumarValoresSeleccionados(CantidadAceptada, PiezasDevueltas, Importe)
+                                ' CantidadAceptada is passed as the article count of a new line and
+                                ' PiezasDevueltas as the quantity. The footer text boxes are then
+                                ' re-added and reformatted by SumarValoresSeleccionados.
+                                SumarValoresSeleccionados(IIf(LineaNueva, CantidadAceptada, 0), PiezasDevueltas, Importe)
                             End If
                             ' Recomputed on every accepted dialog, even when nothing was added, so
                             ' the paid total always reflects the current row colours.
@@ -530,9 +534,11 @@ Public Class ucSeleccionarProductos
                             Dim CForma As Integer = 1
                             Dim ImporteADevolver As Decimal = 0
 
-                            ' Uses the column 6 quantity read before the restore. A price of
+                            ' Uses the units added in this session: the column 6 quantity read
+                            ' before the restore minus the stored quantity now shown. A price of
                             ' 120.50 and a quantity of 2 gives 241.00, which is subtracted from
                             ' the selected total.
+                            If IsNumeric(dgvProductos(6, e.RowIndex).Value) Then CantidadSolicitada -= dgvProductos(6, e.RowIndex).Value
                             ImporteADevolver = CDec(dgvProductos(9, e.RowIndex).Value) * CantidadSolicitada
 
                             ' Returns the sale row to the colour matching its stored code: "C"
@@ -598,7 +604,7 @@ Public Class ucSeleccionarProductos
 
                             ' Decrements the counter that matches the sale's invoice number,
                             ' undoing the increment made when the line was selected.
-                            If dgvVentas(dgv_VNumeroFactura, pRenglonV).Value.ToString.Trim.Length = 0 Then
+                            If Not IsNumeric(dgvVentas(dgv_VNumeroFactura, pRenglonV).Value) OrElse dgvVentas(dgv_VNumeroFactura, pRenglonV).Value = 0 Then
                                 VNormales -= 1
                             Else
                                 VFacturadas -= 1
@@ -1142,6 +1148,8 @@ Public Class ucSeleccionarProductos
             End If
 
             If Not rstdel.IsClosed Then rstdel.Close()
+        Else
+            rstdel.Close()
         End If
         ' Sold 4 with 4 returned is coloured as complete with code "C". Sold 4 with 1 returned is
         ' partial with "P". Sales with nothing returned keep the default colours and an empty
@@ -1265,6 +1273,7 @@ Public Class ucSeleccionarProductos
                 cmbCaja.ValueMember = "Caja"
                 cmbCaja.DisplayMember = "Descripcion"
             End If
+            If Not dr.IsClosed Then dr.Close()
 
         End If
     End Sub

@@ -56,11 +56,11 @@ Public Class Prueba065NotasDeCredito
     ''' <summary>
     ''' A sale of two products to a customer, and the screens that return part of it: the notes list
     ''' opened from menu item opcion with the customer typed, its Nuevo editor, and in that the
-    ''' products picker with the sale's lines, where one piece of the first line (P1 at 50) is
-    ''' chosen; enEditor then acts on the editor, which holds the picker's lines. Returns the list.
-    ''' A sale already made (IdVentaE given, with its Cliente) is returned again.
+    ''' products picker with the sale's lines, where Piezas pieces (one unless given) of the first
+    ''' line (P1 at 50) are typed; enEditor then acts on the editor, which holds the picker's lines.
+    ''' Returns the list. A sale already made (IdVentaE given, with its Cliente) is returned again.
     ''' </summary>
-    Friend Shared Function Devolver(mdi As Form, opcion As String, ByRef Cliente As Integer, ByRef IdVentaE As Integer, enEditor As Action(Of Form)) As Form
+    Friend Shared Function Devolver(mdi As Form, opcion As String, ByRef Cliente As Integer, ByRef IdVentaE As Integer, enEditor As Action(Of Form), Optional Piezas As Integer = 1) As Form
         If IdVentaE = 0 Then
             Cliente = Prueba044CancelarFacturas.Receptor("ABARROTES LA DEVOLUCION")
             IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 50D, "P2", 1D, 150D}, {"01", 250D})
@@ -86,6 +86,7 @@ Public Class Prueba065NotasDeCredito
                                                      Dim c = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Text = "Capturar valor" AndAlso x.Visible)
                                                      If c Is Nothing Then Exit Sub
                                                      Captura.Dispose()
+                                                     Caja(c, "tbValor").Text = CStr(Piezas)
                                                      CType(Caja(c, "btnAceptar"), Button).PerformClick()
                                                  End Sub
                         Captura.Start()
@@ -243,9 +244,9 @@ Public Class Prueba065NotasDeCredito
         End Using
     End Sub
     ''' <summary>
-    ''' A note from the list: Consultar opens it read-only with its line and value; Cancelar takes a
-    ''' reason and cancels it, so it is no longer the customer's credit; a cancelled note cannot be
-    ''' cancelled again.
+    ''' A note of both P1 of the sale, from the list: Consultar opens it read-only with its line and
+    ''' value; Cancelar takes a reason and cancels it, so it is no longer the customer's credit; a
+    ''' cancelled note cannot be cancelled again.
     ''' </summary>
     <Fact>
     Public Sub UnaNotaSeConsultaYSeCancelaDesdeSuLista()
@@ -256,7 +257,7 @@ Public Class Prueba065NotasDeCredito
                 Sub(d)
                     Prueba046Catalogos.CuandoAbra("frmReporteNotaDeCredito", Sub(v) v.Close())
                     CType(Caja(d, "btnNDCSimple"), Button).PerformClick()
-                End Sub)
+                End Sub, 2)
             Dim IdNDCE = CInt(Prueba046Catalogos.Consulta("SELECT IdNDCE FROM NotasDeCreditoE WHERE Cliente = @v", Cliente)(0))
             Dim Visto As String() = Nothing
             Prueba046Catalogos.CuandoAbra("frmNotaDeCredito",
@@ -267,7 +268,7 @@ Public Class Prueba065NotasDeCredito
                     d.Close()
                 End Sub)
             CType(Caja(f, "btnConsultar"), Button).PerformClick()
-            Assert.Equal({"DEVOLUCION DE UN P1", "ABARROTES LA DEVOLUCION", "50.00", "P1", "1.000", "False"}, Visto)
+            Assert.Equal({"DEVOLUCION DE UN P1", "ABARROTES LA DEVOLUCION", "100.00", "P1", "2.000", "False"}, Visto)
 
             Prueba046Catalogos.CuandoAbra("frmCancelarNDC",
                 Sub(d)
