@@ -20,6 +20,7 @@ Module mdlProcesosGenerales
             Nombre = ""
             Resultado = False
         End If
+        MySQLDataReader.Close()
         Return Resultado
     End Function
 
@@ -56,6 +57,8 @@ Module mdlProcesosGenerales
             .NombreXML = pNombreXML
             .ArchivoXML = pArchivoXML
 
+            .NombreCPDF = pNombreCPDF
+            .ArchivoCPDF = pArchivoCPDF
             .NombreCXML = pNombreCXML
             .ArchivoCXML = pArchivoCXML
 
@@ -97,6 +100,7 @@ Module mdlProcesosGenerales
 
             End If
         End If
+        MySQLDataReader.Close()
     End Sub
 
 End Module
