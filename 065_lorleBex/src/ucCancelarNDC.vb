@@ -192,6 +192,8 @@ Public Class ucCancelarNDC
 
         End If
 
+        oData.Close()
+
     End Sub
 
     Private Sub HabilitarControles(ByVal Habilitar As Boolean)
