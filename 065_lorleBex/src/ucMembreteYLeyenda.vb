@@ -91,8 +91,8 @@ Public Class ucMembreteYLeyenda
             If (oDataReader.HasRows) Then
                 oDataReader.Read()
                 cmbImpresoraT1.SelectedValue = oDataReader("ImpresoraTermicaTickets").ToString.Trim
-                ' A flag whose text is not True or False makes Boolean.Parse throw. The empty
-                ' Catch then ends the copy silently, leaving the fields already assigned changed.
+                ' A flag whose text is not True or False makes Boolean.Parse throw. The Catch
+                ' then ends the copy with a message, leaving the fields already assigned changed.
                 chbAnchoITT.Checked = Boolean.Parse(oDataReader("EspecificarAnchoITT"))
                 ' The three width radios share pnlAnchoTicketTermico, so checking one unchecks the
                 ' others and the last True among 48, 58 and 80 wins. For example, if ITT48 and
@@ -110,7 +110,9 @@ Public Class ucMembreteYLeyenda
                 cmbImpresoraD.SelectedValue = oDataReader("ImpresoraDocumentos").ToString.Trim
             End If
         Catch ex As Exception
-
+            MsgBox("La configuracion de la caja no se copio completa. " & ex.Message, MsgBoxStyle.Exclamation, "IMPORTAR CONFIGURACION")
+        Finally
+            If oDataReader IsNot Nothing Then oDataReader.Close()
         End Try
     End Sub
 
@@ -193,6 +195,7 @@ Public Class ucMembreteYLeyenda
                 RegRegrabados = 1
             End If
         End If
+        oDataReader.Close()
         RegrabarRegistro = RegRegrabados
     End Function
     ''' <summary>
@@ -366,6 +369,7 @@ Public Class ucMembreteYLeyenda
 
             End Try
         End If
+        oDataReader.Close()
     End Sub
     ''' <summary>
     ''' Same steps as for the letterhead, but reads DescripcionLeyenda from the legend query.
@@ -393,6 +397,7 @@ Public Class ucMembreteYLeyenda
 
             End Try
         End If
+        oDataReader.Close()
     End Sub
 #End Region
 
