@@ -265,7 +265,7 @@ Public Class ucNotaDeCredito
     ''' <summary>
     ''' Opens the search dialog over table AVI023CLI and copies the chosen key and name into the
     ''' customer boxes. pCliente and pClienteNombre are not changed here; only the Enter path in
-    ''' tbCliente_KeyPress updates them.
+    ''' tbCliente_KeyPress and btnAgregaProducto update them.
     ''' </summary>
     Private Sub btnBuscarCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuscarCliente.Click
 
@@ -431,15 +431,15 @@ Public Class ucNotaDeCredito
     End Sub
 
     ''' <summary>
-    ''' A blank, non-numeric or zero customer number clears the name box, so the box does not keep
-    ''' the previous customer's name.
+    ''' A blank, non-numeric or zero customer number, or any change typed by the user, clears the
+    ''' name box, so the box does not keep the previous customer's name.
     ''' </summary>
     Private Sub tbCliente_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbCliente.TextChanged
         Dim iCliente As Integer = 0
         If IsNumeric(tbCliente.Text) Then
             iCliente = tbCliente.Text
         End If
-        If iCliente = 0 Then
+        If iCliente = 0 Or tbCliente.Focused Then
             tbClienteNombre.Text = ""
         End If
     End Sub
@@ -485,6 +485,7 @@ Public Class ucNotaDeCredito
         Else
             iRegreso = 1
         End If
+        rs.Close()
 
         Return iRegreso
     End Function
@@ -605,10 +606,15 @@ Public Class ucNotaDeCredito
                 Else
                     'error al grabar documento
                     Habilitar = False
+                    sControl = "ERRGNDC"
                     sResultado = "Error al grabar datos nota de crédito"
                     MsgBox("Codigo de error: [" & rsDocumento("Error").ToString & "]. Mensaje de error: [" & sResultado & "]", MsgBoxStyle.OkOnly, "ERROR AL GRABAR DATOS NDC")
                 End If
+            Else
+                Habilitar = False
+                sControl = "ERRGNDC"
             End If
+            rsDocumento.Close()
 
             If Habilitar Then
                 Dim drCurrentRow As System.Windows.Forms.DataGridViewRow
@@ -631,6 +637,7 @@ Public Class ucNotaDeCredito
                             MsgBox("Codigo de error: [" & rsDocumento("Error").ToString & "]. Mensaje de error: [" & sResultado & "]", MsgBoxStyle.OkOnly, "ERROR AL GRABAR DATOS NDC")
                         End If
                     End If
+                    rsDocumento.Close()
                 Next
             End If
             ' Printing happens only when the header and every detail were saved. The fifth
@@ -680,6 +687,7 @@ Public Class ucNotaDeCredito
         Else
             MsgBox("Ha ocurrido un error al actualizar el documento. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DOCUMENTO")
         End If
+        rs.Close()
 
         Return iRegreso
     End Function
@@ -792,8 +800,12 @@ Public Class ucNotaDeCredito
             .UcSeleccionarProductos1.BaseDeDatos = pBDD
             .UcSeleccionarProductos1.DGyCP = pDGyCP
             .UcSeleccionarProductos1.Almacen = pAlmacen
-            ' Customer values come from pCliente and pClienteNombre, which only the Enter key in
-            ' tbCliente and the host update.
+            ' Customer values come from the customer boxes when they hold a number; otherwise
+            ' pCliente and pClienteNombre keep what the host set.
+            If IsNumeric(tbCliente.Text) Then
+                pCliente = Integer.Parse(tbCliente.Text.Trim)
+                pClienteNombre = tbClienteNombre.Text
+            End If
             .UcSeleccionarProductos1.Cliente = pCliente
             .UcSeleccionarProductos1.ClienteNombre = pClienteNombre
 
@@ -863,6 +875,7 @@ Public Class ucNotaDeCredito
                 dgvProductos.AutoResizeColumns()
             End If
         End With
+        oProductos.Dispose()
         oProductos = Nothing
     End Sub
 
@@ -1133,6 +1146,8 @@ Public Class ucNotaDeCredito
             MsgBox("No se encontro el registro de configuracion de impresion de las veldaza." & vbNewLine & _
                         "Ingrese a: Terceros-->Clientes-->Devoluciones-->Membrete y Leyenda." & vbNewLine & _
                         "Seleccione la pestaña Impresoras." & vbNewLine & "Seleccione la información, o copiela de alguna de las cajas ya establecidas.", MsgBoxStyle.Exclamation, "CONFIGURACION DE IMPRESION NDC")
+        Finally
+            If rsConfigNDC IsNot Nothing Then rsConfigNDC.Close()
         End Try
 
 

@@ -322,7 +322,8 @@ Public Class Prueba065NotasDeCredito
     ''' <summary>
     ''' The pieces already returned count: the last P1 of the sale is returned in a second note,
     ''' which keeps that one piece and its value; the sale then shows as partly returned (2 of its 3
-    ''' pieces) and its P1 line as wholly returned, whose pieces the picker no longer lets be chosen.
+    ''' pieces) and its P1 line as wholly returned, whose pieces the picker, opened for the customer
+    ''' typed in the new note, no longer lets be chosen.
     ''' </summary>
     <Fact>
     Public Sub LasPiezasYaDevueltasSeCuentanYNoSeDevuelvenDosVeces()
@@ -346,19 +347,19 @@ Public Class Prueba065NotasDeCredito
                     Dim fila = ventas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = IdVentaE).Index
                     Prueba044CancelarFacturas.ClicEnCelda(ventas, 0, fila)
                     Dim productos = CType(Caja(p, "dgvProductos"), DataGridView)
-                    Visto = {CDec(ventas(24, fila).Value).ToString("0"), CStr(ventas(27, fila).Value), CDec(productos(6, 0).Value).ToString("0"), (productos.Rows(0).DefaultCellStyle.BackColor = Color.OrangeRed).ToString}
+                    Visto = {Caja(p, "tbCliente").Text, CDec(ventas(24, fila).Value).ToString("0"), CStr(ventas(27, fila).Value), CDec(productos(6, 0).Value).ToString("0"), (productos.Rows(0).DefaultCellStyle.BackColor = Color.OrangeRed).ToString}
                     Prueba044CancelarFacturas.ClicEnCelda(productos, 6, 0)
                     p.Close()
                 End Sub)
             Dim f = Prueba046Catalogos.Abrir(mdi, "TerCliDevDevolucion")
-            Caja(f, "tbCliente").Text = CStr(Cliente)
             Prueba046Catalogos.CuandoAbra("frmNotaDeCredito",
                 Sub(d)
+                    Caja(d, "tbCliente").Text = CStr(Cliente)
                     CType(Caja(d, "btnAgregarProducto"), Button).PerformClick()
                     d.Close()
                 End Sub)
             CType(Caja(f, "btnNuevo"), Button).PerformClick()
-            Assert.Equal({"2", "P", "2", "True"}, Visto)
+            Assert.Equal({CStr(Cliente), "2", "P", "2", "True"}, Visto)
             Assert.Contains("No se permite modificar la cantidad a devolver", contestador.Mensajes.Last())
             mdi.Dispose()
         End Using
