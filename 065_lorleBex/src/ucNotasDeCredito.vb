@@ -178,7 +178,7 @@ Public Class ucNotasDeCredito
 
         ' Only the two button columns react; clicks in other cells just move the selection. The
         ' row comes from gRenglon, which RowEnter has already set for the clicked row.
-        If e.ColumnIndex >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
             If dgvNotasDeCredito.Columns(e.ColumnIndex).Name = "dgvIdNDCE" Then
                 btnConsultarClick()
             ElseIf dgvNotasDeCredito.Columns(e.ColumnIndex).Name = "dgvIdVentaE" Then
@@ -206,6 +206,7 @@ Public Class ucNotasDeCredito
     ''' because btnConsultarClick reads gRenglon.
     ''' </summary>
     Private Sub dgvNotasDeCredito_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvNotasDeCredito.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
         gRenglon = e.RowIndex
         gColumna = e.ColumnIndex
         btnConsultarClick()
@@ -291,6 +292,7 @@ Public Class ucNotasDeCredito
 
             .ShowDialog()
         End With
+        oFrm.Dispose()
         ' After the modal form closes, the list is searched again from page 1, so a newly created
         ' note appears. This also re-saves the current filters.
         btnBuscarClick()
@@ -415,6 +417,7 @@ Public Class ucNotasDeCredito
     Private Sub ucNotasDeCredito_Load(sender As Object, e As EventArgs) Handles Me.Load
         UsarFechas = CBool(GetSetting("AVI7", "NDC", "UFEC", "0"))
         TipoDeNDC = GetSetting("AVI7", "NDC", "TDN", "T") 'Nota de Crédito Pedido Todas
+        MotivoDeNDC = GetSetting("AVI7", "NDC", "MDN", "D")
         ' When dates were off at the last search, an empty string was saved. IsDate then fails
         ' below and the picker falls back to Now.
         FecDsd = GetSetting("AVI7", "NDC", "FD", Now()) 'FechaDesde Igual a Ahora
@@ -438,8 +441,8 @@ Public Class ucNotasDeCredito
 
         'Se muestra el motivo por default de la NOTA DE CREDITO
         Select Case MotivoDeNDC
-            ' MotivoDeNDC is assigned only in btnBuscarClick and is not read from the settings
-            ' here, so on load it still holds its initial value and Devolución ends up checked.
+            ' The saved reason letter chooses the radio button; anything other than "D" or "S"
+            ' falls back to Devolución.
             Case "D"
                 rbtnDevolucion.Checked = True
             Case "S"
@@ -590,6 +593,7 @@ Public Class ucNotasDeCredito
                 .StartPosition = FormStartPosition.CenterScreen
                 .ShowDialog()
             End With
+            oFrm.Dispose()
 
         End If
 
@@ -623,6 +627,7 @@ Public Class ucNotasDeCredito
                 .StartPosition = FormStartPosition.CenterScreen
                 .ShowDialog()
             End With
+            oFrm.Dispose()
 
         End If
 
