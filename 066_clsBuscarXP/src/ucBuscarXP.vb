@@ -248,6 +248,8 @@ Public Class ucBuscarXP
                 pIdCompraD = Registro!IdCompraD
             End If
         Catch ex As Exception
+        Finally
+            If Registro IsNot Nothing Then Registro.Close()
         End Try
 
         Evento = New clsSeleccionTerminada
@@ -267,11 +269,12 @@ Public Class ucBuscarXP
         dgvProductos.DataSource = Nothing
         dgvProductos.Rows.Clear()
 
+        Dim Datos As OleDbDataReader = Nothing
         Try
             ' The grid stays hidden while loading; if the query throws, the catch runs before it
             ' is shown again, so it remains hidden after the error message.
             dgvProductos.Visible = False
-            Dim Datos As OleDbDataReader = oConsProductos.ConsultaProductosPorProdDescYCodBarSC(pBaseDeDatos, pServidor, pAlmacen, pCadenaDeBusqueda)
+            Datos = oConsProductos.ConsultaProductosPorProdDescYCodBarSC(pBaseDeDatos, pServidor, pAlmacen, pCadenaDeBusqueda)
 
             If Datos.HasRows Then
                 Dim Tabla1 As New DataTable("Productos")
@@ -297,6 +300,8 @@ Public Class ucBuscarXP
             dgvProductos.Visible = True
         Catch ex As Exception
             MsgBox("No se pudieron obtener los registros.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "ERROR DE LECTURA")
+        Finally
+            If Datos IsNot Nothing Then Datos.Close()
         End Try
     End Sub
 
