@@ -119,18 +119,20 @@ Public Class ucBuscarXPOS
         ' The data source must be detached first, because Rows.Clear throws on a data-bound grid.
         dgvProductos.DataSource = Nothing
         dgvProductos.Rows.Clear()
+        tbCodigo.Text = ""
 
         Try
             ' The grid is hidden while loading. If the query throws, it stays hidden after the
             ' message.
             dgvProductos.Visible = False
-            Dim dr As OleDb.OleDbDataReader = oConsPOS.ConsultaProductosOServiciosPorCodigoDesc(pBaseDeDatos, pServidor, pCadenaDeBusqueda)
-            ' With no matching rows the data source stays Nothing and the grid is left empty.
-            If dr.HasRows Then
-                Dim dt As New DataTable("Productos")
-                dt.Load(dr)
-                dgvProductos.DataSource = dt
-            End If
+            Using dr As OleDb.OleDbDataReader = oConsPOS.ConsultaProductosOServiciosPorCodigoDesc(pBaseDeDatos, pServidor, pCadenaDeBusqueda)
+                ' With no matching rows the data source stays Nothing and the grid is left empty.
+                If dr.HasRows Then
+                    Dim dt As New DataTable("Productos")
+                    dt.Load(dr)
+                    dgvProductos.DataSource = dt
+                End If
+            End Using
             If dgvProductos.Rows.Count > 0 Then
                 dgvProductos.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
                 dgvProductos.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
