@@ -109,6 +109,19 @@ Public Class frmRptFactura40G
 
     End Sub
 
+    Private Sub frmRptFactura_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Call LiberarReporte()
+    End Sub
+
+    Private Sub LiberarReporte()
+        Dim rptAnterior As ReportDocument = TryCast(CrystalReportViewer1.ReportSource, ReportDocument)
+        If rptAnterior IsNot Nothing Then
+            CrystalReportViewer1.ReportSource = Nothing
+            rptAnterior.Close()
+            rptAnterior.Dispose()
+        End If
+    End Sub
+
     Private Function GenerarFactura(Optional ByRef MsgError As String = "") As Integer
         Dim iRes As Integer = 0
         Dim Prefijo As String = Nothing
@@ -142,7 +155,11 @@ Public Class frmRptFactura40G
             Try
                 rptFormulario.SetDataSource(dsReporte.Tables("Factura"))
             Catch ex As Exception
-                MsgBox("Ha ocurrido un error: " & ex.Message)
+                MsgError = "Ha ocurrido un error: " & ex.Message
+                rptFormulario.Close()
+                rptFormulario.Dispose()
+                Cursor = Cursors.Default
+                Return 1
             End Try
 
             Try
@@ -164,6 +181,7 @@ Public Class frmRptFactura40G
 
             mdlDefinicionesGlobales.NombrePDF = NombrePDF
             mdlDefinicionesGlobales.ArchivoPDF = ArchivoPDF
+            Call LiberarReporte()
             CrystalReportViewer1.ReportSource = rptFormulario
             CrystalReportViewer1.Show()
             CrystalReportViewer1.Visible = True
@@ -191,6 +209,8 @@ Public Class frmRptFactura40G
         If dsReporte.Tables("Factura").Rows.Count > 0 Then
             If dsReporte.Tables("Almacen").Rows.Count > 0 Then
                 Prefijo = dsReporte.Tables("Almacen").Rows(0).Item("Prefijo").ToString.Trim
+            Else
+                Prefijo = ""
             End If
             '.1 Verificamos si el reporte con prefijo existe (Cada prefijo debera tener un reporte propio)
             If File.Exists(Path.Combine(AppPath, Prefijo.Trim & NombreTRA)) Then
@@ -208,7 +228,11 @@ Public Class frmRptFactura40G
             Try
                 rptFormulario.SetDataSource(dsReporte.Tables("Factura"))
             Catch ex As Exception
-                MsgBox("Ha ocurrido un error: " & ex.Message)
+                MsgError = "Ha ocurrido un error: " & ex.Message
+                rptFormulario.Close()
+                rptFormulario.Dispose()
+                Cursor = Cursors.Default
+                Return 1
             End Try
 
             Try
@@ -230,6 +254,7 @@ Public Class frmRptFactura40G
 
             mdlDefinicionesGlobales.NombrePDF = NombrePDF
             mdlDefinicionesGlobales.ArchivoPDF = ArchivoPDF
+            Call LiberarReporte()
             CrystalReportViewer1.ReportSource = rptFormulario
             CrystalReportViewer1.Show()
             CrystalReportViewer1.Visible = True
@@ -244,10 +269,10 @@ Public Class frmRptFactura40G
     Private Function ValidaParametrosSMTP(ByRef CodError As String, ByRef MsgError As String) As Integer
         Dim iRes As Integer = 0
 
-        If ServidorSMTP.Trim = "" Or _
-            UsuarioSMTP.Trim = "" Or _
-            PasswordSMTP.Trim = "" Or _
-            PuertoSMTP.Trim = "" Then
+        If String.IsNullOrWhiteSpace(ServidorSMTP) Or _
+            String.IsNullOrWhiteSpace(UsuarioSMTP) Or _
+            String.IsNullOrWhiteSpace(PasswordSMTP) Or _
+            String.IsNullOrWhiteSpace(PuertoSMTP) Then
 
             iRes = 1
             CodError = iRes
@@ -268,12 +293,18 @@ Public Class frmRptFactura40G
                 If TipoDeDocumento = "T" Then
                     Documento = "_traslado_"
                 End If
+                Dim Archivo_PDF As System.Net.Mail.Attachment = Nothing
+                Dim Archivo_XML As System.Net.Mail.Attachment = Nothing
+                Dim Correo As System.Net.Mail.MailMessage = Nothing
+                Dim SMTP As System.Net.Mail.SmtpClient = Nothing
                 Try
                     '.1 Tomamos documentos a enviar
-                    Dim Archivo_PDF As New System.Net.Mail.Attachment(Path.Combine(tbRutaDeFacturasPDF.Text, EmisorRFC.Trim & Documento & Replace(Mid(Fecha.Trim, 1, 10), "-", "") & "_" & Serie.Trim & Folio.Trim + ".pdf"))
-                    Dim Archivo_XML As New System.Net.Mail.Attachment(Path.Combine(tbRutaDeFacturasXML.Text, EmisorRFC.Trim & Documento & Replace(Mid(Fecha.Trim, 1, 10), "-", "") & "_" & Serie.Trim & Folio.Trim + ".xml"))
+                    Archivo_PDF = New System.Net.Mail.Attachment(Path.Combine(tbRutaDeFacturasPDF.Text, EmisorRFC.Trim & Documento & Replace(Mid(Fecha.Trim, 1, 10), "-", "") & "_" & Serie.Trim & Folio.Trim + ".pdf"))
+                    If chbEnviarXML.CheckState = CheckState.Checked Then
+                        Archivo_XML = New System.Net.Mail.Attachment(Path.Combine(tbRutaDeFacturasXML.Text, EmisorRFC.Trim & Documento & Replace(Mid(Fecha.Trim, 1, 10), "-", "") & "_" & Serie.Trim & Folio.Trim + ".xml"))
+                    End If
 
-                    Dim Correo As New System.Net.Mail.MailMessage
+                    Correo = New System.Net.Mail.MailMessage
                     '.2 Llenamos el contenido del correo
                     Correo.From = New System.Net.Mail.MailAddress(UsuarioSMTP.Trim)  'Este sera nuestro correo, es decir de donde saldra.
                     Correo.Subject = "Envio de Comprobante Fiscal Digital por Internet (CFDI)."      'Este va ser el asunto del mail:
@@ -286,9 +317,11 @@ Public Class frmRptFactura40G
                     Correo.Body = "Se envia como documento adjunto archivo en formato PDF de factura digital y archivo XML"                 'Este es el contenido del mensaje a enviar.
                     'Finalmente AGREGAMOS los archivos adjuntos
                     Correo.Attachments.Add(Archivo_PDF)
-                    Correo.Attachments.Add(Archivo_XML)
+                    If Archivo_XML IsNot Nothing Then
+                        Correo.Attachments.Add(Archivo_XML)
+                    End If
 
-                    Dim SMTP As New System.Net.Mail.SmtpClient
+                    SMTP = New System.Net.Mail.SmtpClient
                     '.3 Definimos el SMTP, el puerto, etc
                     SMTP.Host = ServidorSMTP.Trim ' El nombre de nuestro servidor de correo
                     SMTP.Port = CInt(PuertoSMTP.Trim)
@@ -299,6 +332,11 @@ Public Class frmRptFactura40G
                     Me.Hide()
                 Catch ex As Exception
                     MsgBox("El correo no ha sido enviado! " & ex.Message)
+                Finally
+                    If Archivo_PDF IsNot Nothing Then Archivo_PDF.Dispose()
+                    If Archivo_XML IsNot Nothing Then Archivo_XML.Dispose()
+                    If Correo IsNot Nothing Then Correo.Dispose()
+                    If SMTP IsNot Nothing Then SMTP.Dispose()
                 End Try
             Else
                 MsgBox(sMsgError & ". Se realiza unicamente el proceso de impresion")
@@ -323,14 +361,14 @@ Public Class frmRptFactura40G
         If FacturaPDF.Trim > "" Then
             fs = Nothing
             fs = New FileStream(FacturaPDF.Trim, System.IO.FileMode.OpenOrCreate, FileAccess.Read)
-            bytFacturaPDF = New Byte(fs.Length) {}
+            bytFacturaPDF = New Byte(fs.Length - 1) {}
             fs.Read(bytFacturaPDF, 0, bytFacturaPDF.Length)
             fs.Close()
         End If
         If FacturaXML.Trim > "" Then
             fs = Nothing
             fs = New FileStream(FacturaXML.Trim, System.IO.FileMode.OpenOrCreate, FileAccess.Read)
-            bytFacturaXML = New Byte(fs.Length) {}
+            bytFacturaXML = New Byte(fs.Length - 1) {}
             fs.Read(bytFacturaXML, 0, bytFacturaXML.Length)
             fs.Close()
         End If
@@ -338,14 +376,14 @@ Public Class frmRptFactura40G
         If FacturaCPDF.Trim > "" Then
             fs = Nothing
             fs = New FileStream(FacturaCPDF.Trim, System.IO.FileMode.OpenOrCreate, FileAccess.Read)
-            bytCFacturaPDF = New Byte(fs.Length) {}
+            bytCFacturaPDF = New Byte(fs.Length - 1) {}
             fs.Read(bytCFacturaPDF, 0, bytCFacturaPDF.Length)
             fs.Close()
         End If
         If FacturaCXML.Trim > "" Then
             fs = Nothing
             fs = New FileStream(FacturaCXML.Trim, System.IO.FileMode.OpenOrCreate, FileAccess.Read)
-            bytCFacturaXML = New Byte(fs.Length) {}
+            bytCFacturaXML = New Byte(fs.Length - 1) {}
             fs.Read(bytCFacturaXML, 0, bytCFacturaXML.Length)
             fs.Close()
         End If

@@ -3,7 +3,7 @@ Imports Xunit
 ''' <summary>
 ''' Sending an invoice by e-mail from 067's printout (frmRptFactura40G): the invoice is made as
 ''' Prueba059FacturarTicket makes it, behind the stamp-package check (059's demonstration mode), and
-''' its printout is shown with the customer's mail; Procesar sends the PDF and the XML through the
+''' its printout is shown with the customer's mail; Procesar sends the files the customer takes through the
 ''' SMTP server named by the store's general data (Generales): here Debian's aiosmtpd on this
 ''' machine, which keeps what it receives in a Maildir.
 ''' </summary>
@@ -74,10 +74,10 @@ Public Class Prueba067EnvioDeFactura
     ''' <summary>
     ''' The printout offers the customer's mail (PDF on, XML off, as on record); a second address
     ''' typed, Procesar sends one message from the SMTP user to both with the invoice's PDF (the
-    ''' report stand-in's export) and its stamped XML attached, under the invoice's names.
+    ''' report stand-in's export) attached under the invoice's name, and not its XML.
     ''' </summary>
     <Fact>
-    Public Sub LaFacturaSeEnviaPorCorreoConSuPDFYSuXML()
+    Public Sub LaFacturaSeEnviaPorCorreoConSuPDF()
         Using contestador As New ContestadorDeMensajes, Smtp As New ServidorSMTP("facturas@matriz.mx", "secreto")
             Dim NombrePDF = "", NombreXML = "", ArchivoXML = ""
             Dim Impreso = Facturar(70, NombrePDF, NombreXML, ArchivoXML)
@@ -94,7 +94,7 @@ Public Class Prueba067EnvioDeFactura
             Assert.Equal("facturas@matriz.mx", Correo.Headers("X-MailFrom"))
             Assert.Equal("compras@tornillos.mx, contador@tornillos.mx", Correo.Headers("X-RcptTo"))
             Dim Adjuntos = Correo.Attachments.OfType(Of MimeKit.MimePart).ToList()
-            Assert.Equal({NombrePDF, NombreXML}, Adjuntos.Select(Function(a) a.FileName).ToArray())
+            Assert.Equal({NombrePDF}, Adjuntos.Select(Function(a) a.FileName).ToArray())
             Dim Contenido = Adjuntos.Select(Function(a)
                                                 Dim m As New IO.MemoryStream
                                                 a.Content.DecodeTo(m)
@@ -103,7 +103,6 @@ Public Class Prueba067EnvioDeFactura
             Dim PDF = Text.Encoding.UTF8.GetString(Contenido(0))
             Assert.StartsWith("[Factura]", PDF)
             Assert.Contains("TORNILLOS DEL CENTRO", PDF)
-            Assert.Equal(IO.File.ReadAllBytes(ArchivoXML), Contenido(1))
             Impreso.Close()
         End Using
     End Sub
