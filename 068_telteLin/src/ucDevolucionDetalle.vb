@@ -219,6 +219,7 @@ Public Class ucDevolucionDetalle
                             ' The return totals are recomputed over every row after each change.
                             CalcularImportesDeLaDevolucion()
                         End If
+                        FormCantidadADevolver.Dispose()
                         FormCantidadADevolver = Nothing
                     ElseIf pTDP = "T" Then
                         Dim Piezas As Integer = 0
@@ -263,7 +264,7 @@ Public Class ucDevolucionDetalle
     ''' selection shows "0.00" and is refused.
     ''' </summary>
     Private Sub btnRegistrar_Click(sender As Object, e As EventArgs) Handles btnRegistrar.Click
-        Dim TotalFinal As Integer = 0
+        Dim TotalFinal As Decimal = 0
         If IsNumeric(tbTotalD.Text) Then TotalFinal = tbTotalD.Text
         If tbMotivo.Text.Trim.Length = 0 Then
             MsgBox("Especifique el motivo de la devolucion.", MsgBoxStyle.Exclamation, "DEVOLUCION A PROVEEDOR")
@@ -704,6 +705,7 @@ Public Class ucDevolucionDetalle
                 ' Late-bound comparison of the reader's Resultado column with the text "OK".
                 If rsUpdate.Item("Resultado") = "OK" Then
                     IdDevolucionE = rsUpdate.Item("IdDevolucionE")
+                    rsUpdate.Close()
                     For Each Renglon As DataGridViewRow In dgvCompras.Rows
                         Dim IdCompraD As Integer = 0
                         Dim Devolver As Decimal = 0
@@ -724,6 +726,7 @@ Public Class ucDevolucionDetalle
                                     MsgBox("Ocurrio un error al registrar IdDevolucionD. Notifique a su Administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DEVOLUCIOND")
                                 End If
                             End If
+                            rsUpdate.Close()
                         End If
                     Next
                     RaiseEvent CerrarElControl()
@@ -731,6 +734,7 @@ Public Class ucDevolucionDetalle
                     MsgBox("Ocurrio un error al registrar IdDevolucionE. Notifique a su Administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DEVOLUCION")
                 End If
             End If
+            rsUpdate.Close()
         End If
     End Sub
 #End Region

@@ -236,4 +236,49 @@ Public Class Prueba068DevolucionesAProveedor
         Assert.Equal(0D, Existencia(datos(1)))
         Assert.Equal(0D, Existencia(datos(2)))
     End Sub
+
+    ''' <summary>
+    ''' Agregar: one piece of a line that cost 0.40 given back (a total under 0.50) is registered
+    ''' with its cost.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaDevolucionDeCentavosSeRegistra()
+        Dim compra = CInt(CompraGrabada()(0))
+        Consulta("UPDATE AVI014COMD SET Costo = 0.4 WHERE IdCompraE = @v0", compra)
+        Dim errores As New List(Of String)
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista = Prueba046Catalogos.Abrir(mdi, "TerProDevolucionesAProveedor")
+            CType(Caja(lista, "btnAgregar"), Button).PerformClick()
+            Application.DoEvents()
+            Dim agregar = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmAgregarDevolucionTP")
+            Caja(agregar, "tbProveedor").Text = "968"
+            CType(Caja(agregar, "btnBuscar"), Button).PerformClick()
+            Dim compras = CType(Caja(agregar, "dgvCompras"), DataGridView)
+            compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = compra).Cells(0)
+            Application.DoEvents()
+            Prueba046Catalogos.CuandoAbra("frmDevolucionDetalle",
+                Sub(d)
+                    Try
+                        Prueba046Catalogos.CuandoAbra("frmPiezasADevolver",
+                            Sub(p)
+                                Caja(p, "tbCantidad").Text = "1"
+                                CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                            End Sub)
+                        Clic(CType(Caja(d, "dgvCompras"), DataGridView), 0, 13)
+                        Caja(d, "tbMotivo").Text = "CENTAVOS"
+                        CType(Caja(d, "btnRegistrar"), Button).PerformClick()
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    End Try
+                    If d.Visible Then d.Close()
+                End Sub)
+            CType(Caja(agregar, "btnDevolucionP"), Button).PerformClick()
+            agregar.Close()
+            Assert.Empty(errores)
+            Assert.Empty(contestador.Mensajes)
+            mdi.Dispose()
+        End Using
+        Assert.Equal("1.00 0.40", CStr(Consulta("SELECT GROUP_CONCAT(FORMAT(Cantidad, 2), ' ', FORMAT(CostoMN, 2)) FROM AVI014DEVD WHERE IdCompraEO = @v0", compra)(0)))
+    End Sub
 End Class
