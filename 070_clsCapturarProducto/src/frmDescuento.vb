@@ -216,8 +216,8 @@ Public Class frmDescuento
             ' discount amount is 30.
             oPD = oPV - ((oPV * (oD / 100)))
             oID = oPV - oPD
-            oPDMN = ((oPVMN - ((oPVMN * (oD / 100)))) * oTC)
-            oIDMN = ((oPVMN - oPDMN) * oTC)
+            oPDMN = (oPVMN - ((oPVMN * (oD / 100))))
+            oIDMN = (oPVMN - oPDMN)
             tbImporteDescuento.Text = oID.ToString("n2")
             tbImporteDescuentoMN.Text = oIDMN.ToString("n2")
             tbPrecioFinal.Text = oPD.ToString("n2")
@@ -250,9 +250,9 @@ Public Class frmDescuento
             ' When both currencies are the same, the national amount equals the typed amount.
             ' Otherwise it is multiplied by the rate, so 30 at a rate of 20 gives 600.
             If pMON = pMN Then
-                If IsNumeric(tbImporteDescuentoMN.Text) Then oIDMN = oID
+                If IsNumeric(tbImporteDescuento.Text) Then oIDMN = oID
             Else
-                If IsNumeric(tbImporteDescuentoMN.Text) Then oIDMN = (oID * oTC)
+                If IsNumeric(tbImporteDescuento.Text) Then oIDMN = (oID * oTC)
             End If
 
             If oID > oPV Then
@@ -263,7 +263,7 @@ Public Class frmDescuento
             oPDMN = oPVMN - oIDMN
             ' This recovers the percentage from the remaining price: 200 - 30 = 170, and 100 -
             ' 170*100/200 = 15.
-            oD = 100 - (oPD * 100 / oPV)
+            If oPV <> 0 Then oD = 100 - (oPD * 100 / oPV)
             ' Because pCalcID is set, this write into tbDescuento does not trigger a recalculation
             ' from the percentage.
             tbDescuento.Text = oD.ToString("n4")
@@ -308,7 +308,7 @@ Public Class frmDescuento
             End If
             oPD = oPV - oID
             oPDMN = oPVMN - oIDMN
-            oD = 100 - (oPD * 100 / oPV)
+            If oPV <> 0 Then oD = 100 - (oPD * 100 / oPV)
             tbDescuento.Text = oD.ToString("n4")
             tbPrecioFinal.Text = oPD.ToString("n6")
             tbPrecioFinalMN.Text = oPDMN.ToString("n6")
