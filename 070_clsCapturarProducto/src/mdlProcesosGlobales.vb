@@ -566,8 +566,10 @@ Module mdlProcesosGlobales
                     ' A missing or denied result leaves the method before anything is written, so
                     ' the combo stays open and another option can be chosen.
                     If IsNothing(frmAutorizaCambioDePrecio.Resultado) Or frmAutorizaCambioDePrecio.Resultado = "Denegado" Then
+                        frmAutorizaCambioDePrecio.Dispose()
                         Exit Sub
                     End If
+                    frmAutorizaCambioDePrecio.Dispose()
                     frmAutorizaCambioDePrecio = Nothing
                 End If
                 ' Extracts the amounts from the option text. For "Precio por unidad: [1,250.00]
@@ -587,8 +589,8 @@ Module mdlProcesosGlobales
                 ' CDec parses with the current culture, so the grouping and decimal signs produced
                 ' by Format when the text was built must parse back the same way. At most 15
                 ' characters after '$' are read.
-                Dim S5 As Decimal = CDec(Trim(Mid(cboPrecio.Text, P3 + 1, 15)))
-                Dim S6 As Decimal = CDec(Trim(Mid(cboPrecio.Text, L + 1, 15)))
+                Dim S5 As Decimal = CDec(Trim(Split(Trim(Mid(cboPrecio.Text, P3 + 1, 15)), " ")(0)))
+                Dim S6 As Decimal = CDec(Trim(Split(Trim(Mid(cboPrecio.Text, L + 1, 15)), " ")(0)))
 
                 ' Only a total strictly above 0 and no higher than 9,999,999.99 is accepted.
                 ' Outside that range Enter does nothing and the combo stays open.
@@ -913,8 +915,8 @@ Module mdlProcesosGlobales
 
     ''' <summary>
     ''' Copies a tax breakdown (6 fields by n taxes) into the caller's array laid out as grid row
-    ''' 0–500, field 0–5, slot. Each call that carries data adds one slot and writes into that
-    ''' newest slot for the given grid row, so other rows hold Nothing in it. ReDim Preserve may
+    ''' 0–500, field 0–5, slot. Each call that carries data adds one slot per tax and writes into
+    ''' those newest slots for the given grid row, so other rows hold Nothing in them. ReDim Preserve may
     ''' only change the last dimension, which is why the first two stay fixed at 500 and 5. A grid
     ''' row above 500 throws IndexOutOfRangeException.
     ''' </summary>
@@ -924,17 +926,18 @@ Module mdlProcesosGlobales
             ' untouched and adds no slot.
             If Not IsNothing(DetImpRet(0, 0)) Then
                 If IsNothing(cDetImpRet) Then
-                    ReDim cDetImpRet(500, 5, 0)
+                    ReDim cDetImpRet(500, 5, UBound(DetImpRet, 2))
                 Else
-                    ReDim Preserve cDetImpRet(500, 5, UBound(cDetImpRet, 3) + 1)
+                    ReDim Preserve cDetImpRet(500, 5, UBound(cDetImpRet, 3) + UBound(DetImpRet, 2) + 1)
                 End If
+                Dim Base As Integer = UBound(cDetImpRet, 3) - UBound(DetImpRet, 2)
                 For I As Integer = 0 To UBound(DetImpRet, 2) Step 1
-                    cDetImpRet(cNumeroDeRenglon, 0, UBound(cDetImpRet, 3)) = DetImpRet(0, I)
-                    cDetImpRet(cNumeroDeRenglon, 1, UBound(cDetImpRet, 3)) = DetImpRet(1, I)
-                    cDetImpRet(cNumeroDeRenglon, 2, UBound(cDetImpRet, 3)) = DetImpRet(2, I)
-                    cDetImpRet(cNumeroDeRenglon, 3, UBound(cDetImpRet, 3)) = DetImpRet(3, I)
-                    cDetImpRet(cNumeroDeRenglon, 4, UBound(cDetImpRet, 3)) = DetImpRet(4, I)
-                    cDetImpRet(cNumeroDeRenglon, 5, UBound(cDetImpRet, 3)) = DetImpRet(5, I)
+                    cDetImpRet(cNumeroDeRenglon, 0, Base + I) = DetImpRet(0, I)
+                    cDetImpRet(cNumeroDeRenglon, 1, Base + I) = DetImpRet(1, I)
+                    cDetImpRet(cNumeroDeRenglon, 2, Base + I) = DetImpRet(2, I)
+                    cDetImpRet(cNumeroDeRenglon, 3, Base + I) = DetImpRet(3, I)
+                    cDetImpRet(cNumeroDeRenglon, 4, Base + I) = DetImpRet(4, I)
+                    cDetImpRet(cNumeroDeRenglon, 5, Base + I) = DetImpRet(5, I)
                 Next I
             End If
         End If
@@ -950,17 +953,18 @@ Module mdlProcesosGlobales
         If Not IsNothing(DetImpTra) Then
             If Not IsNothing(DetImpTra(0, 0)) Then
                 If IsNothing(cDetImpTra) Then
-                    ReDim cDetImpTra(500, 5, 0)
+                    ReDim cDetImpTra(500, 5, UBound(DetImpTra, 2))
                 Else
-                    ReDim Preserve cDetImpTra(500, 5, UBound(cDetImpTra, 3) + 1)
+                    ReDim Preserve cDetImpTra(500, 5, UBound(cDetImpTra, 3) + UBound(DetImpTra, 2) + 1)
                 End If
+                Dim Base As Integer = UBound(cDetImpTra, 3) - UBound(DetImpTra, 2)
                 For I As Integer = 0 To UBound(DetImpTra, 2) Step 1
-                    cDetImpTra(cNumeroDeRenglon, 0, UBound(cDetImpTra, 3)) = DetImpTra(0, I)
-                    cDetImpTra(cNumeroDeRenglon, 1, UBound(cDetImpTra, 3)) = DetImpTra(1, I)
-                    cDetImpTra(cNumeroDeRenglon, 2, UBound(cDetImpTra, 3)) = DetImpTra(2, I)
-                    cDetImpTra(cNumeroDeRenglon, 3, UBound(cDetImpTra, 3)) = DetImpTra(3, I)
-                    cDetImpTra(cNumeroDeRenglon, 4, UBound(cDetImpTra, 3)) = DetImpTra(4, I)
-                    cDetImpTra(cNumeroDeRenglon, 5, UBound(cDetImpTra, 3)) = DetImpTra(5, I)
+                    cDetImpTra(cNumeroDeRenglon, 0, Base + I) = DetImpTra(0, I)
+                    cDetImpTra(cNumeroDeRenglon, 1, Base + I) = DetImpTra(1, I)
+                    cDetImpTra(cNumeroDeRenglon, 2, Base + I) = DetImpTra(2, I)
+                    cDetImpTra(cNumeroDeRenglon, 3, Base + I) = DetImpTra(3, I)
+                    cDetImpTra(cNumeroDeRenglon, 4, Base + I) = DetImpTra(4, I)
+                    cDetImpTra(cNumeroDeRenglon, 5, Base + I) = DetImpTra(5, I)
                 Next I
             End If
         End If
@@ -1564,12 +1568,12 @@ Module mdlProcesosGlobales
 
         If dsInformacion.Tables("Impuestos").Rows.Count > 0 Then
             Dim Reg As Integer = 0
+            Dim RegR As Integer = 0
 
             ' Only tax rows with the same list as the priced row take part. Blank fields keep the
             ' value from the previous matching tax row.
             For Each DR As DataRow In dsInformacion.Tables("Impuestos").Rows
                 If DR.Item("Lista") = dsInformacion.Tables(Tabla).Rows(Registro).Item("Lista") Then
-                    ReDim Preserve GDetImpTra(5, Reg)
                     If Len(DR.Item("TipoDeImpuesto").ToString.Trim) > 0 Then
                         KTipoImpuesto = DR.Item("TipoDeImpuesto").ToString.Trim
                     End If
@@ -1586,13 +1590,26 @@ Module mdlProcesosGlobales
                         KPorcentaje = DR.Item("Porcentaje")
                     End If
                     If KTipoImpuesto = "R" Then
-                        ImpRetPU = ImpRetPU + DR.Item("Impuesto fijo")
-                        ImpRetPUMN = ImpRetPUMN + DR.Item("Impuesto fijo")
+                        ImpRetU = ImpRetU + DR.Item("Impuesto fijo")
+                        ImpRetUMN = ImpRetUMN + DR.Item("Impuesto fijo")
+                        ImpRetGlobal2 = Math.Round(ImpRetU * CantidadDeProducto, 6)
+                        ImpRetGlobal2MN = Math.Round(ImpRetUMN * CantidadDeProducto, 6)
+                        ReDim Preserve GDetImpRet(5, RegR)
+                        GDetImpRet(0, RegR) = KDescripcionImp
+                        GDetImpRet(1, RegR) = KtasaOCuotaImp
+                        GDetImpRet(2, RegR) = Math.Round(CDec(DR.Item("Impuesto fijo")) * CantidadDeProducto, 6)
+                        GDetImpRet(3, RegR) = GDetImpRet(2, RegR)
+                        GDetImpRet(4, RegR) = KClaveImpuesto
+                        GDetImpRet(5, RegR) = KPorcentaje
+                        RegR = RegR + 1
                     ElseIf KTipoImpuesto = "T" Then
+                        ReDim Preserve GDetImpTra(5, Reg)
                         ' The tax is taken out of a tax-inclusive price: at 16, a final price of
                         ' 116 gives 116 - 116 / 1.16 = 16.
-                        ImpTraU = Math.Round((PrecioFinalU - (PrecioFinalU / (1 + (KtasaOCuotaImp / 100)))), 6)
-                        ImpTraUMN = Math.Round((PrecioFinalM - (PrecioFinalM / (1 + (KtasaOCuotaImp / 100)))), 6)
+                        Dim ImpTraTasa As Decimal = Math.Round((PrecioFinalU - (PrecioFinalU / (1 + (KtasaOCuotaImp / 100)))), 6)
+                        Dim ImpTraTasaMN As Decimal = Math.Round((PrecioFinalM - (PrecioFinalM / (1 + (KtasaOCuotaImp / 100)))), 6)
+                        ImpTraU = ImpTraU + ImpTraTasa
+                        ImpTraUMN = ImpTraUMN + ImpTraTasaMN
 
                         ' The line totals are computed only inside a matching transferred-tax row.
                         ' A list with tax rows but none matching keeps a zero total, and mode 0 of
@@ -1608,10 +1625,11 @@ Module mdlProcesosGlobales
                         ' and national currency, 4 tax key, 5 percentage.
                         GDetImpTra(0, Reg) = KDescripcionImp
                         GDetImpTra(1, Reg) = KtasaOCuotaImp
-                        GDetImpTra(2, Reg) = ImpTraGlobal2
-                        GDetImpTra(3, Reg) = ImpTraGlobal2MN
+                        GDetImpTra(2, Reg) = Math.Round(ImpTraTasa * CantidadDeProducto, 6)
+                        GDetImpTra(3, Reg) = Math.Round(ImpTraTasaMN * CantidadDeProducto, 6)
                         GDetImpTra(4, Reg) = KClaveImpuesto
                         GDetImpTra(5, Reg) = KPorcentaje
+                        Reg = Reg + 1
 
                     End If
                 End If
