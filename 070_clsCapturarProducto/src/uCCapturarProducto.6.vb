@@ -147,13 +147,14 @@ Partial Public Class ucCapturarProducto
                 If Len(frmNumDeSerie.UcNumDeSerie1.Serie.Trim) = 0 Then
                     MsgBox("Debe seleccionar un numero de serie del producto en venta", MsgBoxStyle.Exclamation, "SELECCIONE UN NUMERO DE SERIE")
                     Me.tbCaptura.Focus()
+                    .Dispose()
                     Exit Sub
                 End If
 
                 ' A non-numeric serial writes nothing, and the dialog is disposed.
                 If IsNumeric(frmNumDeSerie.UcNumDeSerie1.Serie.Trim) Then
-                    ' Example: "00123" becomes 123 through CInt and is stored as "123".
-                    Me.cNumeroDeSerie = CInt(frmNumDeSerie.UcNumDeSerie1.Serie)
+                    ' Example: "00123" is stored as "00123", as chosen.
+                    Me.cNumeroDeSerie = frmNumDeSerie.UcNumDeSerie1.Serie.Trim
                     Response = False
                     ' The scan includes the current row, so a serial that the row already carries
                     ' also counts as a duplicate.
@@ -169,6 +170,7 @@ Partial Public Class ucCapturarProducto
                         MsgBox("El numero de serie: <" & cNumeroDeSerie.Trim & "> ya esta registrado en otro producto.", MsgBoxStyle.Exclamation, "NUMERO DE SERIE DUPLICADO")
                         Me.tbCaptura.Select()
                         Me.tbCaptura.Focus()
+                        .Dispose()
                         Exit Sub
                     End If
 
@@ -227,10 +229,10 @@ Partial Public Class ucCapturarProducto
                     MuevePrecioPorUnidadMNAlGrid(PrecioDeVentaMN, cNumeroDeRenglon, dgvCaja, cPrecioPorUnidadMN)
                     If Not IsNothing(DetImpuestosRetenidos) Then
                         ' ReDim Preserve can only resize the last dimension, so the row bound 500
-                        ' and field bound 5 stay fixed, and the tax-count bound changes for all
-                        ' rows together. Example: two retained taxes give UBound 1 and an array of
-                        ' (500, 5, 1).
-                        ReDim Preserve cDetImpRet(500, 5, CInt(UBound(DetImpuestosRetenidos, 2)))
+                        ' and field bound 5 stay fixed, and the tax-count bound, shared by all
+                        ' rows, is only raised. Example: two retained taxes give UBound 1 and an
+                        ' array of at least (500, 5, 1).
+                        If IsNothing(cDetImpRet) OrElse UBound(cDetImpRet, 3) < UBound(DetImpuestosRetenidos, 2) Then ReDim Preserve cDetImpRet(500, 5, CInt(UBound(DetImpuestosRetenidos, 2)))
 
                         ' Copies the six fields of each tax into this row only.
                         For x As Integer = 0 To UBound(DetImpuestosRetenidos, 2)
@@ -243,7 +245,7 @@ Partial Public Class ucCapturarProducto
                         Next
                     End If
                     If Not IsNothing(DetImpuestosTrasladados) Then
-                        ReDim Preserve cDetImpTra(500, 5, CInt(UBound(DetImpuestosTrasladados, 2)))
+                        If IsNothing(cDetImpTra) OrElse UBound(cDetImpTra, 3) < UBound(DetImpuestosTrasladados, 2) Then ReDim Preserve cDetImpTra(500, 5, CInt(UBound(DetImpuestosTrasladados, 2)))
                         For x As Integer = 0 To UBound(DetImpuestosTrasladados, 2)
                             cDetImpTra(cNumeroDeRenglon, 0, x) = DetImpuestosTrasladados(0, x)
                             cDetImpTra(cNumeroDeRenglon, 1, x) = DetImpuestosTrasladados(1, x)
@@ -286,6 +288,11 @@ Partial Public Class ucCapturarProducto
 
             ' List route: the lookup is made with flag 0 to build the choices.
             ArrPrecios = ArmaEstructuraParaMostrarPrecioDeVenta(dsInformacion, pMonedaNacional, pMonedaVenta, pTipoCambio, cProducto, Me.cDescripcion, "LDP", cCantidad, 0, ListaDePrecios, PrecioElegido, PrecioDeVenta, PrecioDeVentaMN, MontoDeIVA, MontoDeVenta, PrecioSinCosto, PrecioSinCostoMN, MontoDeVentaMN, VentaNeta, VentaNetaMN, DescuentoCantidad, FacDeDescuentoCantidad, DescuentoAutomatico, FacDescuentoAutomatico, TasaDeDescuento, FacTasaDeDescuento, FacImpuesto, CantFacturada, DetImpuestosRetenidos, DetImpuestosTrasladados, FacSubProductoPedido)
+            ' When no structure comes back, the box defaults to "1.00".
+            If IsNothing(ArrPrecios) Then
+                Me.tbCaptura.Text = "1.00"
+                Exit Sub
+            End If
             ' Clears the choices of the previous product.
             Me.cboPrecio.Items.Clear()
             ' Si se pone Precio
@@ -309,8 +316,8 @@ Partial Public Class ucCapturarProducto
                 If IsNumeric(pListaDePrecios) Then
                     If Me.dsInformacion.Tables.Contains("Asignados") Then
                         If Me.dsInformacion.Tables("Asignados").Rows.Count > 0 Then
-                            ' The search result is used as is here; -1 would leave no selection.
-                            Me.cboPrecio.SelectedIndex = BuscarElProductoAsignado(Me.dsInformacion, cProducto)
+                            ' A negative result, meaning no assignment was found, falls back to the first entry.
+                            Me.cboPrecio.SelectedIndex = Math.Max(BuscarElProductoAsignado(Me.dsInformacion, cProducto), 0)
                             Me.cboPrecio.Refresh()
                         Else
                             Me.cboPrecio.SelectedIndex = 0
