@@ -24,7 +24,7 @@ Partial Public Class ucCapturarProducto
                     ' A numeric value in column 6 of the last row means that row got past the
                     ' price step. In that case only the typed text is dropped. Otherwise the
                     ' half-built row is removed and the item fields are reset.
-                    If IsNumeric(dgvCaja.Item(6, dgvCaja.Rows.Count - 1).Value) Then
+                    If dgvCaja.Rows.Count > 0 AndAlso IsNumeric(dgvCaja.Item(6, dgvCaja.Rows.Count - 1).Value) Then
                         tbCaptura.Text = ""
                         HabilitaBotonesYGrid(True)
                     Else
@@ -53,6 +53,7 @@ Partial Public Class ucCapturarProducto
                 ' Leaving the quantity step closes the scale port so it stops being read. A close
                 ' failure is ignored so the step change still happens.
                 Try
+                    timer.Stop()
                     If serialPort.IsOpen Then serialPort.Close()
                 Catch ex As Exception
                 End Try
@@ -227,6 +228,7 @@ Partial Public Class ucCapturarProducto
     ''' is in use.
     ''' </summary>
     Private Sub tbCaptura_Leave(sender As Object, e As EventArgs) Handles tbCaptura.Leave
+        timer.Stop()
         If serialPort.IsOpen Then
             serialPort.Close()
         End If
