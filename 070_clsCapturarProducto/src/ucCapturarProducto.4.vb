@@ -95,8 +95,7 @@ Partial Public Class ucCapturarProducto
     ''' <summary>
     ''' Records each sub-product of a kit line against detail IdDetalle through
     ''' GrabarSubProductosVenta, always passing 0 for both stock figures. Like the tax routine, only
-    ''' the last NOK message survives, and btnRegistrarClick invokes it with Call, so that message
-    ''' is discarded there.
+    ''' the last NOK message survives, and btnRegistrarClick shows that message.
     ''' </summary>
     Private Function RegistrarSubProductosVenta(ByVal BaseDeDatos As String, ByVal Servidor As String, ByVal IdEncabezado As Integer, _
                                                 ByVal IdDetalle As Long, ByVal ArrSubPro(,) As Object)
@@ -311,8 +310,8 @@ Partial Public Class ucCapturarProducto
     ''' Replaces detail pIdVentaD of sale pIdVentaE with the first grid row and records sub-products
     ''' for kits. When lblNDC is tagged "GNDC", it then creates a credit-note header, then its
     ''' detail, then prints it. Returns False only when the substitution answers with something
-    ''' other than OK. The credit-note path runs whatever that answer was, and its own failures
-    ''' never change the result.
+    ''' other than OK. The credit-note path runs only when the substitution was not refused, and
+    ''' its own failures never change the result.
     ''' </summary>
     Private Function btnRegistrarClick() As Boolean
         Dim drDatos As OleDb.OleDbDataReader = Nothing
@@ -338,6 +337,7 @@ Partial Public Class ucCapturarProducto
         Dim IdNDCDet As Integer = 0
         Dim oCrearNDCPS As clsCrearNDCPS.clsNDCPS = Nothing
         Dim MsgNDC As String = "Nota de crédito por diferencia a favor en cambio de producto."
+        Dim MsgSP As String = ""
 
 #Region "Lectura de arreglo de impuestos retencion"
         ' Copies the taxes of line cNumeroDeRenglon into a (field, tax) array, adding one tax
@@ -348,7 +348,7 @@ Partial Public Class ucCapturarProducto
                     If IsNothing(arrCDetImpRet) Then
                         ReDim arrCDetImpRet(5, 0)
                     Else
-                        ReDim Preserve arrCDetImpRet(5, UBound(arrCDetImpRet, 1) + 1)
+                        ReDim Preserve arrCDetImpRet(5, UBound(arrCDetImpRet, 2) + 1)
                     End If
 
                     arrCDetImpRet(0, i) = cDetImpRet(cNumeroDeRenglon, 0, i)
@@ -371,7 +371,7 @@ Partial Public Class ucCapturarProducto
                     If IsNothing(arrCDetImpTra) Then
                         ReDim arrCDetImpTra(5, 0)
                     Else
-                        ReDim Preserve arrCDetImpTra(5, UBound(arrCDetImpTra, 1) + 1)
+                        ReDim Preserve arrCDetImpTra(5, UBound(arrCDetImpTra, 2) + 1)
                     End If
 
                     arrCDetImpTra(0, i) = cDetImpTra(cNumeroDeRenglon, 0, i)
@@ -445,10 +445,10 @@ Partial Public Class ucCapturarProducto
             drDatos.Read()
             If drDatos.Item("Resultado") = "OK" Then
                 ' Sub-products are recorded only after an OK substitution for a kit that requires
-                ' them, and their outcome is not checked.
+                ' them; a NOK message is shown at the end.
                 If cKitArmado <> 0 AndAlso cRequiereSP <> 0 Then
                     If Not IsNothing(ArrSubPro) Then
-                        Call RegistrarSubProductosVenta(pBaseDeDatos, pServidor, pIdVentaE, pIdVentaD, ArrSubPro)
+                        MsgSP = RegistrarSubProductosVenta(pBaseDeDatos, pServidor, pIdVentaE, pIdVentaD, ArrSubPro)
                     End If
                 End If
             Else
@@ -460,7 +460,7 @@ Partial Public Class ucCapturarProducto
         ' The header carries a fixed description, the operation date, warehouse, customer,
         ' currency, an empty UUID and IdNDCEO 0. The generator returns its ids through
         ' ParametrosNDC.
-        If lblNDC.Tag = "GNDC" Then
+        If lblNDC.Tag = "GNDC" AndAlso Resultado Then
             IdNDCEncab = 0
             IdNDCDet = 0
             NumNDC = ""
@@ -538,14 +538,14 @@ Partial Public Class ucCapturarProducto
 
                         ' Each printer is used only when its name column is non-empty; otherwise
                         ' it stays Nothing and its three flags stay False.
-                        If Not (IsNothing(drConDatosCaja.Item("ImpresoraTickets1")) Or String.IsNullOrEmpty(drConDatosCaja.Item("ImpresoraTickets1"))) Then
+                        If Not (IsNothing(drConDatosCaja.Item("ImpresoraTickets1")) OrElse IsDBNull(drConDatosCaja.Item("ImpresoraTickets1")) OrElse String.IsNullOrEmpty(drConDatosCaja.Item("ImpresoraTickets1"))) Then
                             ImpresoraTickets = drConDatosCaja.Item("ImpresoraTickets1")
                             ITT48 = drConDatosCaja.Item("ITT48")
                             ITT58 = drConDatosCaja.Item("ITT58")
                             ITT80 = drConDatosCaja.Item("ITT80")
                         End If
 
-                        If Not (IsNothing(drConDatosCaja.Item("ImpresoraTickets2")) Or String.IsNullOrEmpty(drConDatosCaja.Item("ImpresoraTickets2"))) Then
+                        If Not (IsNothing(drConDatosCaja.Item("ImpresoraTickets2")) OrElse IsDBNull(drConDatosCaja.Item("ImpresoraTickets2")) OrElse String.IsNullOrEmpty(drConDatosCaja.Item("ImpresoraTickets2"))) Then
                             ImpresoraTickets2 = drConDatosCaja.Item("ImpresoraTickets2")
                             IMT48 = drConDatosCaja.Item("IMT48")
                             IMT58 = drConDatosCaja.Item("IMT58")
@@ -562,6 +562,10 @@ Partial Public Class ucCapturarProducto
             End If
         End If
 #End Region
+
+        If MsgSP > "" Then
+            MsgBox(MsgSP, vbCritical + vbOKOnly + vbDefaultButton1, "ERROR AL REGISTRAR SUB PRODUCTOS")
+        End If
 
         ' Restores the default cursor on every path that does not throw.
         Cursor = System.Windows.Forms.Cursors.Default
