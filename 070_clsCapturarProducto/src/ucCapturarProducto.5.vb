@@ -272,13 +272,13 @@ Partial Public Class ucCapturarProducto
                                                                       cIdCompraE, cIdCompraD, cMoneda, _
                                                                       cTipoCambio, cPermitirFracciones, cPermiteFracciones, cPermiteCambiarCantidad, cPermiteCambiarImporte, cPermiteCambiarDescripcion, _
                                                                       cKitArmado, cRequiereSP, cCantidadSP, cProductoSobrePedido, ArrSubPro)
-                                    'Se elimine la ultima línea del grid...
+                                    'Se elimine la línea capturada del grid...
                                     If dgvCaja.Rows.Count > 0 Then
                                         ' In stage 0 cNumeroDeRenglon is the last row, so the row
                                         ' whose product cell is emptied is the same row that is
                                         ' then removed.
                                         dgvCaja.Item(1, cNumeroDeRenglon).Value = ""
-                                        dgvCaja.Rows.RemoveAt(dgvCaja.Rows.Count - 1)
+                                        dgvCaja.Rows.RemoveAt(cNumeroDeRenglon)
                                     End If
                                     HabilitaBotonesYGrid(True)
                                 Else
