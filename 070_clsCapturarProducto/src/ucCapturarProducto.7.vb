@@ -137,9 +137,9 @@ Partial Public Class ucCapturarProducto
             aPrecioPorUnidadMN = aPrecioPorUnidad * pTipoCambio
         End If
 
-        ' Everything below runs only when the grid price is above 0 and at most 9999999.99;
+        ' Everything below runs only when the typed price is above 0 and at most 9999999.99;
         ' otherwise the capture is neither recalculated, recorded nor reset.
-        If gPrecioPorUnidad > 0 And gPrecioPorUnidad <= 9999999.99 Then
+        If aPrecioPorUnidad > 0 And aPrecioPorUnidad <= 9999999.99 Then
 
             ' The a* locals after the discount percentage start at zero. They are the amounts that
             ' the steps below write to the grid, the totals and the record.
@@ -330,6 +330,8 @@ Partial Public Class ucCapturarProducto
             If oReaderCaja.HasRows Then
                 dtCliente.Load(oReaderCaja)
             End If
+            oReaderCaja.Close()
+            oReaderCaja = Nothing
         End If
     End Sub
 
