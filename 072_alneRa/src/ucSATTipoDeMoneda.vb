@@ -100,6 +100,7 @@ Public Class ucSATTipoDeMoneda
         If lKeyPress = 13 Then Exit Sub
         If lKeyPress <> oProcGenerales.SoloNumeros(lKeyPress, True) Then
             lKeyPress = 0
+            e.Handled = True
         End If
     End Sub
     ''' <summary>
@@ -133,6 +134,7 @@ Public Class ucSATTipoDeMoneda
         lFecha = dtpFecha.Value
         lHora = dtpHora.Value
         rsr = oMantHTM.BorrarTipoDeCambio(pBDD, pSRV, lMoneda, lFecha, lHora)
+        Try
         If rsr.HasRows Then
             rsr.Read()
             If rsr("Resultado") = "OK" Then
@@ -143,6 +145,9 @@ Public Class ucSATTipoDeMoneda
         Else
             Return 1
         End If
+        Finally
+            rsr.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Saves the rate from the form fields and tells the user the outcome in a message box. Every
@@ -177,6 +182,7 @@ Public Class ucSATTipoDeMoneda
 
         rsr = oMantHTM.GrabarTipoDeCambio(pBDD, pSRV, lMoneda, lFecha, lHora, lValorCompra, lValorVenta, lUsarVC,
                                           lUsarVV, lUsarVP)
+        Try
         If rsr.HasRows Then
             rsr.Read()
             If rsr("Resultado") = "OK" Then
@@ -192,6 +198,9 @@ Public Class ucSATTipoDeMoneda
                    vbCritical + vbOKOnly, "ERROR AL REGISTRAR TIPO DE CAMBIO")
             Return 1
         End If
+        Finally
+            rsr.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Returns False and shows a message at the first failed rule: buying value zero or not
@@ -235,6 +244,7 @@ Public Class ucSATTipoDeMoneda
                     MsgBox("El registro no existe.", vbExclamation + vbOKOnly, "REGISTRO NO ENCONTRADO")
                     tbMoneda.Focus()
                 End If
+                rsData.Close()
             Else
                 MsgBox("Debe digitar un código de documento", vbExclamation + vbOKOnly, "CÓDIGO DE DOCUMENTO")
                 tbMoneda.Focus()
