@@ -96,6 +96,7 @@ Public Class frmWImpuestosJALRENOR
                         CodigoIR = ArrPorIR(I)
                         ' lec is reused for every call, so after both loops it holds the reader
                         ' from the last code sent.
+                        If lec IsNot Nothing Then lec.Close()
                         lec = oMantImpuestos.RegrabarImpuestosPorLDP(BDD, SVR, IdCompraE, IdCompraD, Lista, I + 1, "R", CodigoIR)
 
                         If lec.HasRows Then
@@ -127,6 +128,7 @@ Public Class frmWImpuestosJALRENOR
                 If IsNumeric(ArrPorIT(I)) Then
                     If ArrPorIT(I) >= 0 Then
                         CodigoIT = ArrPorIT(I)
+                        If lec IsNot Nothing Then lec.Close()
                         lec = oMantImpuestos.RegrabarImpuestosPorLDP(BDD, SVR, IdCompraE, IdCompraD, Lista, I + 1, "T", CodigoIT)
 
                         If lec.HasRows Then
@@ -147,8 +149,8 @@ Public Class frmWImpuestosJALRENOR
         End If
         ' Checks once more the reader from the last call made in either loop and shows the same
         ' messages. This check runs whatever the loops found.
-        If lec.HasRows Then
-            lec.Read()
+        If lec Is Nothing Then
+        ElseIf lec.HasRows Then
             If lec("Resultado") = "NOK" Then
                 MsgBox("Ha ocurrido un error al actualizar los datos del producto para esa lista de precios CodError[" & lec("Codigo de error") & "]",
                     MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR AL ACTUALIZAR INFORMACION")
@@ -157,6 +159,7 @@ Public Class frmWImpuestosJALRENOR
             MsgBox("Ha ocurrido un error al actualizar los datos del producto para esa lista de precios. [No se obtuvo respuesta]",
                 MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR AL ACTUALIZAR INFORMACION")
         End If
+        If lec IsNot Nothing Then lec.Close()
 
         Return NumeroFilas
     End Function
