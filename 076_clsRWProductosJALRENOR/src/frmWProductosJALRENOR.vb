@@ -235,6 +235,7 @@ Public Class frmWProductosJALRENOR
 
         ' Every path returns 0, so the worker result is the same whether the save succeeded or
         ' not; failures surface only through the message boxes.
+        pCdr.Close()
         Return 0
     End Function
 
@@ -325,6 +326,7 @@ Public Class frmWProductosJALRENOR
                    "ERROR AL ACTUALIZAR INFORMACION")
         End If
 
+        pCdr.Close()
         Return 0
     End Function
 
