@@ -56,7 +56,7 @@ Partial Public Class ucCancelarVentas
         Else
             Me.cmbMoneda.Enabled = True
             Me.cmbMoneda.Visible = True
-            Me.cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then Me.cmbMoneda.SelectedIndex = 0
             Me.tbMonedaNacional.Visible = False
             If cmbMoneda.Items.Count > 0 Then
                 mHMnd = New clsMantHistoricoMonedas
@@ -82,6 +82,7 @@ Partial Public Class ucCancelarVentas
                         pTdCSel = mOB_DS.Item("ValorPromedio")
                     End If
                 End If
+                mOB_DS.Close()
             Else
                 pMonSel = Me.pMON
                 pTdCSel = 1
@@ -198,7 +199,7 @@ Partial Public Class ucCancelarVentas
         Dim mFechaHasta As Object = ""
         Dim mCaja As Integer = 0
         Dim mFact As Object = Nothing
-        Dim mInc_LNL_o_T As Boolean = True
+        Dim mInc_LNL_o_T As Boolean = False
         Dim mMND As Object = Nothing
 
         ' The search runs before the filters are saved, so the stored settings reflect the filters
