@@ -60,7 +60,7 @@ Partial Public Class ucCancelarVentas
         Else
             cmbMoneda.Enabled = True
             cmbMoneda.Visible = True
-            cmbMoneda.SelectedIndex = 0
+            If cmbMoneda.Items.Count > 0 Then cmbMoneda.SelectedIndex = 0
             tbMonedaNacional.Visible = False
 
             If cmbMoneda.Items.Count > 0 Then
@@ -97,6 +97,7 @@ Partial Public Class ucCancelarVentas
                     End If
 
                 End If
+                RsHisMon.Close()
 
             Else
                 ' An empty combo offers no foreign currency, so the national currency with rate 1
