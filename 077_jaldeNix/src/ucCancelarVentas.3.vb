@@ -394,10 +394,11 @@ Partial Public Class ucCancelarVentas
             Nombre = dr("Nombre").ToString.Trim
             tbPersonaFoM.Text = dr("PersonaFisicaOMoral").ToString.Trim
             tbRFC.Text = dr("RFC").ToString.Trim
-            tbRegimen.Text = dr("ClaveRegimenFiscal")
+            tbRegimen.Text = dr("ClaveRegimenFiscal").ToString
         Else
             MsgBox("No se ha encontrado el registro del cliente especificado.", MsgBoxStyle.Exclamation, "PROVEEDOR")
         End If
+        dr.Close()
 
         Return Nombre
     End Function
@@ -499,6 +500,7 @@ Partial Public Class ucCancelarVentas
         ' The caller's Tag is passed on so the client window carries the same tag as this control.
         frApp.Tag = Me.Tag
         frApp.ShowDialog(Me)
+        frApp.Dispose()
 
     End Sub
 
@@ -628,7 +630,7 @@ Partial Public Class ucCancelarVentas
         End Try
 
         'Llenando las cajas del almacen actual
-        LlenarComboCajas(pAlmacen)
+        LlenarComboCajas(If(Almacen > 0, Almacen, pAlmacen))
 
         Try
 
@@ -735,6 +737,7 @@ Partial Public Class ucCancelarVentas
                 Me.cmbCajas.ValueMember = "Caja"
             End If
         End If
+        dr.Close()
     End Sub
 
     Private Sub LLenarComboDeMonedas()
