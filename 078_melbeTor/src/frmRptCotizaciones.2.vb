@@ -55,10 +55,10 @@ Public Class frmRptCotizaciones
                         ' ORPT is padded to 14 digits, e.g. 123 gives
                         ' "Cotizacion_00000000000123.pdf" in pRAF_PDF. Any failure from here to
                         ' Send, such as a missing file, shows only the generic failure message.
-                        Dim attachment As System.Net.Mail.Attachment = New System.Net.Mail.Attachment(System.IO.Path.Combine(pRAF_PDF, "Cotizacion_" & Format(ORPT, "00000000000000") & ".pdf"))
+                        Using attachment As System.Net.Mail.Attachment = New System.Net.Mail.Attachment(System.IO.Path.Combine(pRAF_PDF, "Cotizacion_" & Format(ORPT, "00000000000000") & ".pdf"))
                         ' The sender is UsrSMTP, so the SMTP user must be a valid address or
                         ' MailAddress throws.
-                        Dim mail As New MailMessage()
+                        Using mail As New MailMessage()
                         ' El emisor es el mismo que solicita el proceso
                         mail.From = New MailAddress(UsrSMTP.Trim())
 
@@ -71,7 +71,7 @@ Public Class frmRptCotizaciones
 
                         mail.Attachments.Add(attachment)
 
-                        Dim smtp As New SmtpClient()
+                        Using smtp As New SmtpClient()
 
                         smtp.Host = SrvSMTP.Trim()
                         ' A non-numeric port throws here and is reported as an unsent mail.
@@ -83,6 +83,9 @@ Public Class frmRptCotizaciones
                         ' until the server answers.
                         smtp.Send(mail)
                         MsgBox("Correo enviado!")
+                        End Using
+                        End Using
+                        End Using
                     Catch ex As Exception
                         MsgBox("El correo no ha sido enviado!")
                     End Try
