@@ -93,10 +93,10 @@ Public Class frmRptCotizaciones
                         Dim rutaArchivo As String = Path.Combine(pRAF_PDF, "Cotizacion_" & Format(ORPT, "00000000000000") & ".pdf")
 
                         ' Adjuntar el archivo PDF
-                        Dim Attachment As New System.Net.Mail.Attachment(rutaArchivo)
+                        Using Attachment As New System.Net.Mail.Attachment(rutaArchivo)
 
                         ' Crear el mensaje de correo electrónico
-                        Dim Msg As New System.Net.Mail.MailMessage()
+                        Using Msg As New System.Net.Mail.MailMessage()
                         Msg.From = New System.Net.Mail.MailAddress(UsrSMTP.Trim())
                         Msg.Subject = "Cotizacion de productos solicitados."
 
@@ -111,7 +111,7 @@ Public Class frmRptCotizaciones
                         Msg.Attachments.Add(Attachment)
 
                         ' Configurar el cliente SMTP y enviar el correo
-                        Dim client As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient()
+                        Using client As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient()
                         client.Host = SrvSMTP.Trim()  ' Dirección del servidor SMTP
                         client.Port = CInt(PtoSMTP.Trim())  ' Puerto del servidor SMTP
                         client.EnableSsl = False  ' Sin SSL
@@ -121,13 +121,16 @@ Public Class frmRptCotizaciones
 
                         ' Enviar el mensaje
                         client.Send(Msg)
+                        End Using
+                        End Using
+                        End Using
 
                         ' Mostrar mensaje de éxito
                         MsgBox("Correo enviado!")
 
                     Catch ex As Exception
                         ' Mostrar mensaje de error si ocurre algún problema
-                        MsgBox("El correo no ha sido enviado!")
+                        MsgBox("El correo no ha sido enviado! " & ex.Message)
                     End Try
                 Else
                     MsgBox("No cuenta con la configuracion de correo para envio de documentos.", MsgBoxStyle.Critical, "ERROR DE CUENTA DE ENVIO DE CORREO")
