@@ -168,7 +168,6 @@ Public Class frmCuentasParaDoT
             ' DefaultButton2 makes No the default, so pressing Enter cancels the delete.
             DialogResult = MsgBox("Va a eliminar la cuenta para Depósito o Transferencia seleccionada. Desea continuar?", CType(MsgBoxStyle.DefaultButton2 + _
                                             MsgBoxStyle.YesNo + _
-                                            MsgBoxStyle.Question + _
                                             MsgBoxStyle.Critical, MsgBoxStyle), "BORRAR CUENTA PARA DoT")
 
             If DialogResult = MsgBoxResult.Yes Then
@@ -310,6 +309,7 @@ Public Class frmCuentasParaDoT
                 Call Me.Hide()
             End If
         End If
+        Registro.Close()
 
     End Sub
 
@@ -362,6 +362,7 @@ Public Class frmCuentasParaDoT
                 MsgBox("Ocurrio un error al registrar la cuenta para DoT. Notifique a su administrador de sistmas.", MsgBoxStyle.Critical, "ERROR AL GRABAR CUENTA PARA DOT")
             End If
         End If
+        Registro.Close()
 
     End Sub
 
@@ -486,6 +487,7 @@ Public Class frmCuentasParaDoT
                 Call Me.Hide()
             End If
         End If
+        Registro.Close()
 
 
     End Sub
