@@ -331,6 +331,7 @@ Public Class ucProveedores
                     tbRegimenFiscal.Text = oRs("RegimenFiscal")
                     tbRFDescripcion.Text = oRs("Descripcion")
                 End If
+                oRs.Close()
             End If
             Me.Cursor = Cursors.Default
         Else
@@ -391,6 +392,7 @@ Public Class ucProveedores
                     tbRegimenFiscal.Text = lRsDatosProveedor("RegimenFiscal")
                     tbRFDescripcion.Text = lRsDatosProveedor("Descripcion")
                 End If
+                lRsDatosProveedor.Close()
             End If
         Else
             tbRFDescripcion.Text = ""
@@ -513,6 +515,7 @@ Public Class ucProveedores
                 MsgBox("Ocurrio un error al borrar el proveedor. Notifique a su encargado de sistemas.", MsgBoxStyle.Critical, "BORRAR PROVEEDOR")
             End If
         End If
+        oRs.Close()
     End Sub
 
     ''' <summary>
@@ -575,6 +578,7 @@ Public Class ucProveedores
                 Else
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                 End If
+                lotblProveedor.Close()
             End If
         ElseIf pProcesoDeOperacion = AgregandoRegistro Then
             If ValidarInformacionIntroducida() Then
@@ -946,6 +950,7 @@ Public Class ucProveedores
 
             Loop
         End If
+        oRs.Close()
 
         ' Columns are resized to the new contents before the grid is shown again.
         dgvCuentasParaDeposito.AutoResizeColumns()
@@ -1112,6 +1117,7 @@ Public Class ucProveedores
             retval = 1
             MsgBox("Ocurrio un error al actualizar el registro", MsgBoxStyle.Critical, "ERROR AL REGRABAR")
         End If
+        oRs.Close()
         Return retval
     End Function
 
@@ -1188,6 +1194,7 @@ Public Class ucProveedores
             If oRs("Resultado") <> "OK" Then ' Es un error
                 retval = 1
                 MsgBox("Ocurrio un error al actualizar el registro de producto", MsgBoxStyle.Critical, "ERROR AL REGRABAR")
+                oRs.Close()
                 RegrabarRegistro = retval
                 Exit Function
             End If
@@ -1195,6 +1202,7 @@ Public Class ucProveedores
             retval = 1
             MsgBox("Ocurrio un error al actualizar el registro de producto", MsgBoxStyle.Critical, "ERROR AL REGRABAR")
         End If
+        oRs.Close()
         RegrabarRegistro = retval
     End Function
 
