@@ -223,7 +223,7 @@ Public Class ucDispersarValor
 
     ''' <summary>
     ''' The result is recalculated on every keystroke in either box. A conversion error inside
-    ''' ObtenerResultado is caught here, so tbResultado keeps its previous text.
+    ''' ObtenerResultado is caught here, so tbResultado is cleared.
     ''' </summary>
     Private Sub CamposNumericos_TextChanged(sender As Object, e As EventArgs) Handles tbValor.TextChanged, tbDispersarEn.TextChanged
         Dim TotalCantidadPorValor As Integer = 0
@@ -233,6 +233,7 @@ Public Class ucDispersarValor
             TotalCantidadPorValor = ObtenerResultado()
             tbResultado.Text = Format(TotalCantidadPorValor, "###,###,###,##0")
         Catch ex As Exception
+            tbResultado.Text = ""
 
         End Try
     End Sub
