@@ -126,7 +126,7 @@ Partial Class frmSeleccionarImpresora
         'cmbStopBits
         '
         Me.cmbStopBits.FormattingEnabled = True
-        Me.cmbStopBits.Items.AddRange(New Object() {"Ninguno", "XOnXOff"})
+        Me.cmbStopBits.Items.AddRange(New Object() {"1", "2"})
         Me.cmbStopBits.Location = New System.Drawing.Point(51, 24)
         Me.cmbStopBits.Name = "cmbStopBits"
         Me.cmbStopBits.Size = New System.Drawing.Size(67, 21)
