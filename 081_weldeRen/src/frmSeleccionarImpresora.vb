@@ -242,8 +242,8 @@ Public Class frmSeleccionarImpresora
         End Set
     End Property
     ''' <summary>
-    ''' Loaded from the UsarBascula column. It is overwritten only when chbUsarBascula is checked at
-    ''' save time. Load also uses it to decide whether to show the stored scale parameters.
+    ''' Loaded from the UsarBascula column and set from chbUsarBascula at save time. Load also uses
+    ''' it to decide whether to show the stored scale parameters.
     ''' </summary>
     Private pUsarBascula As Boolean = False
     Public Property UsarBascula As Boolean
@@ -421,7 +421,7 @@ Public Class frmSeleccionarImpresora
     ''' </summary>
     Private Sub btnQuitarImpresora2_Click(sender As Object, e As EventArgs) Handles btnQuitarImpresora2.Click
         chbImprimirEtiquetasIMT.Checked = False
-        cmbImpresoraT2.SelectedIndex = -1
+        cmbImpresoraT2.SelectedIndex = 0
         cmbTipoDeImpresoraMT.SelectedIndex = -1
         chbAnchoIMT.Checked = False
         rbtnIMT48.Checked = False
@@ -433,7 +433,7 @@ Public Class frmSeleccionarImpresora
     ''' for this printer.
     ''' </summary>
     Private Sub btnQuitarImpresoraD_Click(sender As Object, e As EventArgs) Handles btnQuitarImpresoraD.Click
-        cmbImpresoraD.SelectedIndex = -1
+        cmbImpresoraD.SelectedIndex = 0
         cmbTipoDeImpresoraD.SelectedIndex = -1
     End Sub
     ''' <summary>
@@ -543,6 +543,8 @@ Public Class frmSeleccionarImpresora
             End If
         Catch ex As Exception
 
+        Finally
+            If myOleDbDataReader IsNot Nothing Then myOleDbDataReader.Close()
         End Try
         ' FindString returns the first item starting with the text, ignoring case. For example, a
         ' stored "Caja" selects "Caja 2" if that is the first match. With no match it returns -1,
@@ -605,12 +607,14 @@ Public Class frmSeleccionarImpresora
         ' Reads pUsarBascula as loaded above. Stored values are written with SelectedText into the
         ' editable text of the combos rather than by choosing list items. pBaudRate is converted
         ' to text, so 9600 becomes "9600".
+        chbUsarBascula.Checked = pUsarBascula
         If UsarBascula Then
             tbVendorId.Text = pVendorId
             tbProductId.Text = pProductId
             cmbPuertos.SelectedText = pPuerto
             cmbBaudRate.SelectedText = pBaudRate
             cmbDatos.SelectedText = pDatos
+            cmbStopBits.SelectedText = pStopBits
             cmbParidad.SelectedText = pParidad
             cmbHandshake.SelectedText = pHandshake
         Else
@@ -653,6 +657,7 @@ Public Class frmSeleccionarImpresora
         ' the label-printing choice.
         If cmbImpresoraT2.Text = "Ninguna" Then
             pImpresoraT2 = DBNull.Value
+            pTipoDeImpresoraMT = DBNull.Value
             pIEIMT = Nothing
             pEAIMT = Nothing
             pIMT48 = Nothing
@@ -682,9 +687,9 @@ Public Class frmSeleccionarImpresora
                 pTipoDeImpresoraD = "R"
             End If
         End If
-        ' Scale fields are overwritten only when the box is checked. When it is unchecked, every
-        ' scale field, including pUsarBascula, keeps the value loaded in Load. pBaudRate is
-        ' converted from the combo text, so "9600" becomes 9600.
+        ' Scale fields are overwritten only when the box is checked. When it is unchecked,
+        ' pUsarBascula becomes False and every other scale field keeps the value loaded in Load.
+        ' pBaudRate is converted from the combo text, so "9600" becomes 9600.
         If chbUsarBascula.Checked Then
             pUsarBascula = True
             pVendorId = tbVendorId.Text.Trim
@@ -692,9 +697,11 @@ Public Class frmSeleccionarImpresora
             pPuerto = cmbPuertos.Text.Trim
             pBaudRate = cmbBaudRate.Text.Trim
             pDatos = cmbDatos.Text.Trim
-            pStopBits = cmbStopBits.Text.Trim
+            Int32.TryParse(cmbStopBits.Text.Trim, pStopBits)
             pParidad = cmbParidad.Text.Trim
             pHandshake = cmbHandshake.Text.Trim
+        Else
+            pUsarBascula = False
         End If
         ' Arguments are positional and must stay in the order RegistraDispositivosParaUnCotizador
         ' expects. A result of 0 or less leaves the form open with no message.

@@ -61,4 +61,41 @@ Public Class Prueba081AbrirCotizador
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Seleccione un cotizador a utilizar"))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Seleccionar impresoras records the station's scale with its ids and stop bits; the dialog
+    ''' opens again with the scale on and, saved as it is, keeps them; turned off, it is recorded off.
+    ''' </summary>
+    <Fact>
+    Public Sub LaBasculaDelCotizadorSeGuardaYSeQuita()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.No}
+            Dim numero As Integer = CInt(Now.Ticks Mod 800) + 100
+            Consulta("DELETE FROM AVI024COT WHERE Almacen = 1 AND Cotizador = @v", numero)
+            Consulta("INSERT INTO AVI024COT (Almacen, Cotizador, Descripcion, UsarBascula) VALUES (1, @v, 'COTIZADOR DE PRUEBA', 0)", numero)
+            For Each paso In {"marcar", "dejar", "quitar"}
+                Dim marcada As Boolean
+                Abrir(Sub(d)
+                          Dim dgv = CType(Caja(d, "dgvCotizadores"), DataGridView)
+                          dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(1).Value) = numero).Cells(1)
+                          Application.DoEvents()
+                          CuandoAbra("frmSeleccionarImpresora", Sub(s)
+                                                                    Dim bascula = CType(Caja(s, "chbUsarBascula"), CheckBox)
+                                                                    marcada = bascula.Checked
+                                                                    bascula.Checked = paso <> "quitar"
+                                                                    If paso = "marcar" Then
+                                                                        Sesion.Escribir(Caja(s, "tbVendorId"), "1234")
+                                                                        Sesion.Escribir(Caja(s, "tbProductId"), "5678")
+                                                                        CType(Caja(s, "cmbStopBits"), ComboBox).SelectedIndex = 1
+                                                                    End If
+                                                                    CType(Caja(s, "btnRegistrar"), Button).PerformClick()
+                                                                    If s.Visible Then s.Close()
+                                                                End Sub)
+                          CType(Caja(d, "btnSeleccionarImpresoras"), Button).PerformClick()
+                          Application.DoEvents()
+                      End Sub)
+                Assert.Equal(paso <> "marcar", marcada)
+                Assert.Equal(If(paso = "quitar", "0", "1") & "|1234|2", String.Join("|", Consulta("SELECT UsarBascula + 0, VendorId, StopBits FROM AVI024COT WHERE Almacen = 1 AND Cotizador = @v", numero)))
+            Next
+        End Using
+    End Sub
 End Class
