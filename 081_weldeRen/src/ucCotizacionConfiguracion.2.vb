@@ -249,8 +249,9 @@ Public Class ucCotizacionConfiguracion
         tbCotizadorSeleccionado.Text = dgvCotizadores.Item(1, pRenglon).Value
     End Sub
     Private Sub dgvCotizadors_CellDoubleClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCotizadores.CellDoubleClick
-        ' The terminal opened is the one shown in tbCotizadorSeleccionado, which CellEnter has
-        ' already set for this row.
+        ' The terminal opened is the one in the double-clicked row, which RowEnter has already
+        ' made the current row.
+        If e.RowIndex < 0 Then Exit Sub
         AbrirCotizador(dgvCotizadores.Item(1, e.RowIndex).Value)
     End Sub
     Private Sub btnAbrirCotizador_Click(sender As System.Object, e As System.EventArgs) Handles btnAbrirCotizador.Click
@@ -466,7 +467,7 @@ Public Class ucCotizacionConfiguracion
                 dgvCotizadores.Item(dgv_IMT48, pRenglon).Value = False
                 dgvCotizadores.Item(dgv_IMT58, pRenglon).Value = False
                 dgvCotizadores.Item(dgv_IMT80, pRenglon).Value = False
-                dgvCotizadores.Item(dgv_IMTMAC, pRenglon).Value = False
+                dgvCotizadores.Item(dgv_IMTMAC, pRenglon).Value = ""
             Else
                 dgvCotizadores.Item(dgv_ImpresoraT2, pRenglon).Value = ImpresoraT2
                 dgvCotizadores.Item(dgv_IEIMT, pRenglon).Value = ImprimirEtiquetasIMT
@@ -575,15 +576,16 @@ Public Class ucCotizacionConfiguracion
             DS.Tables.Add("Cotizadores")
             DS.Tables("Cotizadores").Load(DR)
         End If
+        DR.Close()
         Return DS
     End Function
     Private Sub AbrirCotizador(ByVal Cotizador As Integer)
         Dim UsarBascula As Boolean = False
         Dim Puerto = Nothing
 
-        ' tbCotizadorSeleccionado must hold a whole number, because it is converted implicitly to
-        ' Integer. The row used is pRenglon, which is set when a row or cell is entered.
-        pCotizadorSeleccionado = tbCotizadorSeleccionado.Text
+        ' The terminal number is the one passed by the caller. The row used is pRenglon, which is
+        ' set when a row or cell is entered.
+        pCotizadorSeleccionado = Cotizador
         UsarBascula = dgvCotizadores.Item(dgv_UsarBascula, pRenglon).Value
         Puerto = dgvCotizadores.Item(dgv_Puerto, pRenglon).Value.ToString.Trim
         ' Only the program code "OC" checks the scale port. Every other program sets Salir to "A"
@@ -613,6 +615,9 @@ Public Class ucCotizacionConfiguracion
                     ' missing.
                     tbSalir.Text = "S"
                     pSalir = "S"
+                Else
+                    tbSalir.Text = "A"
+                    pSalir = "A"
                 End If
             Else
                 tbSalir.Text = "A"
