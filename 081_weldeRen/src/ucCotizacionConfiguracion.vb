@@ -725,7 +725,7 @@ Public Class ucCotizacionConfiguracion
                 dgvCotizadores(dgv_IMT48, pRenglon).Value = False
                 dgvCotizadores(dgv_IMT58, pRenglon).Value = False
                 dgvCotizadores(dgv_IMT80, pRenglon).Value = False
-                dgvCotizadores(dgv_IMTMAC, pRenglon).Value = False
+                dgvCotizadores(dgv_IMTMAC, pRenglon).Value = ""
             Else
                 ' As with ticket 1, a real printer name leaves the row exactly as the first pass
                 ' wrote it.
@@ -865,6 +865,7 @@ Public Class ucCotizacionConfiguracion
             BuscarInformacionRegistrada.Tables.Add("Cotizadores")
             BuscarInformacionRegistrada.Tables("Cotizadores").Load(vDR)
         End If
+        vDR.Close()
 
     End Function
     '|
@@ -921,6 +922,9 @@ Public Class ucCotizacionConfiguracion
                                "PUERTO SERIAL NO DISPONIBLE")
                         tbSalir.Text = "S"
                         pSalir = "S"
+                    Else
+                        tbSalir.Text = "A"
+                        pSalir = "A"
                     End If
                 Else
                     ' The station does not use the scale, so no port check is done and Salir
