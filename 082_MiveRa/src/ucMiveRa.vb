@@ -192,6 +192,7 @@ Public Class ucMiveRa
         '--------------- TIPO DE MONEDA -------------------
         If tbFolio.Text.Trim = "" Then
             ProcesoEstaBien = False
+            MsgBox("Debe especificar el folio.", MsgBoxStyle.Information, "FOLIO")
         End If
         If ProcesoEstaBien Then
             If cmbMoneda.SelectedIndex = -1 Then
@@ -200,9 +201,9 @@ Public Class ucMiveRa
             End If
         End If
         If ProcesoEstaBien Then
-            ' Only a value equal to zero fails this check. Text that CDbl cannot convert throws
+            ' Only a value below one fails this check. Text that CDbl cannot convert throws
             ' here instead of showing a message.
-            If CDbl(tbTipoDeCambio.Text) = 0 Then
+            If CDbl(tbTipoDeCambio.Text) < 1 Then
                 ProcesoEstaBien = False
                 MsgBox("El tipo de cambio debe ser al menos $1.00", MsgBoxStyle.Information, "TIPO DE CAMBIO")
             End If
