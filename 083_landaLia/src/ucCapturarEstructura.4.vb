@@ -104,7 +104,8 @@ Partial Public Class ucCapturarEstructura
     ''' <summary>
     ''' Fills the six table combos from one query, then loads the saved structure pNEstructura into
     ''' the controls. Each block has its own Try, so a failure while loading the tables still lets
-    ''' the saved structure be read. Errors in either block are swallowed without any message.
+    ''' the saved structure be read. Errors in the first block are swallowed without any message;
+    ''' an error reading the saved structure is shown to the user.
     ''' </summary>
     Private Sub ucConfiguracion_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Rs As OleDb.OleDbDataReader = Nothing
@@ -182,7 +183,7 @@ Partial Public Class ucCapturarEstructura
             End If
 
         Catch ex As Exception
-            'No realiza nada
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR DE LECTURA")
         End Try
 
     End Sub
@@ -258,13 +259,14 @@ Partial Public Class ucCapturarEstructura
             If Rs("Resultado") = "NOK" Then
                 MsgBox("Ocurrio un error al borrar la configuracion de estructura de producto local. Notifique a su administrador de sistemas.", vbCritical + vbOKOnly, "ERROR DE BORRADO")
             Else
-                MsgBox("Configuracion actualizada.", vbCritical + vbOKOnly, "REGISTRO CORRECTO")
+                MsgBox("Configuracion actualizada.", vbInformation + vbOKOnly, "REGISTRO CORRECTO")
             End If
 
             ' CerrarElControl is raised after either message, but only when the reader returned a
             ' row. With no rows the control stays open and no message appears.
             RaiseEvent CerrarElControl()
         End If
+        Rs.Close()
 
         Return BorradoOK
 
@@ -291,6 +293,7 @@ Partial Public Class ucCapturarEstructura
         If nudCdeCN1.Value = 0 And nudCdeCN2.Value = 0 And nudCdeCN3.Value = 0 And
                 nudCdeCN4.Value = 0 And nudCdeCN5.Value = 0 And nudCdeCN6.Value = 0 Then
             MsgBox("Debe especificar la cantidad de caracteres por nivel utilizado. Verifique", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "CARACTERES POR NIVEL")
+            Return RegistroOK
         End If
 
         ' When level 6 is the last level, all six levels are in use, so every count must be above
@@ -464,9 +467,10 @@ Partial Public Class ucCapturarEstructura
             If Rs("Resultado") = "NOK" Then
                 MsgBox("Ocurrio un error al registrar la configuracion de estructura de producto local. Notifique a su administrador de sistemas.", vbCritical + vbOKOnly, "ERROR DE REGISTRO")
             Else
-                MsgBox("Configuracion actualizada.", vbCritical + vbOKOnly, "REGISTRO CORRECTO")
+                MsgBox("Configuracion actualizada.", vbInformation + vbOKOnly, "REGISTRO CORRECTO")
             End If
         End If
+        Rs.Close()
 
         Return RegistroOK
 
@@ -528,13 +532,13 @@ Partial Public Class ucCapturarEstructura
         ' Levels 1 and 2 are always validated once the earlier checks pass.
         If Validacion Then Validacion = ValidarNivel1()
         If Validacion Then Validacion = ValidarNivel2(UltimoNivelN2)
-        ' The validators for levels 3 to 6 run only while their flag is False, that is, for levels
-        ' below the lowest checked box. With only level 4 checked, flags 4 to 6 are True, so
-        ' levels 1, 2 and 3 are validated and levels 4, 5 and 6 are skipped.
-        If Not UltimoNivelN3 Then If Validacion Then Validacion = ValidarNivel3(UltimoNivelN3)
-        If Not UltimoNivelN4 Then If Validacion Then Validacion = ValidarNivel4(UltimoNivelN4)
-        If Not UltimoNivelN5 Then If Validacion Then Validacion = ValidarNivel5(UltimoNivelN5)
-        If Not UltimoNivelN6 Then If Validacion Then Validacion = ValidarNivel6(UltimoNivelN6)
+        ' The validators for levels 3 to 6 run only while the flag of the level below is False,
+        ' that is, up to and including the lowest checked box. With only level 4 checked, flags 4
+        ' to 6 are True, so levels 1 to 4 are validated and levels 5 and 6 are skipped.
+        If Not UltimoNivelN2 Then If Validacion Then Validacion = ValidarNivel3(UltimoNivelN3)
+        If Not UltimoNivelN3 Then If Validacion Then Validacion = ValidarNivel4(UltimoNivelN4)
+        If Not UltimoNivelN4 Then If Validacion Then Validacion = ValidarNivel5(UltimoNivelN5)
+        If Not UltimoNivelN5 Then If Validacion Then Validacion = ValidarNivel6(UltimoNivelN6)
 
         Return Validacion
     End Function

@@ -28,17 +28,22 @@ Public Class Prueba083Estructuras
             Dim dgv = CType(Caja(lista, "dgvHistorial"), DataGridView)
             Dim antes = CInt(Consulta("SELECT IFNULL(MAX(Id), 0) FROM AVI015CNF")(0))
 
-            ' Without a last level the structure is refused; with level 2 as the last it is saved.
+            ' Without a last level the structure is refused, and with level 3 as the last while it
+            ' is empty too; with level 2 as the last it is saved.
             CuandoAbra("frmCapturarEstructura", Sub(f)
                                                     Sesion.Escribir(Caja(f, "tbUso"), "Ferreteria")
                                                     Nivel(f, 1, 2, "DEPARTAMENTO")
                                                     Nivel(f, 2, 3, "FAMILIA")
                                                     Aceptar(f)
+                                                    CType(Caja(f, "chbUltimoNivelN3"), CheckBox).Checked = True
+                                                    Aceptar(f)
+                                                    CType(Caja(f, "chbUltimoNivelN3"), CheckBox).Checked = False
                                                     CType(Caja(f, "chbUltimoNivelN2"), CheckBox).Checked = True
                                                     Aceptar(f)
                                                 End Sub)
             CType(Caja(lista, "btnAgregar"), Button).PerformClick()
             Assert.Contains("debe tener checado la casilla [Ultimo nivel]", contestador.Mensajes(0))
+            Assert.Contains("Debe especificar la cantidad de caracteres a utilizar en este nivel.", contestador.Mensajes(1))
             Assert.Contains("Configuracion actualizada.", contestador.Mensajes.Last())
             Dim id = CInt(Consulta("SELECT MAX(Id) FROM AVI015CNF")(0))
             Assert.True(id > antes)
