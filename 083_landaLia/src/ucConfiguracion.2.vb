@@ -53,7 +53,7 @@ Partial Public Class ucConfiguracion
         If dgvHistorial.Rows.Count > 0 Then
             ' Clicks in any other column do nothing, so only the reuse button starts the
             ' selection.
-            If dgvHistorial.Columns(e.ColumnIndex).Name = "dgvReutilizar" Then
+            If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 AndAlso dgvHistorial.Columns(e.ColumnIndex).Name = "dgvReutilizar" Then
                 ' DefaultButton2 makes "No" the default answer, so pressing Enter cancels the
                 ' reuse.
                 If MsgBox("Desea utilizar ésta estructura ahora.?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
@@ -70,6 +70,7 @@ Partial Public Class ucConfiguracion
                         pNEstructura = xNEstructura
                         RaiseEvent EstructuraSeleccionada()
                     End If
+                    xReader.Close()
                 End If
             End If
         End If
@@ -419,7 +420,7 @@ Partial Public Class ucConfiguracion
 
     ''' <summary>
     ''' Fills the screen from the saved configuration history when the control first loads; any
-    ''' exception is swallowed, leaving the fields at their designer defaults.
+    ''' exception is reported in a message, leaving the fields at their designer defaults.
     ''' </summary>
     Private Sub ucConfiguracion_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim xDs As New DataSet
@@ -435,6 +436,7 @@ Partial Public Class ucConfiguracion
                 End If
             End If
         Catch ex As Exception
+            MsgBox("Ocurrio un error al cargar la configuracion: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR DE CARGA")
         End Try
     End Sub
 
