@@ -125,6 +125,7 @@ Public Class ucEstructuras
                                 RaiseEvent EstructuraSeleccionada()
 
                             End If
+                            rEstructura.Close()
                         End If
                     End If
 
