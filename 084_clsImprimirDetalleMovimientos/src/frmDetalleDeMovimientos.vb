@@ -151,6 +151,11 @@ Public Class frmDetalleDeMovimientos
         ' The picker's full value, including the time of day set in Load, is what the query
         ' receives along with database, server, store and register.
         dsDetalle = oDSMovimientos.DSDetalleMovimientos(pBDD, pSVR, pALM, pCJA, fecha)
+        LiberarReporte(CrystalReportViewer1)
+        LiberarReporte(CrystalReportViewer2)
+        LiberarReporte(CrystalReportViewer3)
+        LiberarReporte(crvAbonosPorRecibir)
+        LiberarReporte(CrystalReportViewer4)
         'Reporte de detalle de ventas
         Dim orptReporteC = New CrystalDecisions.CrystalReports.Engine.ReportDocument
         Dim orptReporteDV = New CrystalDecisions.CrystalReports.Engine.ReportDocument
@@ -162,6 +167,7 @@ Public Class frmDetalleDeMovimientos
         ' New ReportDocument objects are loaded on each click and replace the viewers' previous
         ' sources. Each header subreport is fed the shared "Encabezado" table, and the main report
         ' gets its own table.
+        Try
         orptReporteC.Load(rptReporteCompleto)
         orptReporteC.Subreports("rptEncabezadoGV.rpt").SetDataSource(dsDetalle.Tables("Encabezado"))
         orptReporteC.SetDataSource(dsDetalle.Tables("Caratula"))
@@ -196,6 +202,31 @@ Public Class frmDetalleDeMovimientos
         orptReporteDS.SetDataSource(dsDetalle.Tables("Servicios"))
         CrystalReportViewer4.ReportSource = orptReporteDS
         CrystalReportViewer4.Show()
+        Catch
+            For Each visor In {CrystalReportViewer1, CrystalReportViewer2, CrystalReportViewer3, crvAbonosPorRecibir, CrystalReportViewer4}
+                visor.ReportSource = Nothing
+            Next
+            For Each oReporte In {orptReporteC, orptReporteDV, orptReporteAPR, orptReporteDA, orptReporteDS}
+                oReporte.Close()
+                oReporte.Dispose()
+            Next
+            Throw
+        End Try
+    End Sub
+    Private Sub LiberarReporte(ByVal visor As CrystalDecisions.Windows.Forms.CrystalReportViewer)
+        Dim oAnterior = TryCast(visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        visor.ReportSource = Nothing
+        If oAnterior IsNot Nothing Then
+            oAnterior.Close()
+            oAnterior.Dispose()
+        End If
+    End Sub
+    Private Sub frmDetalleDeMovimientos_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        LiberarReporte(CrystalReportViewer1)
+        LiberarReporte(CrystalReportViewer2)
+        LiberarReporte(CrystalReportViewer3)
+        LiberarReporte(crvAbonosPorRecibir)
+        LiberarReporte(CrystalReportViewer4)
     End Sub
     Private Sub frmDetalleDeMovimientos_Load(sender As Object, e As EventArgs) Handles Me.Load
         tbAlmacenNombre.Text = CStr(pALMN)
