@@ -233,6 +233,8 @@ Public Class frmSeleccionarAnaqueles
                     dgvInventariosN.Item(nav_Seleccionar, dgvInventariosN.Rows.Count - 1).Value = False
                 Next
             End If
+        Else
+            vConjuntoRegistros.Close()
         End If
     End Sub
 
@@ -265,6 +267,8 @@ Public Class frmSeleccionarAnaqueles
                     dgvInventariosZ.Item(zna_Seleccionar, dgvInventariosZ.Rows.Count - 1).Value = False
                 Next
             End If
+        Else
+            vConjuntoRegistros.Close()
         End If
     End Sub
 
@@ -299,12 +303,14 @@ Public Class frmSeleccionarAnaqueles
                     dgvInventariosA.Item(ana_Seleccionar, dgvInventariosA.Rows.Count - 1).Value = False
                 Next
             End If
+        Else
+            vConjuntoRegistros.Close()
         End If
     End Sub
 
     ''' <summary>
     ''' Every row listed in the shelf grid is copied, whether or not its Seleccionar box is checked.
-    ''' If the grid is empty on the first confirm, ArrAnaqueles stays Nothing and Anaqueles returns
+    ''' If the grid is empty on a confirm, ArrAnaqueles stays Nothing and Anaqueles returns
     ''' Nothing.
     ''' </summary>
     Private Sub btnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
@@ -314,6 +320,7 @@ Public Class frmSeleccionarAnaqueles
         ' This is the only place the hidden box changes from its designer text "S". It becomes "A"
         ' before the form is hidden.
         tbSalir.Text = "A"
+        ArrAnaqueles = Nothing
         For Each Renglon In dgvInventariosA.Rows
             If IsNothing(ArrAnaqueles) = True Then
                 ' The first dimension holds the 8 fields, indices 0 to 7 (ana_Columnas - 3). The
