@@ -276,7 +276,9 @@ Public Class ucAplicarInventario
                                     End If
                                 End If
                             Catch ex As Exception
-
+                                MsgBox("Error al leer el resultado del movimiento por inventario. Notifique a su administrador de sistemas." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ERROR AL REGISTRAR MOVINV")
+                            Finally
+                                If lReader IsNot Nothing Then lReader.Close()
                             End Try
                         End If
 
@@ -480,6 +482,7 @@ Public Class ucAplicarInventario
                 AplicaFormatoACamposNumericosC()
             End If
         End If
+        lReader.Close()
     End Sub
     ''' <summary>
     ''' Lists the counted products of the current inventory for the almacen, nave, zona and anaquel
@@ -553,6 +556,7 @@ Public Class ucAplicarInventario
                 AplicaFormatoACamposNumericos()
             End If
         End If
+        lReader.Close()
     End Sub
     ''' <summary>
     ''' Public entry point: fills the header from the properties and loads the products. It is also
