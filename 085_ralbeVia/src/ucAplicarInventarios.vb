@@ -311,10 +311,10 @@ Public Class ucAplicarInventarios
             Integer.TryParse(tbPaginasA.Text, lPagina)
         End If
 
-        ' Integer.Parse throws FormatException when tbPaginasA is empty or not an integer. The
-        ' designer leaves it empty until a shelf list has been loaded.
-        If (lPagina > Integer.Parse(tbPaginasA.Text.Trim())) Then
-            lPagina = CInt(Integer.Parse(tbPaginasA.Text.Trim()))
+        ' Val reads tbPaginasA as 0 when it is empty or not a number. The designer leaves it
+        ' empty until a shelf list has been loaded.
+        If (lPagina > Val(tbPaginasA.Text.Trim())) Then
+            lPagina = CInt(Val(tbPaginasA.Text.Trim()))
         End If
 
         ArmaCamposParaConsultaA(Campos, Condiciones, OrdenadoPor)
@@ -525,10 +525,10 @@ Public Class ucAplicarInventarios
             Integer.TryParse(tbPaginas.Text, lPagina)
         End If
 
-        ' Integer.Parse throws FormatException when tbPaginas is empty or not an integer. The
-        ' designer leaves it empty until the first search.
-        If (lPagina > Integer.Parse(tbPaginas.Text.Trim())) Then
-            lPagina = CInt(Integer.Parse(tbPaginas.Text.Trim()))
+        ' Val reads tbPaginas as 0 when it is empty or not a number. The designer leaves it
+        ' empty until the first search.
+        If (lPagina > Val(tbPaginas.Text.Trim())) Then
+            lPagina = CInt(Val(tbPaginas.Text.Trim()))
         End If
 
         ArmaCamposParaConsulta(Campos, Condiciones, OrdenadoPor)
