@@ -49,6 +49,7 @@ Public Class ucCapturarInventario
     ''' </summary>
     Dim pProcesoDeOperacion As Integer = 0
     Dim pUsuario As String = Nothing
+    Dim pBorradoCorrecto As Boolean = False
     ''' <summary>
     ''' Compared case-sensitively with "C" and "V". The default "" puts the control in consult mode.
     ''' </summary>
@@ -192,7 +193,12 @@ Public Class ucCapturarInventario
                     End If
                     'borrar el registro del producto
                     Call BorrarRegistroDeProductos(dgvInventarioE.Item(pro_IdInventarioD, e.RowIndex).Value)
-                    dgvInventarioE.Rows.RemoveAt(e.RowIndex)
+                    If pBorradoCorrecto Then
+                        dgvInventarioE.Rows.RemoveAt(e.RowIndex)
+                    Else
+                        dgvInventarioE.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.Empty
+                        dgvInventarioE.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.Black
+                    End If
                 End If
             End If
         End If
@@ -210,10 +216,9 @@ Public Class ucCapturarInventario
     End Sub
     'botones de eventos
     Private Sub btnAgregar_Click(sender As Object, e As EventArgs) Handles btnAgregar.Click
-        ' Decimal.Parse runs before the product test, and And evaluates both sides. Empty or
-        ' non-numeric quantity text therefore raises FormatException instead of showing the
-        ' message.
-        If Decimal.Parse(tbCantidad.Text) > 0 And tbProducto.Text.Trim.Length > 0 Then
+        ' IsNumeric is tested first with AndAlso, so empty or non-numeric quantity text shows the
+        ' message instead of reaching Decimal.Parse.
+        If IsNumeric(tbCantidad.Text) AndAlso Decimal.Parse(tbCantidad.Text) > 0 And tbProducto.Text.Trim.Length > 0 Then
             Call btnAgregarClick()
         Else
             MsgBox("Especifique Producto y Cantidad.", vbCritical, "PRODUCTO Y CANTIDAD")
@@ -226,7 +231,7 @@ Public Class ucCapturarInventario
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub btnVerificar_Click(sender As Object, e As EventArgs) Handles btnVerificar.Click
-        If Decimal.Parse(tbCantidad.Text) > 0 And tbProducto.Text.Trim.Length > 0 Then
+        If IsNumeric(tbCantidad.Text) AndAlso Decimal.Parse(tbCantidad.Text) > 0 And tbProducto.Text.Trim.Length > 0 Then
             Call btnVerificarClick()
         Else
             MsgBox("Especifique Producto y Cantidad.", vbCritical, "PRODUCTO Y CANTIDAD")
@@ -274,7 +279,7 @@ Public Class ucCapturarInventario
             If pProceso = "C" Then
                 Call btnAgregarClick()
             ElseIf pProceso = "V" Then
-                Call btnVerificarClick()
+                Call btnVerificar_Click(sender, e)
             End If
         Else
             KeyAscii = oProcGenerales.SoloNumeros(KeyAscii, True)
@@ -292,16 +297,17 @@ Public Class ucCapturarInventario
 
         If KeyAscii = 13 Then
             ' Enter looks up the trimmed code. If found, it fills the description and calls
-            ' btnAgregarClick in every mode. With the quantity still at 0.000, that call shows the
+            ' btnAgregarClick in capture mode. With the quantity still at 0.000, that call shows the
             ' quantity message and moves focus to tbCantidad.
             dataResp = New clsMantProductos().NombreDelProducto(pBDD, pSVR, tbProducto.Text.Trim)
             If dataResp.HasRows Then
                 dataResp.Read()
                 tbDescripcion.Text = dataResp("Descripcion").ToString.Trim
-                btnAgregarClick()
+                If pProceso = "C" Then btnAgregarClick()
             Else
                 MsgBox("El producto no se encuentra registrado. Verifique.", vbExclamation, "PRODUCTO NO REGISTRADO")
             End If
+            dataResp.Close()
         Else
             ' Characters rejected by SoloLetrasYNumeros return 0 and are dropped. The caret is
             ' kept at the end of the text.
@@ -362,17 +368,20 @@ Public Class ucCapturarInventario
         Dim dataResp As OleDbDataReader = Nothing
         ' The service returns a reader with a Resultado column. Only "NOK" produces a message, and
         ' an empty reader is silently accepted.
+        pBorradoCorrecto = True
         dataResp = oMantInventarios.BorrarDatosInventarioD(pBDD, pSVR, pIdInventarioE, IdInventarioD)
         If dataResp.HasRows Then
             dataResp.Read()
             If dataResp("Resultado") = "NOK" Then
                 MsgBox("Ocurrio un error al borrar el registro original del producto en la base de datos. Notifique al encargado del sistema.", vbCritical, "ERROR AL BORRAR PRODUCTO DETALLE DE BASE DE DATOS")
+                pBorradoCorrecto = False
             End If
         End If
+        dataResp.Close()
     End Sub
     ''' <summary>
-    ''' The duplicate check applies only in capture mode. In other modes, reaching here from Enter
-    ''' in tbProducto does not stop a repeated product.
+    ''' The duplicate check applies only in capture mode. Enter in tbProducto reaches here only in
+    ''' capture mode.
     ''' </summary>
     Private Sub btnAgregarClick()
         If tbProducto.Text.Trim.Length > 0 Then
@@ -408,6 +417,7 @@ Public Class ucCapturarInventario
                     ' The row keeps id 0 when the service returns no rows.
                     NuevoRenglon(pro_IdInventarioD) = dataResp("IdInventarioD")
                 End If
+                dataResp.Close()
                 ' Only rows added here get the "Eliminar" button text. Rows loaded by
                 ' LlenarGridDeProductos leave that cell empty.
                 NuevoRenglon(pro_Eliminar) = "Eliminar"
@@ -435,6 +445,10 @@ Public Class ucCapturarInventario
     ''' </summary>
     Private Sub btnVerificarClick()
         'SUSTITUCIONDE EXISTENCIA
+        If pRenglon < 0 OrElse pRenglon >= dgvInventarioE.Rows.Count OrElse dgvInventarioE.Rows(pRenglon).IsNewRow Then
+            MsgBox("Seleccione el producto a verificar.", vbExclamation, "PRODUCTO")
+            Exit Sub
+        End If
         Dim vIdInventarioD As Integer = Integer.Parse(dgvInventarioE(pro_IdInventarioD, pRenglon).Value)
         Dim Cantidad As Decimal = 0.000
         Cantidad = Decimal.Parse(tbCantidad.Text)
@@ -525,6 +539,7 @@ Public Class ucCapturarInventario
                 dgvInventarioE.Rows.Add(NuevoRenglon)
             Next
         End If
+        dataInfo.Close()
     End Sub
 
 End Class

@@ -276,7 +276,8 @@ Public Class PruebaExistencias
 
     ''' <summary>
     ''' Productos > Inventario > Inventarios, Capturar on the inventory's shelf: a product typed with no quantity
-    ''' is refused, two are counted, a repeated one is refused; Verificar then takes a new count of the first.
+    ''' is refused, two are counted, a repeated one is refused; Verificar then takes a new count of the first
+    ''' (Enter on a product code there adds no count).
     ''' </summary>
     <Fact>
     Public Sub LaCuentaDeUnAnaquelSeCapturaYSeVerifica()
@@ -312,6 +313,8 @@ Public Class PruebaExistencias
             Prueba046Catalogos.CuandoAbra("frmCapturarInventario",
                 Sub(f)
                     Dim rejilla = CType(Prueba046Catalogos.Caja(f, "dgvInventarioE"), DataGridView)
+                    Prueba046Catalogos.Caja(f, "tbCantidad").Text = "5"
+                    enter(f, "tbProducto", marca & "B")
                     Entrar(rejilla, 0, 0)
                     GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(0, 0)})
                     Prueba046Catalogos.Caja(f, "tbCantidad").Text = "6"
