@@ -98,18 +98,23 @@ Public Class ucInventario
 #Region " Metodos y Funciones Públicos "
 
     Private Sub dgvInventariosA_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvInventariosA.CellClick
-        If e.RowIndex < 0 Then
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
             Return
         End If
         ' Lines with an IdInventarioE above 0 are also deleted in the database before the grid row
-        ' goes. The grid row is removed whatever that call returns.
+        ' goes. The grid row stays when that call fails.
         If Me.dgvInventariosA.Columns(e.ColumnIndex).Name = "anaEliminar" Then
             Dim pIdInventarioE As Integer = 0
             If (IsNumeric(dgvInventariosA(2, e.RowIndex).Value)) Then
                 pIdInventarioE = CInt(dgvInventariosA(2, e.RowIndex).Value)
             End If
             If pIdInventarioE > 0 Then
-                Me.BorrarAnaquelDelInventario()
+                pRenglonA = e.RowIndex
+                If Me.BorrarAnaquelDelInventario() <> 0 Then
+                    MsgBox("Ha ocurrido un error al borrar el anaquel. Notifique al administrador del sistema.", _
+                       MsgBoxStyle.Critical, "BORRAR ANAQUEL")
+                    Return
+                End If
             End If
             dgvInventariosA.Rows.RemoveAt(e.RowIndex)
         End If
@@ -136,9 +141,10 @@ Public Class ucInventario
 
     Private Sub btnAceptarClick()
         If pProcesoDeOperacion = 0 Then
-            If CDbl(Me.tbIdInventarioE.Text) > 0 Then
-                ' The lookup uses the pIdInventarioE field, not the text box. For modes 3 and 4,
+            If IsNumeric(Me.tbIdInventarioE.Text) AndAlso CDbl(Me.tbIdInventarioE.Text) > 0 Then
+                ' The lookup copies the text box into the pIdInventarioE field. For modes 3 and 4,
                 ' InicializarControl copies the field into the box first.
+                Me.pIdInventarioE = CInt(Me.tbIdInventarioE.Text)
                 rsDocumentos = oMantInventarios.ConsultaDatosInventario(Me.pBDD, Me.pSRV, Me.pIdInventarioE)
                 If rsDocumentos.HasRows Then
                     Me.MoverDatosRsAFormulario(rsDocumentos)
@@ -147,6 +153,7 @@ Public Class ucInventario
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                     tbIdInventarioE.Focus()
                 End If
+                rsDocumentos.Close()
             Else
                 MsgBox("Debe digitar un código de documento", MsgBoxStyle.Exclamation, "CÓDIGO DE DOCUMENTO")
                 tbIdInventarioE.Focus()
@@ -336,7 +343,7 @@ Public Class ucInventario
         pZona = CInt(dgvInventariosA(5, pRenglonA).Value)
         pAnaquel = CInt(dgvInventariosA(7, pRenglonA).Value)
 
-        rsInventarioA = oMantInventarios.BorrarDatosInventarioA(Me.pBDD, Me.pSRV, Me.pIdInventarioE, _
+        rsInventarioA = oMantInventarios.BorrarDatosInventarioA(Me.pBDD, Me.pSRV, pIdInventarioE, _
                                                                   pAlmacen, pNave, pZona, pAnaquel)
         If rsInventarioA.HasRows Then
             rsInventarioA.Read()
@@ -348,6 +355,7 @@ Public Class ucInventario
         Else
             BorrarAnaquelDelInventario = 1
         End If
+        rsInventarioA.Close()
         Return BorrarAnaquelDelInventario
     End Function
 
@@ -371,6 +379,7 @@ Public Class ucInventario
         Else
             BorrarRegistro = 1
         End If
+        rsBorraPedido.Close()
 
         Return BorrarRegistro
     End Function
@@ -423,6 +432,7 @@ Public Class ucInventario
                                    MsgBoxStyle.Information, "REGISTRO GRABADO")
                         End If
                     End If
+                    rsGrabarInventarioA.Close()
                 Next
                 MsgBox("El registro se grabo con el numero " + CStr(pIdInventarioE), MsgBoxStyle.Information, "REGISTRO GRABADO")
             Else
@@ -433,6 +443,7 @@ Public Class ucInventario
             GrabarRegistro = 0
             MsgBox("Ha ocurrido un error al grabar la marca. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR MARCA")
         End If
+        rsActualizarRegistro.Close()
 
         Return GrabarRegistro
     End Function
@@ -473,6 +484,7 @@ Public Class ucInventario
             RegrabarRegistro = 0
             MsgBox("Ha ocurrido un error al actualizar el documento. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DOCUMENTO")
         End If
+        rsActualizarRegistro.Close()
 
         Return RegrabarRegistro
     End Function
