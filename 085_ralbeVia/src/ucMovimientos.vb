@@ -287,7 +287,7 @@ Public Class ucMovimientos
             Integer.TryParse(tbPaginas.Text, lPagina)
         End If
 
-        If lPagina > tbPaginas.Text.Trim Then lPagina = tbPaginas.Text.Trim
+        If IsNumeric(tbPaginas.Text) AndAlso lPagina > tbPaginas.Text.Trim Then lPagina = tbPaginas.Text.Trim
 
         Me.ArmaCamposParaConsulta(lCampos, lCondiciones, lOrdenadosPor)
 
@@ -416,6 +416,7 @@ Public Class ucMovimientos
                 lInventarios &= lCaracter
             End If
         Next
+        lInventarios = String.Join(",", lInventarios.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
 
         ' Every query is restricted to the warehouse in pAlmacen, whatever else is filtered.
         Condiciones = "Almacen = " & pAlmacen
@@ -450,6 +451,7 @@ Public Class ucMovimientos
             End If
 
         End If
+        oDRResultado.Close()
 
         Return oReturn
     End Function
