@@ -52,14 +52,14 @@ Public Class ucTecladoAlfanumerico
     ''' <summary>
     ''' Every digit, letter and symbol key inserts its character through this routine, with c
     ''' holding one character. It does not insert at the caret. With no selection, c is appended to
-    ''' the end of Text. With any non-empty selection, the whole Text is replaced by c, so 'AB' with
+    ''' the end of Text. With any non-empty selection, only the selected text is replaced by c, so 'AB' with
     ''' everything selected becomes '5' after pressing 5.
     ''' </summary>
     Private Sub Agregar(c As String)
         ' Without a target box the key press is silently dropped.
         If CampoDestino IsNot Nothing Then
             If CampoDestino.SelectedText.Length > 0 Then
-                CampoDestino.Text = c
+                CampoDestino.SelectedText = c
             Else
                 ' Appending ignores where the caret is, so characters always land at the end even
                 ' if the user tapped into the middle of the text.
