@@ -211,7 +211,7 @@ Public Class ucConsultarPedido
         Dim dsDocumentos As New DataSet
 
         If pProcesoDeOperacion = 0 Then
-            If tbIdPedidoE.Text > 0 Then
+            If IsNumeric(tbIdPedidoE.Text) AndAlso CDec(tbIdPedidoE.Text) > 0 Then
                 targetCotizacion = mdlDefinicionesGlobales.oMantPedidos.ConsultaPedidoCompleto(pBaseDeDatos, pServidor, pIdPedidoE)
                 If targetCotizacion.HasRows Then
                     ' The reader is loaded into a table named "Pedido" because
@@ -224,6 +224,7 @@ Public Class ucConsultarPedido
                         End If
                     End If
                 Else
+                    targetCotizacion.Close()
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation, "REGISTRO NO ENCONTRADO")
                     Exit Sub
                 End If
@@ -316,6 +317,7 @@ Public Class ucConsultarPedido
         Dim lTotalMN As Decimal = 0
         Dim lDatos(20) As Object
 
+        dgvPedidos.Rows.Clear()
         For Each renglon As DataRow In dsDocumentos.Tables("Pedido").Rows
             If lPrimerRegistro = True Then
                 Me.tbIdPedidoE.Text = pIdPedidoE
