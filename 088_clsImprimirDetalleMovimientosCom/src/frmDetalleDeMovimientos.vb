@@ -120,14 +120,17 @@ Public Class frmDetalleDeMovimientos
         ' and each main report gets its own table.
         rptCompras.Subreports("rptEncabezadoGV.rpt").SetDataSource(ds.Tables("Encabezado"))
         rptCompras.SetDataSource(ds.Tables("Compras"))
+        CerrarReporte(CrystalReportViewer2)
         CrystalReportViewer2.ReportSource = rptCompras
         CrystalReportViewer2.Show()
 
         rptPagos.Load(strReporteImp)
         rptPagos.Subreports("rptEncabezadoGV.rpt").SetDataSource(ds.Tables("Encabezado"))
         rptPagos.SetDataSource(ds.Tables("Pagos"))
+        CerrarReporte(CrystalReportViewer3)
         CrystalReportViewer3.ReportSource = rptPagos
         CrystalReportViewer3.Show()
+        rptEncabezado.Dispose()
 
     End Sub
 
@@ -135,6 +138,20 @@ Public Class frmDetalleDeMovimientos
         tbAlmacenNombre.Text = pALMN
         ' The date starts at the current moment each time the form loads.
         dtpFecha.Value = Now
+    End Sub
+
+    Private Sub frmDetalleDeMovimientos_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        CerrarReporte(CrystalReportViewer2)
+        CerrarReporte(CrystalReportViewer3)
+    End Sub
+
+    Private Sub CerrarReporte(ByVal visor As CrystalDecisions.Windows.Forms.CrystalReportViewer)
+        Dim rpt As ReportDocument = TryCast(visor.ReportSource, ReportDocument)
+        visor.ReportSource = Nothing
+        If rpt IsNot Nothing Then
+            rpt.Close()
+            rpt.Dispose()
+        End If
     End Sub
 
     Public Sub New()
