@@ -39,6 +39,7 @@ Public Class frmCapturarValor
     End Property
 
     Private Sub frmCapturaValor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.KeyPreview = True
 
 
         ' Any code other than these five leaves the title and the text empty.
