@@ -180,10 +180,13 @@ Public Class frmGrabaEnSP
     End Sub
 
     ''' <summary>
-    ''' Runs back on the UI thread once DoWork ends; it takes no action, so neither e.Result nor
-    ''' e.Error is looked at.
+    ''' Runs back on the UI thread once DoWork ends; e.Result is not looked at, and any e.Error is
+    ''' shown in a critical message box.
     ''' </summary>
     Private Sub VentasSegundoPlano_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles PedidoSegundoPlano.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message, MsgBoxStyle.Critical, "ERROR AL REGISTRAR PRODUCTO")
+        End If
     End Sub
 
     ''' <summary>
@@ -194,9 +197,9 @@ Public Class frmGrabaEnSP
         Dim rsDatos As OleDb.OleDbDataReader = Nothing
         Dim abrio As Boolean = False
 
-        ActualizarProveedorPedido(BaseDeDatos, Servidor, IdEncabezado, Proveedor)
-        ActualizarClientePedido(BaseDeDatos, Servidor, IdEncabezado, Cliente)
-        ActualizarVendedorVenta(BaseDeDatos, Servidor, IdEncabezado, Vendedor)
+        Dim Respuesta As String = (ActualizarProveedorPedido(BaseDeDatos, Servidor, IdEncabezado, Proveedor) & " " &
+                                   ActualizarClientePedido(BaseDeDatos, Servidor, IdEncabezado, Cliente) & " " &
+                                   ActualizarVendedorVenta(BaseDeDatos, Servidor, IdEncabezado, Vendedor)).Trim
 
         ' The detail call is expected to return a reader whose first row holds a Resultado column.
         rsDatos = oMantPedidos.ActualizarRegistroPedidoDetalle(BaseDeDatos, Servidor, IdEncabezado, IdDetalle, cClaveProdServ, cProducto, cDescripcion, cCantidad, cClaveUnidad, cMoneda, cTipoCambio, cPrecioPorUnidad, cPrecioPorUnidadMN, abrio, cIdVentaE, cIdVentaD)
@@ -204,12 +207,15 @@ Public Class frmGrabaEnSP
         If rsDatos.HasRows Then
             rsDatos.Read()
             ' Unlike the header updates, which only react to the text NOK, anything other than
-            ' exactly OK counts as failure here and shows the critical message box.
+            ' exactly OK counts as failure here.
             If rsDatos.Item("Resultado") = "OK" Then
             Else
-                MsgBox("Ha ocurrido un error al actualizar la informacion del producto. Notifique al encargado de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR PRODUCTO")
+                Respuesta = (Respuesta & " Ha ocurrido un error al actualizar la informacion del producto. Notifique al encargado de sistemas.").Trim
             End If
         End If
+        rsDatos.Close()
+        ' The messages are raised for RunWorkerCompleted, which shows them on the UI thread.
+        If Respuesta <> "" Then Throw New Exception(Respuesta)
 
         ' The IdDetalle argument is returned as received, so the caller's detail id is never
         ' replaced by a value from the database.
