@@ -15,6 +15,7 @@ Partial Class frmPedido
   End Sub
 
   'Requerido por el Diseñador de Windows Forms
+  Private components As System.ComponentModel.IContainer
 
   'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
   'Se puede modificar usando el Diseñador de Windows Forms.  
@@ -47,4 +48,5 @@ Partial Class frmPedido
     Me.ResumeLayout(False)
 
   End Sub
+  Friend WithEvents UcPedido1 As syraNor.ucPedido
 End Class
