@@ -230,7 +230,7 @@ Public Module mdlFuncionesGlobales
                           vbCrLf & "e-mail:     " & DS.Tables("Proveedor").Rows(0)("eMail1").ToString().Trim & _
                           vbCrLf & "e-mail:     " & DS.Tables("Proveedor").Rows(0)("eMail2").ToString().Trim & _
                           vbCrLf & "Reg.Fiscal: " & DS.Tables("Proveedor").Rows(0)("RegimenFiscal").ToString().Trim & " " & _
-                          vbCrLf & PersonaFoM
+                          vbCrLf & DS.Tables("Proveedor").Rows(0)("PersonaFisicaOMoral").ToString().Trim
 
             ' ClaveRegimenFiscal receives the regime key, and RegimenFiscal receives its
             ' description column.
@@ -307,6 +307,7 @@ Public Module mdlFuncionesGlobales
             Existe = False
         End If
 
+        oRs.Close()
         Return Existe
     End Function
 
@@ -370,6 +371,7 @@ Public Module mdlFuncionesGlobales
             Existe = False
         End If
 
+        oRs.Close()
         Return Existe
     End Function
 
