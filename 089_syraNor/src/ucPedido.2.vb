@@ -286,6 +286,7 @@ Public Class ucPedido
                     'Bajar la referencia del GRID
                     CargandoGrid = False
                 End If
+                drGenerales.Close()
             End With
 
         End If
@@ -465,8 +466,8 @@ Public Class ucPedido
             ' fills the screen from the database instead of saving. Mode 3 is restored right
             ' after, so the next Aceptar click modifies the order.
             pProcesoDeOperacion = 0
-            btnAceptarClick()
             ControlesAgregaModifica()
+            btnAceptarClick()
             pProcesoDeOperacion = 3
             'ELIMINAR REGISTRO
         ElseIf pProcesoDeOperacion = 4 Then
@@ -654,7 +655,7 @@ Public Class ucPedido
                 ' SelectedIndex fails.
                 SeleccionDeCombo = cmbMoneda.SelectedIndex
                 dsData = oConsTDM.DSConsultaTiposDeMonedaPorDescripcion(pBaseDeDatos, pServidor)
-                oProcGenerales.LlenarComboDS(cmbMoneda, pDGyCP.Tables("TdeMSAT"), "Descripcion", "Moneda")
+                oProcGenerales.LlenarComboDS(cmbMoneda, dsData.Tables(0), "Descripcion", "Moneda")
                 cmbMoneda.SelectedIndex = SeleccionDeCombo
         End Select
     End Sub
@@ -919,10 +920,10 @@ Public Class ucPedido
     Private Sub InhabilitarControlesGenerales()
         tbProveedor.Enabled = False
         dtpFecha.Enabled = False
-        cmbMoneda.SelectedIndex = -1
-        ' Same default-currency rule as HabilitarControlesGenerales, after which the combo is
-        ' locked.
-        If pDGyCP.Tables.Contains("TdeMSAT") Then
+        If pIdPedidoE = 0 Then cmbMoneda.SelectedIndex = -1
+        ' For a new order, the same default-currency rule as HabilitarControlesGenerales applies;
+        ' a loaded order keeps its currency and rate. The combo is then locked.
+        If pIdPedidoE = 0 AndAlso pDGyCP.Tables.Contains("TdeMSAT") Then
             Dim drMonedas As DataRow() = pDGyCP.Tables("TdeMSAT").Select("Predeterminado = 1")
             If drMonedas.Length > 0 Then cmbMoneda.SelectedValue = drMonedas(0).Item("Moneda")
         End If
@@ -1161,6 +1162,7 @@ Public Class ucPedido
                 End If
             End If
         End With
+        dr.Close()
         '2.- VALORES PARA PARAMETROS NECESARIOS AL INSERTAR EL REGISTRO DEL PEDIDO
         dgvProductos.Rows(Renglon).Cells(gp_IdPedidoD).Value = IdPedidoD
         NID = dgvProductos.Rows(Renglon).Cells(gp_NID).Value
@@ -1189,6 +1191,7 @@ Public Class ucPedido
                 dr.Read()
                 If .Item("Resultado") = "NOK" Then
                     MsgBox("Ocurrio un error al registrar producto: " & dgvProductos.Rows(Renglon).Cells(gp_Producto).Value & ". Notifiquelo a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISRAR PRODUCTO")
+                    dr.Close()
                     Return Resultado
                 Else
                     ' Secuencia is set to the detail id, matching how loaded rows are shown.
@@ -1196,6 +1199,7 @@ Public Class ucPedido
                 End If
             End If
         End With
+        dr.Close()
         Return Resultado
     End Function
 
@@ -1437,7 +1441,7 @@ Public Class ucPedido
         Dim Secuencia As Integer = dgvProductos.Rows(Renglon).Cells(gp_Secuencia).Value
         Descripcion = dgvProductos.Rows(Renglon).Cells(gp_Descripcion).Value
         ClaveSAT = dgvProductos.Rows(Renglon).Cells(gp_ClaveSAT).Value
-        If ClaveSAT.Trim = "" Then ClaveSAT = DBNull.Value
+        If IsDBNull(ClaveSAT) OrElse ClaveSAT.Trim = "" Then ClaveSAT = DBNull.Value
         CveUnidad = dgvProductos.Rows(Renglon).Cells(gp_CveUnidad).Value
         CvePresentacion = Nothing
         If cmbMoneda.SelectedIndex >= 0 Then Moneda = cmbMoneda.SelectedValue
@@ -1584,7 +1588,7 @@ Public Class ucPedido
 
         dr = oMantPedidos.RegistrarPedidoEncabezado(pBaseDeDatos, pServidor, pAlmacenCompra, pProveedor,
                                                     Now(), Llave, FechaPedido, Referencia,
-                                                    TotalPedido, Descuento, Moneda)
+                                                    TotalPedido, Descuento, Moneda1)
         With dr
             If .HasRows Then
                 dr.Read()
