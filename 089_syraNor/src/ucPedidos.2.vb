@@ -124,6 +124,7 @@ Public Class ucPedidos
         ' Muestra el diálogo como ventana modal
         VentanaM.ShowDialog()
         ' Libera recursos del diálogo de ventana
+        VentanaM.Dispose()
         VentanaM = Nothing
     End Sub
     Private Sub btnModificar_Click(sender As Object, e As EventArgs) Handles btnModificar.Click
@@ -167,6 +168,7 @@ Public Class ucPedidos
             ' Muestra el diálogo como ventana modal
             VentanaM.ShowDialog()
             ' Libera recursos del diálogo de ventana
+            VentanaM.Dispose()
             VentanaM = Nothing
         End If
     End Sub
@@ -199,6 +201,7 @@ Public Class ucPedidos
         ' Muestra el diálogo como ventana modal
         VentanaM.ShowDialog()
         ' Libera recursos del diálogo de ventana
+        VentanaM.Dispose()
         VentanaM = Nothing
     End Sub
     Private Sub btnEliminar_Click(sender As Object, e As EventArgs) Handles btnEliminar.Click
@@ -241,6 +244,7 @@ Public Class ucPedidos
         ' Muestra el diálogo como ventana modal
         VentanaM.ShowDialog()
         ' Libera recursos del diálogo de ventana
+        VentanaM.Dispose()
         VentanaM = Nothing
     End Sub
     Private Sub btnInicio_Click(sender As Object, e As EventArgs) Handles btnInicio.Click
@@ -407,6 +411,7 @@ Public Class ucPedidos
             rsData = ObtenerInformacion()
             ' MOVER INFORMACION A LA PANTALLA
             MoverInformacionAPantalla(rsData)
+            rsData.Close()
         End If
     End Sub
     Public Sub InicializarControl()
