@@ -336,7 +336,7 @@ Public Class ucPedidos
             tbProveedor.Select()
             tbProveedor.Focus()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "PEDIDOS")
         End Try
     End Sub
     Private Sub tbProveedor_LostFocus(sender As Object, e As EventArgs) Handles tbProveedor.LostFocus
@@ -477,6 +477,9 @@ Public Class ucPedidos
     ''' centered; a non-numeric value is sent as supplier 0, and Me.Tag is copied to the dialog.
     ''' </summary>
     Private Sub btnConsultarProveedor()
+        If dgvPedidos.Rows.Count = 0 Then
+            Exit Sub
+        End If
         Dim lNumeroDeProveedor As Integer = 0
         If IsNumeric(dgvPedidos.Item(1, pRenglon).Value) Then
             lNumeroDeProveedor = CType(dgvPedidos.Item(1, pRenglon).Value, Integer)
@@ -500,6 +503,9 @@ Public Class ucPedidos
     ''' operation date.
     ''' </summary>
     Private Sub btnConsultarCliente()
+        If dgvPedidos.Rows.Count = 0 Then
+            Exit Sub
+        End If
         Dim lNumeroDeCliente As Integer = 0
         If IsNumeric(dgvPedidos.Item(9, pRenglon).Value) Then
             lNumeroDeCliente = CType(dgvPedidos.Item(9, pRenglon).Value, Integer)
@@ -533,6 +539,9 @@ Public Class ucPedidos
     ''' ticket data is still requested for that id.
     ''' </summary>
     Private Sub btnConsultarIdVentaE()
+        If dgvPedidos.Rows.Count = 0 Then
+            Exit Sub
+        End If
         Dim lRutaYNombreArchivoTicket As String = ""
         Dim lArchivoTicket As String = "rptTicket80.rpt"
         Dim oRSTicketDS As New clsAVI7N.clsRSTicketDS
@@ -805,8 +814,9 @@ Public Class ucPedidos
                                               lTamañoDePagina, lTotalDePaginas)
 
 
-        ' When the table is absent or empty the grid is left as it was, so rows from the previous
-        ' query stay visible while the page boxes are still updated.
+        ' When the table is absent or empty the grid is cleared, so no rows from the previous
+        ' query stay visible; the page boxes are updated either way.
+        dgvPedidos.Rows.Clear()
         If lDsData.Tables.Contains("Pedidos") = True Then
             If lDsData.Tables("Pedidos").Rows.Count > 0 Then
                 MoverInformacionAPantalla(lDsData)
@@ -864,6 +874,7 @@ Public Class ucPedidos
                                               lTamañoDePagina, lTotalDePaginas)
 
 
+        dgvPedidos.Rows.Clear()
         If lDsData.Tables.Contains("Pedidos") = True Then
             If lDsData.Tables("Pedidos").Rows.Count > 0 Then
                 MoverInformacionAPantalla(lDsData)
@@ -927,6 +938,7 @@ Public Class ucPedidos
                                               lTamañoDePagina, lTotalDePaginas)
 
 
+        dgvPedidos.Rows.Clear()
         If lDsData.Tables.Contains("Pedidos") = True Then
             If lDsData.Tables("Pedidos").Rows.Count > 0 Then
                 MoverInformacionAPantalla(lDsData)
@@ -988,6 +1000,7 @@ Public Class ucPedidos
         lDsData = oMantPedidos.PaginarPedidos(pServidor, pBaseDeDatos, pAlmacen, lNumeroDeProveedor,
                                               lIndicadorDeEstatus, lFechaDesde, lFechaHasta, lPaginaAIr,
                                               lTamañoDePagina, lTotalDePaginas)
+        dgvPedidos.Rows.Clear()
         If lDsData.Tables.Contains("Pedidos") = True Then
             If lDsData.Tables("Pedidos").Rows.Count > 0 Then
                 MoverInformacionAPantalla(lDsData)
@@ -1055,6 +1068,7 @@ Public Class ucPedidos
         lDsData = oMantPedidos.PaginarPedidos(pServidor, pBaseDeDatos, pAlmacen, lNumeroDeProveedor,
                                               lIndicadorDeEstatus, lFechaDesde, lFechaHasta, lPaginaAIr,
                                               lTamañoDePagina, lTotalDePaginas)
+        dgvPedidos.Rows.Clear()
         If lDsData.Tables.Contains("Pedidos") = True Then
             If lDsData.Tables("Pedidos").Rows.Count > 0 Then
                 MoverInformacionAPantalla(lDsData)

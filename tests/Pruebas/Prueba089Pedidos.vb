@@ -8,7 +8,8 @@ Public Class Prueba089Pedidos
 
     ''' <summary>
     ''' An order of two products made through 042's calls that 089's module makes shows in the list
-    ''' with its supplier, quantity and amount, and prints its two lines.
+    ''' with its supplier, quantity and amount, and prints its two lines; filtered by a supplier with
+    ''' no orders, the list is empty.
     ''' </summary>
     <Fact>
     Public Sub ElPedidoSeListaYSeImprime()
@@ -32,6 +33,11 @@ Public Class Prueba089Pedidos
             Dim oc = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "frmOrdenDeCompra" AndAlso x.Visible)
             Assert.Equal(2, PruebaReportes.Mostrado(oc, "ODC").Length)
             oc.Close()
+            Dim otro = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR SIN PEDIDOS'); SELECT LAST_INSERT_ID()"))
+            Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbProveedor"), CStr(otro), ChrW(13))
+            CType(Prueba046Catalogos.Caja(f, "btnProcesar"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Equal(0, rejilla.Rows.Count)
             Assert.Empty(contestador.Mensajes)
             mdi.Dispose()
         End Using
