@@ -252,11 +252,15 @@ Public Class ucRepAlamacenCompras
         If drEncabezado.HasRows Then
             dsRDC.Tables.Add("Encabezado")
             dsRDC.Tables("Encabezado").Load(drEncabezado)
+        Else
+            drEncabezado.Close()
         End If
 
         If drTemp.HasRows Then
             dsRDC.Tables.Add("RDC")
             dsRDC.Tables("RDC").Load(drTemp)
+        Else
+            drTemp.Close()
         End If
 
         MostrarEnPantalla(dsRDC)
