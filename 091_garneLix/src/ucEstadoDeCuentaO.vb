@@ -176,13 +176,13 @@ Public Class ucEstadoDeCuentaO
     End Sub
 
     ''' <summary>
-    ''' Acts only when pCliente &gt; 0; otherwise just the cursor changes. It does not clear first,
-    ''' so a second call appends its detail rows after the existing ones unless LimpiarCampos ran in
-    ''' between.
+    ''' Acts only when pCliente &gt; 0; otherwise just the cursor changes. It clears the totals and
+    ''' the grid first, so each call shows only the current client's statement.
     ''' </summary>
     Public Sub GenerarEstadoDeCuenta()
         Me.Cursor = Cursors.WaitCursor
         If pCliente > 0 Then
+            LimpiarCampos()
             ''Proceso de generacion Para Clientes
             ProcesoCliente()
             HabilitarCampos(True)
@@ -341,6 +341,7 @@ Public Class ucEstadoDeCuentaO
         uscVenta.ShowInformation = True
 
         nVenta.ShowDialog()
+        nVenta.Dispose()
     End Sub
 
     ''' <summary>
@@ -355,5 +356,6 @@ Public Class ucEstadoDeCuentaO
         uscPagos.ShowInformation = True
 
         nPagos.ShowDialog()
+        nPagos.Dispose()
     End Sub
 End Class
