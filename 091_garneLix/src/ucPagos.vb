@@ -130,6 +130,7 @@ Public Class ucPagos
     End Function
 
     Private Sub MoverPagosAPantalla()
+        dgvPagos.Rows.Clear()
         For Each row As DataRow In DS.Tables("Pagos").Rows
             dgvPagos.Rows.Add()
             dgvPagos.Item(0, dgvPagos.RowCount - 1).Value = row.Item("Almacen")
