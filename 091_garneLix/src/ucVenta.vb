@@ -84,18 +84,22 @@ Public Class ucVenta
     Private Sub MuestraInformacion()
         Dim bPrimeraVez As Boolean = True
         Dim rsData As OleDbDataReader = Nothing
-        rsData = oOpCaja.DatosVenta(pBaseDeDatos, pServidor, pIdVentaE)
-        If rsData.HasRows Then
-            While rsData.Read
-                If bPrimeraVez Then
-                    MoverVentaAPantalla(rsData)
-                    MoverProductosAPantalla(rsData)
-                    bPrimeraVez = False
-                Else
-                    MoverProductosAPantalla(rsData)
-                End If
-            End While
-        End If
+        Try
+            rsData = oOpCaja.DatosVenta(pBaseDeDatos, pServidor, pIdVentaE)
+            If rsData.HasRows Then
+                While rsData.Read
+                    If bPrimeraVez Then
+                        MoverVentaAPantalla(rsData)
+                        MoverProductosAPantalla(rsData)
+                        bPrimeraVez = False
+                    Else
+                        MoverProductosAPantalla(rsData)
+                    End If
+                End While
+            End If
+        Finally
+            If rsData IsNot Nothing Then rsData.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' When Cliente is null, the price list and all totals are skipped and keep their "0.00" text,
