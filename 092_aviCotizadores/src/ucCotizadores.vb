@@ -340,6 +340,7 @@ Public Class ucCotizadores
             End If
 
         End If
+        rsData.Close()
 
         Return Resultado
     End Function
@@ -407,6 +408,7 @@ Public Class ucCotizadores
             End If
 
         End If
+        rsData.Close()
 
         Return Resultado
 
@@ -443,6 +445,7 @@ Public Class ucCotizadores
             End If
 
         End If
+        rsData.Close()
 
         Return Resultado
 
@@ -546,7 +549,7 @@ Public Class ucCotizadores
     ''' <summary>
     ''' Asks for confirmation, with No as the default. On Yes, a result of -2147217900 from
     ''' BorrarRegistro shows the related-records message and locks the form. A result of 0 reports
-    ''' success, resets the form and closes; any other code shows nothing. On No the station is read
+    ''' success, resets the form and closes; any other code shows an error message. On No the station is read
     ''' again and shown locked, and the mode returns to EnEspera.
     ''' </summary>
     Private Sub btnBorrarClick()
@@ -575,6 +578,9 @@ Public Class ucCotizadores
                 ControlesInicioOperacion(False)
                 RaiseEvent CerrarElControl()
 
+            Else
+                MsgBox("El registro no se pudo borrar. Codigo de error [" & Resultado & "]", MsgBoxStyle.Critical, "BORRAR REGISTRO")
+
             End If
 
         Else
@@ -590,6 +596,7 @@ Public Class ucCotizadores
 
 
             End If
+            rsData.Close()
 
         End If
 
@@ -841,6 +848,7 @@ Public Class ucCotizadores
 
         rsData = oMantImpresoras.ListaDeImpresorasAsignadasCotizador(pBaseDeDatos, pServidor, pAlmacen, Cotizador)
 
+        dgvImpresoras.Rows.Clear()
         If rsData.HasRows Then
             Do While rsData.Read
                 ' Each new row starts from an array of empty values; its cells are then set by
@@ -855,6 +863,7 @@ Public Class ucCotizadores
             Loop
 
         End If
+        rsData.Close()
 
         dgvImpresoras.AutoResizeColumns()
         dgvImpresoras.Refresh()
@@ -973,6 +982,7 @@ Public Class ucCotizadores
             End Try
 
         End If
+        rsMembrete.Close()
         dgv.AllowUserToDeleteRows = True
 
     End Sub
@@ -1011,6 +1021,7 @@ Public Class ucCotizadores
             dgv.AllowUserToDeleteRows = True
 
         End If
+        rsLeyenda.Close()
 
     End Sub
 
