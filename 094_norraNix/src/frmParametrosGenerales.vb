@@ -38,6 +38,11 @@ Public Class frmParametrosGenerales
     Private Sub ActualizarInformacion()
         Dim rsData As OleDb.OleDbDataReader = Nothing
 
+        If Me.tbPasswordSMTP.Text.Trim <> Me.tbConfirmaPassword.Text.Trim Then
+            MsgBox("La confirmacion del password no coincide.", MsgBoxStyle.Exclamation, "ERROR AL ACTUALIZAR GENERALES")
+            Exit Sub
+        End If
+
         rsData = oMantGenerales.RegrabarGenerales(pBaseDeDatos, pServidor, _
             Me.tbServidorSMTP.Text.Trim, _
             Me.tbUsuarioSMTP.Text.Trim, _
@@ -52,8 +57,9 @@ Public Class frmParametrosGenerales
                 Call ControlesEnOperacion()
             End If
         Else
-            MsgBox("Ha ocurrido un error al registrar Generales. Error:" & rsData("Codigo de error"), MsgBoxStyle.Critical, "ERROR AL ACTUALIZAR GENERALES")
+            MsgBox("Ha ocurrido un error al registrar Generales.", MsgBoxStyle.Critical, "ERROR AL ACTUALIZAR GENERALES")
         End If
+        rsData.Close()
     End Sub
     ''' <summary>
     ''' With a stored row, its values are shown read-only. With none, the fields are cleared and
@@ -71,6 +77,7 @@ Public Class frmParametrosGenerales
             Call LimpiarControles()
             Call ControlesAgrega()
         End If
+        rsData.Close()
     End Sub
     ''' <summary>
     ''' Only the first row is read, and the confirmation box always starts empty.

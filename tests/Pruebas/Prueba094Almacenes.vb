@@ -64,6 +64,11 @@ Public Class Prueba094Almacenes
                                                                                   Sesion.Escribir(Caja(g, "tbServidorSMTP"), "smtp.tienda.mx")
                                                                                   Sesion.Escribir(Caja(g, "tbUsuarioSMTP"), "ventas@tienda.mx")
                                                                                   Sesion.Escribir(Caja(g, "tbPuertoSMTP"), "587")
+                                                                                  Sesion.Escribir(Caja(g, "tbPasswordSMTP"), "CLAVE1")
+                                                                                  Sesion.Escribir(Caja(g, "tbConfirmaPassword"), "CLAVE2")
+                                                                                  Aceptar(g)
+                                                                                  rechazo = contestador.Mensajes.LastOrDefault()
+                                                                                  Sesion.Escribir(Caja(g, "tbConfirmaPassword"), "CLAVE1")
                                                                                   Aceptar(g)
                                                                                   g.Close()
                                                                               End Sub)
@@ -75,7 +80,9 @@ Public Class Prueba094Almacenes
             Assert.Equal("AV. JUAREZ|fb.com/sucursal|2", traida)
             Assert.Equal("AV. HIDALGO", Fila()(1))
             Assert.Equal(nombre, Fila()(0))
-            Assert.Equal({CObj("smtp.tienda.mx"), "ventas@tienda.mx", 587}, Consulta("SELECT ServidorDeCorreoSMTP, UsuarioDeCorreoSMTP, PuertoDeCorreoSMTP FROM Generales"))
+            ' A confirmation that differs from the password is refused; the matching one is saved.
+            Assert.Contains("no coincide", rechazo)
+            Assert.Equal({CObj("smtp.tienda.mx"), "ventas@tienda.mx", 587, "CLAVE1"}, Consulta("SELECT ServidorDeCorreoSMTP, UsuarioDeCorreoSMTP, PuertoDeCorreoSMTP, PasswordDeCorreoSMTP FROM Generales"))
             Consulta("DELETE FROM Generales")
 
             Seleccionar(dgv, almacen)
