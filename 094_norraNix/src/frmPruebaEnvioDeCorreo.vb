@@ -75,18 +75,20 @@ Public Class frmPruebaEnvioDeCorreo
             Exit Sub
         End If
 
+        Dim attachment As System.Net.Mail.Attachment = Nothing
+        Dim attachment2 As System.Net.Mail.Attachment = Nothing
+        Dim mail As MailMessage = Nothing
+        Dim smtp As SmtpClient = Nothing
         Try
             Dim attachmentFilename As String = tbArchivoPDF.Text.Trim()
-            Dim attachment As System.Net.Mail.Attachment
             ' Building the attachment opens the file, so a moved or deleted file throws here and
             ' lands in the catch below.
             attachment = New System.Net.Mail.Attachment(attachmentFilename)
 
             Dim attachmentFilename2 As String = tbArchivoXML.Text.Trim()
-            Dim attachment2 As System.Net.Mail.Attachment
             attachment2 = New System.Net.Mail.Attachment(attachmentFilename2)
 
-            Dim mail As New MailMessage
+            mail = New MailMessage
             ' The user name doubles as sender address and login, so it must be a valid address.
             mail.From = New MailAddress(tbUsuario.Text.Trim())
             mail.Subject = tbAsunto.Text.Trim()
@@ -95,7 +97,7 @@ Public Class frmPruebaEnvioDeCorreo
             mail.Attachments.Add(attachment)
             mail.Attachments.Add(attachment2)
 
-            Dim smtp As New SmtpClient
+            smtp = New SmtpClient
             smtp.Host = tbServidor.Text.Trim()
             ' A non-numeric port throws here and is reported as a failed send.
             smtp.Port = CInt(tbPuerto.Text.Trim())
@@ -107,6 +109,11 @@ Public Class frmPruebaEnvioDeCorreo
         Catch ex As Exception
             ' Every failure after validation shows this one message, without the exception text.
             MsgBox("El correo no ha sido enviado!")
+        Finally
+            If smtp IsNot Nothing Then smtp.Dispose()
+            If mail IsNot Nothing Then mail.Dispose()
+            If attachment IsNot Nothing Then attachment.Dispose()
+            If attachment2 IsNot Nothing Then attachment2.Dispose()
         End Try
 
     End Sub
