@@ -101,7 +101,7 @@ Partial Public Class ucAlmacen
            tbUsuariosAdministracion.LostFocus, tbUsuariosCajas.LostFocus, tbVigenciaCotizaciones.LostFocus,
            tbAlmacen.LostFocus, tbAlmacenExpedidor.LostFocus, tbRegimenDeCapital.LostFocus,
            tbPesosNivelPrimario.LostFocus, tbPesosNivelSecundario.LostFocus, tbPuntosNivelPrimario.LostFocus, tbPuntosNivelSecundario.LostFocus,
-           tbGrupoQueAutorizaModificacionDePrecio.LostFocus, tbYouTube.GotFocus, tbThreads.LostFocus, tbTikTok.LostFocus, tbTwitter.LostFocus, tbInstagram.LostFocus, tbFacebook.LostFocus, tbSnapchat.LostFocus
+           tbGrupoQueAutorizaModificacionDePrecio.LostFocus, tbYouTube.LostFocus, tbThreads.LostFocus, tbTikTok.LostFocus, tbTwitter.LostFocus, tbInstagram.LostFocus, tbFacebook.LostFocus, tbSnapchat.LostFocus
         oProcGenerales.PintaFondoDelObjeto(sender, Color.White)
         ' Leaving the RFC box reclassifies the RFC so the person-type label follows each edit.
         If sender.name = "tbRFC" Then
@@ -166,6 +166,7 @@ Partial Public Class ucAlmacen
                 BorrarCuentaBancaria = False
             End If
         End If
+        rs.Close()
     End Function
     ''' <summary>
     ''' Returns True only when a client row was found and read. Nombre and RFC are set only in that
@@ -180,6 +181,7 @@ Partial Public Class ucAlmacen
             RFC = rsCte!RFC.ToString.Trim
             BuscarInformacionClienteGenerico = True
         End If
+        rsCte.Close()
     End Function
     Private Function ObtenerConceptoDeMovimiento(ByVal TdM As Integer, ByVal CdM As Integer) As String
         Dim rsCdM As OleDb.OleDbDataReader
@@ -190,6 +192,7 @@ Partial Public Class ucAlmacen
             rsCdM.Read()
             ObtenerConceptoDeMovimiento = rsCdM!Concepto.ToString.Trim
         End If
+        rsCdM.Close()
     End Function
     Private Function ObtenerConceptoDeDocumento(ByVal TdD As Integer) As String
         Dim rsCdD As OleDb.OleDbDataReader
@@ -199,6 +202,7 @@ Partial Public Class ucAlmacen
             rsCdD.Read()
             ObtenerConceptoDeDocumento = rsCdD!Descripcion
         End If
+        rsCdD.Close()
     End Function
     ''' <summary>
     ''' Checks run in screen order and stop at the first failure. Only that field gets the message
@@ -288,7 +292,7 @@ Partial Public Class ucAlmacen
     ''' </summary>
     Private Sub btnAceptarClick()
         If pProcesoDeOperacion = 0 Then
-            If tbAlmacen.Text > 0 Then
+            If IsNumeric(tbAlmacen.Text) AndAlso tbAlmacen.Text > 0 Then
                 ObtenerRegistroPorDefecto(CInt(tbAlmacen.Text))
             Else
                 MsgBox("Especifique un numero de registro a localizar.", MsgBoxStyle.Exclamation, "LLAVE NO DIGITADA")
@@ -354,6 +358,7 @@ Partial Public Class ucAlmacen
                 i += 1
             End While
         End If
+        rs.Close()
         dgvCuentasBancarias.AutoResizeColumns()
     End Sub
     Private Sub CargarEstados(ByVal Pais As String)
@@ -563,6 +568,7 @@ Partial Public Class ucAlmacen
         Else
             MsgBox("No existe el registro solicitado.", MsgBoxStyle.Critical, "ERROR AL OBTENER INFORMACION")
         End If
+        rsAlmacen.Close()
     End Sub
     Private Sub VerificaTipoDePersonaSAT()
         Dim Resultado As String
@@ -579,6 +585,8 @@ Partial Public Class ucAlmacen
             ElseIf Resultado.Trim.Length = 13 Then
                 lblPersonaFM.Text = "PERSONA FISICA"
                 lblPersonaFM.ForeColor = Color.Blue
+            Else
+                lblPersonaFM.Text = ""
             End If
         Else
             lblPersonaFM.Text = ""
