@@ -199,18 +199,18 @@ Public Class ucNaves
 
     End Sub
     ''' <summary>
-    ''' Loads page 1 first, then applies the permission flags from MostrarBotones to the three
-    ''' action buttons.
+    ''' Applies the permission flags from MostrarBotones to the three action buttons first, then
+    ''' loads page 1.
     ''' </summary>
     Private Sub ucNaves_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            tbPagina.Text = "1"
-
-            AccionTeclaInicio()
-
             btnNuevo.Enabled = pBotonNuevo
             btnModificar.Enabled = pBotonModifica
             btnBorrar.Enabled = pBotonBorra
+
+            tbPagina.Text = "1"
+
+            AccionTeclaInicio()
 
             tbBuscar.Text = ""
 
@@ -255,29 +255,28 @@ Public Class ucNaves
             Dim lAlmacenNombre As String = Nothing
             lAlmacen = pAlmacen
             lAlmacenNombre = pAlmacenNombre
-            If gRenglon >= 0 Then
 
-                Dim oFrmNaves As New frmNave
-                With oFrmNaves
-                    .UcNave1.BaseDeDatos = pBDD
-                    .UcNave1.Servidor = pSRV
-                    .UcNave1.Almacen = lAlmacen
-                    .UcNave1.AlmacenNombre = lAlmacenNombre
-                    .UcNave1.ProcesoDeOperacion = ModoDeOperacion.Agregar_Registro
-                    .UcNave1.NombreDeUsuario = Me.pNombreDeUsuario
-                    .UcNave1.InicializarControl()
-                    .StartPosition = FormStartPosition.CenterScreen
-                    .WindowState = FormWindowState.Normal
-                    .ShowDialog()
-                End With
-            End If
+            Dim oFrmNaves As New frmNave
+            With oFrmNaves
+                .UcNave1.BaseDeDatos = pBDD
+                .UcNave1.Servidor = pSRV
+                .UcNave1.Almacen = lAlmacen
+                .UcNave1.AlmacenNombre = lAlmacenNombre
+                .UcNave1.ProcesoDeOperacion = ModoDeOperacion.Agregar_Registro
+                .UcNave1.NombreDeUsuario = Me.pNombreDeUsuario
+                .UcNave1.InicializarControl()
+                .StartPosition = FormStartPosition.CenterScreen
+                .WindowState = FormWindowState.Normal
+                .ShowDialog()
+            End With
+            oFrmNaves.Dispose()
         End If
 
         AccionPaginaEspecifica()
     End Sub
     Private Sub ClickEnBotonModificar()
         Dim lRegistro As Integer = 0
-        If Me.dgvNaves.Rows.Count >= 0 Then
+        If Me.dgvNaves.Rows.Count > 0 Then
             If gRenglon >= 0 Then
                 ' The bay id is read from column index 1 of the selected row, which is the
                 ' position of IdNave in the field list built by ArmaCamposParaConsulta.
@@ -294,6 +293,7 @@ Public Class ucNaves
                     .WindowState = FormWindowState.Normal
                     .ShowDialog(Me)
                 End With
+                oFrmNaves.Dispose()
                 ' Reloads the current page so the edited values show in the grid.
                 AccionPaginaEspecifica()
             End If
@@ -305,7 +305,7 @@ Public Class ucNaves
     ''' </summary>
     Private Sub ClickEnBotonConsultar()
         Dim lRegistro As Integer = 0
-        If Me.dgvNaves.Rows.Count >= 0 Then
+        If Me.dgvNaves.Rows.Count > 0 Then
             If gRenglon >= 0 Then
                 lRegistro = CInt(Me.dgvNaves.Item(1, gRenglon).Value.ToString.Trim)
                 Dim oFrmNaves As New frmNave
@@ -320,6 +320,7 @@ Public Class ucNaves
                     .WindowState = FormWindowState.Normal
                     .ShowDialog(Me)
                 End With
+                oFrmNaves.Dispose()
                 AccionPaginaEspecifica()
             End If
         End If
@@ -345,6 +346,7 @@ Public Class ucNaves
                     .WindowState = FormWindowState.Normal
                     .ShowDialog(Me)
                 End With
+                oFrmNaves.Dispose()
             End If
         End If
         AccionPaginaEspecifica()
@@ -502,16 +504,17 @@ Public Class ucNaves
     End Sub
     ''' <summary>
     ''' Callers pass Object variables to these ByRef String parameters, and VB copies the results
-    ''' back into them. Numeric search text selects one exact IdNave: with warehouse 5 and "12"
+    ''' back into them. Integer search text selects one exact IdNave: with warehouse 5 and "12"
     ''' typed, the filter is " Almacen = 5 and IdNave = 12". Other text becomes a substring match on
-    ''' Descripcion with single quotes doubled, so "A'B" gives Like '%A''B%'. Empty text is not
-    ''' numeric and gives Like '%%', which lists the warehouse's bays whose description is not null.
+    ''' Descripcion with single quotes doubled, so "A'B" gives Like '%A''B%'. Empty text is not an
+    ''' integer and gives Like '%%', which lists the warehouse's bays whose description is not null.
     ''' Results are always ordered by IdNave.
     ''' </summary>
     Private Sub ArmaCamposParaConsulta(ByRef Campos As String, ByRef Condiciones As String, ByRef OrdenadoPor As String)
         Campos = "[Almacen],[IdNave],[Descripcion],[Ubicacion],[Activo]"
-        If IsNumeric(tbBuscar.Text) Then
-            Condiciones = " Almacen = " & pAlmacen.ToString.Trim & " and IdNave = " & tbBuscar.Text.Trim
+        Dim lIdNave As Integer = 0
+        If Integer.TryParse(tbBuscar.Text.Trim, lIdNave) Then
+            Condiciones = " Almacen = " & pAlmacen.ToString.Trim & " and IdNave = " & lIdNave.ToString
         Else
             Condiciones = " Almacen = " & pAlmacen.ToString.Trim & " And Descripcion Like '%" & tbBuscar.Text.Replace("'", "''") & "%'"
         End If

@@ -22,7 +22,8 @@ Public Class Prueba064NavesYZonas
 
     ''' <summary>
     ''' Naves: a bay typed with its location is saved in the session's warehouse and listed;
-    ''' Modificar brings it and saves it inactive; Borrar, confirmed, deletes it.
+    ''' Modificar brings it and saves it inactive; Borrar, confirmed, deletes it; a search then finds
+    ''' nothing, and Modificar and Consultar open nothing.
     ''' </summary>
     <Fact>
     Public Sub NavesDesdeElMenu()
@@ -61,6 +62,13 @@ Public Class Prueba064NavesYZonas
             Assert.Contains("El registro ha sido borrado", contestador.Mensajes.Last())
             Assert.Null(Fila())
             Assert.DoesNotContain(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(1).Value) = nave)
+
+            ' A search that finds nothing leaves Modificar and Consultar no bay to open.
+            Caja(lista, "tbBuscar").Text = descripcion
+            CType(Caja(lista, "btnBuscar"), Button).PerformClick()
+            CType(Caja(lista, "btnModificar"), Button).PerformClick()
+            CType(Caja(lista, "btnConsultar"), Button).PerformClick()
+            Assert.Equal(0, dgv.Rows.Count)
             mdi.Dispose()
         End Using
     End Sub
