@@ -190,7 +190,7 @@ Public Class ucZona
             'ha validado que el documento existe y que es del tipo que se va a consultar, para poder aprovecahar toda esta
             'rutina de click, que tambien se utiliza para otro proceso
 
-            If CDbl(tbIdZona.Text) > 0 Then
+            If IsNumeric(tbIdZona.Text) AndAlso CDbl(tbIdZona.Text) > 0 Then
                 ' With 7 in tbIdZona, zone 7 is requested; an empty reader shows the not-found
                 ' message and leaves the form as it was.
                 rsData = mdlDefinicionesGlobales.oMantAnaqueles.ConsultaDatosZona(pBaseDeDatos, pServidor, CInt(tbIdZona.Text))
