@@ -326,6 +326,7 @@ Public Class ucZonas
                     .ShowDialog()
 
                 End With
+                oFrmZ.Dispose()
 
             End If
 
@@ -369,6 +370,7 @@ Public Class ucZonas
                     AccionPaginaEspecifica()
 
                 End With
+                oFrmZ.Dispose()
 
             End If
 
@@ -406,6 +408,7 @@ Public Class ucZonas
 
                     AccionPaginaEspecifica()
                 End With
+                oFrmZ.Dispose()
 
             End If
 
@@ -442,6 +445,7 @@ Public Class ucZonas
                     .ShowDialog(Me)
 
                 End With
+                oFrmZ.Dispose()
 
             End If
 
