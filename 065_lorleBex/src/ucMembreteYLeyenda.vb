@@ -335,6 +335,7 @@ Public Class ucMembreteYLeyenda
             cmbCaja.DisplayMember = "Caja"
             cmbCaja.ValueMember = "Caja"
         End If
+        oDataReader.Close()
     End Sub
 #End Region
 #Region "--- RUTINAS PARA BUSCAR LOS DATOS DE UN MEMBRETE Y O LEYENDA SELECCIONADAS ---"
