@@ -281,8 +281,8 @@ Public Class ucDevolucionesProveedor
             lFechaHasta = dtpFechaHasta.Value
         End If
         If chbUsarFolios.Checked = True Then
-            lFolioDesde = tbFolioDesde.Text
-            lFolioHasta = tbFolioHasta.Text
+            If IsNumeric(tbFolioDesde.Text) Then lFolioDesde = tbFolioDesde.Text
+            If IsNumeric(tbFolioHasta.Text) Then lFolioHasta = tbFolioHasta.Text
         End If
         ' Worked example: warehouse 3, supplier 12, dates off, folios 100 to 150 give
         ' "AlmacenCompra = 3 And Proveedor = 12 And  IdDevolucionE >= 100 and IdDevolucionE <=
