@@ -410,11 +410,10 @@ Public Class ucAgregarDevolucionTP
             lFechaDesde = dtpFechaDesde.Value
             lFechaHasta = dtpFechaHasta.Value
         End If
-        ' The folio text is converted implicitly to Integer, so the boxes are expected to hold
-        ' digits whenever this box is checked.
+        ' A blank or non-numeric folio box leaves its bound at 0.
         If chbUsarFolios.Checked Then
-            lFolioDesde = tbFolioDesde.Text
-            lFolioHasta = tbFolioHasta.Text
+            If IsNumeric(tbFolioDesde.Text) Then lFolioDesde = tbFolioDesde.Text
+            If IsNumeric(tbFolioHasta.Text) Then lFolioHasta = tbFolioHasta.Text
         End If
 
         ' Built by concatenating numbers and formatted dates. With warehouse 3, supplier 12 and

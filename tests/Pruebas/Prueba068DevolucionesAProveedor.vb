@@ -239,7 +239,7 @@ Public Class Prueba068DevolucionesAProveedor
 
     ''' <summary>
     ''' Agregar: one piece of a line that cost 0.40 given back (a total under 0.50) is registered
-    ''' with its cost.
+    ''' with its cost. Folios ticked and their box cleared bound nothing, in Agregar and in the list.
     ''' </summary>
     <Fact>
     Public Sub UnaDevolucionDeCentavosSeRegistra()
@@ -252,6 +252,10 @@ Public Class Prueba068DevolucionesAProveedor
             CType(Caja(lista, "btnAgregar"), Button).PerformClick()
             Application.DoEvents()
             Dim agregar = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmAgregarDevolucionTP")
+            For Each pantalla As Control In {agregar, lista}
+                CType(Caja(pantalla, "chbUsarFolios"), CheckBox).Checked = True
+                Caja(pantalla, "tbFolioDesde").Text = ""
+            Next
             Caja(agregar, "tbProveedor").Text = "968"
             CType(Caja(agregar, "btnBuscar"), Button).PerformClick()
             Dim compras = CType(Caja(agregar, "dgvCompras"), DataGridView)
@@ -277,6 +281,9 @@ Public Class Prueba068DevolucionesAProveedor
             agregar.Close()
             Assert.Empty(errores)
             Assert.Empty(contestador.Mensajes)
+            Caja(lista, "tbProveedor").Text = "968"
+            CType(Caja(lista, "btnBuscar"), Button).PerformClick()
+            Assert.Contains(CType(Caja(lista, "dgvDevoluciones"), DataGridView).Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(2).Value) = compra)
             mdi.Dispose()
         End Using
         Assert.Equal("1.00 0.40", CStr(Consulta("SELECT GROUP_CONCAT(FORMAT(Cantidad, 2), ' ', FORMAT(CostoMN, 2)) FROM AVI014DEVD WHERE IdCompraEO = @v0", compra)(0)))
