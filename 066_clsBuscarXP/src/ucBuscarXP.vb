@@ -268,6 +268,7 @@ Public Class ucBuscarXP
         ' throws.
         dgvProductos.DataSource = Nothing
         dgvProductos.Rows.Clear()
+        tbProducto.Text = ""
 
         Dim Datos As OleDbDataReader = Nothing
         Try
