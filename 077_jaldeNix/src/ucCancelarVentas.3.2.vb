@@ -239,10 +239,11 @@ Partial Public Class ucCancelarVentas
             NombreDelCliente = Cliente_dr("Nombre").ToString.Trim
             tbPersonaFoM.Text = Cliente_dr("PersonaFisicaOMoral").ToString.Trim
             tbRFC.Text = Cliente_dr("RFC").ToString.Trim
-            tbRegimen.Text = Cliente_dr("ClaveRegimenFiscal")
+            tbRegimen.Text = Cliente_dr("ClaveRegimenFiscal").ToString
         Else
             MsgBox("No se ha encontrado el registro del cliente especificado.", vbExclamation + vbOKOnly, "PROVEEDOR")
         End If
+        Cliente_dr.Close()
 
         Return NombreDelCliente
 
@@ -319,6 +320,7 @@ Partial Public Class ucCancelarVentas
         fCliente.StartPosition = FormStartPosition.CenterScreen
         fCliente.Tag = Me.Tag
         fCliente.ShowDialog(Me)
+        fCliente.Dispose()
 
     End Sub
     Private Sub ConsultarFactura()
@@ -508,6 +510,7 @@ Partial Public Class ucCancelarVentas
             End If
 
         End If
+        Cajas_dr.Close()
 
     End Sub
     ''' <summary>
@@ -633,11 +636,12 @@ Partial Public Class ucCancelarVentas
             .UcProducto1.NombreDeUsuario = pUsuario.Trim
             .UcProducto1.InicializarControl()
             .UcProducto1.IdCompraD = IdCompraD
-            .UcProducto1.Producto = Producto.Trim
+            If Producto IsNot Nothing Then .UcProducto1.Producto = Producto.Trim
             .StartPosition = FormStartPosition.CenterScreen
             .WindowState = FormWindowState.Normal
             .ShowDialog(Me)
         End With
+        FrmProductos.Dispose()
 
     End Sub
     ''' <summary>
