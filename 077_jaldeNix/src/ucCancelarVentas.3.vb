@@ -863,11 +863,12 @@ Partial Public Class ucCancelarVentas
             .UcProducto1.NombreDeUsuario = pUsuario.Trim
             .UcProducto1.InicializarControl()
             .UcProducto1.IdCompraD = IdCompraD
-            .UcProducto1.Producto = Producto.Trim
+            If Producto IsNot Nothing Then .UcProducto1.Producto = Producto.Trim
             .StartPosition = FormStartPosition.CenterScreen
             .WindowState = FormWindowState.Normal
             .ShowDialog(Me)
         End With
+        FrmProductos.Dispose()
 
     End Sub
     ''' <summary>
