@@ -194,6 +194,7 @@ Public Class frmWImpuestosJALRENOR
                         CodigoIR = ArrPorIR(I)
                         ' Each call gets the purchase header and detail ids, the list number I +
                         ' 1, the letter "R" and the code.
+                        If lec IsNot Nothing Then lec.Close()
                         lec = oMantImpuestos.RegrabarImpuestosPorLDP(BDD, SVR, IdCompraE, IdCompraD, Lista, I + 1, "R", CodigoIR)
 
                         If lec.HasRows Then
@@ -221,6 +222,7 @@ Public Class frmWImpuestosJALRENOR
                         CodigoIT = ArrPorIT(I)
                         ' The letter "T" marks a transferred code. Index 0 of ArrPorIT is list 1,
                         ' as in the withheld array.
+                        If lec IsNot Nothing Then lec.Close()
                         lec = oMantImpuestos.RegrabarImpuestosPorLDP(BDD, SVR, IdCompraE, IdCompraD, Lista, I + 1, "T", CodigoIT)
 
                         If lec.HasRows Then
@@ -240,6 +242,7 @@ Public Class frmWImpuestosJALRENOR
             Next
         End If
 
+        If lec IsNot Nothing Then lec.Close()
         ' Always 0, because NumeroFilas is set only where it is declared.
         Return NumeroFilas
     End Function
