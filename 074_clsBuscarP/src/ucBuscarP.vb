@@ -429,7 +429,6 @@ Public Class ucBuscarP
         Try
             Me.Cursor = Cursors.WaitCursor
             Me.Refresh()
-            Task.Run(Sub()
                          Me.Invoke(New VoidCallback(Sub()
                                                         Reader = oMantProductos.BuscarProductosCondicionado(pBaseDeDatos, pServidor, pAlmacen, pProveedor, CategoryFilter, TextFilter)
                                                         If Reader.HasRows Then
@@ -450,10 +449,12 @@ Public Class ucBuscarP
                                                         End If
                                                         Me.Cursor = Cursors.Default
                                                     End Sub))
-                     End Sub)
 
         Catch
+            Me.Cursor = Cursors.Default
             MsgBox("No se pudieron obtener los registros. Error >" & Err.Description & "<", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "ERROR DE LECTURA")
+        Finally
+            If Reader IsNot Nothing Then Reader.Close()
         End Try
     End Sub
 
@@ -523,7 +524,7 @@ Public Class ucBuscarP
             Me.chbMarca.CheckState = CheckState.Checked
             Me.chbMarca.Enabled = True
             Try
-                Me.cmbMarcas.Text = cMarca
+                Me.cmbMarcas.SelectedValue = CInt(cMarca)
             Catch ex As Exception
                 Me.cmbMarcas.Text = ""
             End Try
@@ -535,12 +536,15 @@ Public Class ucBuscarP
             Me.chbDepartamento.CheckState = CheckState.Checked
             Me.cmbDepartamentos.Enabled = True
             Try
-                Me.cmbDepartamentos.Text = cDepartamento
+                Me.cmbDepartamentos.SelectedIndex = -1
+                pCargando = False
+                Me.cmbDepartamentos.SelectedValue = CInt(cDepartamento)
+                pCargando = True
                 If Len(cFamilia.Trim) > 0 Then
                     Me.chbFamilia.CheckState = CheckState.Checked
                     Me.cmbFamilias.Enabled = True
                     Try
-                        Me.cmbFamilias.Text = cFamilia
+                        Me.cmbFamilias.SelectedValue = CInt(cFamilia)
                     Catch ex As Exception
                         Me.cmbFamilias.Text = ""
                     End Try

@@ -409,7 +409,7 @@ Public Class Prueba056Caja
 
     ''' <summary>
     ''' F2 on the till opens the product search (074): the product found by its description typed
-    ''' and accepted is taken into the sale.
+    ''' and accepted is taken into the sale; the search opens again with that text.
     ''' </summary>
     <Fact>
     Public Sub UnProductoBuscadoConF2PasaALaVenta()
@@ -430,6 +430,14 @@ Public Class Prueba056Caja
                     CType(Caja(uc, "btnF2"), Button).PerformClick()
                     Application.DoEvents()
                     Assert.Equal(a, CStr(CType(Caja(uc, "dgvCaja"), DataGridView).Rows(0).Cells(1).Value))
+                    ' The search opens again with the text of the last one that found products.
+                    Dim cadena As String = Nothing
+                    CuandoAbra("frmBuscarProducto", Sub(d)
+                                                        cadena = Caja(d, "tbCadena").Text
+                                                        Teclear(d, Nothing, ChrW(27))
+                                                    End Sub)
+                    CType(Caja(uc, "btnF2"), Button).PerformClick()
+                    Assert.Equal("PRODUCTO " & a, cadena)
                 End Sub, capturar:=False)
         End Using
     End Sub
