@@ -68,7 +68,7 @@ Public Class ucTecladoNumerico
                 SendKeys.Send("{ENTER}")
             Case Else
                 If CampoDestino.SelectedText.Length > 0 Then
-                    CampoDestino.Text = CType(sender, Button).Text
+                    CampoDestino.SelectedText = CType(sender, Button).Text
                 Else
                     CampoDestino.Text &= CType(sender, Button).Text
                 End If
