@@ -73,6 +73,7 @@ Module mdlProcesosGlobales
     End With
     ' ShowDialog blocks until the user closes the lookup; nothing is read back from it.
     ofrmConsultarExistencias.ShowDialog()
+    ofrmConsultarExistencias.Dispose()
   End Sub
   ''' <summary>
   ''' Lets the user pick a customer in the search dialog, then loads that customer's details into
@@ -362,6 +363,7 @@ Module mdlProcesosGlobales
         .Cliente = tbCliente.Text
       End With
       .ShowDialog()
+      .Dispose()
     End With
   End Sub
   ''' <summary>
@@ -498,7 +500,7 @@ Module mdlProcesosGlobales
   End Sub
   ''' <summary>
   ''' Point-of-sale variant. It resets the line id, product, description, quantity, the unit, final
-  ''' and global prices in the selected currency, the currency and the exchange rate.
+  ''' and global prices in the selected currency and MN, the currency and the exchange rate.
   ''' </summary>
   Public Sub LimpiarCamposDeCapturaPorProductoPOS(ByRef cIdPOSD As Integer, ByRef cProducto As String, ByRef cDescripcion As String, ByRef cCantidad As Decimal, ByRef cPrecioPorUnidad As Decimal, ByRef cPrecioPorUnidadMN As Decimal, ByRef cPrecioFinal As Decimal, ByRef cPrecioFinalMN As Decimal, ByRef cPrecioGlobal As Decimal, ByRef cPrecioGlobalMN As Decimal, ByRef cMoneda As String, ByRef cTipoCambio As Decimal)
     cIdPOSD = 0
@@ -506,8 +508,11 @@ Module mdlProcesosGlobales
     cDescripcion = ""
     cCantidad = 0
     cPrecioPorUnidad = 0
+    cPrecioPorUnidadMN = 0
     cPrecioFinal = 0
+    cPrecioFinalMN = 0
     cPrecioGlobal = 0
+    cPrecioGlobalMN = 0
     cMoneda = ""
     cTipoCambio = 0
   End Sub
@@ -784,7 +789,7 @@ Module mdlProcesosGlobales
       cTotalMN = tbTotalAPagarMN.Text
     End If
     If IsNumeric(tbPuntosXVentaMN.Text) Then
-      cPuntos = tbPuntosXVentaMN.Text
+      cPuntosMN = tbPuntosXVentaMN.Text
     End If
 
     cDescuento -= ImporteDescontado
@@ -807,7 +812,7 @@ Module mdlProcesosGlobales
     End If
     cTotalMN -= PrecioGlobalMN
     cSubTotalMN = cTotalMN - cImpuestosMN
-    cPuntosMN -= cPuntos
+    cPuntosMN -= ValorEnPuntos
 
     tbSubTotal.Text = Format(cSubTotal, "###,###,###,##0.00####")
     tbDescuento.Text = Format(cDescuento, "###,###,###,##0.00####")
@@ -1266,8 +1271,8 @@ Module mdlProcesosGlobales
             cPorcentajeImpto = Impuestos("Porcentaje")
           End If
           If cTipoImpuesto = "R" Then
-            ImpRetPU += Impuestos("Impuesto fijo")
-            ImpRetPUMN += Impuestos("Impuesto fijo")
+            cImpRetPU += Impuestos("Impuesto fijo")
+            cImpRetPUMN += Impuestos("Impuesto fijo")
           ElseIf cTipoImpuesto = "T" Then
             ' Transferred tax is treated as included in the final price and extracted from it.
             ' Example: final 116 with ValorMaximo 16 gives 116 - 116/1.16 = 16 per unit; quantity
