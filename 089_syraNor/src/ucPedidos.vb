@@ -150,6 +150,7 @@ Public Class ucPedidos
         ofrmPedido.Text = "PEDIDOS  USUARIO:[" & pUsuario.ToUpper.Trim & "] FECHA DE OPERACION.[" & Format(pFechaDeOperacion, "yyyy-MM-dd") & "]"
         ofrmPedido.WindowState = FormWindowState.Maximized
         ofrmPedido.ShowDialog()
+        ofrmPedido.Dispose()
         ofrmPedido = Nothing
         AccionTeclaInicio()
     End Sub
@@ -186,6 +187,7 @@ Public Class ucPedidos
                 ofrmPedido.Text = "PEDIDOS  USUARIO:[" & pUsuario.ToUpper.Trim & "] FECHA DE OPERACION.[" & Format(pFechaDeOperacion, "yyyy-MM-dd") & "]"
                 ofrmPedido.WindowState = FormWindowState.Maximized
                 ofrmPedido.ShowDialog()
+                ofrmPedido.Dispose()
                 ofrmPedido = Nothing
                 ' AccionPaginaEspecifica reloads the page number still in tbPagina, so the user
                 ' stays on the same page after editing.
@@ -263,6 +265,7 @@ Public Class ucPedidos
         ofrmPedido.Text = "PEDIDOS  USUARIO:[" & pUsuario.ToUpper.Trim & "] FECHA DE OPERACION.[" & Format(pFechaDeOperacion, "yyyy-MM-dd") & "]"
         ofrmPedido.WindowState = FormWindowState.Maximized
         ofrmPedido.ShowDialog()
+        ofrmPedido.Dispose()
         ofrmPedido = Nothing
         ' The current page is reloaded after the dialog closes so the list reflects what the
         ' window did.
