@@ -498,6 +498,7 @@ Public Class ucPedidos
             .WindowState = FormWindowState.Normal
             .Tag = Me.Tag
             .ShowDialog(Me)
+            .Dispose()
 
         End With
     End Sub
@@ -525,6 +526,7 @@ Public Class ucPedidos
             .WindowState = FormWindowState.Normal
             .Tag = Me.Tag
             .ShowDialog(Me)
+            .Dispose()
 
         End With
     End Sub
