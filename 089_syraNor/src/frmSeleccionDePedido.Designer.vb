@@ -43,6 +43,7 @@ Partial Class frmSeleccionDePedido
         Me.ClientSize = New System.Drawing.Size(473, 172)
         Me.Controls.Add(Me.UcSeleccionDePedido1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmSeleccionDePedido"
