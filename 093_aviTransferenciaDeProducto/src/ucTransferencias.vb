@@ -348,7 +348,10 @@ Public Class ucTransferencias
         Dim NombreProveedor As String = ""
 
         ' Works on the row held in gRenglon rather than a clicked cell. A value of -1 or a stale
-        ' index raises an error from dgvRegistros.Item.
+        ' index opens nothing.
+        If gRenglon < 0 OrElse gRenglon >= dgvRegistros.Rows.Count Then
+            Exit Sub
+        End If
         If IsNumeric(dgvRegistros.Item(dgr_Proveedor, gRenglon).Value) Then
             Proveedor = dgvRegistros.Item(dgr_Proveedor, gRenglon).Value
         Else
@@ -463,8 +466,8 @@ Public Class ucTransferencias
         fechaDesde = GetSetting("AVI7", "TRANS", "FD", Nothing)
         fechaHasta = GetSetting("AVI7", "TRANS", "FH", Nothing)
 
-        ' Any failure here is swallowed, including a date that can't be converted or a query
-        ' error. The remaining steps, including the button states, are then skipped silently.
+        ' Any failure here, including a date that can't be converted or a query error, is shown
+        ' in a message. The remaining steps, including the button states, are then skipped.
         Try
             ' A saved value other than T, E or R leaves every radio button unchecked.
             ' ArmaCamposParaConsulta then adds no document-type condition.
@@ -495,6 +498,7 @@ Public Class ucTransferencias
             btnModificar.Enabled = False
             btnBorrar.Enabled = False
         Catch ex As Exception
+            MsgBox(ex.Message, vbOKOnly + vbCritical, "ERROR")
         End Try
 
     End Sub
@@ -600,9 +604,9 @@ Public Class ucTransferencias
         OrdenadoPor = "[IdCompraE]"
     End Sub
     ''' <summary>
-    ''' Hides the loaded rows whose column 1, the TDD code, does not contain the search text. Cells
-    ''' that hold no string throw inside the Try and keep their current visibility. Empty text shows
-    ''' every row again.
+    ''' Hides the loaded rows whose provider name or IdCompraE does not contain the search text. Cells
+    ''' that cannot be read as text throw inside the Try and keep their current visibility. Empty text
+    ''' shows every row again.
     ''' </summary>
     Private Sub FiltrarGrid()
         If tbBuscar.Text.Trim > "" Then
@@ -612,7 +616,7 @@ Public Class ucTransferencias
                 Try
                     ' The search box is upper case, so this match is against upper-case search
                     ' text and is case-sensitive.
-                    If dgvRegistros.Item(1, i).Value.Contains(tbBuscar.Text.Trim) Then
+                    If CStr(dgvRegistros.Item(dgr_AlmacenProveedor, i).Value).Contains(tbBuscar.Text.Trim) OrElse CStr(dgvRegistros.Item(dgr_IdCompraE, i).Value).Contains(tbBuscar.Text.Trim) Then
                         dgvRegistros.Rows(i).Visible = True
                     Else
                         ' The current cell is cleared first because DataGridView refuses to hide
@@ -635,7 +639,7 @@ Public Class ucTransferencias
     End Sub
     ''' <summary>
     ''' Reloads whatever page number tbPagina shows, which keeps the grid on the same page after a
-    ''' child form closes. Unlike AccionTeclaInicio, it does not recolour the rows.
+    ''' child form closes. Like AccionTeclaInicio, it recolours the rows.
     ''' </summary>
     Private Sub AccionPaginaEspecifica()
         Me.Cursor = Cursors.WaitCursor
@@ -658,6 +662,7 @@ Public Class ucTransferencias
         ' The grid is filled by ProcesarCatalogo. intUltimaPag starts at 0, and the page boxes are
         ' rewritten from both variables after the call.
         Call oAccBDD.ProcesarCatalogo(pSRV, pBDD, pTabla, wCampos, wCondiciones, wOrdenadoPor, dgvRegistros, dgr_Columnas, intPagina, lTamañoDePagina, intUltimaPag)
+        ColoreaRenglones()
 
 
         tbPagina.Text = intPagina
@@ -666,7 +671,7 @@ Public Class ucTransferencias
         System.Windows.Forms.Application.DoEvents()
     End Sub
     ''' <summary>
-    ''' Loads page 1 with the current filters. It is the only page loader that colours rows by
+    ''' Loads page 1 with the current filters. Like the other page loaders, it colours rows by
     ''' status.
     ''' </summary>
     Private Sub AccionTeclaInicio()
@@ -714,6 +719,7 @@ Public Class ucTransferencias
         Call ArmaCamposParaConsulta(wCampos, wCondiciones, wOrdenadoPor)
         'CONSULTAR EN BASE DE DATOS FILTRANDO O BUSCANDO TEXTO EN CAMPOS
         Call oAccBDD.ProcesarCatalogo(pSRV, pBDD, pTabla, wCampos, wCondiciones, wOrdenadoPor, dgvRegistros, dgr_Columnas, intPagina, lTamañoDePagina, intUltimaPag)
+        ColoreaRenglones()
 
         tbPagina.Text = intPagina
         tbPaginas.Text = intUltimaPag
@@ -744,6 +750,7 @@ Public Class ucTransferencias
         Call ArmaCamposParaConsulta(wCampos, wCondiciones, wOrdenadoPor)
         'CONSULTAR EN BASE DE DATOS FILTRANDO O BUSCANDO TEXTO EN CAMPOS
         Call oAccBDD.ProcesarCatalogo(pSRV, pBDD, pTabla, wCampos, wCondiciones, wOrdenadoPor, dgvRegistros, dgr_Columnas, intPagina, lTamañoDePagina, intUltimaPag)
+        ColoreaRenglones()
 
         tbPagina.Text = intPagina
         tbPaginas.Text = intUltimaPag
@@ -777,6 +784,7 @@ Public Class ucTransferencias
         Call ArmaCamposParaConsulta(wCampos, wCondiciones, wOrdenadoPor)
         'CONSULTAR EN BASE DE DATOS FILTRANDO O BUSCANDO TEXTO EN CAMPOS
         Call oAccBDD.ProcesarCatalogo(pSRV, pBDD, pTabla, wCampos, wCondiciones, wOrdenadoPor, dgvRegistros, dgr_Columnas, intPagina, lTamañoDePagina, intUltimaPag)
+        ColoreaRenglones()
 
         tbPagina.Text = intPagina
         tbPaginas.Text = intUltimaPag
@@ -867,6 +875,7 @@ Public Class ucTransferencias
                     frmWTransferenciaMBC.Tag = Me.Tag
                     'Fin tema oscuro
                     frmWTransferenciaMBC.ShowDialog(Me)
+                    frmWTransferenciaMBC.Dispose()
 
                     '>>REFRESCA EL GRID SIN MOVER EL FOCO
                     AccionPaginaEspecifica()
@@ -900,6 +909,7 @@ Public Class ucTransferencias
                 frmWTransferenciaMBC.Tag = Me.Tag
                 'Fin tema oscuro
                 frmWTransferenciaMBC.ShowDialog(Me)
+                frmWTransferenciaMBC.Dispose()
 
                 '>>REFRESCA EL GRID SIN MOVER EL FOCO
                 AccionPaginaEspecifica()
@@ -932,6 +942,7 @@ Public Class ucTransferencias
                 frmWTransferenciaMBC.Tag = Me.Tag
                 'Fin tema oscuro
                 frmWTransferenciaMBC.ShowDialog(Me)
+                frmWTransferenciaMBC.Dispose()
 
                 '>>REFRESCA EL GRID SIN MOVER EL FOCO
                 AccionPaginaEspecifica()
@@ -965,6 +976,7 @@ Public Class ucTransferencias
         frmIngresoTransferencia.UcIngresarCompra1.InicializarControl()
         frmIngresoTransferencia.WindowState = FormWindowState.Maximized
         frmIngresoTransferencia.ShowDialog(Me)
+        frmIngresoTransferencia.Dispose()
         frmIngresoTransferencia = Nothing
     End Sub
 

@@ -542,6 +542,11 @@ Public Class PruebaExistencias
             Assert.StartsWith("Productos con información completa", contestador.Mensajes(2))
             Assert.StartsWith("Proceso Terminado", contestador.Mensajes(3))
             Assert.Equal({"PUE", "01", "I"}, Prueba046Catalogos.Consulta("SELECT MetodoDePago, FormaDePago, Situacion FROM AVI014COM WHERE IdCompraE = @v", entrada.Cells(0).Value).Select(Function(v) v.ToString()))
+            ' A search that lists nothing: Ingresar opens nothing.
+            Prueba046Catalogos.Caja(lista, "tbBuscar").Text = "999999999"
+            CType(Prueba046Catalogos.Caja(lista, "btnBuscar"), Button).PerformClick()
+            CType(Prueba046Catalogos.Caja(lista, "btnIngresarTransferencia"), Button).PerformClick()
+            Assert.Equal(0, rejilla.Rows.Count)
             mdi.Dispose()
         End Using
     End Sub
