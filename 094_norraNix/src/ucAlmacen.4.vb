@@ -50,6 +50,7 @@ Partial Public Class ucAlmacen
             .Almacen = tbAlmacen.Text
             .ShowDialog(Me)
         End With
+        wfrm.Dispose()
         ' The accounts are reloaded however the dialog was closed, so changes made there appear at
         ' once.
         CargarCuentasFinancieras()
@@ -165,6 +166,7 @@ Partial Public Class ucAlmacen
         Dim wArchivoKey As String = ofd.SafeFileName.Trim
         If wPosicionPunto = 0 Then
             MsgBox("El archivo debe ser de tipos .key.", vbCritical, "TIPO DE ARCHIVO NO VALIDO")
+            Exit Sub
         End If
         wClave = InputBox("Especifique la contraseña de desencriptacion del archivo .key" & vbCrLf & vbCrLf & "ESTE PROCESO SE EJECUTA SOLO UNA VEZ POR ARCHIVO .KEY" & vbCrLf & "LA CONTRASEÑA NO SERÁ REGISTRADA EN EL SISTEMA.", "CONTRASEÑA DE APERTURA", "")
         If Len(Trim(wClave)) = 0 Then
@@ -271,7 +273,7 @@ Partial Public Class ucAlmacen
             .Filter = "CER (*.cer)|*.cer|Todos los archivos (*.*)|*.*"
             .FilterIndex = 1
             .InitialDirectory = "C:\"
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         ' This keeps the folder part with its trailing backslash. For example, "C:\sat\abc.cer"
@@ -333,12 +335,16 @@ Partial Public Class ucAlmacen
         wNombreArchivoCer = ofd.SafeFileName.Trim
         If wPosicionPunto = 0 Then
             MsgBox("El archivo debe ser de tipos .cer.", vbCritical, "TIPO DE ARCHIVO NO VALIDO")
+            Exit Sub
         End If
 
         Dim wArchivoCompleto As String = IO.Path.Combine(wBaseArchivo.Trim, wNombreArchivoCer.Trim)
         IO.File.Copy(IO.Path.Combine(wBaseArchivo.Trim, wNombreArchivoCer.Trim), IO.Path.Combine(tbRutaUtilerias.Text, wNombreArchivoCer.Trim), True)
-        ' Unlike the key batch, this one is written only when it is absent. An existing
-        ' GenArchivoCER.bat is run as it stands.
+        ' Like the key batch, an existing GenArchivoCER.bat is removed first, so the batch
+        ' holds the current folder and file names.
+        If IO.File.Exists(IO.Path.Combine(tbRutaUtilerias.Text.Trim, "GenArchivoCER.bat")) Then
+            Kill(IO.Path.Combine(tbRutaUtilerias.Text.Trim, "GenArchivoCER.bat"))
+        End If
         If Not IO.File.Exists(IO.Path.Combine(tbRutaUtilerias.Text.Trim, "GenArchivoCER.bat")) Then
             oProcGenerales.AbrirArchivoDeTextoEscritura(objStreamWriter, IO.Path.Combine(tbRutaUtilerias.Text.Trim, "GenArchivoCER.bat"))
             oProcGenerales.EscribirLineaDeTexto(objStreamWriter, "@echo off")
