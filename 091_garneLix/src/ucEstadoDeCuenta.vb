@@ -411,12 +411,17 @@ Public Class ucEstadoDeCuenta
     End Sub
 
     ''' <summary>
-    ''' Colours are re-derived from each row's hidden Letra cell after a sort. A row with letter A,
-    ''' B or C that was yellow gets its kind colour back, but its ColorO cell and the Panel2 sums
-    ''' are not touched.
+    ''' Colours are re-derived from each row's hidden Letra cell after a sort. A row whose ColorO
+    ''' cell still holds a saved colour is turned yellow again, so it stays selected and the Panel2
+    ''' sums are not touched.
     ''' </summary>
     Private Sub dgvDetalle_Sorted(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvDetalle.Sorted
         ColoreaRenglonesGridEstadoDeCuenta()
+        For r As Integer = 0 To dgvDetalle.Rows.Count - 1
+            If dgvDetalle(ec_ColorO, r).Value <> "" Then
+                dgvDetalle.Rows(r).DefaultCellStyle.BackColor = Color.Yellow
+            End If
+        Next
     End Sub
 
     Private Sub HabilitarCampos(ByVal Habilitar As Boolean)
