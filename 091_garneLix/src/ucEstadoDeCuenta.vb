@@ -487,10 +487,11 @@ Public Class ucEstadoDeCuenta
 
     ''' <summary>
     ''' Sets the customer boxes and button state from the properties, then reads the statement rows
-    ''' for pCliente. Each row is added to dgvDetalle and summed into the yellow header boxes. Rows
-    ''' are added to whatever the grid already holds; only LimpiarCampos clears it.
+    ''' for pCliente. Each row is added to dgvDetalle and summed into the yellow header boxes, after
+    ''' LimpiarCampos has emptied the grid, so each call shows only this customer's statement.
     ''' </summary>
     Public Sub ProcesoCliente()
+        LimpiarCampos()
 
         If pProcesoDirecto Then
             btnCliente.Enabled = False
@@ -529,7 +530,8 @@ Public Class ucEstadoDeCuenta
 
 
         ds = oEDC.DSEstadoDeCuentaPorCliente(pBaseDeDatos, pServidor, pCliente)
-        ' An empty "EDC" table leaves the grid, header boxes and column formats as they were.
+        ' An empty "EDC" table leaves the grid empty, the header boxes at zero and the column
+        ' formats as they were.
         If ds.Tables("EDC").Rows.Count > 0 Then
             For Each Ren In ds.Tables("EDC").Rows
                 ' Dim values(22) declares bounds 0 to 22, one slot more than the 22 columns. Slot
@@ -704,11 +706,12 @@ Public Class ucEstadoDeCuenta
         uscVenta.ShowInformation = True
 
         nVenta.ShowDialog()
+        nVenta.Dispose()
     End Sub
 
     ''' <summary>
     ''' Reloads the statement for the customer typed in tbCliente (or the current pCliente) through
-    ''' ProcesoCliente, adding its rows to those already in the grid.
+    ''' ProcesoCliente, in place of the rows already in the grid.
     ''' </summary>
     Private Sub btnProcesar_Click(sender As Object, e As EventArgs) Handles btnProcesar.Click
         If IsNumeric(tbCliente.Text) Then pCliente = tbCliente.Text

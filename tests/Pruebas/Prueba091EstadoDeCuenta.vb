@@ -82,6 +82,18 @@ Public Class Prueba091EstadoDeCuenta
             Assert.StartsWith($"A|{primera}|", impreso(0))
             Assert.Empty(contestador.Mensajes)
 
+            ' Procesar again shows the statement once; the sale double-clicked into the sums leaves
+            ' them at a second double-click, also after the grid is sorted.
+            CType(Prueba046Catalogos.Caja(pantalla, "btnProcesar"), Button).PerformClick()
+            Assert.Equal(5, rejilla.Rows.Count)
+            Dim DobleClic = Sub() GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla,
+                                {New DataGridViewCellEventArgs(3, rejilla.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "A" AndAlso CInt(r.Cells(1).Value) = primera).Index)})
+            DobleClic()
+            Assert.Equal("1,000.00", Prueba046Catalogos.Caja(pantalla, "tbSCredito").Text)
+            rejilla.Sort(rejilla.Columns(18), System.ComponentModel.ListSortDirection.Descending)
+            DobleClic()
+            Assert.Equal("0.00", Prueba046Catalogos.Caja(pantalla, "tbSCredito").Text)
+
             ' A customer with sales is kept: the catalogue's Borrar is refused with its message.
             Dim catalogo As Form = Prueba046Catalogos.Abrir(mdi, "TerCliCatalogo")
             Prueba046Catalogos.Caja(catalogo, "tbBuscar").Text = CStr(cliente)
