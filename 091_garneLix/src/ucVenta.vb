@@ -65,7 +65,7 @@ Public Class ucVenta
     Private pShow As Boolean = False
     ''' <summary>
     ''' Setting this to True loads the sale at once, and setting it to False does nothing. Each load
-    ''' appends rows without clearing dgvCaja, so setting True again shows every item twice.
+    ''' clears dgvCaja first, so setting True again shows every item once.
     ''' </summary>
     Public WriteOnly Property ShowInformation As Boolean
         Set(value As Boolean)
@@ -84,6 +84,7 @@ Public Class ucVenta
     Private Sub MuestraInformacion()
         Dim bPrimeraVez As Boolean = True
         Dim rsData As OleDbDataReader = Nothing
+        dgvCaja.Rows.Clear()
         Try
             rsData = oOpCaja.DatosVenta(pBaseDeDatos, pServidor, pIdVentaE)
             If rsData.HasRows Then
