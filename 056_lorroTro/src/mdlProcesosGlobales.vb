@@ -40,6 +40,7 @@ Partial Module mdlProcesosGlobales
     End With
     ' ShowDialog blocks until the user closes the lookup; nothing is read back from it.
     ofrmConsultarExistencias.ShowDialog()
+    ofrmConsultarExistencias.Dispose()
   End Sub
   ''' <summary>
   ''' Lets the user pick a customer in the search dialog, then loads that customer's details into
@@ -259,6 +260,7 @@ Partial Module mdlProcesosGlobales
         .Cliente = tbCliente.Text
       End With
       .ShowDialog()
+      .Dispose()
     End With
   End Sub
   ''' <summary>
@@ -488,7 +490,7 @@ Partial Module mdlProcesosGlobales
       cTotalMN = tbTotalAPagarMN.Text
     End If
     If IsNumeric(tbPuntosXVentaMN.Text) Then
-      cPuntos = tbPuntosXVentaMN.Text
+      cPuntosMN = tbPuntosXVentaMN.Text
     End If
 
     cDescuento -= ImporteDescontado
@@ -511,7 +513,7 @@ Partial Module mdlProcesosGlobales
     End If
     cTotalMN -= PrecioGlobalMN
     cSubTotalMN = cTotalMN - cImpuestosMN
-    cPuntosMN -= cPuntos
+    cPuntosMN -= ValorEnPuntos
 
     tbSubTotal.Text = Format(cSubTotal, "###,###,###,##0.00####")
     tbDescuento.Text = Format(cDescuento, "###,###,###,##0.00####")
@@ -628,7 +630,7 @@ Partial Module mdlProcesosGlobales
   End Function
   ''' <summary>
   ''' Point-of-sale variant. It resets the line id, product, description, quantity, the unit, final
-  ''' and global prices in the selected currency, the currency and the exchange rate.
+  ''' and global prices in the selected currency and MN, the currency and the exchange rate.
   ''' </summary>
   Public Sub LimpiarCamposDeCapturaPorProductoPOS(ByRef cIdPOSD As Integer, ByRef cProducto As String, ByRef cDescripcion As String, ByRef cCantidad As Decimal, ByRef cPrecioPorUnidad As Decimal, ByRef cPrecioPorUnidadMN As Decimal, ByRef cPrecioFinal As Decimal, ByRef cPrecioFinalMN As Decimal, ByRef cPrecioGlobal As Decimal, ByRef cPrecioGlobalMN As Decimal, ByRef cMoneda As String, ByRef cTipoCambio As Decimal)
     cIdPOSD = 0
@@ -636,8 +638,11 @@ Partial Module mdlProcesosGlobales
     cDescripcion = ""
     cCantidad = 0
     cPrecioPorUnidad = 0
+    cPrecioPorUnidadMN = 0
     cPrecioFinal = 0
+    cPrecioFinalMN = 0
     cPrecioGlobal = 0
+    cPrecioGlobalMN = 0
     cMoneda = ""
     cTipoCambio = 0
   End Sub
@@ -825,8 +830,10 @@ Partial Module mdlProcesosGlobales
                   frmAutorizaCambioDePrecio.StartPosition = FormStartPosition.CenterScreen
                   frmAutorizaCambioDePrecio.ShowDialog()
                   If IsNothing(frmAutorizaCambioDePrecio.Resultado) Or frmAutorizaCambioDePrecio.Resultado = "Denegado" Then
+                      frmAutorizaCambioDePrecio.Dispose()
                       Exit Sub
                   End If
+                  frmAutorizaCambioDePrecio.Dispose()
                   frmAutorizaCambioDePrecio = Nothing
               End If
               P1 = InStr(1, cboPrecio.Text, "[")
@@ -837,8 +844,8 @@ Partial Module mdlProcesosGlobales
               Dim L As Integer = InStr(1, cboPrecio.Text, "$")
               Dim S3 As Decimal = CDec(Trim(Mid(cboPrecio.Text, P1 + 1, P2 - P1 - 1)))
               Dim S4 As Decimal = CDec(Trim(Mid(cboPrecio.Text, L2 + 1, L5 - L2 - 1)))
-              Dim S5 As Decimal = CDec(Trim(Mid(cboPrecio.Text, P3 + 1, 15)))
-              Dim S6 As Decimal = CDec(Trim(Mid(cboPrecio.Text, L + 1, 15)))
+              Dim S5 As Decimal = CDec(Trim(Split(Trim(Mid(cboPrecio.Text, P3 + 1, 15)), " ")(0)))
+              Dim S6 As Decimal = CDec(Trim(Split(Trim(Mid(cboPrecio.Text, L + 1, 15)), " ")(0)))
 
               If S5 > 0 And S5 <= 9999999.99 Then
                   MuevePrecioPorUnidadAlGrid(ArrPrecios(3, ElementoCombo), cNumeroDeRenglon, dgvCaja, cPrecioPorUnidad)
