@@ -546,15 +546,15 @@ Partial Public Class ucCotizador
                     End If
                 Next
 
-                ' Chooses the starting item: the position from BuscarElProductoAsignado when
-                ' "Asignados" has rows, otherwise 0, the typed list number or
+                ' Chooses the starting item: the position from BuscarElProductoAsignado (0 for a
+                ' product it does not hold) when "Asignados" has rows, otherwise 0, the typed list number or
                 ' rPosicionDeListadePrecios; an index that does not fit the items throws, and the
                 ' Catch selects item 0.
                 Try
                     If IsNumeric(tbListaDePrecios.Text) = True Then
                         If dsInformacion.Tables.Contains("Asignados") = True Then
                             If dsInformacion.Tables("Asignados").Rows.Count > 0 Then
-                                cboPrecio.SelectedIndex = BuscarElProductoAsignado(dsInformacion, cProducto)
+                                cboPrecio.SelectedIndex = Math.Max(BuscarElProductoAsignado(dsInformacion, cProducto), 0)
                                 cboPrecio.Refresh()
                             Else
                                 cboPrecio.SelectedIndex = 0
