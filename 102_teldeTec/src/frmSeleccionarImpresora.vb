@@ -472,6 +472,7 @@ Public Class frmSeleccionarImpresora
 
         ' This reads pUsarBascula as loaded from the row. SelectedText writes into the edit
         ' portion of each combo and does not change SelectedIndex.
+        chbUsarBascula.Checked = pUsarBascula
         If UsarBascula Then
             cmbPuertos.SelectedText = pPuerto
             cmbBaudRate.SelectedText = pBaudRate
@@ -547,7 +548,8 @@ Public Class frmSeleccionarImpresora
             pDatos = cmbDatos.Text.Trim
             pParidad = cmbParidad.Text.Trim
             pHandshake = cmbHandshake.Text.Trim
-
+        Else
+            pUsarBascula = False
         End If
 
         ' UsarBascula, Puerto, BaudRate, Datos, Paridad and Handshake return the same fields
