@@ -118,7 +118,7 @@ Partial Public Class ucCXCobrar
             lRetorno = oDatos("Nombre").ToString.Trim
             tbPersonaFoM.Text = oDatos("PersonaFisicaOMoral").ToString.Trim
             tbRFC.Text = oDatos("RFC").ToString.Trim
-            tbRegimen.Text = oDatos("ClaveRegimenFiscal")
+            tbRegimen.Text = oDatos("ClaveRegimenFiscal").ToString
         Else
             'Mostrar el mensaje localizado con el producto, que el número de cliente no está dado de alta
             MsgBox("No se ha encontrado el registro del proveedor especificado.", MsgBoxStyle.Exclamation, "PROVEEDOR")

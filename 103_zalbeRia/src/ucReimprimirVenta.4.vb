@@ -270,7 +270,7 @@ Partial Public Class ucReimprimirVenta
             NombreDelCliente = dr("Nombre").ToString.Trim
             tbPersonaFoM.Text = dr("PersonaFisicaOMoral").ToString.Trim
             tbRFC.Text = dr("RFC").ToString.Trim
-            tbRegimen.Text = dr("ClaveRegimenFiscal")
+            tbRegimen.Text = dr("ClaveRegimenFiscal").ToString
         Else
             MsgBox("No se ha encontrado el registro del cliente especificado.", MsgBoxStyle.Exclamation, "PROVEEDOR")
         End If
