@@ -608,7 +608,7 @@ Partial Public Class ucArmaKits
 
     Private Sub btnBorraTodo_Click(sender As Object, e As EventArgs) Handles btnBorraTodo.Click
         ' vbDefaultButton2 makes No the default, so pressing Enter does not delete everything.
-        If MsgBox("Borrará todos los registros de productos que integran el kit. Desea continuar?", vbCritical + vbQuestion + vbDefaultButton2 + vbYesNo, "BORRAR TODO") = vbYes Then
+        If MsgBox("Borrará todos los registros de productos que integran el kit. Desea continuar?", vbCritical + vbDefaultButton2 + vbYesNo, "BORRAR TODO") = vbYes Then
             Call BorrarTodosLosRegistrosDeProductos()
         End If
     End Sub

@@ -194,7 +194,7 @@ Public Class ucCajas
             End If
 
             If dgvImpresoras.Columns(e.ColumnIndex).Name = "dgvQuitarImpresora" Then
-                If MsgBox("Se quitarán las impresoras asignadas. Desea continuar?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "QUITAR IMPRESORAS") = MsgBoxResult.Yes Then
+                If MsgBox("Se quitarán las impresoras asignadas. Desea continuar?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "QUITAR IMPRESORAS") = MsgBoxResult.Yes Then
                     DesasignarImpresora(e.RowIndex)
                 End If
 

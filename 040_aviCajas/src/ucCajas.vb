@@ -1260,7 +1260,7 @@ Fin_InicializarControl:
             End If
 
             If dgvImpresoras.Columns(e.ColumnIndex).Name = "dgvQuitarImpresora" Then
-                If MsgBox("Se quitarán las impresoras asignadas. Desea continuar?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "QUITAR IMPRESORAS") = MsgBoxResult.Yes Then
+                If MsgBox("Se quitarán las impresoras asignadas. Desea continuar?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "QUITAR IMPRESORAS") = MsgBoxResult.Yes Then
                     DesasignarImpresora(e.RowIndex)
                 End If
 

@@ -147,7 +147,7 @@ Public Class frmMotivo
 
                 ' vbDefaultButton2 makes No the default answer; No restores the row's colours, Yes
                 ' removes the row, which in turn lets btnAgregarUUID_Click add a different UUID.
-                If MsgBox("El UUID: [" & dgvUUIDRelacionados(dgv_UUID, e.RowIndex).Value & "] será borrado de la lista, desea continuar.?", vbYesNo + vbDefaultButton2 + vbCritical + vbQuestion, "BORRAR UUID") = MsgBoxResult.No Then
+                If MsgBox("El UUID: [" & dgvUUIDRelacionados(dgv_UUID, e.RowIndex).Value & "] será borrado de la lista, desea continuar.?", vbYesNo + vbDefaultButton2 + vbCritical, "BORRAR UUID") = MsgBoxResult.No Then
                     For ii = 0 To dgvUUIDRelacionados.Rows(e.RowIndex).Cells.Count - 1
                         dgvUUIDRelacionados(ii, e.RowIndex).Style.BackColor = Color.Empty
                         dgvUUIDRelacionados(ii, e.RowIndex).Style.ForeColor = Color.Black

@@ -315,7 +315,7 @@ Public Class ucNave
 
         If nCodigo > 0 Then
             ' DefaultButton2 makes No the default answer, so pressing Enter does not delete.
-            If MsgBox("Esta a punto de borrar el registro [" & nCodigo.ToString.Trim & "]. Desea continuar con la operacion.?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "BORRAR NAVE") = vbYes Then
+            If MsgBox("Esta a punto de borrar el registro [" & nCodigo.ToString.Trim & "]. Desea continuar con la operacion.?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, "BORRAR NAVE") = vbYes Then
                 rsData = oMantAnaqueles.BorrarDatosNave(pBaseDeDatos, pServidor, nCodigo)
                 If rsData.HasRows = True Then
                     rsData.Read()

@@ -384,7 +384,7 @@ Public Class ucZona
         bContinuar = False
         If iIdZona > 0 Then
             ' DefaultButton2 makes No the default, so pressing Enter does not delete.
-            If MsgBox("Esta a punto de borrar el registro [" & iIdZona.ToString.Trim & "]. Desea continuar con la operacion.?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "BORRAR ZONA") = VB.vbYes Then
+            If MsgBox("Esta a punto de borrar el registro [" & iIdZona.ToString.Trim & "]. Desea continuar con la operacion.?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "BORRAR ZONA") = VB.vbYes Then
                 bContinuar = True
             End If
         End If

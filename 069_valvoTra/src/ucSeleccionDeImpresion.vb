@@ -365,7 +365,7 @@ Public Class ucSeleccionDeImpresion
                     dgvUUIDRelacionados.Item(i, e.RowIndex).Style.ForeColor = Color.Yellow
                 Next
                 ' DefaultButton2 makes No the default answer, so pressing Enter keeps the UUID.
-                If MsgBox("El UUID: [" & dgvUUIDRelacionados.Item(2, e.RowIndex).Value & "] será borrado de la lista, desea continuar.?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "BORRAR UUID") = MsgBoxResult.No Then
+                If MsgBox("El UUID: [" & dgvUUIDRelacionados.Item(2, e.RowIndex).Value & "] será borrado de la lista, desea continuar.?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "BORRAR UUID") = MsgBoxResult.No Then
                     For i As Integer = 0 To dgvUUIDRelacionados.Rows(e.RowIndex).Cells.Count - 1
                         dgvUUIDRelacionados.Item(i, e.RowIndex).Style.BackColor = Color.Empty
                         dgvUUIDRelacionados.Item(i, e.RowIndex).Style.ForeColor = Color.Black

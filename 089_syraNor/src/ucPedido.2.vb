@@ -633,7 +633,7 @@ Public Class ucPedido
         ElseIf pProcesoDeOperacion = 4 Then
             ' The default button is No, so pressing Enter does not delete.
             If MsgBox("El registro del PEDIDO será borrado de la base de datos. Desea continuar..?",
-                  MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2,
+                  MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2,
                   "ELIMINAR REGISTRO") = MsgBoxResult.Yes Then
                 If BorrarPedido() Then
                     MsgBox("El registro ha sido eliminado correctamente.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "PROCESO TERMINADO")

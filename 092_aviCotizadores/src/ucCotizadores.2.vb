@@ -140,7 +140,7 @@ Public Class ucCotizadores
                 dgvImpresoras.AutoResizeColumns()
             ElseIf dgvImpresoras.Columns(e.ColumnIndex).Name = "dgvQuitarImpresora" Then
                 'Borramos laasignacion de impresora
-                Dim res As Integer = MsgBox("Se quitarán las impresoras asignadas. Desea continuar?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "QUITAR IMPRESORAS")
+                Dim res As Integer = MsgBox("Se quitarán las impresoras asignadas. Desea continuar?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, "QUITAR IMPRESORAS")
                 If res = MsgBoxResult.Yes Then
                     'se quitan las impresoras asignadas
                     DesasignarImpresora(e.RowIndex)

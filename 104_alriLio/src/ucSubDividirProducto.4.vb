@@ -552,7 +552,7 @@ Partial Public Class ucSubDividirProducto
 
         ElseIf pProcesoDeOperacion = 4 Then
             'borrar el documento
-            Select Case MsgBox("El registro de la REMISION/NOTA/FACTURA Numero [" + pIdCompraE.ToString.Trim + "] será borrado de la base de datos. Desea continuar..?", vbYesNo + vbCritical + vbDefaultButton2 + vbQuestion, "ELIMINAR REGISTRO")
+            Select Case MsgBox("El registro de la REMISION/NOTA/FACTURA Numero [" + pIdCompraE.ToString.Trim + "] será borrado de la base de datos. Desea continuar..?", vbYesNo + vbCritical + vbDefaultButton2, "ELIMINAR REGISTRO")
                 ' vbDefaultButton2 makes No the default answer. Only Yes deletes anything.
                 Case vbYes
                     'borrar el movimiento
