@@ -382,7 +382,7 @@ Public Class ucPoliticas
 
         '--- Condiciones / Filtro
         If IsNumeric(tbBuscar.Text.Trim) Then
-            Condiciones = "IdPoliticaE = " & tbBuscar.Text.Trim
+            Condiciones = "IdPoliticaE = " & CLng(tbBuscar.Text)
         Else
             ' Single quotes are doubled so the text stays inside the literal, for example AB'C
             ' becomes '%AB''C%'.

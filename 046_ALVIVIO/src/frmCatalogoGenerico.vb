@@ -502,7 +502,7 @@ Public Class frmCatalogoGenerico
                 ' becomes a substring match on the name. Searching 12 gives Almacen = 12, while
                 ' searching CENTRO gives Nombre like '%CENTRO%'.
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Almacen = " & tbBuscar.Text.Trim
+                    Condiciones = "Almacen = " & CLng(tbBuscar.Text)
                 Else
                     ' Single quotes are doubled so the text stays inside the SQL literal: O'BRIEN
                     ' becomes Nombre like '%O''BRIEN%'. Empty search text gives like '%%', which
@@ -527,7 +527,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Departamento],[Descripcion],[Observaciones],[Usuario],[Fecha de actualizacion]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Departamento = " & tbBuscar.Text.Trim
+                    Condiciones = "Departamento = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -540,7 +540,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Presentacion],[Descripcion],[Permite fracciones],[Permitir cambiar cantidad de producto],[Permitir cambiar importe del producto],[Permitir cambiar descripcion del producto],[Usuario],[Fecha de actualizacion]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Presentacion = " & tbBuscar.Text.Trim
+                    Condiciones = "Presentacion = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -553,7 +553,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Proveedor],[Nombre],[RFC],[RegimenFiscal],[PersonaFisicaOMoral],[Permite credito],[Ultima compra],[Calle],[NoExterior],[NoInterior],[Pais],[Movil],[Telefono1],[Telefono2],[Pagina Web],[eMail1],[eMail2]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Proveedor = " & tbBuscar.Text.Trim
+                    Condiciones = "Proveedor = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Nombre like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -566,7 +566,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Proveedor],[Empresa],[RFC],[Nombre],[Calle],[noExterior],[noInterior],[Pais],[NombrePais],[Estado],[NombreEstado],[Municipio],[NombreMunicipio],[Colonia],[Localidad],[CodigoPostal],[Referencia],[Pagina WEB],[eMail],[Telefono1],[Telefono2],[Fax],[Movil],[Condicion del credito],[Plazo del credito],[Periodo de tiempo],[DescripcionPDT],[Equivalencia en dias],[Ultima compra],[Banco],[NombreBanco],[Numero de cuenta],[Clabe bancaria],[Bitacora],[Activo],[Usuario],[Fecha de actualizacion]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Proveedor = " & tbBuscar.Text.Trim
+                    Condiciones = "Proveedor = " & CLng(tbBuscar.Text)
                 Else
                     ' The supplier view matches the text against both Empresa and Nombre. The OR
                     ' is wrapped in parentheses so it stays one condition if more is joined to it.
@@ -581,7 +581,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Cliente],[Nombre],[Calle],[noExterior],[noInterior],[RFC],[NombrePais],[NombreEstado],[NombreMunicipio],[NombreColonia],[NombreLocalidad],[CodigoPostal],[Referencia],[Telefono],[Movil],[e-mail1],[e-mail2],[Limite de credito],[Lista de precios asignada],[Activo],[UsoCFDI],[ClaveRegimenFiscal],[Usuario],[Fecha de actualizacion]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Cliente = " & tbBuscar.Text.Trim
+                    Condiciones = "Cliente = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Nombre like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -595,7 +595,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Marca],[Descripcion],[Usuario],[Fecha de actualizacion]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Marca = " & tbBuscar.Text.Trim
+                    Condiciones = "Marca = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -610,7 +610,7 @@ Public Class frmCatalogoGenerico
                 ' For price lists, non-numeric or empty text selects every list with Lista >= 0
                 ' instead of a text match, because there is no name column to search.
                 If IsNumeric(tbBuscar.Text) Then
-                    Condiciones = "Lista = " & tbBuscar.Text.Trim
+                    Condiciones = "Lista = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = " Lista >= 0 "
                 End If
@@ -641,7 +641,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Producto],LTRIM(RTRIM([Descripcion])) as Descripcion,[Marca],LTRIM(RTRIM([Descripcion de la marca])) as [Descripcion de la marca],[Departamento],LTRIM(RTRIM([Descripcion del departamento])) as [Descripcion del departamento],[Familia],LTRIM(RTRIM([Descripcion de la familia])) as [Descripcion de la familia]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Producto = " & tbBuscar.Text.Trim
+                    Condiciones = "Producto = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -662,7 +662,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Membrete],[Descripcion],[Usuario],[Fecha de actualizacion]"
 
                 If IsNumeric(tbBuscar.Text) Then
-                    Condiciones = "Membrete = " & tbBuscar.Text.Trim
+                    Condiciones = "Membrete = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -675,7 +675,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Leyenda],[Descripcion],[Usuario],[Fecha de actualizacion]"
 
                 If IsNumeric(tbBuscar.Text) Then
-                    Condiciones = "Leyenda = " & tbBuscar.Text.Trim
+                    Condiciones = "Leyenda = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -688,7 +688,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[ClaveUnidad],[Nombre],[Descripcion],[Nota],[InicioVigencia],[FinVigencia],[Simbolo],[Predeterminado]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "ClaveUnidad = " & tbBuscar.Text.Trim
+                    Condiciones = "ClaveUnidad = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Nombre like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -700,7 +700,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Color],[Descripcion],[Color abreviado],[Usuario],[Fecha de actualizacion]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Color = " & tbBuscar.Text.Trim
+                    Condiciones = "Color = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -712,7 +712,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Talla],[Descripcion],[Medida abreviada],[Usuario],[Fecha de actualizacion]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Talla = " & tbBuscar.Text.Trim
+                    Condiciones = "Talla = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -725,7 +725,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Banco],[Descripcion],[RazonSocial]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Banco = " & tbBuscar.Text.Trim
+                    Condiciones = "Banco = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If
@@ -738,7 +738,7 @@ Public Class frmCatalogoGenerico
                 Campos = "[Moneda],[Descripcion]"
 
                 If IsNumeric(tbBuscar.Text.Trim) Then
-                    Condiciones = "Moneda = " & tbBuscar.Text.Trim
+                    Condiciones = "Moneda = " & CLng(tbBuscar.Text)
                 Else
                     Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
                 End If

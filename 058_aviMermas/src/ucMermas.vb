@@ -311,7 +311,7 @@ Public Class ucMermas
                     & "[Usuario]," _
                     & "[FechaDeActualizacion]"
         If IsNumeric(tbBuscar.Text.Trim) Then
-            Condiciones = "Almacen = " & tbBuscar.Text.Trim
+            Condiciones = "Almacen = " & CLng(tbBuscar.Text)
         Else
             Condiciones = "Descripcion like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
         End If

@@ -273,7 +273,7 @@ Public Class ucEmpleados
                   "TRIM([Calle]) as Calle,[noExterior],[noInterior],[Telefono],[Celular],[Activo],TRIM([NotificarA]) as NotificarA,[TelefonoNotificar],[CelularNotificar]"
         ' Numeric text is treated as an exact employee number, so the name search is skipped.
         If IsNumeric(tbBuscar.Text.Trim) Then
-            Condiciones$ = "Empleado = " & tbBuscar.Text.Trim
+            Condiciones$ = "Empleado = " & CLng(tbBuscar.Text)
         Else
             ' Single quotes are doubled so the text stays inside the LIKE literal. "Empleado > 0"
             ' keeps rows with a number of zero or below out of name searches.

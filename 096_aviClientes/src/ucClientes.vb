@@ -299,7 +299,7 @@ Public Class ucClientes
         ' index 1 (Nombre) is read by FiltrarGrid.
         Campos = "[Cliente],[Nombre],[Calle],[noExterior],[noInterior],[RFC],[NombrePais],[NombreEstado],[NombreMunicipio],[NombreColonia],[NombreLocalidad],[CodigoPostal],[Referencia],[Telefono],[Movil],[e-mail1],[e-mail2],[Limite de credito],[Lista de precios asignada],[Activo],[UsoCFDI],[ClaveRegimenFiscal],[Usuario],[Fecha de actualizacion]"
         If IsNumeric(tbBuscar.Text.Trim) Then
-            Condiciones = "Cliente = " & tbBuscar.Text.Trim
+            Condiciones = "Cliente = " & CLng(tbBuscar.Text)
         Else
             Condiciones = "Nombre like '%" & tbBuscar.Text.Trim.Replace("'", "''") & "%'"
         End If
