@@ -429,26 +429,24 @@ Public Class ucBuscarP
         Try
             Me.Cursor = Cursors.WaitCursor
             Me.Refresh()
-                         Me.Invoke(New VoidCallback(Sub()
-                                                        Reader = oMantProductos.BuscarProductosCondicionado(pBaseDeDatos, pServidor, pAlmacen, pProveedor, CategoryFilter, TextFilter)
-                                                        If Reader.HasRows Then
-                                                            Results.Tables.Add("Productos")
-                                                            Results.Tables("Productos").Load(Reader)
-                                                            If Results.Tables("Productos").Rows.Count > 0 Then
-                                                                Me.dgvProductos.DataSource = Results.Tables("Productos")
-                                                                Me.dgvProductos.Columns(3).DefaultCellStyle.Format = "c"
-                                                                Me.dgvProductos.Columns(4).DefaultCellStyle.Format = "n3"
-                                                                Me.dgvProductos.Columns(5).DefaultCellStyle.Format = "n3"
-                                                                Me.dgvProductos.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                                                                Me.dgvProductos.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                                                                Me.dgvProductos.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                                                                Me.dgvProductos.AutoResizeColumns()
-                                                            End If
-                                                        Else
-                                                            MsgBox("No existen registros que cumplan el criterio de busqueda asignado.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "NO SE ENCONTRO INFORMACION")
-                                                        End If
-                                                        Me.Cursor = Cursors.Default
-                                                    End Sub))
+            Reader = oMantProductos.BuscarProductosCondicionado(pBaseDeDatos, pServidor, pAlmacen, pProveedor, CategoryFilter, TextFilter)
+            If Reader.HasRows Then
+                Results.Tables.Add("Productos")
+                Results.Tables("Productos").Load(Reader)
+                If Results.Tables("Productos").Rows.Count > 0 Then
+                    Me.dgvProductos.DataSource = Results.Tables("Productos")
+                    Me.dgvProductos.Columns(3).DefaultCellStyle.Format = "c"
+                    Me.dgvProductos.Columns(4).DefaultCellStyle.Format = "n3"
+                    Me.dgvProductos.Columns(5).DefaultCellStyle.Format = "n3"
+                    Me.dgvProductos.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                    Me.dgvProductos.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                    Me.dgvProductos.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                    Me.dgvProductos.AutoResizeColumns()
+                End If
+            Else
+                MsgBox("No existen registros que cumplan el criterio de busqueda asignado.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "NO SE ENCONTRO INFORMACION")
+            End If
+            Me.Cursor = Cursors.Default
 
         Catch
             Me.Cursor = Cursors.Default
