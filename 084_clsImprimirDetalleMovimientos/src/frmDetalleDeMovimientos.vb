@@ -151,11 +151,7 @@ Public Class frmDetalleDeMovimientos
         ' The picker's full value, including the time of day set in Load, is what the query
         ' receives along with database, server, store and register.
         dsDetalle = oDSMovimientos.DSDetalleMovimientos(pBDD, pSVR, pALM, pCJA, fecha)
-        LiberarReporte(CrystalReportViewer1)
-        LiberarReporte(CrystalReportViewer2)
-        LiberarReporte(CrystalReportViewer3)
-        LiberarReporte(crvAbonosPorRecibir)
-        LiberarReporte(CrystalReportViewer4)
+        LiberarReportes()
         'Reporte de detalle de ventas
         Dim orptReporteC = New CrystalDecisions.CrystalReports.Engine.ReportDocument
         Dim orptReporteDV = New CrystalDecisions.CrystalReports.Engine.ReportDocument
@@ -213,20 +209,18 @@ Public Class frmDetalleDeMovimientos
             Throw
         End Try
     End Sub
-    Private Sub LiberarReporte(ByVal visor As CrystalDecisions.Windows.Forms.CrystalReportViewer)
-        Dim oAnterior = TryCast(visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
-        visor.ReportSource = Nothing
-        If oAnterior IsNot Nothing Then
-            oAnterior.Close()
-            oAnterior.Dispose()
-        End If
+    Private Sub LiberarReportes()
+        For Each visor In {CrystalReportViewer1, CrystalReportViewer2, CrystalReportViewer3, crvAbonosPorRecibir, CrystalReportViewer4}
+            Dim oAnterior = TryCast(visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            visor.ReportSource = Nothing
+            If oAnterior IsNot Nothing Then
+                oAnterior.Close()
+                oAnterior.Dispose()
+            End If
+        Next
     End Sub
     Private Sub frmDetalleDeMovimientos_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        LiberarReporte(CrystalReportViewer1)
-        LiberarReporte(CrystalReportViewer2)
-        LiberarReporte(CrystalReportViewer3)
-        LiberarReporte(crvAbonosPorRecibir)
-        LiberarReporte(CrystalReportViewer4)
+        LiberarReportes()
     End Sub
     Private Sub frmDetalleDeMovimientos_Load(sender As Object, e As EventArgs) Handles Me.Load
         tbAlmacenNombre.Text = CStr(pALMN)
