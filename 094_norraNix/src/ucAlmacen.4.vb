@@ -345,16 +345,14 @@ Partial Public Class ucAlmacen
         If IO.File.Exists(IO.Path.Combine(tbRutaUtilerias.Text.Trim, "GenArchivoCER.bat")) Then
             Kill(IO.Path.Combine(tbRutaUtilerias.Text.Trim, "GenArchivoCER.bat"))
         End If
-        If Not IO.File.Exists(IO.Path.Combine(tbRutaUtilerias.Text.Trim, "GenArchivoCER.bat")) Then
-            oProcGenerales.AbrirArchivoDeTextoEscritura(objStreamWriter, IO.Path.Combine(tbRutaUtilerias.Text.Trim, "GenArchivoCER.bat"))
-            oProcGenerales.EscribirLineaDeTexto(objStreamWriter, "@echo off")
-            oProcGenerales.EscribirLineaDeTexto(objStreamWriter, "cd\")
-            oProcGenerales.EscribirLineaDeTexto(objStreamWriter, "cd """ & tbRutaUtilerias.Text.Trim & """")
-            ' The certificate is Base64-encoded into text, and nothing is decrypted. Its output
-            ' name is the full file name plus ".tb", for example "abc.cer" becomes "abc.cer.tb".
-            oProcGenerales.EscribirLineaDeTexto(objStreamWriter, "openssl enc -base64 -in """ & wNombreArchivoCer.Trim & """ -out """ & tbNombreArchivoCer.Text.Trim & """")
-            oProcGenerales.CerrarArchivoDeTextoEscritura(objStreamWriter)
-        End If
+        oProcGenerales.AbrirArchivoDeTextoEscritura(objStreamWriter, IO.Path.Combine(tbRutaUtilerias.Text.Trim, "GenArchivoCER.bat"))
+        oProcGenerales.EscribirLineaDeTexto(objStreamWriter, "@echo off")
+        oProcGenerales.EscribirLineaDeTexto(objStreamWriter, "cd\")
+        oProcGenerales.EscribirLineaDeTexto(objStreamWriter, "cd """ & tbRutaUtilerias.Text.Trim & """")
+        ' The certificate is Base64-encoded into text, and nothing is decrypted. Its output
+        ' name is the full file name plus ".tb", for example "abc.cer" becomes "abc.cer.tb".
+        oProcGenerales.EscribirLineaDeTexto(objStreamWriter, "openssl enc -base64 -in """ & wNombreArchivoCer.Trim & """ -out """ & tbNombreArchivoCer.Text.Trim & """")
+        oProcGenerales.CerrarArchivoDeTextoEscritura(objStreamWriter)
         'Shell
         If Not IO.File.Exists(IO.Path.Combine(tbRutaUtilerias.Text.Trim, "GenArchivoCER.bat")) Then
             MsgBox("El archivo GenArchivoCER.bat no fue creado. Proceso Cancelado", vbCritical, "CREACION DE ARCHIVO .BAT")
