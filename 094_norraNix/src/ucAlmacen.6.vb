@@ -427,7 +427,7 @@ Partial Public Class ucAlmacen
     End Sub
 
     ''' <summary>
-    ''' Returns 1 when no positive client number is found for the stored key, 2 when the client has
+    ''' Returns 1 when no positive client number is found for the stored key or a query fails, 2 when the client has
     ''' no stamp packages, and 0 when rows were loaded or when the stored key is blank or not 23
     ''' characters long. In that last case no query runs and the grid keeps whatever it showed
     ''' before.
@@ -517,6 +517,8 @@ Partial Public Class ucAlmacen
                         dbConexionControlBELTAVEL.Close()
                     End Using
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    iRes = 1
                 End Try
             Else
                 ' No positive client number was found, and the grid is left untouched.
