@@ -19,7 +19,7 @@ Partial Public Class ucAlmacen
     ''' need to check the Boolean.
     ''' </summary>
     Private Function RegrabarAlmacenParte5() As Boolean
-        Dim oleDReader As OleDbDataReader
+        Dim oleDReader As OleDbDataReader = Nothing
         ' Start as success. Only the NOK and Catch paths set False.
         RegrabarAlmacenParte5 = True
         Dim pAlmacen As Integer = 0
@@ -60,6 +60,8 @@ Partial Public Class ucAlmacen
         Catch ex As Exception
             MsgBox("Ha ocurrido un error al actualizar los datos del almacen (Parte5). Error:" & ex.Message, MsgBoxStyle.Critical, "ERROR AL ACTUALIZAR INFORMACION")
             RegrabarAlmacenParte5 = False
+        Finally
+            If oleDReader IsNot Nothing Then oleDReader.Close()
 
         End Try
 
@@ -73,7 +75,7 @@ Partial Public Class ucAlmacen
     ''' and message contract as Parte5.
     ''' </summary>
     Private Function RegrabarAlmacenParte8() As Boolean
-        Dim oleDReader As OleDbDataReader
+        Dim oleDReader As OleDbDataReader = Nothing
         RegrabarAlmacenParte8 = True
         Dim pAlmacen As Integer = 0
         Dim pVigenciaCotizaciones = Nothing
@@ -114,6 +116,8 @@ Partial Public Class ucAlmacen
         Catch ex As Exception
             MsgBox("Ha ocurrido un error al actualizar los datos del almacen (Parte8). Error:" & ex.Message, MsgBoxStyle.Critical, "ERROR AL ACTUALIZAR INFORMACION")
             RegrabarAlmacenParte8 = False
+        Finally
+            If oleDReader IsNot Nothing Then oleDReader.Close()
 
         End Try
 
@@ -128,7 +132,7 @@ Partial Public Class ucAlmacen
     ''' customer. It follows the same True/False and message contract as Parte5.
     ''' </summary>
     Private Function RegrabarAlmacenParte9() As Boolean
-        Dim oleDReader As OleDbDataReader
+        Dim oleDReader As OleDbDataReader = Nothing
         RegrabarAlmacenParte9 = True
         Dim pAlmacen As Integer = 0
 
@@ -171,6 +175,8 @@ Partial Public Class ucAlmacen
         Catch ex As Exception
             MsgBox("Ha ocurrido un error al actualizar los datos del almacen (Parte9). Error:" & ex.Message, MsgBoxStyle.Critical, "ERROR AL ACTUALIZAR INFORMACION")
             RegrabarAlmacenParte9 = False
+        Finally
+            If oleDReader IsNot Nothing Then oleDReader.Close()
 
         End Try
 
