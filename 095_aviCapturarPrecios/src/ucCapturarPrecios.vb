@@ -491,12 +491,14 @@ Public Class ucCapturarPrecios
         End If
     End Sub
     ''' <summary>
-    ''' Unlike the transferred-tax grid, this only commits the checkbox. The selection arrays and
-    ''' prices are not rebuilt here.
+    ''' Unlike the transferred-tax grid, this commits the checkbox and rebuilds only the selection
+    ''' arrays. Prices are not recalculated here. Under Mono the click comes through CellContentClick,
+    ''' as in the transferred-tax grid.
     ''' </summary>
-    Private Sub dgvImpRet_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dgvImpRet.CurrentCellDirtyStateChanged
-        If dgvImpRet.IsCurrentCellDirty Then
+    Private Sub dgvImpRet_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dgvImpRet.CurrentCellDirtyStateChanged, dgvImpRet.CellContentClick
+        If dgvImpRet.IsCurrentCellDirty OrElse dgvImpRet.CurrentCell.EditedFormattedValue <> dgvImpRet.CurrentCell.Value Then
             dgvImpRet.CommitEdit(DataGridViewDataErrorContexts.Commit)
+            ObtenerImpuestosSeleccionados()
             pDatosModificados = True
         End If
     End Sub
@@ -675,8 +677,9 @@ Public Class ucCapturarPrecios
                     MoverDatosListasDePrecios(_rs, pMoneda)
                     MarcarImpRetDelProducto()
                     MarcarImpTraDelProducto()
-                    CalcularImpuestos(6, 0)
+                    CalcularImpuestos(fg_PrecioDeVenta, 0)
                 Else
+                    _rs.Close()
                     ' When the query returns no rows, one blank row is built per default list in
                     ' LDPB, with that list's Porcentaje as the general difference.
                     If pDGyCP.Tables.Contains("LDPB") Then
@@ -707,7 +710,7 @@ Public Class ucCapturarPrecios
                     MoverDatosListasDePrecios(_rs, pMoneda)
                     MarcarImpRetDelProducto()
                     MarcarImpTraDelProducto()
-                    CalcularImpuestos(6, 0)
+                    CalcularImpuestos(fg_PrecioDeVenta, 0)
                 Else
                     If pDGyCP.Tables.Contains("LDPB") Then
                         If pDGyCP.Tables("LDPB").Rows.Count > 0 Then
@@ -1162,6 +1165,7 @@ Public Class ucCapturarPrecios
                         End If
                     Next
                 End If
+                _mur.Close()
             Else
                 If pIdCompraE > 0 And pIdCompraD > 0 Then
                     _mur = oMantImpuestos.ConsultaImpuestosPorIdCompraEyDListaTDI(pBaseDeDatos, pServidor, pIdCompraE, pIdCompraD, 0, "R")
@@ -1195,6 +1199,7 @@ Public Class ucCapturarPrecios
                         End If
                     Next
                 End If
+                _mur.Close()
             End If
         End If
         tbTotImpRet.Text = _impSel
@@ -1245,6 +1250,7 @@ Public Class ucCapturarPrecios
                         Next
                     Loop
                 End If
+                _mur.Close()
             Else
                 If pIdCompraE > 0 And pIdCompraD > 0 Then
                     _mur = oMantImpuestos.ConsultaImpuestosPorIdCompraEyDListaTDI(pBaseDeDatos, pServidor, pIdCompraE, pIdCompraD, 0, "T")
@@ -1279,6 +1285,7 @@ Public Class ucCapturarPrecios
                         Next
                     Loop
                 End If
+                _mur.Close()
             End If
         End If
         ' The counter is written while Cargando is True, so editability is left to
@@ -1709,14 +1716,14 @@ Public Class ucCapturarPrecios
     End Function
 
     ''' <summary>
-    ''' Returns the sum of the ArrPorIR values of the selected withheld taxes, or 0 when none is
-    ''' selected.
+    ''' Returns the withheld amount on the given price, applying the ArrVMaxIR rate of each selected
+    ''' withheld tax, or 0 when none is selected.
     ''' </summary>
     Private Function CalculaImpuestosRetenidos(ByVal PrecioMenosDescuento As Decimal) As Decimal
         Dim _importe As Decimal = 0
         If Not IsNothing(ArrPorIR) Then
             For _i = 0 To UBound(ArrPorIR)
-                _importe += ArrPorIR(_i)
+                _importe += PrecioMenosDescuento * ArrVMaxIR(_i) / 100
             Next
         End If
         Return _importe
@@ -1733,8 +1740,8 @@ Public Class ucCapturarPrecios
         Dim _baseIEPS As Decimal = 0
         Dim _baseIVASD As Decimal = 0
         Dim _baseIEPSSD As Decimal = 0
-        Dim _porcIEPS As Integer = 0
-        Dim _porcIVA As Integer = 0
+        Dim _porcIEPS As Decimal = 0
+        Dim _porcIVA As Decimal = 0
         'En esta funcion se calcula el IVA antes que el IEPS
 
         If Not IsNothing(ArrDesIT) Then
@@ -1743,8 +1750,8 @@ Public Class ucCapturarPrecios
             ' row's rate wins.
             For _i = 0 To UBound(ArrDesIT)
                 If ArrDesIT(_i) = "IEPS" Then
-                    ' The rate comes from a Decimal array into an Integer, so a fractional rate is
-                    ' rounded to a whole number (halves go to even) before it is used.
+                    ' The rate comes from a Decimal array into a Decimal, so a fractional rate is
+                    ' used as it is.
                     _porcIEPS = ArrVMaxIT(_i)
                 ElseIf ArrDesIT(_i) = "IVA" Then
                     _porcIVA = ArrVMaxIT(_i)

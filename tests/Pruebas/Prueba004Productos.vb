@@ -130,7 +130,7 @@ Public Class Prueba004Productos
     ''' Modificar: IVA ticked with a click on its cell in the price capture's transferred taxes is
     ''' taken: the price typed for list 1 (116) shows its VAT (16.00); Aceptar saves the tax for the
     ''' price lists and the line's amount (5 pieces at 80.00, the 400.00 shown as its total cost);
-    ''' the editor opened again shows IVA ticked.
+    ''' the editor opened again shows the list's VAT and IVA ticked.
     ''' </summary>
     <Fact>
     Public Sub ElIVAMarcadoConUnClicSeGrabaYSeVuelveAVer()
@@ -154,6 +154,9 @@ Public Class Prueba004Productos
                             listas.EndEdit()
                             vistos.Add(Caja(editor, "tbCostoTotal").Text & " " & CStr(listas(8, listas.CurrentCell.RowIndex).Value))
                             CType(Caja(editor, "btnAceptar"), Button).PerformClick()
+                        Else
+                            Dim listas = CType(Caja(editor, "dgvListasDePrecios"), DataGridView)
+                            vistos.Add(CStr(listas(8, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index).Value))
                         End If
                         vistos.Add(CStr(impuestos(2, iva).Value))
                         If editor.Visible Then editor.Close()
@@ -163,7 +166,7 @@ Public Class Prueba004Productos
                 ' The line and its taxes are written in the background.
                 Esperar(Function() Consulta("SELECT i.Porcentaje FROM AVI014COMD d JOIN AVI014COMDI i USING (IdCompraE, IdCompraD) WHERE d.Producto = @v0 AND d.Importe > 0 AND i.Lista = 1 AND i.TipoDeImpuesto = 'T'", producto) IsNot Nothing)
             Next
-            Assert.Equal({"400.00 16.00", "True", "True"}, vistos.ToArray())
+            Assert.Equal({"400.00 16.00", "True", "16.00", "True"}, vistos.ToArray())
             Assert.Empty(contestador.Mensajes)
             Assert.Equal(400D, CDec(Consulta("SELECT Importe FROM AVI014COMD WHERE Producto = @v0", producto)(0)))
             Assert.Equal(16D, CDec(Consulta("SELECT Porcentaje FROM AVI014COMDI i JOIN AVI014COMD d USING (IdCompraE, IdCompraD) WHERE d.Producto = @v0 AND i.Lista = 1 AND i.TipoDeImpuesto = 'T'", producto)(0)))
@@ -210,6 +213,42 @@ Public Class Prueba004Productos
             Assert.Equal({"IVA 0"}, marcados.ToArray())
             Assert.Empty(contestador.Mensajes)
             Assert.Equal(0D, CDec(LeerImpuesto()(0)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Modificar: IVA 16 %, IEPS 26.5 % and then the IVA withholding ticked with clicks; the price typed for
+    ''' list 1 (146.74) shows 16 % of it withheld and its IVA and IEPS (20.24 + 26.50) transferred.
+    ''' </summary>
+    <Fact>
+    Public Sub LaRetencionYElIEPSFraccionarioSeCalculanSobreElPrecio()
+        Using contestador As New ContestadorDeMensajes
+            Dim producto = ProductoComprado("CERVEZA")
+            Dim f = Catalogo()
+            Dim rejilla = Buscar(f, producto)
+            Dim visto As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmProducto",
+                Sub(editor)
+                    Try
+                        Dim trasladados = CType(Caja(editor, "dgvImpTra"), DataGridView)
+                        For Each tasa In {16D, 26.5D}
+                            Clic(trasladados, 2, trasladados.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells(6).Value) = tasa).Index)
+                        Next
+                        Dim retenidos = CType(Caja(editor, "dgvImpRet"), DataGridView)
+                        Clic(retenidos, 2, retenidos.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "002").Index)
+                        Dim listas = CType(Caja(editor, "dgvListasDePrecios"), DataGridView)
+                        listas.CurrentCell = listas(1, listas.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = 1).Index)
+                        listas.BeginEdit(True)
+                        listas.EditingControl.Text = "146.74"
+                        listas.EndEdit()
+                        visto = CStr(listas(7, listas.CurrentCell.RowIndex).Value) & " " & CStr(listas(8, listas.CurrentCell.RowIndex).Value)
+                    Finally
+                        editor.Close()
+                    End Try
+                End Sub)
+            rejilla.CurrentCell = rejilla(0, 0)
+            CType(Caja(f, "btnModificar"), Button).PerformClick()
+            Assert.Equal("23.4784 46.74", visto)
         End Using
     End Sub
 
