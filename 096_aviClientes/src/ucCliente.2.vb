@@ -90,7 +90,7 @@ Partial Public Class ucCliente
     Private Sub dgvCuentasBancarias_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvCuentasBancarias.CellClick
         Dim oConsulta As OleDbDataReader = Nothing
 
-        If e.ColumnIndex >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
             If Me.dgvCuentasBancarias.Columns(e.ColumnIndex).Name = "dgvBorrar" Then
                 ' The row is painted red while the confirmation is open, and Cancel paints it
                 ' back. Column 0 holds the account key sent to the delete call; columns 4 and 2
@@ -114,6 +114,7 @@ Partial Public Class ucCliente
                     Else
                         Me.dgvCuentasBancarias.Rows.RemoveAt(e.RowIndex)
                     End If
+                    oConsulta.Close()
                 End If
             End If
         End If
@@ -122,7 +123,7 @@ Partial Public Class ucCliente
     Private Sub dgvProductosAsignados_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvProductosAsignados.CellClick
         Dim oConsulta As OleDbDataReader = Nothing
 
-        If e.ColumnIndex >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
             If Me.dgvProductosAsignados.Columns(e.ColumnIndex).Name = "dgvBorrarProducto" Then
                 Me.dgvProductosAsignados.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.Red
                 Me.dgvProductosAsignados.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.Yellow
@@ -145,6 +146,7 @@ Partial Public Class ucCliente
                     Else
                         Me.dgvProductosAsignados.Rows.RemoveAt(e.RowIndex)
                     End If
+                    oConsulta.Close()
                 End If
             End If
         End If
