@@ -82,10 +82,10 @@ Partial Public Class ucCliente
             IIf(chbRegistroCancelado.Checked = True, False, True)
 
         Dim bEnviarPDF As Object = _
-            IIf(chbEnviarPDF.Checked = True, False, True)
+            IIf(chbEnviarPDF.Checked = True, True, False)
 
         Dim bEnviarXML As Object = _
-            IIf(chbEnviarXML.Checked = True, False, True)
+            IIf(chbEnviarXML.Checked = True, True, False)
 
         Dim sNIT As Object = Nothing
         If tbNIT.Text.Trim.Length > 0 Then sNIT = tbNIT.Text
@@ -131,6 +131,8 @@ Partial Public Class ucCliente
             For n = 0 To clbAddendas.Items.Count - 1
                 If Me.clbAddendas.GetItemCheckState(n) = CheckState.Checked Then
                     'si se encuentra seleccionado entonces debemos asignarlo
+                    rs.Close()
+                    clbAddendas.SelectedIndex = n
                     rs = oMantAddendas.AgregarAddendaPorCliente(pBaseDeDatos, pServidor, _
                         clbAddendas.SelectedValue, tbCliente.Text)
                     If rs.HasRows Then
@@ -153,6 +155,7 @@ Partial Public Class ucCliente
                 With New clsALVIVIO.clsMantPreciosPC
                     Dim d As DataGridViewRow
                     For Each d In dgvProductosAsignados.Rows
+                        rs.Close()
                         rs = .AgregarPrecioAsignadoPorCliente(pBaseDeDatos _
                             , pServidor, tbCliente.Text, d.Cells(0).Value, d.Cells(1).Value, d.Cells(3).Value, pNombreDeUsuario)
                         If rs.HasRows Then
@@ -169,9 +172,10 @@ Partial Public Class ucCliente
                     Next d
                 End With
             End If
+            rs.Close()
 
         Else
-            GrabarRegistro = rs("Resultado")
+            GrabarRegistro = 1
             rs.Close()
         End If
 
@@ -250,10 +254,10 @@ Partial Public Class ucCliente
             IIf(chbRegistroCancelado.Checked = True, False, True)
 
         Dim bEnviarPDF As Object = _
-            IIf(chbEnviarPDF.Checked = True, False, True)
+            IIf(chbEnviarPDF.Checked = True, True, False)
 
         Dim bEnviarXML As Object = _
-            IIf(chbEnviarXML.Checked = True, False, True)
+            IIf(chbEnviarXML.Checked = True, True, False)
 
         Dim sNIT As Object = Nothing
         If tbNIT.Text.Trim.Length > 0 Then sNIT = tbNIT.Text
@@ -307,6 +311,8 @@ Partial Public Class ucCliente
                         For n = 0 To clbAddendas.Items.Count - 1
                             If Me.clbAddendas.GetItemCheckState(n) = CheckState.Checked Then
                                 'si se encuentra seleccionado entonces debemos asignarlo
+                                rs.Close()
+                                clbAddendas.SelectedIndex = n
                                 rs = oMantAddendas.AgregarAddendaPorCliente(pBaseDeDatos, pServidor, _
                                     clbAddendas.SelectedValue, tbCliente.Text)
                                 If rs.HasRows Then
@@ -341,6 +347,7 @@ Partial Public Class ucCliente
                             If rs("Resultado") = "OK" Then
                                 Dim d As DataGridViewRow
                                 For Each d In dgvProductosAsignados.Rows
+                                    rs.Close()
                                     rs = .AgregarPrecioAsignadoPorCliente(pBaseDeDatos _
                                         , pServidor, tbCliente.Text, d.Cells(0).Value, d.Cells(1).Value, d.Cells(3).Value, pNombreDeUsuario)
                                     If rs.HasRows Then
@@ -357,11 +364,12 @@ Partial Public Class ucCliente
                                 Next d
                             End If
                         End If
+                        rs.Close()
                     End With
                 End If
 
             Else
-                RegrabarRegistro = rs("Resultado")
+                RegrabarRegistro = 1
                 rs.Close()
             End If
 
@@ -610,6 +618,7 @@ Partial Public Class ucCliente
                         RaiseEvent CerrarElControl()
                     End If
                 End If
+                rs.Close()
             End With
         Else
             Exit Sub

@@ -513,10 +513,8 @@ Partial Public Class ucCliente
                 clbListasDePrecios.SetItemChecked(clbListasDePrecios.SelectedIndex, True)
             End If
         End If
-        ' The stored flags are inverted: True in the record leaves the check box cleared, and
-        ' False checks it. The XML flag on the next line works the same way.
-        chbEnviarPDF.Checked = IIf(DR.Item("Enviar factura por correo") = True, False, True)
-        chbEnviarXML.Checked = IIf(DR.Item("Enviar XML por correo") = True, False, True)
+        chbEnviarPDF.Checked = CType(DR.Item("Enviar factura por correo"), Boolean)
+        chbEnviarXML.Checked = CType(DR.Item("Enviar XML por correo"), Boolean)
 
         'Se lleno el dataset de las addendas..
         LlenaGridDeAddendas(DS)

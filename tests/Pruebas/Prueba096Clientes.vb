@@ -61,14 +61,16 @@ Public Class Prueba096Clientes
     ''' <summary>
     ''' Catálogo: Nuevo opens the editor; a customer without a name is refused, then it is saved
     ''' with its RFC as typed (the editor puts in its dashes on leaving the box) and its regime, its
-    ''' credit limit and price list; Modificar brings it back with its RFC, adds a bank account and
-    ''' saves a new limit (the RFC passes the editor's check); Borrar, confirmed, deletes it.
+    ''' credit limit, price list and send boxes (the invoice's PDF yes, its XML no); Modificar brings
+    ''' it back with its RFC and send boxes, adds a bank account, ticks two addenda and saves a new
+    ''' limit (the RFC passes the editor's check); Borrar, confirmed, deletes it.
     ''' </summary>
     <Fact>
     Public Sub ClienteConLimiteYListaDesdeElMenu()
         Using contestador As New ContestadorDeMensajes
             Dim nombre As String = "CLIENTE " & Now.Ticks
             Dim rfc As String = "GOMA" & Format(Now.Ticks Mod 1000000, "000000") & "AB1"
+            Consulta("INSERT IGNORE INTO Addendas.Addendas VALUES (9001, 'ADDENDA PRUEBA 1'), (9002, 'ADDENDA PRUEBA 2')")
             Dim mdi = MenuPrincipal()
             Dim rejilla As Form = Prueba046Catalogos.Abrir(mdi, "TerCliCatalogo")
             Assert.Equal("frmClientes", rejilla.Name)
@@ -86,6 +88,7 @@ Public Class Prueba096Clientes
                                                             CType(Caja(f, "cmbEstado"), ComboBox).SelectedValue = "JAL"
                                                             CType(Caja(f, "cmbMunicipio"), ComboBox).SelectedValue = "039"
                                                             MarcarLista(f, 2)
+                                                            CType(Caja(f, "chbEnviarXML"), CheckBox).Checked = False
                                                             Aceptar(f)
                                                         End Sub)
             CType(Caja(rejilla, "btnNuevo"), Button).PerformClick()
@@ -94,11 +97,14 @@ Public Class Prueba096Clientes
             Dim fila = Consulta("SELECT Nombre, RFC, `Limite de credito`, `Lista de precios asignada`, Usuario, Pais, Estado, Municipio FROM AVI023CLI WHERE Cliente = @v0", numero)
             Assert.Equal(New Object() {nombre, rfc.Insert(10, "-").Insert(4, "-"), 15000D, 2, Sesion.Usuario, "MEX", "JAL", "039"}, fila)
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(0).Value) = numero AndAlso CStr(r.Cells(1).Value) = nombre)
+            Dim envios As String = "SELECT CONCAT(`Enviar factura por correo` + 0, `Enviar XML por correo` + 0), (SELECT CAST(GROUP_CONCAT(Addenda ORDER BY Addenda) AS CHAR) FROM AVI023CLIA WHERE Cliente = @v0) FROM AVI023CLI WHERE Cliente = @v0"
+            Assert.Equal(New Object() {"10", DBNull.Value}, Consulta(envios, numero))
 
             Seleccionar(dgv, numero)
             Dim traido As String = Nothing, cuenta As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmCliente", Sub(f)
-                                                            traido = Caja(f, "tbNombre").Text & "|" & Caja(f, "tbRFC").Text & "|" & Caja(f, "tbLimiteDeCredito").Text & "|" & Caja(f, "tbListaAsignada").Text
+                                                            traido = Caja(f, "tbNombre").Text & "|" & Caja(f, "tbRFC").Text & "|" & Caja(f, "tbLimiteDeCredito").Text & "|" & Caja(f, "tbListaAsignada").Text &
+                                                                "|" & CType(Caja(f, "chbEnviarPDF"), CheckBox).Checked & "|" & CType(Caja(f, "chbEnviarXML"), CheckBox).Checked
                                                             ' A bank account added from the editor shows in its grid.
                                                             Prueba046Catalogos.CuandoAbra("frmAgregarCuentasFinancieras", Sub(c)
                                                                                                                              Caja(c, "tbBanco").Text = "002"
@@ -108,14 +114,19 @@ Public Class Prueba096Clientes
                                                             CType(Caja(f, "btnAgregarCuentas"), Button).PerformClick()
                                                             Dim cuentas = CType(Caja(f, "dgvCuentasBancarias"), DataGridView)
                                                             cuenta = cuentas.Rows.Count & "|" & CStr(cuentas.Item(1, 0).Value) & "|" & CStr(cuentas.Item(4, 0).Value)
+                                                            Dim addendas = CType(Caja(f, "clbAddendas"), CheckedListBox)
+                                                            For Each a In {9001, 9002}
+                                                                addendas.SetItemChecked(addendas.Items.Cast(Of DataRowView).ToList().FindIndex(Function(r) CInt(r("Addenda")) = a), True)
+                                                            Next
                                                             Caja(f, "tbLimiteDeCredito").Text = "20000"
                                                             Aceptar(f)
                                                         End Sub)
             CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
-            Assert.Equal(nombre & "|" & rfc.Insert(10, "-").Insert(4, "-") & "|15,000.00|2", traido)
+            Assert.Equal(nombre & "|" & rfc.Insert(10, "-").Insert(4, "-") & "|15,000.00|2|True|False", traido)
             Assert.DoesNotContain(contestador.Mensajes, Function(m) m.Contains("FORMATO INCORRECTO"))
             Assert.Equal("1|002|012180001234567897", cuenta)
             Assert.Equal(20000D, CDec(Consulta("SELECT `Limite de credito` FROM AVI023CLI WHERE Cliente = @v0", numero)(0)))
+            Assert.Equal(New Object() {"10", "9001,9002"}, Consulta(envios, numero))
 
             Seleccionar(dgv, numero)
             contestador.Respuesta = DialogResult.Yes
