@@ -130,6 +130,8 @@ Public Class ucConsultaInformacion
         tbCelular.Text = ""
         tbEMail1.Text = ""
         tbEMail2.Text = ""
+        tbClaveRegimenFiscal.Text = ""
+        tbRegimenFiscal.Text = ""
     End Sub
 #End Region
 
