@@ -106,10 +106,9 @@ Partial Public Class ucCXCobrar
             TotalACMN += Dr("MontoMN")
             TotalCO += Dr("Pagado")
             TotalCOMN += Dr("PagadoMN")
-            ' Both balances use the same figure, "Importe de venta" minus (PagadoMN minus
-            ' CambioMN). For example, 1000 - (1200 - 200) = 0, so SaldoT and SaldoTMN always end
-            ' equal.
-            SaldoT += (Dr("Importe de venta") - (Dr("PagadoMN") - Dr("CambioMN")))
+            ' Each balance is "Importe de venta" minus (paid minus change): SaldoT uses Pagado and
+            ' Cambio, SaldoTMN uses PagadoMN and CambioMN. For example, 1000 - (1200 - 200) = 0.
+            SaldoT += (Dr("Importe de venta") - (Dr("Pagado") - Dr("Cambio")))
             SaldoTMN += (Dr("Importe de venta") - (Dr("PagadoMN") - Dr("CambioMN")))
         Next
         Grid.Columns(5).Visible = False
