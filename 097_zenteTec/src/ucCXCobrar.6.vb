@@ -123,6 +123,7 @@ Partial Public Class ucCXCobrar
             'Mostrar el mensaje localizado con el producto, que el número de cliente no está dado de alta
             MsgBox("No se ha encontrado el registro del proveedor especificado.", MsgBoxStyle.Exclamation, "PROVEEDOR")
         End If
+        oDatos.Close()
         Return lRetorno
     End Function
 
@@ -249,7 +250,7 @@ Partial Public Class ucCXCobrar
             ' The last page is requested by using the page count as the page number.
             Integer.TryParse(tbPaginas.Text, lPagina)
         End If
-        If lPagina > CInt(tbPaginas.Text.Trim) Then
+        If IsNumeric(tbPaginas.Text) AndAlso lPagina > CInt(tbPaginas.Text.Trim) Then
             lPagina = CInt(tbPaginas.Text.Trim)
         End If
 
