@@ -201,6 +201,8 @@ Public Class ucFamilias
                         MsgBoxStyle.Exclamation, "FAMILIA NO ACTUALIZADA")
         End If
 
+        rsGrabarReg.Close()
+
         Return Resultado
 
     End Function
@@ -237,14 +239,15 @@ Public Class ucFamilias
                     MsgBoxStyle.Exclamation, "FAMILIA NO REGISTRADA")
         End If
 
+        rsGrabarReg.Close()
+
         Return Resultado
 
     End Function
 
     ''' <summary>
-    ''' Returns the family number when the row comes back "OK", 1 when the result is not "OK", and 2
-    ''' when no row comes back. The user passed is the one in tbUsuario, which the lookup filled
-    ''' from the stored record.
+    ''' Returns the family number when the row comes back "OK", -1 when the result is not "OK", and -2
+    ''' when no row comes back. The user passed is the current one in pNombreDeUsuario.
     ''' </summary>
     Private Function RegrabarFamilia()
 
@@ -257,7 +260,7 @@ Public Class ucFamilias
         rsGrabarReg = oMantFamilias.RegrabarDatosFamilia(pBaseDeDatos, pServidor,
                                                          pDepartamento, vdFamilia,
                                                          tbFamiliaDescripcion.Text.Trim,
-                                                         tbObservaciones.Text.Trim, tbUsuario.Text.Trim,
+                                                         tbObservaciones.Text.Trim, pNombreDeUsuario,
                                                          Format(Now(), MascaraFechaAMD))
 
         If rsGrabarReg.HasRows Then
@@ -267,14 +270,16 @@ Public Class ucFamilias
             Else
                 MsgBox("Ha ocurrido un error al actualizar la familia de productos. Notifique a su administrador del sistema.",
                          MsgBoxStyle.Exclamation, "FAMILIA NO ACTUALIZADA")
-                Resultado = 1
+                Resultado = -1
             End If
 
         Else
             MsgBox("Ha ocurrido un error al actualizar la familia de productos. Notifique a su administrador del sistema.",
                     MsgBoxStyle.Exclamation, "FAMILIA NO ACTUALIZADA")
-            Resultado = 2
+            Resultado = -2
         End If
+
+        rsGrabarReg.Close()
 
         Return Resultado
     End Function
@@ -337,6 +342,7 @@ Public Class ucFamilias
                 tbFamilia.Focus()
 
             End If
+            rsConsFamilia.Close()
 
         ElseIf pProcesoDeOperacion = AgregandoRegistro Then
 

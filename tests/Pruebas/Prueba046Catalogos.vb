@@ -281,6 +281,8 @@ Public Class Prueba046Catalogos
             Assert.Equal(1, dgv.Rows.Count)
             Assert.Equal("LACTEOS", CStr(dgv.Rows(0).Cells(1).Value))
 
+            ' Another user wrote the record last: the change records the user at work.
+            Consulta("UPDATE AVI008FAM SET Usuario = 'OTRO' WHERE Familia = @v", familia)
             Seleccionar(dgv, familia)
             Dim traida As String = Nothing
             CuandoAbra("frmFamilias", Sub(f)
@@ -290,7 +292,7 @@ Public Class Prueba046Catalogos
                                       End Sub)
             CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
             Assert.Equal("LACTEOS", traida)
-            Assert.Equal("LACTEOS Y QUESOS", Consulta("SELECT Descripcion FROM AVI008FAM WHERE Familia = @v", familia)(0))
+            Assert.Equal({CObj("LACTEOS Y QUESOS"), Sesion.Usuario}, Consulta("SELECT Descripcion, Usuario FROM AVI008FAM WHERE Familia = @v", familia))
 
             Seleccionar(dgv, familia)
             contestador.Respuesta = DialogResult.Yes
