@@ -323,6 +323,7 @@ Public Class ucMembretes
         Else
             rsResultado = 1
         End If
+        rsArchivo.Close()
         Return rsResultado
     End Function
 
@@ -373,6 +374,7 @@ Public Class ucMembretes
                     Descripcion = dgvDescripciones.Item(1, idx).Value
                     Bold = CBool(dgvDescripciones.Item(2, idx).Value)
                     DobleTamaño = CBool(dgvDescripciones.Item(3, idx).Value)
+                    oRsMembretes.Close()
                     oRsMembretes = oMantMembretes.ActualizarDatosMembrete(pBaseDeDatos, pServidor, Llave, Renglon, Descripcion.ToString.Trim, Bold, DobleTamaño)
                     ' Only an explicit "NOK" counts as a failure. An empty reply or any other
                     ' value lets the loop go on as a success. A failed line does not stop the
@@ -397,6 +399,7 @@ Public Class ucMembretes
             pSigueAdelante = False
         End If
 
+        If Not oRsMembretes.IsClosed Then oRsMembretes.Close()
         Return pSigueAdelante
     End Function
 
@@ -435,6 +438,7 @@ Public Class ucMembretes
                     Descripcion = dgvDescripciones.Item(1, idx).Value
                     Bold = CBool(dgvDescripciones.Item(2, idx).Value)
                     DobleTamaño = CBool(dgvDescripciones.Item(3, idx).Value)
+                    oRsMembretes.Close()
                     oRsMembretes = oMantMembretes.ActualizarDatosMembrete(pBaseDeDatos, pServidor, tbNumero.Text, 0, Descripcion.ToString.Trim, Bold, DobleTamaño)
                     If oRsMembretes.HasRows Then
                         oRsMembretes.Read()
@@ -456,6 +460,7 @@ Public Class ucMembretes
             pSigueAdelante = False
         End If
 
+        If Not oRsMembretes.IsClosed Then oRsMembretes.Close()
         Return pSigueAdelante
     End Function
 
@@ -489,6 +494,7 @@ Public Class ucMembretes
                     'No se encontro el registro
                     MsgBox("El registro no existe.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "REGISTRO NO ENCONTRADO")
                 End If
+                rsMembretes.Close()
             Else
                 'El usuario no introdujo ningun codigo de documento
                 MsgBox("Debe digitar un código de documento", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "CÓDIGO DE DOCUMENTO")
