@@ -171,6 +171,7 @@ Public Class ucPorcentajeLDPBase
                     MoverDatosRsAFormulario(rs)
                     ControlesModifica()
                 End If
+                rs.Close()
             End If
         ElseIf pProcesoDeOperacion = ModificandoRegistro Then
             If ValidarInformacionIntroducida() = True Then
@@ -358,6 +359,8 @@ Public Class ucPorcentajeLDPBase
             I_Resultado = 0
             MsgBox("Ha ocurrido un error al grabar el departamento. Notifique a su administrador del sistema.", MsgBoxStyle.Critical, "ERROR AL REGISTRAR DEPARTAMENTO")
         End If
+
+        rs.Close()
 
         Return (I_Resultado)
 
