@@ -151,7 +151,7 @@ Public Class ucPresentaciones
         If pProcesoDeOperacion = EnEspera Then
             ' The text is converted to a number for this test, so the initial "0" never triggers a
             ' lookup.
-            If tbNumero.Text > 0 Then
+            If Val(tbNumero.Text) > 0 Then
                 rsDocumentos = oMantPresentaciones.ConsultaDatosPresentaciones(pBaseDeDatos, pServidor, tbNumero.Text)
                 If rsDocumentos.HasRows Then
                     MoverDatosRsAFormulario(rsDocumentos)
@@ -162,6 +162,7 @@ Public Class ucPresentaciones
                     MsgBox("El registro no existe.", vbOKOnly + vbExclamation, "REGISTRO NO ENCONTRADO")
                     tbNumero.Focus()
                 End If
+                rsDocumentos.Close()
             Else
                 MsgBox("Debe digitar un código de documento", vbOKOnly + vbExclamation, "CÓDIGO DE DOCUMENTO")
                 tbNumero.Focus()
@@ -363,6 +364,7 @@ Public Class ucPresentaciones
         Else
             BorrarRegistro = 1
         End If
+        rstResultado.Close()
     End Function
 
 #End Region
@@ -395,13 +397,16 @@ Public Class ucPresentaciones
             Else
                 MsgBox("Ha ocurrido un error al grabar el departamento. Notifique a su administrador del sistema.", _
                     vbOKOnly + vbCritical, "ERROR AL REGISTRAR DEPARTAMENTO")
+                rstResultado.Close()
                 Exit Function
             End If
         Else
             MsgBox("Ha ocurrido un error al grabar el departamento. Notifique a su administrador del sistema.", _
                 vbOKOnly + vbCritical, "ERROR AL REGISTRAR DEPARTAMENTO")
+            rstResultado.Close()
             Exit Function
         End If
+        rstResultado.Close()
     End Function
 
 #End Region
@@ -431,13 +436,16 @@ Public Class ucPresentaciones
             Else
                 MsgBox("Ha ocurrido un error al actualizar el documento. Notifique a su administrador del sistema.", _
                        vbOKOnly + vbCritical, "ERROR AL REGISTRAR DOCUMENTO")
+                rstResultado.Close()
                 Exit Function
             End If
         Else
             MsgBox("Ha ocurrido un error al actualizar el documento. Notifique a su administrador del sistema.", _
                 vbOKOnly + vbCritical, "ERROR AL REGISTRAR DOCUMENTO")
+            rstResultado.Close()
             Exit Function
         End If
+        rstResultado.Close()
     End Function
 
 #End Region
