@@ -66,7 +66,7 @@ Public Module mdlProcesosGenerales
         PrtrT1OL.VerificaImpresoraT1EnLinea(Impresora1, bitImpresora1EnLinea)
         'OBTIENE EL REPORTE CON EL FORMATO CORRESPONDIENTE
         rptReportDoc = New ReportDocument
-        rptReportDoc.Load(NombreArchivoReporte)
+        rptReportDoc.Load(Path.Combine(NombreDirectorioReportes, NombreArchivoReporte))
 
         ' A blank or whitespace-only name goes straight to the viewer, whatever the online check
         ' gave.
@@ -161,6 +161,11 @@ Public Module mdlProcesosGenerales
 
                         g.Graphics.DrawString(sAsteriscos, ff2, Brushes.Black, DatoEnEscalaMovX + 2, DatoEnEscalaMovY)
                         DatoEnEscalaMovY += 10
+
+                        ffBarCodes3of9.Dispose()
+                        ff1.Dispose()
+                        ff2.Dispose()
+                        ff3.Dispose()
                     End Sub
 
                 ' Configure the media size of the label.
@@ -188,8 +193,12 @@ Public Module mdlProcesosGenerales
                 End Select
                 If Not (File.Exists(Path.Combine(System.Windows.Forms.Application.StartupPath, NombreArchivoReporte))) Then
                     MsgBox("El archivo de formato de reporte no existe. Notifique a su administrador de sistemas.")
+                    rptReportDoc.Close()
+                    rptReportDoc.Dispose()
                     Return False
                 End If
+                rptReportDoc.Close()
+                rptReportDoc.Load(Path.Combine(NombreDirectorioReportes, NombreArchivoReporte))
 
                 ' Same pattern as the first printer: the flag stays True unless the check clears
                 ' it.
