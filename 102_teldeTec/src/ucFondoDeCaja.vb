@@ -116,7 +116,9 @@ Public Class ucFondoDeCaja
             Exit Sub
         End If
 
-        oProcGenerales.SoloNumeros(Tecla, True)
+        If Tecla <> oProcGenerales.SoloNumeros(Tecla, True) Then
+            e.Handled = True
+        End If
     End Sub
 
     Private Sub tbEfectivoAlIniciarElDia_KeyPress(sender As Object, e As KeyPressEventArgs) Handles tbEfectivoAlIniciarElDia.KeyPress
@@ -299,6 +301,8 @@ Public Class ucFondoDeCaja
                         tbFechaDeOperacion.Text = Format(FechaDeOperacion, "yyyy-MM-dd") & " " & Format(FechaDeOperacion, "HH:mm:ss")
                         MsgBox("Caja abierta a las [" + tbFechaDeOperacion.Text.Trim + "]", MsgBoxStyle.Information, "CAJA ABIERTA")
                         RaiseEvent SalirDelControl()
+                    Else
+                        MsgBox("Ocurrió un error al abrir la caja", MsgBoxStyle.Information, "LA CAJA NO HA SIDO ABIERTA")
                     End If
                 Else
                     MsgBox("Ocurrió un error al abrir la caja", MsgBoxStyle.Information, "LA CAJA NO HA SIDO ABIERTA")
@@ -362,6 +366,8 @@ Public Class ucFondoDeCaja
                 RaiseEvent SalirDelControl()
             End If
         End If
+
+        If rsData IsNot Nothing Then rsData.Close()
     End Sub
 
     ''' <summary>
@@ -399,6 +405,8 @@ Public Class ucFondoDeCaja
             tbIncremento6.Enabled = False
             btnAbrir.Enabled = True
         End If
+
+        rsData.Close()
     End Sub
 
     Private Sub LimpiarControl()
@@ -481,15 +489,15 @@ Public Class ucFondoDeCaja
         End If
 
         ' Setting increment text does not recompute the total, because only the float's
-        ' TextChanged and the increments' LostFocus call SumarizarTotales. The float is set first,
-        ' so the total shown after loading covers the float plus whatever increments were in the
-        ' boxes at that moment.
+        ' TextChanged and the increments' LostFocus call SumarizarTotales. The total is therefore
+        ' recomputed once all six increments are loaded.
         tbIncremento1.Text = Format(rsData("Importe de incremento 1"), "###,###,###,##0.00")
         tbIncremento2.Text = Format(rsData("Importe de incremento 2"), "###,###,###,##0.00")
         tbIncremento3.Text = Format(rsData("Importe de incremento 3"), "###,###,###,##0.00")
         tbIncremento4.Text = Format(rsData("Importe de incremento 4"), "###,###,###,##0.00")
         tbIncremento5.Text = Format(rsData("Importe de incremento 5"), "###,###,###,##0.00")
         tbIncremento6.Text = Format(rsData("Importe de incremento 6"), "###,###,###,##0.00")
+        SumarizarTotales()
 
         ' A closed register locks every field and the button whatever the mode. Otherwise, in mode
         ' 3 only the float is locked and all six increments stay editable.

@@ -79,7 +79,7 @@ Public Class Prueba102AbrirCaja
     ''' <summary>
     ''' The till picked in frmAbrirCaja is opened in frmFondoDeCaja with the float typed: the
     ''' opening is recorded with that float; the till opened again that day shows it, keeps one
-    ''' opening and records the increment typed.
+    ''' opening and records the increment typed; opened once more, its total counts that increment.
     ''' </summary>
     <Fact>
     Public Sub UnaCajaSeAbreConSuFondo()
@@ -101,6 +101,7 @@ Public Class Prueba102AbrirCaja
             Assert.Equal(Format(750.5, "###,###,###,##0.00"), visto)
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Fondo de caja modificado"))
             Assert.Equal({CObj(1L), CObj(200D), CObj(New TimeSpan(10, 30, 0))}, Consulta("SELECT COUNT(*), MAX(ImporteDeIncremento1), MAX(HoraDeIncremento1) FROM AperturasDeCaja WHERE Almacen = 1 AND Caja = @v", numero))
+            Assert.Equal(950.5D, Fondo(numero, uc.FechaDeOperacion, Nothing, visto))
         End Using
     End Sub
 
