@@ -560,13 +560,14 @@ Public Class ucPuntoDeVentaConfiguracion
                 dgvCajas.Item(dgv_IMT80, pRenglon).Value = lIMT80
             End If
 
-            If lImprT2 = "Ninguna" Then
+            If lImprD = "Ninguna" Then
                 dgvCajas.Item(dgv_ImpresoraD, pRenglon).Value = ""
             Else
                 dgvCajas.Item(dgv_ImpresoraD, pRenglon).Value = lImprD
             End If
 
-            ' The scale columns are written only when the scale box is checked.
+            ' The scale columns are written only when the scale box is checked. Otherwise only the
+            ' scale flag is cleared.
             If lUsarBascula = True Then
                 dgvCajas.Item(dgv_UsarBascula, pRenglon).Value = lUsarBascula
                 dgvCajas.Item(dgv_Puerto, pRenglon).Value = lPuerto
@@ -574,6 +575,8 @@ Public Class ucPuntoDeVentaConfiguracion
                 dgvCajas.Item(dgv_Datos, pRenglon).Value = lDatos
                 dgvCajas.Item(dgv_Paridad, pRenglon).Value = lParidad
                 dgvCajas.Item(dgv_Handshake, pRenglon).Value = lHandShake
+            Else
+                dgvCajas.Item(dgv_UsarBascula, pRenglon).Value = False
             End If
         Else
             MsgBox("No existen cajas asignadas para este almacen.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "CAJAS")
@@ -668,6 +671,8 @@ Public Class ucPuntoDeVentaConfiguracion
             ' table rather than for a row count.
             lDS.Tables.Add("Cajas")
             lDS.Tables("Cajas").Load(lDR)
+        Else
+            lDR.Close()
         End If
 
         Return lDS
@@ -712,6 +717,9 @@ Public Class ucPuntoDeVentaConfiguracion
                     MsgBox("El puerto asignado [" & lPuerto.ToString.Trim & "]. No esta disponible." & vbCrLf & "Revise:" & vbCrLf & "        1.- Báscula encendida y funcionando. " & vbCrLf & "        2.- Cables de conexion PC/Bascula conectados. " & vbCrLf & "        3.- Cables de conexion PC/Bascula en buen estado. " & vbCrLf & "        4.- Cable USB en el puerto en que se configuró. " & vbCrLf & "Si todo esta bien," & vbCrLf & "        1.- Intente configurar de nuevo." & vbCrLf & "        2.- Quite la marca [Usar báscula].", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "PUERTO SERIAL NO DISPONIBLE")
                     tbSalir.Text = "S"
                     pSalir = "S"
+                Else
+                    tbSalir.Text = "A"
+                    pSalir = "A"
                 End If
             Else
                 tbSalir.Text = "A"

@@ -132,13 +132,29 @@ Public Class Prueba102AbrirCaja
         End Using
     End Sub
 
-    ''' <summary>A till set to use a scale on a port this machine lacks is not accepted, with its message.</summary>
+    ''' <summary>
+    ''' A till set to use a scale on a port this machine lacks is not accepted, with its message;
+    ''' with its scale unticked in Seleccionar impresoras, as the message advises, it is accepted.
+    ''' </summary>
     <Fact>
     Public Sub UnaBasculaSinPuertoNoAbreLaCaja()
         Using contestador As New ContestadorDeMensajes
-            Dim uc = ElegirCaja(NuevaCaja(bascula:=True))
+            Dim numero = NuevaCaja(bascula:=True)
+            Dim uc = ElegirCaja(numero)
             Assert.Equal("S", uc.Salir)
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("El puerto asignado [COM9]. No esta disponible."))
+
+            uc = ElegirCaja(numero, Sub(d)
+                                        CuandoAbra("frmSeleccionarImpresora", Sub(s)
+                                                                                   CType(Caja(s, "chbUsarBascula"), CheckBox).Checked = False
+                                                                                   CType(Caja(s, "btnRegistrar"), Button).PerformClick()
+                                                                                   If s.Visible Then s.Close()
+                                                                               End Sub)
+                                        CType(Caja(d, "btnSeleccionarImpresoras"), Button).PerformClick()
+                                        Application.DoEvents()
+                                    End Sub)
+            Assert.Equal("A", uc.Salir)
+            Assert.False(uc.UsarBascula)
         End Using
     End Sub
 
