@@ -73,6 +73,7 @@ Partial Public Class ucReimprimirVenta
                         pTdCSel = drHist.Item("ValorPromedio")
                     End If
                 End If
+                drHist.Close()
             Else
                 pMonSel = pMON
                 pTdCSel = 1
