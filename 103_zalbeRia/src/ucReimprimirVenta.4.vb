@@ -46,7 +46,7 @@ Partial Public Class ucReimprimirVenta
             If cmbFacturadas.Text = "Todo" Then Facturadas = "T"
         End If
 
-        If chbMonedaNacional.Checked Then MonNac = True
+        MonNac = chbMonedaNacional.Checked
 
         Moneda = cmbMoneda.SelectedValue
 
@@ -204,6 +204,7 @@ Partial Public Class ucReimprimirVenta
             cmbMoneda.Visible = False
             cmbMoneda.SelectedIndex = -1
         Else
+            chbMonedaNacional.Checked = False
             tbMonedaNacional.Visible = False
             cmbMoneda.Visible = True
             cmbMoneda.SelectedValue = Moneda
@@ -275,6 +276,7 @@ Partial Public Class ucReimprimirVenta
             MsgBox("No se ha encontrado el registro del cliente especificado.", MsgBoxStyle.Exclamation, "PROVEEDOR")
         End If
 
+        dr.Close()
         Return NombreDelCliente
     End Function
 
@@ -352,6 +354,7 @@ Partial Public Class ucReimprimirVenta
         FormaDeCliente.StartPosition = FormStartPosition.CenterScreen
         FormaDeCliente.Tag = Me.Tag
         FormaDeCliente.ShowDialog(Me)
+        FormaDeCliente.Dispose()
 
     End Sub
     Private Sub ConsultarFactura()
@@ -530,6 +533,7 @@ Partial Public Class ucReimprimirVenta
                 End With
             End If
         End If
+        If dr IsNot Nothing Then dr.Close()
 
     End Sub
 

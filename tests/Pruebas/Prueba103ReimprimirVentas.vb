@@ -66,4 +66,28 @@ Public Class Prueba103ReimprimirVentas
             mdi.Dispose()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A search in another currency is kept: the screen opened again shows that currency, with the
+    ''' national one unticked; a search in the national currency puts it back.
+    ''' </summary>
+    <Fact>
+    Public Sub LaMonedaDeLaBusquedaSeConservaAlVolverAAbrir()
+        Using contestador As New ContestadorDeMensajes
+            PruebaExistencias.Sucursal(1, "MATRIZ")
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "VenReimprimirVentas")
+            CType(Prueba046Catalogos.Caja(f, "chbMonedaNacional"), CheckBox).Checked = False
+            CType(Prueba046Catalogos.Caja(f, "cmbMoneda"), ComboBox).SelectedValue = "USD"
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            f.Close()
+            f = Prueba046Catalogos.Abrir(mdi, "VenReimprimirVentas")
+            Dim Nacional = CType(Prueba046Catalogos.Caja(f, "chbMonedaNacional"), CheckBox)
+            Assert.False(Nacional.Checked)
+            Assert.Equal("USD", CType(Prueba046Catalogos.Caja(f, "cmbMoneda"), ComboBox).SelectedValue)
+            Nacional.Checked = True
+            CType(Prueba046Catalogos.Caja(f, "btnBuscar"), Button).PerformClick()
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
