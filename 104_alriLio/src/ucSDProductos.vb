@@ -180,11 +180,14 @@ Public Class ucSDProductos
         ' Stored dates are restored only when the date filter was on; otherwise the pickers keep
         ' their initial values.
         If lPorFecha = True Then
-            ' The picker's Value is passed by reference, so a successful parse writes the stored
-            ' date straight into it.
-            If Date.TryParse(lFechaDesde, Me.dtpFechaDesde.Value) Then
+            ' A successful parse copies the stored date into the picker; a failed one leaves the
+            ' picker as it is.
+            Dim lFecha As Date
+            If Date.TryParse(lFechaDesde, lFecha) Then
+                Me.dtpFechaDesde.Value = lFecha
             End If
-            If Date.TryParse(lFechaHasta, Me.dtpFechaHasta.Value) Then
+            If Date.TryParse(lFechaHasta, lFecha) Then
+                Me.dtpFechaHasta.Value = lFecha
             End If
         End If
         ' Both buttons share pnlFechas, so at most one stays checked; if both were stored True,
@@ -695,7 +698,7 @@ Public Class ucSDProductos
         For Each Renglon As DataGridViewRow In Me.dgvRegistros.Rows
             ' Cells(9) is looked up by column index, not display position, so users reordering
             ' columns does not change which value is read.
-            If Renglon.Cells(9).Value = True Or Renglon.Cells(9).Value = 1 Then
+            If Not IsDBNull(Renglon.Cells(9).Value) AndAlso (Renglon.Cells(9).Value = True Or Renglon.Cells(9).Value = 1) Then
                 Me.dgvRegistros.Rows(Renglon.Index).DefaultCellStyle.BackColor = Color.Green
                 Me.dgvRegistros.Rows(Renglon.Index).DefaultCellStyle.ForeColor = Color.Gold
             Else

@@ -120,4 +120,24 @@ Public Class Prueba104SubdivisionDeProducto
         Assert.Equal(50D, CDec(Consulta("SELECT Costo FROM AVI014COMD WHERE Producto = @v0", kiloA)(0)))
         Assert.True(CBool(Consulta("SELECT Procesado FROM AVI014COMD WHERE IdCompraD = @v0", renglon)(0)))
     End Sub
+
+    ''' <summary>
+    ''' The date filter was last saved on, with its dates written as another regional setting
+    ''' writes them (month first): they don't read as dates here, so the screen opens with the
+    ''' filter on and its pickers on today, as they start.
+    ''' </summary>
+    <Fact>
+    Public Sub FechasGuardadasQueNoSeLeenDejanLasDeHoy()
+        SaveSetting("AVI7", "SDP", "UF", "1")
+        SaveSetting("AVI7", "SDP", "FD", "12/31/2025 10:00:00 PM")
+        SaveSetting("AVI7", "SDP", "FH", "12/31/2025 10:00:00 PM")
+        Using New ContestadorDeMensajes
+            Dim mdi = Sesion.Iniciar()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComSubDivisionDeProducto")
+            Assert.True(CType(Caja(f, "chbPorFecha"), CheckBox).Checked)
+            Assert.Equal(Today, CType(Caja(f, "dtpFechaDesde"), DateTimePicker).Value.Date)
+            Assert.Equal(Today, CType(Caja(f, "dtpFechaHasta"), DateTimePicker).Value.Date)
+            mdi.Dispose()
+        End Using
+    End Sub
 End Class
