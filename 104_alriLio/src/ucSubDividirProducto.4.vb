@@ -50,6 +50,7 @@ Partial Public Class ucSubDividirProducto
                     IdCompraR = rs.Item("IdCompraER")
                 End If
             End If
+            rs.Close()
             'mostrar los id generados en las tables ComprasE/compraD para la compra original
             tbIdCompraEA.Text = IdCompraE
             tbIdCompraER.Text = IdCompraR
@@ -487,6 +488,7 @@ Partial Public Class ucSubDividirProducto
                 If rs.Item("Resultado") = "OK" Then
 
                     'PASO 2:  marcar como procesada a la subdivision
+                    rs.Close()
                     rs = oMantCompras.MarcarSubdivisionProcesada(pBaseDeDatos, pServidor, pIdCompraE, pIdCompraD)
                     If rs.HasRows Then
                         rs.Read()
@@ -504,6 +506,7 @@ Partial Public Class ucSubDividirProducto
                     MsgBox("Grabar SubdivisionR falló. Nortifique a su administrador de sistemas.", vbOKOnly + vbCritical + vbDefaultButton1, "GRABAR SUBDIVISION")
                 End If
             End If
+            If Not rs.IsClosed Then rs.Close()
 
         ElseIf pProcesoDeOperacion = 3 Then
             'modificar el documento
