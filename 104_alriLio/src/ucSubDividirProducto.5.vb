@@ -26,7 +26,8 @@ Partial Public Class ucSubDividirProducto
         ' anything.
         If MsgBox("Desea borrar el registro del producto [" & Producto.Trim & "] con número de secuencia[" & NRenglonD & "]..?", MsgBoxStyle.Question + vbYesNo + MsgBoxStyle.DefaultButton2, "BORRAR PRODUCTO DE LA COMPRA") = MsgBoxResult.Yes Then
             If pProcesoDeOperacion = 2 Then
-                For Each Retenciones As DataGridViewRow In dgvImpRet.Rows
+                For IdxRet As Integer = dgvImpRet.Rows.Count - 1 To 0 Step -1
+                    Dim Retenciones As DataGridViewRow = dgvImpRet.Rows(IdxRet)
                     If Retenciones.Cells(0).Value = NRenglonD Then
                         Dim ImporteFila As Decimal = 0
                         Dim Irgrid As Decimal = 0
@@ -43,7 +44,8 @@ Partial Public Class ucSubDividirProducto
                         dgvImpRet.Rows.Remove(dgvImpRet.Rows(Retenciones.Index))
                     End If
                 Next
-                For Each Traslados As DataGridViewRow In dgvImpTra.Rows
+                For IdxTra As Integer = dgvImpTra.Rows.Count - 1 To 0 Step -1
+                    Dim Traslados As DataGridViewRow = dgvImpTra.Rows(IdxTra)
                     If Traslados.Cells(0).Value = NRenglonD Then
                         Dim ImporteFila As Decimal = 0
                         Dim Itgrid As Decimal = 0
@@ -85,16 +87,19 @@ Partial Public Class ucSubDividirProducto
                     ' On "NOK" the method leaves before touching any grid, so the screen still
                     ' matches the database.
                     If DR.Item("Resultado") = "NOK" Then
+                        DR.Close()
                         MsgBox("Ocurrio un error al borrar el producto en la base de datos. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL BORRAR PRODUCTO")
                         Exit Sub
                     Else
-                        For Each Retenciones As DataGridViewRow In dgvImpRet.Rows
-                            If Retenciones.Cells(0).Value = IdCompraEncabezado Then
+                        For IdxRet As Integer = dgvImpRet.Rows.Count - 1 To 0 Step -1
+                            Dim Retenciones As DataGridViewRow = dgvImpRet.Rows(IdxRet)
+                            If Retenciones.Cells(0).Value = NRenglonD Then
                                 dgvImpRet.Rows.Remove(dgvImpRet.Rows(Retenciones.Index))
                             End If
                         Next
-                        For Each Traslados As DataGridViewRow In dgvImpTra.Rows
-                            If Traslados.Cells(0).Value = IdCompraEncabezado Then
+                        For IdxTra As Integer = dgvImpTra.Rows.Count - 1 To 0 Step -1
+                            Dim Traslados As DataGridViewRow = dgvImpTra.Rows(IdxTra)
+                            If Traslados.Cells(0).Value = NRenglonD Then
                                 dgvImpTra.Rows.Remove(dgvImpTra.Rows(Traslados.Index))
                             End If
                         Next
@@ -102,6 +107,7 @@ Partial Public Class ucSubDividirProducto
                         SumarizaDetalleDeProductos(dgvProductos)
                     End If
                 End If
+                DR.Close()
             End If
         End If
     End Sub
@@ -118,6 +124,7 @@ Partial Public Class ucSubDividirProducto
                 dgvImpRet.Rows.Clear()
                 dgvImpTra.Rows.Clear()
                 dgvProductos.Rows.Clear()
+                SumarizaDetalleDeProductos(dgvProductos)
             ElseIf pProcesoDeOperacion = 3 Then
                 Dim DR As OleDb.OleDbDataReader = Nothing
                 NRenglonC = CInt(tbIdCompraEA.Text) 'Estraer el id de compras del encabezado de la compra
@@ -125,6 +132,7 @@ Partial Public Class ucSubDividirProducto
                 If DR.HasRows = True Then
                     DR.Read()
                     If DR.Item("Resultado") = "NOK" Then
+                        DR.Close()
                         MsgBox("Ocurrio un error al borrar el producto en la base de datos. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL BORRAR PRODUCTO")
                         Exit Sub
                     Else
@@ -134,6 +142,7 @@ Partial Public Class ucSubDividirProducto
                         SumarizaDetalleDeProductos(dgvProductos)
                     End If
                 End If
+                DR.Close()
             End If
         End If
     End Sub
