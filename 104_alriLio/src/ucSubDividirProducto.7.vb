@@ -379,8 +379,10 @@ Partial Public Class ucSubDividirProducto
             drCompraD.Read()
             If drCompraD("Resultado") = "NOK" Then
                 MsgBox("Ocurrio un error al registrar producto: " & dgvProductos.Rows(Renglon).Cells(3).Value & ". Notifiquelo a su administrador de sistemas.", MsgBoxStyle.Critical, "ERROR AL REGISRAR PRODUCTO")
+                ActualizarRegistroCompraDetalle = False
             End If
         End If
+        drCompraD.Close()
     End Function
 
     ''' <summary>
@@ -415,6 +417,7 @@ Partial Public Class ucSubDividirProducto
                 BorrarCompra = False
             End If
         End If
+        drCompra.Close()
     End Function
 
     ''' <summary>
@@ -495,6 +498,7 @@ Partial Public Class ucSubDividirProducto
                 ModificarCompra = False
             End If
         End If
+        drCompra.Close()
 
     End Function
 
