@@ -92,11 +92,15 @@ Partial Public Class ucSubDividirProducto
                 Next
             Else
                 MsgBox("Ocurrio un error al registrar producto: " & Me.dgvProductos.Rows(Renglon).Cells(3).Value & ". Notifiquelo a su administrador de sistemas.", vbCritical, "ERROR AL REGISRAR PRODUCTO")
+                bRegresar = False
             End If
+        Else
+            bRegresar = False
         End If
+        If reader IsNot Nothing Then reader.Close()
 
-        ' bRegresar is never set to False in this function. It returns True even after the error
-        ' message, and also when the reader has no rows.
+        ' bRegresar is set to False after the error message, and also when the reader has no
+        ' rows.
         Return bRegresar
     End Function
 
@@ -143,6 +147,7 @@ Partial Public Class ucSubDividirProducto
 
         End If
 
+        If reader IsNot Nothing Then reader.Close()
         Return bRegresar
     End Function
 
@@ -205,6 +210,10 @@ Partial Public Class ucSubDividirProducto
             FSUR = Me.dtpFechaSurtido.Value
         End If
 
+        If Me.dtpFechaSurtido.Value = Me.dtpFechaSurtido.MinDate Then
+            FSUR = DBNull.Value
+        End If
+
         ' TCMP is still 0 here, so FPED always goes out as DBNull, whatever the order date picker
         ' holds.
         If TCMP = 0 Then
@@ -231,6 +240,7 @@ Partial Public Class ucSubDividirProducto
 
             End If
         End If
+        If reader IsNot Nothing Then reader.Close()
 
 
         Return bRegresar
