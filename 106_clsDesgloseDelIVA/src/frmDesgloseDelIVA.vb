@@ -13,6 +13,7 @@ Public Class frmDesgloseDelIVA
             Else
                 MsgBox("Debe especificar un porcentaje de IVA para calcular", MsgBoxStyle.Exclamation, "PORCENTAJE DE IVA")
                 tbPorcentajeDeIVA.Focus()
+                tbSalir.Text = "S"
                 Exit Sub
             End If
         Else
@@ -20,6 +21,7 @@ Public Class frmDesgloseDelIVA
             If tbPorcentajeDeIVA.Text > 0 Then
                 MsgBox("Debe especificar un precio de venta para calcular", MsgBoxStyle.Exclamation, "PRECIO DE VENTA")
                 tbPrecioDeVenta.Focus()
+                tbSalir.Text = "S"
                 Exit Sub
             End If
         End If

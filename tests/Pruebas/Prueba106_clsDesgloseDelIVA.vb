@@ -38,6 +38,34 @@ Public Class Prueba106_clsDesgloseDelIVA
     End Sub
 
     ''' <summary>
+    ''' A price with no percentage is refused with its message; the dialog then closed is not
+    ''' accepted, so no net price is handed back.
+    ''' </summary>
+    <Fact>
+    Public Sub SinPorcentajeSeAvisaYAlCerrarNoSeEntregaElPrecio()
+        Dim Reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler Reloj.Tick,
+            Sub()
+                Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Name = "frmDesgloseDelIVA" AndAlso x.Visible)
+                If f Is Nothing Then Exit Sub
+                Reloj.Stop()
+                Texto(f, "tbPorcentajeDeIVA").Text = "0"
+                Texto(f, "tbPrecioDeVenta").Text = "116"
+                CType(Texto(f, "btnAceptar"), Button).PerformClick()
+                f.Close()
+            End Sub
+
+        Dim oDesgloseDelIVA As New clsDesgloseDelIVA.clsDesgloseDelIVA
+        Using Contestador As New ContestadorDeMensajes
+            Reloj.Start()
+            oDesgloseDelIVA.CapturarInformacion()
+            Reloj.Dispose()
+            Assert.Contains("Debe especificar un porcentaje de IVA", Assert.Single(Contestador.Mensajes))
+        End Using
+        Assert.Equal(0D, oDesgloseDelIVA.PrecioDesglosado)
+    End Sub
+
+    ''' <summary>
     ''' The screen that opens it: 056's ucCalculaProductoLibre, in its host frmCalculaProductoLibre,
     ''' takes the net price out of the dialog through DesglosaIVADelPrecioDeVenta. No line of the
     ''' first commit calls that Private method, so the test calls it as the control would.
