@@ -712,6 +712,7 @@ Public Class ucCapturarPrecios
                     MarcarImpTraDelProducto()
                     CalcularImpuestos(fg_PrecioDeVenta, 0)
                 Else
+                    _rs.Close()
                     If pDGyCP.Tables.Contains("LDPB") Then
                         If pDGyCP.Tables("LDPB").Rows.Count > 0 Then
                             dgvListasDePrecios.Rows.Clear()
