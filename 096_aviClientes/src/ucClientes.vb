@@ -236,7 +236,7 @@ Public Class ucClientes
     End Sub
 
     ''' <summary>
-    ''' Errors from the first load are swallowed so the control still appears. The button flags are
+    ''' Errors from the first load are shown but not rethrown, so the control still appears. The button flags are
     ''' applied afterwards either way.
     ''' </summary>
     Private Sub frmCatalogoGenerico_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -244,7 +244,9 @@ Public Class ucClientes
         Try
             AccionTeclaInicio()
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            tbPaginas.Text = tbPagina.Text
+            MessageBox.Show(ex.Message)
         End Try
         btnNuevo.Enabled = pBotonNuevo
         btnModificar.Enabled = pBotonModifica
