@@ -118,6 +118,7 @@ Partial Public Class ucCliente
                     pX = pX + 1
                 End While
             End If
+            DR.Close()
             dgvCuentasBancarias.AutoResizeColumns()
         End If
     End Sub
