@@ -433,6 +433,7 @@ Partial Public Class ucCliente
                     Else
                         ValidarFormatoDeRFC = 6
                     End If
+                    rs.Close()
                 End With
             End If
         End If
