@@ -100,6 +100,7 @@ Partial Public Class ucCXCobrar
                     .TipoDeProceso = "P"
                 End With
                 frmAbonosYProductos1.ShowDialog(Me)
+                frmAbonosYProductos1.Dispose()
             ElseIf dgvCreditosPorCobrar.Columns(e.ColumnIndex).Name = "FPPConsultar" Then
 
             ElseIf dgvCreditosPorCobrar.Columns(e.ColumnIndex).Name = "CPPCancelar" Then
@@ -166,10 +167,10 @@ Partial Public Class ucCXCobrar
         Try
             SaveSetting("AVI7", "CXC", "CLI", vrs_IdCliente)
             SaveSetting("AVI7", "CXC", "IncFec", vrb_IncluirFechas)
-            SaveSetting("AVI7", "CXC", "FecDsd", vrs_FechaDesde)
-            SaveSetting("AVI7", "CXC", "FecHst", vrs_FechaHasta)
+            SaveSetting("AVI7", "CXC", "FecDsd", If(vrs_FechaDesde, ""))
+            SaveSetting("AVI7", "CXC", "FecHst", If(vrs_FechaHasta, ""))
             SaveSetting("AVI7", "CXC", "MonNac", vrb_MonedaNacional)
-            SaveSetting("AVI7", "CXC", "Moneda", vrs_IdMoneda)
+            SaveSetting("AVI7", "CXC", "Moneda", If(vrs_IdMoneda, ""))
 
         Catch ex As Exception
 
