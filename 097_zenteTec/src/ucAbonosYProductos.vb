@@ -245,6 +245,7 @@ Public Class ucAbonosYProductos
                             dgvDetalleDeAbonos.Focus()
                         End If
                     End If
+                    rsData.Close()
                 End If
             End If
         Else
@@ -259,7 +260,7 @@ Public Class ucAbonosYProductos
         ' Payments are taken only in modes 3 and 5, and "P" sets 5. In mode 2 the click is
         ' refused, and the user is told to accept the note first.
         If ProcesoDeOperacion = 3 Or ProcesoDeOperacion = 5 Then
-            If e.ColumnIndex >= 0 Then
+            If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
                 If dgvDetalleDeAbonos.Columns(e.ColumnIndex).Name = "RDPPagar" Then
                     ' Row state is read from gRegistro, the row CellEnter last recorded, while the
                     ' payment below uses e.RowIndex. Column 4 is gdp_ImportePagado, and a value
@@ -573,6 +574,7 @@ Public Class ucAbonosYProductos
                        MsgBoxStyle.Critical, "ERROR AL ACTUALIZAR USO DEL CFDI EN LA BASE DE DATOS")
             End If
         End If
+        rsData.Close()
     End Sub
 
     Private Sub BorrarRegistrosDeCalendarioDePagos()
@@ -994,7 +996,7 @@ Public Class ucAbonosYProductos
             '   timbrado con el comprobante.
             '
             .CapturarInformacion()
-            If .CodigoDeFin > 0 Then
+            If Len(Trim(.CodigoDeFin)) > 0 Then
                 pCambio = .Cambio
 
                 pCodigoDeFin = .CodigoDeFin
@@ -1008,6 +1010,7 @@ Public Class ucAbonosYProductos
                     If rs.HasRows Then
                         rs.Read()
                         If rs("Resultado") = "OK" Then
+                            rs.Close()
                             ' When any part was paid in foreign currency, credit notes or
                             ' documents, the header stores the net total with pImporteEnVales as
                             ' zero. For example, 1,000.00 received with 50.00 change gives 950.00.
@@ -1029,6 +1032,7 @@ Public Class ucAbonosYProductos
                                         ' skipped. Indices 2, 3 and 4 are gdm_Importe,
                                         ' gdm_TipoDeCambio and gdm_ValorMXN.
                                         If Len(Trim(pMonedaExtranjera(0, x))) > 0 Then
+                                            rs.Close()
                                             rs = oMantPagos.GrabarPagoPorAbonoME(pBaseDeDatos, pServidor, pCredito, NumeroDePago, pMonedaExtranjera(0, x),
                                                                              pMonedaExtranjera(2, x), pMonedaExtranjera(3, x), pMonedaExtranjera(4, x))
                                         End If
@@ -1043,6 +1047,7 @@ Public Class ucAbonosYProductos
                                         ' CertPago, 5 CadPago, 6 SelloPago, 7 Documento, 8
                                         ' CveFormaPago, 16 RNumInst.
                                         If Len(Trim(pDocumentos(9, x))) > 0 Then
+                                            rs.Close()
                                             rs = oMantPagos.GrabarPagoPorAbonoDocumentos(pBaseDeDatos, pServidor, pCredito, NumeroDePago,
                                                                                      pDocumentos(0, x), pDocumentos(1, x),
                                                                                      pDocumentos(2, x), pDocumentos(4, x),
@@ -1065,6 +1070,7 @@ Public Class ucAbonosYProductos
                     '   Realizar el ajuste de abonos por 
                     '   importe diferente al registrado.
                     '
+                    rs.Close()
                     rs = oMantPagos.AjusteDeAbonosPorImporteDiferente(pBaseDeDatos, pServidor, pCredito, NumeroDePago, pNombreDeUsuario)
                     ' The adjustment runs for every capture that ended NORMAL, whatever the writes
                     ' above returned. An empty reader shows no message.
@@ -1078,6 +1084,7 @@ Public Class ucAbonosYProductos
                         ElseIf rs("Resultado") = "OK" Then
                             ' Previous balances per cobro are recalculated only after the
                             ' adjustment reports OK.
+                            rs.Close()
                             rs = oMantCXC.ActualizaSaldoAnteriorEnCadaCobro(pBaseDeDatos, pServidor, pCredito)
                             If rs.HasRows Then
                                 rs.Read()
@@ -1091,6 +1098,7 @@ Public Class ucAbonosYProductos
                         End If
 
                     End If
+                    rs.Close()
 
                 ElseIf .CodigoDeFin = "CREDITO" Then
                 ElseIf .CodigoDeFin = "GNDC" Then
@@ -1221,9 +1229,9 @@ Public Class ucAbonosYProductos
             rsData = oMantOpCaja.DatosVentaDetalle(pBaseDeDatos, pServidor, tbIdVenta.Text)
             If rsData.HasRows Then
                 Call MoverInformacionDeProductosAPantalla(rsData, dgvProductos)
-                rsData.Close()
             End If
         End If
+        rsData.Close()
     End Sub
 
     Private Sub RegistrarElPagoDelAbono(ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, ByVal TotalAPagar As Decimal)
@@ -1272,6 +1280,7 @@ Public Class ucAbonosYProductos
                 Case 0
             End Select
         End With
+        frmSeleccionDeImp.Dispose()
     End Sub
 
     ''' <summary>
@@ -1310,6 +1319,7 @@ Public Class ucAbonosYProductos
                                MsgBoxStyle.Critical, "ERROR AL ACTUALIZAR UUIDs RELACIONADOS EN LA BASE DE DATOS")
                     End If
                 End If
+                rsRelacionadosCFDI.Close()
             Next
         End If
     End Sub
@@ -1348,10 +1358,10 @@ Public Class ucAbonosYProductos
             Dim Renglon As Integer = 0
             Dim Campo As Integer = 0
 
-            ' Every row is written, but only the last row's result is returned. An empty grid
+            ' Every row is written, and False is returned if any row fails. An empty grid
             ' returns False.
             Do While Renglon <= .Rows.Count - 1
-                resultado = RegistrarDetalleDePagos(Renglon)
+                resultado = RegistrarDetalleDePagos(Renglon) And (Renglon = 0 Or resultado)
 
                 Renglon = Renglon + 1
             Loop
@@ -1402,6 +1412,7 @@ Public Class ucAbonosYProductos
                    MsgBoxStyle.Critical, "ERROR AL REGISTRAR LA NOTA")
             resultado = False
         End If
+        rsData.Close()
 
         Return resultado
     End Function
@@ -1421,6 +1432,7 @@ Public Class ucAbonosYProductos
             MsgBox("No se ha encontrado el registro del Cliente especificado.",
                    MsgBoxStyle.Exclamation, "Cliente")
         End If
+        rsData.Close()
 
         Return pNombre
     End Function
@@ -1539,6 +1551,7 @@ Public Class ucAbonosYProductos
                     bResultado = False
                 End If
             End If
+            rsData.Close()
         End If
 
         Return bResultado
@@ -1599,6 +1612,7 @@ Public Class ucAbonosYProductos
         Dim mTotal As Decimal = 0
         Dim mSaldo As Decimal = 0
 
+        tbTotal.Text = Format(SumarizarGridDeProductos(dgvProductos), "$###,###,###,##0.00")
         If IsNumeric(tbTotal.Text) Then
             mTotal = tbTotal.Text
         End If

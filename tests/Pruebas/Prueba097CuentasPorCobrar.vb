@@ -60,6 +60,27 @@ Public Class Prueba097CuentasPorCobrar
             Application.DoEvents()
             Assert.Equal({$"1 {Format(dia.Date.AddDays(5), "yyyy-MM-dd")} 400.00 400.00", $"2 {Format(Today.AddDays(20), "yyyy-MM-dd")} 600.00 0.00"}, abonos)
             Assert.Equal({"001 P1 2.000 $1,000.00"}, productos)
+
+            ' The capture of the unpaid instalment, left with Escape, comes back to the instalments as
+            ' they were.
+            Dim fallo As Exception = Nothing, despues As String() = Nothing
+            Prueba046Catalogos.CuandoAbra("frmAbonosYProductos",
+                Sub(d)
+                    Dim detalle = CType(Prueba046Catalogos.Caja(d, "dgvDetalleDeAbonos"), DataGridView)
+                    Try
+                        detalle.CurrentCell = detalle(7, 1)
+                        Prueba046Catalogos.CuandoAbra("frmCapturaDePagos", Sub(p) Sesion.Escribir(Prueba046Catalogos.Caja(p, "UcCapturaDePagos1"), "", ChrW(27)))
+                        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(detalle, {New DataGridViewCellEventArgs(7, 1)})
+                        despues = detalle.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value} {r.Cells(1).Value} {CDec(r.Cells(2).Value):0.00} {CDec(r.Cells(4).Value):0.00}").ToArray()
+                    Catch ex As Exception
+                        fallo = ex
+                    End Try
+                    d.Close()
+                End Sub)
+            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cuentas, {New DataGridViewCellEventArgs(17, 0)})
+            Application.DoEvents()
+            Assert.Null(fallo)
+            Assert.Equal(abonos, despues)
             Assert.Empty(contestador.Mensajes)
             f.Dispose()
         End Using
