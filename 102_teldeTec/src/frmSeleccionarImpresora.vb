@@ -441,12 +441,14 @@ Public Class frmSeleccionarImpresora
 
         Catch ex As Exception
 
+        Finally
+            If lector IsNot Nothing Then lector.Close()
         End Try
 
         If pImpresoraT1 IsNot Nothing AndAlso pImpresoraT1.Trim.Length > 0 Then
-            ' FindString matches a case-insensitive prefix of an item. A stored name that is no
+            ' FindStringExact matches a whole item, ignoring case. A stored name that is no
             ' longer installed falls back to index 0, "Ninguna", so saving again clears it.
-            cmbImpresoraT1.SelectedIndex = IIf(cmbImpresoraT1.FindString(pImpresoraT1.Trim) < 0, 0, cmbImpresoraT1.FindString(pImpresoraT1.Trim))
+            cmbImpresoraT1.SelectedIndex = IIf(cmbImpresoraT1.FindStringExact(pImpresoraT1.Trim) < 0, 0, cmbImpresoraT1.FindStringExact(pImpresoraT1.Trim))
             ' Setting Checked raises CheckedChanged, which shows and enables the width radios
             ' before they are set.
             chbAnchoITT.Checked = pEAITT
@@ -458,7 +460,7 @@ Public Class frmSeleccionarImpresora
         End If
 
         If pImpresoraT2 IsNot Nothing AndAlso pImpresoraT2.Trim.Length > 0 Then
-            cmbImpresoraT2.SelectedIndex = IIf(cmbImpresoraT2.FindString(pImpresoraT2.Trim) < 0, 0, cmbImpresoraT2.FindString(pImpresoraT2.Trim))
+            cmbImpresoraT2.SelectedIndex = IIf(cmbImpresoraT2.FindStringExact(pImpresoraT2.Trim) < 0, 0, cmbImpresoraT2.FindStringExact(pImpresoraT2.Trim))
             chbImprimirEtiquetasIMT.Checked = pIEIMT
             chbAnchoIMT.Checked = pEAIMT
             rbtnIMT48.Checked = pIMT48
@@ -467,18 +469,18 @@ Public Class frmSeleccionarImpresora
         End If
 
         If pImpresoraD IsNot Nothing AndAlso pImpresoraD.Trim.Length > 0 Then
-            cmbImpresoraD.SelectedIndex = IIf(cmbImpresoraD.FindString(pImpresoraD.Trim) < 0, 0, cmbImpresoraD.FindString(pImpresoraD.Trim))
+            cmbImpresoraD.SelectedIndex = IIf(cmbImpresoraD.FindStringExact(pImpresoraD.Trim) < 0, 0, cmbImpresoraD.FindStringExact(pImpresoraD.Trim))
         End If
 
-        ' This reads pUsarBascula as loaded from the row. SelectedText writes into the edit
-        ' portion of each combo and does not change SelectedIndex.
+        ' This reads pUsarBascula as loaded from the row. Assigning Text selects the item that
+        ' matches it.
         chbUsarBascula.Checked = pUsarBascula
         If UsarBascula Then
-            cmbPuertos.SelectedText = pPuerto
-            cmbBaudRate.SelectedText = pBaudRate
-            cmbDatos.SelectedText = pDatos
-            cmbParidad.SelectedText = pParidad
-            cmbHandshake.SelectedText = pHandshake
+            cmbPuertos.Text = pPuerto
+            cmbBaudRate.Text = CStr(pBaudRate)
+            cmbDatos.Text = pDatos
+            cmbParidad.Text = pParidad
+            cmbHandshake.Text = pHandshake
         Else
             ' -1 leaves the port empty, because the machine may have no serial ports.
             cmbPuertos.SelectedIndex = -1
