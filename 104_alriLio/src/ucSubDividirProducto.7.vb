@@ -395,7 +395,7 @@ Partial Public Class ucSubDividirProducto
         'Registra los impuestos
         For i As Integer = 0 To UBound(ArrImpTra, 2)
             If ArrImpTra(7, i) > 0 Then
-                Call oMantCompras.RegistrarImpuestoCompraDetalle(pBaseDeDatos, pServidor, IdCompraE, ArrImpTra(0, i), "T", ArrImpTra(2, i), ArrImpTra(4, i), ArrImpTra(5, i), Base, ArrImpTra(6, i), ArrImpTra(7, i), Moneda, TipoCambio)
+                oMantCompras.RegistrarImpuestoCompraDetalle(pBaseDeDatos, pServidor, IdCompraE, ArrImpTra(0, i), "T", ArrImpTra(2, i), ArrImpTra(4, i), ArrImpTra(5, i), Base, ArrImpTra(6, i), ArrImpTra(7, i), Moneda, TipoCambio).Close()
             End If
         Next
     End Function
@@ -471,6 +471,7 @@ Partial Public Class ucSubDividirProducto
         ' A picker left at its MinDate counts as having no order date and is sent as DBNull.
         If dtpFechaPedido.Value = dtpFechaPedido.MinDate Then dFechaPedido = DBNull.Value
         If IsDate(dtpFechaSurtido.Value) Then dFechaSurtido = dtpFechaSurtido.Value
+        If dtpFechaSurtido.Value = dtpFechaSurtido.MinDate Then dFechaSurtido = DBNull.Value
 
         If dcImporte = 0.0 Then
             dFechaPedido = DBNull.Value
