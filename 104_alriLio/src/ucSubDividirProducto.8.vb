@@ -305,6 +305,7 @@ Partial Public Class ucSubDividirProducto
                 MsgBox("Ocurrio un error al registrar la compra. Notifique a su administrador de sistemas.", vbCritical, "ERROR AL REGISTRAR COMPRA (E)")
             End If
         End If
+        reader.Close()
 
         Return intRegresar
     End Function
@@ -319,6 +320,7 @@ Partial Public Class ucSubDividirProducto
             reader.Read()
             intRegresa = reader("IdCompraD")
         End If
+        reader.Close()
 
         ' Returns 0 when the reader has no rows. The "Resultado" column is not checked here.
         Return intRegresa
@@ -363,6 +365,7 @@ Partial Public Class ucSubDividirProducto
             End If
 
         End If
+        If reader IsNot Nothing Then reader.Close()
 
         Return bRegresar
     End Function
