@@ -237,7 +237,7 @@ Public Class ucMermas
     End Sub
 
     ''' <summary>
-    ''' Starts on page 1; any exception from this first query is swallowed, leaving the grid empty
+    ''' Starts on page 1; an exception from this first query is shown, leaving the grid empty
     ''' and the page boxes unchanged.
     ''' </summary>
     Private Sub frmCatalogoGenerico_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -245,7 +245,8 @@ Public Class ucMermas
             tbPagina.Text = CStr(1)
             AccionTeclaInicio()
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub

@@ -215,7 +215,8 @@ Public Class ucNaves
             tbBuscar.Text = ""
 
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
