@@ -546,12 +546,11 @@ Public Class frmSeleccionarImpresora
         Finally
             If myOleDbDataReader IsNot Nothing Then myOleDbDataReader.Close()
         End Try
-        ' FindString returns the first item starting with the text, ignoring case. For example, a
-        ' stored "Caja" selects "Caja 2" if that is the first match. With no match it returns -1,
-        ' and the IIf falls back to index 0, "Ninguna". IIf evaluates both branches, so FindString
-        ' runs twice.
+        ' FindStringExact returns the item equal to the text, ignoring case. With no match it
+        ' returns -1, and the IIf falls back to index 0, "Ninguna". IIf evaluates both branches,
+        ' so FindStringExact runs twice.
         If pImpresoraT1 IsNot Nothing AndAlso pImpresoraT1.Trim.Length > 0 Then
-            cmbImpresoraT1.SelectedIndex = IIf(cmbImpresoraT1.FindString(pImpresoraT1.Trim) < 0, 0, cmbImpresoraT1.FindString(pImpresoraT1.Trim))
+            cmbImpresoraT1.SelectedIndex = IIf(cmbImpresoraT1.FindStringExact(pImpresoraT1.Trim) < 0, 0, cmbImpresoraT1.FindStringExact(pImpresoraT1.Trim))
             If pTipoDeImpresoraTT.Trim = "E" Then cmbTipoDeImpresoraTT.SelectedIndex = 0
             ' Maps the stored code to the designer items: "E" selects 0 (Escritorio), "P" selects
             ' 1 (Portatil), and any other value clears the selection.
@@ -574,7 +573,7 @@ Public Class frmSeleccionarImpresora
         ' The secondary printer follows the same name lookup and E/P mapping as the ticket
         ' printer. It also restores the label-printing checkbox.
         If pImpresoraT2 IsNot Nothing AndAlso pImpresoraT2.Trim.Length > 0 Then
-            cmbImpresoraT2.SelectedIndex = IIf(cmbImpresoraT2.FindString(pImpresoraT2.Trim) < 0, 0, cmbImpresoraT2.FindString(pImpresoraT2.Trim))
+            cmbImpresoraT2.SelectedIndex = IIf(cmbImpresoraT2.FindStringExact(pImpresoraT2.Trim) < 0, 0, cmbImpresoraT2.FindStringExact(pImpresoraT2.Trim))
             Select Case pTipoDeImpresoraMT
                 Case "E"
                     cmbTipoDeImpresoraMT.SelectedIndex = 0
@@ -592,7 +591,7 @@ Public Class frmSeleccionarImpresora
         ' "B", "L" and "R" map to indexes 0, 1 and 2, matching the designer order Bluetooth, Local
         ' and Red.
         If pImpresoraD IsNot Nothing AndAlso pImpresoraD.Trim.Length > 0 Then
-            cmbImpresoraD.SelectedIndex = IIf(cmbImpresoraD.FindString(pImpresoraD.Trim) < 0, 0, cmbImpresoraD.FindString(pImpresoraD.Trim))
+            cmbImpresoraD.SelectedIndex = IIf(cmbImpresoraD.FindStringExact(pImpresoraD.Trim) < 0, 0, cmbImpresoraD.FindStringExact(pImpresoraD.Trim))
             Select Case pTipoDeImpresoraD
                 Case "B"
                     cmbTipoDeImpresoraD.SelectedIndex = 0
@@ -604,19 +603,18 @@ Public Class frmSeleccionarImpresora
                     cmbTipoDeImpresoraD.SelectedIndex = -1
             End Select
         End If
-        ' Reads pUsarBascula as loaded above. Stored values are written with SelectedText into the
-        ' editable text of the combos rather than by choosing list items. pBaudRate is converted
-        ' to text, so 9600 becomes "9600".
+        ' Reads pUsarBascula as loaded above. Assigning Text selects the item that matches the
+        ' stored value. pBaudRate is converted to text, so 9600 becomes "9600".
         chbUsarBascula.Checked = pUsarBascula
         If UsarBascula Then
             tbVendorId.Text = pVendorId
             tbProductId.Text = pProductId
-            cmbPuertos.SelectedText = pPuerto
-            cmbBaudRate.SelectedText = pBaudRate
-            cmbDatos.SelectedText = pDatos
-            cmbStopBits.SelectedText = pStopBits
-            cmbParidad.SelectedText = pParidad
-            cmbHandshake.SelectedText = pHandshake
+            cmbPuertos.Text = pPuerto
+            cmbBaudRate.Text = CStr(pBaudRate)
+            cmbDatos.Text = pDatos
+            cmbStopBits.Text = CStr(pStopBits)
+            cmbParidad.Text = pParidad
+            cmbHandshake.Text = pHandshake
         Else
             ' When the scale is off, the same defaults used at the start of Load are applied again
             ' and the port is left unselected.
