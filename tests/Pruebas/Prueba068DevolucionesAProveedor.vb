@@ -39,7 +39,7 @@ Public Class Prueba068DevolucionesAProveedor
     End Function
 
     ''' <summary>Enters a grid row and clicks its cell in column columna, as the user does.</summary>
-    Private Shared Sub Clic(rejilla As DataGridView, renglon As Integer, columna As Integer)
+    Friend Shared Sub Clic(rejilla As DataGridView, renglon As Integer, columna As Integer)
         rejilla.CurrentCell = rejilla.Rows(renglon).Cells(columna)
         GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(columna, renglon)})
         Application.DoEvents()

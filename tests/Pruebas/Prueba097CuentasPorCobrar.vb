@@ -68,9 +68,8 @@ Public Class Prueba097CuentasPorCobrar
                 Sub(d)
                     Dim detalle = CType(Prueba046Catalogos.Caja(d, "dgvDetalleDeAbonos"), DataGridView)
                     Try
-                        detalle.CurrentCell = detalle(7, 1)
                         Prueba046Catalogos.CuandoAbra("frmCapturaDePagos", Sub(p) Sesion.Escribir(Prueba046Catalogos.Caja(p, "UcCapturaDePagos1"), "", ChrW(27)))
-                        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(detalle, {New DataGridViewCellEventArgs(7, 1)})
+                        Prueba068DevolucionesAProveedor.Clic(detalle, 1, 7)
                         despues = detalle.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value} {r.Cells(1).Value} {CDec(r.Cells(2).Value):0.00} {CDec(r.Cells(4).Value):0.00}").ToArray()
                     Catch ex As Exception
                         fallo = ex

@@ -8,8 +8,11 @@ Imports Pruebas.Prueba046Catalogos
 ''' </summary>
 Public Class Prueba102AbrirCaja
 
-    ''' <summary>Shows frmAbrirCaja as the menu does, picks the till and accepts it.</summary>
-    Private Function ElegirCaja(numero As Integer, Optional antes As Action(Of Form) = Nothing) As teldeTec.ucPuntoDeVentaConfiguracion
+    ''' <summary>
+    ''' Shows frmAbrirCaja as the menu does, picks the till and accepts it; given impresoras, its
+    ''' Seleccionar impresoras is opened first, set with it and registered.
+    ''' </summary>
+    Private Function ElegirCaja(numero As Integer, Optional impresoras As Action(Of Form) = Nothing) As teldeTec.ucPuntoDeVentaConfiguracion
         ' The printers' test page is printed once a day; today's is taken as printed.
         SaveSetting("AVI7", "AJUSTES", "CFGPRT", Format(Now, "yyyy-MM-dd"))
         Dim f As New ALVIVIO.frmAbrirCaja
@@ -29,7 +32,15 @@ Public Class Prueba102AbrirCaja
                                        dgv.CurrentCell = Nothing
                                        dgv.CurrentCell = fila.Cells(0)
                                        Application.DoEvents()
-                                       If antes IsNot Nothing Then antes(d)
+                                       If impresoras IsNot Nothing Then
+                                           CuandoAbra("frmSeleccionarImpresora", Sub(s)
+                                                                                      impresoras(s)
+                                                                                      CType(Caja(s, "btnRegistrar"), Button).PerformClick()
+                                                                                      If s.Visible Then s.Close()
+                                                                                  End Sub)
+                                           CType(Caja(d, "btnSeleccionarImpresoras"), Button).PerformClick()
+                                           Application.DoEvents()
+                                       End If
                                        CType(Caja(d, "btnAbrirCaja"), Button).PerformClick()
                                    End Sub)
         f.ShowDialog()
@@ -114,16 +125,10 @@ Public Class Prueba102AbrirCaja
         Using contestador As New ContestadorDeMensajes
             contestador.Respuesta = DialogResult.No
             Dim numero = NuevaCaja()
-            Dim uc = ElegirCaja(numero, Sub(d)
-                                            CuandoAbra("frmSeleccionarImpresora", Sub(s)
-                                                                                       CType(Caja(s, "cmbImpresoraT1"), ComboBox).Text = "Ninguna"
-                                                                                       CType(Caja(s, "chbUsarBascula"), CheckBox).Checked = True
-                                                                                       CType(Caja(s, "cmbBaudRate"), ComboBox).SelectedIndex = 3
-                                                                                       CType(Caja(s, "btnRegistrar"), Button).PerformClick()
-                                                                                       If s.Visible Then s.Close()
-                                                                                   End Sub)
-                                            CType(Caja(d, "btnSeleccionarImpresoras"), Button).PerformClick()
-                                            Application.DoEvents()
+            Dim uc = ElegirCaja(numero, Sub(s)
+                                            CType(Caja(s, "cmbImpresoraT1"), ComboBox).Text = "Ninguna"
+                                            CType(Caja(s, "chbUsarBascula"), CheckBox).Checked = True
+                                            CType(Caja(s, "cmbBaudRate"), ComboBox).SelectedIndex = 3
                                         End Sub)
             Assert.Equal({CObj(DBNull.Value), CObj(True), CObj(9600)}, Consulta("SELECT ImpresoraTickets1, UsarBascula, BaudRate FROM AVI022CAJ WHERE Almacen = 1 AND Caja = @v", numero))
             Assert.Equal("", uc.ImpresoraT1)
@@ -144,15 +149,7 @@ Public Class Prueba102AbrirCaja
             Assert.Equal("S", uc.Salir)
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("El puerto asignado [COM9]. No esta disponible."))
 
-            uc = ElegirCaja(numero, Sub(d)
-                                        CuandoAbra("frmSeleccionarImpresora", Sub(s)
-                                                                                   CType(Caja(s, "chbUsarBascula"), CheckBox).Checked = False
-                                                                                   CType(Caja(s, "btnRegistrar"), Button).PerformClick()
-                                                                                   If s.Visible Then s.Close()
-                                                                               End Sub)
-                                        CType(Caja(d, "btnSeleccionarImpresoras"), Button).PerformClick()
-                                        Application.DoEvents()
-                                    End Sub)
+            uc = ElegirCaja(numero, Sub(s) CType(Caja(s, "chbUsarBascula"), CheckBox).Checked = False)
             Assert.Equal("A", uc.Salir)
             Assert.False(uc.UsarBascula)
         End Using
