@@ -1,7 +1,7 @@
 Imports Xunit
 
 ''' <summary>
-''' Screens of the small shared parts (issue 6) opened from their real menu items of the main
+''' Screens of the small shared parts opened from their real menu items of the main
 ''' window (046 mdiMenuPrincipal, behind the licence gate as in Prueba046Catalogos): each item opens
 ''' its screen, as a dialog or as a child of the main window, without an error message; a report
 ''' screen opens with its part's control and, in it, 025's filter panel.

@@ -1,7 +1,7 @@
 Imports Xunit
 
 ''' <summary>
-''' Personal > Catálogos > Empleados (issue 12, 063) on the MariaDB of BaseDeDatos/iniciar.sh, from
+''' Personal > Catálogos > Empleados (063) on the MariaDB of BaseDeDatos/iniciar.sh, from
 ''' the menu item of the main window behind the licence gate, with the general data set of the
 ''' customer tests (countries, states, municipalities) and the warehouses.
 ''' </summary>

@@ -1,7 +1,7 @@
 Imports Xunit
 
 ''' <summary>
-''' Stock, waste and physical inventory (issue 15) on the MariaDB of BaseDeDatos/iniciar.sh.
+''' Stock, waste and physical inventory on the MariaDB of BaseDeDatos/iniciar.sh.
 ''' </summary>
 Public Class PruebaExistencias
 

@@ -1,7 +1,7 @@
 Imports Xunit
 
 ''' <summary>
-''' Almacenes > Ofertas (issue 15) on the MariaDB of BaseDeDatos/iniciar.sh, from the menu items of
+''' Almacenes > Ofertas on the MariaDB of BaseDeDatos/iniciar.sh, from the menu items of
 ''' the main window after the program's start-up (Prueba046Catalogos.MenuPrincipal).
 ''' </summary>
 Public Class PruebaOfertas

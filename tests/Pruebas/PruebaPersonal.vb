@@ -2,7 +2,7 @@ Imports Xunit
 Imports MySqlConnector
 
 ''' <summary>
-''' Personal > Catálogos and Control de ingreso (issue 12) on the MariaDB of BaseDeDatos/iniciar.sh,
+''' Personal > Catálogos and Control de ingreso on the MariaDB of BaseDeDatos/iniciar.sh,
 ''' from the menu items of the main window behind the licence gate (Prueba046Catalogos.MenuPrincipal).
 ''' </summary>
 Public Class PruebaPersonal

@@ -3,7 +3,7 @@ Imports Pruebas.Prueba046Catalogos
 Imports Pruebas.Prueba056Caja
 
 ''' <summary>
-''' The screens that work on sales already made (issue 18: the sale viewer and its payment
+''' The screens that work on sales already made (the sale viewer and its payment
 ''' breakdown, reprints, cancellations, exchanges, the cash cut). Each sale is written through the
 ''' same 042 procedures the till's code calls (clsMantOpCaja, clsMantPagos), on the MariaDB of
 ''' BaseDeDatos/iniciar.sh; the exchange of a line with VAT is of a sale made at the till.
