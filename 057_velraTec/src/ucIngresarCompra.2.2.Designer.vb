@@ -1,4 +1,0 @@
-Partial Class ucIngresarCompra
-    Inherits System.Windows.Forms.UserControl
-
-End Class
