@@ -603,7 +603,7 @@ Public Class ucPoliticasD
 
     End Sub
     ''' <summary>
-    ''' Same flow as modify but with operation code 4. The dialog keeps its default start position,
+    ''' Same flow as modify but with operation code 5. The dialog keeps its default start position,
     ''' because StartPosition is not set.
     ''' </summary>
     Private Sub ClickEnBotonConsultar()
@@ -623,7 +623,7 @@ Public Class ucPoliticasD
                 .IdPoliticaE = pIdPoliticaE
                 .tbPoliticaE = ptxPoliticaE
                 .IdPoliticaD = IdPoliticaD
-                .ProcesoDeOperacion = 4
+                .ProcesoDeOperacion = 5
                 .InicializarControl()
             End With
 

@@ -55,7 +55,7 @@ Public Class Prueba002_aviPoliticas
 
     ''' <summary>
     ''' Nuevo saves the typed policy as current; its lines button opens the lines, where two are
-    ''' added, the second changed and the first deleted; Modificar changes the policy's text and
+    ''' added, the second changed (and only shown by Consultar) and the first deleted; Modificar changes the policy's text and
     ''' takes it out of use, showing what was saved; Borrar deletes it with its lines, unless a till
     ''' has it (then it says why and keeps it).
     ''' </summary>
@@ -88,6 +88,9 @@ Public Class Prueba002_aviPoliticas
                         Dim lineas = CType(Caja(l, "dgvPoliticas"), DataGridView)
                         Elegir(lineas, 2)
                         Renglon(l, "btnModificar", "DENTRO DE 30 DIAS NATURALES", False, True)
+                        ' Consultar only shows the line: its Aceptar closes and keeps it.
+                        Elegir(lineas, 2)
+                        Renglon(l, "btnConsultar", Nothing, False, True)
                         Elegir(lineas, 1)
                         Renglon(l, "btnBorrar", Nothing, True, False)
                         vistos = String.Join("|", lineas.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value))
