@@ -1290,9 +1290,9 @@ Public Class clsMantCFDI40
         ' sConn only supplies the connection string. The commands run on sConnTS, which the Using
         ' block disposes on every exit from it.
         Using sConnTS As New OleDb.OleDbConnection(sConn.ConnectionString)
-            sConnTS.BeginTransaction()
-
             AbrirConexion(sConnTS)
+
+            Dim sTransTS As OleDbTransaction = sConnTS.BeginTransaction()
 
             Try
 
@@ -1304,7 +1304,8 @@ Public Class clsMantCFDI40
                 oComm.Parameters.AddWithValue("@Operacion", Operacion)
                 oComm.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 oComm.Parameters.AddWithValue("@TipoDeFactura", TipoDeFactura)
-                oComm.ExecuteReader()
+                oComm.Transaction = sTransTS
+                oComm.ExecuteNonQuery()
                 oComm.Dispose()
 
                 ' Concepto   40
@@ -1323,7 +1324,8 @@ Public Class clsMantCFDI40
                 oComm.Parameters.AddWithValue("@valorUnitario", oProcGenerales.ValidaNulosCampoN(cValorUnitario, False))
                 oComm.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(cImporte, False))
                 oComm.Parameters.AddWithValue("@cuentaPredial", oProcGenerales.ValidaNulosCampoA(cCuentaPredial, False))
-                oComm.ExecuteReader()
+                oComm.Transaction = sTransTS
+                oComm.ExecuteNonQuery()
                 oComm.Dispose()
 
                 ' Informacion Aduanera   40
@@ -1338,7 +1340,8 @@ Public Class clsMantCFDI40
                 oComm.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(IANumero, True))
                 oComm.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(IAFecha, True))
                 oComm.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(IAAduana, True))
-                oComm.ExecuteReader()
+                oComm.Transaction = sTransTS
+                oComm.ExecuteNonQuery()
                 oComm.Dispose()
 
                 ' Parte   40
@@ -1356,7 +1359,8 @@ Public Class clsMantCFDI40
                 oComm.Parameters.AddWithValue("@PDescripcion", oProcGenerales.ValidaNulosCampoA(PDescripcion, True))
                 oComm.Parameters.AddWithValue("@PValorUnitario", oProcGenerales.ValidaNulosCampoN(PValorUnitario, False))
                 oComm.Parameters.AddWithValue("@PImporte", oProcGenerales.ValidaNulosCampoN(PImporte, False))
-                oComm.ExecuteReader()
+                oComm.Transaction = sTransTS
+                oComm.ExecuteNonQuery()
                 oComm.Dispose()
 
                 ' Informacion Aduanera Parte   40
@@ -1372,7 +1376,8 @@ Public Class clsMantCFDI40
                 oComm.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(PIANumero, True))
                 oComm.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(PIAFecha, True))
                 oComm.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(PIAAduana, True))
-                oComm.ExecuteReader()
+                oComm.Transaction = sTransTS
+                oComm.ExecuteNonQuery()
                 oComm.Dispose()
 
                 ' Impuestos    40
@@ -1389,7 +1394,8 @@ Public Class clsMantCFDI40
                 oComm.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(iImpuesto, True))
                 oComm.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(iTasa, False))
                 oComm.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(iImporte, True))
-                oComm.ExecuteReader()
+                oComm.Transaction = sTransTS
+                oComm.ExecuteNonQuery()
                 oComm.Dispose()
 
                 ' Adenda   40
@@ -1401,7 +1407,8 @@ Public Class clsMantCFDI40
                 oComm.Parameters.AddWithValue("@Operacion", Operacion)
                 oComm.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 oComm.Parameters.AddWithValue("@Adenda", oProcGenerales.ValidaNulosCampoA(Adenda, True))
-                oComm.ExecuteReader()
+                oComm.Transaction = sTransTS
+                oComm.ExecuteNonQuery()
                 oComm.Dispose()
 
                 ' XML   40
@@ -1413,11 +1420,14 @@ Public Class clsMantCFDI40
                 oComm.Parameters.AddWithValue("@Operacion", Operacion)
                 oComm.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 oComm.Parameters.AddWithValue("@XML", XML)
-                oComm.ExecuteReader()
+                oComm.Transaction = sTransTS
+                oComm.ExecuteNonQuery()
                 oComm.Dispose()
+                sTransTS.Commit()
 
             Catch ex As Exception
-
+                sTransTS.Rollback()
+                Throw
             End Try
         End Using
         Return Tabla

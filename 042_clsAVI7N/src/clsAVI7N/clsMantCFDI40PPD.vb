@@ -1383,10 +1383,10 @@ Public Class clsMantCFDI40PPD
         PrepararConexion(cnxAVI7N)
 
         Using cnnAVI7N As New OleDbConnection(cnxAVI7N.ConnectionString)
-            cnnAVI7N.BeginTransaction()
             ' Every command below runs on this single connection, opened once before the first
-            ' step.
+            ' step, and in one transaction.
             AbrirConexion(cnnAVI7N)
+            Dim trnAVI7N As OleDbTransaction = cnnAVI7N.BeginTransaction()
 
             ' Ejecutar las operaciones INSERT.
             Try
@@ -1399,7 +1399,8 @@ Public Class clsMantCFDI40PPD
                 cmdAVI7N.Parameters.AddWithValue("@Operacion", Operacion)
                 cmdAVI7N.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 cmdAVI7N.Parameters.AddWithValue("@TipoDeFactura", TipoDeFactura)
-                cmdAVI7N.ExecuteReader()
+                cmdAVI7N.Transaction = trnAVI7N
+                cmdAVI7N.ExecuteNonQuery()
                 ' Each command is disposed and replaced with a new one, so no parameters carry
                 ' over to the next procedure, unlike the DS methods, which reuse one command.
                 cmdAVI7N.Dispose()
@@ -1418,7 +1419,8 @@ Public Class clsMantCFDI40PPD
                 cmdAVI7N.Parameters.AddWithValue("@valorUnitario", oProcGenerales.ValidaNulosCampoN(cValorUnitario))
                 cmdAVI7N.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(cImporte))
                 cmdAVI7N.Parameters.AddWithValue("@cuentaPredial", oProcGenerales.ValidaNulosCampoA(cCuentaPredial))
-                cmdAVI7N.ExecuteReader()
+                cmdAVI7N.Transaction = trnAVI7N
+                cmdAVI7N.ExecuteNonQuery()
                 cmdAVI7N.Dispose()
 
                 cmdAVI7N = New OleDbCommand
@@ -1433,7 +1435,8 @@ Public Class clsMantCFDI40PPD
                 cmdAVI7N.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(IANumero, True))
                 cmdAVI7N.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(IAFecha, True))
                 cmdAVI7N.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(IAAduana, True))
-                cmdAVI7N.ExecuteReader()
+                cmdAVI7N.Transaction = trnAVI7N
+                cmdAVI7N.ExecuteNonQuery()
                 cmdAVI7N.Dispose()
 
                 cmdAVI7N = New OleDbCommand
@@ -1451,7 +1454,8 @@ Public Class clsMantCFDI40PPD
                 cmdAVI7N.Parameters.AddWithValue("@PDescripcion", oProcGenerales.ValidaNulosCampoA(PDescripcion, True))
                 cmdAVI7N.Parameters.AddWithValue("@PValorUnitario", oProcGenerales.ValidaNulosCampoN(PValorUnitario))
                 cmdAVI7N.Parameters.AddWithValue("@PImporte", oProcGenerales.ValidaNulosCampoN(PImporte))
-                cmdAVI7N.ExecuteReader()
+                cmdAVI7N.Transaction = trnAVI7N
+                cmdAVI7N.ExecuteNonQuery()
                 cmdAVI7N.Dispose()
 
                 cmdAVI7N = New OleDbCommand
@@ -1467,7 +1471,8 @@ Public Class clsMantCFDI40PPD
                 cmdAVI7N.Parameters.AddWithValue("@IANumero", oProcGenerales.ValidaNulosCampoA(PIANumero, True))
                 cmdAVI7N.Parameters.AddWithValue("@IAFecha", oProcGenerales.ValidaNulosCampoA(PIAFecha, True))
                 cmdAVI7N.Parameters.AddWithValue("@IAAduana", oProcGenerales.ValidaNulosCampoA(PIAAduana, True))
-                cmdAVI7N.ExecuteReader()
+                cmdAVI7N.Transaction = trnAVI7N
+                cmdAVI7N.ExecuteNonQuery()
                 cmdAVI7N.Dispose()
 
                 cmdAVI7N = New OleDbCommand
@@ -1484,7 +1489,8 @@ Public Class clsMantCFDI40PPD
                 cmdAVI7N.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(iImpuesto, True))
                 cmdAVI7N.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(iTasa))
                 cmdAVI7N.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(iImporte, True))
-                cmdAVI7N.ExecuteReader()
+                cmdAVI7N.Transaction = trnAVI7N
+                cmdAVI7N.ExecuteNonQuery()
                 cmdAVI7N.Dispose()
 
                 cmdAVI7N = New OleDbCommand
@@ -1496,7 +1502,8 @@ Public Class clsMantCFDI40PPD
                 cmdAVI7N.Parameters.AddWithValue("@Operacion", Operacion)
                 cmdAVI7N.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 cmdAVI7N.Parameters.AddWithValue("@Adenda", oProcGenerales.ValidaNulosCampoA(Adenda, True))
-                cmdAVI7N.ExecuteReader()
+                cmdAVI7N.Transaction = trnAVI7N
+                cmdAVI7N.ExecuteNonQuery()
                 cmdAVI7N.Dispose()
 
                 cmdAVI7N = New OleDbCommand
@@ -1506,11 +1513,14 @@ Public Class clsMantCFDI40PPD
                 cmdAVI7N.Parameters.AddWithValue("@Operacion", Operacion)
                 cmdAVI7N.Parameters.AddWithValue("@Consecutivo", Consecutivo)
                 cmdAVI7N.Parameters.AddWithValue("@XML", XML)
-                cmdAVI7N.ExecuteReader()
+                cmdAVI7N.Transaction = trnAVI7N
+                cmdAVI7N.ExecuteNonQuery()
                 cmdAVI7N.Dispose()
+                trnAVI7N.Commit()
 
             Catch ex As Exception
-
+                trnAVI7N.Rollback()
+                Throw
             End Try
 
         End Using
