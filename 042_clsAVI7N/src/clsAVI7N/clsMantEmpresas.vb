@@ -32,7 +32,7 @@ Public Class clsMantEmpresas
         cnn = Nothing : cmm = Nothing
         gBDD = BDD : gSVR = SVR
         PrepararConexion(cnn)
-        PrepararComandoPA(cnn, cmm, "sp_DatosEmpresa")
+        PrepararComandoPA(cnn, cmm, "sp_RegrabarEmpresa")
         cmm.Parameters.AddWithValue("@Empresa", oProcGenerales.ValidaNulosCampoN(Empresa, False))
         cmm.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         cmm.Parameters.AddWithValue("@Usuario", oProcGenerales.ValidaNulosCampoA(UsuarioARegrabar, True))
