@@ -1948,7 +1948,7 @@ Public Class clsMantProductos
         gBDD = BDD
         gSVR = SVR
         PrepararConexion(Conn)
-        PrepararComandoPA(Conn, Comm, "sp_RegrabarProducto")
+        PrepararComandoPA(Conn, Comm, "sp_RegrabarFotografia")
         Comm.Parameters.AddWithValue("@Producto", Producto)
         Comm.Parameters.AddWithValue("@Fotografia", oProcGenerales.ValidaNulosCampoN(Fotografia, True))
         Comm.Parameters.AddWithValue("@ExtensionDeLaFoto", oProcGenerales.ValidaNulosCampoA(ExtensionDeLaFoto, True))
