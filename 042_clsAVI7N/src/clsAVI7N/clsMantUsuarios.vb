@@ -67,7 +67,8 @@ Public Class clsMantUsuarios
         gSVR = SVR
         gBDD = BDD
         PrepararConexion(cnx)
-        PrepararComandoPA(cnx, cmd, "sp_DatosUsuarios")
+        PrepararComandoPA(cnx, cmd, "sp_UsuarioPorPassword")
+        cmd.Parameters.AddWithValue("@Password", PWD)
         AbrirConexion(cnx)
         Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
