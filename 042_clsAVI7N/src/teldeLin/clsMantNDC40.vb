@@ -157,7 +157,7 @@ Public Class clsMantNDC40
         ' parameter without a value instead of sending NULL.
         oComandoCFDI.Parameters.AddWithValue("@TipoDeImpuesto", TipoDeImpuesto)
         oComandoCFDI.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(Impuesto, True))
-        oComandoCFDI.Parameters.AddWithValue("@TipoFactor", TipoDeImpuesto)
+        oComandoCFDI.Parameters.AddWithValue("@TipoFactor", TipoFactor)
         oComandoCFDI.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(Tasa, False))
         oComandoCFDI.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(Importe, False))
         ' ClaveImpuesto is bound as received. Nothing leaves the parameter without a value, while
@@ -392,7 +392,7 @@ Public Class clsMantNDC40
         oComandoCFDI.Parameters.AddWithValue("@Base", oProcGenerales.ValidaNulosCampoN(Base, False))
         oComandoCFDI.Parameters.AddWithValue("@TipoDeImpuesto", TipoDeImpuesto)
         oComandoCFDI.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(Impuesto, True))
-        oComandoCFDI.Parameters.AddWithValue("@TipoFactor", TipoDeImpuesto)
+        oComandoCFDI.Parameters.AddWithValue("@TipoFactor", TipoFactor)
         oComandoCFDI.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(Tasa, False))
         oComandoCFDI.Parameters.AddWithValue("@importe", oProcGenerales.ValidaNulosCampoN(Importe, False))
         ' As in the credit-note version, ClaveImpuesto and TipoDeImpuesto skip the null check, and
