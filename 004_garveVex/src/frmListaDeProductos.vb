@@ -26,7 +26,7 @@ Public Class frmListaDeProductos
     Private pDSPro As New DataSet
     ''' <summary>
     ''' Page number and page count that belong with the caller's DataSet. Load writes them to the
-    ''' page boxes unchanged, and both are zero by default.
+    ''' page boxes unchanged when it shows that DataSet, and both are zero by default.
     ''' </summary>
     Private pDSPag As Integer = 0
     Private pDSPags As Integer = 0
@@ -241,6 +241,10 @@ Public Class frmListaDeProductos
 
                 dgvRegistros.AutoResizeColumns()
 
+                tbPagina.Text = CStr(pDSPag)
+
+                tbPaginas.Text = CStr(pDSPags)
+
             Else
 
                 AccionTeclaInicio()
@@ -252,12 +256,6 @@ Public Class frmListaDeProductos
             AccionTeclaInicio()
 
         End If
-
-        ' Runs after either branch, so the page boxes end up with the values from PaginaDS and
-        ' PaginasDS, replacing what AccionTeclaInicio wrote.
-        tbPagina.Text = CStr(pDSPag)
-
-        tbPaginas.Text = CStr(pDSPags)
 
         Me.Cursor = Cursors.Default : Application.DoEvents()
 
