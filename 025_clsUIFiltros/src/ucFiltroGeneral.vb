@@ -1120,9 +1120,9 @@ Public Class ucFiltroGeneral
                 pPAC = cmbPeriodoAComparar.Text.Trim
             End If
             pAAC = Convert.ToInt32(nudAñoAComparar.Value)
-            pSLP = IIf(chbPrimeros.Checked, 1, 0)
         End If
         If pHabilitarPrimeros Then
+            pSLP = IIf(chbPrimeros.Checked, 1, 0)
             pPRI = Convert.ToInt32(nudPrimeros.Value)
         End If
 

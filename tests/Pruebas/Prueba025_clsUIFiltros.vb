@@ -91,4 +91,38 @@ Public Class Prueba025_clsUIFiltros
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Ventas > Reportes > General de ventas (top-N offered, comparison not): "Solo los primeros"
+    ''' ticked with 5 gives the five largest of the six products sold; unticked again, all six.
+    ''' </summary>
+    <Fact>
+    Public Sub GeneralDeVentasSoloLosPrimeros()
+        PruebaReportes.Ejecutar("REPLACE INTO AVI015PRO (Producto, Descripcion, Departamento) VALUES ('R5', 'BROCHA', 902), ('R6', 'LIJA', 902), ('R7', 'CLAVO', 901)")
+        PruebaReportes.EscribirVentas("2031-03-05 10:00|901|1|R1:1:10,R2:1:20,R3:1:30,R5:1:40,R6:1:50,R7:1:60")
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Sesion.Iniciar()
+            Dim f = PruebaReportes.AbrirReporte(mdi, "VenRepGeneralDeVentas", "frmRptGeneralDeVentas")
+            Control(Of RadioButton)(f, "rbtnFechas").Checked = True
+            Control(Of DateTimePicker)(f, "dtpFechaInicia").Value = New Date(2031, 3, 1)
+            Control(Of DateTimePicker)(f, "dtpFechaTermina").Value = New Date(2031, 3, 31)
+            For Each filtro In {"Departamento", "Familia", "Marca", "Talla", "Color", "Modelo"}
+                Control(Of Button)(f, "btnBorrar" & filtro).PerformClick()
+            Next
+            Control(Of ComboBox)(f, "cmbOrden").Text = "Importe"
+            Control(Of ComboBox)(f, "cmbDireccion").Text = "Descendente"
+            Control(Of CheckBox)(f, "chbPrimeros").Checked = True
+            Control(Of NumericUpDown)(f, "nudPrimeros").Value = 5
+            Control(Of Button)(f, "btnBuscar").PerformClick()
+            Application.DoEvents()
+            Assert.Empty(contestador.Mensajes)
+            Assert.Equal({"R7", "R6", "R5", "R3", "R2"}, PruebaReportes.Mostrado(f, "Ventas").Select(Function(r) r.Split("|"c)(0)).ToArray())
+            Control(Of CheckBox)(f, "chbPrimeros").Checked = False
+            Control(Of Button)(f, "btnBuscar").PerformClick()
+            Application.DoEvents()
+            Assert.Equal(6, PruebaReportes.Mostrado(f, "Ventas").Length)
+            f.Close()
+            mdi.Dispose()
+        End Using
+    End Sub
+
 End Class
