@@ -195,4 +195,28 @@ Public Class Prueba039ProductosYServicios
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Productos y servicios por páginas: with 51 in the subcategory, page 2 typed in the page box
+    ''' with Enter shows the second page.
+    ''' </summary>
+    <Fact>
+    Public Sub ProductosYServiciosPorPaginas()
+        Using contestador As New ContestadorDeMensajes
+            Dim cat = Clave()
+            Consulta("INSERT INTO CategoriasPYS (Categoria, Descripcion) VALUES (@v, CONCAT('AAA ', @v))", cat)
+            Consulta("INSERT INTO SubCategoriasPYS (Categoria, SubCategoria, Descripcion) VALUES (@v, 'S1', 'RECARGAS')", cat)
+            Consulta("INSERT INTO ProductosYServicios (Codigo, Descripcion, Categoria, SubCategoria) SELECT CONCAT(@v, '-', LPAD(seq, 2, '0')), 'PAGINA', @v, 'S1' FROM seq_1_to_51", cat)
+            Dim mdi = MenuPrincipal()
+            Dim lista As Form = Abrir(mdi, "AlmSerProductosYServicios")
+            Dim dgv = CType(Caja(lista, "dgvPYS"), DataGridView)
+            CType(Caja(lista, "cmbCategorias"), ComboBox).SelectedValue = cat
+            Application.DoEvents()
+            CType(Caja(lista, "cmbSubCategorias"), ComboBox).SelectedValue = "S1"
+            Application.DoEvents()
+            Sesion.Escribir(Caja(lista, "tbPagina"), "2", ChrW(Keys.Enter))
+            Assert.Equal($"2/2:{cat}-51", $"{Caja(lista, "tbPagina").Text}/{Caja(lista, "tbPaginas").Text}:{dgv(0, 0).Value}")
+            mdi.Dispose()
+        End Using
+    End Sub
+
 End Class
