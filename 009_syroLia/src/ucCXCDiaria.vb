@@ -313,7 +313,7 @@ Public Class ucCXCDiaria : Inherits UserControl
                             ITT58 = drDatosImpresora("ITT58")
                             ITT80 = drDatosImpresora("ITT80")
                             ITTMAC = drDatosImpresora("ITTMAC")
-                            Impresora2 = drDatosImpresora("ImpresoraTickets1")
+                            Impresora2 = drDatosImpresora("ImpresoraTickets2")
                             IEIMT = drDatosImpresora("ImprimirEtiquetasIMT")
                             EAIMT = drDatosImpresora("EspecificarAnchoIMT")
                             IMT48 = drDatosImpresora("IMT48")

@@ -3,7 +3,8 @@
 ' the report renderer the program's report screens use. It renders nothing: a report renderer is not
 ' rebuilt. It declares only the members the program calls, and keeps what it is given (the report file,
 ' the data of the report and of each subreport, the parameters, the viewer's report) so the report code
-' runs as written, and its viewer shows them in plain grids. Printing produces nothing; an export writes
+' runs as written, and its viewer shows them in plain grids. Printing produces nothing but the name of
+' the printer it was sent to, kept in order (ReportDocument.Impresoras); an export writes
 ' the file it is asked for with what the report was handed (its tables and its subreports' tables), as
 ' plain tab-separated text: no layout, whatever the format asked for.
 
@@ -145,8 +146,12 @@ Namespace CrystalDecisions.CrystalReports.Engine
             pOrigenDeDatos = datos
         End Sub
 
-        ''' <summary>Prints nothing: there is no renderer.</summary>
+        ''' <summary>The printer each report was sent to, in order, as its print options named it.</summary>
+        Public Shared ReadOnly Property Impresoras As New List(Of String)
+
+        ''' <summary>Prints nothing: there is no renderer. The printer named is kept in Impresoras.</summary>
         Public Sub PrintToPrinter(ByVal copias As Integer, ByVal intercalar As Boolean, ByVal paginaInicial As Integer, ByVal paginaFinal As Integer)
+            Impresoras.Add(PrintOptions.PrinterName)
         End Sub
 
         ''' <summary>

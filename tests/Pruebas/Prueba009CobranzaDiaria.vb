@@ -80,6 +80,43 @@ Public Class Prueba009CobranzaDiaria
     End Sub
 
     ''' <summary>
+    ''' The ticket of a paid instalment, asked for on the print choice, goes to the caja's two ticket
+    ''' printers, the thermal one and then the matrix one, each as the caja names it.
+    ''' </summary>
+    <Fact>
+    Public Sub ElTicketDelAbonoVaALasDosImpresorasDeLaCaja()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim caja As Integer = CInt(Prueba096Clientes.Consulta("SELECT COALESCE(MAX(Caja), 0) + 1 FROM AVI022CAJ WHERE Almacen = 1")(0))
+            Prueba096Clientes.Consulta("INSERT INTO AVI022CAJ (Almacen, Caja, Descripcion, ImpresoraTickets1, ITT58, ImpresoraTickets2, IMT80) VALUES (1, @v0, 'CAJA DE TICKETS', 'TERMICA', 1, 'MATRIZ', 1)", caja)
+            Try
+                Dim venta As Integer, pantalla As Form = Nothing
+                Dim mdi = Abrir(venta, pantalla)
+                CType(Prueba046Catalogos.Caja(pantalla, "cmbCaja"), ComboBox).SelectedValue = caja
+                Prueba046Catalogos.CuandoAbra("frmCapturaDePagos",
+                    Sub(f)
+                        Dim Pestañas = CType(Prueba046Catalogos.Caja(f, "tcFormasDePago"), TabControl)
+                        Pestañas.SelectedTab = Pestañas.TabPages("tpVales")
+                        Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"), "200.00")
+                        Sesion.Salir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"))
+                        CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
+                        f.Hide()
+                    End Sub)
+                Prueba046Catalogos.CuandoAbra("frmSeleccionDeImpresion", Sub(f) CType(Prueba046Catalogos.Caja(f, "btnTicket"), Button).PerformClick())
+                Dim Impresoras = CType(Type.GetType("CrystalDecisions.CrystalReports.Engine.ReportDocument, CrystalDecisions").GetProperty("Impresoras").GetValue(Nothing), List(Of String))
+                Impresoras.Clear()
+                PulsarLaParcialidadVencida(CType(Prueba046Catalogos.Caja(pantalla, "dgvMatrizCXC"), DataGridView), venta)
+
+                Assert.Equal(CStr(caja), CStr(Prueba096Clientes.Consulta("SELECT Caja FROM Pagos WHERE IdVentaE = @v0 AND IdAbonoE > 0 ORDER BY IdPagoE DESC", venta)(0)))
+                Assert.Equal({"TERMICA", "MATRIZ"}, Impresoras)
+                Assert.DoesNotContain(contestador.Mensajes, Function(m) Not m.Contains("PAGAR ABONO"))
+                mdi.Dispose()
+            Finally
+                Prueba096Clientes.Consulta("DELETE FROM AVI022CAJ WHERE Almacen = 1 AND Caja = @v0", caja)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Every instalment's date cell is painted by its due state, in the first date column too.
     ''' </summary>
     <Fact>
