@@ -79,12 +79,17 @@ Public Class frmGrupos
 
         dtrGrupoCopia = oMantGrupos.GrabarGrupo(pBaseDeDatos, pServidor, tbNombreDelGrupo.Text.Trim, pUsuario)
         ' The new group's key comes from the Llave column of the first row, and only when
-        ' Resultado is OK.
+        ' Resultado is OK; otherwise the failure is reported, nothing is copied and the form stays
+        ' open.
         If dtrGrupoCopia.HasRows Then
             dtrGrupoCopia.Read()
             If dtrGrupoCopia.Item("Resultado") = "OK" Then
                 GrupoParaCopia = dtrGrupoCopia.Item("Llave")
             End If
+        End If
+        If GrupoParaCopia = 0 Then
+            MsgBox("Ocurrio un error al registrar el grupo. Notifique a su administrador de sistemas.", MsgBoxStyle.Exclamation, "ERROR AL REGISTRAR GRUPO")
+            Exit Sub
         End If
 
         dtrGrupoCopia = oMantGrupos.CopiarAutorizaciones(pBaseDeDatos, pServidor, GrupoParaCopia, GrupoOrigen)
