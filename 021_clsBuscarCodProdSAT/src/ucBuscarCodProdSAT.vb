@@ -38,7 +38,9 @@ Public Class ucBuscarCodProdSAT
     Private pSalir As String
     ''' <summary>
     ''' These are indexed by the SelectedIndex of the matching combo to get the key for the next
-    ''' level's query, so each must line up item for item with its combo's list.
+    ''' level's query, so each must line up item for item with its combo's list. Each is filled from
+    ''' the rows its combo is bound to before the binding, which selects the first item and so runs
+    ''' the combo's handler at once. The type level has no array: its key is its text's first letter.
     ''' </summary>
     Private ArrTipo As String() = Nothing
     Private ArrDivision As Object() = Nothing
@@ -279,6 +281,7 @@ Public Class ucBuscarCodProdSAT
             Dim ds As DataSet = oConsCatSAT.DSConsultaDivisionesPorTipo(pBaseDeDatos, pServidor, Mid(cbTipos.Text.Trim(), 1, 1))
             If ds.Tables("Divisiones").Rows.Count > 0 Then
                 'llenar combobox de la div
+                ArrDivision = ds.Tables("Divisiones").Rows.Cast(Of DataRow).Select(Function(dr) dr.Item("Div")).ToArray()
                 oProcGenerales.LlenarComboDS(cbDivisiones, ds.Tables("Divisiones"), "Descripcion", "Div")
             End If
         End If
@@ -294,6 +297,7 @@ Public Class ucBuscarCodProdSAT
             If ds.Tables.Contains("Grupos") Then
                 If ds.Tables("Grupos").Rows.Count > 0 Then
                     'llenar combobox de los grupos
+                    ArrGrupo = ds.Tables("Grupos").Rows.Cast(Of DataRow).Select(Function(dr) dr.Item("Gpo")).ToArray()
                     oProcGenerales.LlenarComboDS(cbGrupos, ds.Tables("Grupos"), "Descripcion", "Gpo")
                 End If
             End If
@@ -310,6 +314,7 @@ Public Class ucBuscarCodProdSAT
             If ds.Tables.Contains("Clases") Then
                 If ds.Tables("Clases").Rows.Count > 0 Then
                     'llenar combobox de las clases
+                    ArrClase = ds.Tables("Clases").Rows.Cast(Of DataRow).Select(Function(dr) dr.Item("Cla")).ToArray()
                     oProcGenerales.LlenarComboDS(cbClases, ds.Tables("Clases"), "Descripcion", "Cla")
                 End If
             End If
