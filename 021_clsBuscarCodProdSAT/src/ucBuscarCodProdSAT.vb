@@ -482,12 +482,13 @@ Public Class ucBuscarCodProdSAT
         End If
     End Sub
     ''' <summary>
-    ''' Only the lower three levels are cleared; the type list stays filled.
+    ''' Only the lower three levels are cleared; the type list stays filled. Their lists are bound
+    ''' (LlenarComboDS), so they are emptied by dropping the binding: a bound list refuses Clear.
     ''' </summary>
     Private Sub LimpiarCombos()
-        cbDivisiones.Items.Clear()
-        cbGrupos.Items.Clear()
-        cbClases.Items.Clear()
+        cbDivisiones.DataSource = Nothing
+        cbGrupos.DataSource = Nothing
+        cbClases.DataSource = Nothing
     End Sub
     ''' <summary>
     ''' Hiding the group box hides every pager button in it, whatever their Enabled state.
