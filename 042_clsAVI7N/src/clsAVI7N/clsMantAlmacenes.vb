@@ -142,6 +142,7 @@ Namespace clsAVI7N
 			PrepararConexion(ocnnMantAlmacenes)
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_ConsecutivoAlmacen")
 
+			AbrirConexion(ocnnMantAlmacenes)
 			Return ocmmMantAlmacenes.ExecuteReader
 		End Function
 
