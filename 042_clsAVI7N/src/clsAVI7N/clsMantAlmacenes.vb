@@ -160,6 +160,7 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_ConsecutivoPedidos")
 
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
+			ocmmMantAlmacenes.Parameters.Add("@RETURN_VALUE", OleDbType.Integer).Direction = ParameterDirection.ReturnValue
 
 			AbrirConexion(ocnnMantAlmacenes)
 			ocmmMantAlmacenes.ExecuteNonQuery()
@@ -183,6 +184,7 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_ConsecutivoTraspasos")
 
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
+			ocmmMantAlmacenes.Parameters.Add("@RETURN_VALUE", OleDbType.Integer).Direction = ParameterDirection.ReturnValue
 
 			AbrirConexion(ocnnMantAlmacenes)
 			ocmmMantAlmacenes.ExecuteNonQuery()
@@ -206,6 +208,7 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_ConsecutivoDeCotizacionNivelAlmacen")
 
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
+			ocmmMantAlmacenes.Parameters.Add("@RETURN_VALUE", OleDbType.Integer).Direction = ParameterDirection.ReturnValue
 
 			AbrirConexion(ocnnMantAlmacenes)
 			ocmmMantAlmacenes.ExecuteNonQuery()
@@ -229,6 +232,7 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_ConsecutivoDeVentaNivelAlmacen")
 
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
+			ocmmMantAlmacenes.Parameters.Add("@RETURN_VALUE", OleDbType.Integer).Direction = ParameterDirection.ReturnValue
 
 			AbrirConexion(ocnnMantAlmacenes)
 			ocmmMantAlmacenes.ExecuteNonQuery()
