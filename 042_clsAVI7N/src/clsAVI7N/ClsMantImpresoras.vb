@@ -31,6 +31,7 @@ Public Class clsMantImpresoras
         ' binds them by position.
         cmAVI.Parameters.AddWithValue("@Almacen", Almacen)
         cmAVI.Parameters.AddWithValue("@Caja", Caja)
+        cmAVI.Parameters.AddWithValue("@Impresora", Impresora)
 
         AbrirConexion(cnAVI)
         Return cmAVI.ExecuteReader(CommandBehavior.CloseConnection)
