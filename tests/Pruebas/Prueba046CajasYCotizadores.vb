@@ -23,7 +23,8 @@ Public Class Prueba046CajasYCotizadores
     ''' <summary>
     ''' Nuevo: the number, a letterhead and legend for the ticket and the show-code flag are saved
     ''' under the warehouse with the description the control builds; Modificar brings them back and
-    ''' saves the flag cleared; Borrar, confirmed, deletes the record.
+    ''' saves the flag cleared (a station's quote folio and general-counter flag each stay in their
+    ''' own column); Borrar, confirmed, deletes the record.
     ''' </summary>
     <Theory>
     <InlineData("AlmCajCajas", "frmCajas", "tbCaja", "chkMostrarCodigo", "AVI022CAJ", "Caja", "CAJA")>
@@ -52,6 +53,7 @@ Public Class Prueba046CajasYCotizadores
             Assert.Contains("El registro se grabo con el numero [" & numero & "]", contestador.Mensajes.Last())
             Assert.Equal({CObj($"{titulo} 001-{numero:000}"), membrete, leyenda, "1", Sesion.Usuario}, Fila())
             Assert.Contains(dgv.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells(1).Value) = numero)
+            If tabla = "AVI024COT" Then Consulta("UPDATE AVI024COT SET FolioCotizacion = 7 WHERE Almacen = 1 AND Cotizador = @v", numero)
 
             Seleccionar(dgv, numero)
             Dim traido As String = Nothing
@@ -63,6 +65,7 @@ Public Class Prueba046CajasYCotizadores
             CType(Caja(rejilla, "btnModificar"), Button).PerformClick()
             Assert.Equal("True " & leyenda, traido)
             Assert.Equal({CObj($"{titulo} 001-{numero:000}"), membrete, leyenda, "0", Sesion.Usuario}, Fila())
+            If tabla = "AVI024COT" Then Assert.Equal({CObj(7), "0"}, Consulta("SELECT FolioCotizacion, CONCAT(UsarConsecutivoGeneral + 0) FROM AVI024COT WHERE Almacen = 1 AND Cotizador = @v", numero))
 
             Seleccionar(dgv, numero)
             contestador.Respuesta = DialogResult.Yes
