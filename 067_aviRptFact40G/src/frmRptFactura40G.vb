@@ -325,7 +325,7 @@ Public Class frmRptFactura40G
                     '.3 Definimos el SMTP, el puerto, etc
                     SMTP.Host = ServidorSMTP.Trim ' El nombre de nuestro servidor de correo
                     SMTP.Port = CInt(PuertoSMTP.Trim)
-                    SMTP.EnableSsl = False ' No usamos ssl 
+                    SMTP.EnableSsl = True ' Usamos ssl (STARTTLS)
                     SMTP.Credentials = New System.Net.NetworkCredential(UsuarioSMTP.Trim, PasswordSMTP.Trim)
                     SMTP.Send(Correo)
                     MsgBox("Correo enviado!")

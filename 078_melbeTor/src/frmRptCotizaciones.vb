@@ -114,7 +114,7 @@ Public Class frmRptCotizaciones
                         Using client As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient()
                         client.Host = SrvSMTP.Trim()  ' Dirección del servidor SMTP
                         client.Port = CInt(PtoSMTP.Trim())  ' Puerto del servidor SMTP
-                        client.EnableSsl = False  ' Sin SSL
+                        client.EnableSsl = True  ' Con SSL (STARTTLS)
 
                         ' Establecer las credenciales para autenticación en el servidor SMTP
                         client.Credentials = New System.Net.NetworkCredential(UsrSMTP.Trim(), PwdSMTP.Trim())

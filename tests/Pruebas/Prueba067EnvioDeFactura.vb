@@ -5,14 +5,19 @@ Imports Xunit
 ''' Prueba059FacturarTicket makes it, behind the stamp-package check (059's demonstration mode), and
 ''' its printout is shown with the customer's mail; Procesar sends the files the customer takes through the
 ''' SMTP server named by the store's general data (Generales): here Debian's aiosmtpd on this
-''' machine, which keeps what it receives in a Maildir.
+''' machine, which keeps what it receives in a Maildir and takes mail and login only over STARTTLS.
 ''' </summary>
 Public Class Prueba067EnvioDeFactura
 
-    ''' <summary>aiosmtpd on 127.0.0.1 and a free port, named in Generales with a user and password.</summary>
-    Private NotInheritable Class ServidorSMTP
+    ''' <summary>
+    ''' aiosmtpd on 127.0.0.1 and a free port, named in Generales with a user and password. It serves
+    ''' STARTTLS with a throw-away self-signed certificate, which the client trusts while the server
+    ''' lives, refuses any mail before it, and takes only that user and password, only over it.
+    ''' </summary>
+    Friend NotInheritable Class ServidorSMTP
         Implements IDisposable
         ReadOnly Carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "avi7correo" & Guid.NewGuid.ToString("N"))
+        ReadOnly Claves As String = Carpeta & "tls"
         ReadOnly Proceso As Process
 
         Sub New(usuario As String, password As String)
@@ -23,8 +28,25 @@ Public Class Prueba067EnvioDeFactura
             PruebaVentas.Consulta("DELETE FROM Generales")
             PruebaVentas.Consulta("INSERT INTO Generales (ServidorDeCorreoSMTP, UsuarioDeCorreoSMTP, PasswordDeCorreoSMTP, PuertoDeCorreoSMTP) " &
                                   "VALUES ('127.0.0.1', '" & usuario & "', '" & password & "', @v)", Puerto)
-            Proceso = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & Puerto &
-                                                         " -c aiosmtpd.handlers.Mailbox " & Carpeta) With {.UseShellExecute = False})
+            IO.Directory.CreateDirectory(Claves)
+            Process.Start(New ProcessStartInfo("/usr/bin/openssl", "req -x509 -newkey rsa:2048 -nodes -days 1 -subj /CN=127.0.0.1 -keyout " &
+                                               Claves & "/llave.pem -out " & Claves & "/certificado.pem") With {.UseShellExecute = False, .RedirectStandardError = True}).WaitForExit()
+            Dim Certificado = New Security.Cryptography.X509Certificates.X509Certificate2(Claves & "/certificado.pem").GetCertHashString()
+            Net.ServicePointManager.ServerCertificateValidationCallback = Function(s, c, cadena, errores) c.GetCertHashString() = Certificado
+            IO.File.WriteAllText(Claves & "/buzon.py", "from aiosmtpd.handlers import Mailbox" & vbLf & "from aiosmtpd.smtp import AuthResult" & vbLf &
+                                 "class Buzon(Mailbox):" & vbLf & "    async def auth_LOGIN(self, server, args):" & vbLf &
+                                 "        usuario = await server.challenge_auth('Username:')" & vbLf &
+                                 "        password = await server.challenge_auth('Password:')" & vbLf &
+                                 "        return AuthResult(success=(usuario, password) == (b'" & usuario & "', b'" & password & "'))" & vbLf)
+            ' Mono's SmtpClient offers no more than TLS 1.0 on STARTTLS, which OpenSSL 3 allows only at
+            ' security level 0: so set for this server alone.
+            IO.File.WriteAllText(Claves & "/openssl.cnf", "openssl_conf = i" & vbLf & "[i]" & vbLf & "ssl_conf = s" & vbLf & "[s]" & vbLf &
+                                 "system_default = d" & vbLf & "[d]" & vbLf & "MinProtocol = TLSv1" & vbLf & "CipherString = DEFAULT@SECLEVEL=0" & vbLf)
+            Dim Inicio As New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & Puerto & " --tlscert " & Claves & "/certificado.pem --tlskey " &
+                                               Claves & "/llave.pem -c buzon.Buzon " & Carpeta) With {.UseShellExecute = False}
+            Inicio.EnvironmentVariables("PYTHONPATH") = Claves
+            Inicio.EnvironmentVariables("OPENSSL_CONF") = Claves & "/openssl.cnf"
+            Proceso = Process.Start(Inicio)
             For Intento = 1 To 50
                 Try
                     Using Conexion As New Net.Sockets.TcpClient("127.0.0.1", Puerto)
@@ -45,6 +67,8 @@ Public Class Prueba067EnvioDeFactura
         Sub Dispose() Implements IDisposable.Dispose
             Proceso.Kill()
             Proceso.WaitForExit()
+            Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+            IO.Directory.Delete(Claves, True)
             PruebaVentas.Consulta("DELETE FROM Generales")
         End Sub
     End Class
@@ -73,8 +97,9 @@ Public Class Prueba067EnvioDeFactura
 
     ''' <summary>
     ''' The printout offers the customer's mail (PDF on, XML off, as on record); a second address
-    ''' typed, Procesar sends one message from the SMTP user to both with the invoice's PDF (the
-    ''' report stand-in's export) attached under the invoice's name, and not its XML.
+    ''' typed, Procesar sends, over STARTTLS and logged in as the SMTP user, one message from that
+    ''' user to both with the invoice's PDF (the report stand-in's export) attached under the
+    ''' invoice's name, and not its XML.
     ''' </summary>
     <Fact>
     Public Sub LaFacturaSeEnviaPorCorreoConSuPDF()
