@@ -192,7 +192,7 @@ Public Class frmRptFactura40PPD
     Private Function ValidaParametrosSMTP(ByRef CodError As String, ByRef MsgError As String) As Integer
         Dim ErrorVal As Integer = 0
 
-        If ServidorSMTP.Trim() = "" Or UsuarioSMTP.Trim() = "" Or PasswordSMTP.Trim() = "" Or PuertoSMTP.Trim() = "" Then
+        If String.IsNullOrWhiteSpace(ServidorSMTP) Or String.IsNullOrWhiteSpace(UsuarioSMTP) Or String.IsNullOrWhiteSpace(PasswordSMTP) Or String.IsNullOrWhiteSpace(PuertoSMTP) Then
             ErrorVal = 1
             CodError = ErrorVal
             MsgError = "La informacion de servidor SMTP esta incompleta. Verifique en el modulo de almacen pestaña SAT"

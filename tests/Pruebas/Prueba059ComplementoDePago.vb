@@ -12,7 +12,7 @@ Public Class Prueba059ComplementoDePago
     ''' A credit sale of 116 (100 and its 16% VAT) invoiced as F7; its first instalment of 58 paid in
     ''' cash. The complement relates the invoice with its balances, carries the VAT of the part paid,
     ''' is sealed over its original chain, kept as XML, written with its payment, related document and
-    ''' taxes, and 017 makes its printout.
+    ''' taxes, and 017 makes its printout, whose Procesar, with no mail settings in the store, says so.
     ''' </summary>
     <Fact>
     Public Sub EnModoDeDemostracionLaParcialidadPagadaLlevaSuComplementoDePago()
@@ -24,6 +24,8 @@ Public Class Prueba059ComplementoDePago
             Next
             PruebaVentas.Consulta("UPDATE AVI002ALM SET Nombre = 'MATRIZ', LetraDeCDP = 'P', ConsecutivoDeCDP = 14, MonedaNacional = 'MXN' WHERE Almacen = 1")
             Dim Cliente = Prueba044CancelarFacturas.Receptor("FERRETERA DEL CENTRO")
+            PruebaVentas.Consulta("UPDATE AVI023CLI SET `e-mail1` = 'pagos@ferretera.mx', `Enviar factura por correo` = 1, `Enviar XML por correo` = 0 WHERE Cliente = @v", Cliente)
+            PruebaVentas.Consulta("DELETE FROM Generales")
             Dim IdVentaE = PruebaVentas.Venta(3, {"P1", 2D, 30D, "P2", 1D, 40D}, {})
             PruebaVentas.Consulta("UPDATE VentasE SET Cliente = @v, NumeroDeFactura = 7 WHERE IdVentaE = " & IdVentaE, Cliente)
             PruebaVentas.Consulta("INSERT INTO VentasDImpuestos (IdVentaE, IdVentaD, Impuesto, TipoFactor, TasaOCuota, Importe) " &
@@ -90,6 +92,9 @@ Public Class Prueba059ComplementoDePago
             Dim Impreso = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmRptFactura40PPD" AndAlso f.Visible)
             Assert.Contains(PruebaReportes.Mostrado(Impreso, "Factura"), Function(r) r.Contains("|EKU9003173C9|MATRIZ|" & Cliente & "|XIA190128J61|"))
             Assert.Contains(PruebaReportes.Mostrado(Impreso, "rptPagosYDocRel: PagYDocRel"), Function(r) r.EndsWith("|01|MXN|1|58|01|" & UUIDFactura & "|F|7|MXN|1|1|116|58|58|01"))
+            ' With no mail settings in the store, Procesar says so and only prints.
+            CType(Prueba046Catalogos.Caja(Impreso, "btnProcesar"), Button).PerformClick()
+            Assert.Contains(contestador.Mensajes, Function(m) m.Contains("La informacion de servidor SMTP esta incompleta"))
             Impreso.Close()
         End Using
     End Sub
