@@ -248,7 +248,7 @@ Public Class frmRptFactura40PPD
 
                     smtp.Host = ServidorSMTP.Trim()
                     smtp.Port = PuertoSMTP.Trim()
-                    smtp.EnableSsl = False
+                    smtp.EnableSsl = True
                     smtp.Credentials = New System.Net.NetworkCredential(UsuarioSMTP.Trim(), PasswordSMTP.Trim())
 
                     smtp.Send(TheMail)

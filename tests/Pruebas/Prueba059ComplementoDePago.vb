@@ -12,7 +12,8 @@ Public Class Prueba059ComplementoDePago
     ''' A credit sale of 116 (100 and its 16% VAT) invoiced as F7; its first instalment of 58 paid in
     ''' cash. The complement relates the invoice with its balances, carries the VAT of the part paid,
     ''' is sealed over its original chain, kept as XML, written with its payment, related document and
-    ''' taxes, and 017 makes its printout, whose Procesar, with no mail settings in the store, says so.
+    ''' taxes, and 017 makes its printout, whose Procesar, with no mail settings in the store, says
+    ''' so, and with them mails its PDF to the customer over STARTTLS.
     ''' </summary>
     <Fact>
     Public Sub EnModoDeDemostracionLaParcialidadPagadaLlevaSuComplementoDePago()
@@ -96,6 +97,18 @@ Public Class Prueba059ComplementoDePago
             CType(Prueba046Catalogos.Caja(Impreso, "btnProcesar"), Button).PerformClick()
             Assert.Contains(contestador.Mensajes, Function(m) m.Contains("La informacion de servidor SMTP esta incompleta"))
             Impreso.Close()
+
+            ' With them, the printout made again mails its PDF to the customer (the server takes
+            ' mail only over STARTTLS).
+            Using Smtp As New Prueba067EnvioDeFactura.ServidorSMTP("pagos@matriz.mx", "secreto")
+                Call New telreNia.clsRptFact40PPD().GenerarReporteDeFactura40PPD("SERVIDOR\INSTANCIA,1433", PruebaVentas.Base, IdFacturaE, 1, "", NombrePDF, ArchivoPDF)
+                Impreso = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "frmRptFactura40PPD" AndAlso f.Visible)
+                CType(Prueba046Catalogos.Caja(Impreso, "btnProcesar"), Button).PerformClick()
+                Application.DoEvents()
+                Assert.Contains(contestador.Mensajes, Function(m) m.Contains("Correo enviado!"))
+                Assert.Equal({NombrePDF}, Assert.Single(Smtp.Recibidos()).Attachments.OfType(Of MimeKit.MimePart).Select(Function(a) a.FileName).ToArray())
+                Impreso.Close()
+            End Using
         End Using
     End Sub
 
