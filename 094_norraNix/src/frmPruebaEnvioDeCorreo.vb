@@ -101,7 +101,7 @@ Public Class frmPruebaEnvioDeCorreo
             smtp.Host = tbServidor.Text.Trim()
             ' A non-numeric port throws here and is reported as a failed send.
             smtp.Port = CInt(tbPuerto.Text.Trim())
-            smtp.EnableSsl = False
+            smtp.EnableSsl = True
             smtp.Credentials = New System.Net.NetworkCredential(tbUsuario.Text.Trim(), tbPassword.Text.Trim())
             smtp.Send(mail)
 
