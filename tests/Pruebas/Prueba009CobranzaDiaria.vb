@@ -38,6 +38,20 @@ Public Class Prueba009CobranzaDiaria
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' In 050's capture: the 200 the instalment owes typed in vouchers on their tab, and Registrar;
+    ''' gives whether Registrar was enabled.
+    ''' </summary>
+    Private Shared Function PagarEnVales(f As Form) As Boolean
+        Dim Pestañas = CType(Prueba046Catalogos.Caja(f, "tcFormasDePago"), TabControl)
+        Pestañas.SelectedTab = Pestañas.TabPages("tpVales")
+        Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"), "200.00")
+        Sesion.Salir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"))
+        PagarEnVales = Prueba046Catalogos.Caja(f, "btnRegistrar").Enabled
+        CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
+        f.Hide()
+    End Function
+
     <Fact>
     Public Sub UnClicEnLaParcialidadLaCobraDesdeLaPantalla()
         Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
@@ -54,16 +68,7 @@ Public Class Prueba009CobranzaDiaria
 
             ' Yes to "pay this instalment", the 200 it owes typed in vouchers on their tab, no printout.
             Dim habilitado As Boolean
-            Prueba046Catalogos.CuandoAbra("frmCapturaDePagos",
-                Sub(f)
-                    Dim Pestañas = CType(Prueba046Catalogos.Caja(f, "tcFormasDePago"), TabControl)
-                    Pestañas.SelectedTab = Pestañas.TabPages("tpVales")
-                    Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"), "200.00")
-                    Sesion.Salir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"))
-                    habilitado = Prueba046Catalogos.Caja(f, "btnRegistrar").Enabled
-                    CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
-                    f.Hide()
-                End Sub)
+            Prueba046Catalogos.CuandoAbra("frmCapturaDePagos", Sub(f) habilitado = PagarEnVales(f))
             Prueba046Catalogos.CuandoAbra("frmSeleccionDeImpresion", Sub(f) f.Close())
             PulsarLaParcialidadVencida(matriz, venta)
 
@@ -92,15 +97,7 @@ Public Class Prueba009CobranzaDiaria
                 Dim venta As Integer, pantalla As Form = Nothing
                 Dim mdi = Abrir(venta, pantalla)
                 CType(Prueba046Catalogos.Caja(pantalla, "cmbCaja"), ComboBox).SelectedValue = caja
-                Prueba046Catalogos.CuandoAbra("frmCapturaDePagos",
-                    Sub(f)
-                        Dim Pestañas = CType(Prueba046Catalogos.Caja(f, "tcFormasDePago"), TabControl)
-                        Pestañas.SelectedTab = Pestañas.TabPages("tpVales")
-                        Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"), "200.00")
-                        Sesion.Salir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"))
-                        CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
-                        f.Hide()
-                    End Sub)
+                Prueba046Catalogos.CuandoAbra("frmCapturaDePagos", Sub(f) PagarEnVales(f))
                 Prueba046Catalogos.CuandoAbra("frmSeleccionDeImpresion", Sub(f) CType(Prueba046Catalogos.Caja(f, "btnTicket"), Button).PerformClick())
                 Dim Impresoras = CType(Type.GetType("CrystalDecisions.CrystalReports.Engine.ReportDocument, CrystalDecisions").GetProperty("Impresoras").GetValue(Nothing), List(Of String))
                 Impresoras.Clear()

@@ -25,6 +25,22 @@ Public Class Prueba039ProductosYServicios
     End Function
 
     ''' <summary>
+    ''' The category cat with its subcategory S1 (RECARGAS), and Productos y servicios opened from
+    ''' the menu with both picked in the list's combos.
+    ''' </summary>
+    Private Shared Function AbrirLaSubcategoria(cat As String, ByRef lista As Form) As ALVIVIO.mdiMenuPrincipal
+        Consulta("INSERT INTO CategoriasPYS (Categoria, Descripcion) VALUES (@v, CONCAT('AAA ', @v))", cat)
+        Consulta("INSERT INTO SubCategoriasPYS (Categoria, SubCategoria, Descripcion) VALUES (@v, 'S1', 'RECARGAS')", cat)
+        Dim mdi = MenuPrincipal()
+        lista = Abrir(mdi, "AlmSerProductosYServicios")
+        CType(Caja(lista, "cmbCategorias"), ComboBox).SelectedValue = cat
+        Application.DoEvents()
+        CType(Caja(lista, "cmbSubCategorias"), ComboBox).SelectedValue = "S1"
+        Application.DoEvents()
+        Return mdi
+    End Function
+
+    ''' <summary>
     ''' Categorías: a category typed in the editor is saved with its user and listed; Modifica
     ''' brings its description and saves the new one; Elimina, confirmed, deletes it. A category
     ''' with no description is refused.
@@ -126,15 +142,9 @@ Public Class Prueba039ProductosYServicios
     Public Sub ProductosYServiciosDesdeElMenu()
         Using contestador As New ContestadorDeMensajes
             Dim cat = Clave(), codigo = "P" & Clave()
-            Consulta("INSERT INTO CategoriasPYS (Categoria, Descripcion) VALUES (@v, CONCAT('AAA ', @v))", cat)
-            Consulta("INSERT INTO SubCategoriasPYS (Categoria, SubCategoria, Descripcion) VALUES (@v, 'S1', 'RECARGAS')", cat)
-            Dim mdi = MenuPrincipal()
-            Dim lista As Form = Abrir(mdi, "AlmSerProductosYServicios")
+            Dim lista As Form = Nothing
+            Dim mdi = AbrirLaSubcategoria(cat, lista)
             Dim dgv = CType(Caja(lista, "dgvPYS"), DataGridView)
-            CType(Caja(lista, "cmbCategorias"), ComboBox).SelectedValue = cat
-            Application.DoEvents()
-            CType(Caja(lista, "cmbSubCategorias"), ComboBox).SelectedValue = "S1"
-            Application.DoEvents()
             Dim Fila = Function() Consulta("SELECT Descripcion, Categoria, SubCategoria, Usuario FROM ProductosYServicios WHERE Codigo = @v", codigo)
 
             CuandoAbra("frmProductoOServicio", Sub(f)
@@ -203,16 +213,10 @@ Public Class Prueba039ProductosYServicios
     Public Sub ProductosYServiciosPorPaginas()
         Using contestador As New ContestadorDeMensajes
             Dim cat = Clave()
-            Consulta("INSERT INTO CategoriasPYS (Categoria, Descripcion) VALUES (@v, CONCAT('AAA ', @v))", cat)
-            Consulta("INSERT INTO SubCategoriasPYS (Categoria, SubCategoria, Descripcion) VALUES (@v, 'S1', 'RECARGAS')", cat)
             Consulta("INSERT INTO ProductosYServicios (Codigo, Descripcion, Categoria, SubCategoria) SELECT CONCAT(@v, '-', LPAD(seq, 2, '0')), 'PAGINA', @v, 'S1' FROM seq_1_to_51", cat)
-            Dim mdi = MenuPrincipal()
-            Dim lista As Form = Abrir(mdi, "AlmSerProductosYServicios")
+            Dim lista As Form = Nothing
+            Dim mdi = AbrirLaSubcategoria(cat, lista)
             Dim dgv = CType(Caja(lista, "dgvPYS"), DataGridView)
-            CType(Caja(lista, "cmbCategorias"), ComboBox).SelectedValue = cat
-            Application.DoEvents()
-            CType(Caja(lista, "cmbSubCategorias"), ComboBox).SelectedValue = "S1"
-            Application.DoEvents()
             Sesion.Escribir(Caja(lista, "tbPagina"), "2", ChrW(Keys.Enter))
             Assert.Equal($"2/2:{cat}-51", $"{Caja(lista, "tbPagina").Text}/{Caja(lista, "tbPaginas").Text}:{dgv(0, 0).Value}")
             mdi.Dispose()
