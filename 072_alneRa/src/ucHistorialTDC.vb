@@ -60,18 +60,18 @@ Public Class ucHistorialTDC
     ''' </summary>
     Private Sub LlenarGridHTDC(ByVal DS As DataSet)
         Dim Fila(10) As String
-        For Each dr As DataRow In DS.Tables("CXC").Rows
+        For Each dr As DataRow In DS.Tables("HTDC").Rows
             With dgvHistorial
                 .Rows.Add(Fila)
-                .Item(0, dgvHistorial.Rows.Count - 1).Value = dr("IdVentaE")
-                .Item(1, dgvHistorial.Rows.Count - 1).Value = dr("Almacen")
-                .Item(2, dgvHistorial.Rows.Count - 1).Value = dr("AlmacenNombre").ToString.Trim
-                .Item(3, dgvHistorial.Rows.Count - 1).Value = dr("Cliente")
-                .Item(4, dgvHistorial.Rows.Count - 1).Value = dr("ClienteNombre").ToString.Trim
-                .Item(5, dgvHistorial.Rows.Count - 1).Value = dr("CreditoCliente")
-                .Item(6, dgvHistorial.Rows.Count - 1).Value = dr("Fecha de Venta")
-                .Item(7, dgvHistorial.Rows.Count - 1).Value = Format(CDate(dr("Hora de Venta")), "HH:mm:ss")
-                .Item(8, dgvHistorial.Rows.Count - 1).Value = dr("ImporteVenta")
+                .Item(0, dgvHistorial.Rows.Count - 1).Value = dr("Moneda")
+                .Item(1, dgvHistorial.Rows.Count - 1).Value = dr("Fecha")
+                .Item(2, dgvHistorial.Rows.Count - 1).Value = Format(CDate(dr("Hora")), "HH:mm:ss")
+                .Item(3, dgvHistorial.Rows.Count - 1).Value = Format(dr("ValorDeCompra"), "###,###,###,##0.00##")
+                .Item(4, dgvHistorial.Rows.Count - 1).Value = Format(dr("ValorDeVenta"), "###,###,###,##0.00##")
+                .Item(5, dgvHistorial.Rows.Count - 1).Value = Format(dr("ValorPromedio"), "###,###,###,##0.00##")
+                .Item(6, dgvHistorial.Rows.Count - 1).Value = dr("UsarVC")
+                .Item(7, dgvHistorial.Rows.Count - 1).Value = dr("UsarVV")
+                .Item(8, dgvHistorial.Rows.Count - 1).Value = dr("UsarVP")
                 .Item(9, dgvHistorial.Rows.Count - 1).Value = "Borrar"
             End With
         Next
