@@ -411,13 +411,14 @@ Public Class ucEmpleado
                                                      CelNotificar, Almacen, Plaza,
                                                      noEmp, Sueldo, FechaDeIngreso, Estatus, Baja, FechaBaja, MotivoBaja, Perfil)
         ' A row holding "OK", or no row at all, returns 0 and lets the control close. Any other
-        ' Resultado value is returned and keeps the control open.
+        ' Resultado value shows an error and returns -1, which keeps the control open.
         If rsRes.HasRows Then
             rsRes.Read()
             If rsRes.Item("Resultado") = "OK" Then
                 rsRes.Close()
             Else
-                Resultado = rsRes.Item("Resultado")
+                MsgBox("Error al registrar empleado " & tbEmpleado.Text, MsgBoxStyle.Information, "REGISTRO NO GRABADO")
+                Resultado = -1
                 rsRes.Close()
             End If
         End If

@@ -549,8 +549,8 @@ Public Class ucEmpleado
     ''' <summary>
     ''' Updates the employee in tbEmpleado with the same field rules as GrabarRegistro, plus the
     ''' employee number as key and Perfil sent trimmed. It returns 0 when the first row's Resultado
-    ''' is OK or when the reader has no rows. Otherwise it returns Resultado converted to Integer,
-    ''' which keeps btnAceptarClick from closing the control.
+    ''' is OK or when the reader has no rows. Otherwise it shows an error and returns -1, which
+    ''' keeps btnAceptarClick from closing the control.
     ''' </summary>
     Private Function RegrabarRegistro() As Integer
 
@@ -705,7 +705,8 @@ Public Class ucEmpleado
             If RsGeneral.Item("Resultado") = "OK" Then
                 RsGeneral.Close()
             Else
-                RegrabarRegistro = RsGeneral.Item("Resultado")
+                MsgBox("Error al registrar empleado " & Me.tbEmpleado.Text, MsgBoxStyle.Information, "REGISTRO NO GRABADO")
+                RegrabarRegistro = -1
                 RsGeneral.Close()
 
             End If
