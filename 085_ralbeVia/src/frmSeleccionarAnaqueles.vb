@@ -309,9 +309,8 @@ Public Class frmSeleccionarAnaqueles
     End Sub
 
     ''' <summary>
-    ''' Every row listed in the shelf grid is copied, whether or not its Seleccionar box is checked.
-    ''' If the grid is empty on a confirm, ArrAnaqueles stays Nothing and Anaqueles returns
-    ''' Nothing.
+    ''' Only the rows of the shelf grid whose Seleccionar box is checked are copied. If none is
+    ''' checked on a confirm, ArrAnaqueles stays Nothing and Anaqueles returns Nothing.
     ''' </summary>
     Private Sub btnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
         Dim Renglon As DataGridViewRow
@@ -322,6 +321,7 @@ Public Class frmSeleccionarAnaqueles
         tbSalir.Text = "A"
         ArrAnaqueles = Nothing
         For Each Renglon In dgvInventariosA.Rows
+            If Not CBool(Renglon.Cells(ana_Seleccionar).Value) Then Continue For
             If IsNothing(ArrAnaqueles) = True Then
                 ' The first dimension holds the 8 fields, indices 0 to 7 (ana_Columnas - 3). The
                 ' second dimension holds the rows. ReDim Preserve can only grow the last

@@ -222,8 +222,8 @@ Public Class PruebaExistencias
 
     ''' <summary>
     ''' Productos > Inventario > Inventarios, Nuevo: an inventory of a type with a description is refused
-    ''' without shelves; the branch's shelves picked in Seleccionar anaqueles are saved with it, and the
-    ''' list shows it.
+    ''' without shelves; of the branch's two shelves listed in Seleccionar anaqueles only the one ticked is
+    ''' saved with it, and the list shows it.
     ''' </summary>
     <Fact>
     Public Sub UnInventarioSeAbreConSusAnaqueles()
@@ -242,7 +242,11 @@ Public Class PruebaExistencias
                     CType(Prueba046Catalogos.Caja(f, "cmbTipoDeInventario"), ComboBox).SelectedValue = "GE"
                     Prueba046Catalogos.Caja(f, "tbDescripcion").Text = marca
                     CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
-                    Prueba046Catalogos.CuandoAbra("frmSeleccionarAnaqueles", Sub(s) CType(Prueba046Catalogos.Caja(s, "btnAceptar"), Button).PerformClick())
+                    Prueba046Catalogos.CuandoAbra("frmSeleccionarAnaqueles",
+                        Sub(s)
+                            CType(Prueba046Catalogos.Caja(s, "dgvInventariosA"), DataGridView).Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(8).Value) = "CARNES").Cells(9).Value = True
+                            CType(Prueba046Catalogos.Caja(s, "btnAceptar"), Button).PerformClick()
+                        End Sub)
                     CType(Prueba046Catalogos.Caja(f, "btnSeleccionarAnaqueles"), Button).PerformClick()
                     CType(Prueba046Catalogos.Caja(f, "btnAceptar"), Button).PerformClick()
                 End Sub)
@@ -252,7 +256,7 @@ Public Class PruebaExistencias
             Dim inventario = Prueba046Catalogos.Consulta("SELECT IdInventarioE, TipoDeInventario, UsuarioDeApertura FROM AVI016INVE WHERE Almacen = " & almacen)
             Assert.Contains("se grabo con el numero " & CStr(inventario(0)), contestador.Mensajes.Last())
             Assert.Equal({"GE", Sesion.Usuario}, {CStr(inventario(1)), CStr(inventario(2))})
-            Assert.Equal("1,2", CStr(Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(Anaquel ORDER BY Anaquel) FROM AVI016INVA WHERE IdInventarioE = " & CStr(inventario(0)))(0)))
+            Assert.Equal("2", CStr(Prueba046Catalogos.Consulta("SELECT GROUP_CONCAT(Anaquel ORDER BY Anaquel) FROM AVI016INVA WHERE IdInventarioE = " & CStr(inventario(0)))(0)))
             Dim rejilla = CType(Prueba046Catalogos.Caja(lista, "dgvInventarios"), DataGridView)
             Assert.Equal(marca, CStr(rejilla.Rows(0).Cells("Descripcion").Value))
             mdi.Dispose()
