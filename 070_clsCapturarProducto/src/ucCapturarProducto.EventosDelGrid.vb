@@ -36,7 +36,7 @@ Partial Public Class ucCapturarProducto
                         dgvCaja.Rows.RemoveAt(cNumeroDeRenglon)
                     End If
                 ElseIf dgvCaja.Columns(e.ColumnIndex).Name = "dgvDescuento" Then
-                    Dim cCveAlmacenI As Integer = 0
+                    Dim cCveAlmacenI As Integer = pIdVentaE
                     Dim cNumMovtoI As Integer = 0
                     Dim cDescripcionI As String = Nothing
                     Dim cNumSerieI As String = Nothing
@@ -66,6 +66,9 @@ Partial Public Class ucCapturarProducto
                     ' Each grid value is copied into a local so the recalculation works on
                     ' Decimals; a blank or non-numeric cell leaves the local at its initial 0 or
                     ' Nothing instead of failing the conversion.
+                    If IsNumeric(dgvCaja.Item(0, cNumeroDeRenglon).Value) Then
+                        cNumMovtoI = dgvCaja.Item(0, cNumeroDeRenglon).Value
+                    End If
                     If dgvCaja.Item(1, cNumeroDeRenglon).Value.ToString.Trim.Length > 0 Then
                         cNumSerieI = dgvCaja.Item(1, cNumeroDeRenglon).Value
                     End If
