@@ -361,7 +361,7 @@ Partial Public Class ucCapturarProducto
 
         Dim rwInformacionActualizada As OleDb.OleDbDataReader = Nothing
 
-        Dim pCliente As Object = Nothing
+        Dim pCliente As Object = Me.pCliente
         Dim pVendedor As Object = Nothing
         Dim pDescuento As Decimal = 0
         Dim pCancelada As Object = Nothing
