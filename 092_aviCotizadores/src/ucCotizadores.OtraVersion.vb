@@ -302,7 +302,7 @@ Public Class ucCotizadores
         ElseIf rbNota.Checked Then
             vImprimir = 2
         End If
-        rsData = oCotizadores.RegrabarDatosCotizador(pBaseDeDatos, pServidor, pAlmacen, vCotizador, IIf(vImprimir = 0, False, True), cboMembreteT.SelectedValue, cboLeyendaT.SelectedValue, chkMostrarCodigo.Checked, chbUsarCG.Checked, pNombreDeUsuario.Trim, Format(Now, MascaraFechaAMD))
+        rsData = oCotizadores.RegrabarDatosCotizador(pBaseDeDatos, pServidor, pAlmacen, vCotizador, vImprimir, cboMembreteT.SelectedValue, cboLeyendaT.SelectedValue, chkMostrarCodigo.Checked, chbUsarCG.Checked, pNombreDeUsuario.Trim, Format(Now, MascaraFechaAMD))
         If rsData.HasRows Then
             rsData.Read()
             If rsData("Resultado") = "NOK" Then
