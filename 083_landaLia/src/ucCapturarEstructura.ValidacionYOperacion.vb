@@ -595,12 +595,12 @@ Partial Public Class ucCapturarEstructura
         ' The character-type column marks whether a level exists. When it is DBNull the whole
         ' level is skipped and its controls keep their current values.
         If IsDBNull(rsData.Item("TipoDeCaracteresN1")) = False Then
-            ' Only "A", "AN" and "N" select a radio button; any other stored value leaves all
-            ' three as they were.
+            ' Only "A", "X" (alphanumeric, as GrabarRegistro stores it) and "N" select a radio
+            ' button; any other stored value leaves all three as they were.
             Select Case rsData.Item("TipoDeCaracteresN1")
                 Case "A"
                     rbtnAlfabeticoN1.Checked = True
-                Case "AN"
+                Case "X"
                     rbtnAlfanumericoN1.Checked = True
                 Case "N"
                     rbtnNumericoN1.Checked = True
@@ -619,7 +619,7 @@ Partial Public Class ucCapturarEstructura
             Select Case rsData.Item("TipoDeCaracteresN2")
                 Case "A"
                     rbtnAlfabeticoN2.Checked = True
-                Case "AN"
+                Case "X"
                     rbtnAlfanumericoN2.Checked = True
                 Case "N"
                     rbtnNumericoN2.Checked = True
@@ -635,7 +635,7 @@ Partial Public Class ucCapturarEstructura
             Select Case rsData.Item("TipoDeCaracteresN3")
                 Case "A"
                     rbtnAlfabeticoN3.Checked = True
-                Case "AN"
+                Case "X"
                     rbtnAlfanumericoN3.Checked = True
                 Case "N"
                     rbtnNumericoN3.Checked = True
@@ -651,7 +651,7 @@ Partial Public Class ucCapturarEstructura
             Select Case rsData.Item("TipoDeCaracteresN4")
                 Case "A"
                     rbtnAlfabeticoN4.Checked = True
-                Case "AN"
+                Case "X"
                     rbtnAlfanumericoN4.Checked = True
                 Case "N"
                     rbtnNumericoN4.Checked = True
@@ -666,7 +666,7 @@ Partial Public Class ucCapturarEstructura
             Select Case rsData.Item("TipoDeCaracteresN5")
                 Case "A"
                     rbtnAlfabeticoN5.Checked = True
-                Case "AN"
+                Case "X"
                     rbtnAlfanumericoN5.Checked = True
                 Case "N"
                     rbtnNumericoN5.Checked = True
@@ -682,7 +682,7 @@ Partial Public Class ucCapturarEstructura
             Select Case rsData.Item("TipoDeCaracteresN6")
                 Case "A"
                     rbtnAlfabeticoN6.Checked = True
-                Case "AN"
+                Case "X"
                     rbtnAlfanumericoN6.Checked = True
                 Case "N"
                     rbtnNumericoN6.Checked = True

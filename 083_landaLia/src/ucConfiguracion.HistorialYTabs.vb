@@ -185,12 +185,12 @@ Partial Public Class ucConfiguracion
             ' held before the call.
             If IsDBNull(miDR.Item("TipoDeCaracteresN1")) = False Then
                 ' Type codes are compared without trimming, unlike the descriptions. A code other
-                ' than "A", "AN" or "N" checks no button, but the count and description are still
+                ' than "A", "X" or "N" checks no button, but the count and description are still
                 ' loaded.
                 Select Case miDR.Item("TipoDeCaracteresN1")
                     Case "A"
                         rbtnAlfabeticoN1.Checked = True
-                    Case "AN"
+                    Case "X"
                         rbtnAlfanumericoN1.Checked = True
                     Case "N"
                         rbtnNumericoN1.Checked = True
@@ -209,7 +209,7 @@ Partial Public Class ucConfiguracion
                 Select Case miDR.Item("TipoDeCaracteresN2")
                     Case "A"
                         rbtnAlfabeticoN2.Checked = True
-                    Case "AN"
+                    Case "X"
                         rbtnAlfanumericoN2.Checked = True
                     Case "N"
                         rbtnNumericoN2.Checked = True
@@ -224,7 +224,7 @@ Partial Public Class ucConfiguracion
                 Select Case miDR.Item("TipoDeCaracteresN3")
                     Case "A"
                         rbtnAlfabeticoN3.Checked = True
-                    Case "AN"
+                    Case "X"
                         rbtnAlfanumericoN3.Checked = True
                     Case "N"
                         rbtnNumericoN3.Checked = True
@@ -239,7 +239,7 @@ Partial Public Class ucConfiguracion
                 Select Case miDR.Item("TipoDeCaracteresN4")
                     Case "A"
                         rbtnAlfabeticoN4.Checked = True
-                    Case "AN"
+                    Case "X"
                         rbtnAlfanumericoN4.Checked = True
                     Case "N"
                         rbtnNumericoN4.Checked = True
@@ -254,7 +254,7 @@ Partial Public Class ucConfiguracion
                 Select Case miDR.Item("TipoDeCaracteresN5")
                     Case "A"
                         rbtnAlfabeticoN5.Checked = True
-                    Case "AN"
+                    Case "X"
                         rbtnAlfanumericoN5.Checked = True
                     Case "N"
                         rbtnNumericoN5.Checked = True
@@ -269,7 +269,7 @@ Partial Public Class ucConfiguracion
                 Select Case miDR.Item("TipoDeCaracteresN6")
                     Case "A"
                         rbtnAlfabeticoN6.Checked = True
-                    Case "AN"
+                    Case "X"
                         rbtnAlfanumericoN6.Checked = True
                     Case "N"
                         rbtnNumericoN6.Checked = True

@@ -80,6 +80,32 @@ Public Class Prueba083Estructuras
     End Sub
 
     ''' <summary>
+    ''' A structure whose level 1 is alphanumeric, stored as "X" as the editor saves it, opens from
+    ''' the list's Consultar with that level's type shown.
+    ''' </summary>
+    <Fact>
+    Public Sub NivelAlfanumericoAlConsultar()
+        Consulta("INSERT INTO AVI015CNF (Descripcion, Uso, TipoDeCaracteresN1, CantidadDeCaracteresN1, DescripcionN1, UltimoNivelN2, TipoDeCaracteresN2, CantidadDeCaracteresN2, DescripcionN2) " &
+                 "VALUES ('ALFA', 'Refacciones', 'X', 2, 'SERIE', 1, 'N', 3, 'FOLIO')")
+        Dim id = CInt(Consulta("SELECT MAX(Id) FROM AVI015CNF")(0))
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = MenuPrincipal()
+            Dim lista As Form = Abrir(mdi, "HerCGCConfiguraGenerador")
+            Dim dgv = CType(Caja(lista, "dgvHistorial"), DataGridView)
+            Dim renglon = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = id).Index
+            dgv.GetType().GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(1, renglon)})
+            Dim alfanumerico As Boolean
+            CuandoAbra("frmCapturarEstructura", Sub(f)
+                                                    alfanumerico = CType(Caja(f, "rbtnAlfanumericoN1"), RadioButton).Checked
+                                                    f.Close()
+                                                End Sub)
+            CType(Caja(lista, "btnConsultar"), Button).PerformClick()
+            Assert.True(alfanumerico)
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Herramientas > Generador de códigos (083's ucGeneradorDeCodigos in 004's host): the code is
     ''' joined from a structure's levels, each a code captured for it; a level of the wrong length
     ''' is refused with a message and gives no code.
