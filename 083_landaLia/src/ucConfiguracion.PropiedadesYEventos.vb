@@ -170,8 +170,8 @@ Partial Public Class ucConfiguracion
 
     ''' <summary>
     ''' Validates the level definitions, collects each level's type code, length, description and
-    ''' last-level flag, then reports the stored result and raises CerrarElControl. Each failed rule
-    ''' shows a message and leaves the sub.
+    ''' last-level flag, saves them as a new structure, then reports the stored result and raises
+    ''' CerrarElControl. Each failed rule shows a message and leaves the sub.
     ''' </summary>
     Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
         Dim xReader As OleDb.OleDbDataReader = Nothing
@@ -298,12 +298,12 @@ Partial Public Class ucConfiguracion
             Exit Sub
         End If
 
-        ' Type codes are "A" for alphabetic, "AN" for alphanumeric and "N" for numeric; if no
+        ' Type codes are "A" for alphabetic, "X" for alphanumeric and "N" for numeric; if no
         ' button is checked, the code stays Nothing.
         If rbtnAlfabeticoN1.Checked = True Then
             xTipoN1 = "A"
         ElseIf rbtnAlfanumericoN1.Checked = True Then
-            xTipoN1 = "AN"
+            xTipoN1 = "X"
         ElseIf rbtnNumericoN1.Checked = True Then
             xTipoN1 = "N"
         End If
@@ -321,7 +321,7 @@ Partial Public Class ucConfiguracion
         If rbtnAlfabeticoN2.Checked = True Then
             xTipoN2 = "A"
         ElseIf rbtnAlfanumericoN2.Checked = True Then
-            xTipoN2 = "AN"
+            xTipoN2 = "X"
         ElseIf rbtnNumericoN2.Checked = True Then
             xTipoN2 = "N"
         End If
@@ -335,7 +335,7 @@ Partial Public Class ucConfiguracion
         If rbtnAlfabeticoN3.Checked = True Then
             xTipoN3 = "A"
         ElseIf rbtnAlfanumericoN3.Checked = True Then
-            xTipoN3 = "AN"
+            xTipoN3 = "X"
         ElseIf rbtnNumericoN3.Checked = True Then
             xTipoN3 = "N"
         End If
@@ -349,7 +349,7 @@ Partial Public Class ucConfiguracion
         If rbtnAlfabeticoN4.Checked = True Then
             xTipoN4 = "A"
         ElseIf rbtnAlfanumericoN4.Checked = True Then
-            xTipoN4 = "AN"
+            xTipoN4 = "X"
         ElseIf rbtnNumericoN4.Checked = True Then
             xTipoN4 = "N"
         End If
@@ -363,7 +363,7 @@ Partial Public Class ucConfiguracion
         If rbtnAlfabeticoN5.Checked = True Then
             xTipoN5 = "A"
         ElseIf rbtnAlfanumericoN5.Checked = True Then
-            xTipoN5 = "AN"
+            xTipoN5 = "X"
         ElseIf rbtnNumericoN5.Checked = True Then
             xTipoN5 = "N"
         End If
@@ -378,12 +378,22 @@ Partial Public Class ucConfiguracion
         If rbtnAlfabeticoN6.Checked = True Then
             xTipoN6 = "A"
         ElseIf rbtnAlfanumericoN6.Checked = True Then
-            xTipoN6 = "AN"
+            xTipoN6 = "X"
         ElseIf rbtnNumericoN6.Checked = True Then
             xTipoN6 = "N"
         End If
         xCdeCN6 = nudCdeCN6.Value
         xDescripcionN6 = tbDescripcionN6.Text.Trim
+
+        ' Estructura 0 adds the levels as a new structure; this control captures no use or tables.
+        xReader = oMantEstructuras.RegistraConfiguracionEstructuraDeCodigo(pBaseDeDatos, pServidor, 0, DBNull.Value,
+                                                                           xTipoN1, xCdeCN1, xDescripcionN1, Nothing, xUltimoNivelN1,
+                                                                           xTipoN2, xCdeCN2, xDescripcionN2, Nothing, xUltimoNivelN2,
+                                                                           xTipoN3, xCdeCN3, xDescripcionN3, Nothing, xUltimoNivelN3,
+                                                                           xTipoN4, xCdeCN4, xDescripcionN4, Nothing, xUltimoNivelN4,
+                                                                           xTipoN5, xCdeCN5, xDescripcionN5, Nothing, xUltimoNivelN5,
+                                                                           xTipoN6, xCdeCN6, xDescripcionN6, Nothing,
+                                                                           pNombreDeUsuario, Now)
 
         ' With no rows, no message is shown and the control stays open.
         If xReader.HasRows Then
@@ -393,12 +403,13 @@ Partial Public Class ucConfiguracion
             If xReader("Resultado") = "NOK" Then
                 MsgBox("Ocurrio un error al registrar la configuracion de código de producto local. Notifique a su administrador de sistemas.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR DE REGISTRO")
             Else
-                MsgBox("Configuracion actualizada.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "REGISTRO CORRECTO")
+                MsgBox("Configuracion actualizada.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "REGISTRO CORRECTO")
             End If
             ' The close event is raised after either message, so a failed save also closes the
             ' control.
             RaiseEvent CerrarElControl()
         End If
+        xReader.Close()
     End Sub
 #End Region
 

@@ -109,16 +109,17 @@ Partial Public Class ucConfiguracion
 #Region "Objetos"
 
     ''' <summary>
-    ''' These three objects are declared without New, so each stays Nothing until some code assigns
-    ''' it, and calling a member on one before then throws a NullReferenceException.
+    ''' oMantProductos is declared without New, so it stays Nothing until some code assigns it, and
+    ''' calling a member on it before then throws a NullReferenceException.
     ''' </summary>
-    Private oProcGenerales As clsProcGenerales.clsProcGenerales
+    Private oProcGenerales As New clsProcGenerales.clsProcGenerales
     Private oMantProductos As clsAVI7N.clsMantProductos
     ''' <summary>
-    ''' oMantHCGDC and oMantProductos both come from the clsAVI7N namespace, while oProcGenerales
-    ''' comes from clsProcGenerales.
+    ''' oMantHCGDC, oMantEstructuras and oMantProductos come from the clsAVI7N namespace, while
+    ''' oProcGenerales comes from clsProcGenerales.
     ''' </summary>
-    Private oMantHCGDC As clsAVI7N.clsMantConfGDC
+    Private oMantHCGDC As New clsAVI7N.clsMantConfGDC
+    Private oMantEstructuras As New clsAVI7N.clsMantEstructuras
 
 #End Region
 
