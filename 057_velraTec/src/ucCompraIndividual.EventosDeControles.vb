@@ -201,6 +201,9 @@ Partial Public Class ucCompraIndividual
             Desc = CDec(tbDescuento.Text)
         End If
 
+        ' The subtotal shown already carries the percentage shown: the amount is taken over the
+        ' subtotal before it.
+        If PorcDesc < 100 Then SubTtl = SubTtl * 100 / (100 - PorcDesc)
         CalculaPorcentajeDescuento(SubTtl, PorcDesc, Desc)
         ' This pattern gives two to four decimals: 12.5 shows as "12.50" and 12.34567 as
         ' "12.3457".
@@ -246,6 +249,7 @@ Partial Public Class ucCompraIndividual
             DescMN = CDec(tbDescuentoMN.Text)
         End If
 
+        If PorcDesc < 100 Then SubTtlMN = SubTtlMN * 100 / (100 - PorcDesc)
         ' The percentage shown afterwards is whatever value this call leaves in PorcDesc.
         CalculaPorcentajeDescuento(SubTtlMN, PorcDesc, DescMN)
         tbPorcDescuento.Text = Format(PorcDesc, "###,###,###,##0.00##")
@@ -650,7 +654,7 @@ Partial Public Class ucCompraIndividual
     End Sub
 
     ''' <summary>
-    ''' Applies the percentage to the current figures when Cargando is False. CalculaValorDescuento
+    ''' Applies the percentage to the products' totals when Cargando is False. CalculaValorDescuento
     ''' fills the foreign and national discounts, which are then subtracted from their subtotals.
     ''' Transferred taxes are cut by the same percentage only when positive. Retained taxes are
     ''' written back unchanged and left out of the total, which is subtotal plus transferred tax. If
@@ -663,6 +667,9 @@ Partial Public Class ucCompraIndividual
         'EventHandles: TextChanged.
         '============================================================
         If (Cargando = False) Then
+            ' The totals are summed again from the products, so the percentage applies to the
+            ' figures before any discount, not to those a previous change already discounted.
+            SumarizaDetalleDeProductos(dgvProductos)
             Dim TipoDeCambio As Decimal = 0
             Dim ImporteSinDTo As Decimal = 0
             Dim ImporteSinDToMN As Decimal = 0

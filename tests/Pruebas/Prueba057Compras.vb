@@ -202,6 +202,25 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
+    ''' Nuevo, two products (73.00 and 11.68 of VAT): 10 typed in the discount percentage, a key at a
+    ''' time, takes 10 % off the subtotal and the VAT once; passing through the discount amount box
+    ''' afterwards leaves the total as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub UnDescuentoSeAplicaUnaSolaVez()
+        Dim lineas = {New Object() {"W" & (Now.Ticks Mod 100000000L), 10D, 2.5D, "CLAVO 8"}, New Object() {"Y" & (Now.Ticks Mod 100000000L), 4D, 12D, "TUERCA 1/8"}}
+        Dim totales As New List(Of Decimal)
+        CapturarCompra("R-110", lineas, New List(Of String),
+            Sub(c)
+                Sesion.Escribir(Caja(c, "tbPorcDescuento"), "10")
+                totales.Add(CDec(Caja(c, "tbTotalCompraMN").Text))
+                Sesion.Escribir(Caja(c, "tbDescuentoMN"), "") : Sesion.Salir(Caja(c, "tbDescuentoMN"))
+                totales.Add(CDec(Caja(c, "tbTotalCompraMN").Text))
+            End Sub)
+        Assert.Equal({76.21D, 76.21D}, totales.Select(Function(t) Math.Round(t, 2)))
+    End Sub
+
+    ''' <summary>
     ''' Aceptar on a purchase of two products opens frmFormaDePago; paid in instalments (PPD), two
     ''' every fifteen days, it writes the purchase's payable for its total with its two instalments on
     ''' the dates the screen shows, the first a fortnight after the start.
