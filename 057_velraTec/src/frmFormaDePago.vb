@@ -427,7 +427,7 @@ Public Class frmFormaDePago
         Dim DIUT As Date = Nothing
 
         ' New entry: amounts come from the properties, the advance starts at 0 and the schedule
-        ' controls end up disabled.
+        ' controls end up disabled, except for a PPD given by the XML, whose credit they schedule.
         If pProcesoDeOperacion = 2 Then
             'La forma de pago no fue previamente ingresada (datos en blanco)
             tbImporteCompra.Text = Format(pImporteCompra, "###,###,###,##0.00")
@@ -473,11 +473,11 @@ Public Class frmFormaDePago
 
             'Controles de Pagos
             nudAbonos.Value = nudAbonos.Minimum
-            nudAbonos.Enabled = False
+            nudAbonos.Enabled = pViaXML And pMDP = "PPD"
             cmbPeriodoDeTiempo.SelectedIndex = -1
-            cmbPeriodoDeTiempo.Enabled = False
+            cmbPeriodoDeTiempo.Enabled = nudAbonos.Enabled
             dtpAPartirDe.Value = Now
-            dtpAPartirDe.Enabled = False
+            dtpAPartirDe.Enabled = nudAbonos.Enabled
             dgvPagos.Rows.Clear()
         ElseIf pProcesoDeOperacion = 3 Then
             'La forma de pago fue previamente ingresada (datos listos para su modificacion)

@@ -217,10 +217,10 @@ Partial Public Class ucCompraIndividual
             End If
         ElseIf pProcesoDeOperacion = OPERACION.NuevoRegistro Then
 
-            ' The payment-term values start empty or zero and are handed to frmFormaDePago, which
-            ' collects them from the user.
-            Dim MDP As Object = Nothing
-            Dim FDP As Object = Nothing
+            ' The payment-term values start empty or zero, but for the method and form an XML gave,
+            ' and are handed to frmFormaDePago, which collects them from the user.
+            Dim MDP As Object = Me.MDP
+            Dim FDP As Object = Me.FDP
             Dim Anticipo As Decimal = 0
             Dim CreditoPor As Decimal = 0
             Dim TotalCompra As Decimal = 0

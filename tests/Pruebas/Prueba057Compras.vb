@@ -438,13 +438,51 @@ Public Class Prueba057Compras
     ''' </summary>
     <Fact>
     Public Sub UnaFacturaSeLeeDeSuXML()
+        Dim totales As String = Nothing
+        LeerFactura("PUE", Sub(c) totales = String.Join("|", {"tbPiezasSurtidas", "tbTotalImpRet", "tbSubTotalMN"}.Select(Function(n) Caja(c, n).Text)))
+        Assert.Equal("5.000|10.00|130.00", totales)
+    End Sub
+
+    ''' <summary>
+    ''' The invoice of UnaFacturaSeLeeDeSuXML paid in instalments (PPD): Aceptar opens the payment
+    ''' terms on the XML's method, where the user takes two instalments every fifteen days, and the
+    ''' payable is written for the capture's total with them.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaFacturaEnParcialidadesDeSuXMLGrabaSuCredito()
+        Consulta("REPLACE INTO PeriodosDeTiempo (Periodo, Descripcion, EquivalenciaEnDias) VALUES (15, 'QUINCENAL', 15), (30, 'MENSUAL', 30)")
+        Dim total As String = Nothing, pago As String = Nothing
+        LeerFactura("PPD",
+            Sub(c)
+                total = Caja(c, "tbTotalCompra").Text
+                Prueba046Catalogos.CuandoAbra("frmFormaDePago",
+                    Sub(p)
+                        Dim abonos = CType(Caja(p, "nudAbonos"), NumericUpDown), periodo = CType(Caja(p, "cmbPeriodoDeTiempo"), ComboBox)
+                        pago = CStr(CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue) & " " & abonos.Enabled & " " & periodo.Enabled
+                        If abonos.Enabled Then abonos.Value = 2
+                        If periodo.Enabled Then periodo.SelectedValue = 15
+                        CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                        If p.Visible Then p.Close()
+                    End Sub)
+                CType(Caja(c, "btnAceptar"), Button).PerformClick()
+            End Sub)
+        Assert.Equal("PPD True True", pago)
+        Dim cuenta = Consulta("SELECT TotalAPagar, CantidadDeAbonos, PeriodoDeTiempo FROM AVI016CXP WHERE IdCompraE = @v0", UltimaCompra()(0))
+        Assert.Equal({CDec(total), 2D, 15D}, {CDec(cuenta(0)), CDec(cuenta(1)), CDec(cuenta(2))})
+    End Sub
+
+    ''' <summary>
+    ''' Compras > Compras > Nuevo, the invoice of supplier 957 that UnaFacturaSeLeeDeSuXML describes,
+    ''' paid by the method given, read with Leer XML; then leida goes on with the capture.
+    ''' </summary>
+    Private Shared Sub LeerFactura(metodo As String, leida As Action(Of Form))
         Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
         Dim xml As String = IO.Path.Combine(IO.Path.GetTempPath(), "factura" & Now.Ticks & ".xml")
         IO.File.WriteAllText(xml,
             "<?xml version=""1.0"" encoding=""utf-8""?>" &
             "<cfdi:Comprobante xmlns:cfdi=""http://www.sat.gob.mx/cfd/4"" Version=""4.0"" Serie=""X"" Folio=""" & (Now.Ticks Mod 100000000L) & """ Fecha=""2024-03-01T10:00:00"" " &
-            "FormaPago=""01"" SubTotal=""130.00"" Moneda=""MXN"" Total=""140.80"" TipoDeComprobante=""I"" MetodoPago=""PUE"" LugarExpedicion=""01000"">" &
+            "FormaPago=""" & If(metodo = "PPD", "99", "01") & """ SubTotal=""130.00"" Moneda=""MXN"" Total=""140.80"" TipoDeComprobante=""I"" MetodoPago=""" & metodo & """ LugarExpedicion=""01000"">" &
             "<cfdi:Emisor Rfc=""AAA010101AAA"" Nombre=""PROVEEDOR COMPRAS"" RegimenFiscal=""601""/>" &
             "<cfdi:Conceptos>" &
             "<cfdi:Concepto ClaveProdServ=""31161500"" NoIdentificacion=""X1"" Cantidad=""2"" ClaveUnidad=""H87"" Descripcion=""TORNILLO"" ValorUnitario=""50.00"" Importe=""100.00"" ObjetoImp=""02"">" &
@@ -454,7 +492,6 @@ Public Class Prueba057Compras
             "<cfdi:Impuestos><cfdi:Traslados><cfdi:Traslado Base=""30.00"" Impuesto=""002"" TipoFactor=""Tasa"" TasaOCuota=""0.160000"" Importe=""4.80""/></cfdi:Traslados></cfdi:Impuestos></cfdi:Concepto>" &
             "</cfdi:Conceptos></cfdi:Comprobante>")
         Dim errores As New List(Of String)
-        Dim totales As String = Nothing
         Using contestador As New ContestadorDeMensajes
             Dim mdi = Iniciar()
             Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
@@ -465,7 +502,7 @@ Public Class Prueba057Compras
                         Teclear(Caja(c, "tbProveedor"), "957")
                         ElegirArchivo(xml)
                         CType(Caja(c, "btnLeerXML"), Button).PerformClick()
-                        totales = String.Join("|", {"tbPiezasSurtidas", "tbTotalImpRet", "tbSubTotalMN"}.Select(Function(n) Caja(c, n).Text))
+                        leida(c)
                     Catch ex As Exception
                         errores.Add(ex.ToString())
                     End Try
@@ -475,7 +512,6 @@ Public Class Prueba057Compras
             mdi.Dispose()
         End Using
         Assert.Empty(errores)
-        Assert.Equal("5.000|10.00|130.00", totales)
     End Sub
 
     ''' <summary>
