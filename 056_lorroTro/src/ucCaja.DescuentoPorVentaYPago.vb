@@ -142,12 +142,12 @@ Partial Public Class ucCaja
                 ' 100). Example: 116 at 16 percent gives 116 − 100 = 16. The amounts of all slots
                 ' are summed into the row's withheld totals.
                 Dim cImpuesto As Decimal = 0
-                cImpuesto = (PrecioDeVentaFinal - (PrecioDeVentaFinal / (1 + (cDetImpRet(cNumeroDeRenglon, 1, RI) / 100))))
-                cDetImpRet(cNumeroDeRenglon, 2, RI) = cImpuesto
+                cImpuesto = (PrecioDeVentaFinal - (PrecioDeVentaFinal / (1 + (cDetImpRet(MyRow.Index, 1, RI) / 100))))
+                cDetImpRet(MyRow.Index, 2, RI) = cImpuesto
                 Impuesto_Retencion_Final += cImpuesto
                 cImpuesto = 0
-                cImpuesto = (PrecioDeVentaFinalMN - (PrecioDeVentaFinalMN / (1 + (cDetImpRet(cNumeroDeRenglon, 1, RI) / 100))))
-                cDetImpRet(cNumeroDeRenglon, 3, RI) = cImpuesto
+                cImpuesto = (PrecioDeVentaFinalMN - (PrecioDeVentaFinalMN / (1 + (cDetImpRet(MyRow.Index, 1, RI) / 100))))
+                cDetImpRet(MyRow.Index, 3, RI) = cImpuesto
                 Impuesto_RetencionMN_Final += cImpuesto
             Next
 
@@ -161,12 +161,12 @@ Partial Public Class ucCaja
                 Dim cImpuesto As Decimal = 0
                 ' Same extraction as for withheld taxes, summed into the row's transferred totals
                 ' in both currencies.
-                cImpuesto = (PrecioDeVentaFinal - (PrecioDeVentaFinal / (1 + (cDetImpTra(cNumeroDeRenglon, 1, TI) / 100))))
-                cDetImpTra(cNumeroDeRenglon, 2, TI) = cImpuesto
+                cImpuesto = (PrecioDeVentaFinal - (PrecioDeVentaFinal / (1 + (cDetImpTra(MyRow.Index, 1, TI) / 100))))
+                cDetImpTra(MyRow.Index, 2, TI) = cImpuesto
                 Impuesto_Traslado_Final += cImpuesto
                 cImpuesto = 0
-                cImpuesto = (PrecioDeVentaFinalMN - (PrecioDeVentaFinalMN / (1 + (cDetImpTra(cNumeroDeRenglon, 1, TI) / 100))))
-                cDetImpTra(cNumeroDeRenglon, 3, TI) = cImpuesto
+                cImpuesto = (PrecioDeVentaFinalMN - (PrecioDeVentaFinalMN / (1 + (cDetImpTra(MyRow.Index, 1, TI) / 100))))
+                cDetImpTra(MyRow.Index, 3, TI) = cImpuesto
                 Impuesto_TrasladoMN_Final += cImpuesto
             Next
 

@@ -262,19 +262,19 @@ Partial Public Class ucCotizador
             Else
                 ReDim Preserve cDetImpRet(500, 5, cDetImpRet.GetUpperBound(2) + 1)
             End If
-            ' Every slice for row cNumeroDeRenglon reads its rate from index 1 and writes the tax
+            ' Every slice for this row (regl.Index) reads its rate from index 1 and writes the tax
             ' to index 2 for the quote currency and to index 3 for national currency.
             For r1 As Integer = 0 To cDetImpRet.GetUpperBound(2)
                 Dim ImpRetFinal As Decimal = 0
                 ' The tax is taken out of a tax-included amount: 116 at a 16 percent rate gives
                 ' 116 − 116 / 1.16 = 16.
-                ImpRetFinal = par10 - (par10 / (1 + (cDetImpRet(cNumeroDeRenglon, 1, r1) / 100)))
-                cDetImpRet(cNumeroDeRenglon, 2, r1) = CDec(ImpRetFinal)
+                ImpRetFinal = par10 - (par10 / (1 + (cDetImpRet(regl.Index, 1, r1) / 100)))
+                cDetImpRet(regl.Index, 2, r1) = CDec(ImpRetFinal)
                 cImpRetenidos += ImpRetFinal
                 'MONEDA NACIONAL
                 ImpRetFinal = 0
-                ImpRetFinal = par11 - (par11 / (1 + (cDetImpRet(cNumeroDeRenglon, 1, r1) / 100)))
-                cDetImpRet(cNumeroDeRenglon, 3, r1) = CDec(ImpRetFinal)
+                ImpRetFinal = par11 - (par11 / (1 + (cDetImpRet(regl.Index, 1, r1) / 100)))
+                cDetImpRet(regl.Index, 3, r1) = CDec(ImpRetFinal)
                 cImpRetenidosMN += ImpRetFinal
             Next
             If IsNothing(cDetImpTra) = True Then
@@ -286,13 +286,13 @@ Partial Public Class ucCotizador
             ' withheld taxes above.
             For r1 As Integer = 0 To cDetImpTra.GetUpperBound(2)
                 Dim ImpTraFinal As Decimal = 0
-                ImpTraFinal = par10 - (par10 / (1 + (cDetImpTra(cNumeroDeRenglon, 1, r1) / 100)))
-                cDetImpTra(cNumeroDeRenglon, 2, r1) = CDec(ImpTraFinal)
+                ImpTraFinal = par10 - (par10 / (1 + (cDetImpTra(regl.Index, 1, r1) / 100)))
+                cDetImpTra(regl.Index, 2, r1) = CDec(ImpTraFinal)
                 cImpTrasladados += ImpTraFinal
                 'MONEDA NACIONAL
                 ImpTraFinal = 0
-                ImpTraFinal = par11 - (par11 / (1 + (cDetImpTra(cNumeroDeRenglon, 1, r1) / 100)))
-                cDetImpTra(cNumeroDeRenglon, 3, r1) = CDec(ImpTraFinal)
+                ImpTraFinal = par11 - (par11 / (1 + (cDetImpTra(regl.Index, 1, r1) / 100)))
+                cDetImpTra(regl.Index, 3, r1) = CDec(ImpTraFinal)
                 cImpTrasladadosMN += ImpTraFinal
             Next
 

@@ -127,6 +127,31 @@ Public Class Prueba056Cotizador
     End Sub
 
     ''' <summary>
+    ''' 10% off a whole quotation (the discount button, the percentage typed) of a product with 16% VAT
+    ''' at 116.00 and one without at 20.00: each line keeps its own VAT, 14.40 of the first's 104.40.
+    ''' </summary>
+    <Fact>
+    Public Sub UnDescuentoALaCotizacionDejaACadaRenglonSuIVA()
+        Dim prefijo As String = "QR" & (Now.Ticks Mod 100000000)
+        NuevosProductosConIVAYKit(prefijo)
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim mdi = Sesion()
+            Try
+                Dim uc = Caja(AbrirCotizador(mdi), "UcCotizador1")
+                CType(Caja(uc, "btnNuevaCotizacion"), Button).PerformClick()
+                Capturar(uc, prefijo & "I", "1")
+                Capturar(uc, prefijo & "KA", "1")
+                Esperar("SELECT COUNT(*) FROM CotizacionesD WHERE IdCotizacionE = @v AND Cantidad > 0", CInt(Caja(uc, "tbIdCotizacion").Text), "2")
+                CuandoAbra("frmPorcentajeDescuento", Sub(d) Global.Pruebas.Sesion.Escribir(Caja(d, "tbDescuento"), "10", ChrW(13)))
+                CType(Caja(uc, "btnDescuento"), Button).PerformClick()
+                Assert.Equal("122.40 14.40", Caja(uc, "tbTotal").Text & " " & Caja(uc, "tbImpuestos").Text)
+            Finally
+                Cerrar(mdi)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' With Manual unticked, a product's code and quantity typed in a new quotation are priced from its
     ''' list at once, and the quotation is written with that line.
     ''' </summary>
