@@ -270,10 +270,10 @@ Public Class frmPorcentajeDescuento
         dImporteVentaFinal = dImporteVenta - (dImporteVenta * (dPorcentadoD / 100))
         dImporteDescuento = dImporteVenta - dImporteVentaFinal
 
-        ' The national-currency figures reduce pImporteVentaMN by the same percentage and then
-        ' multiply by the rate read above.
-        dImporteVentaFinalMN = ((dImporteVentaMN - (dImporteVentaMN * (dPorcentadoD / 100))) * dTdC)
-        dImporteDescuentoMN = ((dImporteVentaMN - dImporteVentaFinalMN) * dTdC)
+        ' The national-currency figures reduce pImporteVentaMN, already in national currency, by
+        ' the same percentage, so they need no rate.
+        dImporteVentaFinalMN = (dImporteVentaMN - (dImporteVentaMN * (dPorcentadoD / 100)))
+        dImporteDescuentoMN = (dImporteVentaMN - dImporteVentaFinalMN)
 
         ' These writes fire the amount handlers, which return at once because pCalcPD is True.
         tbImporteDescuento.Text = Math.Round(dImporteDescuento, 6)

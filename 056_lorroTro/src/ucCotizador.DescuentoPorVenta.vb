@@ -247,8 +247,8 @@ Partial Public Class ucCotizador
             'CALCULAR NUEVO IMPORTE DESCONTADO (solo para dejar el control ya calculado)
             ImporteDescontado = (par5 * par4) - par10
             ' ImporteDescontado is par5 times par4 less the new final amount, so 125 × 2 − 200 =
-            ' 50. Its national twin uses par6 and is converted with pTdCSel.
-            ImporteDescontadoMN = ((par6 * par4) - par11) * pTdCSel
+            ' 50. Its national twin uses par6 and par11, already in national currency.
+            ImporteDescontadoMN = ((par6 * par4) - par11)
             'CALCULAR NUEVO IMPORTE DESCONTADO
             'CALCULAR IMPUESTOS
             Dim cImpRetenidos As Decimal = 0

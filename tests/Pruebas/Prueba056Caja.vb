@@ -383,6 +383,29 @@ Public Class Prueba056Caja
     End Sub
 
     ''' <summary>
+    ''' A sale in the first foreign currency listed (at 17.50), of 2 of a product with 16% VAT at 15.00 and 3 of
+    ''' one without at 40.00 (150.00 national), given 10% off the whole sale (the discount button, the
+    ''' percentage typed): its national total is 135.00, and the VAT stays with the first line (3.724138 of 27.00).
+    ''' </summary>
+    <Fact>
+    Public Sub UnDescuentoALaVentaEnOtraMonedaDejaBienSusImportesNacionales()
+        Using contestador As New ContestadorDeMensajes
+            ConDosProductosCapturados(contestador,
+                Sub(uc, nada, a, b)
+                    Dim moneda = CType(CType(Caja(uc, "cmbMoneda"), ComboBox).Items(0), DataRowView)("Moneda")
+                    Consulta("INSERT IGNORE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES (@v, CURDATE(), 17.5, 18, 17.75)", moneda)
+                    CType(Caja(uc, "chbMonedaNacional"), CheckBox).Checked = False
+                    Capturar(uc, a, "2")
+                    Capturar(uc, b, "3")
+                    Assert.Equal("150.00", Caja(uc, "tbTotalMN").Text)
+                    CuandoAbra("frmPorcentajeDescuento", Sub(d) Sesion.Escribir(Caja(d, "tbDescuento"), "10", ChrW(13)))
+                    CType(Caja(uc, "btnDescuento"), Button).PerformClick()
+                    Assert.Equal("135.00 3.724138", Caja(uc, "tbTotalMN").Text & " " & Caja(uc, "tbImpuestosMN").Text)
+                End Sub, AddressOf ConIVA, capturar:=False)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A word of a product's description typed at the till (MARTILLO), which is no product's code, opens the
     ''' product search (frmBuscarPorProducto): left with Esc, the till is given back with nothing captured;
     ''' typed again, the product picked there and its quantity typed add its line to the sale, and the till is
