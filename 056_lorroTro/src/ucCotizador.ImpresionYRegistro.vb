@@ -199,9 +199,12 @@ Partial Public Class ucCotizador
 
                         End If
                     End If
-                    ' Registration after stamping runs without the confirmation prompt.
-                    RegistraDirecto = True
-                    btnRegistrarClick()
+                    ' Registration after stamping: the screen is left ready for a new quotation as
+                    ' btnRegistrarClick leaves it, without calling it, since it opens this dialog again.
+                    tbProcesoDeCaptura.Text = 0
+                    ControlesEnInicioDeOperacion()
+                    HabilitaBotonesYGrid(False)
+                    btnNuevaCotizacion.Enabled = True
                     btnImprimirClick = 3
             End Select
         End With
