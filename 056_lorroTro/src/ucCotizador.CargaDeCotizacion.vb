@@ -9,7 +9,7 @@ Partial Public Class ucCotizador
 
     Private Sub CargaCotizacionACotizacion(ByVal CotizacionRegistrada As Integer)
 
-        ' Nothing in this method adds to this value before it is formatted into tbArticulos.
+        ' The quantities of the detail rows, added up once they are loaded, for tbArticulos.
         Dim pSubTotal As Decimal = 0.0
 
         LimiteDeCredito = 0.0
@@ -52,6 +52,7 @@ Partial Public Class ucCotizador
             If oTablasCotizacion.Tables.Contains("CotizacionD") = True Then
                 If oTablasCotizacion.Tables("CotizacionD").Rows.Count > 0 Then
                     MoverDatosCotizacionDetalleAlFormulario(oTablasCotizacion)
+                    pSubTotal = oTablasCotizacion.Tables("CotizacionD").Compute("SUM(Cantidad)", "")
                 End If
             End If
 

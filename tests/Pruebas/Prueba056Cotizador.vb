@@ -109,6 +109,7 @@ Public Class Prueba056Cotizador
                 Assert.Equal({a, b}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
                 Assert.Equal({"87.00", "232.00"}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(17).Value)).ToArray())
                 Assert.Equal("275.00 44.00 319.00", Totales())
+                Assert.Equal("3.000", Caja(uc, "tbArticulos").Text)
                 Assert.Equal(CStr(IdCotizacionE), Caja(uc, "tbCotizacionRegistrada").Text)
 
                 ' The second line's discount left with Esc keeps its VAT of 16.00 a piece; 16.00 off
