@@ -28,9 +28,9 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Estructura", Estructura)
         cmdBD.Parameters.AddWithValue("@Codigo", Codigo)
         AbrirConexion(cnxBD)
-        ' The connection opened above stays open while the returned reader is in use. Nothing in
-        ' this method closes either one, so that falls to the caller.
-        Return cmdBD.ExecuteReader
+        ' The connection opened above stays open while the returned reader is in use; the caller's
+        ' closing of the reader closes it too.
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Adds a code and its description to level 1 under structure IdEstructura, and returns the
