@@ -18,7 +18,7 @@ Public Class clsMantPorcGenerales
         PrepararComandoPA(cnnConsulta, cmmAuxiliar, "sp_PorcGeneralesPorNumero")
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return EjecutarLector(cnnConsulta, cmmAuxiliar)
 
     End Function
 
