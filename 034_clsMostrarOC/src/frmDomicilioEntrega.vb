@@ -327,6 +327,7 @@ Public Class frmDomicilioEntrega
                 MsgBox("No se actualizó el domicilio de entrega. Notifique a su Administrador de sistemas.")
             End If
         End If
+        OleDbR.Close()
 
         ' Hides the form even after an "NOK" result, so the user leaves the dialog either way.
         Me.Hide()
@@ -418,6 +419,7 @@ Public Class frmDomicilioEntrega
                 MsgBox("No se actualizó el domicilio de entrega. Notifique a su Administrador de sistemas.")
             End If
         End If
+        OleDbR.Close()
 
         Me.Hide()
         Me.Close()
@@ -446,6 +448,7 @@ Public Class frmDomicilioEntrega
                     MsgBox("No se eliminó el domicilio de entrega. Notifique a su Administrador de sistemas.")
                 End If
             End If
+            OleDbR.Close()
         End If
 
         ' Runs whether the user answered Yes or No, so declining also closes the dialog.
@@ -468,6 +471,7 @@ Public Class frmDomicilioEntrega
                     MsgBox("No se eliminó el domicilio de entrega. Notifique a su Administrador de sistemas.")
                 End If
             End If
+            OleDbR.Close()
         End If
 
         ' As with the sales note, the form is hidden after either answer and after any result.

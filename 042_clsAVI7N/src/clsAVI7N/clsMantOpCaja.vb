@@ -1730,7 +1730,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Celular", Celular)
         cmmOperacion.Parameters.AddWithValue("@Observaciones", Observaciones)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1749,7 +1749,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "spBorrarDomicilioDeEntrega")
         cmmOperacion.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
