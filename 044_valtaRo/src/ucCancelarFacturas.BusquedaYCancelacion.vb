@@ -662,15 +662,15 @@ Partial Public Class ucCancelarFacturas
     End Sub
 
     ''' <summary>
-    ''' Uses the PPD cancellation generator for payments on deferred-payment sales. The Boolean
-    ''' result of the generator is returned to the caller, and files are forwarded only when no
-    ''' error code is set.
+    ''' Uses the PPD cancellation generator for payments on deferred-payment sales. The reason is
+    ''' asked in frmMotivo as for a sale; True is returned unless the user backs out or an error
+    ''' code other than WARNING comes back, and files are forwarded only when no code is set.
     ''' </summary>
     Private Function CancelarFacturaAbono(IdVentaE As Integer,
                                           IdAbonoE As Integer,
                                           ByRef IdFacturaE As Integer) As Boolean
         Dim bFacturado As Boolean = True
-        Dim ArrRelacionados(,) As Object = Nothing
+        Dim ArrRelacionados(gr_Elementos, 0) As Object
         Dim pUUID As String = ""
         Dim pNombrePDF As String = ""
         Dim pArchivoPDF As String = ""
@@ -685,19 +685,44 @@ Partial Public Class ucCancelarFacturas
         Dim pCodigoDeError As String = ""
         Dim pMensajeDeError As String = ""
 
-        bFacturado = oCanPPD.GenerarCancelacionCFDI40PPD(Me.pServidor,
+        ' The payment's invoice in the gr_ layout: UUID, series and folio from its row, the zero
+        ' total of a payment CFDI, and the reason (and substitute for 01) from frmMotivo.
+        Dim frmMot As New frmMotivo
+        frmMot.Servidor = pServidor
+        frmMot.BaseDeDatos = pBaseDeDatos
+        frmMot.Cliente = dgvVentas.Item(12, RenglonV).Value
+        frmMot.VentaOAbono = "A"
+        frmMot.InicializarControl()
+        frmMot.ShowDialog()
+        If frmMot.tbSalir.Text <> "A" Then
+            frmMot.Dispose()
+            MsgBox("Proceso cancelado", MsgBoxStyle.Information, "PROCESO CANCELADO")
+            Return False
+        End If
+        ArrRelacionados(gr_UUID, 0) = Me.dgvPagos(17, RenglonP).Value
+        ArrRelacionados(gr_Total, 0) = 0
+        ArrRelacionados(gr_Serie, 0) = Me.dgvPagos(14, RenglonP).Value
+        ArrRelacionados(gr_Folio, 0) = Me.dgvPagos(15, RenglonP).Value
+        ArrRelacionados(gr_ClaveCancelacion, 0) = frmMot.ClaveCancelacion
+        ArrRelacionados(gr_FolioSustitucion, 0) = If(frmMot.ClaveCancelacion = "01", frmMot.UUIDRelacionados(2, 0), "")
+        frmMot.Dispose()
+        pRFCReceptor = CStr(dgvVentas.Item(gv_RFC, RenglonV).Value)
+        pRFCEmisor = pDGyCP.Tables("Almacenes").Select("Almacen = " & dgvVentas.Item(gv_Almacen, RenglonV).Value)(0).Item("RFC").ToString.Trim
+
+        ' The generator's String result is not a Boolean: its error code tells success.
+        oCanPPD.GenerarCancelacionCFDI40PPD(Me.pServidor,
                                                          Me.pBaseDeDatos,
                                                          IdFacturaE, 'Venta
                                                          IdAbonoE,
                                                          Me.pRFCEmisor,
                                                          Me.pRFCReceptor,
                                                          Now,
-                                                         ArrRelacionados(2, 0), 'UUIDOr
-                                                         ArrRelacionados(3, 0), 'Imp Pagado
-                                                         ArrRelacionados(4, 0), 'FechaPago
-                                                         ArrRelacionados(5, 0), 'Mon
-                                                         ArrRelacionados(6, 0), 'Num Oper
-                                                         ArrRelacionados(7, 0), 'Unidad - Número de la Unidad
+                                                         ArrRelacionados(gr_UUID, 0),
+                                                         ArrRelacionados(gr_Total, 0),
+                                                         ArrRelacionados(gr_Folio, 0),
+                                                         ArrRelacionados(gr_Serie, 0),
+                                                         ArrRelacionados(gr_ClaveCancelacion, 0),
+                                                         ArrRelacionados(gr_FolioSustitucion, 0),
                                                          Me.pVersionDeDemostracion,
                                                          pUUID,
                                                          pNombrePDF,
@@ -708,10 +733,10 @@ Partial Public Class ucCancelarFacturas
                                                          pArchivoCPDF,
                                                          pNombreCXML,
                                                          pArchivoCXML,
+                                                         0,
+                                                         False,
                                                          pCodigoDeError,
-                                                         pMensajeDeError,
-                                                         "",
-                                                         "")
+                                                         pMensajeDeError)
         ' Same handling as in GenerarCancelacion40. A non-blank code, whether a warning or an
         ' error, skips forwarding the files.
         If pCodigoDeError.Trim > "" Then
@@ -723,6 +748,7 @@ Partial Public Class ucCancelarFacturas
                 MsgBox("Codigo de error: [" + pCodigoDeError.Trim + "]. Mensaje de error: [" + pMensajeDeError + "]",
                        vbOKOnly,
                        "ERROR AL GENERAR FACTURA ELECTRONICA")
+                bFacturado = False
             End If
         Else
             EnviarFacturasAlServidor(Me.pBaseDeDatos,

@@ -190,6 +190,36 @@ ik7fkIgL1j/RLAbz9BwcbB85zbXU2958M/unR168s96TkKo=
     End Sub
 
     ''' <summary>
+    ''' The first instalment's payment invoice (P-folio) is listed with the sale's payments and
+    ''' cancelled from its row with the reason chosen in frmMotivo: it keeps its acknowledgement and
+    ''' its row no longer shows a valid UUID.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelaLaFacturaDeUnAbonoConSuMotivo()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Emisor()
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim IdFacturaE As Integer, UUID As String = ""
+            Dim f = Listar(mdi, 19, IdFacturaE, UUID)
+            Dim ventas = CType(Prueba046Catalogos.Caja(f, "dgvVentas"), DataGridView)
+            PruebaVentas.Consulta("INSERT INTO Comprobante40 (IdVentaE, IdAbonoE, Serie, Folio, Fecha, Total, UUID) VALUES (@v, 1, 'P', 7, NOW(), 0, UUID())", CInt(ventas(0, 0).Value))
+            Dim IdPago = CInt(PruebaVentas.Consulta("SELECT MAX(IdFacturaE) FROM Comprobante40")(0))
+            ClicEnCelda(ventas, 25, 0)
+            Dim pagos = CType(Prueba046Catalogos.Caja(f, "dgvPagos"), DataGridView)
+            Assert.Equal({"P", "7"}, {CStr(pagos(14, 0).Value), CStr(pagos(15, 0).Value)})
+            Prueba046Catalogos.CuandoAbra("frmMotivo", Sub(d)
+                                                           CType(Prueba046Catalogos.Caja(d, "cmbMotivoDeCancelacion"), ComboBox).SelectedValue = "02"
+                                                           Prueba046Catalogos.Caja(d, "tbMotivo").Text = "PAGO REGISTRADO CON ERROR"
+                                                           CType(Prueba046Catalogos.Caja(d, "btnAceptar"), Button).PerformClick()
+                                                       End Sub)
+            ClicEnCelda(pagos, 18, 0)
+            Assert.Equal("RCancelacionPPDP7.xml", CStr(PruebaVentas.Consulta("SELECT NombreCXML FROM Comprobante40 WHERE IdFacturaE = @v", IdPago)(0)))
+            Assert.Equal("", CStr(pagos(17, 0).Value))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Aceptar with a comment but no reason chosen is refused; closing the reason dialog without
     ''' accepting leaves the invoice valid.
     ''' </summary>
