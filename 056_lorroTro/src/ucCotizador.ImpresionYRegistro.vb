@@ -199,12 +199,9 @@ Partial Public Class ucCotizador
 
                         End If
                     End If
-                    ' Registration after stamping: the screen is left ready for a new quotation as
-                    ' btnRegistrarClick leaves it, without calling it, since it opens this dialog again.
-                    tbProcesoDeCaptura.Text = 0
-                    ControlesEnInicioDeOperacion()
-                    HabilitaBotonesYGrid(False)
-                    btnNuevaCotizacion.Enabled = True
+                    ' Registration after stamping runs without the confirmation prompt.
+                    RegistraDirecto = True
+                    btnRegistrarClick()
                     btnImprimirClick = 3
             End Select
         End With
