@@ -93,7 +93,7 @@ Public Class Prueba083Estructuras
             Dim lista As Form = Abrir(mdi, "HerCGCConfiguraGenerador")
             Dim dgv = CType(Caja(lista, "dgvHistorial"), DataGridView)
             Dim renglon = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = id).Index
-            dgv.GetType().GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(1, renglon)})
+            Prueba044CancelarFacturas.ClicEnCelda(dgv, 1, renglon)
             Dim alfanumerico As Boolean
             CuandoAbra("frmCapturarEstructura", Sub(f)
                                                     alfanumerico = CType(Caja(f, "rbtnAlfanumericoN1"), RadioButton).Checked
