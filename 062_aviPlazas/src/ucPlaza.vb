@@ -313,8 +313,8 @@ Public Class ucPlaza
     ''' <summary>
     ''' Updates the existing position identified by tbPlaza, then rewrites every activity in the
     ''' grid. The key is 0 when tbPlaza is not numeric, and field defaults match GrabarRegistro. The
-    ''' return value stays 0 unless the store answers something other than OK, in which case that
-    ''' answer is returned and btnAceptarClick leaves the control open.
+    ''' return value stays 0 unless the store answers something other than OK, in which case 1 is
+    ''' returned and btnAceptarClick leaves the control open.
     ''' </summary>
     Private Function RegrabarRegistro() As Integer
 
@@ -428,7 +428,7 @@ Public Class ucPlaza
                 Next
 
             Else
-                RegrabarRegistro = RS("Resultado")
+                RegrabarRegistro = 1
                 RS.Close()
             End If
 

@@ -382,6 +382,40 @@ Public Class PruebaPersonal
         End Using
     End Sub
     ''' <summary>
+    ''' A position deleted at another register while Modificar has it open: the store refuses the
+    ''' change and the editor stays open, without an error.
+    ''' </summary>
+    <Fact>
+    Public Sub PlazaBorradaMientrasSeModificaDejaElEditorAbierto()
+        Using contestador As New ContestadorDeMensajes
+            Dim marca As String = CStr(Now.Ticks Mod 100000000)
+            Consulta("INSERT INTO AVI090GRU (Descripcion) VALUES (@v0)", "GRUPO " & marca)
+            Consulta("INSERT INTO AVI081TEM (Descripcion) VALUES (@v0)", "TIPO " & marca)
+            Consulta("INSERT INTO AVI080NIV (Nivel, Descripcion) VALUES (@v0, 'NIVEL DE PLAZA')", "P" & marca)
+            Consulta("INSERT INTO AVI082HOR (Descripcion) VALUES (@v0)", "HORARIO " & marca)
+            Consulta("INSERT INTO AVI084PLA (Almacen, Descripcion, Grupo, TipoEmpleado, Nivel, FechaCreacion, Horario) SELECT 1, @v0, g.Grupo, t.TipoEmpleado, @v1, NOW(), h.IdHorarioE FROM AVI090GRU g, AVI081TEM t, AVI082HOR h WHERE g.Descripcion = @v2 AND t.Descripcion = @v3 AND h.Descripcion = @v4",
+                     "PUESTO " & marca, "P" & marca, "GRUPO " & marca, "TIPO " & marca, "HORARIO " & marca)
+            Dim numero As Integer = CInt(Consulta("SELECT Plaza FROM AVI084PLA WHERE Descripcion = @v0", "PUESTO " & marca)(0))
+            Dim mdi = Prueba046Catalogos.MenuPrincipal()
+            Dim lista As Form = Prueba046Catalogos.Abrir(mdi, "PerCatPlazas")
+            Seleccionar(CType(Caja(lista, "dgvRegistros"), DataGridView), numero)
+            Dim abierto As Boolean = False
+            Prueba046Catalogos.CuandoAbra("frmPlaza", Sub(f)
+                                                          Consulta("DELETE FROM AVI084PLA WHERE Plaza = @v0", numero)
+                                                          Caja(f, "tbSueldo").Text = "1800"
+                                                          Try
+                                                              Pulsar(f, "btnAceptar")
+                                                              abierto = f.Visible
+                                                          Catch ex As InvalidCastException
+                                                          End Try
+                                                          f.Close()
+                                                      End Sub)
+            Pulsar(lista, "btnModificar")
+            Assert.True(abierto)
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
     ''' A password reset in Control de ingreso, then the first sign-in: frmLogin asks for the new
     ''' password's confirmation, stores it, and the user signs in with it the next time.
     ''' </summary>
