@@ -123,27 +123,27 @@ Public Class ucSeleccionDeImpresion
             pVersionCFDI = value
             If pVersionCFDI.ToString.Trim > "" Then
                 If pVentaOAbono = "V" Then
-                    btnNada.Enabled = True
-                    btnTicket.Enabled = True
-                    btnNota.Enabled = True
-                    If pRegimenFiscal > 0 Then btnFactura.Enabled = True Else btnFactura.Enabled = False
+                    HabilitarSinImpresion = True
+                    HabilitarTicket = True
+                    HabilitarNota = True
+                    If pRegimenFiscal > 0 Then HabilitarFactura = True Else HabilitarFactura = False
                 ElseIf pVentaOAbono = "A" Then
-                    btnNada.Enabled = False
-                    btnTicket.Enabled = False
-                    btnNota.Enabled = False
-                    btnFactura.Enabled = True
+                    HabilitarSinImpresion = False
+                    HabilitarTicket = False
+                    HabilitarNota = False
+                    HabilitarFactura = True
                 End If
             Else
                 ' The blank-version branch leaves btnNota in whatever state it had.
-                btnNada.Enabled = True
-                btnTicket.Enabled = True
-                btnFactura.Enabled = False
+                HabilitarSinImpresion = True
+                HabilitarTicket = True
+                HabilitarFactura = False
             End If
         End Set
     End Property
     ''' <summary>
-    ''' The four Habilitar setters only change Enabled. Load later calls HabilitarBotones(True), so
-    ''' any disabling done here before Load is overwritten.
+    ''' The four Habilitar setters keep their value and change Enabled; VersionCFDI goes through
+    ''' them too. Load's HabilitarBotones(True) enables only the buttons they left enabled.
     ''' </summary>
     Public WriteOnly Property HabilitarSinImpresion() As Boolean
         Set(ByVal value As Boolean)
@@ -382,7 +382,7 @@ Public Class ucSeleccionDeImpresion
     Private Sub ucSeleccionDeImpresion_Load(sender As Object, e As EventArgs) Handles Me.Load
         pCargando = True
 
-        ' Everything, including enabling the four buttons and focusing Ticket, is skipped when the
+        ' Everything, including enabling the buttons and focusing Ticket, is skipped when the
         ' DGyPC property was set to Nothing. The combos are filled only when their table exists
         ' and has rows.
         If IsNothing(pDGyCP) = False Then
@@ -394,8 +394,8 @@ Public Class ucSeleccionDeImpresion
                 If pDGyCP.Tables("UsoCFDISAT").Rows.Count > 0 Then LlenarComboUsoCFDI()
             End If
 
-            ' Sets up the initial state: all four choices enabled and the invoice section hidden
-            ' and disabled.
+            ' Sets up the initial state: the choices the host's settings allow enabled and the
+            ' invoice section hidden and disabled.
             HabilitarBotones(True)
             MostrarControlesOcultos(False)
             HabilitarBotonesOcultos(False)
@@ -491,14 +491,14 @@ Public Class ucSeleccionDeImpresion
 
     End Sub
     ''' <summary>
-    ''' Turns all four choice buttons on or off together, ignoring the Habilitar* settings and the
-    ''' version rules.
+    ''' Turns all four choice buttons off together, or on as far as the Habilitar* settings and the
+    ''' version rules (which go through them) allow.
     ''' </summary>
     Private Sub HabilitarBotones(ByVal Habilitar As Boolean)
-        btnNada.Enabled = Habilitar
-        btnTicket.Enabled = Habilitar
-        btnNota.Enabled = Habilitar
-        btnFactura.Enabled = Habilitar
+        btnNada.Enabled = Habilitar And pHabilitarSinImpresion
+        btnTicket.Enabled = Habilitar And pHabilitarTicket
+        btnNota.Enabled = Habilitar And pHabilitarNota
+        btnFactura.Enabled = Habilitar And pHabilitarFactura
     End Sub
     ''' <summary>
     ''' Switches the expanded inputs. The grid itself is not included and follows the relation combo

@@ -8,7 +8,7 @@ Imports Xunit
 Public Class Prueba069_valvoTra
     Private Salidas As Integer = 0
 
-    Private Function Abrir() As valvoTra.ucSeleccionDeImpresion
+    Private Function Abrir(Optional VentaOAbono As String = "V", Optional Regimen As Integer = 601) As valvoTra.ucSeleccionDeImpresion
         Dim Catalogos As New DataSet
         Dim Relacion = Catalogos.Tables.Add("TdeRSAT")
         Relacion.Columns.Add("TipoDeRelacion") : Relacion.Columns.Add("Descripcion")
@@ -20,8 +20,8 @@ Public Class Prueba069_valvoTra
 
         Dim uc As New valvoTra.ucSeleccionDeImpresion
         uc.DGyPC = Catalogos
-        uc.VentaOAbono = "V"
-        uc.RegimenFiscal = 601
+        uc.VentaOAbono = VentaOAbono
+        uc.RegimenFiscal = Regimen
         uc.VersionCFDI = "4.0"
         AddHandler uc.SalirDeSeleccionDeImpresion, Sub() Salidas += 1
         Dim Forma As New Form
@@ -41,6 +41,21 @@ Public Class Prueba069_valvoTra
         Boton(uc, "btnTicket").PerformClick()
         Assert.Equal(1, uc.Respuesta)
         Assert.Equal(1, Salidas)
+        uc.FindForm().Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' The choices the host allows before Load stay so once shown: under 4.0 a sale without tax
+    ''' regime cannot be invoiced, and a payment can only be invoiced.
+    ''' </summary>
+    <Fact>
+    Public Sub LosBotonesSiguenLoQueElAnfitrionPermite()
+        Dim Botones = {"btnNada", "btnTicket", "btnNota", "btnFactura"}
+        Dim uc = Abrir("V", 0)
+        Assert.Equal({True, True, True, False}, Botones.Select(Function(b) Boton(uc, b).Enabled))
+        uc.FindForm().Dispose()
+        uc = Abrir("A")
+        Assert.Equal({False, False, False, True}, Botones.Select(Function(b) Boton(uc, b).Enabled))
         uc.FindForm().Dispose()
     End Sub
 
