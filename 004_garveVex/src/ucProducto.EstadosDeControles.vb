@@ -401,9 +401,8 @@ Partial Public Class ucProducto
                     chbProductoSP.Enabled = True
                 End If
             ElseIf pFormaDeIngreso = "D" Then
-                ' Example: CargarDatosProducto calls this method while pProcesoDeOperacion is
-                ' still 0, so a D entry in MXN gets a read-only cost there; InicializarControl
-                ' puts 3 back first, so the same entry gets an editable cost.
+                ' Both callers put 3 back first, so a D entry in MXN gets an editable cost
+                ' when modified.
                 If pProcesoDeOperacion = 3 Then
                     tbCosto.ReadOnly = False
                     tbCosto.TabStop = True
@@ -792,8 +791,9 @@ Partial Public Class ucProducto
     ''' <summary>
     ''' Applies an operation to the product key in pProducto: add clears the key and focuses it for
     ''' typing, while modify, delete and view put pProducto in tbProducto, load it with
-    ''' pProcesoDeOperacion at 0, apply the layout, then put the operation value back. Unlike
-    ''' InicializarControl, this handles view (4) and keeps 8 for delete.
+    ''' pProcesoDeOperacion at 0, apply the layout, then put the operation value back (modify puts
+    ''' 3 back before its layout, which reads it). Unlike InicializarControl, this handles view (4)
+    ''' and keeps 8 for delete.
     ''' </summary>
     Private Sub CargarDatosProducto()
 
@@ -807,10 +807,9 @@ Partial Public Class ucProducto
                 tbProducto.Text = pProducto
                 pProcesoDeOperacion = 0
                 Call ClickEnBotonAceptar()
-                ' ControlesModifica runs here before 3 is put back, so it sees 0; for kind D in
-                ' MXN this locks tbCosto.
-                Call ControlesModifica()
+                ' 3 is put back before ControlesModifica, which reads it for the cost rule of kind D.
                 pProcesoDeOperacion = 3
+                Call ControlesModifica()
             Case 8 'elimina
                 tbProducto.Text = pProducto
                 pProcesoDeOperacion = 0
