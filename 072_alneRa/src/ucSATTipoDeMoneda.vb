@@ -150,8 +150,9 @@ Public Class ucSATTipoDeMoneda
         End Try
     End Function
     ''' <summary>
-    ''' Saves the rate from the form fields and tells the user the outcome in a message box. Every
-    ''' path returns 1.
+    ''' Saves the rate from the form fields and tells the user the outcome in a message box. Returns
+    ''' 1 when the first row of the reader has Resultado = "OK"; an empty reader or any other
+    ''' Resultado returns 0.
     ''' </summary>
     Private Function GrabarRegistro() As Integer
         GrabarRegistro = 1
@@ -191,12 +192,12 @@ Public Class ucSATTipoDeMoneda
             Else
                 MsgBox("Ha ocurrido un error al grabar el tipo de cambio. Notifique a su administrador del sistema.",
                        vbCritical + vbOKOnly, "ERROR AL REGISTRAR TIPO DE CAMBIO")
-                Return 1
+                Return 0
             End If
         Else
             MsgBox("Ha ocurrido un error al grabar el tipo de cambio. Notifique a su administrador del sistema.",
                    vbCritical + vbOKOnly, "ERROR AL REGISTRAR TIPO DE CAMBIO")
-            Return 1
+            Return 0
         End If
         Finally
             rsr.Close()

@@ -15,8 +15,9 @@ Public Class Prueba072TiposDeMoneda
 
     ''' <summary>
     ''' The list finds the Swiss franc among the SAT currencies; a rate without its buying value is
-    ''' refused; typed, it is registered for today; Modificar brings it and saves the new selling
-    ''' value; Borrar, confirmed, deletes it.
+    ''' refused; typed, it is registered for today; one the database refuses is reported as not saved
+    ''' and leaves the editor open; Modificar brings it and saves the new selling value; Borrar,
+    ''' confirmed, deletes it.
     ''' </summary>
     <Fact>
     Public Sub TipoDeCambioDesdeElMenu()
@@ -41,6 +42,25 @@ Public Class Prueba072TiposDeMoneda
             Assert.Contains("Debe especificar el valor de compra", rechazo)
             Assert.Contains("se registro correctamente", contestador.Mensajes.Last())
             Dim Fila = Function() Consulta("SELECT CONCAT(CAST(ValorDeCompra AS DECIMAL(9,2))), CONCAT(CAST(ValorDeVenta AS DECIMAL(9,2))), CONCAT(CAST(ValorPromedio AS DECIMAL(9,2))), Fecha = CURDATE() FROM HistoricoMonedas WHERE Moneda = 'CHF'")
+            Assert.Equal({CObj("20.10"), "20.50", "20.30", 1}, Fila())
+
+            ' A rate the database refuses is reported as not saved, and the editor stays open.
+            Consulta("CREATE TRIGGER PruebaRechazo BEFORE INSERT ON HistoricoMonedas FOR EACH ROW SIGNAL SQLSTATE '45000'")
+            Dim abierto As Boolean
+            CuandoAbra("frmSATTipoDeMoneda", Sub(f)
+                                                 Caja(f, "tbValorCompra").Text = "20.20"
+                                                 Caja(f, "tbValorVenta").Text = "20.60"
+                                                 Aceptar(f)
+                                                 abierto = f.Visible
+                                                 f.Close()
+                                             End Sub)
+            Try
+                CType(Caja(lista, "btnNuevo"), Button).PerformClick()
+            Finally
+                Consulta("DROP TRIGGER PruebaRechazo")
+            End Try
+            Assert.Contains("error al grabar el tipo de cambio", contestador.Mensajes.Last())
+            Assert.True(abierto)
             Assert.Equal({CObj("20.10"), "20.50", "20.30", 1}, Fila())
 
             Dim traida As String = Nothing
