@@ -114,7 +114,7 @@ Partial Public Class ucCaja
         dgvCaja.AutoResizeColumns()
     End Sub
     ''' <summary>
-    ''' Attaches each ImpuestosRT record to the grid row whose cells contain its IdCotizacionD.
+    ''' Attaches each ImpuestosRT record to the grid row whose column 0 holds its IdCotizacionD.
     ''' Retained ("R") and transferred ("T") taxes go into cDetImpRet and cDetImpTra; any other type
     ''' is ignored. Concepts are 0 Impuesto, 1 Tasa, 2 Importe, 4 ClaveImpuesto and 5 Porcentaje.
     ''' </summary>
@@ -135,12 +135,12 @@ Partial Public Class ucCaja
                 Encontrado = False
 
                 Try
-                    ' Every cell of every row is compared as text with the tax's IdCotizacionD,
-                    ' and the first matching row wins. A cell whose Value is Nothing throws on
-                    ' ToString, which lands in the Catch and drops that tax record.
+                    ' Column 0 of every row, the line's id, is compared as text with the tax's
+                    ' IdCotizacionD, and the first matching row wins. A column 0 whose Value is
+                    ' Nothing throws on ToString, which lands in the Catch and drops that tax record.
                     For Each rwVentaD As DataGridViewRow In dgvCaja.Rows
                         For Each rwVentaDcelda As DataGridViewCell In rwVentaD.Cells
-                            If rwVentaDcelda.Value.ToString = rwImpuestoD("IdCotizacionD") Then
+                            If rwVentaDcelda.ColumnIndex = 0 AndAlso rwVentaDcelda.Value.ToString = rwImpuestoD("IdCotizacionD") Then
                                 FilaImpuestos = rwVentaD.Index
                                 Encontrado = True
                             End If

@@ -6,8 +6,8 @@ Partial Public Class ucCotizador
 
     ''' <summary>
     ''' Loads the stored tax lines of a quotation into cDetImpRet and cDetImpTra, matching each line
-    ''' to the grid row that holds its IdDetalle. Rows of type "R" go to the withheld array and rows
-    ''' of type "T" go to the transferred array. Any other type is ignored.
+    ''' to the grid row that holds its IdDetalle in column 0. Rows of type "R" go to the withheld
+    ''' array and rows of type "T" go to the transferred array. Any other type is ignored.
     ''' </summary>
     Private Sub MoverDatosImpuestosPorProducto(DR As DataSet)
         Dim indice As Integer = -1
@@ -21,13 +21,13 @@ Partial Public Class ucCotizador
             indice = -1
             Localizo = False
             Try
-                ' Every cell of every row is compared, not one fixed column, so the first cell
-                ' anywhere whose text equals IdDetalle decides the row.
+                ' Only column 0, where MueveIdDetalleAlGrid puts each line's IdDetalle, is compared,
+                ' so a quantity or price whose text equals IdDetalle does not decide the row.
                 For Each rngVenta As DataGridViewRow In dgvCaja.Rows
                     For Each celda As DataGridViewCell In rngVenta.Cells
                         ' The cell value is compared as text. A cell whose Value is Nothing is
                         ' passed over.
-                        If celda.Value IsNot Nothing AndAlso celda.Value.ToString = linea("IdDetalle").ToString Then
+                        If celda.ColumnIndex = 0 AndAlso celda.Value IsNot Nothing AndAlso celda.Value.ToString = linea("IdDetalle").ToString Then
                             indice = rngVenta.Index
                             Localizo = True
                         End If

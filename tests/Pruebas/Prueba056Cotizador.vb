@@ -96,6 +96,8 @@ Public Class Prueba056Cotizador
                 Assert.Equal(2, lineas.Length)
                 Assert.Equal(0, CType(Caja(uc, "dgvCaja"), DataGridView).Rows.Count)
 
+                ' The first line's purchase number equal to the second line's id, as two counters come to be.
+                Consulta($"UPDATE CotizacionesD SET IdCompraE = (SELECT IdCotizacionD FROM (SELECT IdCotizacionD FROM CotizacionesD WHERE IdCotizacionE = {IdCotizacionE} AND Producto = @v) x) WHERE IdCotizacionE = {IdCotizacionE} AND Producto <> @v", b)
                 ' Recalled through the quotation search, newest first.
                 CuandoAbra("frmBuscarCotizacion", Sub(d)
                                                       CType(Caja(d, "rbtnFechas"), RadioButton).Checked = True
