@@ -10,8 +10,9 @@ Public Class frmPorcentajeDescuento
     ''' </summary>
     Dim pCargando As Boolean = True
     ''' <summary>
-    ''' Set while tbDescuento_TextChanged writes the amount boxes, so the amount handlers ignore the
-    ''' TextChanged events that those writes cause.
+    ''' Set while tbDescuento_TextChanged writes the amount boxes, or an amount handler writes the
+    ''' other amount box, so the amount handlers ignore the TextChanged events that those writes
+    ''' cause.
     ''' </summary>
     Dim pCalcPD As Boolean = False
     ''' <summary>
@@ -334,6 +335,11 @@ Public Class frmPorcentajeDescuento
         ' leaves 150, and 100 - 150*100/200 = 25.
         dPorcentadoD = (100 - ((dImporteVentaFinal * 100) / dImporteVenta))
 
+        ' The national discount goes to its box with pCalcPD set, so its handler returns at once.
+        pCalcPD = True
+        tbImporteDescuentoMN.Text = dImporteDescuentoMN.ToString("n6")
+        pCalcPD = False
+
         ' Writing the percentage raises tbDescuento_TextChanged, which returns because pCalcID is
         ' True.
         tbDescuento.Text = dPorcentadoD.ToString("n4")
@@ -391,6 +397,10 @@ Public Class frmPorcentajeDescuento
 
 
         dPorcentadoD = (100 - ((dImporteVentaFinal * 100) / dImporteVenta))
+
+        pCalcPD = True
+        tbImporteDescuento.Text = dImporteDescuento.ToString("n6")
+        pCalcPD = False
 
         tbDescuento.Text = dPorcentadoD.ToString("n4")
 

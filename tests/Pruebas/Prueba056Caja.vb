@@ -386,6 +386,7 @@ Public Class Prueba056Caja
     ''' A sale in the first foreign currency listed (at 17.50), of 2 of a product with 16% VAT at 15.00 and 3 of
     ''' one without at 40.00 (150.00 national), given 10% off the whole sale (the discount button, the
     ''' percentage typed): its national total is 135.00, and the VAT stays with the first line (3.724138 of 27.00).
+    ''' A discount then typed as an amount in the sale's currency (1.00) is accepted as 17.50 national.
     ''' </summary>
     <Fact>
     Public Sub UnDescuentoALaVentaEnOtraMonedaDejaBienSusImportesNacionales()
@@ -401,6 +402,14 @@ Public Class Prueba056Caja
                     CuandoAbra("frmPorcentajeDescuento", Sub(d) Sesion.Escribir(Caja(d, "tbDescuento"), "10", ChrW(13)))
                     CType(Caja(uc, "btnDescuento"), Button).PerformClick()
                     Assert.Equal("135.00 3.724138", Caja(uc, "tbTotalMN").Text & " " & Caja(uc, "tbImpuestosMN").Text)
+                    Dim nacional As Decimal
+                    CuandoAbra("frmPorcentajeDescuento", Sub(d)
+                                                             Sesion.Escribir(Caja(d, "tbImporteDescuento"), "1")
+                                                             CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                                                             nacional = CallByName(d, "ImporteDescuentoMN", CallType.Get)
+                                                         End Sub)
+                    CType(Caja(uc, "btnDescuento"), Button).PerformClick()
+                    Assert.Equal(17.5D, nacional)
                 End Sub, AddressOf ConIVA, capturar:=False)
         End Using
     End Sub
