@@ -426,6 +426,7 @@ Partial Public Class ucIngresarCompra
 
         Dim NoIdentificacion As String = Nothing
 
+        rgAdicional = oMantCompras.RegistrarCompraDetalle(pBaseDeDatos, pServidor, IdCompra, dgvProductos.Item(gp_Producto, Renglon).Value)
 
         If rgAdicional.HasRows = True Then
             rgAdicional.Read()
@@ -453,6 +454,8 @@ Partial Public Class ucIngresarCompra
 
             End If
         End If
+
+        rgAdicional.Close()
 
         'Se indica si el producto esta Procesado
         If Resultado Then dgvProductos.Item(gp_Procesado, Renglon).Value = "G"
