@@ -423,6 +423,8 @@ Partial Public Class ucIngresarCompra
         Dim Tipo As String = Nothing
         Dim IdCompraD As Integer
 
+        RSCD = oMantCompras.RegistrarCompraDetalle(pBaseDeDatos, pServidor, IdCompra, dgvProductos.Rows(Renglon).Cells(3).Value)
+
         If RSCD.HasRows Then
             RSCD.Read()
 
@@ -455,6 +457,7 @@ Partial Public Class ucIngresarCompra
                 resultado = False
             End If
         End If
+        RSCD.Close()
 
         If resultado Then dgvProductos(gp_Procesado, Renglon).Value = "G"
 
