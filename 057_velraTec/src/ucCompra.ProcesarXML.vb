@@ -12,7 +12,7 @@ Partial Public Class ucCompra
         ' each closing cfdi:Concepto and removed after reading.
         Dim mConceptos(gp_Descuento - 1, 0) As Object
         ' Rows 0 to 5 hold Base, Impuesto, TipoFactor, TasaOCuota, Importe and Secuencia, as read
-        ' back below. Column i belongs to concept i.
+        ' back below. Each tax of a concept takes a column of its own, found by its Secuencia.
         Dim mImpTra(5, 0) As Object
         Dim mImpRet(5, 0) As Object
 
@@ -240,15 +240,18 @@ Partial Public Class ucCompra
                             ElseIf NodoNombre = "cfdi:Traslado" Then
                                 ' Links this tax to the concept that encloses it by copying that
                                 ' concept's Secuencia from the concept's last column. For example,
-                                ' a Traslado inside the second concept gets Secuencia 2.
+                                ' a Traslado inside the second concept gets Secuencia 2. A new
+                                ' column then waits for the concept's next tax.
                                 AgregarTrasladoAlArray(mImpTra, "Secuencia", mConceptos(gp_PrecioMN, UBound(mConceptos, 2)))
+                                If ProcesarImpuestos Then ReDim Preserve mImpTra(5, UBound(mImpTra, 2) + 1)
                             ElseIf NodoNombre = "cfdi:Retencion" AndAlso ProcesarImpuestos Then
                                 AgregarTrasladoAlArray(mImpRet, "Secuencia", mConceptos(gp_PrecioMN, UBound(mConceptos, 2)))
+                                ReDim Preserve mImpRet(5, UBound(mImpRet, 2) + 1)
                             End If
                         Case Xml.XmlNodeType.EndElement
                             If XmlI.Name = "cfdi:Concepto" Then
-                                ' Grows all three arrays together so that column i stays aligned
-                                ' across concepts and taxes.
+                                ' Grows all three arrays together: the tax arrays keep at least a
+                                ' column per concept, an empty one for a concept without taxes.
                                 ReDim Preserve mConceptos(gp_Descuento - 1, UBound(mConceptos, 2) + 1)
                                 ReDim Preserve mImpTra(5, UBound(mImpTra, 2) + 1)
                                 ReDim Preserve mImpRet(5, UBound(mImpRet, 2) + 1)

@@ -514,10 +514,13 @@ Partial Public Class ucCompraIndividual
             ' of 17.50 gives "1,750.00".
             dgvProductos(10, dgvProductos.Rows.Count - 1).Value = Format(Concepto.ValorUnitario(c) * TC, "###,###,###,##0.00####")
             dgvProductos(11, dgvProductos.Rows.Count - 1).Value = Concepto.Descuento(c)
-            dgvProductos(12, dgvProductos.Rows.Count - 1).Value = Format(ConImpR.Importe(c), "###,###,###,##0.00####")
-            dgvProductos(gp_ImpuestoRMN, dgvProductos.Rows.Count - 1).Value = Format((ConImpR.Importe(c) * TC), "###,###,###,##0.00####")
-            dgvProductos(gp_ImpuestoT, dgvProductos.Rows.Count - 1).Value = Format(ConImpT.Importe(c), "###,###,###,##0.00####")
-            dgvProductos(gp_ImpuestoTMN, dgvProductos.Rows.Count - 1).Value = Format((ConImpT.Importe(c) * TC), "###,###,###,##0.00####")
+            ' A concept may carry more than one tax of a kind: its cells show their sum.
+            Dim ImporteR As Double = ConImpR.Importe.Where(Function(v, k) ConImpR.Secuencia(k) = Concepto.Secuencia(c)).Sum()
+            Dim ImporteT As Double = ConImpT.Importe.Where(Function(v, k) ConImpT.Secuencia(k) = Concepto.Secuencia(c)).Sum()
+            dgvProductos(12, dgvProductos.Rows.Count - 1).Value = Format(ImporteR, "###,###,###,##0.00####")
+            dgvProductos(gp_ImpuestoRMN, dgvProductos.Rows.Count - 1).Value = Format((ImporteR * TC), "###,###,###,##0.00####")
+            dgvProductos(gp_ImpuestoT, dgvProductos.Rows.Count - 1).Value = Format(ImporteT, "###,###,###,##0.00####")
+            dgvProductos(gp_ImpuestoTMN, dgvProductos.Rows.Count - 1).Value = Format((ImporteT * TC), "###,###,###,##0.00####")
             dgvProductos(16, dgvProductos.Rows.Count - 1).Value = Format(Concepto.Importe(c), "###,###,###,##0.00####")
             dgvProductos(gp_TotalMN, dgvProductos.Rows.Count - 1).Value = Format((Concepto.Importe(c) * TC), "###,###,###,##0.00####")
             dgvProductos(gp_ClaveSAT, dgvProductos.Rows.Count - 1).Value = Concepto.ClaveProdServ(c)

@@ -37,8 +37,8 @@ Partial Public Class ucCompraIndividual
 
         Dim ArregloImporteConcepto(10, 0) As Object 'sirve para mostrar el importe de los conceptos, el 0-Clv,1-NoId,2-Can,3-ClvU,4-Uni,5-Desc,6-Val,7-Imp,8-Des,9-OIm
         ' Rows follow the copy loop below: 0-Base, 1-Impuesto, 2-TipoFactor, 3-TasaOCuota,
-        ' 4-Importe, 5-Secuencia; column k holds the transferred tax of concept k, so it stays
-        ' empty for a concept without one.
+        ' 4-Importe, 5-Secuencia; each transferred tax of a concept takes a column of its own,
+        ' found by its Secuencia, and a concept without one leaves an empty column.
         Dim ArregloImpuestos(5, 0) As Object
         ' Same row layout as ArregloImpuestos, read into ConImpR and summed into TotImpResi after
         ' parsing.
@@ -287,14 +287,17 @@ Partial Public Class ucCompraIndividual
                                 ' 10 of the last column, so a tax inside the second concept
                                 ' receives Secuencia 2.
                                 AgregarTrasladoAlArray(ArregloImpuestos, "Secuencia", ArregloImporteConcepto(10, UBound(ArregloImporteConcepto, 2)))
+                                ' A new column then waits for the concept's next tax.
+                                If ProcesarImpuestos Then ReDim Preserve ArregloImpuestos(5, UBound(ArregloImpuestos, 2) + 1)
                             ElseIf NombreNodo = "cfdi:Retencion" AndAlso ProcesarImpuestos Then
                                 AgregarTrasladoAlArray(ArregloImpuestosR, "Secuencia", ArregloImporteConcepto(10, UBound(ArregloImporteConcepto, 2)))
+                                ReDim Preserve ArregloImpuestosR(5, UBound(ArregloImpuestosR, 2) + 1)
                             End If
 
                         Case XmlNodeType.EndElement
                             If xmll.Name = "cfdi:Concepto" Then
-                                ' All three matrices grow together, so the concept, its
-                                ' transferred tax and its retention keep the same column index.
+                                ' All three matrices grow together: the tax matrices keep at least
+                                ' a column per concept, an empty one for a concept without taxes.
                                 ReDim Preserve ArregloImporteConcepto(10, UBound(ArregloImporteConcepto, 2) + 1)
                                 ReDim Preserve ArregloImpuestos(5, UBound(ArregloImpuestos, 2) + 1)
                                 ReDim Preserve ArregloImpuestosR(5, UBound(ArregloImpuestosR, 2) + 1)

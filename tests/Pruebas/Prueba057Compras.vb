@@ -444,6 +444,17 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
+    ''' The invoice of UnaFacturaSeLeeDeSuXML whose first concept also carries 8.00 of IEPS: the
+    ''' capture's transferred taxes are its 16.00 and 8.00 and the second concept's 4.80.
+    ''' </summary>
+    <Fact>
+    Public Sub UnConceptoConDosImpuestosTrasladadosLosSuma()
+        Dim trasladados As String = Nothing
+        LeerFactura("PUE", Sub(c) trasladados = Caja(c, "tbTotalImpTra").Text, True)
+        Assert.Equal("28.80", trasladados)
+    End Sub
+
+    ''' <summary>
     ''' The invoice of UnaFacturaSeLeeDeSuXML paid in instalments (PPD): Aceptar opens the payment
     ''' terms on the XML's method, where the user takes two instalments every fifteen days, and the
     ''' payable is written for the capture's total with them.
@@ -475,7 +486,7 @@ Public Class Prueba057Compras
     ''' Compras > Compras > Nuevo, the invoice of supplier 957 that UnaFacturaSeLeeDeSuXML describes,
     ''' paid by the method given, read with Leer XML; then leida goes on with the capture.
     ''' </summary>
-    Private Shared Sub LeerFactura(metodo As String, leida As Action(Of Form))
+    Private Shared Sub LeerFactura(metodo As String, leida As Action(Of Form), Optional ieps As Boolean = False)
         Consulta("REPLACE INTO AVI003TDD (TipoDeDocumento, Descripcion, MostrarEnCompras, PermitirCapturaDirecta) VALUES ('F', 'FACTURA', 1, 1), ('R', 'REMISION', 1, 1)")
         Consulta("REPLACE INTO AVI010PRV (Proveedor, Nombre) VALUES (957, 'PROVEEDOR COMPRAS')")
         Dim xml As String = IO.Path.Combine(IO.Path.GetTempPath(), "factura" & Now.Ticks & ".xml")
@@ -486,7 +497,8 @@ Public Class Prueba057Compras
             "<cfdi:Emisor Rfc=""AAA010101AAA"" Nombre=""PROVEEDOR COMPRAS"" RegimenFiscal=""601""/>" &
             "<cfdi:Conceptos>" &
             "<cfdi:Concepto ClaveProdServ=""31161500"" NoIdentificacion=""X1"" Cantidad=""2"" ClaveUnidad=""H87"" Descripcion=""TORNILLO"" ValorUnitario=""50.00"" Importe=""100.00"" ObjetoImp=""02"">" &
-            "<cfdi:Impuestos><cfdi:Traslados><cfdi:Traslado Base=""100.00"" Impuesto=""002"" TipoFactor=""Tasa"" TasaOCuota=""0.160000"" Importe=""16.00""/></cfdi:Traslados>" &
+            "<cfdi:Impuestos><cfdi:Traslados><cfdi:Traslado Base=""100.00"" Impuesto=""002"" TipoFactor=""Tasa"" TasaOCuota=""0.160000"" Importe=""16.00""/>" &
+            If(ieps, "<cfdi:Traslado Base=""100.00"" Impuesto=""003"" TipoFactor=""Tasa"" TasaOCuota=""0.080000"" Importe=""8.00""/>", "") & "</cfdi:Traslados>" &
             "<cfdi:Retenciones><cfdi:Retencion Base=""100.00"" Impuesto=""001"" TipoFactor=""Tasa"" TasaOCuota=""0.100000"" Importe=""10.00""/></cfdi:Retenciones></cfdi:Impuestos></cfdi:Concepto>" &
             "<cfdi:Concepto ClaveProdServ=""31161500"" NoIdentificacion=""X2"" Cantidad=""3"" ClaveUnidad=""H87"" Descripcion=""TUERCA"" ValorUnitario=""10.00"" Importe=""30.00"" ObjetoImp=""02"">" &
             "<cfdi:Impuestos><cfdi:Traslados><cfdi:Traslado Base=""30.00"" Impuesto=""002"" TipoFactor=""Tasa"" TasaOCuota=""0.160000"" Importe=""4.80""/></cfdi:Traslados></cfdi:Impuestos></cfdi:Concepto>" &
