@@ -272,6 +272,9 @@ Partial Public Class ucIngresarCompra
         If IsNumeric(tbPorcDescuento.Text) Then PorcDescuen = tbPorcDescuento.Text
         If IsNumeric(tbDescuento.Text) Then DescuentoMO = tbDescuento.Text
 
+        ' The subtotal shown already carries the percentage shown: the amount is taken over the
+        ' subtotal before it.
+        If PorcDescuen < 100 Then Subtotal = Subtotal * 100 / (100 - PorcDescuen)
         Call CalculaPorcentajeDescuento(Subtotal, PorcDescuen, DescuentoMO)
 
         ' Writing the percentage text raises tbPorcDescuento_TextChanged unless Cargando is True.
@@ -292,6 +295,7 @@ Partial Public Class ucIngresarCompra
         If IsNumeric(tbPorcDescuento.Text) Then PorcDescuen = tbPorcDescuento.Text
         If IsNumeric(tbDescuentoMN.Text) Then DescuentoMN = tbDescuentoMN.Text
 
+        If PorcDescuen < 100 Then SubtotalMN = SubtotalMN * 100 / (100 - PorcDescuen)
         Call CalculaPorcentajeDescuento(SubtotalMN, PorcDescuen, DescuentoMN)
 
         tbPorcDescuento.Text = Format(PorcDescuen, "###,###,###,##0.00##")
@@ -390,11 +394,17 @@ Partial Public Class ucIngresarCompra
 #End Region
 #Region " *=* Campos de afectación a Importes Generales *=* "
     ''' <summary>
-    ''' Applies the percentage to both subtotals and to transferred taxes, then rebuilds all totals.
-    ''' Retained taxes are only written back in the new format.
+    ''' Applies the percentage to both subtotals and to transferred taxes, as the products total
+    ''' them, then rebuilds all totals. Retained taxes are only written back in the new format.
     ''' </summary>
     Private Sub tbPorcDescuento_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbPorcDescuento.TextChanged
         If Not Cargando Then
+            ' The totals are summed again from the products, so the percentage applies to the
+            ' figures before any discount, not to those a previous change already discounted; the
+            ' retained taxes, which the product rows do not hold, keep what they showed.
+            Dim Retenidos() As String = {tbTotalImpRet.Text, tbTotalImpRetMN.Text}
+            SumarizaDetalleDeProductos(dgvProductos)
+            tbTotalImpRet.Text = Retenidos(0) : tbTotalImpRetMN.Text = Retenidos(1)
             Dim TipoCambio As Decimal = 0, SubTotal As Decimal = 0, SubTotalMN As Decimal = 0, PorcDescuento As Decimal = 0, DescuentoMO As Decimal = 0, _
                 DescuentoMN As Decimal = 0, TotalImpRet As Decimal = 0, TotalImpRetMN As Decimal = 0, TotalImpTra As Decimal = 0, TotalImpTraMN As Decimal = 0
 
@@ -412,8 +422,7 @@ Partial Public Class ucIngresarCompra
 
             Call CalculaValorDescuento(SubTotal, PorcDescuento, DescuentoMO)
             tbDescuento.Text = Format(DescuentoMO, "###,###,###,##0.00####")
-            ' The discounted value is written back into tbSubTotal below, and that box is what the
-            ' next run reads as its starting subtotal.
+            ' The discounted value is written back into tbSubTotal below.
             SubTotal -= DescuentoMO
 
             Call CalculaValorDescuento(SubTotalMN, PorcDescuento, DescuentoMN)

@@ -527,6 +527,43 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
+    ''' Ingresar on a captured purchase of two products (73.00, with their 11.68 of VAT recorded): 10
+    ''' typed in the discount percentage, a key at a time, takes 10 % off the products' subtotal and
+    ''' VAT once.
+    ''' </summary>
+    <Fact>
+    Public Sub UnDescuentoAlIngresarSeAplicaUnaSolaVez()
+        Dim lineas = {New Object() {"X" & (Now.Ticks Mod 100000000L), 10D, 2.5D, "CLAVO 9"}, New Object() {"Z" & (Now.Ticks Mod 100000000L), 4D, 12D, "TUERCA 9/16"}}
+        CapturarCompra("R-410", lineas, New List(Of String))
+        Dim compra = UltimaCompra()
+        Consulta("INSERT INTO AVI014COMDIMP (IdCompraE, IdCompraD, TipoDeImpuesto, Impuesto, Tasa, Importe, Base) " &
+                 "SELECT IdCompraE, IdCompraD, 'T', '002', 16, Cantidad * Costo * 0.16, Cantidad * Costo FROM AVI014COMD WHERE IdCompraE = @v0", compra(0))
+        Dim errores As New List(Of String)
+        Dim totales As String = Nothing
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Iniciar()
+            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+            Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
+            compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
+            Application.DoEvents()
+            Prueba046Catalogos.CuandoAbra("frmIngresarCompra",
+                Sub(i)
+                    Try
+                        Sesion.Escribir(Caja(i, "tbPorcDescuento"), "10")
+                        totales = String.Join("|", {"tbSubTotal", "tbTotalImpTra", "tbTotalCompra"}.Select(Function(n) Caja(i, n).Text))
+                    Catch ex As Exception
+                        errores.Add(ex.ToString())
+                    End Try
+                    If i.Visible Then i.Close()
+                End Sub)
+            CType(Caja(f, "btnIngresarCompra"), Button).PerformClick()
+            mdi.Dispose()
+        End Using
+        Assert.Empty(errores)
+        Assert.Equal("65.70|10.512|76.212", totales)
+    End Sub
+
+    ''' <summary>
     ''' Paid in instalments (PPD) with no period for them, the payment terms are refused with the
     ''' form's own message and no payable is written.
     ''' </summary>
