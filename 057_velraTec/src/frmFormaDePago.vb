@@ -499,12 +499,13 @@ Public Class frmFormaDePago
                     cmbFDP.SelectedIndex = 0
                 End If
             End If
-            ' For PPD the saved advance, installment count, period and start date are restored;
-            ' setting nudAbonos also runs nudAbonos_ValueChanged, which rebuilds the grid from the
-            ' current credit.
+            ' For PPD the saved advance with its form of payment, installment count, period and
+            ' start date are restored; setting nudAbonos also runs nudAbonos_ValueChanged, which
+            ' rebuilds the grid from the current credit.
             If pMDP = "PPD" Then
                 'Habilitar controles para el Credito
                 tbAnticipo.Text = Format(pAnticipo, "###,###,###,##0.00")
+                If Not IsNothing(pFDPAnticipo) Then cmbFDPAnticipo.SelectedValue = pFDPAnticipo
                 nudAbonos.Value = pAbonos
                 cmbPeriodoDeTiempo.SelectedValue = pPeriodoDeTiempo
                 dtpAPartirDe.Value = pAPartirDe
