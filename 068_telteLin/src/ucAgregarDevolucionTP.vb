@@ -225,16 +225,17 @@ Public Class ucAgregarDevolucionTP
     End Sub
 
     ''' <summary>
-    ''' pRenglon is the grid row last entered; -1 means no row has been entered yet.
+    ''' pRenglon is the grid row last entered; -1 means no row has been entered yet. The Rows.Count
+    ''' check covers a stored row beyond a grid that has since been reloaded with fewer rows.
     ''' </summary>
     Private Sub btnDevolucionT_Click(sender As Object, e As EventArgs) Handles btnDevolucionT.Click
-        If pRenglon >= 0 Then
+        If pRenglon >= 0 AndAlso pRenglon < dgvCompras.Rows.Count Then
             LlenaDetalleDevolucionT(pRenglon)
         End If
     End Sub
 
     Private Sub btnDevolucionP_Click(sender As Object, e As EventArgs) Handles btnDevolucionP.Click
-        If pRenglon >= 0 Then
+        If pRenglon >= 0 AndAlso pRenglon < dgvCompras.Rows.Count Then
             LlenaDetalleDevolucionP(pRenglon)
         End If
     End Sub

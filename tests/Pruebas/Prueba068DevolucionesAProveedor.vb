@@ -240,6 +240,7 @@ Public Class Prueba068DevolucionesAProveedor
     ''' <summary>
     ''' Agregar: one piece of a line that cost 0.40 given back (a total under 0.50) is registered
     ''' with its cost. Folios ticked and their box cleared bound nothing, in Agregar and in the list.
+    ''' A search after it that finds no purchase leaves Devolución parcial nothing to open.
     ''' </summary>
     <Fact>
     Public Sub UnaDevolucionDeCentavosSeRegistra()
@@ -277,6 +278,9 @@ Public Class Prueba068DevolucionesAProveedor
                     End Try
                     If d.Visible Then d.Close()
                 End Sub)
+            CType(Caja(agregar, "btnDevolucionP"), Button).PerformClick()
+            Caja(agregar, "tbProveedor").Text = "967"
+            CType(Caja(agregar, "btnBuscar"), Button).PerformClick()
             CType(Caja(agregar, "btnDevolucionP"), Button).PerformClick()
             agregar.Close()
             Assert.Empty(errores)
