@@ -106,7 +106,7 @@ Public Class ucCotizadores
     Private Sub dgvImpresoras_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvImpresoras.CellClick
         Dim ofrmBuscarImpresora As frmBuscarImpresora
         'Asginamos impresora
-        If e.ColumnIndex >= 0 And (pProcesoDeOperacion = AgregandoRegistro Or pProcesoDeOperacion = ModificandoRegistro) Then
+        If e.ColumnIndex >= 0 And e.RowIndex >= 0 And (pProcesoDeOperacion = AgregandoRegistro Or pProcesoDeOperacion = ModificandoRegistro) Then
             If dgvImpresoras.Columns(e.ColumnIndex).Name = "dgvImpresoraTermicaTickets" Then
                 ofrmBuscarImpresora = New frmBuscarImpresora
                 ofrmBuscarImpresora.StartPosition = FormStartPosition.CenterParent
