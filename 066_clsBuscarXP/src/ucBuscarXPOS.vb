@@ -20,7 +20,8 @@ Public Class ucBuscarXPOS
     Private pCodigo = Nothing
     Private oConsPOS As New clsALVIVIO.clsMantProductosYServicios
     ''' <summary>
-    ''' Set by any accept. It stops Leave from clearing the chosen code and is reset on Load.
+    ''' Set by any accept. It stops Leave from clearing the chosen code, and a double click from
+    ''' accepting twice, and is reset on Load.
     ''' </summary>
     Private ClicEnAceptar As Boolean = False
     ''' <summary>
@@ -153,7 +154,10 @@ Public Class ucBuscarXPOS
     End Sub
 
     Private Sub dgvProductos_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvProductos.CellContentDoubleClick
-        BotonAceptar()
+        ' A double click on a cell's text raises CellDoubleClick first; its accept is not repeated.
+        If Not ClicEnAceptar Then
+            BotonAceptar()
+        End If
     End Sub
 
     Private Sub dgvProductos_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvProductos.RowEnter

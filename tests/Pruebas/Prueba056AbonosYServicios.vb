@@ -307,6 +307,34 @@ Public Class Prueba056AbonosYServicios
     End Sub
 
     ''' <summary>
+    ''' A double click on a service's text in the search that a text which is no code opens, which on
+    ''' Windows raises the cell's double click and then its text's: the service is picked once.
+    ''' </summary>
+    <Fact>
+    Public Sub UnDobleClicEnLaBusquedaEligeUnaVez()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Consulta("INSERT IGNORE INTO ProductosYServicios (Codigo, Descripcion, Categoria, SubCategoria) VALUES ('S6LUZ', 'RECIBO DE LUZ', 'LUZ', 'CFE')")
+            Dim mdi As Form = Nothing, veces As Integer = 0
+            Try
+                Dim uc = Caja(AbrirDesdeElMenu("VenPSPagoDeServicios", "frmCajaEgresos", mdi), "UcCajaEgresos1")
+                CuandoAbra("frmBuscarPorProductoPOS", Sub(f)
+                                                          AddHandler CType(f, clsBuscarXP.frmBuscarPorProductoPOS).UcBuscarXPOS1.SeleccionTerminada, Sub() veces += 1
+                                                          Dim dgv = CType(Caja(f, "dgvProductos"), DataGridView)
+                                                          dgv.CurrentCell = Nothing
+                                                          dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "S6LUZ").Cells(0)
+                                                          For Each evento In {"OnCellDoubleClick", "OnCellContentDoubleClick"}
+                                                              GetType(DataGridView).GetMethod(evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(0, dgv.CurrentCell.RowIndex)})
+                                                          Next
+                                                      End Sub)
+                Teclear(Caja(uc, "tbCaptura"), "DE LUZ")
+                Assert.Equal(1, veces)
+            Finally
+                Cerrar(mdi, "frmCajaEgresos")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' With the till open (PRINCIPAL), a service payments window is a virtual one; closed, it leaves
     ''' its number to the next one the menu opens.
     ''' </summary>
