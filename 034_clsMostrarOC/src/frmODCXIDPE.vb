@@ -90,7 +90,8 @@ Public Class frmODCXIDPE
         End Set
     End Property
     ''' <summary>
-    ''' Sale id used by GenerarReporteOrdenesDeCompra and in its "no information" message.
+    ''' Sale id used by GenerarReporteOrdenesDeCompra and in its "no information" message, and
+    ''' passed to the address dialog.
     ''' </summary>
     Public WriteOnly Property IdVentaE As Int32
         Set(value As Int32)
@@ -99,7 +100,7 @@ Public Class frmODCXIDPE
     End Property
     ''' <summary>
     ''' Order id used in the PDF file name by both Generar methods, as the product filter in
-    ''' GenerarReporteOrdenDeCompra, and passed to the address dialog.
+    ''' GenerarReporteOrdenDeCompra.
     ''' </summary>
     Public WriteOnly Property IdPedidoE As Int32
         Set(value As Int32)
@@ -176,8 +177,9 @@ Public Class frmODCXIDPE
         With frm
             .Servidor = pSVR
             .BaseDeDatos = pBDD
-            ' The dialog's IdVentaE receives the order id pIPE, not the sale id pIVE.
-            .IdVentaE = pIPE
+            ' The address is saved under the sale id pIVE, the one the regenerated report reads.
+            .IdVentaE = pIVE
+
             .tbDomicilio.Text = nDomicilio
             .tbEntreCalles.Text = nEntreCalles
             .tbColonia.Text = nColonia
