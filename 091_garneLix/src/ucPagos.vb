@@ -163,12 +163,12 @@ Public Class ucPagos
         dgvDocumentos.Rows.Clear()
         For Each row As DataRow In RowsDG
             dgvDocumentos.Rows.Add()
-            dgvDocumentos.Item(0, dgvDocumentos.RowCount - 1).Value = row("Secuencia")
-            dgvDocumentos.Item(1, dgvDocumentos.RowCount - 1).Value = row("Producto").ToString.Trim
-            dgvDocumentos.Item(2, dgvDocumentos.RowCount - 1).Value = row("Descripcion").ToString.Trim
-            ' Three decimals, e.g. 12.5 shows as 12.500.
-            dgvDocumentos.Item(3, dgvDocumentos.RowCount - 1).Value = Format(row("Cantidad"), "###,###,###,##0.000")
-            dgvDocumentos.Item(4, dgvDocumentos.RowCount - 1).Value = row("Unidad")
+            dgvDocumentos.Item(0, dgvDocumentos.RowCount - 1).Value = row("MetodoDePago").ToString.Trim
+            dgvDocumentos.Item(1, dgvDocumentos.RowCount - 1).Value = row("Institucion").ToString.Trim
+            dgvDocumentos.Item(2, dgvDocumentos.RowCount - 1).Value = row("Documento").ToString.Trim
+            ' The raw value, shown with two decimals by the column's N2 style.
+            dgvDocumentos.Item(3, dgvDocumentos.RowCount - 1).Value = row("Valor")
+            dgvDocumentos.Item(4, dgvDocumentos.RowCount - 1).Value = row("NumeroDeInstitucion")
         Next
 
     End Sub
