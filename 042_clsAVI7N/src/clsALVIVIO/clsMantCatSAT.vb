@@ -256,8 +256,8 @@ Public Class clsMantCatSAT
 
         AbrirConexion(MiConexion)
 
-        ' The connection stays open after return. The caller owns the reader and must close it.
-        Return MiComando.ExecuteReader
+        ' The caller owns the reader and must close it; closing it closes the connection.
+        Return EjecutarLector(MiConexion, MiComando)
     End Function
 
 #End Region

@@ -195,7 +195,7 @@ Public Class clsMantSAT
         Return DS
     End Function
     ''' <summary>
-    ''' Returns the reader with its connection still open, so the caller must read it and close it.
+    ''' Returns the open reader; the caller must read it and close it, which closes its connection.
     ''' It uses the SAT connection preparation, unlike the sub-client and size classes.
     ''' </summary>
     Public Function ObtenerPaises(ByVal BDD As String,
@@ -209,11 +209,11 @@ Public Class clsMantSAT
         PrepararConexionSAT(Conn)
         PrepararComandoPA(Conn, Cmd, "spObtenerPaises")
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return EjecutarLector(Conn, Cmd)
     End Function
     ''' <summary>
     ''' Reads one tax regime (columns RegimenFiscal, Descripcion) by its number; like ObtenerPaises
-    ''' it returns the reader with its connection open.
+    ''' it returns an open reader whose closing closes its connection.
     ''' </summary>
     Public Function ObtenerRegimenFiscal(ByVal BDD As String,
                                          ByVal SVR As String,
@@ -228,7 +228,7 @@ Public Class clsMantSAT
         PrepararComandoPA(Conn, Cmd, "sp_ObtenerRegimenFiscal")
         Cmd.Parameters.AddWithValue("@RegimenFiscal", RegimenFiscal)
         AbrirConexion(Conn)
-        Return Cmd.ExecuteReader
+        Return EjecutarLector(Conn, Cmd)
     End Function
 End Class
 End Namespace
