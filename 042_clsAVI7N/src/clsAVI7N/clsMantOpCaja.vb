@@ -51,11 +51,11 @@ Public Class clsMantOpCaja
         ' fail.
         AbrirConexion(cnnOperacion)
         ' Any side effect of the procedure happens during this call. An error raised by the server
-        ' surfaces here as an OleDbException, and this method does not catch it.
-        rdrResultados = cmmOperacion.ExecuteReader
-        ' Nothing in this method closes the reader or its connection, so both are still open when
-        ' it returns. The caller reads the rows from the open reader and is the one left to close
-        ' it.
+        ' closes the connection and surfaces here as an OleDbException, which this method does not
+        ' catch.
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
+        ' The reader is still open when it returns. The caller reads the rows from it and is the
+        ' one left to close it, which closes its connection too.
         Return rdrResultados
     End Function
 
@@ -81,7 +81,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Almacen", Almacen)
         cmmOperacion.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -112,7 +112,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Almacen", Almacen)
         cmmOperacion.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -135,7 +135,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Almacen", Almacen)
         cmmOperacion.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -158,7 +158,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Almacen", Almacen)
         cmmOperacion.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -181,7 +181,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@FechaDesde", FechaDesde)
         cmmOperacion.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -207,7 +207,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Almacen", Almacen)
         cmmOperacion.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -234,7 +234,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Almacen", Almacen)
         cmmOperacion.Parameters.AddWithValue("@Caja", Caja)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -258,7 +258,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Operacion", Operacion)
         cmmOperacion.Parameters.AddWithValue("@Producto", Producto)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -281,7 +281,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Caja", Caja)
         cmmOperacion.Parameters.AddWithValue("@Operacion", Operacion)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -306,7 +306,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@FechaFinal", FechaFinal)
         cmmOperacion.Parameters.AddWithValue("@FormaDePago", FormaDePago)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -326,7 +326,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "sp_GrabarMovimientosDeImpuestosFactura40G")
         cmmOperacion.Parameters.AddWithValue("@IdFacturaE", IdFacturaE)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -346,7 +346,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "sp_GrabarImpuestosDeVentaFactura40G")
         cmmOperacion.Parameters.AddWithValue("@IdFacturaE", IdFacturaE)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -369,7 +369,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@FechaFinal", FechaHasta)
         cmmOperacion.Parameters.AddWithValue("@FormaDePago", FormaDePago)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -388,7 +388,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@FechaFinal", FechaHasta)
         cmmOperacion.Parameters.AddWithValue("@FormaDePago", FormaDePago)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -412,7 +412,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@FechaFinal", FechaHasta)
         cmmOperacion.Parameters.AddWithValue("@FormaDePago", FormaDePago)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -438,7 +438,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@NumeroDeFactura", oProcGenerales.ValidaNulosCampoN(NumeroDeFactura, True))
         cmmOperacion.Parameters.AddWithValue("@LetraDeFactura", oProcGenerales.ValidaNulosCampoA(LetraDeFactura, True))
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -466,7 +466,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Facturado", Facturado)
         cmmOperacion.Parameters.AddWithValue("@Cliente", Cliente)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -486,7 +486,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "sp_DatosCotizacion")
         cmmOperacion.Parameters.AddWithValue("@IdCotizacionE", IdCotizacionE)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -545,7 +545,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "sp_ActualizarVentaParaReimpresion")
         cmmOperacion.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -565,7 +565,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdVentaR", IdVentaR)
         cmmOperacion.Parameters.AddWithValue("@UUID", UUID)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -588,7 +588,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@PuntosPorVentaC", PuntosPorVentaC)
         cmmOperacion.Parameters.AddWithValue("@TipoDeMovimiento", TipoDeMovimiento)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -611,7 +611,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Operacion", Operacion)
         cmmOperacion.Parameters.AddWithValue("@PuntosPorVentaC", PuntosPorVentaC)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -633,7 +633,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Caja", Caja)
         cmmOperacion.Parameters.AddWithValue("@Operacion", Operacion)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -653,7 +653,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdEncabezado", IdEncabezado)
         cmmOperacion.Parameters.AddWithValue("@IdDetalle", IdDetalle)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -674,7 +674,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdEncabezado", IdEncabezado)
         cmmOperacion.Parameters.AddWithValue("@IdDetalle", IdDetalle)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -696,7 +696,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         cmmOperacion.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -713,7 +713,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdVentaE", IdPOSE)
         cmmOperacion.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -733,7 +733,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "sp_DatosVenta")
         cmmOperacion.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -753,7 +753,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "sp_DatosVentaDetalle")
         cmmOperacion.Parameters.AddWithValue("@IdVenta", IdVenta)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -807,7 +807,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Letra", Letra)
         cmmOperacion.Parameters.AddWithValue("@Factura", Factura)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -829,7 +829,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Caja", Caja)
         cmmOperacion.Parameters.AddWithValue("@Fecha", Fecha)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -852,7 +852,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Operacion", Operacion)
         cmmOperacion.Parameters.AddWithValue("@Secuencia", Secuencia)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -873,7 +873,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Cliente", Cliente)
         cmmOperacion.Parameters.AddWithValue("@Facturadas", Facturadas)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -898,7 +898,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Cliente", Cliente)
         cmmOperacion.Parameters.AddWithValue("@Facturadas", Facturadas)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -926,7 +926,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@TipoCambio", TipoCambio)
         cmmOperacion.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -955,7 +955,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Costo", Costo)
         cmmOperacion.Parameters.AddWithValue("@CostoMN", CostoMN)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -982,7 +982,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@TipoCambio", TipoCambio)
         cmmOperacion.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1003,7 +1003,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         cmmOperacion.Parameters.AddWithValue("@Producto", Producto)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1020,7 +1020,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdEncabezado", IdPOSE)
         cmmOperacion.Parameters.AddWithValue("@Codigo", Codigo)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1040,7 +1040,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "sp_ImpuestosPorVenta")
         cmmOperacion.Parameters.AddWithValue("@IdVenta", IdVenta)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1073,7 +1073,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Importe", Importe)
         cmmOperacion.Parameters.AddWithValue("@ImporteMN", ImporteMN)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1098,7 +1098,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@FechaDeOperacion", FechaDeOperacion)
         cmmOperacion.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1123,7 +1123,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdVentaD", IdVentaD)
         cmmOperacion.Parameters.AddWithValue("@Usuario", Usuario)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1139,7 +1139,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "sp_ObtenerACOXCredito")
         cmmOperacion.Parameters.AddWithValue("@Credito", Credito)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1329,7 +1329,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@PorcentajeDeComision", PorcentajeDeComision)
         cmmOperacion.Parameters.AddWithValue("@Observaciones", oProcGenerales.ValidaNulosCampoA(Observaciones, False))
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1350,7 +1350,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdVenta", IdVenta)
         cmmOperacion.Parameters.AddWithValue("@Observaciones", oProcGenerales.ValidaNulosCampoA(Observaciones, False))
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1371,7 +1371,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         cmmOperacion.Parameters.AddWithValue("@Cliente", oProcGenerales.ValidaNulosCampoN(Cliente, False))
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1393,7 +1393,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Vendedor", oProcGenerales.ValidaNulosCampoN(Vendedor, False))
         cmmOperacion.Parameters.AddWithValue("@PorcentajeDeComision", oProcGenerales.ValidaNulosCampoN(PorcentajeDeComision, False))
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1417,7 +1417,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Meses", oProcGenerales.ValidaNulosCampoA(Meses, False))
         cmmOperacion.Parameters.AddWithValue("@Año", oProcGenerales.ValidaNulosCampoA(Año, False))
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1449,7 +1449,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         cmmOperacion.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1485,7 +1485,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@IdCompraE", IdCompraE)
         cmmOperacion.Parameters.AddWithValue("@IdCompraD", IdCompraD)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1511,7 +1511,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Importe", Importe)
         cmmOperacion.Parameters.AddWithValue("@ImporteMN", ImporteMN)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1546,7 +1546,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Meses", oProcGenerales.ValidaNulosCampoA(Meses, True))
         cmmOperacion.Parameters.AddWithValue("@Año", oProcGenerales.ValidaNulosCampoA(Año, True))
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1567,7 +1567,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Serie", oProcGenerales.ValidaNulosCampoA(Serie, True))
         cmmOperacion.Parameters.AddWithValue("@Folio", oProcGenerales.ValidaNulosCampoN(Folio, True))
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1588,7 +1588,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Cliente", Cliente)
         cmmOperacion.Parameters.AddWithValue("@PuntosPorVentaC", PuntosPorVentaC)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1607,7 +1607,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "sp_VerificaVentaEnProceso")
         cmmOperacion.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1678,7 +1678,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "spObtenerDomicilioDeEntrega")
         cmmOperacion.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1697,7 +1697,7 @@ Public Class clsMantOpCaja
         PrepararComandoPA(cnnOperacion, cmmOperacion, "sp_ObtenerDomicilioDeEntregaAlmacen")
         cmmOperacion.Parameters.AddWithValue("@Almacen", Almacen)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1770,7 +1770,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Almacen", Almacen)
         cmmOperacion.Parameters.AddWithValue("@Fecha", Fecha)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1791,7 +1791,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Almacen", Almacen)
         cmmOperacion.Parameters.AddWithValue("@Fecha", Fecha)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1812,7 +1812,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Año", Año)
         cmmOperacion.Parameters.AddWithValue("@Mes", Mes)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
@@ -1833,7 +1833,7 @@ Public Class clsMantOpCaja
         cmmOperacion.Parameters.AddWithValue("@Año", Año)
         cmmOperacion.Parameters.AddWithValue("@Mes", Mes)
         AbrirConexion(cnnOperacion)
-        rdrResultados = cmmOperacion.ExecuteReader
+        rdrResultados = EjecutarLector(cnnOperacion, cmmOperacion)
         Return rdrResultados
     End Function
 
