@@ -299,20 +299,7 @@ Public Class Prueba057Compras
             Sub(accion As Action(Of Form))
                 Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
                     Dim mdi = Iniciar()
-                    Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
-                    Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
-                    compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
-                    Application.DoEvents()
-                    Prueba046Catalogos.CuandoAbra("frmCompraIndividual",
-                        Sub(c)
-                            Try
-                                accion(c)
-                            Catch ex As Exception
-                                errores.Add(ex.ToString())
-                            End Try
-                            If c.Visible Then c.Close()
-                        End Sub)
-                    CType(Caja(f, "btnModificar"), Button).PerformClick()
+                    EnLaCompra(mdi, compra, errores, "btnModificar", "frmCompraIndividual", accion)
                     mensajes.AddRange(contestador.Mensajes)
                     mdi.Dispose()
                 End Using
@@ -527,6 +514,27 @@ Public Class Prueba057Compras
     End Sub
 
     ''' <summary>
+    ''' Compras > Compras, the purchase's row chosen and the button clicked: what the user does on
+    ''' the window it opens, which is then closed (an exception is kept in errores).
+    ''' </summary>
+    Private Shared Sub EnLaCompra(mdi As Form, compra As Object(), errores As List(Of String), boton As String, ventana As String, accion As Action(Of Form))
+        Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
+        Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
+        compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
+        Application.DoEvents()
+        Prueba046Catalogos.CuandoAbra(ventana,
+            Sub(i)
+                Try
+                    accion(i)
+                Catch ex As Exception
+                    errores.Add(ex.ToString())
+                End Try
+                If i.Visible Then i.Close()
+            End Sub)
+        CType(Caja(f, boton), Button).PerformClick()
+    End Sub
+
+    ''' <summary>
     ''' Ingresar on a captured purchase of two products (73.00, with their 11.68 of VAT recorded): 10
     ''' typed in the discount percentage, a key at a time, takes 10 % off the products' subtotal and
     ''' VAT once.
@@ -542,21 +550,11 @@ Public Class Prueba057Compras
         Dim totales As String = Nothing
         Using contestador As New ContestadorDeMensajes
             Dim mdi = Iniciar()
-            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
-            Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
-            compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
-            Application.DoEvents()
-            Prueba046Catalogos.CuandoAbra("frmIngresarCompra",
+            EnLaCompra(mdi, compra, errores, "btnIngresarCompra", "frmIngresarCompra",
                 Sub(i)
-                    Try
-                        Sesion.Escribir(Caja(i, "tbPorcDescuento"), "10")
-                        totales = String.Join("|", {"tbSubTotal", "tbTotalImpTra", "tbTotalCompra"}.Select(Function(n) Caja(i, n).Text))
-                    Catch ex As Exception
-                        errores.Add(ex.ToString())
-                    End Try
-                    If i.Visible Then i.Close()
+                    Sesion.Escribir(Caja(i, "tbPorcDescuento"), "10")
+                    totales = String.Join("|", {"tbSubTotal", "tbTotalImpTra", "tbTotalCompra"}.Select(Function(n) Caja(i, n).Text))
                 End Sub)
-            CType(Caja(f, "btnIngresarCompra"), Button).PerformClick()
             mdi.Dispose()
         End Using
         Assert.Empty(errores)
@@ -605,43 +603,33 @@ Public Class Prueba057Compras
         Dim procesado As String = Nothing, editado As String = Nothing
         Using contestador As New ContestadorDeMensajes
             Dim mdi = Iniciar()
-            Dim f = Prueba046Catalogos.Abrir(mdi, "ComCompras")
-            Dim compras = CType(Caja(f, "dgvCompras"), DataGridView)
-            compras.CurrentCell = compras.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = CStr(compra(0))).Cells(0)
-            Application.DoEvents()
-            Prueba046Catalogos.CuandoAbra("frmIngresarCompra",
+            EnLaCompra(mdi, compra, errores, "btnIngresarCompra", "frmIngresarCompra",
                 Sub(i)
-                    Try
-                        Dim rejilla = CType(Caja(i, "dgvProductos"), DataGridView)
-                        productos = rejilla.Rows.Count
-                        Dim renglon = rejilla.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(3).Value) = CStr(lineas(0)(0)))
-                        Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
-                            Sub(p)
-                                editado = Caja(p, "tbDescripcion").Text
-                                p.Close()
-                            End Sub)
-                        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(rejilla.Columns("dgvProducto").Index, renglon.Index)})
-                        Application.DoEvents()
-                        procesado = String.Join("|", {"dgvPresentacion", "dgvDepartamento", "dgvFamilia", "dgvPrecioVenta", "dgvPorcUti"}.Select(Function(c) CStr(renglon.Cells(c).Value)))
-                        CType(Caja(i, "btnValidarInformacion"), Button).PerformClick()
-                        Prueba046Catalogos.CuandoAbra("frmFormaDePago",
-                            Sub(p)
-                                Try
-                                    CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PUE"
-                                    CType(Caja(p, "chbMarcarIngresado"), CheckBox).Checked = True
-                                    CType(Caja(p, "btnAceptar"), Button).PerformClick()
-                                Catch ex As Exception
-                                    errores.Add(ex.ToString())
-                                End Try
-                                If p.Visible Then p.Close()
-                            End Sub)
-                        CType(Caja(i, "btnAceptar"), Button).PerformClick()
-                    Catch ex As Exception
-                        errores.Add(ex.ToString())
-                    End Try
-                    If i.Visible Then i.Close()
+                    Dim rejilla = CType(Caja(i, "dgvProductos"), DataGridView)
+                    productos = rejilla.Rows.Count
+                    Dim renglon = rejilla.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(3).Value) = CStr(lineas(0)(0)))
+                    Prueba046Catalogos.CuandoAbra("frmCapturarProducto",
+                        Sub(p)
+                            editado = Caja(p, "tbDescripcion").Text
+                            p.Close()
+                        End Sub)
+                    GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(rejilla.Columns("dgvProducto").Index, renglon.Index)})
+                    Application.DoEvents()
+                    procesado = String.Join("|", {"dgvPresentacion", "dgvDepartamento", "dgvFamilia", "dgvPrecioVenta", "dgvPorcUti"}.Select(Function(c) CStr(renglon.Cells(c).Value)))
+                    CType(Caja(i, "btnValidarInformacion"), Button).PerformClick()
+                    Prueba046Catalogos.CuandoAbra("frmFormaDePago",
+                        Sub(p)
+                            Try
+                                CType(Caja(p, "cmbMDP"), ComboBox).SelectedValue = "PUE"
+                                CType(Caja(p, "chbMarcarIngresado"), CheckBox).Checked = True
+                                CType(Caja(p, "btnAceptar"), Button).PerformClick()
+                            Catch ex As Exception
+                                errores.Add(ex.ToString())
+                            End Try
+                            If p.Visible Then p.Close()
+                        End Sub)
+                    CType(Caja(i, "btnAceptar"), Button).PerformClick()
                 End Sub)
-            CType(Caja(f, "btnIngresarCompra"), Button).PerformClick()
             Assert.Empty(errores)
             Assert.Equal(2, contestador.Mensajes.Count)
             Assert.StartsWith("Productos con información completa.", contestador.Mensajes(0))
