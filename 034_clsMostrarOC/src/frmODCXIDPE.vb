@@ -179,7 +179,6 @@ Public Class frmODCXIDPE
             .BaseDeDatos = pBDD
             ' The address is saved under the sale id pIVE, the one the regenerated report reads.
             .IdVentaE = pIVE
-
             .tbDomicilio.Text = nDomicilio
             .tbEntreCalles.Text = nEntreCalles
             .tbColonia.Text = nColonia
