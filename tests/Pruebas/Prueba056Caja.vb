@@ -394,7 +394,7 @@ Public Class Prueba056Caja
             ConDosProductosCapturados(contestador,
                 Sub(uc, nada, a, b)
                     Dim moneda = CType(CType(Caja(uc, "cmbMoneda"), ComboBox).Items(0), DataRowView)("Moneda")
-                    Consulta("INSERT IGNORE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES (@v, CURDATE(), 17.5, 18, 17.75)", moneda)
+                    Consulta("REPLACE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES (@v, CURDATE(), 17.5, 18, 17.75)", moneda)
                     CType(Caja(uc, "chbMonedaNacional"), CheckBox).Checked = False
                     Capturar(uc, a, "2")
                     Capturar(uc, b, "3")
