@@ -54,7 +54,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Same as GrabarNivel1, but for level 2 through sp_GrabarNivel2.
@@ -73,7 +73,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Same as GrabarNivel1, but for level 3 through sp_GrabarNivel3.
@@ -92,7 +92,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Same as GrabarNivel1, but for level 4 through sp_GrabarNivel4.
@@ -110,7 +110,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@COdigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Same as GrabarNivel1, but for level 5 through sp_GrabarNivel5.
@@ -128,7 +128,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Same as GrabarNivel1, but for level 6 through sp_GrabarNivel6.
@@ -146,7 +146,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Changes the description of an existing level 1 code. The target is chosen by the table name
@@ -167,7 +167,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Same as RegrabarNivel1, but for level 2 through sp_RegrabarNivel2.
@@ -186,7 +186,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Same as RegrabarNivel1, but for level 3 through sp_RegrabarNivel3.
@@ -205,7 +205,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Same as RegrabarNivel1, but for level 4 through sp_RegrabarNivel4.
@@ -224,7 +224,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Same as RegrabarNivel1, but for level 5 through sp_RegrabarNivel5.
@@ -243,7 +243,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
     ''' <summary>
     ''' Same as RegrabarNivel1, but for level 6 through sp_RegrabarNivel6.
@@ -262,7 +262,7 @@ Public Class clsMantNivelesCDP
         cmdBD.Parameters.AddWithValue("@Codigo", oProcGenerales.ValidaNulosCampoA(Codigo, True))
         cmdBD.Parameters.AddWithValue("@Descripcion", oProcGenerales.ValidaNulosCampoA(Descripcion, True))
         AbrirConexion(cnxBD)
-        Return cmdBD.ExecuteReader
+        Return EjecutarLector(cnxBD, cmdBD)
     End Function
 
 #End Region
