@@ -4,7 +4,7 @@ Namespace clsALVIVIO
 ''' Data access for accounts receivable. Every public method sets the module-level gBDD and gSVR
 ''' before calling PrepararConexion, so the connection it builds points at the database and server
 ''' passed in. Methods that return an OleDbDataReader leave their connection open, and the caller
-''' owns the reader and must read and close it. Methods that return a DataSet open and close their
+''' owns the reader and must read and close it, which closes the connection. Methods that return a DataSet open and close their
 ''' own connection through the adapter.
 ''' </summary>
 Public Class clsMantCXC
@@ -34,8 +34,8 @@ Public Class clsMantCXC
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
         ' The reader comes back with its connection still open, so cnConsultas must not be closed
-        ' here before the caller has read the rows.
-        Return cmdConsultas.ExecuteReader
+        ' here before the caller has read the rows; closing the reader closes it.
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function CrearRegistro(ByVal BDD As String, ByVal SVR As String, _
                                         ByVal IdVentaE As Integer _
@@ -53,7 +53,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     ''' <summary>
     ''' The Object-typed arguments go to the procedure untyped, and AddWithValue infers the OLE DB
@@ -88,7 +88,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@APartirDe", APartirDe)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function GrabarCobros(ByVal BDD As String, ByVal SVR As String, _
                                         ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, _
@@ -124,7 +124,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function RegrabarCobroRealizado(ByVal BDD As String, ByVal SVR As String, _
                                         ByVal Almacen As Integer, ByVal Caja As Integer, _
@@ -160,7 +160,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function ConsultaCuentasPorCobrar(ByVal BDD As String, ByVal SVR As String, _
                                         ByVal Almacen As Integer, ByVal Cliente As Integer, _
@@ -179,7 +179,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@TipoDeRegistro", TipoDeRegistro)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function ConsultaCobros(ByVal BDD As String, ByVal SVR As String, _
                                         ByVal Almacen As Integer, ByVal Caja As Integer, _
@@ -199,7 +199,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@Operacion", Operacion)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function ConsultaCuentasPorCobrarPorFecha(ByVal BDD As String, ByVal SVR As String, _
                                         ByVal Almacen As Integer, ByVal Cliente As Integer, _
@@ -220,7 +220,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@FechaHasta", FechaHasta)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     ''' <summary>
     ''' Fills table "CXC" with one page of rows and returns the total page count through PageCount.
@@ -322,7 +322,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function BorrarCobros(ByVal BDD As String, ByVal SVR As String, _
                                         ByVal IdVenta As Integer, ByVal NumeroDePago As Integer _
@@ -341,7 +341,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@NumeroDePago", NumeroDePago)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function ConsultaAbonosXCredito(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer) As OleDbDataReader
         Dim cnConsultas As New OleDbConnection
@@ -357,7 +357,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@IdVentaE", Credito)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     ''' <summary>The invoice of one instalment of a credit sale (044 ucCancelarFacturas).</summary>
     Public Function ConsultaAbonoParaFacturar(ByVal BDD As String, ByVal SVR As String, ByVal IdVentaE As Integer, ByVal IdAbonoE As Integer) As OleDbDataReader
@@ -370,7 +370,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@IdVentaE", IdVentaE)
         cmdConsultas.Parameters.AddWithValue("@IdAbonoE", IdAbonoE)
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function ConsultaAbonoXCreditoYNumeroDeAbono(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer, ByVal NumeroDeAbono As Integer) As OleDbDataReader
         Dim cnConsultas As New OleDbConnection
@@ -387,7 +387,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@NumeroDeAbono", NumeroDeAbono)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function ConsultaComplementoDePagoXCredito(ByVal BDD As String, ByVal SVR As String, ByVal Credito As Integer) As OleDbDataReader
         Dim cnConsultas As New OleDbConnection
@@ -403,7 +403,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@Credito", Credito)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function ConsultaCuentasPorCobrarXACOP(ByVal BDD As String, ByVal SVR As String, _
                                                ByVal Almacen As Integer, ByVal Caja As Integer, _
@@ -424,7 +424,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@Pago", Pago)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     ''' <summary>
     ''' Returns table "Credito", then "Pagos", for one credit, both filled from the same command
@@ -549,7 +549,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@Cliente", Cliente)
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     Public Function RegrabarAbonoFacturado(ByVal BDD As String, ByVal SVR As String, _
                                         ByVal Credito As Integer, ByVal NumeroDeAbono As Integer, _
@@ -571,7 +571,7 @@ Public Class clsMantCXC
         cmdConsultas.Parameters.AddWithValue("@Factura", oProcGenerales.ValidaNulosCampoN(NumeroDeFactura, True))
         '...Fin de paametros del procedimiento almacenado
         AbrirConexion(cnConsultas)
-        Return cmdConsultas.ExecuteReader
+        Return EjecutarLector(cnConsultas, cmdConsultas)
     End Function
     ''' <summary>
     ''' Returns only the summary table "Resumen". Fecha is sent as the caller's text, without the
