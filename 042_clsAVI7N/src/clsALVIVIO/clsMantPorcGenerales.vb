@@ -39,7 +39,7 @@ Public Class clsMantPorcGenerales
         PrepararComandoPA(cnnConsulta, cmmAuxiliar, "sp_PorcGeneralesPorDescripcion")
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return EjecutarLector(cnnConsulta, cmmAuxiliar)
 
     End Function
 
@@ -60,7 +60,7 @@ Public Class clsMantPorcGenerales
         cmmAuxiliar.Parameters.AddWithValue("@Lista", Lista)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return EjecutarLector(cnnConsulta, cmmAuxiliar)
 
     End Function
 
@@ -95,7 +95,7 @@ Public Class clsMantPorcGenerales
         cmmAuxiliar.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return EjecutarLector(cnnConsulta, cmmAuxiliar)
     End Function
 
 
@@ -124,7 +124,7 @@ Public Class clsMantPorcGenerales
         cmmAuxiliar.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return EjecutarLector(cnnConsulta, cmmAuxiliar)
     End Function
 
 
@@ -144,7 +144,7 @@ Public Class clsMantPorcGenerales
         cmmAuxiliar.Parameters.AddWithValue("@Lista", Lista)
         AbrirConexion(cnnConsulta)
 
-        Return cmmAuxiliar.ExecuteReader
+        Return EjecutarLector(cnnConsulta, cmmAuxiliar)
     End Function
 
 End Class
