@@ -90,7 +90,7 @@ Public Class clsMantPreciosPC
         'Preparar la conexión
         gBDD = BDD : gSVR = SVR
         PrepararConexion(cnnReportes)
-        ' One open connection serves both procedures. It is still open when the DataSet is
+        ' One open connection serves both procedures. It is closed before the DataSet is
         ' returned.
         AbrirConexion(cnnReportes)
 
@@ -119,6 +119,7 @@ Public Class clsMantPreciosPC
                 Reporte.Tables("Clientes").Load(Drd2)
             End If
         End Using
+        CerrarConexion(cnnReportes)
 
         Return Reporte
     End Function
