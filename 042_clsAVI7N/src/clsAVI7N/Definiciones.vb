@@ -30,9 +30,9 @@ Public Class clsMantPerDeTiempo
         AbrirConexion(Conexion)
 
         ' Neither the connection nor the command is closed here. The caller owns the reader, and
-        ' ExecuteReader runs without CommandBehavior.CloseConnection, so closing the reader leaves
-        ' the connection open.
-        Return cmd.ExecuteReader
+        ' ExecuteReader runs with CommandBehavior.CloseConnection, so closing the reader closes
+        ' the connection.
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function ConsultaDatosPeriodosDeTiempoXEquivalencia(ByVal BDD As String, ByVal SVR As String, ByVal EquivalenciaEnDias As Integer) As OleDbDataReader
@@ -49,7 +49,7 @@ Public Class clsMantPerDeTiempo
         cmd.Parameters.AddWithValue("@EquivalenciaEnDias", EquivalenciaEnDias)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     ''' <summary>
@@ -74,7 +74,7 @@ Public Class clsMantPerDeTiempo
         cmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function RegrabarDatosPeriodoDeTiempo(ByVal BDD As String, ByVal SVR As String, ByVal PeriodoDeTiempo As Integer, ByVal Descripcion As String, ByVal EquivalenciaEnDias As Integer, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As String) As OleDbDataReader
@@ -95,7 +95,7 @@ Public Class clsMantPerDeTiempo
         cmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     ''' <summary>
@@ -116,7 +116,7 @@ Public Class clsMantPerDeTiempo
         cmd.Parameters.AddWithValue("@PeriodoDeTiempo", PeriodoDeTiempo)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 End Class
 ''' <summary>
@@ -142,7 +142,7 @@ Public Class clsMantPerTiempo
         PrepararComandoPA(Conexion, cmd, "sp_PeriodosDeTiempoPorNumero")
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function ConsultaPeriodosDeTiempoPorNombre(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -158,7 +158,7 @@ Public Class clsMantPerTiempo
         PrepararComandoPA(Conexion, cmd, "sp_PeriodosDeTiempoPorNombre")
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function ConsultaDatosPeriodosDeTiempo(ByVal BDD As String, ByVal SVR As String, ByVal PeriodoDeTiempo As Integer) As OleDbDataReader
@@ -175,7 +175,7 @@ Public Class clsMantPerTiempo
         cmd.Parameters.AddWithValue("@PeriodoDeTiempo", PeriodoDeTiempo)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function ConsultaDatosPeriodosDeTiempoXEquivalencia(ByVal BDD As String, ByVal SVR As String, ByVal EquivalenciaEnDias As Integer) As OleDbDataReader
@@ -192,7 +192,7 @@ Public Class clsMantPerTiempo
         cmd.Parameters.AddWithValue("@EquivalenciaEnDias", EquivalenciaEnDias)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function GrabarDatosPeriodoDeTiempo(ByVal BDD As String, ByVal SVR As String, ByVal Descripcion As String, ByVal EquivalenciaEnDias As Integer, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As String) As OleDbDataReader
@@ -212,7 +212,7 @@ Public Class clsMantPerTiempo
         cmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function RegrabarDatosPeriodoDeTiempo(ByVal BDD As String, ByVal SVR As String, ByVal PeriodoDeTiempo As Integer, ByVal Descripcion As String, ByVal EquivalenciaEnDias As Integer, ByVal UsuarioAGrabar As String, ByVal FechaDeActualizacion As String) As OleDbDataReader
@@ -233,7 +233,7 @@ Public Class clsMantPerTiempo
         cmd.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function BorrarDatosPeriodoDeTiempo(ByVal BDD As String, ByVal SVR As String, ByVal PeriodoDeTiempo As Integer) As OleDbDataReader
@@ -250,7 +250,7 @@ Public Class clsMantPerTiempo
         cmd.Parameters.AddWithValue("@PeriodoDeTiempo", PeriodoDeTiempo)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 End Class
 ''' <summary>
@@ -276,7 +276,7 @@ Public Class clsMantPlazas
         cmd.Parameters.AddWithValue("@Almacen", Almacen)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function DatosPlaza(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Plaza As Integer) As OleDbDataReader
@@ -294,7 +294,7 @@ Public Class clsMantPlazas
         cmd.Parameters.AddWithValue("@Plaza", Plaza)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function DatosActividadesPlaza(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Plaza As Integer) As OleDbDataReader
@@ -312,7 +312,7 @@ Public Class clsMantPlazas
         cmd.Parameters.AddWithValue("@Plaza", Plaza)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function GrabarPlaza(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Descripcion As String, ByVal Grupo As Integer, ByVal TipoEmpleado As Integer, ByVal Nivel As Object, ByVal Codigo As Object, ByVal Sueldo As Decimal, ByVal PorcentajeComision As Decimal, ByVal FechaCreacion As Date, ByVal Horario As Integer, ByVal Usuario As Object) As OleDbDataReader
@@ -349,7 +349,7 @@ Public Class clsMantPlazas
         cmd.Parameters.AddWithValue("@Usuario", Usuario.Trim)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function GrabarActividad(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Plaza As Integer, ByVal Descripcion As String) As OleDbDataReader
@@ -368,7 +368,7 @@ Public Class clsMantPlazas
         cmd.Parameters.AddWithValue("@Descripcion", Descripcion.Trim)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     Public Function RegrabarPlaza(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Plaza As Integer, ByVal Descripcion As String, ByVal Grupo As Integer, ByVal TipoEmpleado As Integer, ByVal Nivel As Object, ByVal Codigo As Object, ByVal Sueldo As Decimal, ByVal PorcentajeComision As Decimal, ByVal FechaCreacion As Date, ByVal Horario As Integer, ByVal Usuario As Object) As OleDbDataReader
@@ -396,7 +396,7 @@ Public Class clsMantPlazas
         cmd.Parameters.AddWithValue("@Usuario", Usuario.Trim)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     ''' <summary>
@@ -420,7 +420,7 @@ Public Class clsMantPlazas
         cmd.Parameters.AddWithValue("@Descripcion", Descripcion.Trim)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     ''' <summary>
@@ -441,7 +441,7 @@ Public Class clsMantPlazas
         cmd.Parameters.AddWithValue("@Plaza", Plaza)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 
     ''' <summary>
@@ -464,7 +464,7 @@ Public Class clsMantPlazas
         cmd.Parameters.AddWithValue("@Actividad", Actividad)
         AbrirConexion(Conexion)
 
-        Return cmd.ExecuteReader
+        Return EjecutarLector(Conexion, cmd)
     End Function
 End Class
 End Namespace
