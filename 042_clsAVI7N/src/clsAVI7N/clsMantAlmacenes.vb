@@ -5,7 +5,7 @@ Namespace clsAVI7N
 	''' <summary>
 	''' Data access for warehouse settings. Each method builds its own connection and command from
 	''' the server and database it is given. Methods that return an OleDbDataReader leave that
-	''' connection open, and the caller owns the reader.
+	''' connection open, and the caller owns the reader; closing it closes the connection.
 	''' </summary>
 	Public Class clsMantAlmacenes
 		'Declaración de variable(s) de proyecto generales
@@ -37,10 +37,9 @@ Namespace clsAVI7N
 
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
 			AbrirConexion(ocnnMantAlmacenes)
-			' The connection is still open when this returns. ExecuteReader is called without
-			' CommandBehavior.CloseConnection, so closing the reader does not close the
-			' connection.
-			Return ocmmMantAlmacenes.ExecuteReader
+			' The connection is still open when this returns. The reader is run with
+			' CommandBehavior.CloseConnection, so closing the reader closes the connection.
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		''' <summary>
@@ -61,7 +60,7 @@ Namespace clsAVI7N
 
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function ConsultaDatosBasicosDelAlmacen(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As OleDbDataReader
@@ -78,7 +77,7 @@ Namespace clsAVI7N
 
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		''' <summary>
@@ -98,7 +97,7 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_DatosAlmacenEmisor")
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		''' <summary>
@@ -143,7 +142,7 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_ConsecutivoAlmacen")
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function ConsecutivoPedidos(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As Long
@@ -262,7 +261,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
 			AbrirConexion(ocnnMantAlmacenes)
 
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function ConsecutivoNotasDeCreditoNivelAlmacen(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As OleDbDataReader
@@ -280,7 +279,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
 			AbrirConexion(ocnnMantAlmacenes)
 
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		''' <summary>
@@ -303,7 +302,7 @@ Namespace clsAVI7N
 
 			AbrirConexion(ocnnMantAlmacenes)
 
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		''' <summary>
@@ -325,7 +324,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@IdVenta", IdVenta)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		''' <summary>
@@ -344,7 +343,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@IdFacturaE", IdFacturaE)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function IncrementaConsecutivoNotasDeCredito(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As OleDbDataReader
@@ -362,7 +361,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		''' <summary>
@@ -385,7 +384,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Caja", Caja)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function GrabarAlmacen(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Usuario As String, ByVal FechaDeActualizacion As Object) As OleDbDataReader
@@ -405,7 +404,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		''' <summary>
@@ -474,7 +473,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@FechaDeActualizacion", FechaDeActualizacion)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function RegrabarAlmacenParte2(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal ConsecutivoDeCotizaciones As Long,
@@ -514,7 +513,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@LetraDeRetenciones", oProcGenerales.ValidaNulosCampoA(LetraDeRetenciones, True))
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function RegrabarAlmacenParte3(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal GrupoDeUsuariosDeAdministracion As Integer,
@@ -558,7 +557,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@ListaDePreciosAsignada", ListaDePreciosAsignada)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function RegrabarAlmacenParte4(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal DescuentoAplicaSobreOtrasPromociones As Boolean,
@@ -581,7 +580,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@DescuentoModificableEnLaVenta", DescuentoModificableEnLaVenta)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function RegrabarAlmacenParte5(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer,
@@ -614,7 +613,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@YouTube", YouTube)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function RegrabarAlmacenParte8(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal VigenciaDeCotizacionesEnDias As Integer,
@@ -641,7 +640,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@DecimalesEnCapturaDeFacturas", oProcGenerales.ValidaNulosCampoN(DecimalesEnCapturaDeFacturas, False))
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function RegrabarAlmacenParte9(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer,
@@ -680,7 +679,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@ClienteGenerico", oProcGenerales.ValidaNulosCampoN(ClienteGenerico, True))
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function ConsultaAlmacenesPorNumero(ByVal BDD As String, ByVal SVR As String) As OleDbDataReader
@@ -696,7 +695,7 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_AlmacenesPorNumero")
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function ConsultaAlmacenesPorNumeroDS(ByVal BDD As String, ByVal SVR As String) As DataSet
@@ -739,7 +738,7 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_AlmacenesPorNombre")
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function ConsultaAlmacenesPorNombreDS(ByVal BDD As String, ByVal SVR As String) As DataSet
@@ -778,7 +777,7 @@ Namespace clsAVI7N
 			PrepararComandoPA(ocnnMantAlmacenes, ocmmMantAlmacenes, "sp_NumeroDeAlmacenes")
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function BorrarCuentaFinanciera(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Registro As Integer) As OleDbDataReader
@@ -799,7 +798,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Registro", oProcGenerales.ValidaNulosCampoN(Registro, True))
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function ConsultaCuentasFinancieras(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As OleDbDataReader
@@ -817,7 +816,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function ConsultaCuentasFinancierasXBanco(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Banco As String) As OleDbDataReader
@@ -836,7 +835,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Banco", Banco)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function GrabarCuentaFinanciera(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Banco As String, ByVal RFC As Object, ByVal Cuenta As String) As OleDbDataReader
@@ -859,7 +858,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Cuenta", oProcGenerales.ValidaNulosCampoA(Cuenta, True))
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 		Public Function EncabezadoDeReportes(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer) As OleDbDataReader
@@ -877,7 +876,7 @@ Namespace clsAVI7N
 			ocmmMantAlmacenes.Parameters.AddWithValue("@Almacen", Almacen)
 
 			AbrirConexion(ocnnMantAlmacenes)
-			Return ocmmMantAlmacenes.ExecuteReader
+			Return EjecutarLector(ocnnMantAlmacenes, ocmmMantAlmacenes)
 		End Function
 
 	End Class
