@@ -426,7 +426,7 @@ Public Class clsMantInventarios
 
         PrepararConexion(cnnConsulta)
 
-        PrepararComandoPA(cnnConsulta, cmmConsulta, "sp_RegrabarMarca")
+        PrepararComandoPA(cnnConsulta, cmmConsulta, "sp_RegrabaInventarioE")
 
         cmmConsulta.Parameters.AddWithValue("@IdInventarioE", IdInventarioE)
 

@@ -353,7 +353,7 @@ Public Class clsMantInventarios
 
     ''' <summary>
     ''' Sends the same fields as GrabarDatosInventario, with IdInventarioE first, to
-    ''' sp_RegrabarMarca, and returns its reader. The position of each value depends on that
+    ''' sp_RegrabaInventarioE, and returns its reader. The position of each value depends on that
     ''' procedure's parameter list.
     ''' </summary>
     Public Function RegrabarDatosInventario(ByVal BDD As String, ByVal SVR As String, ByVal IdInventarioE As Integer, ByVal Almacen As Integer, ByVal Fecha As Object, ByVal Descripcion As String, ByVal TipoDeInventario As String, ByVal Usuario As String) As OleDbDataReader
@@ -366,7 +366,7 @@ Public Class clsMantInventarios
         gSVR = SVR
         gBDD = BDD
         PrepararConexion(dtcCnn)
-        PrepararComandoPA(dtcCnn, dtcProcedimiento, "sp_RegrabarMarca")
+        PrepararComandoPA(dtcCnn, dtcProcedimiento, "sp_RegrabaInventarioE")
         dtcProcedimiento.Parameters.AddWithValue("@IdInventarioE", IdInventarioE)
         dtcProcedimiento.Parameters.AddWithValue("@Almacen", Almacen)
         dtcProcedimiento.Parameters.AddWithValue("@Fecha", Fecha)
