@@ -237,7 +237,7 @@ Public Class clsMantCFDI40
 
         PrepararConexion(oConn)
 
-        PrepararComandoPA(oConn, oComm, "sp_ConsultaDatosInformacionAduanera40XACOS")
+        PrepararComandoPA(oConn, oComm, "sp_ConsultaDatosInformacionAduanera40XACOSS")
         oComm.Parameters.AddWithValue("@Almacen", Almacen)
         oComm.Parameters.AddWithValue("@Caja", Caja)
         oComm.Parameters.AddWithValue("@Operacion", Operacion)

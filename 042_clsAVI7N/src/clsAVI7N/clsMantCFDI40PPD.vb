@@ -198,7 +198,7 @@ Public Class clsMantCFDI40PPD
         gSVR = SVR
 
         PrepararConexion(cnxAVI7N)
-        PrepararComandoPA(cnxAVI7N, cmdAVI7N, "sp_ConsultaDatosInformacionAduanera40XACOS")
+        PrepararComandoPA(cnxAVI7N, cmdAVI7N, "sp_ConsultaDatosInformacionAduanera40XACOSS")
         cmdAVI7N.Parameters.AddWithValue("@Almacen", Almacen)
         cmdAVI7N.Parameters.AddWithValue("@Caja", Caja)
         cmdAVI7N.Parameters.AddWithValue("@Operacion", Operacion)

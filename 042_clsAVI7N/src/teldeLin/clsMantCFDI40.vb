@@ -154,8 +154,8 @@ Public Class clsMantCFDI40
     End Function
 
     ''' <summary>
-    ''' Sends the same four keys plus SecuenciaIA, bound last, to the procedure name used by the
-    ''' four-key customs lookup above.
+    ''' Sends the same four keys plus SecuenciaIA, bound last, to
+    ''' sp_ConsultaDatosInformacionAduanera40XACOSS.
     ''' </summary>
     Function ConsultaDatosInformacionAduanera40XACOSS(ByVal BDD As String, ByVal SVR As String, ByVal Almacen As Integer, ByVal Caja As Integer, ByVal Operacion As Long, ByVal Consecutivo As Integer, ByVal SecuenciaIA As Integer) As OleDb.OleDbDataReader
         Dim cnnAux As New OleDb.OleDbConnection
@@ -165,7 +165,7 @@ Public Class clsMantCFDI40
         gSVR = SVR
         gBDD = BDD
         PrepararConexion(cnnAux)
-        PrepararComandoPA(cnnAux, cmmAux, "sp_ConsultaDatosInformacionAduanera40XACOS")
+        PrepararComandoPA(cnnAux, cmmAux, "sp_ConsultaDatosInformacionAduanera40XACOSS")
         cmmAux.Parameters.AddWithValue("@Almacen", Almacen)
         cmmAux.Parameters.AddWithValue("@Caja", Caja)
         cmmAux.Parameters.AddWithValue("@Operacion", Operacion)
