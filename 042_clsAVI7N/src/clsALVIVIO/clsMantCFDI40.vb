@@ -1809,7 +1809,6 @@ Public Class clsMantCFDI40
         oComm.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         oComm.Parameters.AddWithValue("@Secuencia", Secuencia)
         oComm.Parameters.AddWithValue("@SecuenciaRT", SecuenciaRT)
-        oComm.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         oComm.Parameters.AddWithValue("@TipoDeImpuesto", TipoDeImpuesto)
         oComm.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(impuesto, True))
         oComm.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(tasa, False))

@@ -1835,7 +1835,6 @@ Public Class clsMantCFDI40PPD
         cmdAVI7N.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmdAVI7N.Parameters.AddWithValue("@Secuencia", Secuencia)
         cmdAVI7N.Parameters.AddWithValue("@SecuenciaRT", SecuenciaRT)
-        cmdAVI7N.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmdAVI7N.Parameters.AddWithValue("@TipoDeImpuesto", TipoDeImpuesto)
         cmdAVI7N.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(impuesto, True))
         cmdAVI7N.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(tasa))

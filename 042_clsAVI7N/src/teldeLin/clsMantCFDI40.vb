@@ -1327,7 +1327,6 @@ Public Class clsMantCFDI40
         cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmmAux.Parameters.AddWithValue("@Secuencia", Secuencia)
         cmmAux.Parameters.AddWithValue("@SecuenciaRT", SecuenciaRT)
-        cmmAux.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         cmmAux.Parameters.AddWithValue("@TipoDeImpuesto", TipoDeImpuesto)
         cmmAux.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(impuesto, True))
         cmmAux.Parameters.AddWithValue("@tasa", oProcGenerales.ValidaNulosCampoN(tasa, False))

@@ -898,7 +898,6 @@ Public Class clsMantNDC40
         oComandoCFDI.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         oComandoCFDI.Parameters.AddWithValue("@Secuencia", Secuencia)
         oComandoCFDI.Parameters.AddWithValue("@SecuenciaRT", SecuenciaRT)
-        oComandoCFDI.Parameters.AddWithValue("@Consecutivo", Consecutivo)
         oComandoCFDI.Parameters.AddWithValue("@TipoDeImpuesto", TipoDeImpuesto)
         oComandoCFDI.Parameters.AddWithValue("@impuesto", oProcGenerales.ValidaNulosCampoA(impuesto, True))
         ' tasa and importe are Decimal, so both are always sent, as 0 when not set, whichever flag
