@@ -324,7 +324,7 @@ Public Class frmPorcentajeDescuento
         ' A discount above the sale amount is not applied. Instead the national-currency box is
         ' rewritten, which raises tbImporteDescuentoMN_TextChanged to recalculate from that value.
         If dImporteDescuento > dImporteVenta Then
-            tbImporteDescuentoMN.Text = Format(dImporteVentaMN, "###,###,###,##0.00##")
+            tbImporteDescuentoMN.Text = Format(dImporteVentaMN, "###,###,###,##0.00####")
             Exit Sub
         End If
 
@@ -388,7 +388,7 @@ Public Class frmPorcentajeDescuento
         ' A discount over the limit rewrites the foreign-currency box with the sale amount, which
         ' raises that box's handler in turn.
         If dImporteDescuento > dImporteVenta Then
-            tbImporteDescuento.Text = Format(dImporteVenta, "###,###,###,##0.00##")
+            tbImporteDescuento.Text = Format(dImporteVenta, "###,###,###,##0.00####")
             Exit Sub
         End If
 

@@ -386,7 +386,8 @@ Public Class Prueba056Caja
     ''' A sale in the first foreign currency listed (at 17.50), of 2 of a product with 16% VAT at 15.00 and 3 of
     ''' one without at 40.00 (150.00 national), given 10% off the whole sale (the discount button, the
     ''' percentage typed): its national total is 135.00, and the VAT stays with the first line (3.724138 of 27.00).
-    ''' A discount then typed as an amount in the sale's currency (1.00) is accepted as 17.50 national.
+    ''' A discount then typed as an amount in the sale's currency (1.00) is accepted as 17.50 national, and
+    ''' one over the sale (9 of its 6.714285) as the whole sale, 100%.
     ''' </summary>
     <Fact>
     Public Sub UnDescuentoALaVentaEnOtraMonedaDejaBienSusImportesNacionales()
@@ -410,6 +411,14 @@ Public Class Prueba056Caja
                                                          End Sub)
                     CType(Caja(uc, "btnDescuento"), Button).PerformClick()
                     Assert.Equal(17.5D, nacional)
+                    Dim aceptado As String = ""
+                    CuandoAbra("frmPorcentajeDescuento", Sub(d)
+                                                             Sesion.Escribir(Caja(d, "tbImporteDescuento"), "9")
+                                                             CType(Caja(d, "btnAceptar"), Button).PerformClick()
+                                                             aceptado = CallByName(d, "Descuento", CallType.Get) & " " & CallByName(d, "ImporteDescuento", CallType.Get)
+                                                         End Sub)
+                    CType(Caja(uc, "btnDescuento"), Button).PerformClick()
+                    Assert.Equal("100.0000 6.714285", aceptado)
                 End Sub, AddressOf ConIVA, capturar:=False)
         End Using
     End Sub
