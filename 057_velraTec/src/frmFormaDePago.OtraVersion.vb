@@ -541,6 +541,11 @@ Public Class frmFormaDePago
         Dim pSaldo As Decimal = 0D
 
         pFechaProgramada = APartirDe
+        ' What the rows already in the grid have paid (column 7, importe pagado) is what the
+        ' schedule keeps.
+        For Each Fila As DataGridViewRow In Grid.Rows
+            If IsNumeric(Fila.Cells(7).Value) Then pPagado += CDec(Fila.Cells(7).Value)
+        Next
         If pPagado = ACredito Then
             ' The quota is rounded to two decimals by formatting, and the rounding difference goes
             ' to the last payment. Example: 100.00 over 3 gives 33.33, 33.33 and 33.34.
@@ -557,8 +562,8 @@ Public Class frmFormaDePago
             dgvPagos.Rows.Clear()
         Else
             For RowIndex As Integer = Grid.Rows.Count - 1 To 0 Step -1
-                If IsNumeric(Grid.Item(6, RowIndex).Value) Then                                             ' Celda de importe a abonar
-                    If Grid.Item(6, RowIndex).Value = 0 Then
+                If IsNumeric(Grid.Item(7, RowIndex).Value) Then                                             ' Celda de importe a abonar
+                    If Grid.Item(7, RowIndex).Value = 0 Then
                         Grid.Rows.RemoveAt(RowIndex)                                                        ' Pagos que aun no se abonan, se borraran
                     Else
                         pPagosReales += 1
@@ -567,8 +572,8 @@ Public Class frmFormaDePago
                     Grid.Rows.RemoveAt(RowIndex)
                 End If
             Next
-            pANExactos = Format(pACredito / (NumeroDePagos - pPagosReales), "###,###,###,##0.00")
-            pImporteProgramado = ACredito - (pANExactos * (NumeroDePagos - pPagosReales))
+            pANExactos = Format((pACredito - pPagado) / (NumeroDePagos - pPagosReales), "###,###,###,##0.00")
+            pImporteProgramado = (ACredito - pPagado) - (pANExactos * (NumeroDePagos - pPagosReales))
         End If
 
         ' Obtiene el numero de dias entre cada pago
@@ -613,7 +618,8 @@ Public Class frmFormaDePago
         Loop
         Grid.AutoResizeColumns()
         Grid.Visible = True
-        ' Rows added here carry a paid amount of 0, so Saldo returns the full credit.
+        ' Rows added here carry a paid amount of 0, so Saldo returns the credit less what the kept
+        ' rows paid.
         pSaldo = pACredito - pPagado
         Pagado = pPagado
         Saldo = pSaldo
