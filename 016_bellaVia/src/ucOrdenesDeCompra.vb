@@ -3,7 +3,8 @@
 ''' delete and print them. The host sets the write-only connection, warehouse, user and currency
 ''' properties and then calls InicializarControl. Those values are forwarded unchanged to every
 ''' PaginarPedidos query and every child form. A search runs btnProcesarClick, which loads page 1
-''' when the grid is empty and otherwise reloads the page number typed in tbPagina. Each fetch
+''' when the grid is empty and otherwise reloads the page number typed in tbPagina, or page 1 when
+''' that page holds no order under the filters. Each fetch
 ''' method builds supplier, status and date filters from the controls and hands the Pedidos table to
 ''' MoverInformacionAPantalla. The row last entered in the grid (pRenglon) is the one that delete,
 ''' view and print act on, and the chosen filters are written with SaveSetting after each search.
@@ -185,7 +186,7 @@ Public Class ucOrdenesDeCompra
                 OCe.ShowDialog()
                 OCe.Dispose()
                 ' Reloads the same page number so the grid reflects the deletion; if that page now
-                ' returns no rows, the grid is emptied.
+                ' returns no rows, page 1 is shown.
                 btnProcesarClick()
             End If
         End If
@@ -290,7 +291,9 @@ Public Class ucOrdenesDeCompra
     End Sub
     ''' <summary>
     ''' Example: with an empty grid this always fetches page 1. With page 3 showing and tbPagina
-    ''' reading 3, it refetches page 3, so adding or deleting keeps the user on the same page.
+    ''' reading 3, it refetches page 3, so adding or deleting keeps the user on the same page; if
+    ''' page 3 comes back empty, as after a search with new filters that give fewer pages, page 1 is
+    ''' fetched.
     ''' </summary>
     Private Sub btnProcesarClick()
         Dim DS As New DataSet
@@ -298,6 +301,7 @@ Public Class ucOrdenesDeCompra
             AccionTeclaInicio()
         Else
             AccionPaginaEspecifica()
+            If dgvPedidos.Rows.Count = 0 Then AccionTeclaInicio()
         End If
     End Sub
     ''' <summary>

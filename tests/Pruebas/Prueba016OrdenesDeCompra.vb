@@ -303,6 +303,31 @@ Public Class Prueba016OrdenesDeCompra
         End Using
     End Sub
     ''' <summary>
+    ''' On page 2 of a supplier's 51 orders, a search for a supplier with one order lists it on page 1.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaBusquedaNuevaDesdeLaPagina2ListaSusOrdenes()
+        Dim proveedor = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR DE 51 ORDENES'); SELECT LAST_INSERT_ID()"))
+        Dim otro = CInt(PruebaReportes.Ejecutar("INSERT INTO AVI010PRV (Nombre) VALUES ('PROVEEDOR DE UNA ORDEN'); SELECT LAST_INSERT_ID()"))
+        For i = 0 To 51
+            Prueba034OrdenDeCompra.Pedido(If(i = 0, otro, proveedor), Nothing)
+        Next
+        Using contestador As New ContestadorDeMensajes
+            Dim mdi = Prueba052CuentasPorPagar.MenuPrincipal()
+            Dim f = Lista(mdi, proveedor)
+            Dim pedidos = CType(Prueba046Catalogos.Caja(f, "dgvPedidos"), DataGridView)
+            Prueba046Catalogos.Caja(f, "tbPagina").Text = "2"
+            CType(Prueba046Catalogos.Caja(f, "btnProcesar"), Button).PerformClick()
+            Assert.Equal(1, pedidos.Rows.Count)
+            Prueba046Catalogos.Caja(f, "tbProveedor").Text = CStr(otro)
+            CType(Prueba046Catalogos.Caja(f, "btnProcesar"), Button).PerformClick()
+            Assert.Equal(1, pedidos.Rows.Count)
+            Assert.Equal(otro, CInt(pedidos(1, 0).Value))
+            Assert.Equal("1", Prueba046Catalogos.Caja(f, "tbPagina").Text)
+            mdi.Dispose()
+        End Using
+    End Sub
+    ''' <summary>
     ''' Nuevo in a foreign currency (the national box cleared, its first currency at rate 2): a cost
     ''' of 10 captured and then the quantity changed to 5 keep the national cost at 20, and
     ''' Registrar writes 10 and 20.
