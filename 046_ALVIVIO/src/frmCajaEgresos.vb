@@ -3,8 +3,8 @@ Imports System.ComponentModel
 ''' <summary>
 ''' Hosts the expense register control and decides whether its window may close, using the same
 ''' rules as the sales register window. Tag holds the sub-register number: 0 is the primary and
-''' values above 0 are virtual. The close check counts open frmCaja windows, not frmCajaEgresos
-''' ones. Closing lowers the shared counter gInstanciaDeCaja; disposing lowers it only if closing did not.
+''' values above 0 are virtual. The close check counts the open virtual frmCajaEgresos windows.
+''' Closing lowers the shared counter gInstanciaDeCaja; disposing lowers it only if closing did not.
 ''' </summary>
 Public Class frmCajaEgresos
 
@@ -57,11 +57,11 @@ Public Class frmCajaEgresos
         iSubCaja = Integer.Parse(CStr([Tag]))  						        ' obtiene el numero de subcaja
 
         Try
-            ' Only windows of type frmCaja named "frmCaja" with a Tag above 0 are counted, so open
-            ' virtual expense windows do not add to the total.
-            For Each frmCajaL As frmCaja In My.Application.OpenForms.OfType(Of frmCaja)()
+            ' Counts open frmCajaEgresos windows named "frmCajaEgresos" whose Tag is above 0,
+            ' including this one when it is virtual.
+            For Each frmCajaL As frmCajaEgresos In My.Application.OpenForms.OfType(Of frmCajaEgresos)()
                 ' determina cuantas cajas virtuales estan abiertas
-                If frmCajaL.Name = "frmCaja" AndAlso Integer.Parse(CStr(frmCajaL.Tag)) > 0 Then
+                If frmCajaL.Name = "frmCajaEgresos" AndAlso Integer.Parse(CStr(frmCajaL.Tag)) > 0 Then
                     iCantidadDeCajasVirtualesAbiertas += 1
                 End If
             Next frmCajaL

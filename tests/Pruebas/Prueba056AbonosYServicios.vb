@@ -336,7 +336,8 @@ Public Class Prueba056AbonosYServicios
 
     ''' <summary>
     ''' With the till open (PRINCIPAL), a service payments window is a virtual one; closed, it leaves
-    ''' its number to the next one the menu opens.
+    ''' its number to the next one the menu opens. Of two open, the first does not close before the
+    ''' second.
     ''' </summary>
     <Fact>
     Public Sub UnaVentanaDePagosCerradaDejaSuNumeroALaSiguiente()
@@ -354,6 +355,13 @@ Public Class Prueba056AbonosYServicios
                     pagos.Close()
                     Application.DoEvents()
                 Next
+                item.PerformClick() : item.PerformClick()
+                Dim dos = Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCajaEgresos").OrderBy(Function(x) x.Text).ToList()
+                contestador.Mensajes.Clear()
+                dos(0).Close()
+                Application.DoEvents()
+                Assert.Contains("CAJAS VIRTUALES ABIERTAS", contestador.Mensajes.Single())
+                Assert.Contains(dos(0), Application.OpenForms.Cast(Of Form))
             Finally
                 For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "frmCajaEgresos").ToList()
                     f.Dispose()
