@@ -1,5 +1,5 @@
 ''' <summary>
-''' Hosts ucGrupoOEmpresa. One group or company (the groups grid opens it to add, change or delete); closes when the control is done.
+''' Hosts ucGrupoOEmpresa. One group or company (the groups grid opens it to add, view, change or delete); closes when the control is done.
 ''' </summary>
 Public Class frmGrupoOEmpresa
 

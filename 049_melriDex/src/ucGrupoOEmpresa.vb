@@ -55,6 +55,7 @@ Public Class ucGrupoOEmpresa
     Private Const AgregandoRegistro As Integer = 2
     Private Const ModificandoRegistro As Integer = 3
     Private Const BorrandoRegistro As Integer = 4
+    Private Const ConsultandoRegistro As Integer = 8
 
     ''' <summary>
     ''' Results of ValidarFormatoDeRFC. Callers test ranges, not single values: 1 through 5 block
@@ -108,8 +109,9 @@ Public Class ucGrupoOEmpresa
     End Property
 
     ''' <summary>
-    ''' Set to AgregandoRegistro, ModificandoRegistro or BorrandoRegistro before InicializarControl
-    ''' to open directly in that mode. Any other value leaves the control in search mode.
+    ''' Set to AgregandoRegistro, ModificandoRegistro, BorrandoRegistro or ConsultandoRegistro before
+    ''' InicializarControl to open directly in that mode. Any other value leaves the control in
+    ''' search mode.
     ''' </summary>
     Public WriteOnly Property ProcesoDeOperacion() As Integer
         Set(ByVal value As Integer)
@@ -994,6 +996,12 @@ Public Class ucGrupoOEmpresa
                 btnAceptarClick()
                 ControlesBorrar()
                 pProcesoDeOperacion = BorrandoRegistro
+            ElseIf pProcesoDeOperacion = ConsultandoRegistro Then
+                ' View mode loads the record the same way and leaves it locked, with Aceptar hidden.
+                tbCliente.Text = pCliente
+                pProcesoDeOperacion = EnEspera
+                btnAceptarClick()
+                pProcesoDeOperacion = ConsultandoRegistro
             End If
         End If
     End Sub

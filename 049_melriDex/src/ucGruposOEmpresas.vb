@@ -526,8 +526,8 @@ Public Class ucGruposOEmpresas
     End Sub
 
     ''' <summary>
-    ''' View uses the same steps and the same ProcesoDeOperacion value, 3, as edit, then reloads the
-    ''' current page.
+    ''' View mode (ProcesoDeOperacion 8): the same steps as edit, with the record shown read-only,
+    ''' then reloads the current page.
     ''' </summary>
     Private Sub ClickEnBotonConsultar()
         Dim lIdCliente As Integer = 0
@@ -541,7 +541,7 @@ Public Class ucGruposOEmpresas
                 frmGrupoOEmpresa.UcGrupoOEmpresa1.DGyCP = pDGyCP
                 frmGrupoOEmpresa.UcGrupoOEmpresa1.NombreDeUsuario = pUsuario
                 frmGrupoOEmpresa.UcGrupoOEmpresa1.Cliente = lIdCliente
-                frmGrupoOEmpresa.UcGrupoOEmpresa1.ProcesoDeOperacion = 3
+                frmGrupoOEmpresa.UcGrupoOEmpresa1.ProcesoDeOperacion = 8
                 frmGrupoOEmpresa.UcGrupoOEmpresa1.InicializarControl()
                 frmGrupoOEmpresa.WindowState = FormWindowState.Normal
                 frmGrupoOEmpresa.StartPosition = FormStartPosition.CenterScreen

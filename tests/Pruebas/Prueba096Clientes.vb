@@ -141,7 +141,8 @@ Public Class Prueba096Clientes
     ''' <summary>
     ''' Grupos o empresas: Agregar opens the group editor, the group is saved with its credit limit
     ''' and price list; Buscar by its number lists it, and its IdEmpresa button lists the customers
-    ''' that belong to it, each of which its Consultar button shows; Modificar saves a new limit and,
+    ''' that belong to it, each of which its Consultar button shows; Consultar shows the group
+    ''' read-only; Modificar saves a new limit and,
     ''' a list checked and then cleared with the clear-list button, no price list;
     ''' Eliminar, confirmed, deletes it.
     ''' </summary>
@@ -185,6 +186,15 @@ Public Class Prueba096Clientes
                                                         End Sub)
             GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(clientes, {New DataGridViewCellEventArgs(clientes.Columns("dgvConsultar").Index, 0)})
             Assert.Equal("SOCIO " & nombre, consultado)
+
+            ' Consultar shows the group locked, with no Aceptar.
+            Dim visto As String = Nothing
+            Prueba046Catalogos.CuandoAbra("frmGrupoOEmpresa", Sub(f)
+                                                                  visto = $"{Caja(f, "tbNombre").Text} {Caja(f, "tbNombre").Enabled} {Caja(f, "btnAceptar").Visible}"
+                                                                  f.Close()
+                                                              End Sub)
+            CType(Caja(pantalla, "btnConsultar"), Button).PerformClick()
+            Assert.Equal($"{nombre} False False", visto)
 
             Dim traido As String = Nothing
             Prueba046Catalogos.CuandoAbra("frmGrupoOEmpresa", Sub(f)
