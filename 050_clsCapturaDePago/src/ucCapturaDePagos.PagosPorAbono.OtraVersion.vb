@@ -45,10 +45,11 @@ Partial Public Class ucCapturaDePagos
         FormaDePago = cmbFormaDePago.SelectedValue
 
         ' A field that fails IsNumeric leaves its total at zero. The "$" is removed before the
-        ' text is converted to Decimal.
-        If IsNumeric(tbImporteMN.Text) Then TotalEfectivoPagado = Replace(tbImporteMN.Text, "$", "")
+        ' text is converted to Decimal. Cash and vouchers are typed in pesos only: their
+        ' sale-currency totals are the pesos at pTipoCambio.
+        If IsNumeric(tbImporteMN.Text) Then TotalEfectivoPagado = CDec(Replace(tbImporteMN.Text, "$", "")) / pTipoCambio
         If IsNumeric(tbImporteMN.Text) Then TotalEfectivoPagadoMN = Replace(tbImporteMN.Text, "$", "")
-        If IsNumeric(tbValesAceptadosMN.Text) Then TotalValesPagados = Replace(tbValesAceptadosMN.Text, "$", "")
+        If IsNumeric(tbValesAceptadosMN.Text) Then TotalValesPagados = CDec(Replace(tbValesAceptadosMN.Text, "$", "")) / pTipoCambio
         If IsNumeric(tbValesAceptadosMN.Text) Then TotalValesPagadosMN = Replace(tbValesAceptadosMN.Text, "$", "")
         If IsNumeric(tbSumaNDC.Text) Then SumaNDC = Replace(tbSumaNDC.Text, "$", "")
         If IsNumeric(tbSumaNDCMN.Text) Then SumaNDCMN = Replace(tbSumaNDCMN.Text, "$", "")
@@ -291,10 +292,9 @@ Partial Public Class ucCapturaDePagos
                         Dim PagadoConVales As Decimal = 0
                         Dim PagadoConValesMN As Decimal = 0
 
-                        ' IEVMN is passed for both the currency amount and the MN amount.
                         Exitoso = RegistrarVales(IdVentaE,
                                                  IdAbonoE,
-                                                 IEVMN,
+                                                 IEV,
                                                  IEVMN,
                                                  Interes,
                                                  InteresMN,

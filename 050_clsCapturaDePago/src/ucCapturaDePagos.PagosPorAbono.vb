@@ -41,15 +41,16 @@ Partial Public Class ucCapturaDePagos
         MDP = cmbMetodoDePago.SelectedValue
 
         ' Each amount is taken only when IsNumeric accepts the text. The "$" is removed before
-        ' CDec converts it, so an empty or rejected box leaves that total at 0.
+        ' CDec converts it, so an empty or rejected box leaves that total at 0. Cash and vouchers
+        ' are typed in pesos only: their sale-currency totals are the pesos at pTipoCambio.
         If IsNumeric(tbImporteMN.Text) Then
-            TotalEfectivo = CDec(Replace(tbImporteMN.Text, "$", ""))
+            TotalEfectivo = CDec(Replace(tbImporteMN.Text, "$", "")) / pTipoCambio
         End If
         If IsNumeric(tbImporteMN.Text) Then
             TotalEfectivoPesos = CDec(Replace(tbImporteMN.Text, "$", ""))
         End If
         If IsNumeric(tbValesAceptadosMN.Text) Then
-            TotalValesAceptados = CDec(Replace(tbValesAceptadosMN.Text, "$", ""))
+            TotalValesAceptados = CDec(Replace(tbValesAceptadosMN.Text, "$", "")) / pTipoCambio
         End If
         If IsNumeric(tbValesAceptadosMN.Text) Then
             TotalValesAceptadosPesos = CDec(Replace(tbValesAceptadosMN.Text, "$", ""))

@@ -39,13 +39,13 @@ Public Class Prueba009CobranzaDiaria
     End Sub
 
     ''' <summary>
-    ''' In 050's capture: the 200 the instalment owes typed in vouchers on their tab, and Registrar;
-    ''' gives whether Registrar was enabled.
+    ''' In 050's capture: the 200 the instalment owes (or the pesos given) typed in vouchers on their
+    ''' tab, and Registrar; gives whether Registrar was enabled.
     ''' </summary>
-    Private Shared Function PagarEnVales(f As Form) As Boolean
+    Private Shared Function PagarEnVales(f As Form, Optional importe As String = "200.00") As Boolean
         Dim Pestañas = CType(Prueba046Catalogos.Caja(f, "tcFormasDePago"), TabControl)
         Pestañas.SelectedTab = Pestañas.TabPages("tpVales")
-        Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"), "200.00")
+        Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"), importe)
         Sesion.Salir(Prueba046Catalogos.Caja(f, "tbImporteEnVales"))
         PagarEnVales = Prueba046Catalogos.Caja(f, "btnRegistrar").Enabled
         CType(Prueba046Catalogos.Caja(f, "btnRegistrar"), Button).PerformClick()
@@ -80,6 +80,36 @@ Public Class Prueba009CobranzaDiaria
             Assert.Equal(500D, CDec(Renglon().Cells(13).Value))
             Assert.Equal(retrasadoAntes - 200D, Retrasado())
             Assert.DoesNotContain(contestador.Mensajes, Function(m) Not m.Contains("PAGAR ABONO"))
+            mdi.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The credit in dollars at 18: a card payment of the 200 dollars the instalment owes and 360
+    ''' pesos in vouchers pay it; the vouchers count as 20 dollars and the card the 180 left.
+    ''' </summary>
+    <Fact>
+    Public Sub LosValesDeUnAbonoEnDolaresCuentanAlTipoDeCambio()
+        Using contestador As New ContestadorDeMensajes With {.Respuesta = DialogResult.Yes}
+            Dim venta As Integer, pantalla As Form = Nothing
+            Dim mdi = Abrir(venta, pantalla)
+            Prueba096Clientes.Consulta("UPDATE VentasE SET Moneda = 'USD', TipoCambio = 18 WHERE IdVentaE = @v0", venta)
+            Prueba096Clientes.Consulta("REPLACE INTO HistoricoMonedas (Moneda, Fecha, ValorDeCompra, ValorDeVenta, ValorPromedio) VALUES ('USD', CURDATE(), 18, 18, 18)")
+            CType(Prueba046Catalogos.Caja(pantalla, "btnBuscar"), Button).PerformClick()
+            Prueba046Catalogos.CuandoAbra("frmCapturaDePagos",
+                Sub(f)
+                    Dim pestañas = CType(Prueba046Catalogos.Caja(f, "tcFormasDePago"), TabControl)
+                    pestañas.SelectedTab = pestañas.TabPages("tpOtrasFormasDePago")
+                    CType(Prueba046Catalogos.Caja(f, "cmbFormaDePago"), ComboBox).SelectedValue = "04"
+                    CType(Prueba046Catalogos.Caja(f, "cmbMonedaD"), ComboBox).SelectedValue = "USD"
+                    Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbNumeroDeDocumento"), "AUT9")
+                    Sesion.Escribir(Prueba046Catalogos.Caja(f, "tbValor"), "200")
+                    CType(Prueba046Catalogos.Caja(f, "btnIngresarDocumento"), Button).PerformClick()
+                    PagarEnVales(f, "360.00")
+                End Sub)
+            Prueba046Catalogos.CuandoAbra("frmSeleccionDeImpresion", Sub(f) f.Close())
+            PulsarLaParcialidadVencida(CType(Prueba046Catalogos.Caja(pantalla, "dgvMatrizCXC"), DataGridView), venta)
+            Assert.Equal("08 20.00 360.00,04 180.00 3240.00", CStr(Prueba096Clientes.Consulta("SELECT GROUP_CONCAT(CONCAT_WS(' ', FormaDePagoP, Pagado, PagadoMN) ORDER BY IdPagoE) FROM Pagos WHERE IdVentaE = @v0 AND IdAbonoE > 0 AND FormaDePagoP <> '01'", venta)(0)))
             mdi.Dispose()
         End Using
     End Sub
